@@ -1,0 +1,185 @@
+Namespace FenvaVex
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmDgn_SelectViewFldUnion
+    Inherits BaseDialogForm
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。   
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.grd = New Ocx11.MyGrid()
+        Me.btnOk = New MetroFramework.Controls.MetroButton()
+        Me.btnCancel = New MetroFramework.Controls.MetroButton()
+        Me.SearchBox1 = New Ocx11.SearchBoxControl()
+        Me.cboTabName = New Ocx11.MyNoEditCbo()
+        Me.Label1 = New MetroFramework.Controls.MetroLabel()
+        CType(Me.grd, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'grd
+        '
+        Me.grd.AllowUserToAddRows = False
+        Me.grd.AllowUserToDeleteRows = False
+        DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer), CType(CType(248, Byte), Integer))
+        Me.grd.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.grd.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.grd.AutoSort = True
+        Me.grd.BackgroundColor = System.Drawing.SystemColors.Window
+        Me.grd.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.grd.ChkMultiSelect = False
+        Me.grd.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.Disable
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle2.BackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(232, Byte), Integer), CType(CType(255, Byte), Integer))
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("微软雅黑", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(134, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        Me.grd.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
+        Me.grd.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("微软雅黑", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(134, Byte))
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(232, Byte), Integer), CType(CType(255, Byte), Integer))
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.grd.DefaultCellStyle = DataGridViewCellStyle3
+        Me.grd.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
+        Me.grd.GridColor = System.Drawing.SystemColors.Control
+        Me.grd.ImageValue = Nothing
+        Me.grd.Location = New System.Drawing.Point(12, 100)
+        Me.grd.MultiSelectChecked = False
+        Me.grd.Name = "grd"
+        DataGridViewCellStyle4.BackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(232, Byte), Integer), CType(CType(255, Byte), Integer))
+        DataGridViewCellStyle4.Font = New System.Drawing.Font("微软雅黑", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(134, Byte))
+        DataGridViewCellStyle4.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle4.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle4.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        Me.grd.RowHeadersDefaultCellStyle = DataGridViewCellStyle4
+        Me.grd.RowHeadersWidth = 30
+        DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.Window
+        Me.grd.RowsDefaultCellStyle = DataGridViewCellStyle5
+        Me.grd.RowTemplate.Height = 23
+        Me.grd.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.grd.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.grd.Size = New System.Drawing.Size(438, 436)
+        Me.grd.TabIndex = 0
+        Me.grd.Value = Nothing
+        Me.grd.ValueIsIcon = False
+        '
+        'btnOk
+        '
+        Me.btnOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnOk.Highlight = True
+        Me.btnOk.Location = New System.Drawing.Point(294, 551)
+        Me.btnOk.Name = "btnOk"
+        Me.btnOk.Size = New System.Drawing.Size(75, 25)
+        Me.btnOk.TabIndex = 1
+        Me.btnOk.Tag = "1"
+        Me.btnOk.Text = "确定"
+        Me.btnOk.UseSelectable = True
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnCancel.Location = New System.Drawing.Point(375, 551)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(75, 25)
+        Me.btnCancel.TabIndex = 2
+        Me.btnCancel.Tag = "2"
+        Me.btnCancel.Text = "取消"
+        Me.btnCancel.UseSelectable = True
+        '
+        'SearchBox1
+        '
+        Me.SearchBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.SearchBox1.AutoValidate = System.Windows.Forms.AutoValidate.EnableAllowFocusChange
+        Me.SearchBox1.BackColor = System.Drawing.SystemColors.Control
+        Me.SearchBox1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.SearchBox1.Grid = Nothing
+        Me.SearchBox1.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.SearchBox1.Location = New System.Drawing.Point(103, 76)
+        Me.SearchBox1.Margin = New System.Windows.Forms.Padding(0)
+        Me.SearchBox1.Name = "SearchBox1"
+        Me.SearchBox1.Size = New System.Drawing.Size(347, 21)
+        Me.SearchBox1.TabIndex = 3
+        '
+        'cboTabName
+        '
+        Me.cboTabName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cboTabName.DisplayMember = "text"
+        Me.cboTabName.Font = New System.Drawing.Font("微软雅黑", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(134, Byte))
+        Me.cboTabName.ItemData = Nothing
+        Me.cboTabName.ItemHeight = 22
+        Me.cboTabName.Location = New System.Drawing.Point(103, 42)
+        Me.cboTabName.Name = "cboTabName"
+        Me.cboTabName.Size = New System.Drawing.Size(347, 28)
+        Me.cboTabName.TabIndex = 4
+        Me.cboTabName.UseSelectable = True
+        Me.cboTabName.ValueMember = "item"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label1.Location = New System.Drawing.Point(12, 45)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(85, 20)
+        Me.Label1.TabIndex = 5
+        Me.Label1.Tag = "53907"
+        Me.Label1.Text = "表/视图名："
+        '
+        'frmDgn_SelectViewFldUnion
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(462, 588)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.cboTabName)
+        Me.Controls.Add(Me.SearchBox1)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnOk)
+        Me.Controls.Add(Me.grd)
+        Me.MaximizeBox = True
+        Me.Name = "frmDgn_SelectViewFldUnion"
+        Me.Tag = "R21478"
+        Me.Text = "批量设置"
+        CType(Me.grd, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents grd As Ocx11.MyGrid
+    Friend WithEvents btnOk As MetroFramework.Controls.MetroButton
+    Friend WithEvents btnCancel As MetroFramework.Controls.MetroButton
+    Friend WithEvents SearchBox1 As Ocx11.SearchBoxControl
+    Private WithEvents cboTabName As Ocx11.MyNoEditCbo
+    Private WithEvents Label1 As MetroFramework.Controls.MetroLabel
+End Class
+End Namespace

@@ -1,0 +1,47 @@
+Namespace FenvaVex
+Public Class frmPub_SearchGrid
+    Public Event OkHandler(ByVal Grid As Ocx11.MyGrid)
+    Private m_bMultiSelect As Boolean
+
+    Public Sub SetHeader(ByVal headerName As String)
+        Me.Text = headerName
+    End Sub
+    Public Sub SetMultiSelect(ByVal flag As Boolean)
+        m_bMultiSelect = flag
+    End Sub
+
+    Public Sub SetDataSource(ByVal dt As DataTable)
+        Me.Grid.SetDataSource(dt, "", "", SortOrder.None, Nothing)
+    End Sub
+
+    Public Sub SetDataSource(ByVal dt As DataTable, ByVal hiddenCols As String)
+        Me.Grid.SetDataSource(dt, hiddenCols, "", SortOrder.None, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Multi-select mode is copied to the grid only here, so SetMultiSelect must be called before
+    ''' the form loads.
+    ''' </summary>
+    Private Sub frmPub_SearchGrid_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Grid.MultiSelect = m_bMultiSelect
+        Grid.ChkMultiSelect = m_bMultiSelect
+        uo_Search.Grid = Grid
+    End Sub
+
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        ' Subscribers read the chosen rows from Grid before the form closes.
+        RaiseEvent OkHandler(Grid)
+        Me.Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Grid_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Grid.CellDoubleClick
+        ' Double-clicking a cell confirms exactly like the OK button.
+        btnOk_Click(btnOk, New EventArgs)
+    End Sub
+
+End Class
+End Namespace

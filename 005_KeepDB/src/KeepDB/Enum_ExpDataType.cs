@@ -1,0 +1,22 @@
+namespace KeepDB
+{
+    /// <summary>
+    /// Values are explicit; code or stored data may rely on the numbers, so keep them fixed.
+    /// </summary>
+    public enum Enum_ExpDataType
+    {
+        esDTypeNone = 0,
+        esDTypeNum = 1,
+        esDTypeString = 2,
+        esDTypeDate = 3,
+        esDTypeLogic = 4,
+        esDTypeVar = 5,
+        esDTypePic = 6,
+        esDTypeLink = 7,
+        esDTypeNText = 8,
+        esDTypeComplex = 9,
+        esDTypeComplex_Char = 10,
+        esDTypeFpTmp = 11,
+        esDTypeBoolean = 12,
+    }
+}

@@ -1,0 +1,112 @@
+namespace KeepDB
+{
+    /// <summary>
+    /// 定义规则类别
+    /// </summary>
+    public enum Enum_RuleType
+    {
+        /// <summary>
+        /// 案件查询规则
+        /// </summary>
+        eRuleQry = 0,
+
+        /// <summary>
+        /// 案件规则
+        /// </summary>
+        eRuleUpd = 1,
+
+        /// <summary>
+        /// 新建案件规则
+        /// </summary>
+        eRuleNewCase = 2,
+
+        /// <summary>
+        /// 新增明细规则
+        /// </summary>
+        eRuleInsDetail = 3,
+
+        /// <summary>
+        /// 删除明细规则
+        /// </summary>
+        eRuleDelDetail = 4,
+
+        /// <summary>
+        /// 短信规则
+        /// </summary>
+        eRuleSms = 5,
+
+        /// <summary>
+        /// 邮件规则
+        /// </summary>
+        eRuleMail = 6,
+
+        /// <summary>
+        /// 删除案件规则
+        /// </summary>
+        eRuleDelCase = 7,
+
+        /// <summary>
+        /// 案件查询规则
+        /// </summary>
+        eRuleQrySimple = 8,
+
+        /// <summary>
+        /// CAX读取规则：打开文件
+        /// </summary>
+        eRuleCaxQry = 9,
+
+        /// <summary>
+        /// CAX写入规则：保存文件
+        /// </summary>
+        eRuleCaxWriter = 10,
+
+        /// <summary>
+        /// 消息
+        /// </summary>
+        eRuleMessage = 11,
+
+        /// <summary>
+        /// 创建附件
+        /// </summary>
+        eRuleNewWord = 12,
+
+        /// <summary>
+        /// WebApi请求规则：读取
+        /// </summary>
+        eRuleWebApiReader = 13,
+        /// <summary>
+        /// WebApi请求规则：推送
+        /// </summary>
+        eRuleWebApiWriter = 14,
+        /// <summary>
+        /// 用户规则：检查、创建、更新、删除
+        /// </summary>
+        eRuleUser = 15,
+        /// <summary>
+        /// SQL标量函数规则：取数
+        /// </summary>
+        eRuleProcedureQry = 16,
+        /// <summary>
+        /// SQL存储过程规则：执行
+        /// </summary>
+        eRuleProcedureExec = 17,
+
+        /// <summary>
+        /// 简单执行条件
+        /// </summary>
+        eRuleExecCon = 20,
+        /// <summary>
+        /// 流程跳转条件
+        /// </summary>
+        eWiFlowCon = 21,
+        /// <summary>
+        /// 高级字段权限控制
+        /// </summary>
+        eWiFldAclAdv = 22,
+
+        /// <summary>
+        /// 锁定
+        /// </summary>
+        eLockExp = 30
+    }
+}

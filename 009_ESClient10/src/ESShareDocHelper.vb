@@ -1,0 +1,140 @@
+Imports ESCore3.Public
+Imports ESCore3.Runtime
+Imports ESCore3.Repo
+
+''' <summary>
+''' Keeps one share-doc client per case id; at most one entry per rcId exists at a time.
+''' </summary>
+Public Class ESShareDocHelper
+    Private m_hWs As Dictionary(Of String, ESShareDocWsClient) = New Dictionary(Of String, ESShareDocWsClient)
+    Private m_oShareDocSetting As ESShareDocSetting
+
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' The setting is cached after the first successful read. When the repository returns Nothing,
+    ''' nothing is cached and the next call queries again.
+    ''' </summary>
+    Public Function UseShareDoc() As Boolean
+        If m_oShareDocSetting Is Nothing Then
+            Dim sysSettingRepo As New ESSysSettingRepo
+            Call sysSettingRepo.Connect(g_newConnState, "", "")
+            m_oShareDocSetting = sysSettingRepo.GetShareDocSetting()
+            If m_oShareDocSetting Is Nothing Then
+                Return False
+            End If
+        End If
+
+        Return m_oShareDocSetting.UseShareDoc
+    End Function
+
+    Public Function OnCaseOpen(rcId As String, applyUpdStack As PubDelegate.dl_3(Of String, Int32, String)) As Boolean
+        Try
+            If Not UseShareDoc() Then
+                Return False
+            End If
+
+            Dim ws As ESShareDocWsClient = New ESShareDocWsClient
+            ' A client left over from an earlier open of the same case is closed and dropped
+            ' before the new connection is made.
+            If m_hWs.ContainsKey(rcId) Then
+                ws = m_hWs(rcId)
+
+                Call ws.OnCaseClose()
+
+                m_hWs.Remove(rcId)
+            End If
+
+            Dim url = m_oShareDocSetting.GetShareDocServerUrl(g_newConnState)
+            ' On refusal or any exception, the client is not registered and False is returned;
+            ' exceptions are logged to ces_cax_log.txt.
+            If Not ws.OnCaseOpen(url, rcId, g_newConnState.loginInfo.sesId, g_newConnState.loginInfo.authToken, applyUpdStack) Then
+                Exit Try
+            End If
+
+            m_hWs.Add(rcId, ws)
+
+            Return True
+        Catch ex As Exception
+            Call CesDebug.UnitTest_DEBUG(ex.ToString(), "ces_cax_log.txt", True, "")
+        End Try
+
+        Return False
+    End Function
+
+    Public Sub OnCaseOpenEnd(rcId As String)
+        If Not m_hWs.ContainsKey(rcId) Then
+            Exit Sub
+        End If
+
+        Dim ws As ESShareDocWsClient = m_hWs(rcId)
+        If ws Is Nothing Then
+            Exit Sub
+        End If
+
+        Call ws.OnCaseOpenEnd()
+    End Sub
+
+    Public Function OnCaseSaveBegin(rcId As String) As Boolean
+        If Not m_hWs.ContainsKey(rcId) Then
+            Return False
+        End If
+
+        Dim ws As ESShareDocWsClient = m_hWs(rcId)
+
+        If ws.OnCaseSaveBegin Then
+            Return True
+        End If
+
+        Return False
+    End Function
+
+    Public Sub OnCaseSaveCancel(rcId As String)
+        If Not m_hWs.ContainsKey(rcId) Then
+            Exit Sub
+        End If
+
+        Dim ws As ESShareDocWsClient = m_hWs(rcId)
+
+        Call ws.OnCaseSaveCancel()
+    End Sub
+
+    Private Sub OnCaseSaveEnd(rcId As String, updId As Int32, updStack As String)
+        If Not m_hWs.ContainsKey(rcId) Then
+            Exit Sub
+        End If
+
+        Dim ws As ESShareDocWsClient = m_hWs(rcId)
+
+        Call ws.OnCaseSaveEnd(updId, updStack)
+    End Sub
+
+    Public Sub AsynOnCaseSaveEnd(rcId As String, updId As Int32, updStack As String)
+        ' BeginInvoke runs OnCaseSaveEnd on a thread-pool thread, so the caller does not wait for
+        ' it.
+        Dim dl As PubDelegate.dl_3(Of String, Int32, String) = AddressOf OnCaseSaveEnd
+        dl.BeginInvoke(rcId, updId, updStack, Nothing, Nothing)
+    End Sub
+
+    Public Sub OnCaseClose(rcId As String)
+        ' Errors are swallowed here. If the client's close throws, the entry stays in the
+        ' dictionary.
+        Try
+            If Not m_hWs.ContainsKey(rcId) Then
+                Return
+            End If
+
+            Dim ws As ESShareDocWsClient = m_hWs(rcId)
+            If ws Is Nothing Then
+                Return
+            End If
+
+            Call ws.OnCaseClose()
+
+            m_hWs.Remove(rcId)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+End Class
