@@ -150,7 +150,8 @@ public enum CESEnum_KeyName
     esByObjId = 5,
     esByDingUserId = 6,
     esByWxUserId = 7,
-    esByWxMiniOpenId = 8
+    esByWxMiniOpenId = 8,
+    Login = esbylogin
 }
 //. 主键（主键类型)
 
@@ -168,7 +169,8 @@ public enum CESEnum_LogType
     AutoTask = 0,
     UserOperation = 1,
     ErrorOccur = 2,
-    Backup = 3
+    Backup = 3,
+    UserAction = UserOperation
 }
 //. 日志类型（日志类型)
 
@@ -266,7 +268,8 @@ public  enum CESEnum_LoginType
 	logDing,
 	logWxMini,
 	logESBI,
-    logWpsJsCln//wps.et
+    logWpsJsCln,//wps.et
+    UidPwd = logPC
 }
 //. 登录方式（登录方式)
 
@@ -294,7 +297,15 @@ public enum CESEnum_LoginErrResult
     kLoginNeedTransError = 18,
     kLoginLdapUserPwdNoEnc = 19,
     kLoginPwdTypeIsNotSm3 = 20,
-    kLoginMacNotValid = 21
+    kLoginMacNotValid = 21,
+    // The names the client (001) uses.
+    FpMatchFailed = kLoginNeedFp,
+    UidEmpty = kLoginUsernameBlank,
+    OtpAuthFailed = kloginNeedVerCode,
+    ERR_VERCODEWRONG = kloginVerCodeErr,
+    ERR_VERCODEEXPIRED = kloginVerCodeExpireTime,
+    PwdAndUidNotMatched = 22,
+    OtpSeedEmpty = 23
 }
 //. 登录错误结果（登录错误结果)
 

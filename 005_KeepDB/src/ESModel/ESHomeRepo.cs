@@ -1,0 +1,29 @@
+using System;
+using CLDBCommon;
+
+/// <summary>
+/// The application's home settings (ES_Home, one row).
+/// </summary>
+public class ESHomeRepo : BaseDBOperator
+{
+    public ESHome GetOne(bool full)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select AppTitle,MultiPwd,UseOtpAuth,UseBI,BIUrl,PwdErrLimit,PwdValidDays from ES_Home where Id=1"))
+            {
+                if (rs.eof)
+                {
+                    SetErr("应用设置不存在", CESEnum_ErrType.Customed);
+                    return null;
+                }
+                return ESModelRow.Fill(new ESHome(), rs);
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}

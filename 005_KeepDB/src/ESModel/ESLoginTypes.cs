@@ -1,0 +1,131 @@
+using System;
+
+/// <summary>
+/// What the client sends to sign in (ESUserConnRepo.GetInitConn).
+/// </summary>
+public class CESTypeConnApplyInfo
+{
+    public int AppNo;
+    public bool changePwd;
+    public string clnVersion = "";
+    public string db = "";
+    public int errTimes;
+    public string hostname = "";
+    public string ipAddr = "";
+    public string loginAddtional = "";
+    public string loginName = "";
+    public CESEnum_LoginType loginType = CESEnum_LoginType.UidPwd;
+    public bool mustUpgrade;
+    public string newPwd = "";
+    public bool noAuthFromCmd;
+    public string openId = "";
+    public int port;
+    public string pwd = "";
+    public string server = "";
+    public int uidMatchedByFp;
+    public int userVerifyLevel;
+    public string verCode = "";
+}
+
+/// <summary>
+/// What the server answers to a sign-in besides the connection state.
+/// </summary>
+public class CESTypeConnRet
+{
+    /// <summary>The server's bitness, for the upgrade offer on a version mismatch.</summary>
+    public int bit;
+    public string fpTemplates = "";
+    public string fpUserIds = "";
+    public CESEnum_LoginErrResult loginErrResult = CESEnum_LoginErrResult.kLoginNoError;
+    /// <summary>Wrong passwords in a row so far.</summary>
+    public int pwdErrTimes;
+    public bool pwdExpired;
+    public bool useOTPAuth;
+}
+
+/// <summary>
+/// The user's own options, kept one row per option in ES_UserOption (OptName = field name).
+/// </summary>
+public class CESType_UserOption
+{
+    public bool PwdNoChange;
+    /// <summary>Work with the local database cache.</summary>
+    public bool WaQuicken;
+}
+
+/// <summary>
+/// The access rules of the application.
+/// </summary>
+public class CESType_AclRule
+{
+}
+
+public class ESUser
+{
+    public int Id;
+    public string Login = "";
+    public string Name = "";
+    public string Email = "";
+    public string MobilePhone = "";
+    public int DeptId;
+    public bool IsAdministrator;
+    public bool IsDeptAdmin;
+    public string ChargeDeptIds = "";
+    /// <summary>0 usable, 1 locked, 2 disabled.</summary>
+    public int AccState;
+    public bool PwdNoChange;
+    public CESType_UserOption Options = new CESType_UserOption();
+    public int ErrNumber;
+    public string ErrDescription = "";
+}
+
+/// <summary>
+/// The application's home settings (ES_Home).
+/// </summary>
+public class ESHome
+{
+    public string AppTitle = "";
+    public bool MultiPwd;
+    public bool UseOtpAuth;
+    public bool UseBI;
+    public string BIUrl = "";
+    /// <summary>Wrong passwords before the user is locked; 0: never.</summary>
+    public int PwdErrLimit;
+    /// <summary>Days a password stays valid; 0: forever.</summary>
+    public int PwdValidDays;
+}
+
+/// <summary>
+/// System-wide settings (ESSystem.ES_SysSetting).
+/// </summary>
+public class cESSysSetting
+{
+    public string ClientVersion = "";
+    public byte[] CustomIcon;
+}
+
+/// <summary>
+/// The instant-messaging part of the system settings.
+/// </summary>
+public class cESImSetting
+{
+    public bool UseIm;
+    public bool EnableETalk;
+}
+
+/// <summary>
+/// One tab of the main window (栏目).
+/// </summary>
+public class cESBanner
+{
+    public int BannerId;
+    public string BannerName = "";
+    public bool BuiltIn;
+    /// <summary>CESEnum_BannerBuiltInId of a built-in banner, else 0.</summary>
+    public int BuiltInId;
+    public bool IsDynamic;
+}
+
+public class cESBanners : System.Collections.Generic.List<cESBanner>
+{
+}

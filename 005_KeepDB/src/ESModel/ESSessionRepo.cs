@@ -1,0 +1,87 @@
+using System;
+using CLDBCommon;
+
+/// <summary>
+/// The sessions of the application (ES_Session).
+/// </summary>
+public class ESSessionRepo : BaseDBOperator
+{
+    /// <summary>
+    /// Starts a session of userId and returns its id, or "" and the error.
+    /// </summary>
+    public string Add(int userId, int appNo, string computer, string ip)
+    {
+        string sesId = Guid.NewGuid().ToString("N");
+        string sql = "insert into ES_Session (SesId,UserId,AppNo,Computer,Ip,LoginTime) values (?,?,?,?,?,?)";
+        try
+        {
+            m_oDba.ExecSql(ref sql, ESUserRepo.Pars("SesId", ESDataTypes.ESDtString, sesId, "UserId", ESDataTypes.ESDtInt4, userId,
+                "AppNo", ESDataTypes.ESDtInt4, appNo, "Computer", ESDataTypes.ESDtString, computer ?? "",
+                "Ip", ESDataTypes.ESDtString, ip ?? "", "LoginTime", ESDataTypes.esDateTime, DateTime.Now));
+            return sesId;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return "";
+        }
+    }
+
+    /// <summary>
+    /// Lets the open session sesId work on behalf of clientUserId; its user must be allowed to
+    /// (ES_AgentSet). The signed-in user is kept as the session's agent.
+    /// </summary>
+    public bool OnBehalf(string sesId, int clientUserId)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select a.UserId from ES_Session s, ES_AgentSet a where s.SesId=? and s.EndTime is null and a.UserId=s.UserId and a.ClientUserId=?",
+                ESUserRepo.Pars("SesId", ESDataTypes.ESDtString, sesId, "ClientUserId", ESDataTypes.ESDtInt4, clientUserId)))
+            {
+                if (rs.eof)
+                {
+                    SetErr("不能代理该用户", CESEnum_ErrType.Customed);
+                    return false;
+                }
+            }
+            string sql = "update ES_Session set AgentId=UserId,UserId=? where SesId=?";
+            m_oDba.ExecSql(ref sql, ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, clientUserId, "SesId", ESDataTypes.ESDtString, sesId));
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+}
+
+/// <summary>
+/// Who may work on whose behalf (ES_AgentSet).
+/// </summary>
+public class ESAgentSetRepo : BaseDBOperator
+{
+    /// <summary>
+    /// The users userId may work for, as "id|name;f" joined by commas, f 1 for a user that can't
+    /// sign in (locked or disabled), else 0.
+    /// </summary>
+    public bool GetClients(int userId, ref string clients)
+    {
+        try
+        {
+            clients = "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select u.UserId,u.Name,u.AccState from ES_AgentSet a, ES_User u where a.UserId=? and u.UserId=a.ClientUserId order by u.UserId",
+                ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
+            {
+                for (; !rs.eof; rs.MoveNext())
+                    clients += (clients.Length > 0 ? "," : "") + rs.get_fieldsInt("UserId") + "|" + rs.get_fieldsText("Name") + ";" + (rs.get_fieldsInt("AccState") == 0 ? "0" : "1");
+            }
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+}

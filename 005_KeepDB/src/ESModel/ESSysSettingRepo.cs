@@ -1,0 +1,93 @@
+using System;
+using CLDBCommon;
+
+/// <summary>
+/// System-wide settings and the applications, kept in the ESSystem database.
+/// </summary>
+public class ESSysSettingRepo : BaseDBOperator
+{
+    public new void Connect(CESTypeConnState st, string otherDB = "", string localDbKey = "")
+    {
+        // Always the ESSystem database, whichever application st names.
+        base.Connect(st, "ESSystem", "");
+    }
+
+    public cESSysSetting GetOption(bool full)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select ClientVersion" + (full ? ",CustomIcon" : "") + " from ES_SysSetting where Id=1"))
+            {
+                if (rs.eof)
+                {
+                    SetErr("系统设置不存在", CESEnum_ErrType.Customed);
+                    return null;
+                }
+                return ESModelRow.Fill(new cESSysSetting(), rs);
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    public cESImSetting GetIm()
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select UseIm,EnableETalk from ES_SysSetting where Id=1"))
+                return rs.eof ? null : ESModelRow.Fill(new cESImSetting(), rs);
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>
+    /// The database and id of the application named appName; false and the error when there is no
+    /// such application.
+    /// </summary>
+    public bool GetApp(string appName, ref string dbName, ref int appId)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select AppId,DbName from ES_App where AppName=?", ESUserRepo.Pars("AppName", ESDataTypes.ESDtString, appName)))
+            {
+                if (rs.eof)
+                {
+                    SetErr("应用 " + appName + " 不存在", CESEnum_ErrType.Customed);
+                    return false;
+                }
+                appId = rs.get_fieldsInt("AppId");
+                dbName = rs.get_fieldsText("DbName");
+                return true;
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>The names of all applications, in id order.</summary>
+    public System.Collections.Generic.List<string> GetAppNames()
+    {
+        System.Collections.Generic.List<string> l = new System.Collections.Generic.List<string>();
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select AppName from ES_App order by AppId"))
+                for (; !rs.eof; rs.MoveNext()) l.Add(rs.get_fieldsText("AppName"));
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}

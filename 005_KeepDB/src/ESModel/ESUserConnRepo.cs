@@ -1,0 +1,161 @@
+using System;
+using CLDBCommon;
+
+/// <summary>
+/// Signs a client in: checks the application, the client version, the user and the password, and
+/// opens the session.
+/// </summary>
+public class ESUserConnRepo : BaseDBOperator
+{
+    /// <summary>ErrNumber of a client whose version differs from the server's.</summary>
+    public const int cstErrVersion = 24607;
+
+    /// <summary>
+    /// On success st describes the new session (loginInfo.loginOk set) and true is returned. On
+    /// failure ret.loginErrResult tells why, ret.pwdErrTimes counts the wrong passwords in a row
+    /// (the user is locked when it reaches ES_Home.PwdErrLimit), ret.pwdExpired asks for a new
+    /// password: sent again with apply.changePwd and apply.newPwd, it replaces the old one.
+    /// </summary>
+    public bool GetInitConn(CESTypeConnApplyInfo apply, CESTypeConnRet ret, ref CESTypeConnState st)
+    {
+        if (st == null) st = new CESTypeConnState();
+        ret.loginErrResult = CESEnum_LoginErrResult.kLoginNoError;
+        ret.pwdExpired = false;
+        ret.pwdErrTimes = apply.errTimes;
+        st.loginInfo.loginOk = false;
+        st.server = apply.server;
+        st.port = apply.port;
+        st.loginInfo.appNo = apply.AppNo;
+        st.loginInfo.loginType = (int)apply.loginType;
+        try
+        {
+            if (string.IsNullOrEmpty(apply.loginName))
+                return _Fail(ret, CESEnum_LoginErrResult.UidEmpty, "请输入用户名");
+
+            ESSysSettingRepo sys = new ESSysSettingRepo();
+            sys.Connect(st);
+            string dbName = "";
+            int appId = 0;
+            if (!sys.GetApp(apply.db, ref dbName, ref appId))
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginError, sys.ErrDescription);
+            cESSysSetting opt = sys.GetOption(false);
+            if (opt == null)
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginError, sys.ErrDescription);
+            if (opt.ClientVersion != "" && !string.IsNullOrEmpty(apply.clnVersion) && opt.ClientVersion != apply.clnVersion)
+            {
+                st.clientInfo.version = opt.ClientVersion;
+                ret.bit = IntPtr.Size * 8;
+                ret.loginErrResult = CESEnum_LoginErrResult.kLoginVersionLower;
+                SetErr(cstErrVersion, "客户端和服务端版本不一致");
+                return false;
+            }
+
+            st.db = dbName;
+            st.loginInfo.appId = appId;
+            st.loginInfo.appName = apply.db;
+            Connect(st);
+            ESHomeRepo homeRepo = new ESHomeRepo();
+            homeRepo.Connect(st);
+            ESHome home = homeRepo.GetOne(false);
+            if (home == null)
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginError, homeRepo.ErrDescription);
+
+            IESRecordset rs = m_oDba.ExecQuery("select UserId,Name,Pwd,AccState,ExpireDate,PwdErrTimes,PwdNoChange,PwdTime from ES_User where Login=?",
+                ESUserRepo.Pars("Login", ESDataTypes.ESDtString, apply.loginName));
+            if (rs.eof)
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginUserNotExists, "用户名或密码错误");
+            int userId = rs.get_fieldsInt("UserId");
+            string userName = rs.get_fieldsText("Name");
+            int errTimes = rs.get_fieldsInt("PwdErrTimes");
+            object expire = rs.get_fields("ExpireDate");
+            object pwdTime = rs.get_fields("PwdTime");
+            bool pwdNoChange = rs.get_fieldsInt("PwdNoChange") != 0;
+            int accState = rs.get_fieldsInt("AccState");
+            string pwd = rs.get_fieldsText("Pwd");
+            rs.Close();
+
+            if (accState == 1)
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginUserLocked, "密码连续错误次数过多，用户已被锁定，请联系管理员解锁");
+            if (accState != 0)
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginAcctCanNotUse, "用户已停用");
+            if (expire is DateTime && (DateTime)expire < DateTime.Now)
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginAcctCanNotUse, "用户已过期");
+
+            if (pwd != ESUserRepo.HashPwd(apply.pwd))
+            {
+                errTimes++;
+                bool lockNow = home.PwdErrLimit > 0 && errTimes >= home.PwdErrLimit;
+                _Exec("update ES_User set PwdErrTimes=?,AccState=? where UserId=?", ESUserRepo.Pars("PwdErrTimes", ESDataTypes.ESDtInt4, errTimes,
+                    "AccState", ESDataTypes.ESDtInt4, lockNow ? 1 : 0, "UserId", ESDataTypes.ESDtInt4, userId));
+                ret.pwdErrTimes = errTimes;
+                if (lockNow)
+                    return _Fail(ret, CESEnum_LoginErrResult.kLoginUserLocked, "密码连续错误 " + errTimes + " 次，用户已被锁定，请联系管理员解锁");
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginPwdError, "用户名或密码错误" +
+                    (home.PwdErrLimit > 0 ? "，已连续错误 " + errTimes + " 次，再错 " + (home.PwdErrLimit - errTimes) + " 次将锁定用户" : ""));
+            }
+
+            if (apply.changePwd)
+            {
+                if (string.IsNullOrEmpty(apply.newPwd))
+                    return _Fail(ret, CESEnum_LoginErrResult.kLoginError, "请输入新密码");
+                if (!_Exec("update ES_User set Pwd=?,PwdTime=?,MustChgPwd=0 where UserId=?", ESUserRepo.Pars("Pwd", ESDataTypes.ESDtString, ESUserRepo.HashPwd(apply.newPwd),
+                    "PwdTime", ESDataTypes.esDateTime, DateTime.Now, "UserId", ESDataTypes.ESDtInt4, userId)))
+                    return false;
+            }
+            else if (home.PwdValidDays > 0 && !pwdNoChange && (!(pwdTime is DateTime) || ((DateTime)pwdTime).AddDays(home.PwdValidDays) < DateTime.Now))
+            {
+                ret.pwdExpired = true;
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginPwdExpired, "密码已过期");
+            }
+
+            ret.pwdErrTimes = 0;
+            if (!_Exec("update ES_User set PwdErrTimes=0 where UserId=?", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
+                return false;
+            ESSessionRepo sesRepo = new ESSessionRepo();
+            sesRepo.Connect(st);
+            string sesId = sesRepo.Add(userId, apply.AppNo, st.clientInfo.computerName, st.clientInfo.ip);
+            if (sesId == "")
+                return _Fail(ret, CESEnum_LoginErrResult.kLoginError, sesRepo.ErrDescription);
+
+            st.loginInfo.sesId = sesId;
+            st.loginInfo.userId = userId;
+            st.loginInfo.userLogin = apply.loginName;
+            st.loginInfo.userName = userName;
+            st.loginInfo.workAsAgent = false;
+            st.loginInfo.agentId = 0;
+            st.loginInfo.agentLogin = "";
+            st.loginInfo.agentName = "";
+            st.dbmsType = m_oDba.DBMSType;
+            st.loginInfo.loginOk = true;
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            if (ret.loginErrResult == CESEnum_LoginErrResult.kLoginNoError)
+                ret.loginErrResult = CESEnum_LoginErrResult.kLoginConn;
+            return false;
+        }
+    }
+
+    private bool _Fail(CESTypeConnRet ret, CESEnum_LoginErrResult why, string msg)
+    {
+        ret.loginErrResult = why;
+        SetErr(msg, CESEnum_ErrType.Customed);
+        return false;
+    }
+
+    private bool _Exec(string sql, cESParams ps)
+    {
+        try
+        {
+            m_oDba.ExecSql(ref sql, ps);
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+}

@@ -1,0 +1,174 @@
+using System;
+using CLDBCommon;
+
+/// <summary>
+/// The client's session on the application database.
+/// </summary>
+public class cESM : BaseDBOperator
+{
+    /// <summary>
+    /// Opens the connection the client works on; false and the error when the database can't be
+    /// reached.
+    /// </summary>
+    public bool OpenLocalDB()
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select 1"))
+                return !rs.eof;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    public void CloseLocalDB()
+    {
+        if (m_oDba != null) m_oDba.Close();
+    }
+
+    /// <summary>
+    /// Takes the session's state after sign-in: the user's rights and the database kind.
+    /// </summary>
+    public void GetInitInfo(CESTypeConnState st, string tokenDb, string caxAvailable)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select IsAdministrator,IsDeptAdmin,ChargeDeptIds from ES_User where UserId=?",
+                ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, st.loginInfo.userId)))
+            {
+                if (rs.eof) return;
+                st.loginInfo.isAdmin = rs.get_fieldsInt("IsAdministrator") != 0;
+                st.loginInfo.isDeptAdmin = rs.get_fieldsInt("IsDeptAdmin") != 0;
+                st.loginInfo.chargeDeptId = rs.get_fieldsText("ChargeDeptIds");
+            }
+            st.dbmsType = m_oDba.DBMSType;
+            st.clientInfo.caxAvailable = caxAvailable;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+        }
+    }
+
+    /// <summary>Ends the session sesId; true when it is ended.</summary>
+    public bool TerminateSession(string sesId)
+    {
+        try
+        {
+            string sql = "update ES_Session set EndTime=? where SesId=? and EndTime is null";
+            m_oDba.ExecSql(ref sql, ESUserRepo.Pars("EndTime", ESDataTypes.esDateTime, DateTime.Now, "SesId", ESDataTypes.ESDtString, sesId ?? ""));
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+}
+
+/// <summary>
+/// The sizes of grids and splitters the client keeps per user (ES_GridLayout).
+/// </summary>
+public class ESGridLayout : BaseDBOperator
+{
+    private System.Collections.Generic.Dictionary<string, int> m_hValues = new System.Collections.Generic.Dictionary<string, int>(StringComparer.OrdinalIgnoreCase);
+
+    /// <summary>Width of the tree beside the data; 0: not set.</summary>
+    public int treeWidth
+    {
+        get { return Get("treeWidth"); }
+        set { m_hValues["treeWidth"] = value; }
+    }
+
+    /// <summary>Height of the main data of the template rtId; 0: not set.</summary>
+    public int GetMainHeight(string rtId)
+    {
+        return Get("MainHeight_" + rtId);
+    }
+
+    public void SetMainHeight(string rtId, int height)
+    {
+        m_hValues["MainHeight_" + rtId] = height;
+    }
+
+    private int Get(string key)
+    {
+        int v;
+        return m_hValues.TryGetValue(key, out v) ? v : 0;
+    }
+
+    public void GetInfo(int userId)
+    {
+        try
+        {
+            m_hValues.Clear();
+            using (IESRecordset rs = m_oDba.ExecQuery("select LayoutKey,LayoutValue from ES_GridLayout where UserId=?", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
+                for (; !rs.eof; rs.MoveNext()) m_hValues[rs.get_fieldsText("LayoutKey")] = rs.get_fieldsInt("LayoutValue");
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+        }
+    }
+
+    public void Save(int userId)
+    {
+        try
+        {
+            string sql = "delete from ES_GridLayout where UserId=?";
+            m_oDba.ExecSql(ref sql, ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId));
+            foreach (var kv in m_hValues)
+            {
+                sql = "insert into ES_GridLayout (UserId,LayoutKey,LayoutValue) values (?,?,?)";
+                m_oDba.ExecSql(ref sql, ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId, "LayoutKey", ESDataTypes.ESDtString, kv.Key, "LayoutValue", ESDataTypes.ESDtInt4, kv.Value));
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+        }
+    }
+}
+
+/// <summary>
+/// The main window's tabs (ES_Banner).
+/// </summary>
+public class cESBannerRepo : BaseDBOperator
+{
+    /// <summary>
+    /// The banners in order: builtIn 0 only the user-defined ones, else all; with a userId, without
+    /// the ones that user hides. Nothing and the error on failure.
+    /// </summary>
+    public cESBanners GetAll(int builtIn, int userId = 0)
+    {
+        try
+        {
+            string hidden = "";
+            if (userId > 0)
+            {
+                ESUserRepo users = new ESUserRepo();
+                users.Connect(m_oConnState);
+                hidden = users.GetHiddenBanners(userId);
+            }
+            cESBanners l = new cESBanners();
+            using (IESRecordset rs = m_oDba.ExecQuery("select BannerId,BannerName,BuiltIn,BuiltInId,IsDynamic from ES_Banner" + (builtIn == 0 ? " where BuiltIn=0" : "") + " order by OrdNum,BannerId"))
+            {
+                for (; !rs.eof; rs.MoveNext())
+                {
+                    cESBanner b = ESModelRow.Fill(new cESBanner(), rs);
+                    if (!hidden.Contains("," + b.BannerId + ",")) l.Add(b);
+                }
+            }
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}
