@@ -1,0 +1,2 @@
+// BOTable and ESLogRepo name KeepDB's Enum_FldValueState without a using.
+global using KeepDB;
