@@ -1,18 +1,10 @@
 -- The ES model the client's login and main window read (ESUserConnRepo, ESUserRepo, ESHomeRepo,
 -- ESSessionRepo, ESSysSettingRepo, cESM, ESGridLayout, cESBannerRepo, ESAgentSetRepo), with its
--- seed: one application (ESApp, database ESApp) and one administrator (login admin, password
--- admin123). Passwords are stored as the lower-case hex SHA-256 of the password.
+-- seed (the application ESApp and its administrator come from 10-keepdb.sql): the administrator's
+-- password admin123, the built-in banners. Passwords are stored as the lower-case hex SHA-256 of the password.
 
 CREATE DATABASE IF NOT EXISTS ESSystem;
 CREATE DATABASE IF NOT EXISTS ESApp;
-
--- The applications a client can sign in to; AppName is what the login's "app" field names.
-CREATE TABLE IF NOT EXISTS ESSystem.ES_App (
-    AppId INT NOT NULL PRIMARY KEY,
-    AppName VARCHAR(100) NOT NULL UNIQUE,
-    DbName VARCHAR(100) NOT NULL,
-    AppDesc VARCHAR(500) NULL
-);
 
 -- System-wide settings (one row). ClientVersion empty: any client version is accepted.
 CREATE TABLE IF NOT EXISTS ESSystem.ES_SysSetting (
@@ -36,31 +28,24 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Home (
     PwdValidDays INT NOT NULL DEFAULT 0
 );
 
--- AccState: 0 usable, 1 locked (too many wrong passwords), 2 disabled. ExpireDate: the account
--- can't sign in after it. HiddenBanners: ",id,id," of the banners the user hides.
-CREATE TABLE IF NOT EXISTS ESApp.ES_User (
-    UserId INT NOT NULL PRIMARY KEY,
-    Login VARCHAR(50) NOT NULL UNIQUE,
-    Name VARCHAR(300) NOT NULL DEFAULT '',
-    Pwd VARCHAR(128) NOT NULL DEFAULT '',
-    AddPwd VARCHAR(128) NOT NULL DEFAULT '',
-    Email VARCHAR(200) NOT NULL DEFAULT '',
-    MobilePhone VARCHAR(50) NOT NULL DEFAULT '',
-    DeptId INT NOT NULL DEFAULT 0,
-    IsAdministrator TINYINT NOT NULL DEFAULT 0,
-    IsDeptAdmin TINYINT NOT NULL DEFAULT 0,
-    ChargeDeptIds VARCHAR(500) NOT NULL DEFAULT '',
-    AccState INT NOT NULL DEFAULT 0,
-    ExpireDate DATETIME NULL,
-    PwdErrTimes INT NOT NULL DEFAULT 0,
-    MustChgPwd TINYINT NOT NULL DEFAULT 0,
-    PwdNoChange TINYINT NOT NULL DEFAULT 0,
-    PwdTime DATETIME NULL,
-    LastLoginTime DATETIME NULL,
-    VerCode VARCHAR(20) NOT NULL DEFAULT '',
-    VerCodeTime DATETIME NULL,
-    HiddenBanners VARCHAR(500) NOT NULL DEFAULT ''
-);
+-- The users (ES_User of 10-keepdb.sql) get what sign-in needs. AccState: 0 usable, 1 locked (too
+-- many wrong passwords), 2 disabled. ExpireDate: the account can't sign in after it.
+-- HiddenBanners: ",id,id," of the banners the user hides.
+ALTER TABLE ESApp.ES_User
+    ADD COLUMN IF NOT EXISTS AddPwd VARCHAR(128) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS Email VARCHAR(200) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS MobilePhone VARCHAR(50) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS DeptId INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS IsDeptAdmin TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS ChargeDeptIds VARCHAR(500) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS AccState INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS ExpireDate DATETIME NULL,
+    ADD COLUMN IF NOT EXISTS PwdErrTimes INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS MustChgPwd TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS PwdNoChange TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS PwdTime DATETIME NULL,
+    ADD COLUMN IF NOT EXISTS LastLoginTime DATETIME NULL,
+    ADD COLUMN IF NOT EXISTS HiddenBanners VARCHAR(500) NOT NULL DEFAULT '';
 
 -- The user's options (CESType_UserOption), one row per option.
 CREATE TABLE IF NOT EXISTS ESApp.ES_UserOption (
@@ -108,11 +93,10 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Banner (
     IsDynamic TINYINT NOT NULL DEFAULT 0
 );
 
-INSERT IGNORE INTO ESSystem.ES_App (AppId, AppName, DbName, AppDesc) VALUES (1, 'ESApp', 'ESApp', 'ES application');
 INSERT IGNORE INTO ESSystem.ES_SysSetting (Id) VALUES (1);
 INSERT IGNORE INTO ESApp.ES_Home (Id, AppTitle) VALUES (1, 'ESApp');
-INSERT IGNORE INTO ESApp.ES_User (UserId, Login, Name, Pwd, IsAdministrator, PwdTime)
-    VALUES (1, 'admin', 'Administrator', SHA2('admin123', 256), 1, NOW());
+-- The administrator of 10-keepdb.sql gets the password admin123 while it has none.
+UPDATE ESApp.ES_User SET Pwd = SHA2('admin123', 256), PwdTime = NOW() WHERE UserId = 1 AND (Pwd IS NULL OR Pwd = '');
 INSERT IGNORE INTO ESApp.ES_Banner (BannerId, BannerName, BuiltIn, BuiltInId, OrdNum) VALUES
     (1, '导航', 1, 1, 1),
     (4, '我的工作台', 1, 4, 2),

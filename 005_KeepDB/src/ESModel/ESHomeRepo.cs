@@ -4,7 +4,7 @@ using CLDBCommon;
 /// <summary>
 /// The application's home settings (ES_Home, one row).
 /// </summary>
-public class ESHomeRepo : BaseDBOperator
+public class ESHomeRepo : ESRepoBase
 {
     public ESHome GetOne(bool full)
     {

@@ -4,7 +4,7 @@ using CLDBCommon;
 /// <summary>
 /// The sessions of the application (ES_Session).
 /// </summary>
-public class ESSessionRepo : BaseDBOperator
+public class ESSessionRepo : ESRepoBase
 {
     /// <summary>
     /// Starts a session of userId and returns its id, or "" and the error.
@@ -59,7 +59,7 @@ public class ESSessionRepo : BaseDBOperator
 /// <summary>
 /// Who may work on whose behalf (ES_AgentSet).
 /// </summary>
-public class ESAgentSetRepo : BaseDBOperator
+public class ESAgentSetRepo : ESRepoBase
 {
     /// <summary>
     /// The users userId may work for, as "id|name;f" joined by commas, f 1 for a user that can't
@@ -70,11 +70,11 @@ public class ESAgentSetRepo : BaseDBOperator
         try
         {
             clients = "";
-            using (IESRecordset rs = m_oDba.ExecQuery("select u.UserId,u.Name,u.AccState from ES_AgentSet a, ES_User u where a.UserId=? and u.UserId=a.ClientUserId order by u.UserId",
+            using (IESRecordset rs = m_oDba.ExecQuery("select u.UserId,u.UserName,u.AccState from ES_AgentSet a, ES_User u where a.UserId=? and u.UserId=a.ClientUserId order by u.UserId",
                 ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
             {
                 for (; !rs.eof; rs.MoveNext())
-                    clients += (clients.Length > 0 ? "," : "") + rs.get_fieldsInt("UserId") + "|" + rs.get_fieldsText("Name") + ";" + (rs.get_fieldsInt("AccState") == 0 ? "0" : "1");
+                    clients += (clients.Length > 0 ? "," : "") + rs.get_fieldsInt("UserId") + "|" + rs.get_fieldsText("UserName") + ";" + (rs.get_fieldsInt("AccState") == 0 ? "0" : "1");
             }
             return true;
         }

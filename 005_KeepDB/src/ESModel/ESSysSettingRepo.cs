@@ -4,7 +4,7 @@ using CLDBCommon;
 /// <summary>
 /// System-wide settings and the applications, kept in the ESSystem database.
 /// </summary>
-public class ESSysSettingRepo : BaseDBOperator
+public class ESSysSettingRepo : ESRepoBase
 {
     public new void Connect(CESTypeConnState st, string otherDB = "", string localDbKey = "")
     {
@@ -55,7 +55,7 @@ public class ESSysSettingRepo : BaseDBOperator
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select AppId,DbName from ES_App where AppName=?", ESUserRepo.Pars("AppName", ESDataTypes.ESDtString, appName)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select AppId,Db from ES_Application where AppName=?", ESUserRepo.Pars("AppName", ESDataTypes.ESDtString, appName)))
             {
                 if (rs.eof)
                 {
@@ -63,7 +63,7 @@ public class ESSysSettingRepo : BaseDBOperator
                     return false;
                 }
                 appId = rs.get_fieldsInt("AppId");
-                dbName = rs.get_fieldsText("DbName");
+                dbName = rs.get_fieldsText("Db");
                 return true;
             }
         }
@@ -80,7 +80,7 @@ public class ESSysSettingRepo : BaseDBOperator
         System.Collections.Generic.List<string> l = new System.Collections.Generic.List<string>();
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select AppName from ES_App order by AppId"))
+            using (IESRecordset rs = m_oDba.ExecQuery("select AppName from ES_Application order by AppId"))
                 for (; !rs.eof; rs.MoveNext()) l.Add(rs.get_fieldsText("AppName"));
             return l;
         }

@@ -5,7 +5,7 @@ using CLDBCommon;
 /// Signs a client in: checks the application, the client version, the user and the password, and
 /// opens the session.
 /// </summary>
-public class ESUserConnRepo : BaseDBOperator
+public class ESUserConnRepo : ESRepoBase
 {
     /// <summary>ErrNumber of a client whose version differs from the server's.</summary>
     public const int cstErrVersion = 24607;
@@ -46,7 +46,7 @@ public class ESUserConnRepo : BaseDBOperator
                 st.clientInfo.version = opt.ClientVersion;
                 ret.bit = IntPtr.Size * 8;
                 ret.loginErrResult = CESEnum_LoginErrResult.kLoginVersionLower;
-                SetErr(cstErrVersion, "客户端和服务端版本不一致");
+                SetErr("客户端和服务端版本不一致", cstErrVersion, CESEnum_ErrType.Customed);
                 return false;
             }
 
@@ -60,12 +60,12 @@ public class ESUserConnRepo : BaseDBOperator
             if (home == null)
                 return _Fail(ret, CESEnum_LoginErrResult.kLoginError, homeRepo.ErrDescription);
 
-            IESRecordset rs = m_oDba.ExecQuery("select UserId,Name,Pwd,AccState,ExpireDate,PwdErrTimes,PwdNoChange,PwdTime from ES_User where Login=?",
+            IESRecordset rs = m_oDba.ExecQuery("select UserId,UserName,Pwd,AccState,ExpireDate,PwdErrTimes,PwdNoChange,PwdTime from ES_User where UserLogin=?",
                 ESUserRepo.Pars("Login", ESDataTypes.ESDtString, apply.loginName));
             if (rs.eof)
                 return _Fail(ret, CESEnum_LoginErrResult.kLoginUserNotExists, "用户名或密码错误");
             int userId = rs.get_fieldsInt("UserId");
-            string userName = rs.get_fieldsText("Name");
+            string userName = rs.get_fieldsText("UserName");
             int errTimes = rs.get_fieldsInt("PwdErrTimes");
             object expire = rs.get_fields("ExpireDate");
             object pwdTime = rs.get_fields("PwdTime");

@@ -6,9 +6,9 @@ using CLDBCommon;
 /// <summary>
 /// The users of the application (ES_User, ES_UserOption).
 /// </summary>
-public class ESUserRepo : BaseDBOperator
+public class ESUserRepo : ESRepoBase
 {
-    internal const string cstUserCols = "UserId as Id,Login,Name,Email,MobilePhone,DeptId,IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange";
+    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange";
 
     /// <summary>The stored form of a password: lower-case hex SHA-256 of its UTF-8 bytes.</summary>
     public static string HashPwd(string pwd)
@@ -43,7 +43,7 @@ public class ESUserRepo : BaseDBOperator
     public ESUser GetOne(string key, CESEnum_KeyName keyName, object dba, bool getRoles, bool getOption, bool getAddProp, bool getRecent, string other)
     {
         if (keyName == CESEnum_KeyName.Login)
-            return _GetOne("Login=?", Pars("Login", ESDataTypes.ESDtString, key), getOption);
+            return _GetOne("UserLogin=?", Pars("Login", ESDataTypes.ESDtString, key), getOption);
         return _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, Convert.ToInt32(key)), getOption);
     }
 
@@ -83,7 +83,7 @@ public class ESUserRepo : BaseDBOperator
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select AddPwd from ES_User where Login=?", Pars("Login", ESDataTypes.ESDtString, login)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select AddPwd from ES_User where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login)))
             {
                 if (!rs.eof && rs.get_fieldsText("AddPwd") == HashPwd(pwd)) return true;
             }
@@ -135,7 +135,7 @@ public class ESUserRepo : BaseDBOperator
         {
             if (!noCheckOld)
             {
-                using (IESRecordset rs = m_oDba.ExecQuery("select Pwd from ES_User where Login=?", Pars("Login", ESDataTypes.ESDtString, login)))
+                using (IESRecordset rs = m_oDba.ExecQuery("select Pwd from ES_User where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login)))
                 {
                     if (rs.eof || rs.get_fieldsText("Pwd") != HashPwd(oldPwd))
                     {
@@ -144,7 +144,7 @@ public class ESUserRepo : BaseDBOperator
                     }
                 }
             }
-            return _Exec("update ES_User set Pwd=?,PwdTime=?,MustChgPwd=0,PwdErrTimes=0 where Login=?",
+            return _Exec("update ES_User set Pwd=?,PwdTime=?,MustChgPwd=0,PwdErrTimes=0 where UserLogin=?",
                 Pars("Pwd", ESDataTypes.ESDtString, HashPwd(newPwd), "PwdTime", ESDataTypes.esDateTime, DateTime.Now, "Login", ESDataTypes.ESDtString, login));
         }
         catch (Exception ex)

@@ -4,7 +4,7 @@ using CLDBCommon;
 /// <summary>
 /// The client's session on the application database.
 /// </summary>
-public class cESM : BaseDBOperator
+public class cESM : ESRepoBase
 {
     /// <summary>
     /// Opens the connection the client works on; false and the error when the database can't be
@@ -36,11 +36,11 @@ public class cESM : BaseDBOperator
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select IsAdministrator,IsDeptAdmin,ChargeDeptIds from ES_User where UserId=?",
+            using (IESRecordset rs = m_oDba.ExecQuery("select IsAdmin,IsDeptAdmin,ChargeDeptIds from ES_User where UserId=?",
                 ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, st.loginInfo.userId)))
             {
                 if (rs.eof) return;
-                st.loginInfo.isAdmin = rs.get_fieldsInt("IsAdministrator") != 0;
+                st.loginInfo.isAdmin = rs.get_fieldsInt("IsAdmin") != 0;
                 st.loginInfo.isDeptAdmin = rs.get_fieldsInt("IsDeptAdmin") != 0;
                 st.loginInfo.chargeDeptId = rs.get_fieldsText("ChargeDeptIds");
             }
@@ -73,7 +73,7 @@ public class cESM : BaseDBOperator
 /// <summary>
 /// The sizes of grids and splitters the client keeps per user (ES_GridLayout).
 /// </summary>
-public class ESGridLayout : BaseDBOperator
+public class ESGridLayout : ESRepoBase
 {
     private System.Collections.Generic.Dictionary<string, int> m_hValues = new System.Collections.Generic.Dictionary<string, int>(StringComparer.OrdinalIgnoreCase);
 
@@ -137,7 +137,7 @@ public class ESGridLayout : BaseDBOperator
 /// <summary>
 /// The main window's tabs (ES_Banner).
 /// </summary>
-public class cESBannerRepo : BaseDBOperator
+public class cESBannerRepo : ESRepoBase
 {
     /// <summary>
     /// The banners in order: builtIn 0 only the user-defined ones, else all; with a userId, without
