@@ -13,7 +13,7 @@ Partial Class BaseDialogForm
     End Sub
 
     'Windows Form 디자이너에 필요합니다.
-    Private components As System.ComponentModel.IContainer
+    Protected components As System.ComponentModel.IContainer
 
     '참고: 다음 프로시저는 Windows Form 디자이너에 필요합니다.
     '수정하려면 Windows Form 디자이너를 사용하십시오.  

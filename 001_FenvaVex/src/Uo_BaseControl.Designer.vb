@@ -17,7 +17,7 @@ Partial Class Uo_BaseControl
     End Sub
 
     'Windows 窗体设计器所必需的
-    Private components As System.ComponentModel.IContainer
+    Protected components As System.ComponentModel.IContainer
 
     '注意: 以下过程是 Windows 窗体设计器所必需的
     '可以使用 Windows 窗体设计器修改它。  

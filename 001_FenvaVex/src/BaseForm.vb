@@ -1,0 +1,38 @@
+Namespace FenvaVex
+''' <summary>
+''' Base of every form of the client (BaseDialogForm, BaseMainForm). On Load the captions of the
+''' form and its controls are taken from the resources named by their Tag.
+''' </summary>
+Public Class BaseForm
+    Inherits System.Windows.Forms.Form
+
+    Private m_bResizable As Boolean = True
+
+    ''' <summary>
+    ''' False fixes the border, so the user cannot drag the form to another size.
+    ''' </summary>
+    Public Property Resizable() As Boolean
+        Get
+            Return m_bResizable
+        End Get
+        Set(ByVal value As Boolean)
+            m_bResizable = value
+            If value Then
+                If Me.FormBorderStyle = FormBorderStyle.FixedSingle Then Me.FormBorderStyle = FormBorderStyle.Sizable
+            ElseIf Me.FormBorderStyle = FormBorderStyle.Sizable Then
+                Me.FormBorderStyle = FormBorderStyle.FixedSingle
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' True when the designer chose the form's BackColor itself.
+    ''' </summary>
+    Public Property UseCustomBackColor() As Boolean
+
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        ResourceControl.LoadResStrings(Me, True)
+        MyBase.OnLoad(e)
+    End Sub
+End Class
+End Namespace
