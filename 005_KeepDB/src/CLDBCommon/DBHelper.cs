@@ -124,6 +124,28 @@ namespace CLDBCommon
             return CreateDba(new CESTypeConnState() { db = db }, "");
         }
 
+        /// <summary>The session's working folder (workDir\sesId), or its sub-folder of workbook key kk; created when missing.</summary>
+        public static string GetKKWkDir(CESTypeConnState st, string kk = "")
+        {
+            string dir = System.IO.Path.Combine(st.loginInfo.workDir ?? "", st.loginInfo.sesId ?? "");
+            if (!string.IsNullOrEmpty(kk)) dir = System.IO.Path.Combine(dir, kk);
+            System.IO.Directory.CreateDirectory(dir);
+            return dir;
+        }
+
+        /// <summary>Writes an operation log entry (ESLogRepo) for the session of st.</summary>
+        public static bool LogAction(CESTypeConnState st, string funcName, string opDesc, string rtId = "", string rcId = "", string wiId = "", CESEnum_LogType logType = CESEnum_LogType.UserOperation)
+        {
+            ESLogRepo repo = new ESLogRepo();
+            repo.Connect(st);
+            ESLogItem log = new ESLogItem(funcName, opDesc, (CESEnum_AppNo)st.loginInfo.appNo, logType);
+            log.RtId = rtId;
+            log.RcId = rcId;
+            log.WiId = wiId;
+            try { return repo.Add(log); }
+            finally { repo.dba.Close(); }
+        }
+
         /// <summary>The server version as major*100+minor (10.11 gives 1011).</summary>
         public static int GetSqlServerVer(CESTypeConnState st)
         {
