@@ -1,0 +1,224 @@
+''' <summary>
+''' The grid the forms place (see MyGridBase), with its column enums and the get_/set_ forms of the
+''' cell properties that callers use beside the property forms.
+''' </summary>
+Public Class MyGrid
+    Inherits MyGridBase
+
+    ''' <summary>
+    ''' How a column's cells are edited. The files spell the same style many ways; each spelling of
+    ''' one style has that style's value.
+    ''' </summary>
+    Public Enum CESEnum_GridColEditStyle
+        ' shown only
+        [ReadOnly] = 0
+        CESEdt_Locked = [ReadOnly]
+        CESEnum_GridColEditNone = [ReadOnly]
+        CESEnum_GridColNoEdit = [ReadOnly]
+        CESGridCellNoEdit = [ReadOnly]
+        CES_GridCellStatic = [ReadOnly]
+        CES_None = [ReadOnly]
+        Const_GridNone = [ReadOnly]
+        EDIT_NO = [ReadOnly]
+        EGCE_None = [ReadOnly]
+        EG_NONE = [ReadOnly]
+        ESEnum_ReadOnly = [ReadOnly]
+        ESGCES_None = [ReadOnly]
+        ESG_EditNone = [ReadOnly]
+        EditNone = [ReadOnly]
+        Esed_ColReadOnly = [ReadOnly]
+        GC_EDIT_READONLY = [ReadOnly]
+        GRID_EDIT_NONE = [ReadOnly]
+        GridCellLabel = [ReadOnly]
+        GridEditStyleLabel = [ReadOnly]
+        GridEdit_ReadOnly = [ReadOnly]
+        Grid_Edit_View = [ReadOnly]
+        Label = [ReadOnly]
+        NA = [ReadOnly]
+        None = [ReadOnly]
+        TextView = [ReadOnly]
+        cesNone = [ReadOnly]
+        eReadOnly = [ReadOnly]
+        eGridColEditStyle_None = [ReadOnly]
+        enumNoneEdit = [ReadOnly]
+        STYLE_EDIT_Double_Select = [ReadOnly]
+        ' typed text
+        Text = 1
+        CESEdit = Text
+        CESEdt_TextEditable = Text
+        CESEnum_EditText = Text
+        CellEdit = Text
+        EDITBOX = Text
+        EG_EDIT = Text
+        ESG_EditText = Text
+        EditStyleTextBox = Text
+        EditText = Text
+        Edit_Text = Text
+        GridEditStyleText = Text
+        Grid_Edit_TextBox = Text
+        GridEdit_Like = Text
+        Keyin = Text
+        Normal = Text
+        CESGridNormal = Text
+        TextBox = Text
+        TextBoxCell = Text
+        TextBoxEdit = Text
+        egeString = Text
+        eegStr = Text
+        egrdEdit = Text
+        emTextBox = Text
+        esGridEditStyleEditBox = Text
+        esgText = Text
+        essTextBox = Text
+        txt = Text
+        txtNormalTrimRequired = Text
+        Const_GridEdit = Text
+        CES_GES_Enable = Text
+        GET_Text = Text
+        EnumText = Text
+        ' drop-down list
+        Combo = 2
+        CBO_List = Combo
+        CESEnum_EditCombo = Combo
+        CESGridComboList = Combo
+        CES_Combo = Combo
+        Const_GridCombo = Combo
+        ESG_EditComboList = Combo
+        EditStyleDropDown = Combo
+        Edit_DropDown = Combo
+        GridEditStyleList = Combo
+        cboList = Combo
+        cesCbo = Combo
+        eGridColEditStyle_ComBox = Combo
+        eegCom = Combo
+        egeCombo = Combo
+        GRID_EDIT_SHORTCOMBO = Combo
+        ' check box
+        CheckBox = 3
+        Check = CheckBox
+        Const_GridCheck = CheckBox
+        ESCheckbox = CheckBox
+        EditCheck = CheckBox
+        Edit_CheckBox = CheckBox
+        GC_EDIT_CHECKBOX = CheckBox
+        GridEditStyleCheckBox = CheckBox
+        cesCheck = CheckBox
+        chkBox = CheckBox
+        eCheckBox = CheckBox
+        eegChk = CheckBox
+        egeCheckBox = CheckBox
+        ' text with a pop button that raises popup
+        Pop = 4
+        Button = Pop
+        CESEdt_EditableWithBtn = Pop
+        CESEnum_EditBtn = Pop
+        CESEnum_GridColEditBtn = Pop
+        CES_ButtonEDIT = Pop
+        EGCE_PopBtn = Pop
+        EditBtnPopup = Pop
+        EditByPopupClick = Pop
+        Edit_ButtonPopup = Pop
+        Popup = Pop
+        btnEllipsis = Pop
+        eegPop = Pop
+        egeButton = Pop
+        Dropdown_Grid = Pop
+        esgControl = Pop
+        ' drop-down whose text can also be typed
+        CESGridCboText = 5
+        eegCbEdit = CESGridCboText
+        ' image
+        ImageCell = 6
+        EnumIcon = ImageCell
+        ' link
+        LinkCell = 7
+    End Enum
+
+    ''' <summary>The kind of value a column holds: text, number or date; spellings of one kind share its value.</summary>
+    Public Enum CESEnum_GridColDataType
+        ' text
+        StringType = 0
+        BO_TYPE_STRING_TYPE = StringType
+        CESChr = StringType
+        CESEnum_Col_String = StringType
+        CESEnum_GridColDataString = StringType
+        CESEnum_GridColText = StringType
+        CESGridDtString = StringType
+        CESGridTypeText = StringType
+        CESString = StringType
+        CES_GDT_String = StringType
+        Const_GridText = StringType
+        DataString = StringType
+        DataTypeString = StringType
+        Data_String = StringType
+        Dtstring = StringType
+        EGCD_String = StringType
+        eGridColDataType_String = StringType
+        emText = StringType
+        emunString = StringType
+        EnumString = StringType
+        Esdt_String = StringType
+        ESEnum_DefaultType = StringType
+        ESGCDT_String = StringType
+        esGridDataString = StringType
+        esgString = StringType
+        ESG_STRING = StringType
+        EssString = StringType
+        ESS_Str = StringType
+        eString = StringType
+        GC_STRING = StringType
+        GDT_String = StringType
+        GridDataText = StringType
+        GridDataTypeText = StringType
+        GridData_String = StringType
+        Grid_DataType_String = StringType
+        NA = StringType
+        None = StringType
+        Normal = StringType
+        Text = StringType
+        Tstring = StringType
+        TYPE_STRING = StringType
+        TYPE_STRING_String = StringType
+        CES_String = StringType
+        ' number
+        ESGCDT_Number = 1
+        ' date and time
+        gDateTime = 2
+        cesDate = gDateTime
+        BO_TYPE_DATE_TYPE = gDateTime
+    End Enum
+
+    ''' <summary>Row colours of SetRowColor: the plain colour, or the mark.</summary>
+    Public Enum CESEnum_GrdColor
+        CESClr_OK = 0
+        CESClr_Non = 1
+    End Enum
+
+    Public Shadows Function get_Text(ByVal row As Integer, ByVal col As Integer) As String
+        Return Text(row, col)
+    End Function
+
+    Public Shadows Sub set_Text(ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        Text(row, col) = value
+    End Sub
+
+    Public Shadows Function get_Checked(ByVal row As Integer) As Boolean
+        Return Checked(row)
+    End Function
+
+    Public Shadows Sub set_Checked(ByVal row As Integer, ByVal value As Boolean)
+        Checked(row) = value
+    End Sub
+
+    Public Shadows Function get_CellReadonly(ByVal row As Integer, ByVal col As Integer) As Boolean
+        Return CellReadonly(row, col)
+    End Function
+
+    Public Shadows Sub set_CellReadonly(ByVal row As Integer, ByVal col As Integer, ByVal value As Boolean)
+        CellReadonly(row, col) = value
+    End Sub
+
+    Public Shadows Function get_FormattedValue(ByVal row As Integer, ByVal col As Integer) As Object
+        Return FormattedValue(row, col)
+    End Function
+End Class

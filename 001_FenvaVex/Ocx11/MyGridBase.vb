@@ -1,0 +1,682 @@
+Imports System.ComponentModel
+
+''' <summary>
+''' The product's grid: a DataGridView with a VB6-style API. Column numbers given to Text, AddCol
+''' callers, SetDataSource's hidden list and the events are 1-based over the caller's own columns;
+''' number 0 is the "_chkMultiSelect" check column that ChkMultiSelect puts in front of them.
+''' The get_/set_ methods live in MyGrid because VB reserves those names beside a property of the
+''' same class.
+''' </summary>
+Public Class MyGridBase
+    Inherits DataGridView
+
+    Friend Const ChkColName As String = "_chkMultiSelect"
+
+    ''' <summary>Raised when the button of a pop cell is clicked.</summary>
+    Public Event popup(ByVal sender As Object, ByVal e As BtnPopupEventArgs)
+    ''' <summary>Raised when Delete is pressed on a pop cell: the caller clears the value.</summary>
+    Public Event popClear(ByVal rowIndex As Integer, ByVal columnIndex As Integer)
+    ''' <summary>Raised when the user picks an item in a drop-down cell.</summary>
+    Public Event SelectedIndexChanged(ByVal rowIndex As Integer, ByVal columnIndex As Integer, ByVal itemData As Object, ByVal text As String)
+    ''' <summary>Raised after a click on a check-box column's header has set every row.</summary>
+    Public Event CheckBoxHeaderClicked(ByVal sender As Object, ByVal e As DataGridViewCheckBoxHeaderEventArgs)
+    ''' <summary>Raised instead of sorting when AutoSort is off, so the caller can sort at the source.</summary>
+    Public Event headerClicked(ByVal sortName As String, ByVal sortMode As SortOrder)
+
+    Private ReadOnly m_oStyles As New Dictionary(Of DataGridViewColumn, MyGrid.CESEnum_GridColEditStyle)
+    Private ReadOnly m_oItemData As New Dictionary(Of DataGridViewColumn, ArrayList)
+    Private ReadOnly m_oHeaderChecked As New Dictionary(Of DataGridViewColumn, Boolean)
+    Private ReadOnly m_oCheckedRows As New HashSet(Of Object)
+    Private m_bChkMultiSelect As Boolean
+    Private m_bAutoSort As Boolean = True
+    Private m_oCombo As ComboBox
+
+    Public Sub New()
+        MyBase.New()
+        Me.AllowUserToAddRows = False
+        Me.AllowUserToDeleteRows = False
+        Me.RowHeadersWidth = 24
+    End Sub
+
+#Region "Properties the designers set"
+    ''' <summary>On: a header click sorts the rows here. Off: it raises headerClicked.</summary>
+    <DefaultValue(True)>
+    Public Property AutoSort As Boolean
+        Get
+            Return m_bAutoSort
+        End Get
+        Set(value As Boolean)
+            m_bAutoSort = value
+            For Each c As DataGridViewColumn In Columns
+                ApplySortMode(c)
+            Next
+        End Set
+    End Property
+
+    ''' <summary>Puts the "_chkMultiSelect" check column in front of the caller's columns.</summary>
+    Public Property ChkMultiSelect As Boolean
+        Get
+            Return m_bChkMultiSelect
+        End Get
+        Set(value As Boolean)
+            m_bChkMultiSelect = value
+            If value Then
+                EnsureCheckColumn()
+            ElseIf Columns.Contains(ChkColName) Then
+                Columns.Remove(ChkColName)
+            End If
+        End Set
+    End Property
+
+    Public Property MultiSelectChecked As Boolean
+    ''' <summary>A click on a check box commits it at once, so Checked and events see it.</summary>
+    Public Property ClickCellToChecked As Boolean
+    ''' <summary>Lets Ctrl+V write into pop cells.</summary>
+    Public Property CanPaste2Popup As Boolean
+    Public Property CtrlShiftSelectMode As Boolean
+    Public Property DragOnlyRowHeader As Boolean
+    Public Property FilteringEnabled As Boolean
+    Public Property ImageValue As Image
+    Public Property ValueIsIcon As Boolean
+
+    ''' <summary>The value of the current cell.</summary>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Property Value As Object
+        Get
+            If CurrentCell Is Nothing Then Return Nothing
+            Return CurrentCell.Value
+        End Get
+        Set(value As Object)
+            If CurrentCell IsNot Nothing Then CurrentCell.Value = value
+        End Set
+    End Property
+#End Region
+
+#Region "Column numbers"
+    Private ReadOnly Property ChkOffset As Integer
+        Get
+            Return If(m_bChkMultiSelect AndAlso Columns.Contains(ChkColName), 1, 0)
+        End Get
+    End Property
+
+    ''' <summary>The DataGridView index of caller column <paramref name="col"/>.</summary>
+    Public Function ColumnIndex(ByVal col As Integer) As Integer
+        Return col - 1 + ChkOffset
+    End Function
+
+    ''' <summary>The caller column number of DataGridView column <paramref name="index"/>.</summary>
+    Public Function RealColumnIndex(ByVal index As Integer) As Integer
+        Return index + 1 - ChkOffset
+    End Function
+
+    Private Function Cell(ByVal row As Integer, ByVal col As Integer) As DataGridViewCell
+        Return Rows(row).Cells(ColumnIndex(col))
+    End Function
+
+    Private Function StyleOf(ByVal c As DataGridViewColumn) As MyGrid.CESEnum_GridColEditStyle
+        Dim s As MyGrid.CESEnum_GridColEditStyle = MyGrid.CESEnum_GridColEditStyle.Text
+        If c IsNot Nothing AndAlso m_oStyles.TryGetValue(c, s) Then Return s
+        If TypeOf c Is DataGridViewCheckBoxColumn Then Return MyGrid.CESEnum_GridColEditStyle.CheckBox
+        Return MyGrid.CESEnum_GridColEditStyle.Text
+    End Function
+#End Region
+
+#Region "Columns"
+    Private Sub EnsureCheckColumn()
+        If Columns.Contains(ChkColName) Then Return
+        Dim c As New DataGridViewCheckBoxColumn()
+        c.Name = ChkColName
+        c.HeaderText = ""
+        c.Width = 24
+        c.Frozen = False
+        c.SortMode = DataGridViewColumnSortMode.NotSortable
+        Columns.Insert(0, c)
+    End Sub
+
+    Private Sub ApplySortMode(ByVal c As DataGridViewColumn)
+        If TypeOf c Is DataGridViewCheckBoxColumn Then
+            c.SortMode = DataGridViewColumnSortMode.NotSortable
+        ElseIf Not m_bAutoSort AndAlso c.SortMode <> DataGridViewColumnSortMode.NotSortable Then
+            c.SortMode = DataGridViewColumnSortMode.Programmatic
+        End If
+    End Sub
+
+    ''' <summary>Removes every column and row (and the data source); the check column stays.</summary>
+    Public Function ClearCols() As Boolean
+        Dim dv As DataView = TryCast(Me.DataSource, DataView)
+        If dv IsNot Nothing Then RemoveHandler dv.ListChanged, AddressOf View_ListChanged
+        Me.DataSource = Nothing
+        Rows.Clear()
+        Columns.Clear()
+        m_oStyles.Clear()
+        m_oItemData.Clear()
+        m_oHeaderChecked.Clear()
+        m_oCheckedRows.Clear()
+        If m_bChkMultiSelect Then EnsureCheckColumn()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Appends a column and returns its caller number. Width 0 hides it. The edit style picks the
+    ''' cell kind (text, drop-down, check box, pop button, image, link); the data type sets how
+    ''' values are sorted and shown.
+    ''' </summary>
+    Public Function AddCol(ByVal header As String, ByVal width As Integer,
+                           Optional ByVal editStyle As MyGrid.CESEnum_GridColEditStyle = MyGrid.CESEnum_GridColEditStyle.Text,
+                           Optional ByVal dataType As MyGrid.CESEnum_GridColDataType = MyGrid.CESEnum_GridColDataType.StringType,
+                           Optional ByVal alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.MiddleLeft,
+                           Optional ByVal decimals As Integer = -1,
+                           Optional ByVal sortMode As DataGridViewColumnSortMode = DataGridViewColumnSortMode.Automatic,
+                           Optional ByVal frozen As Boolean = False,
+                           Optional ByVal resizable As Boolean = True,
+                           Optional ByVal wrap As Boolean = False,
+                           Optional ByVal format As String = "",
+                           Optional ByVal imageLayout As DataGridViewImageCellLayout = DataGridViewImageCellLayout.Normal,
+                           Optional ByVal password As Boolean = False,
+                           Optional ByVal maxLength As Integer = 0) As Integer
+        Dim c As DataGridViewColumn
+        Select Case editStyle
+            Case MyGrid.CESEnum_GridColEditStyle.CheckBox
+                c = New DataGridViewCheckBoxColumn()
+            Case MyGrid.CESEnum_GridColEditStyle.Combo, MyGrid.CESEnum_GridColEditStyle.CESGridCboText
+                Dim cb As New DataGridViewComboBoxColumn()
+                cb.DisplayStyle = DataGridViewComboBoxDisplayStyle.ComboBox
+                cb.FlatStyle = FlatStyle.Flat
+                c = cb
+            Case MyGrid.CESEnum_GridColEditStyle.Pop
+                c = New DataGridViewPopButtonColumn()
+            Case MyGrid.CESEnum_GridColEditStyle.ImageCell
+                Dim ic As New DataGridViewImageColumn()
+                ic.ImageLayout = imageLayout
+                c = ic
+            Case MyGrid.CESEnum_GridColEditStyle.LinkCell
+                c = New DataGridViewLinkColumn()
+            Case Else
+                Dim tc As New DataGridViewTextBoxColumn()
+                If maxLength > 0 Then tc.MaxInputLength = maxLength
+                c = tc
+        End Select
+        c.HeaderText = header
+        c.Name = "col" & Columns.Count
+        If width > 0 Then c.Width = width Else c.Visible = False
+        c.ReadOnly = (editStyle = MyGrid.CESEnum_GridColEditStyle.ReadOnly)
+        c.DefaultCellStyle.Alignment = alignment
+        c.DefaultCellStyle.WrapMode = If(wrap, DataGridViewTriState.True, DataGridViewTriState.False)
+        If format <> "" Then
+            c.DefaultCellStyle.Format = format
+        ElseIf dataType = MyGrid.CESEnum_GridColDataType.ESGCDT_Number AndAlso decimals >= 0 Then
+            c.DefaultCellStyle.Format = "N" & decimals
+        End If
+        Select Case dataType
+            Case MyGrid.CESEnum_GridColDataType.ESGCDT_Number : c.ValueType = GetType(Double)
+            Case MyGrid.CESEnum_GridColDataType.gDateTime : c.ValueType = GetType(DateTime)
+        End Select
+        c.Resizable = If(resizable, DataGridViewTriState.True, DataGridViewTriState.False)
+        c.SortMode = sortMode
+        Columns.Add(c)
+        c.Frozen = frozen
+        m_oStyles(c) = editStyle
+        ApplySortMode(c)
+        Return RealColumnIndex(c.Index)
+    End Function
+
+    ''' <summary>Fills the items of drop-down column <paramref name="col"/> from CboItem entries.</summary>
+    Public Sub SetDropDown(ByVal col As Integer, ByVal items As ArrayList)
+        Dim c As DataGridViewComboBoxColumn = TryCast(Columns(ColumnIndex(col)), DataGridViewComboBoxColumn)
+        If c Is Nothing Then Return
+        c.Items.Clear()
+        Dim data As New ArrayList
+        For Each o As Object In items
+            Dim ci As CboItem = TryCast(o, CboItem)
+            If ci IsNot Nothing Then
+                c.Items.Add(ci.Text)
+                data.Add(ci.Item)
+            Else
+                c.Items.Add(CStr(o))
+                data.Add(o)
+            End If
+        Next
+        m_oItemData(c) = data
+    End Sub
+
+    Public Sub SetColumnWidth(ByVal col As Integer, ByVal width As Integer)
+        Dim c As DataGridViewColumn = Columns(ColumnIndex(col))
+        If width <= 0 Then
+            c.Visible = False
+        Else
+            c.Visible = True
+            c.Width = width
+        End If
+    End Sub
+
+    Public ReadOnly Property HeaderText(ByVal col As Integer) As String
+        Get
+            Return Columns(ColumnIndex(col)).HeaderText
+        End Get
+    End Property
+#End Region
+
+#Region "Data"
+    ''' <summary>
+    ''' Shows <paramref name="dt"/>: one column per table column, the columns numbered in
+    ''' <paramref name="hiddenCols"/> (comma list, 1-based) hidden, sorted by
+    ''' <paramref name="sortName"/>; <paramref name="dv"/> returns the view the rows come from.
+    ''' </summary>
+    Public Sub SetDataSource(ByVal dt As DataTable, Optional ByVal hiddenCols As String = "",
+                             Optional ByVal sortName As String = "",
+                             Optional ByVal sortOrder As SortOrder = SortOrder.None,
+                             Optional ByVal dataFormat As Dictionary(Of String, String) = Nothing,
+                             Optional ByVal autoSizeCols As Boolean = True,
+                             Optional ByRef dv As DataView = Nothing,
+                             Optional ByVal rowFilter As String = "",
+                             Optional ByVal headerTexts As Dictionary(Of String, String) = Nothing)
+        ClearCols()
+        If dt Is Nothing Then Return
+        dv = New DataView(dt)
+        If Not String.IsNullOrEmpty(rowFilter) Then dv.RowFilter = rowFilter
+        If Not String.IsNullOrEmpty(sortName) AndAlso sortOrder <> SortOrder.None AndAlso dt.Columns.Contains(sortName) Then
+            dv.Sort = "[" & sortName & "]" & If(sortOrder = SortOrder.Descending, " DESC", " ASC")
+        End If
+        Me.AutoGenerateColumns = True
+        Me.DataSource = dv
+        AddHandler dv.ListChanged, AddressOf View_ListChanged
+        Dim hidden As New HashSet(Of String)((If(hiddenCols, "")).Split(","c).Select(Function(s) s.Trim()))
+        For Each c As DataGridViewColumn In Columns
+            If c.Name = ChkColName Then Continue For
+            m_oStyles(c) = If(TypeOf c Is DataGridViewCheckBoxColumn, MyGrid.CESEnum_GridColEditStyle.CheckBox, MyGrid.CESEnum_GridColEditStyle.ReadOnly)
+            c.ReadOnly = True
+            If hidden.Contains(CStr(RealColumnIndex(c.Index))) Then c.Visible = False
+            If dataFormat IsNot Nothing AndAlso dataFormat.ContainsKey(c.DataPropertyName) Then c.DefaultCellStyle.Format = dataFormat(c.DataPropertyName)
+            If headerTexts IsNot Nothing AndAlso headerTexts.ContainsKey(c.DataPropertyName) Then c.HeaderText = headerTexts(c.DataPropertyName)
+            ApplySortMode(c)
+            If c.Name = sortName AndAlso sortOrder <> SortOrder.None Then c.HeaderCell.SortGlyphDirection = sortOrder
+        Next
+        If m_bChkMultiSelect Then Columns(ChkColName).ReadOnly = False
+        If autoSizeCols Then AutoResizeColumns(DataGridViewAutoSizeColumnsMode.DisplayedCells)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the values into row <paramref name="row"/> from the first grid column on, adding rows
+    ''' as needed; an omitted value leaves its cell as it is. One Object() stands for all values.
+    ''' </summary>
+    Public Sub SetRow(ByVal row As Integer, Optional ByVal v1 As Object = Nothing, Optional ByVal v2 As Object = Nothing, Optional ByVal v3 As Object = Nothing, Optional ByVal v4 As Object = Nothing, Optional ByVal v5 As Object = Nothing, Optional ByVal v6 As Object = Nothing, Optional ByVal v7 As Object = Nothing, Optional ByVal v8 As Object = Nothing, Optional ByVal v9 As Object = Nothing, Optional ByVal v10 As Object = Nothing, Optional ByVal v11 As Object = Nothing, Optional ByVal v12 As Object = Nothing, Optional ByVal v13 As Object = Nothing, Optional ByVal v14 As Object = Nothing, Optional ByVal v15 As Object = Nothing, Optional ByVal v16 As Object = Nothing, Optional ByVal v17 As Object = Nothing, Optional ByVal v18 As Object = Nothing, Optional ByVal v19 As Object = Nothing, Optional ByVal v20 As Object = Nothing, Optional ByVal v21 As Object = Nothing, Optional ByVal v22 As Object = Nothing, Optional ByVal v23 As Object = Nothing, Optional ByVal v24 As Object = Nothing)
+        Dim values() As Object = {v1, v2, v3, v4, v5, v6, v7, v8, v9, v10, v11, v12, v13, v14, v15, v16, v17, v18, v19, v20, v21, v22, v23, v24}
+        If TypeOf v1 Is Object() AndAlso v2 Is Nothing Then values = DirectCast(v1, Object())
+        If DataSource Is Nothing AndAlso row >= RowCount Then RowCount = row + 1
+        For i As Integer = 0 To Math.Min(values.Length, ColumnCount) - 1
+            If values(i) Is Nothing Then Continue For
+            SetCellValue(Rows(row).Cells(i), values(i))
+        Next
+    End Sub
+
+    Private Sub SetCellValue(ByVal c As DataGridViewCell, ByVal v As Object)
+        If TypeOf c Is DataGridViewCheckBoxCell Then
+            c.Value = ToBool(v)
+        Else
+            c.Value = v
+        End If
+    End Sub
+
+    Private Shared Function ToBool(ByVal v As Object) As Boolean
+        If v Is Nothing OrElse v Is DBNull.Value Then Return False
+        If TypeOf v Is Boolean Then Return CBool(v)
+        Dim s As String = CStr(v).Trim()
+        If s = "" Then Return False
+        Dim d As Double
+        If Double.TryParse(s, d) Then Return d <> 0
+        Dim b As Boolean
+        Return Boolean.TryParse(s, b) AndAlso b
+    End Function
+
+    ''' <summary>The text of a cell ("True"/"False" for a check box, "" for no value).</summary>
+    Public Overloads Property Text(ByVal row As Integer, ByVal col As Integer) As String
+        Get
+            Dim c As DataGridViewCell = Cell(row, col)
+            If TypeOf c Is DataGridViewCheckBoxCell Then Return CStr(ToBool(c.Value))
+            If c.Value Is Nothing OrElse c.Value Is DBNull.Value Then Return ""
+            Return CStr(c.Value)
+        End Get
+        Set(value As String)
+            SetCellValue(Cell(row, col), value)
+        End Set
+    End Property
+
+    Public Function GetText(ByVal row As Integer, ByVal col As Integer) As String
+        Return Text(row, col)
+    End Function
+
+    Public Property FormattedValue(ByVal row As Integer, ByVal col As Integer) As Object
+        Get
+            Return Cell(row, col).FormattedValue
+        End Get
+        Set(value As Object)
+            SetCellValue(Cell(row, col), value)
+        End Set
+    End Property
+
+    ''' <summary>The cell's value as being edited (before it is committed).</summary>
+    Public ReadOnly Property EditedFormattedValue(ByVal row As Integer, ByVal col As Integer) As Object
+        Get
+            Return Cell(row, col).EditedFormattedValue
+        End Get
+    End Property
+
+    Public Property CellReadonly(ByVal row As Integer, ByVal col As Integer) As Boolean
+        Get
+            Return Cell(row, col).ReadOnly
+        End Get
+        Set(value As Boolean)
+            Cell(row, col).ReadOnly = value
+        End Set
+    End Property
+
+    Public Property CheckedCell(ByVal row As Integer, ByVal col As Integer) As Boolean
+        Get
+            Return ToBool(Cell(row, col).EditedFormattedValue)
+        End Get
+        Set(value As Boolean)
+            Cell(row, col).Value = value
+        End Set
+    End Property
+
+    ''' <summary>The check column: "_chkMultiSelect" when on, else the first check-box column.</summary>
+    Private Function CheckColumnNumber() As Integer
+        If ChkOffset = 1 Then Return 0
+        For Each c As DataGridViewColumn In Columns
+            If TypeOf c Is DataGridViewCheckBoxColumn Then Return RealColumnIndex(c.Index)
+        Next
+        Return 0
+    End Function
+
+    Public Property Checked(ByVal row As Integer) As Boolean
+        Get
+            Return CheckedCell(row, CheckColumnNumber())
+        End Get
+        Set(value As Boolean)
+            CheckedCell(row, CheckColumnNumber()) = value
+        End Set
+    End Property
+
+    Public ReadOnly Property CheckedRowsCount As Integer
+        Get
+            Dim n As Integer = 0
+            For i As Integer = 0 To RowCount - 1
+                If Checked(i) Then n += 1
+            Next
+            Return n
+        End Get
+    End Property
+
+    ''' <summary>Sets check column <paramref name="col"/> of every row (or every visible row).</summary>
+    Public Sub CheckedAllCol(ByVal col As Integer, ByVal value As Boolean, Optional ByVal onlyVisible As Boolean = True)
+        EndEdit()
+        For i As Integer = 0 To RowCount - 1
+            If onlyVisible AndAlso Not Rows(i).Visible Then Continue For
+            If Cell(i, col).ReadOnly Then Continue For
+            CheckedCell(i, col) = value
+        Next
+    End Sub
+
+    ''' <summary>The first row from <paramref name="startRow"/> whose column <paramref name="col"/> reads <paramref name="value"/>, or -1.</summary>
+    Public Function FindRow(ByVal col As Integer, ByVal value As Object, Optional ByVal startRow As Integer = 0) As Integer
+        Dim s As String = If(value Is Nothing, "", CStr(value))
+        For i As Integer = Math.Max(0, startRow) To RowCount - 1
+            If Text(i, col) = s Then Return i
+        Next
+        Return -1
+    End Function
+#End Region
+
+#Region "Rows and selection"
+    Public ReadOnly Property CurrentRowIndex As Integer
+        Get
+            If CurrentCell Is Nothing Then Return -1
+            Return CurrentCell.RowIndex
+        End Get
+    End Property
+
+    ''' <summary>Makes row <paramref name="row"/> the current and only selected row.</summary>
+    Public Sub SelectedRow(ByVal row As Integer)
+        If row < 0 OrElse row >= RowCount Then Return
+        ClearSelection()
+        Dim col As Integer = If(CurrentCell IsNot Nothing, CurrentCell.ColumnIndex, FirstVisibleColumn())
+        If col >= 0 Then CurrentCell = Rows(row).Cells(col)
+        Rows(row).Selected = True
+    End Sub
+
+    Private Function FirstVisibleColumn() As Integer
+        Dim c As DataGridViewColumn = Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+        Return If(c Is Nothing, -1, c.Index)
+    End Function
+
+    Private Function SelectedRowIndexes() As List(Of Integer)
+        Dim l As New List(Of Integer)
+        For Each r As DataGridViewRow In SelectedRows
+            l.Add(r.Index)
+        Next
+        If l.Count = 0 Then
+            For Each c As DataGridViewCell In SelectedCells
+                If Not l.Contains(c.RowIndex) Then l.Add(c.RowIndex)
+            Next
+        End If
+        If l.Count = 0 AndAlso CurrentRowIndex >= 0 Then l.Add(CurrentRowIndex)
+        l.Sort()
+        Return l
+    End Function
+
+    Public ReadOnly Property FristSelectedRowIndex As Integer
+        Get
+            Dim l As List(Of Integer) = SelectedRowIndexes()
+            Return If(l.Count = 0, -1, l(0))
+        End Get
+    End Property
+
+    Public ReadOnly Property LastSelectedRowIndex As Integer
+        Get
+            Dim l As List(Of Integer) = SelectedRowIndexes()
+            Return If(l.Count = 0, -1, l(l.Count - 1))
+        End Get
+    End Property
+
+    Private Sub SwapRows(ByVal a As Integer, ByVal b As Integer)
+        For i As Integer = 0 To ColumnCount - 1
+            Dim t As Object = Rows(a).Cells(i).Value
+            Rows(a).Cells(i).Value = Rows(b).Cells(i).Value
+            Rows(b).Cells(i).Value = t
+        Next
+        Dim ra As Boolean = Rows(a).ReadOnly
+        Rows(a).ReadOnly = Rows(b).ReadOnly
+        Rows(b).ReadOnly = ra
+    End Sub
+
+    ''' <summary>Moves row <paramref name="row"/> (-1: the current row) up one place; returns its new index.</summary>
+    Public Function UpRow(Optional ByVal row As Integer = -1) As Integer
+        If row < 0 Then row = CurrentRowIndex
+        If row <= 0 OrElse row >= RowCount Then Return row
+        EndEdit()
+        SwapRows(row, row - 1)
+        SelectedRow(row - 1)
+        Return row - 1
+    End Function
+
+    ''' <summary>Moves row <paramref name="row"/> (-1: the current row) down one place; returns its new index.</summary>
+    Public Function DownRow(Optional ByVal row As Integer = -1) As Integer
+        If row < 0 Then row = CurrentRowIndex
+        If row < 0 OrElse row >= RowCount - 1 Then Return row
+        EndEdit()
+        SwapRows(row, row + 1)
+        SelectedRow(row + 1)
+        Return row + 1
+    End Function
+
+    Public Sub UpSelectedRows()
+        Dim l As List(Of Integer) = SelectedRowIndexes()
+        If l.Count = 0 OrElse l(0) = 0 Then Return
+        EndEdit()
+        For Each r As Integer In l
+            SwapRows(r, r - 1)
+        Next
+        ReselectRows(l, -1)
+    End Sub
+
+    Public Sub DownSelectedRows()
+        Dim l As List(Of Integer) = SelectedRowIndexes()
+        If l.Count = 0 OrElse l(l.Count - 1) >= RowCount - 1 Then Return
+        EndEdit()
+        For i As Integer = l.Count - 1 To 0 Step -1
+            SwapRows(l(i), l(i) + 1)
+        Next
+        ReselectRows(l, 1)
+    End Sub
+
+    Private Sub ReselectRows(ByVal l As List(Of Integer), ByVal delta As Integer)
+        Dim col As Integer = If(CurrentCell IsNot Nothing, CurrentCell.ColumnIndex, FirstVisibleColumn())
+        If col >= 0 Then CurrentCell = Rows(l(0) + delta).Cells(col)
+        ClearSelection()
+        For Each r As Integer In l
+            Rows(r + delta).Selected = True
+        Next
+    End Sub
+
+    ''' <summary>Colours rows <paramref name="row"/> to <paramref name="toRow"/> (one row when toRow is lower).</summary>
+    Public Sub SetRowColor(ByVal row As Integer, Optional ByVal toRow As Integer = -1, Optional ByVal color As MyGrid.CESEnum_GrdColor = MyGrid.CESEnum_GrdColor.CESClr_Non)
+        For i As Integer = row To Math.Max(row, toRow)
+            If i < 0 OrElse i >= RowCount Then Continue For
+            Rows(i).DefaultCellStyle.BackColor = If(color = MyGrid.CESEnum_GrdColor.CESClr_OK, Drawing.Color.Empty, Drawing.Color.LightPink)
+        Next
+    End Sub
+#End Region
+
+#Region "User actions"
+    Protected Overrides Sub OnColumnHeaderMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
+        Dim c As DataGridViewColumn = Columns(e.ColumnIndex)
+        If TypeOf c Is DataGridViewCheckBoxColumn AndAlso e.Button = MouseButtons.Left Then
+            Dim v As Boolean = True
+            If m_oHeaderChecked.ContainsKey(c) Then v = Not m_oHeaderChecked(c)
+            m_oHeaderChecked(c) = v
+            CheckedAllCol(RealColumnIndex(c.Index), v, True)
+            RaiseEvent CheckBoxHeaderClicked(Me, New DataGridViewCheckBoxHeaderEventArgs(RealColumnIndex(c.Index), If(v, CheckState.Checked, CheckState.Unchecked)))
+            Return
+        End If
+        If Not m_bAutoSort AndAlso c.SortMode = DataGridViewColumnSortMode.Programmatic Then
+            Dim order As SortOrder = If(c.HeaderCell.SortGlyphDirection = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
+            For Each o As DataGridViewColumn In Columns
+                o.HeaderCell.SortGlyphDirection = SortOrder.None
+            Next
+            c.HeaderCell.SortGlyphDirection = order
+            RaiseEvent headerClicked(If(c.DataPropertyName <> "", c.DataPropertyName, c.Name), order)
+        End If
+        MyBase.OnColumnHeaderMouseClick(e)
+    End Sub
+
+    Protected Overrides Sub OnCellMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
+        MyBase.OnCellMouseClick(e)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+        Dim c As DataGridViewColumn = Columns(e.ColumnIndex)
+        If StyleOf(c) = MyGrid.CESEnum_GridColEditStyle.Pop AndAlso Not Rows(e.RowIndex).Cells(e.ColumnIndex).ReadOnly Then
+            Dim r As Rectangle = GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
+            If e.X >= r.Width - DataGridViewPopButtonCell.ButtonWidth Then
+                RaiseEvent popup(Me, New BtnPopupEventArgs(e.RowIndex, RealColumnIndex(e.ColumnIndex)))
+            End If
+        End If
+    End Sub
+
+    ''' <summary>Pop cells take no typing: their value comes from the popup.</summary>
+    Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+        If StyleOf(Columns(e.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.Pop Then e.Cancel = True
+        MyBase.OnCellBeginEdit(e)
+    End Sub
+
+    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+        If CurrentCell IsNot Nothing AndAlso Not IsCurrentCellInEditMode Then
+            Dim col As DataGridViewColumn = Columns(CurrentCell.ColumnIndex)
+            If StyleOf(col) = MyGrid.CESEnum_GridColEditStyle.Pop AndAlso Not CurrentCell.ReadOnly Then
+                If e.KeyCode = Keys.Delete OrElse e.KeyCode = Keys.Back Then
+                    RaiseEvent popClear(CurrentCell.RowIndex, RealColumnIndex(CurrentCell.ColumnIndex))
+                    e.Handled = True
+                    Return
+                ElseIf e.Control AndAlso e.KeyCode = Keys.V AndAlso CanPaste2Popup AndAlso Clipboard.ContainsText() Then
+                    CurrentCell.Value = Clipboard.GetText()
+                    e.Handled = True
+                    Return
+                End If
+            End If
+        End If
+        MyBase.OnKeyDown(e)
+    End Sub
+
+    Protected Overrides Sub OnCurrentCellDirtyStateChanged(ByVal e As EventArgs)
+        MyBase.OnCurrentCellDirtyStateChanged(e)
+        If ClickCellToChecked AndAlso IsCurrentCellDirty AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then
+            CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End If
+    End Sub
+
+    Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
+        MyBase.OnEditingControlShowing(e)
+        If m_oCombo IsNot Nothing Then RemoveHandler m_oCombo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
+        m_oCombo = TryCast(e.Control, ComboBox)
+        If m_oCombo IsNot Nothing Then
+            If StyleOf(Columns(CurrentCell.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.CESGridCboText Then
+                m_oCombo.DropDownStyle = ComboBoxStyle.DropDown
+            End If
+            AddHandler m_oCombo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
+        End If
+    End Sub
+
+    Private Sub Combo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+        Dim cb As ComboBox = DirectCast(sender, ComboBox)
+        If CurrentCell Is Nothing Then Return
+        Dim col As DataGridViewColumn = Columns(CurrentCell.ColumnIndex)
+        CurrentCell.Value = cb.SelectedItem
+        CommitEdit(DataGridViewDataErrorContexts.Commit)
+        RaiseComboChanged(CurrentCell.RowIndex, col, cb.SelectedIndex)
+    End Sub
+
+    Friend Sub RaiseComboChanged(ByVal row As Integer, ByVal col As DataGridViewColumn, ByVal index As Integer)
+        Dim data As Object = Nothing
+        Dim l As ArrayList = Nothing
+        If index >= 0 AndAlso m_oItemData.TryGetValue(col, l) AndAlso index < l.Count Then data = l(index)
+        RaiseEvent SelectedIndexChanged(row, RealColumnIndex(col.Index), data, Text(row, RealColumnIndex(col.Index)))
+    End Sub
+
+    ''' <summary>A value not among a drop-down's items is shown as it is rather than failing.</summary>
+    Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
+        e.ThrowException = False
+        MyBase.OnDataError(False, e)
+    End Sub
+
+    ''' <summary>Keeps the checks of the "_chkMultiSelect" column across a re-sort of bound rows.</summary>
+    Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+        MyBase.OnCellValueChanged(e)
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso Columns(e.ColumnIndex).Name = ChkColName Then
+            Dim key As Object = RowKey(Rows(e.RowIndex))
+            If ToBool(Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then m_oCheckedRows.Add(key) Else m_oCheckedRows.Remove(key)
+        End If
+    End Sub
+
+    Protected Overrides Sub OnDataBindingComplete(ByVal e As DataGridViewBindingCompleteEventArgs)
+        MyBase.OnDataBindingComplete(e)
+        RestoreChecks()
+    End Sub
+
+    Private Sub View_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+        If e.ListChangedType = System.ComponentModel.ListChangedType.Reset Then RestoreChecks()
+    End Sub
+
+    Private Sub RestoreChecks()
+        If Not Columns.Contains(ChkColName) OrElse m_oCheckedRows.Count = 0 Then Return
+        Dim idx As Integer = Columns(ChkColName).Index
+        For Each r As DataGridViewRow In Rows
+            r.Cells(idx).Value = m_oCheckedRows.Contains(RowKey(r))
+        Next
+    End Sub
+
+    Private Shared Function RowKey(ByVal r As DataGridViewRow) As Object
+        Dim drv As DataRowView = TryCast(r.DataBoundItem, DataRowView)
+        If drv IsNot Nothing Then Return drv.Row
+        Return r
+    End Function
+#End Region
+
+End Class
