@@ -55,6 +55,26 @@ public class ESLogRepoTests
         Assert.Equal(0, rowCount);
     }
 
+    // Add on the caller's accessor joins its transaction: a rollback takes the log entry back.
+    [Fact]
+    public void Add_JoinsTheCallersTransaction()
+    {
+        ESLogRepo r = Repo();
+        IDBAccessor dba = Db.Dba("ESApp");
+        dba.BeginTrans();
+        Assert.True(r.Add(new ESLogItem("Save", "rolled back"), dba), r.ErrInfo);
+        Assert.True(dba.inTrans);
+        dba.RollbackTrans();
+        dba.BeginTrans();
+        Assert.True(r.Add(new ESLogItem("Save", "committed"), dba), r.ErrInfo);
+        dba.CommitTrans();
+
+        int rowCount = 0;
+        IESRecordset rs = r.GetAll(new CESType_FilterLog(), ref rowCount);
+        Assert.Equal(1, rowCount);
+        Assert.Equal("committed", rs.get_fieldsText("ES_Log_OpDesc"));
+    }
+
     // The id and name lists filter with in; emptyRcId keeps the entries without a record id.
     [Fact]
     public void GetAll_FiltersByListsAndEmptyRcId()

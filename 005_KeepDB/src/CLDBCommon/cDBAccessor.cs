@@ -15,11 +15,24 @@ namespace CLDBCommon
     {
         private readonly CESTypeConnState m_oSt;
         private readonly string m_sDb;
-        private MySqlConnection m_oConn;
-        private MySqlTransaction m_oTrans;
+        private _Session m_oSes;
         private string m_sErrDescription = "";
         private int m_iErrNumber;
         private List<IESRecordset> m_lLastResults = new List<IESRecordset>();
+
+        /// <summary>
+        /// A connection with its open transaction. The accessors of one thread on one database share
+        /// it, so the connections stay few however many accessors the callers create and drop, and a
+        /// transaction open on the database takes in the statements of every accessor of the thread.
+        /// </summary>
+        private class _Session
+        {
+            public MySqlConnection Conn;
+            public MySqlTransaction Trans;
+        }
+
+        [ThreadStatic]
+        private static Dictionary<string, _Session> s_hSessions;
 
         public cDBAccessor(CESTypeConnState st, string db)
         {
@@ -32,39 +45,46 @@ namespace CLDBCommon
         public string errDescription { get { return m_sErrDescription; } }
         public int errNumber { get { return m_iErrNumber; } }
         public bool inQryBatch { get { return false; } }
-        public bool inTrans { get { return m_oTrans != null; } }
+        public bool inTrans { get { return m_oSes != null && m_oSes.Trans != null; } }
 
         public void Open()
         {
-            if (m_oConn == null)
-                m_oConn = SqlServerStandIn.Server.Open(m_oSt.dbServer, m_oSt.dbPort, m_oSt.dbUser, m_oSt.dbPwd, m_sDb);
+            if (m_oSes != null && m_oSes.Conn.State == System.Data.ConnectionState.Open) return;
+            if (s_hSessions == null) s_hSessions = new Dictionary<string, _Session>(StringComparer.OrdinalIgnoreCase);
+            string key = string.Join("|", m_oSt.dbServer, m_oSt.dbPort, m_oSt.dbUser, m_sDb);
+            _Session ses;
+            if (!s_hSessions.TryGetValue(key, out ses) || ses.Conn.State != System.Data.ConnectionState.Open)
+            {
+                ses = new _Session() { Conn = SqlServerStandIn.Server.Open(m_oSt.dbServer, m_oSt.dbPort, m_oSt.dbUser, m_oSt.dbPwd, m_sDb) };
+                s_hSessions[key] = ses;
+            }
+            m_oSes = ses;
         }
 
+        /// <summary>Lets go of the connection (it stays open for the thread's other accessors).</summary>
         public void Close()
         {
-            if (m_oTrans != null) RollbackTrans();
-            if (m_oConn != null) m_oConn.Dispose();
-            m_oConn = null;
+            m_oSes = null;
         }
 
         public void BeginTrans()
         {
             Open();
-            if (m_oTrans == null) m_oTrans = m_oConn.BeginTransaction();
+            if (m_oSes.Trans == null) m_oSes.Trans = m_oSes.Conn.BeginTransaction();
         }
 
         public void CommitTrans()
         {
-            if (m_oTrans == null) return;
-            try { m_oTrans.Commit(); }
-            finally { m_oTrans.Dispose(); m_oTrans = null; }
+            if (!inTrans) return;
+            try { m_oSes.Trans.Commit(); }
+            finally { m_oSes.Trans.Dispose(); m_oSes.Trans = null; }
         }
 
         public void RollbackTrans()
         {
-            if (m_oTrans == null) return;
-            try { m_oTrans.Rollback(); }
-            finally { m_oTrans.Dispose(); m_oTrans = null; }
+            if (!inTrans) return;
+            try { m_oSes.Trans.Rollback(); }
+            finally { m_oSes.Trans.Dispose(); m_oSes.Trans = null; }
         }
 
         public IESRecordset ExecQuery(string sql, cESParams pars = null, object option = null)
@@ -228,8 +248,8 @@ namespace CLDBCommon
         private MySqlCommand _Command(string sql, cESParams pars)
         {
             Open();
-            MySqlCommand cmd = m_oConn.CreateCommand();
-            cmd.Transaction = m_oTrans;
+            MySqlCommand cmd = m_oSes.Conn.CreateCommand();
+            cmd.Transaction = m_oSes.Trans;
             cmd.CommandText = SqlServerStandIn.TSql.ToMariaDb(_Bind(sql, pars, cmd, false));
             return cmd;
         }
