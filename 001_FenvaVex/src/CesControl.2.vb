@@ -1,0 +1,36 @@
+Namespace FenvaVex
+Partial Public Class CesControl
+    ''' <summary>The books the Excel side has open in this session, by window handle.</summary>
+    Private Shared m_lOpenBooks As New List(Of Integer)
+    ''' <summary>The host application the client was started for (Excel or WPS), by name.</summary>
+    Public Shared AppName As String = ""
+
+    Public Shared Sub GetAppInfo(ByVal appName As String)
+        CesControl.AppName = appName
+    End Sub
+
+    Public Shared Sub BookOpened(ByVal hwnd As Integer)
+        If Not m_lOpenBooks.Contains(hwnd) Then m_lOpenBooks.Add(hwnd)
+    End Sub
+
+    Public Shared Sub BookClosed(ByVal hwnd As Integer)
+        m_lOpenBooks.Remove(hwnd)
+    End Sub
+
+    ''' <summary>
+    ''' True when no book of this session is open, so the session may end; otherwise the user is
+    ''' told to close them first.
+    ''' </summary>
+    Public Shared Function CheckBookOpen(ByVal hwnd As Integer) As Boolean
+        If m_lOpenBooks.Count = 0 Then Return True
+        EchoMsg(LoadResString("R52482", "请先关闭打开的表单"))
+        Return False
+    End Function
+
+    ''' <summary>Ends the Excel side of the session; destroyExcel also forgets its books.</summary>
+    Public Shared Function LogOut(ByVal destroyExcel As Boolean) As Boolean
+        If destroyExcel Then m_lOpenBooks.Clear()
+        Return m_lOpenBooks.Count = 0
+    End Function
+End Class
+End Namespace

@@ -1,0 +1,155 @@
+Namespace FenvaVex
+''' <summary>
+''' The main window: one tab per banner of the application, the menu of BaseMainForm with the
+''' user's own items (the applications under ChangeApp, the password under Setting).
+''' </summary>
+Public Class Frm_CAXMain
+    Inherits BaseMainForm
+
+    Private Const cstAppMenu As String = "App_"
+    Private Const cstChgPwdMenu As String = "ChgPwd"
+    ''' <summary>The application the next login dialog offers (switch application).</summary>
+    Private m_sNextApp As String = ""
+
+    Private Sub Frm_CAXMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LoadUserDefine()
+    End Sub
+
+    ''' <summary>
+    ''' What depends on the signed-in user: title, status, tabs and the user's menu items.
+    ''' </summary>
+    Private Sub LoadUserDefine()
+        Me.Text = IIf(g_oHome IsNot Nothing AndAlso g_oHome.AppTitle <> "", g_oHome.AppTitle, g_newConnState.loginInfo.appName)
+        lblTitle.Text = Me.Text
+        lblLogin.Text = g_newConnState.loginInfo.userName & " @ " & g_newConnState.loginInfo.appName
+        Dim repo As New cESBannerRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim banners As cESBanners = repo.GetAll(1, g_newConnState.loginInfo.userId)
+        If banners Is Nothing Then
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, Me.Text, True, 0)
+        Else
+            For Each banner As cESBanner In banners
+                ' The system-management tab is for administrators only; BI only when the home
+                ' settings use it.
+                If banner.BuiltInId = CaxMainTabPageName.SystemTabPage AndAlso Not g_newConnState.loginInfo.isAdmin Then Continue For
+                If banner.BuiltInId = CaxMainTabPageName.BITabPage AndAlso Not g_oHome.UseBI Then Continue For
+                AddTabPage(banner.BannerId.ToString, banner.BannerName, "", banner.BuiltInId)
+            Next
+        End If
+        AddMenu(cstChgPwdMenu, LoadResString("R3004", "修改密码"), "Setting")
+        Dim sys As New ESSysSettingRepo
+        sys.Connect(g_newConnState, "", "")
+        Dim apps As List(Of String) = sys.GetAppNames()
+        If apps IsNot Nothing Then
+            For Each app As String In apps
+                AddMenu(cstAppMenu & app, app, "ChangeApp")
+            Next
+        End If
+        If tabMain.TabCount > 0 Then TabPageFirstSelect(tabMain.TabPages(0).Name, CInt(tabMain.TabPages(0).Tag))
+    End Sub
+
+    ''' <summary>
+    ''' The tab's user control is made on its first selection: Uo_Navigation, uo_SM, Uo_Design,
+    ''' uo_Data, Uo_NFS, uo_DMS, Uo_QZBI by builtInId (CaxMainTabPageName), uo_Data for a banner of
+    ''' the user's own; each is joined here as it comes into the build.
+    ''' </summary>
+    Protected Overrides Sub TabPageFirstSelect(name As String, builtInId As Integer)
+        MyBase.TabPageFirstSelect(name, builtInId)
+    End Sub
+
+    Protected Overrides Sub OnClickMenu(name As String)
+        If name = cstChgPwdMenu Then
+            Dim f As New frmChgPwd
+            f.ShowAndReturn(g_newConnState.loginInfo.userId)
+        ElseIf name.StartsWith(cstAppMenu) Then
+            m_sNextApp = name.Substring(cstAppMenu.Length)
+            ReLogin_()
+        End If
+    End Sub
+
+    ''' <summary>The tab of a banner, added when missing, and selected.</summary>
+    Public Sub ShowUoData(kind As String, bannerId As Integer)
+        If tabMain.TabPages(bannerId.ToString) Is Nothing Then
+            Dim repo As New cESBannerRepo
+            repo.Connect(g_newConnState, "", "")
+            Dim banners As cESBanners = repo.GetAll(1)
+            If banners Is Nothing Then Exit Sub
+            Dim banner As cESBanner = banners.Find(Function(b) b.BannerId = bannerId)
+            If banner Is Nothing Then Exit Sub
+            AddTabPage(bannerId.ToString, banner.BannerName, "", banner.BuiltInId)
+        End If
+        tabMain.SelectedTab = tabMain.TabPages(bannerId.ToString)
+    End Sub
+
+    ''' <summary>The banner of the selected tab, 0 without one.</summary>
+    Public Function BannerId() As Integer
+        If tabMain.SelectedTab Is Nothing Then Return 0
+        Return Val(tabMain.SelectedTab.Name)
+    End Function
+
+    Public Function HasNFS() As Boolean
+        Return FindBuiltIn(CaxMainTabPageName.NFSTabPage) IsNot Nothing
+    End Function
+
+    Private Function FindBuiltIn(builtInId As CaxMainTabPageName) As TabPage
+        For Each page As TabPage In tabMain.TabPages
+            If CInt(page.Tag) = builtInId Then Return page
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The workbench is made again on its next selection.</summary>
+    Public Sub RefreshWorkBench()
+        Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.BreifLogTabPage)
+        If page IsNot Nothing Then RemoveTabPageFirstSelect(page.Name)
+    End Sub
+
+    Public Sub RefreshDMSData()
+        Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.DMSTabPage)
+        If page IsNot Nothing Then RemoveTabPageFirstSelect(page.Name)
+    End Sub
+
+    Public Sub InvokeShowDesignTmp()
+        Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.DesignTabPage)
+        If page IsNot Nothing Then Me.Invoke(Sub() tabMain.SelectedTab = page)
+    End Sub
+
+    Public Sub ShowNFS(remotePath As String)
+        Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.NFSTabPage)
+        If page IsNot Nothing Then tabMain.SelectedTab = page
+    End Sub
+
+    ''' <summary>
+    ''' Logs out, clears the user's tabs and menus and signs in again through the login dialog; the
+    ''' window closes when that sign-in is cancelled.
+    ''' </summary>
+    Public Sub ReLogin_()
+        If Not ModUIPubDef.LogOut(Me.Handle.ToInt32, False) Then Exit Sub
+        RemoveUserDefineForReLogin()
+        frmPub_Login.NextApp = m_sNextApp
+        m_sNextApp = ""
+        If LoginBase(False, "", 0, "", "", "", False, 0, True) Then
+            LoadUserDefine()
+        Else
+            Close()
+        End If
+    End Sub
+
+    ''' <summary>Logs out and closes the window.</summary>
+    Public Sub LoginOut()
+        If ModUIPubDef.LogOut(Me.Handle.ToInt32, True) Then Close()
+    End Sub
+
+    Private Sub Relogin_Click(sender As Object, e As EventArgs) Handles Relogin.Click
+        ReLogin_()
+    End Sub
+
+    Private Sub Logout_Click(sender As Object, e As EventArgs) Handles Logout.Click
+        LoginOut()
+    End Sub
+
+    Private Sub Help_Click(sender As Object, e As EventArgs) Handles Help.Click
+        EchoMsg(Me.Text & vbCrLf & g_newConnState.loginInfo.userName & vbCrLf & Application.ProductVersion)
+    End Sub
+End Class
+End Namespace
