@@ -21,7 +21,7 @@ Public Class Frm_CAXMain
     Private Sub LoadUserDefine()
         Me.Text = IIf(g_oHome IsNot Nothing AndAlso g_oHome.AppTitle <> "", g_oHome.AppTitle, g_newConnState.loginInfo.appName)
         lblTitle.Text = Me.Text
-        lblLogin.Text = g_newConnState.loginInfo.userName & " @ " & g_newConnState.loginInfo.appName
+        status.Items("lblLogin").Text = g_newConnState.loginInfo.userName & " @ " & g_newConnState.loginInfo.appName
         Dim repo As New cESBannerRepo
         repo.Connect(g_newConnState, "", "")
         Dim banners As cESBanners = repo.GetAll(1, g_newConnState.loginInfo.userId)
