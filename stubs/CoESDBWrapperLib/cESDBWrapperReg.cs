@@ -1,0 +1,38 @@
+// Stand-in for CoESDBWrapperLib.cESDBWrapperReg, the COM object through which the client registers
+// its server connection for the other programs of the session (the Excel add-in, offline work). It
+// keeps the registered connection in this process.
+namespace CoESDBWrapperLib
+{
+    public class cESDBWrapperReg
+    {
+        /// <summary>The connection registered last: server, port, db, token, isLocal, isWeb, language, sesId, clnVersion.</summary>
+        public static object[] Registered;
+
+        public int errNumber;
+        public string errDescription = "";
+
+        public bool NewConn(string server, int port, string db, string token, bool isLocal, bool isWeb, string language)
+        {
+            return Register(server, port, db, token, isLocal, isWeb, language, "", "");
+        }
+
+        public bool SetConnInfoForOff(string server, int port, string db, string token, bool isLocal, bool isWeb, string language, string sesId, string clnVersion)
+        {
+            return Register(server, port, db, token, isLocal, isWeb, language, sesId, clnVersion);
+        }
+
+        private bool Register(string server, int port, string db, string token, bool isLocal, bool isWeb, string language, string sesId, string clnVersion)
+        {
+            errNumber = 0;
+            errDescription = "";
+            if (string.IsNullOrEmpty(server) || string.IsNullOrEmpty(db))
+            {
+                errNumber = -1;
+                errDescription = "No server or database to register";
+                return false;
+            }
+            Registered = new object[] { server, port, db, token, isLocal, isWeb, language, sesId, clnVersion };
+            return true;
+        }
+    }
+}
