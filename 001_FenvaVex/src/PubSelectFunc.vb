@@ -1,5 +1,6 @@
 Namespace FenvaVex
 Module PubSelectFunc
+#If PUBSEL_FORMS Then ' the selection dialogs these open are out of the build until they come in; drop this #If then.
     ''' <summary>
     ''' Returns True only when the dialog closes with OK. The ByRef arguments carry the current
     ''' selection in and the chosen users out.
@@ -43,6 +44,7 @@ Module PubSelectFunc
         Return False
     End Function
 
+#End If
     ''' <summary>
     ''' Returns "" when the dialog is not confirmed. An empty return can also be confirmed empty
     ''' input, so check isOk to tell the two apart.
@@ -66,6 +68,7 @@ Module PubSelectFunc
         Return rtVal
     End Function
 
+#If PUBSEL_FORMS Then ' the selection dialogs these open are out of the build until they come in; drop this #If then.
     Public Function SetSchedule(ByRef sch As ESSchedule, Optional ByVal title As String = "") As Boolean
         Dim frm As New frmPub_Schedule
         If frm.ShowAndReturn(sch, title) = Windows.Forms.DialogResult.OK Then
@@ -84,6 +87,7 @@ Module PubSelectFunc
         DataFilter = (frm.ShowAndReturn(rtId, tp, tabs, filter) = Windows.Forms.DialogResult.OK)
         frm = Nothing
     End Function
+#End If
     '字段转名称
     Public Function GetColName(ByVal col As String) As String
         Dim rtval As String
