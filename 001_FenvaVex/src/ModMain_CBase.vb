@@ -7,6 +7,7 @@ Imports CLDBCommon
 Namespace FenvaVex
 Module ModMain_CBase
     Public m_fIM As frmPub_SendMsg
+#If UO_DESIGN Then ' the designer's range checks need ESRtTables/ESRtTable, out of the build until the designer comes in; drop this #If then.
     ''' <summary>
     ''' Returns True when no field ranges overlap, or when the user answers Yes to saving despite
     ''' the overlaps listed.
@@ -62,5 +63,6 @@ Module ModMain_CBase
     End Function
 
 
+#End If
 End Module
 End Namespace
