@@ -368,7 +368,7 @@ Module ModUIPubDef
                 If Not succ Then
                     If oConnRepo.ErrNumber = 24607 Then    '客户端版本不一致
                         If connRet.bit <> 32 Then
-                            ErrorControl.EchoMsg(GetErrMsg(LoadResString(52472, "客户端和服务端版本不一致，服务端版本号是 @，服务端是 @ 位，客户端是 @ 位，不能自动升级，请使用 @ 位补丁包进行客户端升级。"), g_newConnState.clientInfo.version, connRet.bit, 32, 32))
+                            ErrorControl.EchoMsg(ErrorControl.GetErrMsg(LoadResString(52472, "客户端和服务端版本不一致，服务端版本号是 @，服务端是 @ 位，客户端是 @ 位，不能自动升级，请使用 @ 位补丁包进行客户端升级。"), g_newConnState.clientInfo.version, connRet.bit, 32, 32))
                         Else
                             Dim result = ErrorControl.EchoMsg(ErrMsg(52447, g_newConnState.clientInfo.version), ErrorControl.QuestionStyle, "")
                             If result.Equals(DialogResult.Yes) Then
@@ -705,7 +705,7 @@ L_Exit:
         g_newConnState.loginInfo.appNo = 1
         ' When working as agent, the log names the user who actually signed in, whom
         ' SelectClientUser moved into agentName.
-        LogAction(g_newConnState, LoadResString(action), GetErrMsg(LoadResString(action + 1), IIf(g_newConnState.loginInfo.workAsAgent, g_newConnState.loginInfo.agentName, g_newConnState.loginInfo.userName)), "", "", "", CESEnum_LogType.UserAction)
+        LogAction(g_newConnState, LoadResString(action), ErrorControl.GetErrMsg(LoadResString(action + 1), IIf(g_newConnState.loginInfo.workAsAgent, g_newConnState.loginInfo.agentName, g_newConnState.loginInfo.userName)), "", "", "", CESEnum_LogType.UserAction)
     End Sub
     Private Sub SelectClientUser()
         Dim frmSelUser As frmPub_SelectClientUser
