@@ -40,10 +40,11 @@ Public Class BaseMainForm
                 .ToolTipText = tooltipText
                 .Tag = tag
             End With
-            tabMain.TabPages.Add(page)
             ' Reached only for a new page, so the key is never added twice; an existing page keeps
-            ' its old title.
+            ' its old title. The key comes first: adding the first page selects it, and its
+            ' first-select handling marks the key.
             m_hPageFirstSelected.Add(name, False)
+            tabMain.TabPages.Add(page)
         End If
     End Sub
 
