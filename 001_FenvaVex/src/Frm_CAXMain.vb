@@ -54,6 +54,19 @@ Public Class Frm_CAXMain
     ''' the user's own; each is joined here as it comes into the build.
     ''' </summary>
     Protected Overrides Sub TabPageFirstSelect(name As String, builtInId As Integer)
+        Dim uo As Uo_BaseControl = Nothing
+        Select Case builtInId
+            Case CaxMainTabPageName.NavigationTabPage
+                uo = New Uo_Navigation
+            Case CaxMainTabPageName.NFSTabPage
+                uo = New Uo_NFS
+            Case CaxMainTabPageName.DMSTabPage
+                uo = New uo_DMS
+        End Select
+        If uo IsNot Nothing Then
+            SetTabPageUO(name, uo)
+            uo.InitAll()
+        End If
         MyBase.TabPageFirstSelect(name, builtInId)
     End Sub
 
