@@ -45,7 +45,9 @@ Public Class Frm_CAXMain
                 AddMenu(cstAppMenu & app, app, "ChangeApp")
             Next
         End If
-        If tabMain.TabCount > 0 Then TabPageFirstSelect(tabMain.TabPages(0).Name, CInt(tabMain.TabPages(0).Tag))
+        ' Adding the first page selects it, which makes its control; where that raised no
+        ' selection change the page is still empty and gets it here.
+        If tabMain.TabCount > 0 AndAlso tabMain.TabPages(0).Controls.Count = 0 Then TabPageFirstSelect(tabMain.TabPages(0).Name, CInt(tabMain.TabPages(0).Tag))
     End Sub
 
     ''' <summary>

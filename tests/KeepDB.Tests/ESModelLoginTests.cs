@@ -33,7 +33,7 @@ public class ESModelLoginTests : IDisposable
 
     private static bool SignIn(string pwd, CESTypeConnRet ret, ref CESTypeConnState st, string newPwd = "")
     {
-        CESTypeConnApplyInfo a = new CESTypeConnApplyInfo() { server = "127.0.0.1", port = 3306, db = "ESApp", loginName = Login, pwd = pwd, AppNo = 1 };
+        CESTypeConnApplyInfo a = new CESTypeConnApplyInfo() { server = DBSettings.Server, port = DBSettings.Port, db = "ESApp", loginName = Login, pwd = pwd, AppNo = 1 };
         a.changePwd = newPwd != "";
         a.newPwd = newPwd;
         return new ESUserConnRepo().GetInitConn(a, ret, ref st);

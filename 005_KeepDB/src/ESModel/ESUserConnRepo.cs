@@ -25,6 +25,10 @@ public class ESUserConnRepo : ESRepoBase
         st.loginInfo.loginOk = false;
         st.server = apply.server;
         st.port = apply.port;
+        // The server and port the client signs in to are those of the database server (MariaDB
+        // stands in for the ES server); the account stays the configured one.
+        if (!string.IsNullOrEmpty(apply.server)) st.dbServer = apply.server;
+        if (apply.port > 0) st.dbPort = apply.port;
         st.loginInfo.appNo = apply.AppNo;
         st.loginInfo.loginType = (int)apply.loginType;
         try

@@ -1,0 +1,128 @@
+Imports System.Windows.Forms
+Imports CLDBCommon
+Imports FenvaVex
+Imports Xunit
+
+''' <summary>
+''' The client's start path (Main's login, the main window, its menu) against the ES database of
+''' 005_KeepDB/db, signing in as the seeded administrator.
+''' </summary>
+Public Class StartPathTests
+    Private Const cstPwd As String = "admin123"
+
+    ''' <summary>
+    ''' Runs the steps from a timer on the UI thread while act shows its dialogs: each step is tried
+    ''' on every tick until it returns True.
+    ''' </summary>
+    Private Shared Sub WithDialogSteps(ByVal act As Action, ByVal ParamArray steps() As Func(Of Boolean))
+        Dim i As Integer = 0
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 If i < steps.Length AndAlso steps(i)() Then i += 1
+                             End Sub
+        tmr.Start()
+        act()
+        tmr.Dispose()
+        Assert.Equal(steps.Length, i)
+    End Sub
+
+    Private Shared Function OpenForm(Of T As Form)() As T
+        For Each frm As Form In Application.OpenForms
+            If TypeOf frm Is T AndAlso frm.Visible Then Return CType(frm, T)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Fills the login dialog's password and presses its OK button.</summary>
+    Private Shared Function LoginWith(ByVal pwd As String) As Func(Of Boolean)
+        Return Function()
+                   Dim frm = OpenForm(Of frmPub_Login)()
+                   If frm Is Nothing OrElse Not frm.Enabled Then Return False
+                   frm.Controls.Find("txtServer", True)(0).Text = DBSettings.Server
+                   frm.Controls.Find("txtPort", True)(0).Text = DBSettings.Port.ToString()
+                   frm.Controls.Find("txtApp", True)(0).Text = "ESApp"
+                   frm.Controls.Find("txtUser", True)(0).Text = "admin"
+                   frm.Controls.Find("txtPwd", True)(0).Text = pwd
+                   ' Clicked after the tick returns, so the timer keeps ticking under the dialogs
+                   ' the click opens.
+                   Dim ok = CType(frm.Controls.Find("cmdOk", True)(0), Button)
+                   frm.BeginInvoke(New Action(AddressOf ok.PerformClick))
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Function SessionEnded(ByVal sesId As String) As Boolean
+        Dim dba = DBHelper.CreateDba(New CESTypeConnState() With {.db = "ESApp"}, "")
+        Dim ps As New cESParams
+        ps.SetValue(-1, "SesId", sesId, ESDataTypes.ESDtString)
+        Using rs = dba.ExecQuery("select EndTime from ES_Session where SesId=?", ps)
+            Return Not rs.eof AndAlso rs.get_fields("EndTime") IsNot Nothing
+        End Using
+    End Function
+
+    ''' <summary>A1: the command line's server, port, app, user and password sign in without a dialog.</summary>
+    <Fact>
+    Public Sub CommandLineSignsInAndSavesLoginInfo()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd))
+        Assert.True(g_newConnState.loginInfo.loginOk)
+        Assert.Equal("admin", goUser.Login)
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Application.StartupPath & "\LoginInfo.xml")
+        Assert.NotNull(doc.SelectSingleNode("/loginInfo/server[@name='" & DBSettings.Server & "']/app[@name='ESApp']/user[@name='admin']"))
+        Dim sesId As String = g_newConnState.loginInfo.sesId
+        Assert.True(ModUIPubDef.LogOut(0, True))
+        Assert.True(SessionEnded(sesId))
+    End Sub
+
+    ''' <summary>
+    ''' A2: the login dialog refuses a wrong password with the server's message and stays open;
+    ''' the right password then signs in.
+    ''' </summary>
+    <Fact>
+    Public Sub DialogRefusesWrongPasswordThenSignsIn()
+        Dim msg As String = ""
+        Dim ok As Boolean
+        WithDialogSteps(Sub() ok = ModUIPubDef.LoginBase(),
+                        LoginWith("wrong"),
+                        Function()
+                            Dim frm = OpenForm(Of frmPub_EchoError)()
+                            If frm Is Nothing Then Return False
+                            msg = frm.Controls.Find("txtDesc", True)(0).Text
+                            frm.Close()
+                            Return True
+                        End Function,
+                        LoginWith(cstPwd))
+        Assert.Contains("用户名或密码错误", msg)
+        Assert.True(ok)
+        Assert.True(g_newConnState.loginInfo.loginOk)
+        Assert.True(ModUIPubDef.LogOut(0, True))
+    End Sub
+
+    ''' <summary>
+    ''' A3: the main window has a tab per banner (the system tab for the administrator) and the
+    ''' applications under ChangeApp; re-login signs in anew, log-out ends the session and closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindowTabsMenusReloginAndLogout()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd))
+        Dim frm As New Frm_CAXMain
+        frm.Show()
+        Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+        Assert.Equal({"1", "4", "3", "2"}, tab.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
+        Assert.IsType(Of Uo_Navigation)(tab.TabPages("1").Controls(0))
+        Dim menu = CType(frm.Controls.Find("mnuMain", True)(0), MenuStrip)
+        Assert.True(CType(menu.Items("ChangeApp"), ToolStripMenuItem).DropDownItems.ContainsKey("App_ESApp"))
+
+        Dim firstSes As String = g_newConnState.loginInfo.sesId
+        WithDialogSteps(Sub() CType(menu.Items("Relogin"), ToolStripMenuItem).PerformClick(), LoginWith(cstPwd))
+        Assert.True(SessionEnded(firstSes))
+        Assert.NotEqual(firstSes, g_newConnState.loginInfo.sesId)
+        Assert.Equal(4, tab.TabCount)
+
+        Dim secondSes As String = g_newConnState.loginInfo.sesId
+        CType(menu.Items("Logout"), ToolStripMenuItem).PerformClick()
+        Assert.True(frm.IsDisposed OrElse Not frm.Visible)
+        Assert.False(g_newConnState.loginInfo.loginOk)
+        Assert.True(SessionEnded(secondSes))
+    End Sub
+End Class
