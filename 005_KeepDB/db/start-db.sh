@@ -5,6 +5,7 @@
 # Settings (the same the data layer reads): ES_DB_SERVER (127.0.0.1), ES_DB_PORT (3306),
 # ES_DB_USER (es), ES_DB_PASSWORD (es).
 set -euo pipefail
+export PATH="$PATH:/usr/sbin:/sbin"
 here="$(cd "$(dirname "$0")" && pwd)"
 repo="$(cd "$here/../.." && pwd)"
 host="${ES_DB_SERVER:-127.0.0.1}"
