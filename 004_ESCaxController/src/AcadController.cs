@@ -4,7 +4,6 @@ using System.Reflection;
 using CesCaxEventSrc;
 using Microsoft.Win32;
 using System.Runtime.InteropServices;
-using IxmeZo.DALLARIA.CAxIF;
 using ESCore3.File;
 using ESCore3.Public;
 
@@ -47,7 +46,8 @@ namespace ESCaxController
         public AcadController()
         {
             IMessageFilter oldFilter;
-            CoRegisterMessageFilter(this, out oldFilter);
+            if (Environment.OSVersion.Platform == PlatformID.Win32NT) // message filters are COM's, which only Windows has
+                CoRegisterMessageFilter(this, out oldFilter);
         }
 
         /// <summary>
@@ -155,7 +155,7 @@ namespace ESCaxController
             string addInProgId = CaxVersion.GetAddInProgId(DocType, caxVersion);
             ESCore3.Public.CesDebug.UnitTest_DEBUG(string.Format(@"caxVersion={0}, progId={1}, addInProgId={2}", caxVersion, progId, addInProgId), "ces_cax_log.txt");
 
-            Type objType = Type.GetTypeFromProgID(progId);
+            Type objType = WinCom.ComClasses.GetTypeFromProgID(progId);
 
             // A failed lookup of a running instance is ignored so that the code falls through to
             // starting a new process.
@@ -163,7 +163,7 @@ namespace ESCaxController
             {
                 try
                 {
-                    m_acApp = Marshal.GetActiveObject(progId); //获取已经打开的 cad
+                    m_acApp = WinCom.ComClasses.GetActiveObject(progId); //获取已经打开的 cad
                     ESCore3.Public.CesDebug.UnitTest_DEBUG(@"after GetActiveObject", "ces_cax_log.txt");
                 }
                 catch
@@ -175,7 +175,7 @@ namespace ESCaxController
             {
                 try
                 {
-                    m_acApp = Activator.CreateInstance(objType, true); //创建新的 cad 进程
+                    m_acApp = WinCom.ComClasses.CreateInstance(objType); //创建新的 cad 进程
                     ESCore3.Public.CesDebug.UnitTest_DEBUG(@"after CreateInstance", "ces_cax_log.txt");
                 }
                 catch
@@ -298,10 +298,8 @@ namespace ESCaxController
         public bool RefreshTable(string tableNames, string dbFileName)
         {
             bool ret = true;
-            // The add-in takes the database file first and the table names second, the reverse of
-            // this method's parameters. UpdateTable passes them in the other order.
             m_oAddInObject.GetType().InvokeMember("RefreshTable", BindingFlags.InvokeMethod,
-                                                  null, m_oAddInObject, new object[] { dbFileName, tableNames });
+                                                  null, m_oAddInObject, new object[] { tableNames, dbFileName });
             return ret;
         }
 

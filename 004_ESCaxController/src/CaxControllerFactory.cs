@@ -16,15 +16,24 @@ namespace ESCaxController
         public static int ErrNumber { get; set; }
         public static string ErrDesc { get; set; }
 
+        private static Dictionary<int, string> m_hCaxApplicationName = new Dictionary<int, string>()
+        {
+            {1, "AutoCAD"}, {2, "Pro/ENGINEER"}, {3, "SolidWorks"},
+        }; //arxApp.caxTypeName
         /// <summary>
-        /// Nothing in this code fills this dictionary, so the indexer in the missing-version error
-        /// would throw KeyNotFoundException.
+        /// Handed to every add-in; its events reach the handlers below.
         /// </summary>
-        private static Dictionary<int, string> m_hCaxApplicationName = new Dictionary<int, string>(); //arxApp.caxTypeName
-        /// <summary>
-        /// Never assigned here, so ConnectApplication is handed null for the event source.
-        /// </summary>
-        private static CCaxEventSrcClass m_oCaxComEvent = null;
+        private static CCaxEventSrcClass m_oCaxComEvent = NewCaxEventSrc();
+
+        private static CCaxEventSrcClass NewCaxEventSrc()
+        {
+            CCaxEventSrcClass src = new CCaxEventSrcClass();
+            src.ClickMenu += OnCaxEventSrcClickMenu;
+            src.AppQuit += OnCaxEventSrcAppQuit;
+            src.FileNew += OnCaxEventSrcFileNew;
+            src.FileOpen += OnCaxEventSrcFileOpen;
+            return src;
+        }
 
         #region cax event
         public delegate void ClickMenuManipulationHandler(string handleOfCaxApp, string filePathName, string menuClicked);
