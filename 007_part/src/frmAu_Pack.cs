@@ -125,7 +125,7 @@ public class frmAu_Pack : baseForm
             vers = "";
             updFile_ = Application.StartupPath + @"\upg.ini";
             if ((File.Exists(updFile_) == false)) {
-                vers = ResourceControl.GetErrMsg(ResourceControl.LoadResString(28509, "配置文件 @ 不存在。"), updFile_);
+                vers = ErrorControl.GetErrMsg(ResourceControl.LoadResString(28509, "配置文件 @ 不存在。"), updFile_);
                 modFileSystem.WriteLog_(vers);
                 return;
             }
@@ -209,7 +209,7 @@ public class frmAu_Pack : baseForm
             else {
                 if (!string.IsNullOrEmpty(misFileList))
                 {
-                    target = ResourceControl.GetErrMsg(ResourceControl.LoadResString(28508, "由于一些文件丢失，不能自动升级。 @"), misFileList);
+                    target = ErrorControl.GetErrMsg(ResourceControl.LoadResString(28508, "由于一些文件丢失，不能自动升级。 @"), misFileList);
                     modFileSystem.WriteLog_(target);
                     ErrorControl.EchoError(null, -1, target);
                     m_bStop = true;
@@ -274,7 +274,7 @@ public class frmAu_Pack : baseForm
                     targetPath = sysDir;
                 }
                 {
-                    if (((File.Exists(sourcepath + "\\" + source) == false) && (source.IndexOf("\\") > -1)))
+                    if (((File.Exists(sourcepath + "\\" + source) == false) && (Directory.Exists(sourcepath + "\\" + source) == false) && (source.IndexOf("\\") > -1)))
                     {
                         continue;
                     }

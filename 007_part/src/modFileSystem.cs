@@ -92,7 +92,7 @@ public class modFileSystem
         // 更新注册
         try
         {
-            if ((File.Exists(source) == false))
+            if (File.Exists(source) == false && Directory.Exists(source) == false)
             {
                 msg = "File not found: " + source;
                 return false;
@@ -179,7 +179,7 @@ public class modFileSystem
     {
         try
         {
-            if (File.Exists(source))
+            if (File.Exists(source) || Directory.Exists(source))
             {
                 if (IsFolder(source))
                 {
@@ -244,7 +244,7 @@ public class modFileSystem
     // 判断是否文件夹
     private static bool IsFolder(string name)
     {
-        return !File.Exists(name);
+        return Directory.Exists(name);
 
     }
 

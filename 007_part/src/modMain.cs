@@ -29,16 +29,16 @@ static class modMain
             {
                 if (!(m_oParam.Length == 0))
                 {
-                    m_sVersion = m_oParam[0];
-                    //First command line argument.
-                    m_iState = int.Parse(m_oParam[1]);
-                    //Second command line argument.
+                    m_sVersion = m_oParam[m_oParam.Length - 2];
+                    //Next to last command line argument (001 passes server, port, version, state).
+                    m_iState = int.Parse(m_oParam[m_oParam.Length - 1]);
+                    //Last command line argument.
                 }
             }
 
             if (CanNotUpg_())
             {
-                ErrorControl.EchoError(null, -1, ResourceControl.GetErrMsg(ResourceControl.LoadResString(28505, "从当前版本到版本 @ 不能自动升级，请运行补丁程序。"), m_sVersion));
+                ErrorControl.EchoError(null, -1, ErrorControl.GetErrMsg(ResourceControl.LoadResString(28505, "从当前版本到版本 @ 不能自动升级，请运行补丁程序。"), m_sVersion));
                 return;
             }
 
@@ -55,7 +55,7 @@ static class modMain
             }
             if (iFailedNum != 0)
             {
-                ErrorControl.EchoError(null, -1, ResourceControl.GetErrMsg(ResourceControl.LoadResString(28510, "有 @ 个文件未能更新，本次升级未成功。更新失败的文件是 @。"), iFailedNum.ToString(), sFailList) + "\r\n" + ResourceControl.LoadResString(28512, "请重启机器，然后双击运行安装目录下的 ESAutoUpg_1.exe"));
+                ErrorControl.EchoError(null, -1, ErrorControl.GetErrMsg(ResourceControl.LoadResString(28510, "有 @ 个文件未能更新，本次升级未成功。更新失败的文件是 @。"), iFailedNum.ToString(), sFailList) + "\r\n" + ResourceControl.LoadResString(28512, "请重启机器，然后双击运行安装目录下的 ESAutoUpg_1.exe"));
                 return;
             }
             // 更新本地版本号
@@ -69,7 +69,7 @@ static class modMain
                 modCmd.runCmd1("\"" + Application.StartupPath + "\\qzaic_32.exe\"", true);
             }
 
-            ErrorControl.EchoMsg(ResourceControl.GetErrMsg(ResourceControl.LoadResString(28511, "已成功升级到版本 @。"), m_sVersion));
+            ErrorControl.EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString(28511, "已成功升级到版本 @。"), m_sVersion));
 
             switch (m_iState)
             {
