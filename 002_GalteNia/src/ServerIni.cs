@@ -77,9 +77,8 @@ public class ServerIni : modIni
             tmpFilePath = iniFile.Substring(p + 1);
         }
 
-        // BaseDirectory ends with a backslash, so no separator is added here, unlike the parent
-        // paths.
-        sFilePath = AppDomain.CurrentDomain.BaseDirectory + tmpFilePath;
+        // BaseDirectory may lack the trailing separator (mono-service), so the path is combined.
+        sFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, tmpFilePath);
         if (File.Exists(sFilePath))
         {
             return sFilePath;

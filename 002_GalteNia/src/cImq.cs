@@ -1,3 +1,4 @@
+using ES2_Im_Server;
 using System;
 using System.Data.SqlTypes;
 using Newtonsoft.Json;

@@ -1,3 +1,4 @@
+using ES2_Im_Server;
 using System;
 using System.Net;
 using System.Net.Sockets;
@@ -238,11 +239,11 @@ public class cSocket
         while (end != -1 && start != -1)//有包头和包尾
         {
             //取出包数据，送去解包
-            postData1 = orgStr.Substring(start, end - start + 10);
+            postData1 = orgStr.Substring(start, end - start + 6);
             modMQ.Enqueue(sClientKey, postData1);
 
             //从缓冲中移除数据
-            orgStr = orgStr.Substring(end + 10);
+            orgStr = orgStr.Substring(end + 6);
             //看下一个包头的位置
             start = orgStr.IndexOf("#PACK$");
             end = orgStr.IndexOf("$PACK#");

@@ -77,6 +77,7 @@ namespace ES2_Im_Server
         afterImLogout = 6,
         onlineUsers = 7,
         imMsg = 8,
+        CESE_IST_TASK = 9,  //任务消息: SourceId 为 TaskId
 
         imAlreadyLogin = 10,
         imLoginSucc = 11,

@@ -22,8 +22,8 @@ namespace ES2_Im_Server
             {
                 var exeFullPath = AppDomain.CurrentDomain.BaseDirectory;//获取应用程序当前目录
                 var configFullName = "MbOpenInterfaceInfo.config";
-                // BaseDirectory ends with a separator, so plain concatenation gives a valid path.
-                var configPath = exeFullPath + configFullName;
+                // BaseDirectory may lack the trailing separator (mono-service), so the path is combined.
+                var configPath = Path.Combine(exeFullPath, configFullName);
                 if (!File.Exists(configPath))
                 {
                     throw new Exception("配置文件缺失：" + configPath);

@@ -16,7 +16,7 @@ namespace GalteNia
             InitializeComponent();
             // The log sits next to the executable; OpenLogFile ignores this call if a log is
             // already open.
-            modLogFile.OpenLogFile(System.Windows.Forms.Application.StartupPath +  "\\GalteNia.log");
+            modLogFile.OpenLogFile(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GalteNia.log"));
         }
 
         protected override void OnStart(string[] args)
