@@ -41,6 +41,7 @@ public class ServerIni : modIni
         // 0.
         this.dbmsType = (DBMSTypes)IniRead_int("Database", "dbmsType", 0);
         this.dbServer = IniRead("Database", "dbServer", "");
+        this.db = IniRead("Database", "db", "");
         this.dbPort = IniRead_int("ServerInfo", "dbPort", 0);
         this.dbUid = IniRead("ServerInfo", "dbUid", "");
         this.dbPwd = IniRead("ServerInfo", "dbPwd", "");

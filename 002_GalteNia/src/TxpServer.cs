@@ -1,7 +1,5 @@
-using ES2_Im_Server;
 using System;
 
-using CL.ES.Entities;
 
 public class UserInfo
 {

@@ -1,4 +1,3 @@
-using ES2_Im_Server;
 using System;
 using System.Net;
 using System.Net.Sockets;
