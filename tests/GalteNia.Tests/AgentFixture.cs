@@ -20,7 +20,7 @@ namespace GalteNia.Tests
     /// </summary>
     public class AgentFixture : IDisposable
     {
-        public static readonly string DbName = Environment.GetEnvironmentVariable("ES_DB_NAME") ?? "es";
+        public static readonly string DbName = "ESSystem";
         public const int WxAppId = 7;
         public int ImPort = FreePort();
         public int HttpPort = FreePort();
