@@ -1,9 +1,11 @@
+using ES2_Im_Server.Agent;
 using Newtonsoft.Json;
 using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Net;
 using System.Text;
+using static ES2_Im_Server.cQryRule;
 
 namespace ES2_Im_Server
 {
