@@ -45,7 +45,11 @@ namespace GalteNia.Tests
             File.WriteAllText(Path.Combine(dir, "MbOpenInterfaceInfo.config"),
                 "<config name=\"MbOpenInterfaceInfo\"><Modes Url=\"http://127.0.0.1:" + HttpPort + "\">" +
                 "<Ling webServiceMode=\"1\" UseWorkItemSubmited=\"true\" UseReminder=\"true\"/></Modes></config>");
-            m_oAgent = new cMsgAgent();
+            // Started on a thread of its own, as the service starts it: the data layer gives each
+            // thread its own connection, so the agent's and these tests' queries do not share one.
+            Thread t = new Thread(() => m_oAgent = new cMsgAgent());
+            t.Start();
+            t.Join();
         }
 
         public static string WriteIni(int imPort, bool fwDisabled)
