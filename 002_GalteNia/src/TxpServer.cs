@@ -1,6 +1,5 @@
 using System;
 
-using CL.ES.Entities;
 
 public class UserInfo
 {
