@@ -32,7 +32,7 @@ public class cMsgAgent
 
     void StopService()
     {
-        string serviceName = "es_sync_service";//服务名
+        string serviceName = modService.cstServiceName;//服务名
         TimeSpan timeout;
         ServiceController scController = new ServiceController(serviceName);
         if (!scController.Status.Equals(ServiceControllerStatus.Running))

@@ -65,18 +65,7 @@ public class cScheAgent
                 if (oESSync.ErrDesc != "调度中的服务器不存在！")
                     continue;; 
                 modLogFile.WriteLog_("停止数据共享服务...");
-                ServiceController scController = new ServiceController("es_sync_service");//服务名
-                if (!scController.Status.Equals(ServiceControllerStatus.Running))
-                {
-                    if (!scController.Status.Equals(ServiceControllerStatus.StartPending))
-                    {
-                        continue;
-                    }
-                }
-                TimeSpan timeout = System.TimeSpan.FromMilliseconds(30 * 1000);
-
-                scController.Stop();
-                scController.WaitForStatus(ServiceControllerStatus.Stopped, timeout);
+                modService.ServiceStop();
             }
         }
     }

@@ -11,13 +11,16 @@ public class modService
 {
     public const string cstServiceName = "ES_Sync_Server";
 
+    [System.Runtime.InteropServices.DllImport("libc")]
+    private static extern int kill(int pid, int sig);
+
     //
     // 取得服務 EXE 的檔名
     //
     private static string GetServiceFilePath()
     {
         // The exe name is fixed, so renaming the built file breaks install and uninstall.
-        return Application.StartupPath + @"\ES_Sync_Server.exe";
+        return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ES_Sync_Server.exe");
     }
     //
     // 檢查服務是否己安裝
@@ -147,6 +150,17 @@ public class modService
     //
     public static void ServiceStop()
     {
+        if (Environment.OSVersion.Platform == PlatformID.Unix)
+        {
+            // mono-service stands in for the service manager here: it keeps the service's pid in
+            // its lock file and stops the service on SIGTERM.
+            string lockFile = Path.Combine("/tmp", Path.GetFileName(GetServiceFilePath()) + ".lock");
+            if (File.Exists(lockFile))
+            {
+                kill(int.Parse(File.ReadAllText(lockFile).Trim()), 15);
+            }
+            return;
+        }
         if (IsServiceExisted() == true)
         {
             ServiceController MyService = new ServiceController("ES_Sync_Server");

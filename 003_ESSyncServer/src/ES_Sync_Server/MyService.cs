@@ -15,7 +15,7 @@ namespace ES_Sync_Server
 
             // The log opens in the constructor, but ServiceStop closes it, so after a pause or a
             // stop and restart in this process, later writes are dropped silently.
-            modLogFile.OpenLogFile(Application.StartupPath + @"\service.log");
+            modLogFile.OpenLogFile(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "service.log"));
         }
         //
         // 啟動
