@@ -1,5 +1,7 @@
 -- 003_ESSyncServer: the data-sharing tables of the ES database (ESSync.ESSync reads and writes them).
 
+use ESSystem;
+
 -- Each sync server (by machine name): whether it shares data and the port its sub servers call.
 CREATE TABLE IF NOT EXISTS es_sync_server (
   ServerName varchar(100) NOT NULL PRIMARY KEY,

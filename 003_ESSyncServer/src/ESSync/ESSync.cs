@@ -15,16 +15,6 @@ namespace ESSync
     {
         public string ErrDesc = "";
 
-        /// <summary>The ES database; ES_DB_NAME, "ES" when unset.</summary>
-        public static string DbName
-        {
-            get
-            {
-                string v = Environment.GetEnvironmentVariable("ES_DB_NAME");
-                return string.IsNullOrEmpty(v) ? "ES" : v;
-            }
-        }
-
         private static readonly object s_oRefreshLock = new object();
 
         private IDBAccessor m_oDba;
@@ -36,10 +26,9 @@ namespace ESSync
         {
             try
             {
-                CESTypeConnState st = new CESTypeConnState();
-                st.db = DbName;
-                st.dbmsType = DBMSTypes.MySQL;
-                m_oDba = DBHelper.CreateDba(st);
+                cDBAccessor dba = new cDBAccessor(new CESTypeConnState() { db = DBHelper.SystemDb }, DBHelper.SystemDb);
+                dba.Open();
+                m_oDba = dba;
             }
             catch (Exception e)
             {
@@ -52,7 +41,7 @@ namespace ESSync
         /// </summary>
         public bool UseSync()
         {
-            IESRecordset rs = _Query("select UseSync from es_sync_server where ServerName = @ServerName",
+            IESRecordset rs = _Query("select UseSync from es_sync_server where ServerName = <ServerName>",
                 _Params("ServerName", Environment.MachineName));
             if (rs.eof)
             {
@@ -67,7 +56,7 @@ namespace ESSync
         /// </summary>
         public int GetListenPort()
         {
-            IESRecordset rs = _Query("select ListenPort from es_sync_server where ServerName = @ServerName",
+            IESRecordset rs = _Query("select ListenPort from es_sync_server where ServerName = <ServerName>",
                 _Params("ServerName", Environment.MachineName));
             return rs.eof ? 0 : rs.get_fieldsInt("ListenPort");
         }
@@ -80,16 +69,16 @@ namespace ESSync
         {
             try
             {
-                if (_Query("select Db from es_sync_db where Db = @Db", _Params("Db", db)).eof)
+                if (_Query("select Db from es_sync_db where Db = <Db>", _Params("Db", db)).eof)
                 {
                     ErrDesc = "数据库[" + db + "]未启用数据共享！";
                     return false;
                 }
                 cESParams pars = _Params("SubServerName", subServerName, "Db", db, "RegTime", DateTime.Now);
-                if (_Query("select SubServerNo from es_sync_subserver where SubServerName = @SubServerName and Db = @Db", pars).eof)
-                    _Exec("insert into es_sync_subserver (SubServerName, Db, RegTime) values (@SubServerName, @Db, @RegTime)", pars);
+                if (_Query("select SubServerNo from es_sync_subserver where SubServerName = <SubServerName> and Db = <Db>", pars).eof)
+                    _Exec("insert into es_sync_subserver (SubServerName, Db, RegTime) values (<SubServerName>, <Db>, <RegTime>)", pars);
                 else
-                    _Exec("update es_sync_subserver set RegTime = @RegTime where SubServerName = @SubServerName and Db = @Db", pars);
+                    _Exec("update es_sync_subserver set RegTime = <RegTime> where SubServerName = <SubServerName> and Db = <Db>", pars);
                 return true;
             }
             catch (Exception e)
@@ -105,7 +94,7 @@ namespace ESSync
         public void GetDistServerMsg(string db, ref string distServerName, ref string distServerIp, ref int distServerPort,
             ref string winLogin, ref string winPwd, ref string rootPath)
         {
-            IESRecordset rs = _Query("select DistServerName, DistServerIp, DistServerPort, WinLogin, WinPwd, RootPath from es_sync_db where Db = @Db",
+            IESRecordset rs = _Query("select DistServerName, DistServerIp, DistServerPort, WinLogin, WinPwd, RootPath from es_sync_db where Db = <Db>",
                 _Params("Db", db));
             if (rs.eof)
                 throw new Exception("数据库[" + db + "]没有分发服务器！");
@@ -125,12 +114,12 @@ namespace ESSync
             try
             {
                 cESParams pars = _Params("SubServerName", subServerName, "SubServerNo", subServerNo);
-                if (_Query("select SubServerNo from es_sync_subserver where SubServerNo = @SubServerNo", pars).eof)
+                if (_Query("select SubServerNo from es_sync_subserver where SubServerNo = <SubServerNo>", pars).eof)
                 {
                     ErrDesc = "子服务器[" + subServerNo + "]不存在！";
                     return false;
                 }
-                _Exec("update es_sync_subserver set SubServerName = @SubServerName where SubServerNo = @SubServerNo", pars);
+                _Exec("update es_sync_subserver set SubServerName = <SubServerName> where SubServerNo = <SubServerNo>", pars);
                 return true;
             }
             catch (Exception e)
@@ -150,7 +139,7 @@ namespace ESSync
             {
                 IESRecordset rs = _Query("select s.ScheId, s.SubServerNo, s.IntervalMin, ss.SubServerNo as ServerNo from es_sync_sche s" +
                     " left join es_sync_subserver ss on ss.SubServerNo = s.SubServerNo" +
-                    " where s.NextTime is null or s.NextTime <= @Now", _Params("Now", DateTime.Now));
+                    " where s.NextTime is null or s.NextTime <= <Now>", _Params("Now", DateTime.Now));
                 while (!rs.eof)
                 {
                     if (rs.get_fieldIsNull("ServerNo"))
@@ -161,8 +150,8 @@ namespace ESSync
                     DateTime now = DateTime.Now;
                     cESParams pars = _Params("ScheId", rs.get_fieldsInt("ScheId"), "SubServerNo", rs.get_fieldsInt("SubServerNo"),
                         "ExecTime", now, "NextTime", now.AddMinutes(rs.get_fieldsInt("IntervalMin")));
-                    _Exec("insert into es_sync_log (ScheId, SubServerNo, ExecTime) values (@ScheId, @SubServerNo, @ExecTime)", pars);
-                    _Exec("update es_sync_sche set LastTime = @ExecTime, NextTime = @NextTime where ScheId = @ScheId", pars);
+                    _Exec("insert into es_sync_log (ScheId, SubServerNo, ExecTime) values (<ScheId>, <SubServerNo>, <ExecTime>)", pars);
+                    _Exec("update es_sync_sche set LastTime = <ExecTime>, NextTime = <NextTime> where ScheId = <ScheId>", pars);
                     rs.MoveNext();
                 }
                 return true;
@@ -217,10 +206,7 @@ namespace ESSync
         {
             if (m_oDba == null)
                 throw new Exception(ErrDesc);
-            IESRecordset rs = m_oDba.ExecQuery(sql, pars);
-            if (rs == null)
-                throw new Exception(m_oDba.errDescription);
-            return rs;
+            return m_oDba.ExecQuery(sql, pars);
         }
 
         private void _Exec(string sql, cESParams pars)
@@ -228,8 +214,6 @@ namespace ESSync
             if (m_oDba == null)
                 throw new Exception(ErrDesc);
             m_oDba.ExecSql(ref sql, pars);
-            if (m_oDba.errNumber != 0)
-                throw new Exception(m_oDba.errDescription);
         }
     }
 }
