@@ -9,7 +9,8 @@ namespace ESSync
     /// es_sync_*): whether this server shares data and on which port it listens, the sub servers
     /// that register for a shared database and the distribution server that database hands out, and
     /// the schedule that syncs each sub server. A failed call returns false (or 0) and leaves its
-    /// reason in ErrDesc.
+    /// reason in ErrDesc. One connection, used by one statement at a time (cScheAgent's two timers
+    /// share an instance).
     /// </summary>
     public class ESSync
     {
@@ -206,14 +207,16 @@ namespace ESSync
         {
             if (m_oDba == null)
                 throw new Exception(ErrDesc);
-            return m_oDba.ExecQuery(sql, pars);
+            lock (m_oDba)
+                return m_oDba.ExecQuery(sql, pars);
         }
 
         private void _Exec(string sql, cESParams pars)
         {
             if (m_oDba == null)
                 throw new Exception(ErrDesc);
-            m_oDba.ExecSql(ref sql, pars);
+            lock (m_oDba)
+                m_oDba.ExecSql(ref sql, pars);
         }
     }
 }
