@@ -115,10 +115,11 @@ public class SyncServiceTests
         Assert.Equal("0", Sql("select count(*) from es_sync_subserver where SubServerName = 'sub2'").get_fieldsText(0));
     }
 
-    // A registration that SyncMsg had carried: cMsgAgent registers the sub server and reads the
-    // distribution server of its database; the reply is where the hidden names stop it.
+    // The requests SyncMsg had carried: cMsgAgent registers the sub server and reads the
+    // distribution server of its database (or renames a sub server); the reply is where the hidden
+    // names stop it.
     [Fact]
-    public void S2_RegistMessage_ReachesRegistSubServerAndGetDistServerMsg_ThenToXmlFails()
+    public void S2_Messages_ReachESSyncOnTheDatabase_ThenToXmlFails()
     {
         Reset(1);
         Sql($"update es_sync_server set ListenPort = {Port + 1}");
@@ -138,6 +139,11 @@ public class SyncServiceTests
         Assert.Throws<TargetInvocationException>(() => regist.Invoke(agent, new object[] { n }));
         Assert.Contains("NoSuchDb", n.Err);
         Assert.Equal("0", Sql("select count(*) from es_sync_subserver where SubServerName = 'sub3'").get_fieldsText(0));
+
+        // the other request: a sub server's new name
+        var c = new SyncMsg() { Op = CESEnum_Syncop.esopChangeServerName, SubServerNo = "1", SubServerName = "sub1b", ClientIp = "127.0.0.1", ClientPort = 1 };
+        Assert.Throws<TargetInvocationException>(() => typeof(cMsgAgent).GetMethod("_DealSendMsg_ChangeServerName", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(agent, new object[] { c }));
+        Assert.Equal("sub1b", Sql("select SubServerName from es_sync_subserver where SubServerNo = 1").get_fieldsText(0));
         agent.Dispose();
     }
 
