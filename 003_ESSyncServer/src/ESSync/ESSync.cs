@@ -9,14 +9,15 @@ namespace ESSync
     /// es_sync_*): whether this server shares data and on which port it listens, the sub servers
     /// that register for a shared database and the distribution server that database hands out, and
     /// the schedule that syncs each sub server. A failed call returns false (or 0) and leaves its
-    /// reason in ErrDesc. One connection, used by one statement at a time (cScheAgent's two timers
-    /// share an instance).
+    /// reason in ErrDesc. One statement at a time: the instances opened on one thread share a
+    /// connection, and cScheAgent's two timers share an instance.
     /// </summary>
     public class ESSync
     {
         public string ErrDesc = "";
 
         private static readonly object s_oRefreshLock = new object();
+        private static readonly object s_oDbLock = new object();
 
         private IDBAccessor m_oDba;
 
@@ -207,7 +208,7 @@ namespace ESSync
         {
             if (m_oDba == null)
                 throw new Exception(ErrDesc);
-            lock (m_oDba)
+            lock (s_oDbLock)
                 return m_oDba.ExecQuery(sql, pars);
         }
 
@@ -215,7 +216,7 @@ namespace ESSync
         {
             if (m_oDba == null)
                 throw new Exception(ErrDesc);
-            lock (m_oDba)
+            lock (s_oDbLock)
                 m_oDba.ExecSql(ref sql, pars);
         }
     }
