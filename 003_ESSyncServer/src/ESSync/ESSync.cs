@@ -45,12 +45,7 @@ namespace ESSync
         {
             IESRecordset rs = _Query("select UseSync from es_sync_server where ServerName = <ServerName>",
                 _Params("ServerName", Environment.MachineName));
-            if (rs.eof)
-            {
-                ErrDesc = "当前服务器[" + Environment.MachineName + "]未配置数据共享！";
-                return false;
-            }
-            return rs.get_fieldsInt("UseSync") == 1;
+            return !rs.eof && rs.get_fieldsInt("UseSync") == 1;
         }
 
         /// <summary>
