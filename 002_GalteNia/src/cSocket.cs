@@ -7,7 +7,7 @@ using System.Collections.Generic;
 
 using Newtonsoft.Json;
 
-public class cSocket
+public partial class cSocket
 {
     private Dictionary<string, Socket> dict = new Dictionary<string, Socket>();
     private Dictionary<string, Thread> dictThread = new Dictionary<string, Thread>();
@@ -51,7 +51,8 @@ public class cSocket
         threadWatch.Start();
 
         modMQ.Init();
-        modLogFile.WriteLog_("绑定端口尝试20次失败,停止尝试,请确认端口:" + port + "是否可以绑定");
+        if (count >= 20)
+            modLogFile.WriteLog_("绑定端口尝试20次失败,停止尝试,请确认端口:" + port + "是否可以绑定");
     }
     #endregion
 
@@ -322,8 +323,6 @@ public class cSocket
     /// </summary>  
     public void RemoveSocketClient(string key, bool notify = true)
     {
-        cMsgInfoNew mi;
-
         try
         {
             try
@@ -366,33 +365,14 @@ public class cSocket
                 }
             }
 
-            try
-            {
-                if (notify)
-                {
-                    mi = new cMsgInfoNew();
-                    mi.MsgInfo.ESop = CESEnum_IMesop.esopSesTerminate;
-
-                    mi.UserInfo = (Global.g_DBAgent.GetOne(key.Split(':')[0], int.Parse(key.Split(':')[1])));
-
-                    if (mi.UserInfo != null)
-                    {
-                        modMQ.Enqueue(mi);
-                    }
-                }
-            }
-            catch (Exception ex)
-            {
-                modLogFile.WriteLog_("客户端 " + key + " 关闭失败,原因:" + ex.Message);
-            }
-
-
-            //清理数据库
-            Global.g_DBAgent.DeleteUserInfo(key);
+            OnClientRemoved(key, notify);
         }
         catch
         {
         }
     }
     #endregion
+
+    // What a removed client means to the server that uses the socket: 002 ends the IM session there.
+    partial void OnClientRemoved(string key, bool notify);
 }
