@@ -1,0 +1,27 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' The user32 functions the add-in calls on Excel's window.
+''' </summary>
+Friend Class NativeMethods
+    Friend Enum ShowWindowCommands As Integer
+        Normal = 1
+        Restore = 9
+    End Enum
+
+    <DllImport("user32.dll")>
+    Friend Shared Function GetWindowLong(ByVal hWnd As Int32, ByVal nIndex As Int32) As Int32
+    End Function
+
+    <DllImport("user32.dll")>
+    Friend Shared Function ShowWindow(ByVal hWnd As Int32, ByVal nCmdShow As ShowWindowCommands) As Boolean
+    End Function
+
+    <DllImport("user32.dll")>
+    Friend Shared Function SetWindowPos(ByVal hWnd As Int32, ByVal hWndInsertAfter As Int32, ByVal x As Int32, ByVal y As Int32, ByVal cx As Int32, ByVal cy As Int32, ByVal uFlags As UInt32) As Boolean
+    End Function
+
+    <DllImport("user32.dll")>
+    Friend Shared Function SetForegroundWindow(ByVal hWnd As Int32) As Boolean
+    End Function
+End Class

@@ -1,0 +1,16 @@
+Imports CLDBCommon
+
+''' <summary>
+''' The add-in's session globals: the connection state after login, the session engine, the Excel
+''' operator and the controller that runs the menu commands.
+''' </summary>
+Public Module modESXlMain
+    ''' <summary>Not logged in until ConnectBase.login fills it; OnDisconnection clears it.</summary>
+    Public g_newConnState As New CESTypeConnState
+    Public g_oEMnew As cESM
+    Public goUser As ESUser
+    ''' <summary>The xlOperator; late bound, as its callers use it (get_sheetId).</summary>
+    Public g_oOperator As Object
+    ''' <summary>The ESXlMain controller; late bound while most of its pieces are out of the build.</summary>
+    Public g_oXlMain As Object
+End Module

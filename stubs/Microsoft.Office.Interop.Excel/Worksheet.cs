@@ -1,0 +1,204 @@
+// Stands in for Microsoft.Office.Interop.Excel: a worksheet, its cells and ranges, on a ClosedXML sheet.
+using System;
+using System.Collections;
+using ClosedXML.Excel;
+
+namespace Microsoft.Office.Interop.Excel
+{
+    public enum XlSheetVisibility
+    {
+        xlSheetVisible = -1,
+        xlSheetHidden = 0,
+        xlSheetVeryHidden = 2
+    }
+
+    public class Worksheet
+    {
+        internal readonly IXLWorksheet Xl;
+        private readonly Workbook m_wb;
+
+        internal Worksheet(Workbook wb, IXLWorksheet x) { m_wb = wb; Xl = x; }
+
+        public Workbook Parent { get { return m_wb; } }
+        public Application Application { get { return m_wb.Application; } }
+        public string Name { get { return Xl.Name; } set { Xl.Name = value; } }
+        public int Index { get { return m_wb.Worksheets.IndexOf(this); } }
+        public string CodeName { get { return "Sheet" + Index; } }
+
+        public XlSheetVisibility Visible
+        {
+            get { return Xl.Visibility == XLWorksheetVisibility.Visible ? XlSheetVisibility.xlSheetVisible : Xl.Visibility == XLWorksheetVisibility.Hidden ? XlSheetVisibility.xlSheetHidden : XlSheetVisibility.xlSheetVeryHidden; }
+            set { Xl.Visibility = value == XlSheetVisibility.xlSheetVisible ? XLWorksheetVisibility.Visible : value == XlSheetVisibility.xlSheetHidden ? XLWorksheetVisibility.Hidden : XLWorksheetVisibility.VeryHidden; }
+        }
+
+        public bool ProtectContents { get { return Xl.IsProtected; } }
+
+        public void Protect(object Password = null) { if (!Xl.IsProtected) Xl.Protect(Password as string); }
+
+        public void Unprotect(object Password = null) { if (Xl.IsProtected) Xl.Unprotect(Password as string); }
+
+        /// <summary>All cells of the sheet; Cells[r, c] is one cell.</summary>
+        public Range Cells { get { return new Range(this, 1, 1, XLHelper.MaxRowNumber, XLHelper.MaxColumnNumber); } }
+
+        public Range UsedRange
+        {
+            get
+            {
+                IXLRange u = Xl.RangeUsed();
+                if (u == null) return new Range(this, 1, 1, 1, 1);
+                return new Range(this, u.FirstRow().RowNumber(), u.FirstColumn().ColumnNumber(), u.LastRow().RowNumber(), u.LastColumn().ColumnNumber());
+            }
+        }
+
+        /// <summary>A range by address ("A1", "B2:C5") or by its two corner cells.</summary>
+        public Range Range(object Cell1, object Cell2 = null)
+        {
+            Range a = Cell1 as Range ?? FromAddress(Cell1.ToString());
+            if (Cell2 == null) return a;
+            Range b = Cell2 as Range ?? FromAddress(Cell2.ToString());
+            return new Range(this, Math.Min(a.Row, b.Row), Math.Min(a.Column, b.Column), Math.Max(a.LastRow, b.LastRow), Math.Max(a.LastColumn, b.LastColumn));
+        }
+
+        private Range FromAddress(string address)
+        {
+            IXLRange r = Xl.Range(address.Replace("$", ""));
+            return new Range(this, r.FirstRow().RowNumber(), r.FirstColumn().ColumnNumber(), r.LastRow().RowNumber(), r.LastColumn().ColumnNumber());
+        }
+
+        public void Activate()
+        {
+            m_wb.Activate();
+            m_wb.SetActive(this);
+        }
+
+        public void Select(object Replace = null) { Activate(); }
+    }
+
+    public class Range : IEnumerable
+    {
+        private readonly Worksheet m_sh;
+
+        internal Range(Worksheet sh, int r1, int c1, int r2, int c2)
+        {
+            m_sh = sh;
+            Row = r1; Column = c1; LastRow = r2; LastColumn = c2;
+        }
+
+        public Worksheet Worksheet { get { return m_sh; } }
+        public Worksheet Parent { get { return m_sh; } }
+        public Application Application { get { return m_sh.Application; } }
+        public int Row { get; private set; }
+        public int Column { get; private set; }
+        internal int LastRow { get; private set; }
+        internal int LastColumn { get; private set; }
+        public int Count { get { return (LastRow - Row + 1) * (LastColumn - Column + 1); } }
+        public Range Rows { get { return this; } }
+        public Range Columns { get { return this; } }
+        public Range Cells { get { return this; } }
+
+        /// <summary>The cell at the 1-based row and column inside this range.</summary>
+        public Range this[object RowIndex, object ColumnIndex]
+        {
+            get
+            {
+                int r = Row + Convert.ToInt32(RowIndex) - 1, c = Column + Convert.ToInt32(ColumnIndex) - 1;
+                return new Range(m_sh, r, c, r, c);
+            }
+        }
+
+        public string Address
+        {
+            get
+            {
+                string a = "$" + XLHelper.GetColumnLetterFromNumber(Column) + "$" + Row;
+                if (Count == 1) return a;
+                return a + ":$" + XLHelper.GetColumnLetterFromNumber(LastColumn) + "$" + LastRow;
+            }
+        }
+
+        private IXLCell Cell(int r, int c) { return m_sh.Xl.Cell(r, c); }
+
+        private static object Get(IXLCell x)
+        {
+            if (x.IsEmpty()) return null;
+            XLCellValue v = x.Value;
+            switch (v.Type)
+            {
+                case XLDataType.Number: return v.GetNumber();
+                case XLDataType.Boolean: return v.GetBoolean();
+                case XLDataType.DateTime: return v.GetDateTime();
+                case XLDataType.TimeSpan: return v.GetTimeSpan();
+                default: return v.ToString();
+            }
+        }
+
+        private static void Put(IXLCell x, object v)
+        {
+            if (v == null) x.Clear(XLClearOptions.Contents);
+            else if (v is string && ((string)v).StartsWith("=")) x.FormulaA1 = ((string)v).Substring(1);
+            else x.Value = XLCellValue.FromObject(v);
+        }
+
+        /// <summary>One cell gives its value, several an array [1..rows, 1..cols]; setting writes every cell and tells the add-in.</summary>
+        public object Value
+        {
+            get
+            {
+                if (Count == 1) return Get(Cell(Row, Column));
+                object[,] a = (object[,])Array.CreateInstance(typeof(object), new[] { LastRow - Row + 1, LastColumn - Column + 1 }, new[] { 1, 1 });
+                for (int r = Row; r <= LastRow; r++)
+                    for (int c = Column; c <= LastColumn; c++) a[r - Row + 1, c - Column + 1] = Get(Cell(r, c));
+                return a;
+            }
+            set
+            {
+                object[,] a = value as object[,];
+                for (int r = Row; r <= LastRow; r++)
+                    for (int c = Column; c <= LastColumn; c++)
+                        Put(Cell(r, c), a == null ? value : a[r - Row + a.GetLowerBound(0), c - Column + a.GetLowerBound(1)]);
+                m_sh.Parent.Saved = false;
+                m_sh.Application.RaiseSheetChange(m_sh, this);
+            }
+        }
+
+        public object Value2 { get { return Value; } set { Value = value; } }
+
+        public string Text { get { return Cell(Row, Column).GetFormattedString(); } }
+
+        public string Formula
+        {
+            get { IXLCell x = Cell(Row, Column); return x.HasFormula ? "=" + x.FormulaA1 : x.GetString(); }
+            set { Value = value; }
+        }
+
+        public bool HasFormula { get { return Cell(Row, Column).HasFormula; } }
+
+        public void ClearContents() { Value = null; }
+
+        /// <summary>The merged area holding the first cell, or that cell when it is not merged.</summary>
+        public Range MergeArea
+        {
+            get
+            {
+                foreach (IXLRange m in m_sh.Xl.MergedRanges)
+                {
+                    int r1 = m.FirstRow().RowNumber(), c1 = m.FirstColumn().ColumnNumber(), r2 = m.LastRow().RowNumber(), c2 = m.LastColumn().ColumnNumber();
+                    if (Row >= r1 && Row <= r2 && Column >= c1 && Column <= c2) return new Range(m_sh, r1, c1, r2, c2);
+                }
+                return new Range(m_sh, Row, Column, Row, Column);
+            }
+        }
+
+        public bool MergeCells { get { return MergeArea.Count > 1; } }
+
+        public void Merge(object Across = null) { m_sh.Xl.Range(Row, Column, LastRow, LastColumn).Merge(); m_sh.Parent.Saved = false; }
+
+        public void Select() { m_sh.Activate(); m_sh.Application.Select(this); }
+
+        public IEnumerator GetEnumerator()
+        {
+            for (int r = Row; r <= LastRow; r++)
+                for (int c = Column; c <= LastColumn; c++) yield return new Range(m_sh, r, c, r, c);
+        }
+    }
+}
