@@ -11,18 +11,21 @@ Partial Public Class ESXlMain
     End Sub
 
     ''' <summary>
-    ''' Runs d on Excel's thread: at once when called there or when no thread was captured, else
+    ''' Runs d (a SendOrPostCallback, or a Sub without parameters as Connect's late-bound callers
+    ''' pass it) on Excel's thread: at once when called there or when no thread was captured, else
     ''' waiting for it; with async other than 0 it is queued and the caller goes on.
     ''' </summary>
-    Public Sub Invoke(ByVal d As SendOrPostCallback, ByVal state As Object, ByVal async As Integer)
+    Public Sub Invoke(ByVal d As [Delegate], ByVal state As Object, ByVal async As Integer)
+        Dim cb As SendOrPostCallback = TryCast(d, SendOrPostCallback)
+        If cb Is Nothing Then cb = Sub(s) d.DynamicInvoke()
         If m_oUIContext Is Nothing Then
-            d(state)
+            cb(state)
         ElseIf async <> 0 Then
-            m_oUIContext.Post(d, state)
+            m_oUIContext.Post(cb, state)
         ElseIf SynchronizationContext.Current Is m_oUIContext Then
-            d(state)
+            cb(state)
         Else
-            m_oUIContext.Send(d, state)
+            m_oUIContext.Send(cb, state)
         End If
     End Sub
 End Class

@@ -1,0 +1,40 @@
+// Stands in for the Excel program: starts the application object, loads the add-in by its ProgId and shows
+// its ribbon over a workbook.
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Windows.Forms;
+
+namespace ExcelHost
+{
+    public static class Program
+    {
+        /// <summary>
+        /// ExcelHost [--addin-dir DIR] [--progid PROGID] [--click ID,ID...] [--quit]:
+        /// loads the add-in from DIR (the host's own folder by default), clicks the given ribbon
+        /// controls one after another and, with --quit, closes afterwards.
+        /// </summary>
+        [STAThread]
+        public static int Main(string[] args)
+        {
+            string dir = AppDomain.CurrentDomain.BaseDirectory;
+            string progId = "ESClient10.EsExcelAddIn";
+            List<string> clicks = new List<string>();
+            bool quit = false;
+            for (int i = 0; i < args.Length; i++)
+            {
+                switch (args[i])
+                {
+                    case "--addin-dir": dir = Path.GetFullPath(args[++i]); break;
+                    case "--progid": progId = args[++i]; break;
+                    case "--click": clicks.AddRange(args[++i].Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries)); break;
+                    case "--quit": quit = true; break;
+                }
+            }
+            Application.EnableVisualStyles();
+            AddinHost host = new AddinHost(new Microsoft.Office.Interop.Excel.Application(), progId, dir);
+            Application.Run(new HostForm(host, clicks, quit));
+            return 0;
+        }
+    }
+}
