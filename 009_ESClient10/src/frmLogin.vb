@@ -21,11 +21,17 @@ Public Class frmLogin
         Me.MaximizeBox = False
         Me.ClientSize = New Size(300, 200)
         Dim y As Integer = 12
+        txtServer.Name = "txtServer"
+        txtPort.Name = "txtPort"
+        txtApp.Name = "txtApp"
+        txtUid.Name = "txtUid"
+        txtPwd.Name = "txtPwd"
+        btnOK.Name = "btnOK"
+        btnCancel.Name = "btnCancel"
         For Each p In {New KeyValuePair(Of String, TextBox)("Server", txtServer), New KeyValuePair(Of String, TextBox)("Port", txtPort),
                        New KeyValuePair(Of String, TextBox)("App", txtApp), New KeyValuePair(Of String, TextBox)("User", txtUid),
                        New KeyValuePair(Of String, TextBox)("Password", txtPwd)}
             Me.Controls.Add(New Label With {.Text = p.Key, .Location = New Point(12, y + 3), .AutoSize = True})
-            p.Value.Name = "txt" & p.Key
             p.Value.SetBounds(90, y, 195, 20)
             Me.Controls.Add(p.Value)
             y += 28

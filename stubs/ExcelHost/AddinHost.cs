@@ -66,7 +66,7 @@ namespace ExcelHost
                 Type[] types;
                 try { types = Assembly.LoadFrom(f).GetTypes(); }
                 catch (ReflectionTypeLoadException ex) { types = ex.Types; }
-                catch (BadImageFormatException) { continue; }
+                catch (Exception) { continue; }
                 foreach (Type t in types)
                 {
                     if (t == null) continue;
