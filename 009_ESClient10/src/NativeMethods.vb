@@ -22,6 +22,10 @@ Friend Class NativeMethods
     End Function
 
     <DllImport("user32.dll")>
+    Friend Shared Function GetForegroundWindow() As IntPtr
+    End Function
+
+    <DllImport("user32.dll")>
     Friend Shared Function SetForegroundWindow(ByVal hWnd As Int32) As Boolean
     End Function
 End Class
