@@ -200,12 +200,14 @@ Public Class ConnectBase
         g_oOperator.onClickPaste(control, CancelDefault)
     End Sub
 
+    ''' <summary>The help file beside the add-in.</summary>
     Public Sub ShowHelp()
-        Help.ShowHelp(Nothing, IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.AssemblyName & ".chm"))
+        Help.ShowHelp(Nothing, IO.Path.ChangeExtension(GetType(ConnectBase).Assembly.Location, ".chm"))
     End Sub
 
     Public Sub ShowAbout()
-        MessageBox.Show(My.Application.Info.Title & " " & My.Application.Info.Version.ToString, My.Application.Info.Title)
+        Dim n As Reflection.AssemblyName = GetType(ConnectBase).Assembly.GetName()
+        MessageBox.Show(n.Name & " " & n.Version.ToString, n.Name)
     End Sub
 #End Region
 

@@ -14,7 +14,7 @@ Public Class frmLogin
 
     Public Sub New()
         Me.Name = "frmLogin"
-        Me.Text = My.Application.Info.Title
+        Me.Text = GetType(frmLogin).Assembly.GetName().Name
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.MinimizeBox = False

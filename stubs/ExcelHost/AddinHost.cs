@@ -169,6 +169,13 @@ namespace ExcelHost
             return v == null || v == "true" || v == "1";
         }
 
+        /// <summary>The image from getImage, or null when the control has none.</summary>
+        public System.Drawing.Image Image(RibbonItem it)
+        {
+            string cb = it.Attr("getImage");
+            return cb == null ? null : (System.Drawing.Image)Call(cb, Control(it));
+        }
+
         /// <summary>Runs the control's onAction; a command's callback may cancel Excel's own action.</summary>
         public bool Click(RibbonItem it)
         {

@@ -164,6 +164,7 @@ namespace ExcelHost
         {
             Button btn = new Button() { AutoSize = true, Tag = b, Name = b.Key };
             if (b.Attr("size") == "large") btn.Font = new Font(btn.Font, FontStyle.Bold);
+            Run(() => { btn.Image = m_oHost.Image(b); if (btn.Image != null) btn.TextImageRelation = TextImageRelation.ImageBeforeText; });
             btn.Click += delegate
             {
                 if (b.Kind == "dynamicMenu")
