@@ -114,20 +114,25 @@ namespace ExcelHost
             Note("OnStartupComplete");
         }
 
-        /// <summary>Excel's end: shutdown begins, the workbooks close, the add-in disconnects.</summary>
-        public void Stop()
+        /// <summary>
+        /// Excel's end: the workbooks close (false when the add-in cancels one, and Excel stays), then
+        /// shutdown begins and the add-in disconnects.
+        /// </summary>
+        public bool Stop()
         {
-            if (m_oAddin == null) return;
+            if (m_oAddin == null) return true;
+            App.Workbooks.Close();
+            if (App.Workbooks.Count > 0) { Note("closing cancelled"); return false; }
             IDTExtensibility2 ext = (IDTExtensibility2)m_oAddin;
             Array custom = new object[0];
             ext.OnBeginShutdown(ref custom);
             Note("OnBeginShutdown");
-            App.Workbooks.Close();
             ext.OnDisconnection(ext_DisconnectMode.ext_dm_HostShutdown, ref custom);
             ComAddIn.Connect = false;
             ComAddIn.Object = null;
             Note("OnDisconnection; Connected() = " + Call("Connected"));
             m_oAddin = null;
+            return true;
         }
 
         private RibbonItem Parse(XmlElement e, RibbonItem parent)

@@ -85,7 +85,9 @@ namespace ExcelHost
 
         protected override void OnFormClosing(FormClosingEventArgs e)
         {
-            Run(() => m_oHost.Stop());
+            bool stopped = true;
+            Run(() => stopped = m_oHost.Stop());
+            e.Cancel = !stopped;
             base.OnFormClosing(e);
         }
 
