@@ -16,6 +16,7 @@ public class ESModelLoginTests : IDisposable
     public void Dispose()
     {
         Exec("delete from ES_User where UserLogin=?", Login);
+        Exec("delete from ES_AgentSet where UserId=9901");
         Exec("update ES_Home set PwdValidDays=0 where Id=1");
     }
 
@@ -92,5 +93,17 @@ public class ESModelLoginTests : IDisposable
         CESTypeConnRet ret = new CESTypeConnRet();
         Assert.False(SignIn("pw1", ret, ref st));
         Assert.Equal(CESEnum_LoginErrResult.kLoginAcctCanNotUse, ret.loginErrResult);
+    }
+
+    [Fact]
+    public void WorkingOnBehalfNeedsTheAgentSetting()
+    {
+        CESTypeConnState st = null;
+        Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
+        ESSessionRepo ses = new ESSessionRepo();
+        ses.Connect(st);
+        Assert.False(ses.OnBehalf(st.loginInfo.sesId, 1));
+        Exec("insert into ES_AgentSet (UserId,ClientUserId) values (9901,1)");
+        Assert.True(ses.OnBehalf(st.loginInfo.sesId, 1));
     }
 }
