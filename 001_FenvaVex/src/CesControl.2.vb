@@ -1,20 +1,15 @@
 Namespace FenvaVex
 Partial Public Class CesControl
-    ''' <summary>The books the Excel side has open in this session, by window handle.</summary>
+    ''' <summary>
+    ''' The books the Excel side has open in this session, by window handle; CesControl's case and
+    ''' template members (out of the build with the Excel side) keep it.
+    ''' </summary>
     Private Shared m_lOpenBooks As New List(Of Integer)
     ''' <summary>The host application the client was started for (Excel or WPS), by name.</summary>
     Public Shared AppName As String = ""
 
     Public Shared Sub GetAppInfo(ByVal appName As String)
         CesControl.AppName = appName
-    End Sub
-
-    Public Shared Sub BookOpened(ByVal hwnd As Integer)
-        If Not m_lOpenBooks.Contains(hwnd) Then m_lOpenBooks.Add(hwnd)
-    End Sub
-
-    Public Shared Sub BookClosed(ByVal hwnd As Integer)
-        m_lOpenBooks.Remove(hwnd)
     End Sub
 
     ''' <summary>

@@ -9,17 +9,10 @@ namespace ESDm
     /// </summary>
     public class DmSetting
     {
-        private string m_sWorkDir = "";
-
-        /// <summary>The work folder; by default ESDmWork in the temp folder.</summary>
+        /// <summary>The work folder: ESDmWork in the temp folder.</summary>
         public string GetWorkDir()
         {
-            return m_sWorkDir != "" ? m_sWorkDir : Path.Combine(Path.GetTempPath(), "ESDmWork");
-        }
-
-        public void SetWorkDir(string dir)
-        {
-            m_sWorkDir = dir ?? "";
+            return Path.Combine(Path.GetTempPath(), "ESDmWork");
         }
     }
 
@@ -28,11 +21,11 @@ namespace ESDm
     /// </summary>
     public class DmController
     {
-        public DmSetting Setting { get; private set; }
+        private readonly DmSetting m_oSetting;
 
         public DmController(DmSetting setting)
         {
-            Setting = setting;
+            m_oSetting = setting;
             Directory.CreateDirectory(setting.GetWorkDir());
         }
     }

@@ -90,11 +90,6 @@ public class ESGridLayout : ESRepoBase
         return Get("MainHeight_" + rtId);
     }
 
-    public void SetMainHeight(string rtId, int height)
-    {
-        m_hValues["MainHeight_" + rtId] = height;
-    }
-
     private int Get(string key)
     {
         int v;
