@@ -18,6 +18,7 @@ Partial Class frmPub_Login
     Friend WithEvents cmdOk As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdCA As System.Windows.Forms.Button
+    Friend WithEvents cmdProxy As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -36,6 +37,7 @@ Partial Class frmPub_Login
         Me.cmdOk = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.cmdCA = New System.Windows.Forms.Button()
+        Me.cmdProxy = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         Dim y As Integer = 16
         For Each pair In New Object() {New Object() {lblServer, txtServer, "服务器", "lblServer", "txtServer"},
@@ -67,9 +69,13 @@ Partial Class frmPub_Login
         Me.chkAgent.Size = New System.Drawing.Size(110, 22)
         y += 36
         Me.cmdCA.Name = "cmdCA"
-        Me.cmdCA.Location = New System.Drawing.Point(20, y)
+        Me.cmdCA.Location = New System.Drawing.Point(20, y + 33)
         Me.cmdCA.Size = New System.Drawing.Size(90, 27)
         Me.cmdCA.Visible = False
+        Me.cmdProxy.Name = "cmdProxy"
+        Me.cmdProxy.Text = "代理设置"
+        Me.cmdProxy.Location = New System.Drawing.Point(20, y)
+        Me.cmdProxy.Size = New System.Drawing.Size(90, 27)
         Me.cmdOk.Name = "cmdOk"
         Me.cmdOk.Text = "登录"
         Me.cmdOk.Location = New System.Drawing.Point(140, y)
@@ -78,10 +84,10 @@ Partial Class frmPub_Login
         Me.cmdCancel.Text = "取消"
         Me.cmdCancel.Location = New System.Drawing.Point(231, y)
         Me.cmdCancel.Size = New System.Drawing.Size(85, 27)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkSavePwd, Me.chkAgent, Me.cmdCA, Me.cmdOk, Me.cmdCancel})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkSavePwd, Me.chkAgent, Me.cmdCA, Me.cmdProxy, Me.cmdOk, Me.cmdCancel})
         Me.AcceptButton = Me.cmdOk
         Me.CancelButton = Me.cmdCancel
-        Me.ClientSize = New System.Drawing.Size(340, y + 44)
+        Me.ClientSize = New System.Drawing.Size(340, y + 77)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "frmPub_Login"

@@ -8,6 +8,8 @@ Public Class frmPub_Login
     Inherits BaseDialogForm
 
     Private m_bEndProc As Boolean
+    ''' <summary>The proxy this client connects through, as set in frmPub_LoginProp.</summary>
+    Public Shared Proxy As New ProxyInfo
     ''' <summary>The application the next dialog offers instead of the last one (switch application).</summary>
     Public Shared NextApp As String = ""
     Private m_frmProgress As frmPub_LoginProgress
@@ -130,6 +132,11 @@ Public Class frmPub_Login
             txtPwd.SelectAll()
             txtPwd.Focus()
         End If
+    End Sub
+
+    Private Sub cmdProxy_Click(sender As Object, e As EventArgs) Handles cmdProxy.Click
+        Dim f As New frmPub_LoginProp
+        f.ShowAndReturn(Proxy, txtServer.Text.Trim, CInt(Val(txtPort.Text)))
     End Sub
 
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
