@@ -106,4 +106,22 @@ public class ESModelLoginTests : IDisposable
         Exec("insert into ES_AgentSet (UserId,ClientUserId) values (9901,1)");
         Assert.True(ses.OnBehalf(st.loginInfo.sesId, 1));
     }
+
+    [Fact]
+    public void FirstLoginPasswordChangeNeedsTheOldPasswordAndClearsTheMark()
+    {
+        Exec("update ES_User set MustChgPwd=1 where UserLogin=?", Login);
+        CESTypeConnState st = null;
+        Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
+        ESUserRepo users = new ESUserRepo();
+        users.Connect(st);
+        bool must = false;
+        Assert.True(users.CheckMustChgPwd(9901, ref must));
+        Assert.True(must);
+        Assert.False(users.ChgPwd("bad", "pw3", Login, null, false));
+        Assert.True(users.ChgPwd("pw1", "pw3", Login, null, false));
+        Assert.True(users.CheckMustChgPwd(9901, ref must));
+        Assert.False(must);
+        Assert.True(SignIn("pw3", new CESTypeConnRet(), ref st));
+    }
 }
