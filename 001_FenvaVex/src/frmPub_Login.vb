@@ -19,7 +19,6 @@ Public Class frmPub_Login
     ''' accepted a client upgrade.
     ''' </summary>
     Public Overloads Function ShowAndReturn(ByRef endProc As Boolean, ByVal reLogin As Boolean) As DialogResult
-        If g_newConnState Is Nothing Then g_newConnState = New CESTypeConnState
         If reLogin Then Me.Text = LoadResString("R52481", "重新登录")
         ShowDialog()
         endProc = m_bEndProc

@@ -19,7 +19,7 @@ namespace ES2_Im_Server.Agent
 
         /// <summary>
         /// Connects to the database Server.ini names ([Database] dbmsType, dbServer, db; [ServerInfo]
-        /// dbPort, dbUid, dbPwd); a setting left out keeps the local default of CESTypeConnState.
+        /// dbPort, dbUid, dbPwd); a setting left out is that of DBSettings.
         /// </summary>
         public void Init(ServerIni ini)
         {

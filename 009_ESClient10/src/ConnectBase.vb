@@ -33,7 +33,7 @@ Public Class ConnectBase
 
     ''' <summary>Excel is closing: the session ends with it.</summary>
     Public Sub closeMe()
-        If g_newConnState IsNot Nothing AndAlso g_newConnState.loginInfo.loginOk Then logout()
+        If g_newConnState.loginInfo.loginOk Then logout()
     End Sub
 
     ''' <summary>Drops the ribbon, the controller and the operator.</summary>
@@ -55,7 +55,7 @@ Public Class ConnectBase
     ''' </summary>
     Public Function login(Optional ByVal fromMacro As Boolean = False, Optional ByVal server As String = "", Optional ByVal port As Integer = 0,
                           Optional ByVal appDb As String = "", Optional ByVal uid As String = "", Optional ByVal pwd As String = "") As Boolean
-        If g_newConnState IsNot Nothing AndAlso g_newConnState.loginInfo.loginOk Then Return True
+        If g_newConnState.loginInfo.loginOk Then Return True
         If Not fromMacro Then
             server = DBSettings.Server
             port = 0

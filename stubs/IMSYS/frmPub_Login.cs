@@ -20,7 +20,7 @@ namespace IMSYS
         /// <summary>Starts the IM session of the client's signed-in user.</summary>
         public bool StartByClient(CESTypeConnState st, string server, string pwd)
         {
-            if (st == null || !st.loginInfo.loginOk) return false;
+            if (!st.loginInfo.loginOk) return false;
             m_oState = st;
             m_lblUser.Text = st.loginInfo.userName + " @ " + (string.IsNullOrEmpty(server) ? st.server : server);
             return true;
@@ -33,7 +33,7 @@ namespace IMSYS
 
         public void CloseForm()
         {
-            m_oState = null;
+            m_oState = default(CESTypeConnState);
             Close();
         }
     }

@@ -43,7 +43,7 @@ public class ESModelLoginTests : IDisposable
     [Fact]
     public void RightPasswordOpensASession()
     {
-        CESTypeConnState st = null;
+        CESTypeConnState st = default(CESTypeConnState);
         Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
         Assert.True(st.loginInfo.loginOk);
         Assert.Equal(9901, st.loginInfo.userId);
@@ -55,7 +55,7 @@ public class ESModelLoginTests : IDisposable
     [Fact]
     public void WrongPasswordsAreCountedThenLockTheUser()
     {
-        CESTypeConnState st = null;
+        CESTypeConnState st = default(CESTypeConnState);
         CESTypeConnRet ret = new CESTypeConnRet();
         ESUserConnRepo repo = new ESUserConnRepo();
         for (int i = 1; i <= 4; i++)
@@ -77,7 +77,7 @@ public class ESModelLoginTests : IDisposable
     {
         Exec("update ES_Home set PwdValidDays=30 where Id=1");
         Exec("update ES_User set PwdTime=? where UserLogin=?", DateTime.Now.AddDays(-31), Login);
-        CESTypeConnState st = null;
+        CESTypeConnState st = default(CESTypeConnState);
         CESTypeConnRet ret = new CESTypeConnRet();
         Assert.False(SignIn("pw1", ret, ref st));
         Assert.True(ret.pwdExpired);
@@ -89,7 +89,7 @@ public class ESModelLoginTests : IDisposable
     public void ExpiredUserIsRefused()
     {
         Exec("update ES_User set ExpireDate=? where UserLogin=?", DateTime.Now.AddDays(-1), Login);
-        CESTypeConnState st = null;
+        CESTypeConnState st = default(CESTypeConnState);
         CESTypeConnRet ret = new CESTypeConnRet();
         Assert.False(SignIn("pw1", ret, ref st));
         Assert.Equal(CESEnum_LoginErrResult.kLoginAcctCanNotUse, ret.loginErrResult);
@@ -98,7 +98,7 @@ public class ESModelLoginTests : IDisposable
     [Fact]
     public void WorkingOnBehalfNeedsTheAgentSetting()
     {
-        CESTypeConnState st = null;
+        CESTypeConnState st = default(CESTypeConnState);
         Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
         ESSessionRepo ses = new ESSessionRepo();
         ses.Connect(st);
@@ -111,7 +111,7 @@ public class ESModelLoginTests : IDisposable
     public void FirstLoginPasswordChangeNeedsTheOldPasswordAndClearsTheMark()
     {
         Exec("update ES_User set MustChgPwd=1 where UserLogin=?", Login);
-        CESTypeConnState st = null;
+        CESTypeConnState st = default(CESTypeConnState);
         Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
         ESUserRepo users = new ESUserRepo();
         users.Connect(st);

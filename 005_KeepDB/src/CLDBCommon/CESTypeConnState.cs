@@ -24,62 +24,64 @@ namespace CLDBCommon
     /// <summary>
     /// The signed-in user's session.
     /// </summary>
-    public class CESTypeLoginInfo
+    public struct CESTypeLoginInfo
     {
-        public string sesId = "";
+        public string sesId;
         public int userId;
-        public string userLogin = "";
-        public string userName = "";
+        public string userLogin;
+        public string userName;
         public int agentId;
-        public string agentLogin = "";
-        public string agentName = "";
+        public string agentLogin;
+        public string agentName;
         public bool workAsAgent;
         public int appNo;
         public int appId;
-        public string appName = "";
+        public string appName;
         public int loginType;
         /// <summary>The licence level; without a licence it stays 0, the lowest.</summary>
         public int feature;
         public bool loginOk;
-        public string workDir = "";
-        public string chargeDeptId = "";
+        public string workDir;
+        public string chargeDeptId;
         public bool isAdmin;
         public bool isDeptAdmin;
-        public string authToken = "";
+        public string authToken;
     }
 
     /// <summary>
     /// The client computer the session runs on.
     /// </summary>
-    public class CESTypeClientInfo
+    public struct CESTypeClientInfo
     {
-        public string computerName = Environment.MachineName;
-        public string ip = "127.0.0.1";
-        public string version = "";
-        public string caxAvailable = "";
+        public string computerName;
+        public string ip;
+        public string version;
+        public string caxAvailable;
     }
 
     /// <summary>
-    /// A connection: the application database, the database server and the session on it.
+    /// A connection: the application database, the database server and the session on it. A value
+    /// type: a copy changed (e.g. its db) leaves the original as it was. Database server settings
+    /// left empty are those of DBSettings.
     /// </summary>
-    public class CESTypeConnState
+    public struct CESTypeConnState
     {
         /// <summary>The ES server the client logged in to.</summary>
-        public string server = "";
+        public string server;
         public int port;
-        public string token = "";
+        public string token;
         public bool isLocal;
         public bool isWeb;
-        public string db = "";
-        public DBMSTypes dbmsType = DBMSTypes.MSSQL;
+        public string db;
+        public DBMSTypes dbmsType;
         public int dbMajorVersion;
-        public string dbServer = DBSettings.Server;
-        public int dbPort = DBSettings.Port;
-        public string dbUser = DBSettings.User;
-        public string dbPwd = DBSettings.Password;
-        public CESTypeLoginInfo loginInfo = new CESTypeLoginInfo();
-        public CESTypeClientInfo clientInfo = new CESTypeClientInfo();
-        public string proxyInfo = "";
+        public string dbServer;
+        public int dbPort;
+        public string dbUser;
+        public string dbPwd;
+        public CESTypeLoginInfo loginInfo;
+        public CESTypeClientInfo clientInfo;
+        public string proxyInfo;
 
         public string getProxyInfo()
         {

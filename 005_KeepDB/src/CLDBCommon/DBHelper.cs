@@ -303,8 +303,8 @@ namespace CLDBCommon
                 SetCol(ref cols, "[Db]", string.IsNullOrEmpty(db) ? dba.db : db);
                 SetCol(ref cols, "[TableName]", table.Trim('[', ']'));
                 SetCol(ref cols, "[DelTime]", "getdate()", ESDataTypes.DB_DATETIME, false, null, true);
-                SetCol(ref cols, "[UserId]", st == null ? 0 : st.loginInfo.userId, ESDataTypes.DB_INT);
-                SetCol(ref cols, "[UserName]", st == null ? "" : st.loginInfo.userName);
+                SetCol(ref cols, "[UserId]", st.loginInfo.userId, ESDataTypes.DB_INT);
+                SetCol(ref cols, "[UserName]", st.loginInfo.userName ?? "");
                 SetCol(ref cols, "[RowData]", r);
                 dba.InsertTable("_d_", cols, SystemDb);
             }

@@ -51,11 +51,16 @@ namespace CLDBCommon
         {
             if (m_oSes != null && m_oSes.Conn.State == System.Data.ConnectionState.Open) return;
             if (s_hSessions == null) s_hSessions = new Dictionary<string, _Session>(StringComparer.OrdinalIgnoreCase);
-            string key = string.Join("|", m_oSt.dbServer, m_oSt.dbPort, m_oSt.dbUser, m_sDb);
+            // A setting the state leaves empty is the configured one (DBSettings).
+            string server = string.IsNullOrEmpty(m_oSt.dbServer) ? DBSettings.Server : m_oSt.dbServer;
+            int port = m_oSt.dbPort > 0 ? m_oSt.dbPort : DBSettings.Port;
+            string user = string.IsNullOrEmpty(m_oSt.dbUser) ? DBSettings.User : m_oSt.dbUser;
+            string pwd = string.IsNullOrEmpty(m_oSt.dbPwd) ? DBSettings.Password : m_oSt.dbPwd;
+            string key = string.Join("|", server, port, user, m_sDb);
             _Session ses;
             if (!s_hSessions.TryGetValue(key, out ses) || ses.Conn.State != System.Data.ConnectionState.Open)
             {
-                ses = new _Session() { Conn = SqlServerStandIn.Server.Open(m_oSt.dbServer, m_oSt.dbPort, m_oSt.dbUser, m_oSt.dbPwd, m_sDb) };
+                ses = new _Session() { Conn = SqlServerStandIn.Server.Open(server, port, user, pwd, m_sDb) };
                 s_hSessions[key] = ses;
             }
             m_oSes = ses;

@@ -18,7 +18,6 @@ public class ESUserConnRepo : ESRepoBase
     /// </summary>
     public bool GetInitConn(CESTypeConnApplyInfo apply, CESTypeConnRet ret, ref CESTypeConnState st)
     {
-        if (st == null) st = new CESTypeConnState();
         ret.loginErrResult = CESEnum_LoginErrResult.kLoginNoError;
         ret.pwdExpired = false;
         ret.pwdErrTimes = apply.errTimes;
@@ -30,6 +29,8 @@ public class ESUserConnRepo : ESRepoBase
         if (!string.IsNullOrEmpty(apply.server)) st.dbServer = apply.server;
         if (apply.port > 0) st.dbPort = apply.port;
         st.loginInfo.appNo = apply.AppNo;
+        if (string.IsNullOrEmpty(st.clientInfo.computerName)) st.clientInfo.computerName = Environment.MachineName;
+        if (string.IsNullOrEmpty(st.clientInfo.ip)) st.clientInfo.ip = "127.0.0.1";
         st.loginInfo.loginType = (int)apply.loginType;
         try
         {

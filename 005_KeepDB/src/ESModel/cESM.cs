@@ -32,7 +32,7 @@ public class cESM : ESRepoBase
     /// <summary>
     /// Takes the session's state after sign-in: the user's rights and the database kind.
     /// </summary>
-    public void GetInitInfo(CESTypeConnState st, string tokenDb, string caxAvailable)
+    public void GetInitInfo(ref CESTypeConnState st, string tokenDb, string caxAvailable)
     {
         try
         {
