@@ -83,7 +83,7 @@ Public Class AddinJobTests
         m_oHost.Stop()
         Assert.False(addin.Connected())
         Assert.Null(m_oHost.ComAddIn.Object)
-        Assert.Null(modESXlMain.g_newConnState)
+        Assert.Equal(New CESTypeConnState, modESXlMain.g_newConnState)
         Assert.Null(modESXlMain.g_oXlMain)
     End Sub
 

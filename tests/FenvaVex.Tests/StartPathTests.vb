@@ -74,6 +74,14 @@ Public Class StartPathTests
         Assert.True(SessionEnded(sesId))
     End Sub
 
+    ''' <summary>Log-out reads the settings of ESSystem on a copy of the state: the session stays on the application's database.</summary>
+    <Fact>
+    Public Sub LogOutKeepsTheApplicationDatabase()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd))
+        Assert.True(ModUIPubDef.LogOut(0, True))
+        Assert.Equal("ESApp", g_newConnState.db)
+    End Sub
+
     ''' <summary>
     ''' A2: the login dialog refuses a wrong password with the server's message and stays open;
     ''' the right password then signs in.
