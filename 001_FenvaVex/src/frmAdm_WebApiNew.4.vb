@@ -26,38 +26,6 @@ Partial Public Class frmAdm_WebApiNew
     Inherits BaseDialogForm
 
     ''' <summary>
-    ''' The numeric values 0 to 4 are used directly as m_iCurrStep and as the argument to Valid.
-    ''' </summary>
-    Private Enum CESEnum_Step
-        ''' <summary>
-        ''' 基础信息
-        ''' </summary>
-        ''' <remarks></remarks>
-        Base
-
-        ''' <summary>
-        ''' 请求体-路径参数
-        ''' </summary>
-        ''' <remarks></remarks>
-        Request_Param
-        ''' <summary>
-        ''' 请求体-查询参数
-        ''' </summary>
-        ''' <remarks></remarks>
-        Request_Query
-        ''' <summary>
-        ''' 请求体-请求头
-        ''' </summary>
-        ''' <remarks></remarks>
-        Request_Headers
-        ''' <summary>
-        ''' 响应体-JSON
-        ''' </summary>
-        ''' <remarks></remarks>
-        Response_Param
-    End Enum
-
-    ''' <summary>
     ''' Closes without saving anything.
     ''' </summary>
     Private Sub wizardBar_cancel() Handles wizardBar.cancel

@@ -74,15 +74,6 @@ Partial Friend Class frmDgn_Tables
     Dim m_arrTreePopup(5) As String
     Dim m_arrToolbar(5) As String
 
-    ''' <summary>
-    ''' None is the first member and so has value 0, which means m_oState holds None until something
-    ''' assigns it.
-    ''' </summary>
-    Private Enum StateSet
-        None
-        Adding
-        Navigating
-    End Enum
     Dim m_oState As StateSet
 
     'Module level variables to improve performance-NO refreshing from the database each time somebody wants an item.

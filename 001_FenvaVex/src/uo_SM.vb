@@ -9,8 +9,6 @@ Partial Public Class uo_SM
     Friend WithEvents mPopRollback As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents uoGrd As Uo_BorderGrid
 
-    Private Property UoData As Uo_PageData
-
     Private WithEvents imgTvSys As ImageList
     Private WithEvents imgTvSysBlack18 As ImageList
     Private WithEvents imgTvSysBlue18 As ImageList

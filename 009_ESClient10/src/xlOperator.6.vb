@@ -17,10 +17,6 @@ Imports Microsoft.VisualBasic.Strings
 Partial Public Class xlOperator
     Inherits System.Runtime.InteropServices.StandardOleMarshalObject
     Implements IOperator
-    ''' <summary>
-    ''' Points per pixel at 96 DPI (72/96); 100 px is 75 pt.
-    ''' </summary>
-    Private Const cstPiexl2Point As Double = 0.75
 
     Public Function AddLink(ByVal shIdx As Integer, ByVal r As Integer, ByVal c As Integer, Optional ByVal path As String = "", Optional ByVal display As String = "", Optional ByVal linkFile As Boolean = False, Optional ByVal notSetStyle As Boolean = False,
     Optional ByVal r2 As Integer = 0, Optional ByVal c2 As Integer = 0, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = 0) As Boolean
