@@ -7,5 +7,12 @@ Public Enum CESEnum_TimeFmt
     PureDate
     PureTime
     DateTime
+    YearMonth
+    ' Names the forms also use for the same formats.
+    ESC_TF_Date = PureDate
+    cDateFmt = PureDate
+    cTimeFmt = PureTime
+    cDateTimeFmt = DateTime
+    cYearMonthFmt = YearMonth
 End Enum
 End Namespace

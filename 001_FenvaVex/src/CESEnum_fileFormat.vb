@@ -7,5 +7,10 @@ Public Enum CESEnum_fileFormat
     Xls
     Xlsm
     Xlsb
+    ' Names the forms also use for the same formats.
+    ExcelFileFormat_2000 = Xls
+    ExcelFileFormat_2007 = Xlsx
+    Excel_macrofileFormat_2007 = Xlsm
+    Excel_binaryFileFormat_2007 = Xlsb
 End Enum
 End Namespace

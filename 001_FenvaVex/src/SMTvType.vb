@@ -1,6 +1,6 @@
 Namespace FenvaVex
 ''' <summary>
-''' Every member has an explicit value, 0 to 54 with no gaps. Reordering lines therefore changes no
+''' Every member has an explicit value, 0 to 82 with no gaps; some names share a value. Reordering lines therefore changes no
 ''' number, but a new member needs a value not yet taken.
 ''' </summary>
 Public Enum SMTvType
@@ -197,5 +197,52 @@ Public Enum SMTvType
     ImFailWx = 53
 
     ImResult = 54
+    ' Names the tree code also uses: the same node as the member they equal (the mail nodes are
+    ' added by the ranges MailWait..MailFail and MailSodToday..MailSodMonth), or nodes of their own.
+    MailWait = EmailWait
+    MailFail = EmailFail
+    MailSod = EmailSucc
+    MailSodToday = EmailToday
+    MailSodWeek = EmailWeek
+    MailSodMonth = EmailMonth
+    MailSearch = EmailResult
+    MailWaitSend = EmailWait
+    MailSuccSend = EmailSucc
+    LogSearch = LogResult
+    ImSearch = ImResult
+    Company = Org
+    NFSFolderUser = NFSUser
+    NFSFolderSysData = NFSSystem
+    UserReg = RegUser
+    UserState1 = 55
+    UserState2 = 56
+    UserState3 = 57
+    MailHSend = 58
+    TodayEmail = 59
+    WeekEmail = 60
+    MonthEmail = 61
+    AllEMail = 62
+    OutSysSms = 63
+    OutSysSmsSendSucc = 64
+    OutSysSmsSendFail = 65
+    OutSysSmsRecordSucc = 66
+    OutSysSmsReceived = 67
+    OutSysEMailSendSucc = 68
+    OutSysEMailSendFail = 69
+    OutSysEMailReceivedNotResend = 70
+    RoleClass = 71
+    Company_OnlyRead = 72
+    DeptGroup = 73
+    NetAuthUser = 74
+    SnapTemplate = 75
+    NFSTemplate = 76
+    DelTaskLog = TaskDel
+    AutoTask = TaskAuto
+    NewLogItem = 77
+    Scene = 78
+    Project = 79
+    Proce = 80
+    Page = 81
+    NA = 82
 End Enum
 End Namespace

@@ -10,7 +10,7 @@ Imports System.Runtime.InteropServices
 Namespace FenvaVex
 
     Partial Public Class uo_SM
-        Inherits ESBaseControl.Uo_BaseControl
+        Inherits Uo_BaseControl
 
 
 #Region "表格相关"

@@ -207,7 +207,7 @@ Partial Friend Class frmDgn_Tables
             .AddCol(LoadResString("R35971"), 80, MyGrid.CESEnum_GridColEditStyle.chkBox)
             ' Worker tables keep these two columns at width 0, so the hidden id column stays at
             ' 17.
-            If t.Style = Global.CESEnum_TabStyle.workerTab Then
+            If t.Style = CESEnum_TabStyle.workerTab Then
                 .AddCol(LoadResString("R35972"), 0, MyGrid.CESEnum_GridColEditStyle.Label)
                 .AddCol(LoadResString("R21309", "合并依赖"), 0, MyGrid.CESEnum_GridColEditStyle.cboList)
             Else

@@ -7,7 +7,7 @@ Imports ESMbCore12
 Namespace FenvaVex
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmDgn_TablesWord
-    Inherits Ocx11.BaseDialogForm
+    Inherits BaseDialogForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

@@ -1,6 +1,6 @@
 Namespace FenvaVex
 Partial Class frmSys_Option
-    Inherits Ocx11.BaseDialogForm
+    Inherits BaseDialogForm
 
     Private WithEvents tabOption As System.Windows.Forms.TabControl
     Private WithEvents tpgFirst As System.Windows.Forms.TabPage
