@@ -1,0 +1,2 @@
+' The GUI tests find their dialogs among the open forms, so they run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
