@@ -41,6 +41,7 @@ public class ServerIni : modIni
         // 0.
         this.dbmsType = (DBMSTypes)IniRead_int("Database", "dbmsType", 0);
         this.dbServer = IniRead("Database", "dbServer", "");
+        this.db = IniRead("Database", "db", "");
         this.dbPort = IniRead_int("ServerInfo", "dbPort", 0);
         this.dbUid = IniRead("ServerInfo", "dbUid", "");
         this.dbPwd = IniRead("ServerInfo", "dbPwd", "");
@@ -77,9 +78,8 @@ public class ServerIni : modIni
             tmpFilePath = iniFile.Substring(p + 1);
         }
 
-        // BaseDirectory ends with a backslash, so no separator is added here, unlike the parent
-        // paths.
-        sFilePath = AppDomain.CurrentDomain.BaseDirectory + tmpFilePath;
+        // BaseDirectory may lack the trailing separator (mono-service), so the path is combined.
+        sFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, tmpFilePath);
         if (File.Exists(sFilePath))
         {
             return sFilePath;
