@@ -70,7 +70,7 @@ Friend Class frmDgn_smQry_Paras
                 ' Takes the second-to-last character of the syntax, the type letter that GetParam
                 ' writes inside brackets. For example, "….id[N]" gives "N", which maps to option
                 ' 2.
-                Select Case Mid(Right(nodeChild.GetAttribute("syntax"), 2), 1, 1)
+                Select Case Mid(Strings.Right(nodeChild.GetAttribute("syntax"), 2), 1, 1)
                     Case "S"
                         nOption = 1
                     Case "N"
