@@ -2053,5 +2053,15 @@ Partial Class frmAdm_SysOption
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents cmdCancel As MetroFramework.Controls.MetroButton
+    Friend WithEvents cmdOk As MetroFramework.Controls.MetroButton
+    Friend WithEvents Frame3 As Ocx11.MyGroupBox
+    Friend WithEvents Label1 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents Frame2 As Ocx11.MyGroupBox
+    Friend WithEvents Label6 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents Label7 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents Label8 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents Label9 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents Label11 As MetroFramework.Controls.MetroLabel
 End Class
 End Namespace

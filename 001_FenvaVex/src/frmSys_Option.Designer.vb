@@ -1381,5 +1381,14 @@ Partial Class frmSys_Option
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents chkPicObj As MetroFramework.Controls.MetroCheckBox
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btnSignHW As MetroFramework.Controls.MetroButton
+    Friend WithEvents Label2 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents Label1 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents picSign As System.Windows.Forms.PictureBox
+    Friend WithEvents btnAdd As MetroFramework.Controls.MetroButton
+    Friend WithEvents Label4 As MetroFramework.Controls.MetroLabel
+    Friend WithEvents chkUsePowerQry As MetroFramework.Controls.MetroCheckBox
 End Class
 End Namespace

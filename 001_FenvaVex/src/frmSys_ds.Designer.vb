@@ -2068,5 +2068,6 @@ Partial Class frmSys_ds
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Label31 As MetroFramework.Controls.MetroLabel
 End Class
 End Namespace
