@@ -7,43 +7,44 @@ Public Class MyGrid
 
     ''' <summary>
     ''' How a column's cells are edited. The files spell the same style many ways; each spelling of
-    ''' one style has that style's value.
+    ''' one style has that style's value. Some files pass the numbers: 0 none, 2 check box,
+    ''' 3 drop-down, 4 pop button.
     ''' </summary>
     Public Enum CESEnum_GridColEditStyle
         ' shown only
-        [ReadOnly] = 0
-        CESEdt_Locked = [ReadOnly]
-        CESEnum_GridColEditNone = [ReadOnly]
-        CESEnum_GridColNoEdit = [ReadOnly]
-        CESGridCellNoEdit = [ReadOnly]
-        CES_GridCellStatic = [ReadOnly]
-        CES_None = [ReadOnly]
-        Const_GridNone = [ReadOnly]
-        EDIT_NO = [ReadOnly]
-        EGCE_None = [ReadOnly]
-        EG_NONE = [ReadOnly]
-        ESEnum_ReadOnly = [ReadOnly]
-        ESGCES_None = [ReadOnly]
-        ESG_EditNone = [ReadOnly]
-        EditNone = [ReadOnly]
-        Esed_ColReadOnly = [ReadOnly]
-        GC_EDIT_READONLY = [ReadOnly]
-        GRID_EDIT_NONE = [ReadOnly]
-        GridCellLabel = [ReadOnly]
-        GridEditStyleLabel = [ReadOnly]
-        GridEdit_ReadOnly = [ReadOnly]
-        Grid_Edit_View = [ReadOnly]
-        Label = [ReadOnly]
-        NA = [ReadOnly]
-        None = [ReadOnly]
-        TextView = [ReadOnly]
-        cesNone = [ReadOnly]
-        eReadOnly = [ReadOnly]
-        eGridColEditStyle_None = [ReadOnly]
-        enumNoneEdit = [ReadOnly]
-        STYLE_EDIT_Double_Select = [ReadOnly]
+        None = 0
+        CESEdt_Locked = None
+        CESEnum_GridColEditNone = None
+        CESEnum_GridColNoEdit = None
+        CESGridCellNoEdit = None
+        CES_GridCellStatic = None
+        CES_None = None
+        Const_GridNone = None
+        EDIT_NO = None
+        EGCE_None = None
+        EG_NONE = None
+        ESEnum_ReadOnly = None
+        ESGCES_None = None
+        ESG_EditNone = None
+        EditNone = None
+        Esed_ColReadOnly = None
+        GC_EDIT_READONLY = None
+        GRID_EDIT_NONE = None
+        GridCellLabel = None
+        GridEditStyleLabel = None
+        GridEdit_ReadOnly = None
+        Grid_Edit_View = None
+        Label = None
+        NA = None
+        TextView = None
+        cesNone = None
+        eReadOnly = None
+        eGridColEditStyle_None = None
+        enumNoneEdit = None
+        STYLE_EDIT_Double_Select = None
         ' typed text
         Text = 1
+        Dropdown_Grid = Text
         CESEdit = Text
         CESEdt_TextEditable = Text
         CESEnum_EditText = Text
@@ -52,12 +53,10 @@ Public Class MyGrid
         EG_EDIT = Text
         ESG_EditText = Text
         EditStyleTextBox = Text
-        EditText = Text
         Edit_Text = Text
         GridEditStyleText = Text
         Grid_Edit_TextBox = Text
         GridEdit_Like = Text
-        Keyin = Text
         Normal = Text
         CESGridNormal = Text
         TextBox = Text
@@ -77,10 +76,9 @@ Public Class MyGrid
         GET_Text = Text
         EnumText = Text
         ' drop-down list
-        Combo = 2
+        Combo = 3
         CBO_List = Combo
         CESEnum_EditCombo = Combo
-        CESGridComboList = Combo
         CES_Combo = Combo
         Const_GridCombo = Combo
         ESG_EditComboList = Combo
@@ -90,11 +88,10 @@ Public Class MyGrid
         cboList = Combo
         cesCbo = Combo
         eGridColEditStyle_ComBox = Combo
-        eegCom = Combo
         egeCombo = Combo
         GRID_EDIT_SHORTCOMBO = Combo
         ' check box
-        CheckBox = 3
+        CheckBox = 2
         Check = CheckBox
         Const_GridCheck = CheckBox
         ESCheckbox = CheckBox
@@ -107,8 +104,13 @@ Public Class MyGrid
         eCheckBox = CheckBox
         eegChk = CheckBox
         egeCheckBox = CheckBox
-        ' text with a pop button that raises popup
+        ' text with a pop button that raises popup (the files that handle popup use these)
         Pop = 4
+        [ReadOnly] = Pop
+        eegCom = Pop
+        CESGridComboList = Pop
+        EditText = Pop
+        Keyin = Pop
         Button = Pop
         CESEdt_EditableWithBtn = Pop
         CESEnum_EditBtn = Pop
@@ -122,7 +124,6 @@ Public Class MyGrid
         btnEllipsis = Pop
         eegPop = Pop
         egeButton = Pop
-        Dropdown_Grid = Pop
         esgControl = Pop
         ' drop-down whose text can also be typed
         CESGridCboText = 5

@@ -199,7 +199,7 @@ Public Class MyGridBase
         c.HeaderText = header
         c.Name = "col" & Columns.Count
         If width > 0 Then c.Width = width Else c.Visible = False
-        c.ReadOnly = (editStyle = MyGrid.CESEnum_GridColEditStyle.ReadOnly)
+        c.ReadOnly = (editStyle = MyGrid.CESEnum_GridColEditStyle.None)
         c.DefaultCellStyle.Alignment = alignment
         c.DefaultCellStyle.WrapMode = If(wrap, DataGridViewTriState.True, DataGridViewTriState.False)
         If format <> "" Then
@@ -220,10 +220,13 @@ Public Class MyGridBase
         Return RealColumnIndex(c.Index)
     End Function
 
-    ''' <summary>Fills the items of drop-down column <paramref name="col"/> from CboItem entries.</summary>
+    ''' <summary>
+    ''' Fills the items of column <paramref name="col"/> from CboItem entries; a column of another
+    ''' kind becomes a drop-down column first, keeping its header, width, values and place.
+    ''' </summary>
     Public Sub SetDropDown(ByVal col As Integer, ByVal items As ArrayList)
         Dim c As DataGridViewComboBoxColumn = TryCast(Columns(ColumnIndex(col)), DataGridViewComboBoxColumn)
-        If c Is Nothing Then Return
+        If c Is Nothing Then c = ToComboColumn(Columns(ColumnIndex(col)))
         c.Items.Clear()
         Dim data As New ArrayList
         For Each o As Object In items
@@ -238,6 +241,32 @@ Public Class MyGridBase
         Next
         m_oItemData(c) = data
     End Sub
+
+    Private Function ToComboColumn(ByVal old As DataGridViewColumn) As DataGridViewComboBoxColumn
+        Dim c As New DataGridViewComboBoxColumn()
+        c.DisplayStyle = DataGridViewComboBoxDisplayStyle.ComboBox
+        c.FlatStyle = FlatStyle.Flat
+        c.Name = old.Name
+        c.HeaderText = old.HeaderText
+        c.Width = old.Width
+        c.Visible = old.Visible
+        c.ReadOnly = old.ReadOnly
+        c.SortMode = old.SortMode
+        c.DefaultCellStyle = old.DefaultCellStyle
+        Dim idx As Integer = old.Index
+        Dim values As New List(Of Object)
+        For Each r As DataGridViewRow In Rows
+            values.Add(r.Cells(idx).Value)
+        Next
+        Columns.RemoveAt(idx)
+        m_oStyles.Remove(old)
+        Columns.Insert(idx, c)
+        m_oStyles(c) = MyGrid.CESEnum_GridColEditStyle.Combo
+        For i As Integer = 0 To values.Count - 1
+            Rows(i).Cells(idx).Value = values(i)
+        Next
+        Return c
+    End Function
 
     Public Sub SetColumnWidth(ByVal col As Integer, ByVal width As Integer)
         Dim c As DataGridViewColumn = Columns(ColumnIndex(col))
@@ -283,7 +312,7 @@ Public Class MyGridBase
         Dim hidden As New HashSet(Of String)((If(hiddenCols, "")).Split(","c).Select(Function(s) s.Trim()))
         For Each c As DataGridViewColumn In Columns
             If c.Name = ChkColName Then Continue For
-            m_oStyles(c) = If(TypeOf c Is DataGridViewCheckBoxColumn, MyGrid.CESEnum_GridColEditStyle.CheckBox, MyGrid.CESEnum_GridColEditStyle.ReadOnly)
+            m_oStyles(c) = If(TypeOf c Is DataGridViewCheckBoxColumn, MyGrid.CESEnum_GridColEditStyle.CheckBox, MyGrid.CESEnum_GridColEditStyle.None)
             c.ReadOnly = True
             If hidden.Contains(CStr(RealColumnIndex(c.Index))) Then c.Visible = False
             If dataFormat IsNot Nothing AndAlso dataFormat.ContainsKey(c.DataPropertyName) Then c.DefaultCellStyle.Format = dataFormat(c.DataPropertyName)

@@ -131,6 +131,9 @@ Public Class MyGridTests
             Assert.True(g.CheckedCell(0, 2))
             Assert.True(g.Checked(0))
             Assert.Equal(1, g.FindRow(3, "y"))
+            g.SetDropDown(1, New ArrayList From {New CboItem("a"), New CboItem("b", 2)})
+            Assert.IsType(Of DataGridViewComboBoxColumn)(g.Columns(0))
+            Assert.Equal("b", g.Text(1, 1))
             Assert.Equal(-1, g.FindRow(3, "z"))
 
             g.Text(1, 2) = True
