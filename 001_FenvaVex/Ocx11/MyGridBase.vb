@@ -29,7 +29,6 @@ Public Class MyGridBase
     Private ReadOnly m_oCheckedRows As New HashSet(Of Object)
     Private m_bChkMultiSelect As Boolean
     Private m_bAutoSort As Boolean = True
-    Private m_oCombo As ComboBox
 
     Public Sub New()
         MyBase.New()
@@ -634,39 +633,31 @@ Public Class MyGridBase
         MyBase.OnKeyDown(e)
     End Sub
 
+    ''' <summary>A check box (with ClickCellToChecked) or a drop-down pick is committed at once.</summary>
     Protected Overrides Sub OnCurrentCellDirtyStateChanged(ByVal e As EventArgs)
         MyBase.OnCurrentCellDirtyStateChanged(e)
-        If ClickCellToChecked AndAlso IsCurrentCellDirty AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then
+        If Not IsCurrentCellDirty Then Return
+        If (ClickCellToChecked AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell) OrElse TypeOf CurrentCell Is DataGridViewComboBoxCell Then
             CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
     End Sub
 
     Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
         MyBase.OnEditingControlShowing(e)
-        If m_oCombo IsNot Nothing Then RemoveHandler m_oCombo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
-        m_oCombo = TryCast(e.Control, ComboBox)
-        If m_oCombo IsNot Nothing Then
-            If StyleOf(Columns(CurrentCell.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.CESGridCboText Then
-                m_oCombo.DropDownStyle = ComboBoxStyle.DropDown
-            End If
-            AddHandler m_oCombo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
+        Dim cb As ComboBox = TryCast(e.Control, ComboBox)
+        If cb IsNot Nothing AndAlso StyleOf(Columns(CurrentCell.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.CESGridCboText Then
+            cb.DropDownStyle = ComboBoxStyle.DropDown
         End If
     End Sub
 
-    Private Sub Combo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
-        Dim cb As ComboBox = DirectCast(sender, ComboBox)
-        If CurrentCell Is Nothing Then Return
-        Dim col As DataGridViewColumn = Columns(CurrentCell.ColumnIndex)
-        CurrentCell.Value = cb.SelectedItem
-        CommitEdit(DataGridViewDataErrorContexts.Commit)
-        RaiseComboChanged(CurrentCell.RowIndex, col, cb.SelectedIndex)
-    End Sub
-
-    Friend Sub RaiseComboChanged(ByVal row As Integer, ByVal col As DataGridViewColumn, ByVal index As Integer)
+    ''' <summary>The user's pick in a drop-down cell raises SelectedIndexChanged with the item's data.</summary>
+    Private Sub RaiseComboChanged(ByVal row As Integer, ByVal col As DataGridViewComboBoxColumn)
+        Dim t As String = Text(row, RealColumnIndex(col.Index))
+        Dim index As Integer = col.Items.IndexOf(t)
         Dim data As Object = Nothing
         Dim l As ArrayList = Nothing
         If index >= 0 AndAlso m_oItemData.TryGetValue(col, l) AndAlso index < l.Count Then data = l(index)
-        RaiseEvent SelectedIndexChanged(row, RealColumnIndex(col.Index), data, Text(row, RealColumnIndex(col.Index)))
+        RaiseEvent SelectedIndexChanged(row, RealColumnIndex(col.Index), data, t)
     End Sub
 
     ''' <summary>A value not among a drop-down's items is shown as it is rather than failing.</summary>
@@ -678,7 +669,12 @@ Public Class MyGridBase
     ''' <summary>Keeps the checks of the "_chkMultiSelect" column across a re-sort of bound rows.</summary>
     Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
         MyBase.OnCellValueChanged(e)
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso Columns(e.ColumnIndex).Name = ChkColName Then
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+        Dim combo As DataGridViewComboBoxColumn = TryCast(Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If combo IsNot Nothing AndAlso IsCurrentCellInEditMode AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then
+            RaiseComboChanged(e.RowIndex, combo)
+        End If
+        If Columns(e.ColumnIndex).Name = ChkColName Then
             Dim key As Object = RowKey(Rows(e.RowIndex))
             If ToBool(Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then m_oCheckedRows.Add(key) Else m_oCheckedRows.Remove(key)
         End If
