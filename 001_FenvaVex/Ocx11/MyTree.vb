@@ -9,11 +9,12 @@ Public Class MyTree
 
     Private m_bLeafOnly As Boolean
     Private m_bChecking As Boolean
+    Private ReadOnly m_oOpen As New HashSet(Of TreeNode)
 
     ''' <summary>
     ''' Adds a node under the node keyed <paramref name="parentKey"/> (at the top when empty or not
     ''' found) and returns it. <paramref name="icon"/> is an image key of ImageList;
-    ''' <paramref name="expand"/> (True or "True") opens the parent so the node shows;
+    ''' <paramref name="expand"/> (True or "True") opens the node once it has children;
     ''' <paramref name="bold"/> and <paramref name="ensureVisible"/> set its font and scroll it into
     ''' view; <paramref name="color"/> is its text colour; <paramref name="index"/> its place (-1: last).
     ''' </summary>
@@ -34,7 +35,8 @@ Public Class MyTree
         Dim parent As TreeNode = If(parentKey Is Nothing, Nothing, GetNode(CStr(parentKey)))
         Dim list As TreeNodeCollection = If(parent Is Nothing, Nodes, parent.Nodes)
         If index >= 0 AndAlso index <= list.Count Then list.Insert(index, node) Else list.Add(node)
-        If parent IsNot Nothing AndAlso IsTrue(expand) Then parent.Expand()
+        If IsTrue(expand) Then m_oOpen.Add(node)
+        If parent IsNot Nothing AndAlso m_oOpen.Contains(parent) Then parent.Expand()
         If ensureVisible Then node.EnsureVisible()
         Return node
     End Function
@@ -62,11 +64,14 @@ Public Class MyTree
     ''' <summary>Removes the node keyed <paramref name="key"/> with its children.</summary>
     Public Sub Remove(ByVal key As Object)
         Dim node As TreeNode = GetNode(key)
-        If node IsNot Nothing Then node.Remove()
+        If node Is Nothing Then Return
+        node.Remove()
+        m_oOpen.Remove(node)
     End Sub
 
     Public Sub Clear()
         Nodes.Clear()
+        m_oOpen.Clear()
     End Sub
 
     <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>

@@ -14,6 +14,7 @@ Public Class ControlTests
         Assert.Equal("Field 2", tv.GetNode("F2").Text)
         Assert.Equal("T1", tv.GetNode("F2").Parent.Name)
         Assert.Equal("F0", tv.GetNode("T1").Nodes(0).Name)
+        Assert.True(tv.GetNode("T1").IsExpanded)
         Assert.Equal(2, tv.Nodes.Count)
         Assert.Equal("7", tv.GetKeyByNode(tv.GetNode(7)))
 
