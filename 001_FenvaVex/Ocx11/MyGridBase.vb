@@ -135,8 +135,10 @@ Public Class MyGridBase
     Private Sub ApplySortMode(ByVal c As DataGridViewColumn)
         If TypeOf c Is DataGridViewCheckBoxColumn Then
             c.SortMode = DataGridViewColumnSortMode.NotSortable
-        ElseIf Not m_bAutoSort AndAlso c.SortMode <> DataGridViewColumnSortMode.NotSortable Then
+        ElseIf Not m_bAutoSort AndAlso c.SortMode = DataGridViewColumnSortMode.Automatic Then
             c.SortMode = DataGridViewColumnSortMode.Programmatic
+        ElseIf m_bAutoSort AndAlso c.SortMode = DataGridViewColumnSortMode.Programmatic Then
+            c.SortMode = DataGridViewColumnSortMode.Automatic
         End If
     End Sub
 
