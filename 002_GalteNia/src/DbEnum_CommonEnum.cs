@@ -435,7 +435,10 @@ public enum CESEnum_StdFldOp
 public enum CESEnum_StdFormControlType
 {
     Checkbox = 0,
-    Radiobox = 1
+    Radiobox = 1,
+    // The names the Excel add-in uses.
+    StdFormControlType_CheckBox = Checkbox,
+    StdFormControlType_OptionButton = Radiobox
 }
 
 public enum CESEnum_AclType//ok

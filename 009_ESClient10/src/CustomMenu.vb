@@ -46,6 +46,16 @@ Public Class CustomMenu
         InvalidateCutBar(4)
     End Sub
 
+    ''' <summary>The built-in tabs and commands ask their callbacks (getTabVisible ...) again.</summary>
+    Public Shared Sub dealExlMenu()
+        Invalidate()
+    End Sub
+
+    ''' <summary>The paste commands ask getPasteVisible and the like again.</summary>
+    Public Shared Sub DealExlMenuPaste()
+        Invalidate()
+    End Sub
+
     Private Shared Sub InvalidateCutBar(ByVal bar As Integer)
         RibbonXControl.InvalidateControl("Bar_" & bar)
         For i As Integer = 0 To CustomUI.CutSlots - 1

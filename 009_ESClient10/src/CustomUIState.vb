@@ -145,4 +145,50 @@ Public Class CustomUIState
     Public Shared Function PasteVOnly() As Boolean
         Return m_bPasteVOnly
     End Function
+
+    ''' <summary>Whether the active book may be printed (the print menus follow it).</summary>
+    Public Shared Property PrintEnabled As Boolean = True
+
+    ''' <summary>The recent templates, "keys|names", after the Design menu's two commands.</summary>
+    Public Shared Sub createTmpRecent(ByVal lists As String)
+        FillEntries(getNode("TopMenu_" & CInt(CESEnum_TopMenu.Design)), 2, "TmpRecent_", lists, Integer.MaxValue)
+    End Sub
+    ''' <summary>The recent fill templates, "keys|names", after the Reports menu's two commands.</summary>
+    Public Shared Sub createCaseRecent(ByVal lists As String)
+        FillEntries(getNode("TopMenu_" & CInt(CESEnum_TopMenu.Reports)), 2, "CaseRecent_", lists, Integer.MaxValue)
+    End Sub
+    ''' <summary>The shortcuts, "keys|names".</summary>
+    Public Shared Sub createShortCut(ByVal lists As String)
+        FillEntries(getNode("Bar_2"), 0, "Bar_2_", lists, CustomUI.CutSlots)
+    End Sub
+    ''' <summary>The rules the book offers as commands, "ids|names|types".</summary>
+    Public Shared Sub createRuleCut(ByVal lists As String)
+        FillEntries(getNode("Bar_3"), 0, "Bar_3_", lists, CustomUI.CutSlots)
+    End Sub
+    ''' <summary>The operator groups of the book, "ids|names".</summary>
+    Public Shared Sub createGrpCut(ByVal lists As String)
+        FillEntries(getNode("Bar_4"), 0, "Bar_4_", lists, CustomUI.CutSlots)
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the entries of parent after its first keep children: one per comma-separated key of
+    ''' lists ("keys|names[|types]"), at most max, with the name as its label.
+    ''' </summary>
+    Private Shared Sub FillEntries(ByVal parent As XmlElement, ByVal keep As Integer, ByVal prefix As String, ByVal lists As String, ByVal max As Integer)
+        While parent.ChildNodes.Count > keep
+            parent.RemoveChild(parent.ChildNodes(keep))
+        End While
+        Dim parts As String() = If(lists, "").Split("|"c)
+        If parts(0) = "" Then Return
+        Dim keys As String() = parts(0).Split(","c)
+        For i As Integer = 0 To Math.Min(keys.Length, max) - 1
+            Dim e As XmlElement = parent.OwnerDocument.CreateElement("button")
+            e.SetAttribute("id", prefix & i)
+            e.SetAttribute("key", keys(i))
+            e.SetAttribute("CustomLabel", If(parts.Length > 1, parts(1).Split(","c)(i), keys(i)))
+            If parts.Length > 2 Then e.SetAttribute("type", parts(2).Split(","c)(i))
+            e.SetAttribute("Visible", "1")
+            parent.AppendChild(e)
+        Next
+    End Sub
 End Class

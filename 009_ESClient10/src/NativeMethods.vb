@@ -25,6 +25,14 @@ Friend Class NativeMethods
     Friend Shared Function GetForegroundWindow() As IntPtr
     End Function
 
+    <DllImport("user32.dll", CharSet:=CharSet.Auto)>
+    Friend Shared Function FindWindow(ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    End Function
+
+    <DllImport("user32.dll", CharSet:=CharSet.Auto)>
+    Friend Shared Function FindWindowEx(ByVal hwndParent As Int32, ByVal hwndChildAfter As Int32, ByVal lpszClass As String, ByVal lpszWindow As String) As Int32
+    End Function
+
     <DllImport("user32.dll")>
     Friend Shared Function SetForegroundWindow(ByVal hWnd As Int32) As Boolean
     End Function

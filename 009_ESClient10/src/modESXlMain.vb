@@ -9,6 +9,8 @@ Public Module modESXlMain
     Public g_newConnState As New CESTypeConnState
     Public g_oEMnew As cESM
     Public goUser As ESUser
+    ''' <summary>The application's settings; late bound until ESHome holds WorkSectionPromptStyle.</summary>
+    Public g_oHome As Object
     ''' <summary>The xlOperator; late bound, as its callers use it (get_sheetId).</summary>
     Public g_oOperator As Object
     ''' <summary>The ESXlMain controller; late bound while most of its pieces are out of the build.</summary>

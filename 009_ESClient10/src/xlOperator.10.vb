@@ -461,7 +461,7 @@ Partial Public Class xlOperator
     ''' first and applied again afterwards, unless notSetStyle is set.
     ''' </summary>
     Private Sub addLinkByCell(ByVal sh As Excel.Worksheet _
-                          , ByVal cell As Excel.Range, ByVal path As String, ByVal display As String _
+                          , ByVal cell As Excel.Range, ByVal path As String, Optional ByVal display As String = "" _
                           , Optional ByVal linkFile As Boolean = False _
                           , Optional ByVal notSetStyle As Boolean = False)
         ' The cell text is cleared so the hyperlink's display text replaces it.

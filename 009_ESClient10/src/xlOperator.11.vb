@@ -310,7 +310,7 @@ Partial Public Class xlOperator
         If bEnableEvent Then EnableEvent(True)
     End Sub
 
-    Public Sub SetRngLocked(ByVal sheetID As Integer, ByVal r1 As Integer, ByVal r2 As Integer, ByVal c1 As Integer, ByVal c2 As Integer, ByVal locked As Boolean, ByVal isSingleCell As Boolean, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = CESEnum_SetPromptStyleType.Hidden) Implements IOperator.SetRngLocked
+    Public Sub SetRngLocked(ByVal sheetID As Integer, ByVal r1 As Integer, ByVal r2 As Integer, ByVal c1 As Integer, ByVal c2 As Integer, ByVal locked As Boolean, Optional ByVal isSingleCell As Boolean = False, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = CESEnum_SetPromptStyleType.Hidden) Implements IOperator.SetRngLocked
         Dim wks As Microsoft.Office.Interop.Excel.Worksheet = DirectCast(m_oXl.ActiveWorkbook.Worksheets(sheetID), Microsoft.Office.Interop.Excel.Worksheet)
         Dim rng As Microsoft.Office.Interop.Excel.Range = wks.Range(wks.Cells(r1, c1), wks.Cells(r2, c2))
         LockRng(rng, isSingleCell, locked, setPromptStyleType)

@@ -160,7 +160,7 @@ Partial Public Class xlOperator
         End If
     End Sub
 
-    Friend Function LockRng(ByVal rng As Excel.Range, ByVal isSingleCell As Boolean, ByVal locked As Boolean, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = CESEnum_SetPromptStyleType.OnlyCommit) As Boolean
+    Friend Function LockRng(ByVal rng As Excel.Range, Optional ByVal isSingleCell As Boolean = False, Optional ByVal locked As Boolean = False, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = CESEnum_SetPromptStyleType.OnlyCommit) As Boolean
 
         Try
 

@@ -6,6 +6,7 @@ Imports Microsoft.Office.Interop
 Partial Public Class xlOperator
     Inherits System.runtime.InteropServices.StandardOleMarshalObject
     Implements IOperator
+    Implements IMacroHelper
     Private Sub GetFilesInXlsxFile(fileMaps As Dictionary(Of String, String), path As String) ' fileMaps: picture file name to shape name, path: folder of the picture files
         Try
             Dim vTemp As String = System.IO.Path.GetTempFileName

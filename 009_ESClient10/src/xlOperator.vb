@@ -12,7 +12,7 @@ Partial Public Class xlOperator
     Public Const ClassId As String = "b7b776c8-856b-4584-acf6-f167bdefdd3e"
     Public Const InterfaceId As String = "85555649-2043-4811-aa3a-27ea15f0e1a5"
     Public Const EventsId As String = "9cab79e6-05cb-476f-9c5f-abc9e58690e7"
-    Public Event ButtonClick()
+    Public Event ButtonClick(ByVal para As String)
     Public Event afterLogout()
     Public Event OnPasteVOnly()
 

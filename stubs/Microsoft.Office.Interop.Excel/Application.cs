@@ -26,7 +26,7 @@ namespace Microsoft.Office.Interop.Excel
         event AppEvents_SheetSelectionChangeEventHandler SheetSelectionChange;
     }
 
-    public class Application : AppEvents_Event
+    public partial class Application : AppEvents_Event
     {
         public Application()
         {

@@ -42,7 +42,7 @@ namespace Microsoft.Office.Interop.Excel
         public IEnumerator GetEnumerator() { return Ordered().GetEnumerator(); }
     }
 
-    public class Window
+    public partial class Window
     {
         private readonly Workbook m_wb;
 

@@ -80,7 +80,7 @@ namespace Microsoft.Office.Interop.Excel
         public IEnumerator GetEnumerator() { return m_items.ToArray().GetEnumerator(); }
     }
 
-    public class Workbook
+    public partial class Workbook
     {
         private readonly Application m_app;
         internal readonly XLWorkbook Xl;

@@ -12,12 +12,23 @@ namespace Microsoft.Office.Interop.Excel
         xlSheetVeryHidden = 2
     }
 
-    public class Worksheet
+    public partial class Worksheet
     {
         internal readonly IXLWorksheet Xl;
         private readonly Workbook m_wb;
 
-        internal Worksheet(Workbook wb, IXLWorksheet x) { m_wb = wb; Xl = x; }
+        internal Worksheet(Workbook wb, IXLWorksheet x) { m_wb = wb; Xl = x; Shapes = new Shapes(this); }
+
+        public Shapes Shapes { get; private set; }
+
+        /// <summary>The cell at a point given in points from the sheet's top left corner.</summary>
+        internal Range CellAt(double left, double top)
+        {
+            int r = 1, c = 1;
+            for (double y = Xl.Row(1).Height; y <= top; y += Xl.Row(r).Height) r++;
+            for (double x = Xl.Column(1).Width * 7.5; x <= left; x += Xl.Column(c).Width * 7.5) c++;
+            return new Range(this, r, c, r, c);
+        }
 
         public Workbook Parent { get { return m_wb; } }
         public Application Application { get { return m_wb.Application; } }
@@ -74,7 +85,7 @@ namespace Microsoft.Office.Interop.Excel
         public void Select(object Replace = null) { Activate(); }
     }
 
-    public class Range : IEnumerable
+    public partial class Range : IEnumerable
     {
         private readonly Worksheet m_sh;
 
@@ -97,23 +108,30 @@ namespace Microsoft.Office.Interop.Excel
         public Range Cells { get { return this; } }
 
         /// <summary>The cell at the 1-based row and column inside this range.</summary>
-        public Range this[object RowIndex, object ColumnIndex]
+        public Range this[object RowIndex, object ColumnIndex = null]
         {
             get
             {
+                if (ColumnIndex == null)
+                {
+                    // One index counts the cells row by row.
+                    int i = Convert.ToInt32(RowIndex) - 1, w = LastColumn - Column + 1;
+                    return this[i / w + 1, i % w + 1];
+                }
                 int r = Row + Convert.ToInt32(RowIndex) - 1, c = Column + Convert.ToInt32(ColumnIndex) - 1;
                 return new Range(m_sh, r, c, r, c);
             }
         }
 
-        public string Address
+        /// <summary>A1 style, absolute unless told otherwise.</summary>
+        public string Address(object RowAbsolute = null, object ColumnAbsolute = null, object ReferenceStyle = null, object External = null, object RelativeTo = null)
         {
-            get
-            {
-                string a = "$" + XLHelper.GetColumnLetterFromNumber(Column) + "$" + Row;
-                if (Count == 1) return a;
-                return a + ":$" + XLHelper.GetColumnLetterFromNumber(LastColumn) + "$" + LastRow;
-            }
+            bool ra = RowAbsolute == null || Convert.ToBoolean(RowAbsolute), ca = ColumnAbsolute == null || Convert.ToBoolean(ColumnAbsolute);
+            Func<int, int, string> one = (r, c) => (ca ? "$" : "") + XLHelper.GetColumnLetterFromNumber(c) + (ra ? "$" : "") + r;
+            string a = one(Row, Column);
+            if (Count > 1) a += ":" + one(LastRow, LastColumn);
+            if (External != null && Convert.ToBoolean(External)) a = "[" + m_sh.Parent.Name + "]" + m_sh.Name + "!" + a;
+            return a;
         }
 
         private IXLCell Cell(int r, int c) { return m_sh.Xl.Cell(r, c); }
@@ -189,7 +207,11 @@ namespace Microsoft.Office.Interop.Excel
             }
         }
 
-        public bool MergeCells { get { return MergeArea.Count > 1; } }
+        public object MergeCells
+        {
+            get { return MergeArea.Count > 1; }
+            set { if (Convert.ToBoolean(value)) Merge(); else { m_sh.Xl.Range(Row, Column, LastRow, LastColumn).Unmerge(); m_sh.Parent.Saved = false; } }
+        }
 
         public void Merge(object Across = null) { m_sh.Xl.Range(Row, Column, LastRow, LastColumn).Merge(); m_sh.Parent.Saved = false; }
 

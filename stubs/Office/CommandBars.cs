@@ -36,9 +36,20 @@ namespace Microsoft.Office.Core
         }
     }
 
+    public delegate void _CommandBarButtonEvents_ClickEventHandler(CommandBarButton Ctrl, ref bool CancelDefault);
+
     public class CommandBarButton : CommandBarControl
     {
         public MsoButtonStyle Style { get; set; }
+
+        public event _CommandBarButtonEvents_ClickEventHandler Click;
+
+        /// <summary>Clicks the button, as a user does.</summary>
+        public void Execute()
+        {
+            bool cancel = false;
+            if (Click != null) Click(this, ref cancel);
+        }
     }
 
     public class CommandBarPopup : CommandBarControl
@@ -109,8 +120,15 @@ namespace Microsoft.Office.Core
     {
         private readonly List<CommandBar> m_bars = new List<CommandBar>();
 
-        /// <summary>The host's menu bar, the first bar it has.</summary>
-        public CommandBars() { Add("Worksheet Menu Bar"); }
+        /// <summary>The host's menu bar, the first bar it has, and the cell's right-click menu.</summary>
+        public CommandBars()
+        {
+            Add("Worksheet Menu Bar");
+            // The cells' right-click menu with Excel's Copy (19) and Paste (22).
+            CommandBar cell = Add("Cell");
+            cell.Controls.Add(MsoControlType.msoControlButton, 19).Caption = "Copy";
+            cell.Controls.Add(MsoControlType.msoControlButton, 22).Caption = "Paste";
+        }
 
         public CommandBar ActiveMenuBar { get { return m_bars[0]; } }
 
