@@ -501,7 +501,13 @@ public enum  CESEnum_ExportFileType
 {
     WordOrExcelOnly = 0,
     PdfOnly = 1,
-    All = 2
+    All = 2,
+    // The Excel add-in's kinds of export: the book as a spreadsheet, as the report's PDF, as the
+    // opinion PDF (which keeps the spreadsheet beside it), or as the local file it is.
+    Z_Excel = WordOrExcelOnly,
+    Z_Pdf_Report = PdfOnly,
+    Z_Pdf_Opinion = 3,
+    LocalFile = 4
 }
 //. 回退输出文件类型（回退输出文件类型)
 
