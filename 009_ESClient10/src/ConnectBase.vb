@@ -16,8 +16,9 @@ Public Class ConnectBase
 
 #Region "连接"
     ''' <summary>
-    ''' After OnConnection: tells the Excel version apart, shows the menus logged out and makes the
-    ''' controller that runs the menu commands on Excel's thread.
+    ''' After OnConnection: tells the Excel version apart, starts logged out with the menus to
+    ''' match, and makes the controller that runs the menu commands on Excel's thread and the Excel
+    ''' operator (which macros get from GetXlOperator).
     ''' </summary>
     Public Sub OnConnect()
         Dim ver As Double = Val(m_oXl.Version)
@@ -27,7 +28,9 @@ Public Class ConnectBase
         g_bEqualOrGreaterExcel2016 = ver >= 16
         g_bIsWps = m_oXl.Caption.ToUpper.Contains("WPS")
         g_bRibbonX = g_bEqualOrGreaterExcel2007
+        g_newConnState = New CESTypeConnState
         g_oXlMain = New ESXlMain()
+        g_oOperator = New xlOperator()
         LoginStateChanged(False)
     End Sub
 

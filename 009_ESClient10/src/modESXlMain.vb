@@ -11,7 +11,7 @@ Public Module modESXlMain
     Public goUser As ESUser
     ''' <summary>The application's settings; late bound until ESHome holds WorkSectionPromptStyle.</summary>
     Public g_oHome As Object
-    ''' <summary>The xlOperator; late bound, as its callers use it (get_sheetId).</summary>
+    ''' <summary>The xlOperator, made on connection; late bound, as its callers use it (get_sheetId).</summary>
     Public g_oOperator As Object
     ''' <summary>The ESXlMain controller; late bound while most of its pieces are out of the build.</summary>
     Public g_oXlMain As Object

@@ -127,34 +127,56 @@ namespace Microsoft.Office.Interop.Excel
         internal Names(Workbook wb, Worksheet sh) { m_wb = wb; m_sh = sh; }
         private IXLDefinedNames X { get { return m_sh == null ? m_wb.Xl.DefinedNames : m_sh.Xl.DefinedNames; } }
 
-        public int Count { get { return X.Count(); } }
+        /// <summary>A workbook's names include those of its sheets, as in Excel.</summary>
+        private List<Name> All()
+        {
+            List<Name> l = X.Select(x => new Name(m_wb, this, x)).ToList();
+            if (m_sh == null) foreach (Worksheet w in m_wb.Worksheets) l.AddRange(w.Names.All());
+            return l;
+        }
+
+        public int Count { get { return All().Count; } }
+
+        /// <summary>"Sheet!name" names a name of that sheet, as in Excel.</summary>
+        private Names Scope(ref string name)
+        {
+            int p = name.LastIndexOf('!');
+            if (p < 0) return this;
+            string sh = name.Substring(0, p).Trim('\'');
+            name = name.Substring(p + 1);
+            return new Names(m_wb, m_wb.Worksheets[sh]);
+        }
 
         /// <summary>RefersTo is "=Sheet!$A$1:$B$2" (or a range).</summary>
         public Name Add(object Name, object RefersTo = null)
         {
             string n = Convert.ToString(Name);
-            if (X.Contains(n)) X.Delete(n);
+            Names s = Scope(ref n);
+            if (s.X.Contains(n)) s.X.Delete(n);
             Range r = RefersTo as Range;
             string refs = r != null ? "'" + r.Worksheet.Name + "'!" + r.Address() : Convert.ToString(RefersTo).TrimStart('=');
-            X.Add(n, refs);
+            s.X.Add(n, refs);
             m_wb.Saved = false;
-            return new Name(m_wb, this, X.DefinedName(n));
+            return new Name(m_wb, s, s.X.DefinedName(n));
         }
 
         public Name Item(object Index)
         {
-            string s = Index as string;
-            if (s == null) return new Name(m_wb, this, X.ElementAt(Convert.ToInt32(Index) - 1));
-            if (!X.Contains(s)) throw new ArgumentException("No name " + s);
-            return new Name(m_wb, this, X.DefinedName(s));
+            string n = Index as string;
+            if (n == null) return All()[Convert.ToInt32(Index) - 1];
+            Names s = Scope(ref n);
+            if (!s.X.Contains(n)) throw new ArgumentException("No name " + Index);
+            return new Name(m_wb, s, s.X.DefinedName(n));
         }
+
+        internal Worksheet Sheet { get { return m_sh; } }
 
         [System.Runtime.CompilerServices.IndexerName("_Default")]
         public Name this[object Index] { get { return Item(Index); } }
 
         internal void Remove(string n) { X.Delete(n); m_wb.Saved = false; }
 
-        public IEnumerator GetEnumerator() { return X.Select(x => new Name(m_wb, this, x)).ToList().GetEnumerator(); }
+        public IEnumerator GetEnumerator() { return All().GetEnumerator(); }
     }
 
     public class Name
@@ -165,7 +187,15 @@ namespace Microsoft.Office.Interop.Excel
         internal Name(Workbook wb, Names parent, IXLDefinedName x) { m_wb = wb; m_parent = parent; m_x = x; }
 
         /// <summary>A sheet's own name reads "Sheet!name", as in Excel.</summary>
-        public string Name_ { get { return m_x.Name; } }
+        public string Name_
+        {
+            get
+            {
+                if (m_parent.Sheet == null) return m_x.Name;
+                string sh = m_parent.Sheet.Name;
+                return (sh.All(char.IsLetterOrDigit) ? sh : "'" + sh + "'") + "!" + m_x.Name;
+            }
+        }
         public string RefersTo { get { return "=" + m_x.RefersTo; } }
 
         /// <summary>The range the name points at; an error when it points nowhere.</summary>

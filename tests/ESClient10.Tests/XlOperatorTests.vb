@@ -1,0 +1,49 @@
+Imports ExcelHost
+Imports Microsoft.Office.Interop
+Imports Xunit
+
+''' <summary>
+''' The Excel operator a macro gets from the add-in (GetXlOperator) working on the host's workbook.
+''' </summary>
+<Collection("addin")>
+Public Class XlOperatorTests
+    Implements IDisposable
+
+    Private ReadOnly m_oHost As AddinHost
+    Private ReadOnly m_oBook As Excel.Workbook
+    Private ReadOnly m_oOp As Object
+
+    Public Sub New()
+        m_oHost = New AddinHost(New Excel.Application(), "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+        m_oHost.Start()
+        m_oBook = m_oHost.App.Workbooks.Add()
+        m_oOp = m_oHost.Call("GetXlOperator")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_oHost.Stop()
+    End Sub
+
+    <Fact>
+    Public Sub MacroMergesRunsOfEqualValuesDownAColumnButNotEmptyOnes()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        sh.Range("C2").Value = "A"
+        sh.Range("C3").Value = "A"
+        sh.Range("C6").Value = "B"
+        m_oOp.setMerge(2, 1, 2, 3, 6, 3)
+        Assert.Equal("$C$2:$C$3", sh.Range("C2").MergeArea.Address())
+        Assert.Equal("$C$4", sh.Range("C4").MergeArea.Address())
+        Assert.Equal("$C$6", sh.Range("C6").MergeArea.Address())
+    End Sub
+
+    <Fact>
+    Public Sub MacroProtectsTheActiveSheetAndTheBookStructure()
+        Dim other As Excel.Worksheet = m_oBook.Worksheets.Add()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        sh.Activate()
+        Assert.True(m_oOp.ProtectBook("*", "pw", True, False))
+        Assert.True(sh.ProtectContents)
+        Assert.False(other.ProtectContents)
+        Assert.True(m_oBook.ProtectStructure)
+    End Sub
+End Class
