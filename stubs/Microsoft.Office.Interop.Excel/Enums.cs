@@ -3,24 +3,23 @@ namespace Microsoft.Office.Interop.Excel
 {
     public enum XlDirection { xlDown = -4121, xlToLeft = -4159, xlToRight = -4161, xlUp = -4162 }
 
-    public enum XlPaperSize { xlPaperLetter = 1, xlPaperA3 = 8, xlPaperA4 = 9, xlPaperA5 = 11 }
+    public enum XlPaperSize { xlPaperA4 = 9 }
 
-    public enum XlCellType { xlCellTypeFormulas = -4123, xlCellTypeConstants = 2, xlCellTypeBlanks = 4, xlCellTypeLastCell = 11, xlCellTypeVisible = 12, xlCellTypeAllValidation = -4174 }
+    public enum XlCellType { xlCellTypeFormulas = -4123, xlCellTypeVisible = 12, xlCellTypeAllValidation = -4174 }
 
     public enum XlCalculation { xlCalculationAutomatic = -4105, xlCalculationManual = -4135, xlCalculationSemiautomatic = 2 }
 }
 
 namespace Microsoft.Office.Interop.Excel
 {
-    public enum Constants { xlLeft = -4131, xlRight = -4152, xlCenter = -4108, xlTop = -4160, xlBottom = -4107, xlGeneral = 1 }
-    public enum XlApplicationInternational { xlDecimalSeparator = 3, xlGeneralFormatName = 26 }
+    public enum Constants { xlRight = -4152 }
+    public enum XlApplicationInternational { xlGeneralFormatName = 26 }
     public enum XlBordersIndex { xlEdgeLeft = 7, xlEdgeTop = 8, xlEdgeBottom = 9, xlEdgeRight = 10, xlInsideVertical = 11, xlInsideHorizontal = 12 }
     public enum XlCopyPictureFormat { xlBitmap = 2, xlPicture = -4147 }
     public enum XlPictureAppearance { xlPrinter = 2, xlScreen = 1 }
     public enum XlCutCopyMode { xlCopy = 1, xlCut = 2 }
     public enum XlDVAlertStyle { xlValidAlertStop = 1, xlValidAlertWarning = 2, xlValidAlertInformation = 3 }
-    public enum XlDVType { xlValidateInputOnly = 0, xlValidateWholeNumber = 1, xlValidateDecimal = 2, xlValidateList = 3, xlValidateDate = 4, xlValidateTime = 5, xlValidateTextLength = 6, xlValidateCustom = 7 }
-    public enum XlFormatConditionOperator { xlBetween = 1, xlNotBetween = 2, xlEqual = 3, xlNotEqual = 4, xlGreater = 5, xlLess = 6, xlGreaterEqual = 7, xlLessEqual = 8 }
+    public enum XlDVType { xlValidateList = 3, xlValidateTime = 5, xlValidateTextLength = 6, xlValidateCustom = 7 }
     public enum XlEnableSelection { xlNoRestrictions = 0, xlUnlockedCells = 1, xlNoSelection = -4142 }
     public enum XlFileFormat { xlWorkbookNormal = -4143, xlOpenXMLWorkbook = 51, xlOpenXMLWorkbookMacroEnabled = 52 }
     public enum XlFilterAction { xlFilterInPlace = 1, xlFilterCopy = 2 }
@@ -31,6 +30,4 @@ namespace Microsoft.Office.Interop.Excel
     public enum XlReferenceStyle { xlA1 = 1, xlR1C1 = -4150 }
     public enum XlSearchDirection { xlNext = 1, xlPrevious = 2 }
     public enum XlSearchOrder { xlByRows = 1, xlByColumns = 2 }
-    public enum XlLookAt { xlWhole = 1, xlPart = 2 }
-    public enum XlFindLookIn { xlFormulas = -4123, xlValues = -4163 }
 }

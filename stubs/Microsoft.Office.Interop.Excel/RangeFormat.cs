@@ -96,11 +96,6 @@ namespace Microsoft.Office.Interop.Excel
             get { return Same(c => c.WorksheetRow().Height); }
             set { for (int r = Row; r <= LastRow; r++) m_sh.Xl.Row(r).Height = Convert.ToDouble(value); Changed(); }
         }
-        public object ColumnWidth
-        {
-            get { return m_sh.Xl.Column(Column).Width; }
-            set { for (int c = Column; c <= LastColumn; c++) m_sh.Xl.Column(c).Width = Convert.ToDouble(value); Changed(); }
-        }
         public object Hidden
         {
             get { return IsWholeColumns ? (object)m_sh.Xl.Column(Column).IsHidden : m_sh.Xl.Row(Row).IsHidden; }

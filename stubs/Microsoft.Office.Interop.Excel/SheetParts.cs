@@ -43,11 +43,9 @@ namespace Microsoft.Office.Interop.Excel
         private readonly XLHyperlink m_h;
         internal Hyperlink(Worksheet sh, XLHyperlink h) { m_sh = sh; m_h = h; }
         public string Address { get { return m_h.IsExternal ? m_h.ExternalAddress.OriginalString : ""; } set { m_h.ExternalAddress = new Uri(value, UriKind.RelativeOrAbsolute); } }
-        public string SubAddress { get { return m_h.InternalAddress ?? ""; } }
         public string TextToDisplay { get { return m_h.Cell.GetString(); } set { m_h.Cell.Value = value; } }
         public Range Range { get { return m_sh.Range(m_h.Cell.Address.ToString()); } }
         public Microsoft.Office.Core.MsoHyperlinkType Type { get { return Microsoft.Office.Core.MsoHyperlinkType.msoHyperlinkRange; } }
-        public void Delete() { m_h.Delete(); }
     }
 
     /// <summary>The data validation of a range (Excel keeps one per cell).</summary>
@@ -71,9 +69,6 @@ namespace Microsoft.Office.Interop.Excel
                     case XLAllowedValues.Time: return (int)XlDVType.xlValidateTime;
                     case XLAllowedValues.TextLength: return (int)XlDVType.xlValidateTextLength;
                     case XLAllowedValues.Custom: return (int)XlDVType.xlValidateCustom;
-                    case XLAllowedValues.Date: return (int)XlDVType.xlValidateDate;
-                    case XLAllowedValues.WholeNumber: return (int)XlDVType.xlValidateWholeNumber;
-                    case XLAllowedValues.Decimal: return (int)XlDVType.xlValidateDecimal;
                     default: return 0;
                 }
             }
@@ -102,7 +97,6 @@ namespace Microsoft.Office.Interop.Excel
         public void Delete() { IXLDataValidation v = V; if (v != null) m_r.Worksheet.Xl.DataValidations.Delete(x => x == v); }
 
         public object Value { get { return true; } }
-        public object Formula1 { get { IXLDataValidation v = V; return v == null ? "" : "=" + v.MinValue; } }
         public object AlertStyle
         {
             get { IXLDataValidation v = V; return v == null ? 1 : v.ErrorStyle == XLErrorStyle.Information ? 3 : v.ErrorStyle == XLErrorStyle.Warning ? 2 : 1; }
@@ -323,8 +317,11 @@ namespace Microsoft.Office.Interop.Excel
             string dir = Environment.GetEnvironmentVariable("ES_PRINT_DIR") ?? System.IO.Path.GetTempPath();
             string f = System.IO.Path.Combine(dir, System.IO.Path.GetFileNameWithoutExtension(Name) + (sh == null ? "" : "-" + sh.Name) + ".print.xlsx");
             using (XLWorkbook x = new XLWorkbook())
+            {
                 foreach (Worksheet w in Worksheets)
                     if (sh == null || w == sh) w.Xl.CopyTo(x, w.Name);
+                x.SaveAs(f);
+            }
             Printed.Add(f);
         }
 
@@ -346,7 +343,6 @@ namespace Microsoft.Office.Interop.Excel
     {
         public string Name { get; internal set; }
         public string Path { get; internal set; }
-        public string FullName { get { return System.IO.Path.Combine(Path, Name); } }
         public bool Installed { get; set; }
     }
 
