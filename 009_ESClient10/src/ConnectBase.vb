@@ -134,20 +134,11 @@ Public Class ConnectBase
     End Function
 
     ''' <summary>
-    ''' The menus of a login state, as xlOperator.LoginMenuStateChanged sets them for the command
-    ''' bars; the ribbon then asks its callbacks again.
+    ''' The menus of a login state, as the Excel operator sets them (no recent lists yet); the
+    ''' ribbon then asks its callbacks again.
     ''' </summary>
     Private Sub LoginStateChanged(ByVal bLogin As Boolean)
-        Dim isDesigner As Boolean = False
-        CustomUIState.Visible(CESEnum_MenuPara.Login) = Not bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.Logout) = bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.MyWork) = bLogin
-        CustomUIState.Visible(CESEnum_TopMenu.Design) = isDesigner
-        CustomUIState.Visible(CESEnum_MenuPara.TmpNew) = isDesigner
-        CustomUIState.Visible(CESEnum_MenuPara.TmpOpen) = isDesigner
-        CustomUIState.Visible(CESEnum_TopMenu.Reports) = bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.FillSelect) = bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.CaseSaveAs) = bLogin
+        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, False, "", "", "")
         CustomMenu.Invalidate()
     End Sub
 #End Region
