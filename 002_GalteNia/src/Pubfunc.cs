@@ -949,17 +949,6 @@ public static partial class Pubfunc
         }
         return (splitChar + itemList + splitChar).IndexOf(splitChar + itemName + splitChar, StringComparison.OrdinalIgnoreCase) >= 0;
     }
-
-    /// <summary>
-    /// Appends item to the splitChar-separated itemList; with allowRepeat false an item already in
-    /// the list is not added again.
-    /// </summary>
-    public static void AppItemToList(object item, ref string itemList, string splitChar = ",", bool allowRepeat = true)
-    {
-        string s = Convert.ToString(item);
-        if (!allowRepeat && ItemExists(s, itemList, splitChar)) return;
-        itemList = string.IsNullOrEmpty(itemList) ? s : itemList + splitChar + s;
-    }
     #region 系统内置方法增加方法
 
     /// <summary>
