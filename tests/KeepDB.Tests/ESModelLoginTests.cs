@@ -16,6 +16,7 @@ public class ESModelLoginTests : IDisposable
     public void Dispose()
     {
         Exec("delete from ES_User where UserLogin=?", Login);
+        Exec("delete from ES_AgentSet where UserId=9901");
         Exec("update ES_Home set PwdValidDays=0 where Id=1");
     }
 
@@ -33,7 +34,7 @@ public class ESModelLoginTests : IDisposable
 
     private static bool SignIn(string pwd, CESTypeConnRet ret, ref CESTypeConnState st, string newPwd = "")
     {
-        CESTypeConnApplyInfo a = new CESTypeConnApplyInfo() { server = "127.0.0.1", port = 3306, db = "ESApp", loginName = Login, pwd = pwd, AppNo = 1 };
+        CESTypeConnApplyInfo a = new CESTypeConnApplyInfo() { server = DBSettings.Server, port = DBSettings.Port, db = "ESApp", loginName = Login, pwd = pwd, AppNo = 1 };
         a.changePwd = newPwd != "";
         a.newPwd = newPwd;
         return new ESUserConnRepo().GetInitConn(a, ret, ref st);
@@ -92,5 +93,35 @@ public class ESModelLoginTests : IDisposable
         CESTypeConnRet ret = new CESTypeConnRet();
         Assert.False(SignIn("pw1", ret, ref st));
         Assert.Equal(CESEnum_LoginErrResult.kLoginAcctCanNotUse, ret.loginErrResult);
+    }
+
+    [Fact]
+    public void WorkingOnBehalfNeedsTheAgentSetting()
+    {
+        CESTypeConnState st = null;
+        Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
+        ESSessionRepo ses = new ESSessionRepo();
+        ses.Connect(st);
+        Assert.False(ses.OnBehalf(st.loginInfo.sesId, 1));
+        Exec("insert into ES_AgentSet (UserId,ClientUserId) values (9901,1)");
+        Assert.True(ses.OnBehalf(st.loginInfo.sesId, 1));
+    }
+
+    [Fact]
+    public void FirstLoginPasswordChangeNeedsTheOldPasswordAndClearsTheMark()
+    {
+        Exec("update ES_User set MustChgPwd=1 where UserLogin=?", Login);
+        CESTypeConnState st = null;
+        Assert.True(SignIn("pw1", new CESTypeConnRet(), ref st));
+        ESUserRepo users = new ESUserRepo();
+        users.Connect(st);
+        bool must = false;
+        Assert.True(users.CheckMustChgPwd(9901, ref must));
+        Assert.True(must);
+        Assert.False(users.ChgPwd("bad", "pw3", Login, null, false));
+        Assert.True(users.ChgPwd("pw1", "pw3", Login, null, false));
+        Assert.True(users.CheckMustChgPwd(9901, ref must));
+        Assert.False(must);
+        Assert.True(SignIn("pw3", new CESTypeConnRet(), ref st));
     }
 }
