@@ -29,7 +29,6 @@ Public Class MyGridBase
     Private ReadOnly m_oCheckedRows As New HashSet(Of Object)
     Private m_bChkMultiSelect As Boolean
     Private m_bAutoSort As Boolean = True
-    Private m_oCombo As ComboBox
 
     Public Sub New()
         MyBase.New()
@@ -136,8 +135,10 @@ Public Class MyGridBase
     Private Sub ApplySortMode(ByVal c As DataGridViewColumn)
         If TypeOf c Is DataGridViewCheckBoxColumn Then
             c.SortMode = DataGridViewColumnSortMode.NotSortable
-        ElseIf Not m_bAutoSort AndAlso c.SortMode <> DataGridViewColumnSortMode.NotSortable Then
+        ElseIf Not m_bAutoSort AndAlso c.SortMode = DataGridViewColumnSortMode.Automatic Then
             c.SortMode = DataGridViewColumnSortMode.Programmatic
+        ElseIf m_bAutoSort AndAlso c.SortMode = DataGridViewColumnSortMode.Programmatic Then
+            c.SortMode = DataGridViewColumnSortMode.Automatic
         End If
     End Sub
 
@@ -199,7 +200,7 @@ Public Class MyGridBase
         c.HeaderText = header
         c.Name = "col" & Columns.Count
         If width > 0 Then c.Width = width Else c.Visible = False
-        c.ReadOnly = (editStyle = MyGrid.CESEnum_GridColEditStyle.ReadOnly)
+        c.ReadOnly = (editStyle = MyGrid.CESEnum_GridColEditStyle.None)
         c.DefaultCellStyle.Alignment = alignment
         c.DefaultCellStyle.WrapMode = If(wrap, DataGridViewTriState.True, DataGridViewTriState.False)
         If format <> "" Then
@@ -220,10 +221,13 @@ Public Class MyGridBase
         Return RealColumnIndex(c.Index)
     End Function
 
-    ''' <summary>Fills the items of drop-down column <paramref name="col"/> from CboItem entries.</summary>
+    ''' <summary>
+    ''' Fills the items of column <paramref name="col"/> from CboItem entries; a column of another
+    ''' kind becomes a drop-down column first, keeping its header, width, values and place.
+    ''' </summary>
     Public Sub SetDropDown(ByVal col As Integer, ByVal items As ArrayList)
         Dim c As DataGridViewComboBoxColumn = TryCast(Columns(ColumnIndex(col)), DataGridViewComboBoxColumn)
-        If c Is Nothing Then Return
+        If c Is Nothing Then c = ToComboColumn(Columns(ColumnIndex(col)))
         c.Items.Clear()
         Dim data As New ArrayList
         For Each o As Object In items
@@ -238,6 +242,32 @@ Public Class MyGridBase
         Next
         m_oItemData(c) = data
     End Sub
+
+    Private Function ToComboColumn(ByVal old As DataGridViewColumn) As DataGridViewComboBoxColumn
+        Dim c As New DataGridViewComboBoxColumn()
+        c.DisplayStyle = DataGridViewComboBoxDisplayStyle.ComboBox
+        c.FlatStyle = FlatStyle.Flat
+        c.Name = old.Name
+        c.HeaderText = old.HeaderText
+        c.Width = old.Width
+        c.Visible = old.Visible
+        c.ReadOnly = old.ReadOnly
+        c.SortMode = old.SortMode
+        c.DefaultCellStyle = old.DefaultCellStyle
+        Dim idx As Integer = old.Index
+        Dim values As New List(Of Object)
+        For Each r As DataGridViewRow In Rows
+            values.Add(r.Cells(idx).Value)
+        Next
+        Columns.RemoveAt(idx)
+        m_oStyles.Remove(old)
+        Columns.Insert(idx, c)
+        m_oStyles(c) = MyGrid.CESEnum_GridColEditStyle.Combo
+        For i As Integer = 0 To values.Count - 1
+            Rows(i).Cells(idx).Value = values(i)
+        Next
+        Return c
+    End Function
 
     Public Sub SetColumnWidth(ByVal col As Integer, ByVal width As Integer)
         Dim c As DataGridViewColumn = Columns(ColumnIndex(col))
@@ -283,7 +313,7 @@ Public Class MyGridBase
         Dim hidden As New HashSet(Of String)((If(hiddenCols, "")).Split(","c).Select(Function(s) s.Trim()))
         For Each c As DataGridViewColumn In Columns
             If c.Name = ChkColName Then Continue For
-            m_oStyles(c) = If(TypeOf c Is DataGridViewCheckBoxColumn, MyGrid.CESEnum_GridColEditStyle.CheckBox, MyGrid.CESEnum_GridColEditStyle.ReadOnly)
+            m_oStyles(c) = If(TypeOf c Is DataGridViewCheckBoxColumn, MyGrid.CESEnum_GridColEditStyle.CheckBox, MyGrid.CESEnum_GridColEditStyle.None)
             c.ReadOnly = True
             If hidden.Contains(CStr(RealColumnIndex(c.Index))) Then c.Visible = False
             If dataFormat IsNot Nothing AndAlso dataFormat.ContainsKey(c.DataPropertyName) Then c.DefaultCellStyle.Format = dataFormat(c.DataPropertyName)
@@ -605,39 +635,31 @@ Public Class MyGridBase
         MyBase.OnKeyDown(e)
     End Sub
 
+    ''' <summary>A check box (with ClickCellToChecked) or a drop-down pick is committed at once.</summary>
     Protected Overrides Sub OnCurrentCellDirtyStateChanged(ByVal e As EventArgs)
         MyBase.OnCurrentCellDirtyStateChanged(e)
-        If ClickCellToChecked AndAlso IsCurrentCellDirty AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then
+        If Not IsCurrentCellDirty Then Return
+        If (ClickCellToChecked AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell) OrElse TypeOf CurrentCell Is DataGridViewComboBoxCell Then
             CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
     End Sub
 
     Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
         MyBase.OnEditingControlShowing(e)
-        If m_oCombo IsNot Nothing Then RemoveHandler m_oCombo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
-        m_oCombo = TryCast(e.Control, ComboBox)
-        If m_oCombo IsNot Nothing Then
-            If StyleOf(Columns(CurrentCell.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.CESGridCboText Then
-                m_oCombo.DropDownStyle = ComboBoxStyle.DropDown
-            End If
-            AddHandler m_oCombo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
+        Dim cb As ComboBox = TryCast(e.Control, ComboBox)
+        If cb IsNot Nothing AndAlso StyleOf(Columns(CurrentCell.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.CESGridCboText Then
+            cb.DropDownStyle = ComboBoxStyle.DropDown
         End If
     End Sub
 
-    Private Sub Combo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
-        Dim cb As ComboBox = DirectCast(sender, ComboBox)
-        If CurrentCell Is Nothing Then Return
-        Dim col As DataGridViewColumn = Columns(CurrentCell.ColumnIndex)
-        CurrentCell.Value = cb.SelectedItem
-        CommitEdit(DataGridViewDataErrorContexts.Commit)
-        RaiseComboChanged(CurrentCell.RowIndex, col, cb.SelectedIndex)
-    End Sub
-
-    Friend Sub RaiseComboChanged(ByVal row As Integer, ByVal col As DataGridViewColumn, ByVal index As Integer)
+    ''' <summary>The user's pick in a drop-down cell raises SelectedIndexChanged with the item's data.</summary>
+    Private Sub RaiseComboChanged(ByVal row As Integer, ByVal col As DataGridViewComboBoxColumn)
+        Dim t As String = Text(row, RealColumnIndex(col.Index))
+        Dim index As Integer = col.Items.IndexOf(t)
         Dim data As Object = Nothing
         Dim l As ArrayList = Nothing
         If index >= 0 AndAlso m_oItemData.TryGetValue(col, l) AndAlso index < l.Count Then data = l(index)
-        RaiseEvent SelectedIndexChanged(row, RealColumnIndex(col.Index), data, Text(row, RealColumnIndex(col.Index)))
+        RaiseEvent SelectedIndexChanged(row, RealColumnIndex(col.Index), data, t)
     End Sub
 
     ''' <summary>A value not among a drop-down's items is shown as it is rather than failing.</summary>
@@ -649,7 +671,12 @@ Public Class MyGridBase
     ''' <summary>Keeps the checks of the "_chkMultiSelect" column across a re-sort of bound rows.</summary>
     Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
         MyBase.OnCellValueChanged(e)
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso Columns(e.ColumnIndex).Name = ChkColName Then
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+        Dim combo As DataGridViewComboBoxColumn = TryCast(Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If combo IsNot Nothing AndAlso IsCurrentCellInEditMode AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then
+            RaiseComboChanged(e.RowIndex, combo)
+        End If
+        If Columns(e.ColumnIndex).Name = ChkColName Then
             Dim key As Object = RowKey(Rows(e.RowIndex))
             If ToBool(Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then m_oCheckedRows.Add(key) Else m_oCheckedRows.Remove(key)
         End If
