@@ -16,8 +16,9 @@ Public Class ConnectBase
 
 #Region "连接"
     ''' <summary>
-    ''' After OnConnection: tells the Excel version apart, shows the menus logged out and makes the
-    ''' controller that runs the menu commands on Excel's thread.
+    ''' After OnConnection: tells the Excel version apart, starts logged out with the menus to
+    ''' match, and makes the controller that runs the menu commands on Excel's thread and the Excel
+    ''' operator (which macros get from GetXlOperator).
     ''' </summary>
     Public Sub OnConnect()
         Dim ver As Double = Val(m_oXl.Version)
@@ -27,7 +28,9 @@ Public Class ConnectBase
         g_bEqualOrGreaterExcel2016 = ver >= 16
         g_bIsWps = m_oXl.Caption.ToUpper.Contains("WPS")
         g_bRibbonX = g_bEqualOrGreaterExcel2007
+        g_newConnState = New CESTypeConnState
         g_oXlMain = New ESXlMain()
+        g_oOperator = New xlOperator()
         LoginStateChanged(False)
     End Sub
 
@@ -131,20 +134,11 @@ Public Class ConnectBase
     End Function
 
     ''' <summary>
-    ''' The menus of a login state, as xlOperator.LoginMenuStateChanged sets them for the command
-    ''' bars; the ribbon then asks its callbacks again.
+    ''' The menus of a login state, as the Excel operator sets them (no recent lists yet); the
+    ''' ribbon then asks its callbacks again.
     ''' </summary>
     Private Sub LoginStateChanged(ByVal bLogin As Boolean)
-        Dim isDesigner As Boolean = False
-        CustomUIState.Visible(CESEnum_MenuPara.Login) = Not bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.Logout) = bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.MyWork) = bLogin
-        CustomUIState.Visible(CESEnum_TopMenu.Design) = isDesigner
-        CustomUIState.Visible(CESEnum_MenuPara.TmpNew) = isDesigner
-        CustomUIState.Visible(CESEnum_MenuPara.TmpOpen) = isDesigner
-        CustomUIState.Visible(CESEnum_TopMenu.Reports) = bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.FillSelect) = bLogin
-        CustomUIState.Visible(CESEnum_MenuPara.CaseSaveAs) = bLogin
+        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, False, "", "", "")
         CustomMenu.Invalidate()
     End Sub
 #End Region
