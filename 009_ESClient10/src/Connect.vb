@@ -375,7 +375,7 @@ exit_here:
                 '过滤掉合并单元格内的 非 源格
                 If Not IsMerged(rngC) AndAlso rngC.Value IsNot Nothing AndAlso
                     Not String.IsNullOrEmpty(rngC.Value) Then
-                    PubFunc.f_appItemToList(rngC.Value.ToString(), strValue, split, True)
+                    PubFunc.AppItemToList(rngC.Value.ToString(), strValue, split, True)
 
                 End If
 
