@@ -5,30 +5,35 @@ public partial class cSocket
 {
     partial void OnClientRemoved(string key, bool notify)
     {
-        cMsgInfoNew mi;
+        cMsgInfoNew mi = null;
 
-        try
+        // In finally: a receive thread that RemoveSocketClient aborts on another thread still ends what it began.
+        try { }
+        finally
         {
-            if (notify)
+            try
             {
-                mi = new cMsgInfoNew();
-                mi.MsgInfo.ESop = CESEnum_IMesop.esopSesTerminate;
-
-                mi.UserInfo = (Global.g_DBAgent.GetOne(key.Split(':')[0], int.Parse(key.Split(':')[1])));
-
-                if (mi.UserInfo != null)
+                if (notify)
                 {
-                    modMQ.Enqueue(mi);
+                    mi = new cMsgInfoNew();
+                    mi.MsgInfo.ESop = CESEnum_IMesop.esopSesTerminate;
+
+                    mi.UserInfo = (Global.g_DBAgent.GetOne(key.Split(':')[0], int.Parse(key.Split(':')[1])));
                 }
             }
-        }
-        catch (Exception ex)
-        {
-            modLogFile.WriteLog_("客户端 " + key + " 关闭失败,原因:" + ex.Message);
-        }
+            catch (Exception ex)
+            {
+                modLogFile.WriteLog_("客户端 " + key + " 关闭失败,原因:" + ex.Message);
+            }
 
 
-        //清理数据库
-        Global.g_DBAgent.DeleteUserInfo(key);
+            //清理数据库,再通知其他用户
+            Global.g_DBAgent.DeleteUserInfo(key);
+
+            if (mi != null && mi.UserInfo != null)
+            {
+                modMQ.Enqueue(mi);
+            }
+        }
     }
 }
