@@ -1,6 +1,16 @@
 ''' <summary>The forms' group box.</summary>
 Public Class MyGroupBox
     Inherits GroupBox
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    ''' <summary>The designers create it with their components container, which disposes it.</summary>
+    Public Sub New(ByVal container As System.ComponentModel.IContainer)
+        MyBase.New()
+        container.Add(Me)
+    End Sub
 End Class
 
 ''' <summary>The forms' tool strip.</summary>
