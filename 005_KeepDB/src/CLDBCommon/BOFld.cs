@@ -62,8 +62,6 @@ namespace CLDBCommon
         private readonly List<object> m_lSources = new List<object>();
         private readonly List<Enum_FldValueState> m_lStates = new List<Enum_FldValueState>();
 
-        public int ValueCount { get { return m_lValues.Count; } }
-
         public object Value(int i, bool oldValue = false)
         {
             List<object> l = oldValue ? m_lOldValues : m_lValues;

@@ -38,10 +38,8 @@ namespace CLDBCommon
         }
 
         public bool eof { get { return m_iPos >= m_lRows.Count; } }
-        public bool bof { get { return m_iPos <= 0; } }
         public int rowCount { get { return m_lRows.Count; } }
         public int fieldCount { get { return m_lNames.Count; } }
-        public int AbsolutePosition { get { return m_iPos; } }
 
         public void MoveNext() { if (m_iPos < m_lRows.Count) m_iPos++; }
         public void MoveFirst() { m_iPos = 0; }
@@ -130,9 +128,6 @@ namespace CLDBCommon
         public Indexed<object> fields { get { return new Indexed<object>(get_fields); } }
         public Indexed<string> fieldsText { get { return new Indexed<string>(get_fieldsText); } }
         public Indexed<int> fieldsInt { get { return new Indexed<int>(get_fieldsInt); } }
-        public Indexed<double> fieldsDouble { get { return new Indexed<double>(get_fieldsDouble); } }
-        public Indexed<DateTime> fieldsDate { get { return new Indexed<DateTime>(get_fieldsDate); } }
-        public Indexed<bool> fieldIsNull { get { return new Indexed<bool>(get_fieldIsNull); } }
         public Indexed<string> fieldName { get { return new Indexed<string>(c => get_fieldName(Convert.ToInt32(c))); } }
         public Indexed<ESDataTypes> fieldType { get { return new Indexed<ESDataTypes>(c => get_fieldType(Convert.ToInt32(c))); } }
         public Indexed<int> fieldScale { get { return new Indexed<int>(c => get_fieldScale(Convert.ToInt32(c))); } }

@@ -78,7 +78,6 @@ namespace CLDBCommon
         public string get_op(int i) { return m_lItems[i].Op; }
         public int itemDataType(int i) { return (int)m_lItems[i].DataType; }
         public bool itemPlainText(int i) { return _Flag(m_lItems[i].Plains, 0); }
-        public bool itemIsNull(int i) { return _Flag(m_lItems[i].Nulls, 0); }
 
         public bool get_IsNull(int row, int i) { return _Flag(m_lItems[i].Nulls, row); }
         public bool get_IsPlainText(int row, int i) { return _Flag(m_lItems[i].Plains, row); }
