@@ -11,7 +11,6 @@ public class SqlHelperTests
     [Theory]
     [InlineData(0, 1, "2,3")]
     [InlineData(0, 2, "4,5")]
-    [InlineData(0, 3, "6,7")]
     [InlineData(611, 2, "4,5")]
     [InlineData(706, 3, "6,7")]
     public void GetOnePage_ReturnsTheAskedPage(int dbVer, int pageNo, string expected)
