@@ -1,13 +1,10 @@
 // Stand-in for CoESDBWrapperLib.cESDBWrapperReg, the COM object through which the client registers
-// its server connection for the other programs of the session (the Excel add-in, offline work). It
-// keeps the registered connection in this process.
+// its server connection for the other programs of the session (the Excel add-in, offline work). No
+// other program of the session runs here: it checks the connection it is given and keeps nothing.
 namespace CoESDBWrapperLib
 {
     public class cESDBWrapperReg
     {
-        /// <summary>The connection registered last: server, port, db, token, isLocal, isWeb, language, sesId, clnVersion.</summary>
-        public static object[] Registered;
-
         public int errNumber;
         public string errDescription = "";
 
@@ -31,7 +28,6 @@ namespace CoESDBWrapperLib
                 errDescription = "No server or database to register";
                 return false;
             }
-            Registered = new object[] { server, port, db, token, isLocal, isWeb, language, sesId, clnVersion };
             return true;
         }
     }
