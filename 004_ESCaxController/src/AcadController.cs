@@ -298,10 +298,8 @@ namespace ESCaxController
         public bool RefreshTable(string tableNames, string dbFileName)
         {
             bool ret = true;
-            // The add-in takes the database file first and the table names second, the reverse of
-            // this method's parameters. UpdateTable passes them in the other order.
             m_oAddInObject.GetType().InvokeMember("RefreshTable", BindingFlags.InvokeMethod,
-                                                  null, m_oAddInObject, new object[] { dbFileName, tableNames });
+                                                  null, m_oAddInObject, new object[] { tableNames, dbFileName });
             return ret;
         }
 

@@ -173,7 +173,7 @@ namespace ESCaxController
 
         public bool RefreshTable(string tableNames, string dbFileName)
         {
-            Invoke(m_oAddInObject, "RefreshTable", BindingFlags.InvokeMethod, dbFileName, tableNames);
+            Invoke(m_oAddInObject, "RefreshTable", BindingFlags.InvokeMethod, tableNames, dbFileName);
             return true;
         }
 

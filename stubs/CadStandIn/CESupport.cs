@@ -45,7 +45,7 @@ namespace CadStandIn
         }
 
         /// <summary>Reads the named tables of the open drawing into the local database file.</summary>
-        public void RefreshTable(string dbFile, string tableNames)
+        public void RefreshTable(string tableNames, string dbFile)
         {
             Log("RefreshTable", tableNames, dbFile);
         }
