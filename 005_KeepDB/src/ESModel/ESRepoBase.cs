@@ -1,3 +1,4 @@
+using System;
 using CLDBCommon;
 
 /// <summary>
@@ -12,5 +13,20 @@ public abstract class ESRepoBase : BaseDBOperator
         IDBAccessor a = DBHelper.CreateDba(st, otherDB);
         if (a == null) throw new ESDBException("Cannot connect to the database " + (string.IsNullOrEmpty(otherDB) ? st.db : otherDB));
         m_oDba = a;
+    }
+
+    /// <summary>Runs a statement; false, with the error kept, when it fails.</summary>
+    protected internal bool _Exec(string sql, cESParams ps)
+    {
+        try
+        {
+            m_oDba.ExecSql(ref sql, ps);
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
     }
 }

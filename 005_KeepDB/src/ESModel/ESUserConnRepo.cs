@@ -149,18 +149,4 @@ public class ESUserConnRepo : ESRepoBase
         SetErr(msg, CESEnum_ErrType.Customed);
         return false;
     }
-
-    private bool _Exec(string sql, cESParams ps)
-    {
-        try
-        {
-            m_oDba.ExecSql(ref sql, ps);
-            return true;
-        }
-        catch (Exception ex)
-        {
-            SetErr(ex);
-            return false;
-        }
-    }
 }

@@ -168,18 +168,4 @@ public class ESUserRepo : ESRepoBase
             return "";
         }
     }
-
-    internal bool _Exec(string sql, cESParams ps)
-    {
-        try
-        {
-            m_oDba.ExecSql(ref sql, ps);
-            return true;
-        }
-        catch (Exception ex)
-        {
-            SetErr(ex);
-            return false;
-        }
-    }
 }
