@@ -1,7 +1,5 @@
 Imports CLDBCommon
 Imports ExcelHost
-Imports System.Windows.Forms
-Imports Xunit
 
 ''' <summary>
 ''' The add-in as the Excel host stand-in loads it: startup and ribbon (J1), shutdown (J2), login

@@ -1,6 +1,5 @@
 Imports ExcelHost
 Imports Microsoft.Office.Interop
-Imports Xunit
 
 ''' <summary>
 ''' The Excel operator a macro gets from the add-in (GetXlOperator) working on the host's workbook.

@@ -1,6 +1,4 @@
-Imports System.Windows.Forms
 Imports FenvaVex
-Imports Xunit
 
 Public Class EchoErrorTests
     ''' <summary>

@@ -1,5 +1,4 @@
 Imports FenvaVex
-Imports Xunit
 
 Public Class ResourceTests
     <Fact>

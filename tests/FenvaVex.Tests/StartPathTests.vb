@@ -1,7 +1,5 @@
-Imports System.Windows.Forms
 Imports CLDBCommon
 Imports FenvaVex
-Imports Xunit
 
 ''' <summary>
 ''' The client's start path (Main's login, the main window, its menu) against the ES database of
