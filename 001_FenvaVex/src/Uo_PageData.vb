@@ -47,6 +47,7 @@ Public Class Uo_PageData
         chkMulti.Text = ResourceControl.LoadResString("R60004", "多选")
         chkPreview.Text = ResourceControl.LoadResString("R60005", "预览")
         chkStatistic.Text = ResourceControl.LoadResString("R60006", "统计")
+        btnFirst.Name = "btnFirst" : btnPrev.Name = "btnPrev" : btnNext.Name = "btnNext" : btnLast.Name = "btnLast"
         For Each b As Button In {btnFirst, btnPrev, btnNext, btnLast}
             b.Width = 30
         Next
@@ -229,7 +230,7 @@ Public Class Uo_PageData
     End Sub
 
     ''' <summary>Asks the owner for page n; a page outside 1 to the page count is not asked for.</summary>
-    Public Sub GoPage(ByVal n As Integer)
+    Private Sub GoPage(ByVal n As Integer)
         If n < 1 OrElse n > m_nPageCount Then
             txtPage.Text = CStr(m_nPageIndex)
             Return
