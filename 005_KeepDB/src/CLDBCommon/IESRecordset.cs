@@ -126,7 +126,7 @@ namespace CLDBCommon
 
         // The indexed views the VB callers use: rs.fields(i), rs.fieldsText("x") ...
         public Indexed<object> fields { get { return new Indexed<object>(get_fields); } }
-        public Indexed<string> fieldsText { get { return new Indexed<string>(get_fieldsText); } }
+        public Indexed<string> fieldsText { get { return new Indexed<string>(get_fieldsText, (c, d) => get_fields(c) == null ? Convert.ToString(d) : get_fieldsText(c)); } }
         public Indexed<int> fieldsInt { get { return new Indexed<int>(get_fieldsInt); } }
         public Indexed<string> fieldName { get { return new Indexed<string>(c => get_fieldName(Convert.ToInt32(c))); } }
         public Indexed<ESDataTypes> fieldType { get { return new Indexed<ESDataTypes>(c => get_fieldType(Convert.ToInt32(c))); } }
@@ -136,8 +136,11 @@ namespace CLDBCommon
         public sealed class Indexed<T>
         {
             private readonly Func<object, T> m_fGet;
-            internal Indexed(Func<object, T> get) { m_fGet = get; }
+            private readonly Func<object, object, T> m_fGetOr;
+            internal Indexed(Func<object, T> get, Func<object, object, T> getOr = null) { m_fGet = get; m_fGetOr = getOr; }
             public T this[object col] { get { return m_fGet(col); } }
+            /// <summary>The value, or nullValue where the field is null: rs.fieldsText("x", "").</summary>
+            public T this[object col, object nullValue] { get { return m_fGetOr(col, nullValue); } }
         }
     }
 }
