@@ -1,0 +1,129 @@
+using System;
+using System.Text;
+using CLDBCommon;
+
+/// <summary>
+/// The database tables the application defines (ES_Dt, ES_DtFld), and which templates place them
+/// (ES_v_RTTS).
+/// </summary>
+public class ESDBTableRepo : ESRepoBase
+{
+    private const string cstDtCols = "d.DtId as Id,d.DtName as Name,d.RealName,d.DsId,isnull(s.DsName,'') as FdsName,isnull(s.DbmsType,0) as FdsDbmsType,d.Catalog,d.Schem,d.LinkName,d.IsView,d.Created,d.CanMap,d.CreTime";
+    private const string cstFldCols = "FldId as Id,No,FldName as Name,RealName,BaseType,DataType,InnerType,L,IsPk,NotNull,IsVirtual,Expr,PicType";
+
+    /// <summary>The tables filter lets through, with their fields when withFlds, and the templates placing them when withRts.</summary>
+    public ESDBTables GetAll(CESType_FilterTable filter, bool withFlds, bool withRts)
+    {
+        cESParams ps = new cESParams();
+        StringBuilder w = new StringBuilder(" where 1=1");
+        if (filter != null)
+        {
+            if (filter.createdOnly) w.Append(" and d.Created=1");
+            if (filter.noView) w.Append(" and d.IsView=0");
+            if (filter.tableType == 1) w.Append(" and d.DsId=0");
+            if (filter.tableType == 2) w.Append(" and d.DsId<>0");
+            if (!string.IsNullOrEmpty(filter.fdsName))
+            {
+                w.Append(" and s.DsName=?");
+                ps.SetValue(-1, "DsName", filter.fdsName, ESDataTypes.ESDtString);
+            }
+            if (!string.IsNullOrEmpty(filter.rtId))
+            {
+                w.Append(" and d.DtId in (select DtId from ES_Rtt where RtId=?)");
+                ps.SetValue(-1, "RtId", filter.rtId, ESDataTypes.ESDtString);
+            }
+            if (!string.IsNullOrEmpty(filter.dtNames))
+            {
+                string[] ns = filter.dtNames.Split(',');
+                w.Append(" and d.DtName in (");
+                for (int i = 0; i < ns.Length; i++)
+                {
+                    w.Append(i == 0 ? "?" : ",?");
+                    ps.SetValue(-1, "DtName" + i, ns[i].Trim(), ESDataTypes.ESDtString);
+                }
+                w.Append(")");
+            }
+        }
+        return _GetAll(w.ToString(), ps, withFlds, withRts);
+    }
+
+    /// <summary>The table with this id (with its fields); Nothing and the error when there is none.</summary>
+    public ESDBTable GetOne(int dtId)
+    {
+        return _GetOne(" where d.DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, dtId), true, false);
+    }
+
+    /// <summary>The table of this name; Nothing and the error when there is none.</summary>
+    public ESDBTable GetOne(string name, bool withFlds, bool withRts = false, bool other = false)
+    {
+        return _GetOne(" where d.DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, name), withFlds, withRts);
+    }
+
+    private ESDBTable _GetOne(string where, cESParams ps, bool withFlds, bool withRts)
+    {
+        ESDBTables ts = _GetAll(where, ps, withFlds, withRts);
+        if (ts == null) return null;
+        if (ts.Count == 0)
+        {
+            SetErr("数据表不存在", CESEnum_ErrType.Customed);
+            return null;
+        }
+        return ts[0];
+    }
+
+    private ESDBTables _GetAll(string where, cESParams ps, bool withFlds, bool withRts)
+    {
+        try
+        {
+            ESDBTables ts = new ESDBTables();
+            using (IESRecordset rs = m_oDba.ExecQuery("select " + cstDtCols + " from ES_Dt d left join ES_DataSource s on s.DsId=d.DsId" + where + " order by d.DtName", ps))
+                for (; !rs.eof; rs.MoveNext())
+                    ts.Add(ESModelRow.Fill(new ESDBTable(), rs));
+            foreach (ESDBTable t in ts)
+            {
+                cESParams p = ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.Id);
+                if (withFlds)
+                    using (IESRecordset rs = m_oDba.ExecQuery("select " + cstFldCols + " from ES_DtFld where DtId=? order by No,FldId", p))
+                        for (; !rs.eof; rs.MoveNext())
+                            t.Fields.Add(ESModelRow.Fill(new ESDBField(), rs));
+                if (withRts)
+                    using (IESRecordset rs = m_oDba.ExecQuery("select distinct RtId from ES_Rtt where DtId=?", p))
+                        for (; !rs.eof; rs.MoveNext())
+                            t.MapByRtIds += (t.MapByRtIds == "" ? "" : ",") + rs.get_fieldsText("RtId");
+                t.MapByRtNames = t.MapByRtIds;
+            }
+            return ts;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>Whether a table of this name is defined.</summary>
+    public bool CheckDtExist(string dtName)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery("select DtId from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, dtName)))
+            return !rs.eof;
+    }
+
+    /// <summary>
+    /// Removes the table definition and its fields, dropping the real table when it was created;
+    /// refused while a template places the table.
+    /// </summary>
+    public bool Delete(int dtId)
+    {
+        ESDBTable t = GetOne(dtId);
+        if (t == null) return false;
+        using (IESRecordset rs = m_oDba.ExecQuery("select RtId from ES_Rtt where DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, dtId)))
+            if (!rs.eof)
+            {
+                SetErr("数据表" + t.Name + "已用于模板" + rs.get_fieldsText("RtId") + "，不能删除", CESEnum_ErrType.Customed);
+                return false;
+            }
+        cESParams ps = ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, dtId);
+        if (t.Created && t.DsId == 0 && !t.IsView && !_Exec("drop table [" + (t.RealName == "" ? t.Name : t.RealName) + "]", null)) return false;
+        return _Exec("delete from ES_DtFld where DtId=?", ps) && _Exec("delete from ES_Dt where DtId=?", ps);
+    }
+}

@@ -1,0 +1,80 @@
+using System;
+using CLDBCommon;
+
+/// <summary>A data type of the application (ES_DataDomain): a name for an inner column type with its base type.</summary>
+public class ESDataDomain
+{
+    public int Id;
+    public string Name = "";
+    public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
+    public string InnerType = "";
+    public int DataLen;
+    public string TimeFmt = "";
+    public bool IsIdentity;
+    public int LocType;
+}
+
+/// <summary>The data types, by index or by name.</summary>
+public class ESDataDomains : ESKeyedList<ESDataDomain>
+{
+    protected override string KeyOf(ESDataDomain d) { return d.Name; }
+    protected override int IdOf(ESDataDomain d) { return d.Id; }
+
+    /// <summary>The first data type of this inner type (as "nvarchar(100)"); Nothing when none.</summary>
+    public ESDataDomain GetByInnerType(string innerType)
+    {
+        return m_lItems.Find(d => string.Equals(d.InnerType, innerType, StringComparison.OrdinalIgnoreCase));
+    }
+}
+
+/// <summary>The data types (ES_DataDomain) and where fields use them (ES_DtFld.InnerType).</summary>
+public class ESDataDomainRepo : ESRepoBase
+{
+    /// <summary>The data types, those whose name contains nameLike when given, in id order.</summary>
+    public ESDataDomains GetAll(string nameLike)
+    {
+        try
+        {
+            ESDataDomains ds = new ESDataDomains();
+            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,LocType from ES_DataDomain where DdName like ? order by DdId",
+                ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, "%" + (nameLike ?? "") + "%")))
+                for (; !rs.eof; rs.MoveNext())
+                    ds.Add(ESModelRow.Fill(new ESDataDomain(), rs));
+            return ds;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>The tables and fields that use the data type name: DtName, FldName.</summary>
+    public IESRecordset GetRefInfo(string name)
+    {
+        try
+        {
+            return m_oDba.ExecQuery("select d.DtName,f.FldName from ES_DtFld f join ES_Dt d on d.DtId=f.DtId join ES_DataDomain t on t.InnerType=f.InnerType where t.DdName=? order by d.DtName,f.FldName",
+                ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, name));
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>Deletes the data type name; refused while a field uses it.</summary>
+    public bool Delete(string name)
+    {
+        IESRecordset rs = GetRefInfo(name);
+        if (rs == null) return false;
+        using (rs)
+            if (!rs.eof)
+            {
+                SetErr("数据类型" + name + "正被" + rs.get_fieldsText("DtName") + "." + rs.get_fieldsText("FldName") + "使用，不能删除", CESEnum_ErrType.Customed);
+                return false;
+            }
+        return _Exec("delete from ES_DataDomain where DdName=?", ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, name));
+    }
+}

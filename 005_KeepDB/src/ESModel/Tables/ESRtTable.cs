@@ -1,0 +1,168 @@
+using System;
+using System.Text;
+using System.Xml;
+
+/// <summary>
+/// A table placed on a template (ES_Rtt, read through ES_v_RTTS): the database table DtId/Name
+/// on sheet SheetId of template RtId, with its fields.
+/// </summary>
+public class ESRtTable
+{
+    public int Id;              // RttId
+    public string RtId = "";
+    public string RtName = "";
+    public int DtId;
+    public string Name = "";    // DtName
+    public string RealName = "";
+    public string RefName = "";
+    public string Alias = "";
+    public int SheetId;
+    public string SheetName = "";
+    public bool Created;
+    public bool Hidden;
+    public int Num;
+    public int Style = 1;
+    public bool Required;
+    public bool ExtDownward;
+    public bool ExtRightward;
+    public string SysFldOrd = "";
+    public string HiddenFlds = "";
+    public bool InLinkServer;
+    public int ErrNumber;
+    public string ErrDescription = "";
+    public ESRtFields Fields = new ESRtFields();
+
+    /// <summary>The table and its fields as an &lt;rtt&gt; element (read back by ESRtTableRepo.FromXml).</summary>
+    public string ToXml()
+    {
+        StringBuilder sb = new StringBuilder();
+        using (XmlWriter w = XmlWriter.Create(sb, new XmlWriterSettings { OmitXmlDeclaration = true }))
+        {
+            w.WriteStartElement("rtt");
+            w.WriteAttributeString("name", Name);
+            w.WriteAttributeString("alias", Alias);
+            w.WriteAttributeString("sheetId", SheetId.ToString());
+            w.WriteAttributeString("style", Style.ToString());
+            w.WriteAttributeString("hidden", Hidden ? "1" : "0");
+            foreach (ESRtField f in Fields)
+            {
+                w.WriteStartElement("rtf");
+                w.WriteAttributeString("name", f.Name);
+                w.WriteAttributeString("baseType", ((int)f.BaseType).ToString());
+                w.WriteAttributeString("l", f.L.ToString());
+                w.WriteAttributeString("rng", f.DataRng);
+                w.WriteEndElement();
+            }
+            w.WriteEndElement();
+        }
+        return sb.ToString();
+    }
+}
+
+/// <summary>A template's tables, by index or by table name.</summary>
+public class ESRtTables : ESKeyedList<ESRtTable>
+{
+    public bool bExport;
+    public bool bPrint;
+    public bool bInitData;
+
+    protected override string KeyOf(ESRtTable t) { return t.Name; }
+    protected override int IdOf(ESRtTable t) { return t.Id; }
+
+    /// <summary>The field with this id (RtfId) in any of the tables; Nothing when none has it.</summary>
+    public ESRtField FindFld(object rtfId)
+    {
+        foreach (ESRtTable t in m_lItems)
+        {
+            ESRtField f = t.Fields.ItemById(rtfId);
+            if (f != null) return f;
+        }
+        return null;
+    }
+
+    /// <summary>
+    /// Whether cell ranges of two fields on one sheet overlap; each overlapping pair goes into
+    /// overlap as "table.field - table.field", one a line.
+    /// </summary>
+    public bool FldsOverlap(ref string overlap)
+    {
+        StringBuilder sb = new StringBuilder();
+        for (int i = 0; i < m_lItems.Count; i++)
+            for (int j = i; j < m_lItems.Count; j++)
+            {
+                ESRtTable a = m_lItems[i], b = m_lItems[j];
+                if (a.SheetId != b.SheetId) continue;
+                for (int x = 0; x < a.Fields.Count; x++)
+                    for (int y = (i == j ? x + 1 : 0); y < b.Fields.Count; y++)
+                    {
+                        ESRtField f = a.Fields[x], g = b.Fields[y];
+                        if (f.Rf == 0 || g.Rf == 0) continue;
+                        if (f.Rf <= g.Rt && g.Rf <= f.Rt && f.Cf <= g.Ct && g.Cf <= f.Ct)
+                            sb.AppendLine(a.Name + "." + f.Name + " - " + b.Name + "." + g.Name);
+                    }
+            }
+        overlap = sb.ToString();
+        return overlap.Length > 0;
+    }
+
+    /// <summary>
+    /// A data filter with each field reference [rtfId] replaced by the field's name, [table].[field]
+    /// when withTable is set.
+    /// </summary>
+    public string ReplaceFilterFlds(string filter, bool withTable)
+    {
+        if (string.IsNullOrEmpty(filter)) return filter;
+        foreach (ESRtTable t in m_lItems)
+            foreach (ESRtField f in t.Fields)
+                filter = filter.Replace("[" + f.Id + "]", withTable ? "[" + t.Name + "].[" + f.Name + "]" : "[" + f.Name + "]");
+        return filter;
+    }
+}
+
+/// <summary>A field of a table on a template (ES_Rtf, read through ES_v_Rtfs) with its cell range.</summary>
+public class ESRtField
+{
+    public int Id;              // RtfId
+    public int RttId;
+    public int FldId;
+    public string DtName = "";
+    public string Name = "";    // FldName
+    public string Alias = "";
+    public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
+    public int L;
+    public int Rf, Cf, Rt, Ct;  // first row, first column, last row, last column
+    public string DataRng = "";
+    public string DataFormat = "";
+    public string TimeFmt = "";
+    public string HeadMark = "";
+    public bool Hidden;
+    public bool NotNull;
+    public string NotNullCond = "";
+    public string Prompt = "";
+    public int GrpNo;
+    public int GrpOrdType;
+    public bool IsFindFld;
+    public bool IsMerge;
+    public string MergeDependFld = "";
+    public bool IsIdentity;
+    public bool IsVirtual;
+    public bool IsSignature;
+    public bool Is2dBarcode;
+    public bool HasBindFld;
+    public string FldIdBinds = "";
+    public string FldLinks = "";
+    public string OpCondSpec = "";
+    public string ListFill = "";
+    public int LinkType;
+    public int StdId;
+    public int StdType;
+    public string StdName = "";
+    public string StdMia = "";
+}
+
+/// <summary>A table's fields, by index or by field name.</summary>
+public class ESRtFields : ESKeyedList<ESRtField>
+{
+    protected override string KeyOf(ESRtField f) { return f.Name; }
+    protected override int IdOf(ESRtField f) { return f.Id; }
+}

@@ -1,0 +1,152 @@
+using System;
+using System.Collections.Generic;
+using System.Text;
+using CLDBCommon;
+
+/// <summary>
+/// The tables placed on templates (ES_Rtt, ES_Rtf; read through the views ES_v_RTTS and es_v_rtfs)
+/// and the creation of their real tables (ES_Dt.Created).
+/// </summary>
+public class ESRtTableRepo : ESRepoBase
+{
+    private const string cstRttCols = "RttId as Id,RtId,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
+    private const string cstRtfCols = "RtfId as Id,RttId,FldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,NotNullCond,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName";
+
+    /// <summary>Works on the local database db of this machine (the client's local copy).</summary>
+    public void ConnectLocal(string db, string key)
+    {
+        m_oDba = DBHelper.CreateDba2Local(db, key);
+        if (m_oDba == null) throw new ESDBException("Cannot connect to the database " + db);
+    }
+
+    /// <summary>The tables on template rtId in their order (Num), with their fields when withFlds.</summary>
+    public ESRtTables GetAll(string rtId, bool withFlds, bool createdOnly = false, bool excludeHidden = false, bool other = false)
+    {
+        return GetAll(new CESType_FilterRtTable { RtId = rtId, CreatedOnly = createdOnly, ExcludeHidden = excludeHidden }, withFlds, false);
+    }
+
+    /// <summary>The tables on the templates of filter.RtId (comma-separated; empty: all templates).</summary>
+    public ESRtTables GetAll(CESType_FilterRtTable filter, bool withFlds, bool other = false)
+    {
+        cESParams ps = new cESParams();
+        StringBuilder w = new StringBuilder(" where 1=1");
+        if (!string.IsNullOrEmpty(filter.RtId))
+        {
+            string[] ids = filter.RtId.Split(',');
+            w.Append(" and RtId in (");
+            for (int i = 0; i < ids.Length; i++)
+            {
+                w.Append(i == 0 ? "?" : ",?");
+                ps.SetValue(-1, "RtId" + i, ids[i].Trim(), ESDataTypes.ESDtString);
+            }
+            w.Append(")");
+        }
+        if (filter.CreatedOnly) w.Append(" and Created=1");
+        if (filter.ExcludeHidden) w.Append(" and Hidden=0");
+        try
+        {
+            ESRtTables ts = new ESRtTables();
+            using (IESRecordset rs = m_oDba.ExecQuery("select " + cstRttCols + " from ES_v_RTTS" + w + " order by RtId,Num,RttId", ps))
+                for (; !rs.eof; rs.MoveNext())
+                    ts.Add(ESModelRow.Fill(new ESRtTable(), rs));
+            if (withFlds)
+                foreach (ESRtTable t in ts) t.Fields = GetFields(t.Id);
+            return ts;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>The tables on template rtId (as GetAll).</summary>
+    public ESRtTables GetRtTablesOnRt(string rtId, bool withFlds = true)
+    {
+        return GetAll(rtId, withFlds);
+    }
+
+    /// <summary>The tables on every template, for the designer's pickers.</summary>
+    public ESRtTables GetAllForDesigner(int userId, bool createdOnly, bool withFlds)
+    {
+        return GetAll(new CESType_FilterRtTable { CreatedOnly = createdOnly }, withFlds);
+    }
+
+    private ESRtFields GetFields(int rttId)
+    {
+        ESRtFields fs = new ESRtFields();
+        using (IESRecordset rs = m_oDba.ExecQuery("select " + cstRtfCols + " from es_v_rtfs where RttId=? order by Rf,Cf,RtfId", ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, rttId)))
+            for (; !rs.eof; rs.MoveNext())
+                fs.Add(ESModelRow.Fill(new ESRtField(), rs));
+        return fs;
+    }
+
+    /// <summary>
+    /// Creates the real table of t in the database: the record id RcId, then a column a field
+    /// (its field definition in ES_DtFld), and marks the table created.
+    /// </summary>
+    public bool Create(ESRtTable t)
+    {
+        try
+        {
+            string real = string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName;
+            StringBuilder sb = new StringBuilder("create table [" + real + "] (RcId int identity(1,1) primary key");
+            using (IESRecordset rs = m_oDba.ExecQuery("select FldName,RealName,DataType,L,NotNull from ES_DtFld where DtId=? and IsVirtual=0 order by No,FldId", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId)))
+                for (; !rs.eof; rs.MoveNext())
+                {
+                    string col = rs.get_fieldsText("RealName");
+                    if (col == "") col = rs.get_fieldsText("FldName");
+                    sb.Append(",[" + col + "] " + DBHelper.InnerType(m_oConnState.dbmsType, (ESDataTypes)Convert.ToInt32(rs.get_fields("DataType")), Convert.ToInt32(rs.get_fields("L")))
+                        + (Convert.ToInt32(rs.get_fields("NotNull")) == 1 ? " not null" : " null"));
+                }
+            sb.Append(")");
+            if (!_Exec(sb.ToString(), null)) return false;
+            if (!_Exec("update ES_Dt set Created=1,CreTime=getdate() where DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId))) return false;
+            t.Created = true;
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>Drops the real table of t (its data goes) and marks the table not created.</summary>
+    public bool UnCreateTable(ESRtTable t)
+    {
+        string real = string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName;
+        if (!_Exec("drop table [" + real + "]", null)) return false;
+        if (!_Exec("update ES_Dt set Created=0 where DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId))) return false;
+        t.Created = false;
+        return true;
+    }
+
+    /// <summary>Takes table t off its template: its fields' places and the table's place.</summary>
+    public bool Delete(ESRtTable t)
+    {
+        cESParams ps = ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, t.Id);
+        return _Exec("delete from ES_Rtf where RttId=?", ps) && _Exec("delete from ES_Rtt where RttId=?", ps);
+    }
+
+    /// <summary>Takes the fields named in fldNames (comma-separated) off table t.</summary>
+    public bool DeleteFlds(ESRtTable t, string fldNames)
+    {
+        foreach (string n in fldNames.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+        {
+            ESRtField f = t.Fields[n.Trim()];
+            if (f == null) continue;
+            if (!_Exec("delete from ES_Rtf where RtfId=?", ESUserRepo.Pars("RtfId", ESDataTypes.ESDtInt4, f.Id))) return false;
+            t.Fields.Remove(f);
+        }
+        return true;
+    }
+
+    /// <summary>Keeps the order of the system fields (comma-separated names) of table t.</summary>
+    public bool UpdateOrd(ESRtTable t, string sysFldOrd)
+    {
+        if (!_Exec("update ES_Rtt set SysFldOrd=? where RttId=?", ESUserRepo.Pars("SysFldOrd", ESDataTypes.ESDtString, sysFldOrd ?? "", "RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
+        t.SysFldOrd = sysFldOrd ?? "";
+        return true;
+    }
+}
