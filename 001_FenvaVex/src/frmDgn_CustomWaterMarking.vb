@@ -81,7 +81,7 @@ Public Class frmDgn_CustomWaterMarking
     Private Sub Tv_DoubleClick(sender As Object, e As EventArgs) Handles tv.DoubleClick
 
         Dim sKeyHead As String = Me.tv.CurrentNode.Name
-        If sKeyHead = "S0" Or Left(sKeyHead, 1) = "T" Then Exit Sub
+        If sKeyHead = "S0" Or Strings.Left(sKeyHead, 1) = "T" Then Exit Sub
 
         Dim sOldString As String
         '不是S0和T，则是系统变量或字段

@@ -36,6 +36,11 @@ public abstract class ESKeyedList<T> : IEnumerable where T : class
     public int IndexOf(T item) { return m_lItems.IndexOf(item); }
     public void Add(T item) { m_lItems.Add(item); }
     public void Add(T item, string key) { m_lItems.Add(item); }
+    /// <summary>Adds item under key before position before (from 1); 0 adds it at the end.</summary>
+    public void Add(string key, T item, int before) { if (before > 0) m_lItems.Insert(before - 1, item); else m_lItems.Add(item); }
+    /// <summary>Adds item even where another of its name stands.</summary>
+    public void Add_NotAddKey(T item) { m_lItems.Add(item); }
+    public bool ContainsId(object id) { return ItemById(id) != null; }
     public void Insert(int index, T item) { m_lItems.Insert(index, item); }
     public void RemoveAt(int index) { m_lItems.RemoveAt(index); }
     public void Remove(object key) { T t = key as T ?? this[key]; if (t != null) m_lItems.Remove(t); }
