@@ -44,6 +44,7 @@ create table if not exists ES_Dt (
   IsView tinyint not null default 0,
   Created tinyint not null default 0,
   CanMap tinyint not null default 1,
+  Acl nvarchar(1000) not null default '',
   CreTime datetime null
 );
 

@@ -8,7 +8,7 @@ using CLDBCommon;
 /// </summary>
 public class ESDBTableRepo : ESRepoBase
 {
-    private const string cstDtCols = "d.DtId as Id,d.DtName as Name,d.RealName,d.DsId,isnull(s.DsName,'') as FdsName,isnull(s.DbmsType,0) as FdsDbmsType,d.Catalog,d.Schem,d.LinkName,d.IsView,d.Created,d.CanMap,d.CreTime";
+    private const string cstDtCols = "d.DtId as Id,d.DtName as Name,d.RealName,d.DsId,isnull(s.DsName,'') as FdsName,isnull(s.DbmsType,0) as FdsDbmsType,d.Catalog,d.Schem,d.LinkName,d.IsView,d.Created,d.CanMap,d.CreTime,d.Acl";
     private const string cstFldCols = "FldId as Id,No,FldName as Name,RealName,BaseType,DataType,InnerType,L,IsPk,NotNull,IsVirtual,Expr,PicType";
 
     /// <summary>The tables filter lets through, with their fields when withFlds, and the templates placing them when withRts.</summary>
@@ -45,6 +45,22 @@ public class ESDBTableRepo : ESRepoBase
             }
         }
         return _GetAll(w.ToString(), ps, withFlds, withRts);
+    }
+
+    /// <summary>The created tables and views designer userId may query (0: every table).</summary>
+    public ESDBTables GetAllForDesigner_Qry(int userId, bool withFlds) { return ForDesigner(userId, "", withFlds); }
+
+    /// <summary>The created tables (no views) designer userId may write to (0: every table).</summary>
+    public ESDBTables GetAllForDesigner_Write(int userId, bool withFlds) { return ForDesigner(userId, " and d.IsView=0", withFlds); }
+
+    /// <summary>The created tables designer userId may map onto templates (0: every table).</summary>
+    public ESDBTables GetAllForDesigner_Map(int userId, bool withFlds) { return ForDesigner(userId, " and d.CanMap=1", withFlds); }
+
+    // Acl lists the designers a table is open to as ",id,id,"; empty: every designer.
+    private ESDBTables ForDesigner(int userId, string cond, bool withFlds)
+    {
+        return _GetAll(" where d.Created=1" + cond + " and (?=0 or d.Acl='' or d.Acl like ?)",
+            ESUserRepo.Pars("U", ESDataTypes.ESDtInt4, userId, "Acl", ESDataTypes.ESDtString, "%," + userId + ",%"), withFlds, false);
     }
 
     /// <summary>The table with this id (with its fields); Nothing and the error when there is none.</summary>

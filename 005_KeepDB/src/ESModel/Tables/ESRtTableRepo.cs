@@ -149,4 +149,23 @@ public class ESRtTableRepo : ESRepoBase
         t.SysFldOrd = sysFldOrd ?? "";
         return true;
     }
+
+    /// <summary>
+    /// Keeps the grouping of table t: grpFlds lists "rtfId[:level]" (level 1 when left out); the
+    /// table's other fields are not grouped (GrpNo 0).
+    /// </summary>
+    public bool UpdateGrp(ESRtTable t, string grpFlds)
+    {
+        if (!_Exec("update ES_Rtf set GrpNo=0 where RttId=?", ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
+        foreach (ESRtField f in t.Fields) f.GrpNo = 0;
+        foreach (string g in (grpFlds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+        {
+            string[] p = g.Split(':');
+            int id = Convert.ToInt32(p[0]), lev = p.Length > 1 ? Convert.ToInt32(p[1]) : 1;
+            if (!_Exec("update ES_Rtf set GrpNo=? where RtfId=? and RttId=?", ESUserRepo.Pars("GrpNo", ESDataTypes.ESDtInt4, lev, "RtfId", ESDataTypes.ESDtInt4, id, "RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
+            ESRtField f = t.Fields.ItemById(id);
+            if (f != null) f.GrpNo = lev;
+        }
+        return true;
+    }
 }

@@ -1,0 +1,57 @@
+using CLDBCommon;
+using Xunit;
+
+[Collection("db")]
+public class ESTableRepoTests
+{
+    // The designer reads a template's tables: the seeded Staff on template 1 with its four fields
+    // in cell order, found by index, name and id.
+    [Fact]
+    public void RtTableRepo_ReadsTheTemplatesTablesWithFields()
+    {
+        ESRtTableRepo r = new ESRtTableRepo();
+        r.Connect(Db.State());
+        ESRtTables ts = r.GetAll("1", true, false, false);
+        Assert.True(ts != null, r.ErrDescription);
+        ESRtTable t = ts["Staff"];
+        Assert.Same(t, ts[0]);
+        Assert.True(t.Created);
+        Assert.Equal(new[] { "StaffNo", "StaffName", "BirthDate", "Salary" }, new[] { t.Fields[0].Name, t.Fields[1].Name, t.Fields[2].Name, t.Fields[3].Name });
+        Assert.Equal("B3", ts.FindFld(2).DataRng);
+        string overlap = "";
+        Assert.False(ts.FldsOverlap(ref overlap));
+        Assert.Single(r.GetAll(new CESType_FilterRtTable { RtId = "1", ExcludeHidden = true, CreatedOnly = true }, false));
+    }
+
+    // Create makes the real table from the field definitions and marks it created; a table a
+    // template places can't be deleted.
+    [Fact]
+    public void Create_MakesTheRealTable_DeleteRefusesAPlacedTable()
+    {
+        ESDBTableRepo dr = new ESDBTableRepo();
+        dr.Connect(Db.State());
+        ESDBTable sup = dr.GetOne("Supplier", true);
+        Assert.False(sup.Created);
+        ESRtTableRepo r = new ESRtTableRepo();
+        r.Connect(Db.State());
+        ESRtTable t = new ESRtTable { DtId = sup.Id, Name = sup.Name };
+        Assert.True(r.Create(t), r.ErrDescription);
+        try
+        {
+            Assert.True(dr.GetOne(sup.Id).Created);
+            IDBAccessor dba = Db.Dba();
+            Db.Exec(dba, "insert into Supplier (SupplierName, Phone) values ('ACME', '123')");
+            using (IESRecordset rs = dba.ExecQuery("select RcId, SupplierName from Supplier"))
+                Assert.Equal("ACME", rs.get_fieldsText("SupplierName"));
+        }
+        finally
+        {
+            Assert.True(r.UnCreateTable(t), r.ErrDescription);
+        }
+        Assert.False(dr.GetOne(sup.Id).Created);
+
+        Assert.False(dr.Delete(dr.GetOne("Staff", false).Id));
+        Assert.Contains("Staff", dr.ErrDescription);
+        Assert.True(dr.CheckDtExist("Staff"));
+    }
+}
