@@ -151,7 +151,13 @@ public enum CESEnum_KeyName
     esByDingUserId = 6,
     esByWxUserId = 7,
     esByWxMiniOpenId = 8,
-    Login = esbylogin
+    Login = esbylogin,
+    EId = esById,
+    Id = esById,
+    cesId = esById,
+    cesKeyName_Id = esById,
+    RtId = esByRt,
+    RT_ID = esByRt
 }
 //. 主键（主键类型)
 

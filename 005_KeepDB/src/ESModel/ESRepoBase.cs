@@ -30,3 +30,39 @@ public abstract class ESRepoBase : BaseDBOperator
         }
     }
 }
+
+/// <summary>Reads the rows of a query into a list of entities (ESModelRow.Fill); Nothing and the error on failure.</summary>
+public abstract class ESListRepoBase : ESRepoBase
+{
+    protected L _List<L, T>(string sql, cESParams ps) where L : System.Collections.Generic.List<T>, new() where T : new()
+    {
+        try
+        {
+            L l = new L();
+            using (IESRecordset rs = m_oDba.ExecQuery(sql, ps))
+                for (; !rs.eof; rs.MoveNext()) l.Add(ESModelRow.Fill(new T(), rs));
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>The first row, or Nothing with the error notFound.</summary>
+    protected T _One<T>(string sql, cESParams ps, string notFound) where T : new()
+    {
+        System.Collections.Generic.List<T> l = _List<System.Collections.Generic.List<T>, T>(sql, ps);
+        if (l == null) return default(T);
+        if (l.Count == 0) { SetErr(notFound, CESEnum_ErrType.Customed); return default(T); }
+        return l[0];
+    }
+
+    /// <summary>The first column of the first row, or null.</summary>
+    protected object _Scalar(string sql, cESParams ps)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery(sql, ps))
+            return rs.eof ? null : rs.get_fields(0);
+    }
+}

@@ -1,0 +1,158 @@
+-- The ES model of templates, template classes, Word templates, workflow tasks and custom queries
+-- (cTmpRepo, ESTmpClassRepo, ESTmpWordRepo, cWorkflowRepo, ESQryRepo, cBORepo, cRepCaseRepo,
+-- ESGlobalSafeRepo), with its seed: the template class 合同, the templates 采购合同 and 销售合同,
+-- the workflow of 采购合同 with the tasks 填写 and 审批, and the custom query 合同查询.
+
+-- Template classes; SuperId 0 for a top class.
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpClass (
+    ClassId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    ClassName VARCHAR(100) NOT NULL,
+    SuperId INT NOT NULL DEFAULT 0,
+    OrdNum INT NOT NULL DEFAULT 0
+);
+
+-- The design objects (cBO): ObjType is CESEnum_objType (1 template, 2 query, 4 Word template ...).
+CREATE TABLE IF NOT EXISTS ESApp.ES_Obj (
+    ObjId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    ObjType INT NOT NULL,
+    Name VARCHAR(200) NOT NULL,
+    RtId VARCHAR(50) NOT NULL DEFAULT '',
+    ClassId INT NOT NULL DEFAULT 0,
+    CreUid INT NOT NULL DEFAULT 0,
+    CreTime DATETIME NULL,
+    UpdUid INT NOT NULL DEFAULT 0,
+    UpdTime DATETIME NULL,
+    OrdNum INT NOT NULL DEFAULT 0,
+    UNIQUE KEY (ObjType, Name)
+);
+
+-- Templates (the workbook of a form). RtId: the template's main table. CheckOutBy: the designer who has it open.
+CREATE TABLE IF NOT EXISTS ESApp.ES_Tmp (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    ObjId INT NOT NULL,
+    TmpNo VARCHAR(50) NOT NULL DEFAULT '',
+    FileFormat INT NOT NULL DEFAULT 0,
+    Ver INT NOT NULL DEFAULT 1,
+    CheckOutBy VARCHAR(50) NOT NULL DEFAULT '',
+    MbEnable TINYINT NOT NULL DEFAULT 0,
+    TmpFile LONGBLOB NULL
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpProp (
+    RtId VARCHAR(50) NOT NULL,
+    PropName VARCHAR(50) NOT NULL,
+    PropValue VARCHAR(500) NOT NULL DEFAULT '',
+    PRIMARY KEY (RtId, PropName)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSheet (
+    RtId VARCHAR(50) NOT NULL,
+    SheetId INT NOT NULL,
+    SheetName VARCHAR(100) NOT NULL,
+    PRIMARY KEY (RtId, SheetId)
+);
+-- Who may fill (RW) a template: a user (UserId) or everyone (0).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAcl (
+    RtId VARCHAR(50) NOT NULL,
+    UserId INT NOT NULL,
+    CanFill TINYINT NOT NULL DEFAULT 1,
+    PRIMARY KEY (RtId, UserId)
+);
+
+-- Word templates of a template (ObjId of ES_Obj, type 4).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWord (
+    ObjId INT NOT NULL PRIMARY KEY,
+    RtId VARCHAR(50) NOT NULL,
+    FileExt VARCHAR(10) NOT NULL DEFAULT '.docx',
+    Params VARCHAR(1000) NOT NULL DEFAULT '',
+    Ver INT NOT NULL DEFAULT 1,
+    TmpFile LONGBLOB NULL
+);
+
+-- Workflow tasks of a template. TType: 0 start, 1 normal, 9 end.
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTask (
+    RtId VARCHAR(50) NOT NULL,
+    TId INT NOT NULL,
+    TName VARCHAR(100) NOT NULL,
+    TType INT NOT NULL DEFAULT 1,
+    TDesc VARCHAR(500) NOT NULL DEFAULT '',
+    Flag INT NOT NULL DEFAULT 0,
+    IfReadOnly TINYINT NOT NULL DEFAULT 0,
+    CanReturn TINYINT NOT NULL DEFAULT 0,
+    UserIds VARCHAR(500) NOT NULL DEFAULT '',
+    PRIMARY KEY (RtId, TId)
+);
+-- The fields a task may fill.
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskFld (
+    RtId VARCHAR(50) NOT NULL,
+    TId INT NOT NULL,
+    DtId VARCHAR(50) NOT NULL,
+    FldId VARCHAR(50) NOT NULL,
+    FldName VARCHAR(100) NOT NULL DEFAULT '',
+    PRIMARY KEY (RtId, TId, DtId, FldId)
+);
+
+-- Custom queries (ObjId of ES_Obj, type 2), their fields and sub-tables.
+CREATE TABLE IF NOT EXISTS ESApp.ES_Qry (
+    ObjId INT NOT NULL PRIMARY KEY,
+    QryNo VARCHAR(50) NOT NULL DEFAULT '',
+    Ds VARCHAR(100) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_QryFld (
+    ObjId INT NOT NULL,
+    FldNo INT NOT NULL,
+    DtId VARCHAR(50) NOT NULL,
+    FldId VARCHAR(50) NOT NULL,
+    FldName VARCHAR(100) NOT NULL DEFAULT '',
+    Alias VARCHAR(100) NOT NULL DEFAULT '',
+    Hidden TINYINT NOT NULL DEFAULT 0,
+    IsFilter TINYINT NOT NULL DEFAULT 0,
+    IsGrp TINYINT NOT NULL DEFAULT 0,
+    OrdType INT NOT NULL DEFAULT 0,
+    PRIMARY KEY (ObjId, FldNo)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_QrySubTab (
+    ObjId INT NOT NULL,
+    DtId VARCHAR(50) NOT NULL,
+    DtName VARCHAR(100) NOT NULL DEFAULT '',
+    JoinCond VARCHAR(500) NOT NULL DEFAULT '',
+    IsDistinct TINYINT NOT NULL DEFAULT 0,
+    PRIMARY KEY (ObjId, DtId)
+);
+
+-- Records (cases) of templates: who has one checked out, its lock states.
+CREATE TABLE IF NOT EXISTS ESApp.ES_RepCase (
+    RcId VARCHAR(50) NOT NULL PRIMARY KEY,
+    RtId VARCHAR(50) NOT NULL,
+    CheckOutBy VARCHAR(50) NOT NULL DEFAULT '',
+    LockState INT NOT NULL DEFAULT 0,
+    LockDeleteState INT NOT NULL DEFAULT 0,
+    CreTime DATETIME NULL
+);
+
+-- The application's access rules (CESType_AclRule), one row.
+CREATE TABLE IF NOT EXISTS ESApp.ES_GlobalSafe (
+    Id INT NOT NULL PRIMARY KEY,
+    AdminDesignAll TINYINT NOT NULL DEFAULT 0,
+    AdminDesignAllView TINYINT NOT NULL DEFAULT 0,
+    ExcludeAdmin TINYINT NOT NULL DEFAULT 0,
+    RWHasDesignAuth TINYINT NOT NULL DEFAULT 0,
+    RWScope INT NOT NULL DEFAULT 0,
+    RWDeptSet INT NOT NULL DEFAULT 0,
+    RWRoleSet INT NOT NULL DEFAULT 0
+);
+INSERT IGNORE INTO ESApp.ES_GlobalSafe (Id) VALUES (1);
+
+INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (1, '合同', 0, 1);
+INSERT IGNORE INTO ESApp.ES_Obj (ObjId, ObjType, Name, RtId, ClassId, CreUid, CreTime, OrdNum) VALUES
+    (1, 1, '采购合同', 'RT_PurContract', 1, 1, NOW(), 1),
+    (2, 1, '销售合同', 'RT_SaleContract', 1, 1, NOW(), 2),
+    (3, 2, '合同查询', 'RT_PurContract', 1, 1, NOW(), 3);
+INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('RT_PurContract', 1, 'HT01'), ('RT_SaleContract', 2, 'HT02');
+INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('RT_PurContract', 1, 'Sheet1'), ('RT_SaleContract', 1, 'Sheet1');
+INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('RT_PurContract', 0, 1), ('RT_SaleContract', 0, 1);
+INSERT IGNORE INTO ESApp.ES_wfTask (RtId, TId, TName, TType, TDesc) VALUES
+    ('RT_PurContract', 1, '填写', 0, '填写采购合同'),
+    ('RT_PurContract', 2, '审批', 1, '审批采购合同');
+INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo) VALUES (3, 'Q01');
+INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES
+    (3, 1, 'RT_PurContract', 'F1', '合同号', '合同号'),
+    (3, 2, 'RT_PurContract', 'F2', '金额', '金额');

@@ -1,0 +1,91 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>
+/// The kinds of design objects (ES_Obj.ObjType). The callers name each kind in several ways; the
+/// names of one kind share its number.
+/// </summary>
+public enum CESEnum_objType
+{
+    cesUnknown = 0,
+    Tmp = 1, TmPlate = Tmp, ETmpl = Tmp, _TmpType = Tmp, emRuleTmp = Tmp, enumMode = Tmp,
+    Query = 2, EQry = Query, _QueryType = Query, emFastQry = Query, enumQry = Query,
+    SmsQuery = 3, _SMType = SmsQuery, emSMSQry = SmsQuery,
+    TmpWord = 4, EWord = TmpWord, _WordTmpType = TmpWord, emWordTemp = TmpWord,
+    Map = 5, emRtMap = Map,
+    WebPage = 6,
+    DashBoard = 7,
+    emBannerGroup = 8,
+    EWorkFlow = 9,
+    EAutoFill = 10, EDropList = 11, EListSelect = 12, ETree = 13, EXYValue = 14,
+    ciObj_CRform = 15, ciObj_CustomerSearch = 16,
+    cesPackage = 17, cesTranslate = 18,
+    TBL_COL = 19, objType_Report = 20
+}
+
+/// <summary>
+/// Which design objects to list: ObjTypes and ObjNames are comma lists (empty: any); UserId 0 any
+/// user, else those the user created; rtClassId 0 any class. OpType is kept for the caller.
+/// </summary>
+public struct CESType_FilterObj
+{
+    public int OpType;
+    public string ObjTypes;
+    public string ObjNames;
+    public int UserId;
+    public int rtClassId;
+}
+
+/// <summary>A design object (ES_Obj): a template, a query, a Word template ...</summary>
+public class cBO
+{
+    public int ObjId;
+    public CESEnum_objType ObjType;
+    public string Name = "";
+    public string RtId = "";
+    public int ClassId;
+    /// <summary>".id.id." of the object's class and the classes above it; empty without a class.</summary>
+    public string ClassPath = "";
+    public int CreUid;
+    public int OrdNum;
+    public int Id { get { return ObjId; } }
+}
+
+public class cBOs : List<cBO>
+{
+    public cBO ItemById(int objId) { return Find(o => o.ObjId == objId); }
+    public void RemoveById(int objId) { RemoveAll(o => o.ObjId == objId); }
+}
+
+/// <summary>The design objects (ES_Obj) by filter.</summary>
+public class cBORepo : ESListRepoBase
+{
+    public cBOs GetAll(CESType_FilterObj filter)
+    {
+        cESParams ps = new cESParams();
+        string w = "";
+        if (!string.IsNullOrEmpty(filter.ObjTypes)) w += " and ObjType in (" + InList(filter.ObjTypes, ps, ESDataTypes.ESDtInt4) + ")";
+        if (!string.IsNullOrEmpty(filter.ObjNames)) w += " and Name in (" + InList(filter.ObjNames, ps, ESDataTypes.ESDtString) + ")";
+        if (filter.UserId > 0) { w += " and CreUid=?"; ps.SetValue(-1, "CreUid", filter.UserId, ESDataTypes.ESDtInt4, false); }
+        cBOs l = _List<cBOs, cBO>("select ObjId,ObjType,Name,RtId,ClassId,CreUid,OrdNum from ES_Obj where 1=1" + w + " order by OrdNum,ObjId", ps);
+        if (l == null) return null;
+        ESTmpClassRepo classes = new ESTmpClassRepo();
+        classes.dba = m_oDba;
+        ESTmpClasss all = classes.GetAll(0);
+        if (all == null) { SetErr(classes.ErrDescription); return null; }
+        foreach (cBO o in l) o.ClassPath = all.PathOf(o.ClassId);
+        if (filter.rtClassId > 0) l.RemoveAll(o => !o.ClassPath.Contains("." + filter.rtClassId + "."));
+        return l;
+    }
+
+    public cBOs GetAllForDesigner(CESType_FilterObj filter) { return GetAll(filter); }
+
+    private static string InList(string items, cESParams ps, ESDataTypes t)
+    {
+        string[] a = items.Split(',');
+        foreach (string s in a)
+            ps.SetValue(-1, "p" + ps.count, t == ESDataTypes.ESDtString ? (object)s.Trim() : Convert.ToInt32(s), t, false);
+        return string.Join(",", Array.ConvertAll(a, s => "?"));
+    }
+}

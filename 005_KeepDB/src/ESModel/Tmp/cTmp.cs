@@ -1,0 +1,198 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using CLDBCommon;
+
+/// <summary>The template's options (ES_TmpProp rows, one a name).</summary>
+public class cTmpProp
+{
+    public bool RuleCycle;
+    public int ExportFileType;
+    public bool CanDownload;
+    public bool UseWfPrintRead;
+    public bool WebFillable;
+    public bool WebFormCenter;
+}
+
+/// <summary>A sheet of a template's workbook (ES_TmpSheet).</summary>
+public class cTmpSheet
+{
+    public int SheetId;
+    public string SheetName = "";
+}
+
+/// <summary>A template (ES_Tmp with its ES_Obj row).</summary>
+public class cTmp
+{
+    public int ObjId;
+    public string RtId = "";
+    public string Name = "";
+    public string TmpNo = "";
+    public int ClassId;
+    public string ClassFullName = "";
+    /// <summary>".id.id." of its class (cBO.ClassPath).</summary>
+    public string Path = "";
+    public int FileFormat;
+    public int Ver;
+    public string CheckOutBy = "";
+    public bool MbEnable;
+    public cTmpProp Prop = new cTmpProp();
+    public List<cTmpSheet> Sheets = new List<cTmpSheet>();
+    public string RtName { get { return Name; } }
+    public bool CheckOuted { get { return CheckOutBy != ""; } }
+}
+
+public class cTmps : List<cTmp>
+{
+    public cTmp ItemById(string rtId) { return Find(t => t.RtId == rtId); }
+}
+
+/// <summary>The templates (ES_Tmp, ES_Obj type 1, ES_TmpProp, ES_TmpSheet, ES_TmpAcl).</summary>
+public class cTmpRepo : ESListRepoBase
+{
+    private const string cstSel = "select o.ObjId,t.RtId,o.Name,t.TmpNo,o.ClassId,t.FileFormat,t.Ver,t.CheckOutBy,t.MbEnable from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.ObjType=1";
+
+    private cTmps _Tmps(string where, cESParams ps)
+    {
+        cTmps l = _List<cTmps, cTmp>(cstSel + where + " order by o.OrdNum,o.ObjId", ps);
+        if (l == null) return null;
+        ESTmpClassRepo cr = new ESTmpClassRepo();
+        cr.dba = m_oDba;
+        ESTmpClasss cs = cr.GetAll(0);
+        if (cs == null) { SetErr(cr.ErrDescription); return null; }
+        foreach (cTmp t in l)
+        {
+            t.Path = cs.PathOf(t.ClassId);
+            ESTmpClass c = cs.ItemById(t.ClassId);
+            t.ClassFullName = c == null ? "" : c.FullName;
+        }
+        return l;
+    }
+
+    /// <summary>The templates whose name contains name (empty: all), of class classId (0: any).</summary>
+    public cTmps GetAll(string name, int classId)
+    {
+        return GetAll(name, classId, "", false);
+    }
+
+    public cTmps GetAll(string name, int classId, string rtIds, bool withWorkflow)
+    {
+        cESParams ps = new cESParams();
+        string w = "";
+        if (!string.IsNullOrEmpty(name)) { w += " and o.Name like ?"; ps.SetValue(-1, "Name", "%" + name + "%", ESDataTypes.ESDtString); }
+        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in ('" + rtIds.Replace("'", "").Replace(",", "','") + "')";
+        if (withWorkflow) w += " and exists (select 1 from ES_wfTask k where k.RtId=t.RtId)";
+        cTmps l = _Tmps(w, ps);
+        if (l != null && classId > 0) l.RemoveAll(t => !t.Path.Contains("." + classId + "."));
+        return l;
+    }
+
+    /// <summary>The templates the user (or the one he works for, agentId) may fill (ES_TmpAcl, 0 for everyone).</summary>
+    public cTmps GetAll(int userId, int agentId, bool canFill, bool withWorkflow)
+    {
+        string w = " and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.UserId in (0,?,?)" + (canFill ? " and a.CanFill=1" : "") + ")";
+        if (withWorkflow) w += " and exists (select 1 from ES_wfTask k where k.RtId=t.RtId)";
+        return _Tmps(w, ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId, "AgentId", ESDataTypes.ESDtInt4, agentId));
+    }
+
+    public cTmps GetAll_WithWorkflow() { return GetAll("", 0, "", true); }
+
+    /// <summary>The templates a designer made (designerId 0: all).</summary>
+    public cTmps GetAllForDesigner(int designerId, bool dgn, bool qry, bool rewrite, bool map, bool simple, bool withWorkflow)
+    {
+        cTmps l = GetAll("", 0, "", withWorkflow);
+        if (l != null && designerId > 0)
+        {
+            cBORepo br = new cBORepo();
+            br.dba = m_oDba;
+            cBOs mine = br.GetAll(new CESType_FilterObj { ObjTypes = "1", UserId = designerId });
+            if (mine == null) { SetErr(br.ErrDescription); return null; }
+            l.RemoveAll(t => mine.ItemById(t.ObjId) == null);
+        }
+        return l;
+    }
+
+    /// <summary>The template by RtId, or by ObjId when keyName is an id and the key a number.</summary>
+    public cTmp GetOne(object key, CESEnum_KeyName keyName, bool getFile)
+    {
+        int id;
+        bool byObj = keyName != CESEnum_KeyName.esByRt && int.TryParse(Convert.ToString(key), out id);
+        cTmps l = _Tmps(byObj ? " and o.ObjId=?" : " and t.RtId=?", byObj ? ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, Convert.ToInt32(key)) : ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, Convert.ToString(key)));
+        if (l == null) return null;
+        if (l.Count == 0) { SetErr("模板不存在", CESEnum_ErrType.Customed); return null; }
+        cTmp t = l[0];
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select PropName,PropValue from ES_TmpProp where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, t.RtId)))
+                for (; !rs.eof; rs.MoveNext()) ESModelRow.SetByName(t.Prop, rs.get_fieldsText("PropName"), rs.get_fieldsText("PropValue"));
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+        t.Sheets = _List<List<cTmpSheet>, cTmpSheet>("select SheetId,SheetName from ES_TmpSheet where RtId=? order by SheetId", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, t.RtId));
+        return t.Sheets == null ? null : t;
+    }
+
+    /// <summary>Writes name, number, class, MbEnable and the options of a template.</summary>
+    public bool UpdateProp(cTmp tmp, bool updAcl, bool updDesigner, bool updProp = true, bool updMbEnable = false)
+    {
+        if (!_Exec("update ES_Obj set Name=?,ClassId=? where ObjId=(select ObjId from ES_Tmp where RtId=?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.Name, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "RtId", ESDataTypes.ESDtString, tmp.RtId))) return false;
+        if (updMbEnable && !_Exec("update ES_Tmp set MbEnable=? where RtId=?", ESUserRepo.Pars("MbEnable", ESDataTypes.ESDtInt4, tmp.MbEnable ? 1 : 0, "RtId", ESDataTypes.ESDtString, tmp.RtId))) return false;
+        if (!updProp) return true;
+        foreach (System.Reflection.FieldInfo f in typeof(cTmpProp).GetFields())
+        {
+            object v = f.GetValue(tmp.Prop);
+            string s = v is bool ? ((bool)v ? "1" : "0") : Convert.ToString(v);
+            if (!_Exec("delete from ES_TmpProp where RtId=? and PropName=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "PropName", ESDataTypes.ESDtString, f.Name))
+                || !_Exec("insert into ES_TmpProp (RtId,PropName,PropValue) values (?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "PropName", ESDataTypes.ESDtString, f.Name, "PropValue", ESDataTypes.ESDtString, s)))
+                return false;
+        }
+        return true;
+    }
+
+    /// <summary>True when no other template has this number (checkNo) or name (checkName).</summary>
+    public bool IsUnique(string tmpNo, string tmpName, bool checkNo, bool checkName)
+    {
+        try
+        {
+            if (checkNo && Convert.ToInt32(_Scalar("select count(*) from ES_Tmp where TmpNo=?", ESUserRepo.Pars("TmpNo", ESDataTypes.ESDtString, tmpNo))) > 0)
+            { SetErr("模板编号已存在", CESEnum_ErrType.Customed); return false; }
+            if (checkName && Convert.ToInt32(_Scalar("select count(*) from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmpName))) > 0)
+            { SetErr("模板名称已存在", CESEnum_ErrType.Customed); return false; }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Stores the workbook file of a template and raises its version.</summary>
+    public bool SaveFile(string rtId, string file, string other, int fileFormat)
+    {
+        byte[] b;
+        try { b = File.ReadAllBytes(file); }
+        catch (Exception ex) { SetErr(ex); return false; }
+        return _Exec("update ES_Tmp set TmpFile=?,FileFormat=?,Ver=Ver+1 where RtId=?", ESUserRepo.Pars("TmpFile", ESDataTypes.esLongVarBinary, b, "FileFormat", ESDataTypes.ESDtInt4, fileFormat, "RtId", ESDataTypes.ESDtString, rtId));
+    }
+
+    public bool IncrementVer(string rtId)
+    {
+        return _Exec("update ES_Tmp set Ver=Ver+1 where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId));
+    }
+
+    /// <summary>Gives a checked-out template back (clears CheckOutBy).</summary>
+    public bool CheckIn(string rtId)
+    {
+        return _Exec("update ES_Tmp set CheckOutBy='' where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId));
+    }
+
+    /// <summary>Deletes a template with its options, sheets, rights and workflow.</summary>
+    public bool Delete(string rtId)
+    {
+        cESParams p = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId);
+        bool intran = false;
+        BeginTrans(ref intran);
+        bool ok = _Exec("delete from ES_Obj where ObjType=1 and ObjId in (select ObjId from ES_Tmp where RtId=?)", p);
+        foreach (string t in new[] { "ES_TmpProp", "ES_TmpSheet", "ES_TmpAcl", "ES_wfTask", "ES_wfTaskFld", "ES_Tmp" })
+            ok = ok && _Exec("delete from " + t + " where RtId=?", p);
+        if (ok) ok = CommitTrans(ref intran);
+        EndTrans(intran);
+        return ok;
+    }
+}
