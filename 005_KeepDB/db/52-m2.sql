@@ -57,37 +57,56 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAcl (
     PRIMARY KEY (RtId, UserId)
 );
 
--- Word templates of a template (ObjId of ES_Obj, type 4).
+-- Word templates (ObjId of ES_Obj, type 4): RtId their own id, MainRtId the template whose data
+-- they print; the Word file and its sub-template.
 CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWord (
-    ObjId INT NOT NULL PRIMARY KEY,
-    RtId VARCHAR(50) NOT NULL,
-    FileExt VARCHAR(10) NOT NULL DEFAULT '.docx',
-    Params VARCHAR(1000) NOT NULL DEFAULT '',
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    ObjId INT NOT NULL,
+    WordNo VARCHAR(50) NOT NULL DEFAULT '',
+    MainRtId VARCHAR(50) NOT NULL DEFAULT '',
+    Ext VARCHAR(10) NOT NULL DEFAULT 'docx',
+    FileFormat INT NOT NULL DEFAULT 0,
+    ExportFileType INT NOT NULL DEFAULT 0,
     Ver INT NOT NULL DEFAULT 1,
-    TmpFile LONGBLOB NULL
+    TmpFile LONGBLOB NULL,
+    SubTmpFile LONGBLOB NULL
 );
 
--- Workflow tasks of a template. TType: 0 start, 1 normal, 9 end.
+-- Workflows (one a template), their tasks (TId unique over all workflows; TType 0 start, 1 normal,
+-- 9 end; UserIds ",id,id," who may do it, empty: everyone) and the fields a task may fill.
+CREATE TABLE IF NOT EXISTS ESApp.ES_Workflow (
+    PId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    RtId VARCHAR(50) NOT NULL UNIQUE,
+    Name VARCHAR(100) NOT NULL DEFAULT ''
+);
 CREATE TABLE IF NOT EXISTS ESApp.ES_wfTask (
+    TId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    PId INT NOT NULL,
     RtId VARCHAR(50) NOT NULL,
-    TId INT NOT NULL,
     TName VARCHAR(100) NOT NULL,
     TType INT NOT NULL DEFAULT 1,
     TDesc VARCHAR(500) NOT NULL DEFAULT '',
     Flag INT NOT NULL DEFAULT 0,
     IfReadOnly TINYINT NOT NULL DEFAULT 0,
     CanReturn TINYINT NOT NULL DEFAULT 0,
-    UserIds VARCHAR(500) NOT NULL DEFAULT '',
-    PRIMARY KEY (RtId, TId)
+    NoTempSave TINYINT NOT NULL DEFAULT 0,
+    PrtEnabled TINYINT NOT NULL DEFAULT 1,
+    PrtReadEnabled TINYINT NOT NULL DEFAULT 1,
+    SaveCaption VARCHAR(50) NOT NULL DEFAULT '',
+    UserIds VARCHAR(500) NOT NULL DEFAULT ''
 );
--- The fields a task may fill.
 CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskFld (
-    RtId VARCHAR(50) NOT NULL,
     TId INT NOT NULL,
-    DtId VARCHAR(50) NOT NULL,
-    FldId VARCHAR(50) NOT NULL,
-    FldName VARCHAR(100) NOT NULL DEFAULT '',
-    PRIMARY KEY (RtId, TId, DtId, FldId)
+    RtId VARCHAR(50) NOT NULL,
+    RtfId INT NOT NULL,
+    RtfName VARCHAR(100) NOT NULL DEFAULT '',
+    DtName VARCHAR(100) NOT NULL DEFAULT '',
+    Editable TINYINT NOT NULL DEFAULT 0,
+    Hidden TINYINT NOT NULL DEFAULT 0,
+    DelData TINYINT NOT NULL DEFAULT 0,
+    ClearAtBack TINYINT NOT NULL DEFAULT 0,
+    AutoCommitData VARCHAR(200) NOT NULL DEFAULT '',
+    PRIMARY KEY (TId, RtfId)
 );
 
 -- Custom queries (ObjId of ES_Obj, type 2), their fields and sub-tables.
@@ -149,9 +168,10 @@ INSERT IGNORE INTO ESApp.ES_Obj (ObjId, ObjType, Name, RtId, ClassId, CreUid, Cr
 INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('RT_PurContract', 1, 'HT01'), ('RT_SaleContract', 2, 'HT02');
 INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('RT_PurContract', 1, 'Sheet1'), ('RT_SaleContract', 1, 'Sheet1');
 INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('RT_PurContract', 0, 1), ('RT_SaleContract', 0, 1);
-INSERT IGNORE INTO ESApp.ES_wfTask (RtId, TId, TName, TType, TDesc) VALUES
-    ('RT_PurContract', 1, '填写', 0, '填写采购合同'),
-    ('RT_PurContract', 2, '审批', 1, '审批采购合同');
+INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, 'RT_PurContract', '采购合同审批');
+INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc) VALUES
+    (1, 1, 'RT_PurContract', '填写', 0, '填写采购合同'),
+    (2, 1, 'RT_PurContract', '审批', 1, '审批采购合同');
 INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo) VALUES (3, 'Q01');
 INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES
     (3, 1, 'RT_PurContract', 'F1', '合同号', '合同号'),

@@ -189,7 +189,7 @@ public class cTmpRepo : ESListRepoBase
         bool intran = false;
         BeginTrans(ref intran);
         bool ok = _Exec("delete from ES_Obj where ObjType=1 and ObjId in (select ObjId from ES_Tmp where RtId=?)", p);
-        foreach (string t in new[] { "ES_TmpProp", "ES_TmpSheet", "ES_TmpAcl", "ES_wfTask", "ES_wfTaskFld", "ES_Tmp" })
+        foreach (string t in new[] { "ES_TmpProp", "ES_TmpSheet", "ES_TmpAcl", "ES_wfTask", "ES_wfTaskFld", "ES_Workflow", "ES_Tmp" })
             ok = ok && _Exec("delete from " + t + " where RtId=?", p);
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);

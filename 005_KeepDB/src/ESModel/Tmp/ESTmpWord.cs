@@ -1,0 +1,158 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using CLDBCommon;
+
+/// <summary>
+/// A Word template (ES_TmpWord with its ES_Obj row, type 4): RtId its own id, MainRtId the template
+/// whose data it prints. TmpFile and SubTmpFile: the local copies GetOne wrote (empty when none).
+/// </summary>
+public class ESTmpWord
+{
+    public int ObjId;
+    public string RtId = "";
+    public string RtName = "";
+    public string WordNo = "";
+    public string MainRtId = "";
+    public int ClassId;
+    public string ClassFullName = "";
+    public string Ext = "docx";
+    public int FileFormat;
+    public int ExportFileType;
+    public int Ver;
+    public string TmpFile = "";
+    public string SubTmpFile = "";
+
+    /// <summary>The file extension, with its dot when withDot.</summary>
+    public string FileExt(bool withDot) { return (withDot ? "." : "") + Ext; }
+}
+
+public class ESTmpWords : List<ESTmpWord>
+{
+    public ESTmpWord ItemById(string rtId) { return Find(t => t.RtId == rtId); }
+}
+
+/// <summary>The Word templates (ES_TmpWord, ES_Obj type 4).</summary>
+public class ESTmpWordRepo : ESListRepoBase
+{
+    private const string cstSel = "select o.ObjId,w.RtId,o.Name as RtName,w.WordNo,w.MainRtId,o.ClassId,w.Ext,w.FileFormat,w.ExportFileType,w.Ver from ES_TmpWord w join ES_Obj o on o.ObjId=w.ObjId where o.ObjType=4";
+
+    private static cESParams Rt(string rtId) { return ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId); }
+
+    public ESTmpWords GetAll()
+    {
+        return _List<ESTmpWords, ESTmpWord>(cstSel + " order by o.OrdNum,o.ObjId", null);
+    }
+
+    /// <summary>
+    /// The Word template by RtId (or ObjId for an id key that is a number); with getFile its file, and
+    /// with getSubTmp its sub-template, written to the work folder.
+    /// </summary>
+    public ESTmpWord GetOne(object key, CESEnum_KeyName keyName, bool getFile, string other, bool getParams, bool getSubTmp)
+    {
+        int id;
+        bool byObj = keyName != CESEnum_KeyName.esByRt && int.TryParse(Convert.ToString(key), out id);
+        ESTmpWord t = _One<ESTmpWord>(cstSel + (byObj ? " and o.ObjId=?" : " and w.RtId=?"), byObj ? ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, Convert.ToInt32(key)) : Rt(Convert.ToString(key)), "Word模板不存在");
+        if (t == null) return null;
+        try
+        {
+            if (getFile) t.TmpFile = _ToLocal("TmpFile", t.RtId, t.RtId + t.FileExt(true));
+            if (getSubTmp) t.SubTmpFile = _ToLocal("SubTmpFile", t.RtId, t.RtId + "_sub" + t.FileExt(true));
+            return t;
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
+    private string _ToLocal(string col, string rtId, string name)
+    {
+        byte[] b = _Scalar("select " + col + " from ES_TmpWord where RtId=?", Rt(rtId)) as byte[];
+        if (b == null || b.Length == 0) return "";
+        string f = Path.Combine(string.IsNullOrEmpty(m_oConnState.loginInfo.workDir) ? Path.GetTempPath() : m_oConnState.loginInfo.workDir, name);
+        File.WriteAllBytes(f, b);
+        return f;
+    }
+
+    /// <summary>Writes the stored file of a Word template to file; false when it has none.</summary>
+    public bool GetTmpFile(string rtId, string file, string ext, int fileFormat, bool overwrite)
+    {
+        try
+        {
+            byte[] b = _Scalar("select TmpFile from ES_TmpWord where RtId=?", Rt(rtId)) as byte[];
+            if (b == null) { SetErr("Word模板没有文件", CESEnum_ErrType.Customed); return false; }
+            if (File.Exists(file) && !overwrite) return true;
+            File.WriteAllBytes(file, b);
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    private bool _SaveBlob(string col, string rtId, string file)
+    {
+        byte[] b = null;
+        try { if (!string.IsNullOrEmpty(file)) b = File.ReadAllBytes(file); }
+        catch (Exception ex) { SetErr(ex); return false; }
+        return _Exec("update ES_TmpWord set " + col + "=? where RtId=?", ESUserRepo.Pars(col, ESDataTypes.esLongVarBinary, b, "RtId", ESDataTypes.ESDtString, rtId));
+    }
+
+    /// <summary>Stores the Word file of a template and raises its version.</summary>
+    public bool SaveFile(string rtId, string file, int fileFormat)
+    {
+        return _SaveBlob("TmpFile", rtId, file) && _Exec("update ES_TmpWord set FileFormat=?,Ver=Ver+1 where RtId=?", ESUserRepo.Pars("FileFormat", ESDataTypes.ESDtInt4, fileFormat, "RtId", ESDataTypes.ESDtString, rtId));
+    }
+
+    public bool SaveSubTmp(string rtId, int userId, string file, bool incVer)
+    {
+        return _SaveBlob("SubTmpFile", rtId, file) && (!incVer || IncrementVer(rtId));
+    }
+
+    public bool DeleteSubTmp(string rtId, int userId)
+    {
+        return _SaveBlob("SubTmpFile", rtId, null);
+    }
+
+    public bool IncrementVer(string rtId)
+    {
+        return _Exec("update ES_TmpWord set Ver=Ver+1 where RtId=?", Rt(rtId));
+    }
+
+    /// <summary>noUnique/nameUnique: true when no other Word template (other than rtId) has that number/name.</summary>
+    public void isUnique(string name, string no, ref bool noUnique, ref bool nameUnique, string rtId)
+    {
+        try
+        {
+            noUnique = Convert.ToInt32(_Scalar("select count(*) from ES_TmpWord where WordNo=? and RtId<>?", ESUserRepo.Pars("WordNo", ESDataTypes.ESDtString, no, "RtId", ESDataTypes.ESDtString, rtId ?? ""))) == 0;
+            nameUnique = Convert.ToInt32(_Scalar("select count(*) from ES_Obj o join ES_TmpWord w on w.ObjId=o.ObjId where o.ObjType=4 and o.Name=? and w.RtId<>?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name, "RtId", ESDataTypes.ESDtString, rtId ?? ""))) == 0;
+        }
+        catch (Exception ex) { SetErr(ex); noUnique = nameUnique = false; }
+    }
+
+    /// <summary>Adds a Word template (new RtId) or updates its name, number, class and export type.</summary>
+    public bool Save(ESTmpWord tmp, string other = "", object dba = null)
+    {
+        bool intran = false;
+        BeginTrans(ref intran);
+        bool ok;
+        if (tmp.ObjId == 0)
+        {
+            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid) values (4,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "RtId", ESDataTypes.ESDtString, tmp.MainRtId, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "CreUid", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId));
+            if (ok) tmp.ObjId = Convert.ToInt32(_Scalar("select ObjId from ES_Obj where ObjType=4 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName)));
+            ok = ok && _Exec("insert into ES_TmpWord (RtId,ObjId,WordNo,MainRtId,Ext,ExportFileType) values (?,?,?,?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "WordNo", ESDataTypes.ESDtString, tmp.WordNo, "MainRtId", ESDataTypes.ESDtString, tmp.MainRtId, "Ext", ESDataTypes.ESDtString, tmp.Ext, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType));
+        }
+        else
+            ok = _Exec("update ES_Obj set Name=?,ClassId=? where ObjId=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId))
+                && _Exec("update ES_TmpWord set WordNo=?,ExportFileType=? where RtId=?", ESUserRepo.Pars("WordNo", ESDataTypes.ESDtString, tmp.WordNo, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType, "RtId", ESDataTypes.ESDtString, tmp.RtId));
+        if (ok) ok = CommitTrans(ref intran);
+        EndTrans(intran);
+        return ok;
+    }
+
+    public bool Delete(string rtId)
+    {
+        bool intran = false;
+        BeginTrans(ref intran);
+        bool ok = _Exec("delete from ES_Obj where ObjType=4 and ObjId in (select ObjId from ES_TmpWord where RtId=?)", Rt(rtId)) && _Exec("delete from ES_TmpWord where RtId=?", Rt(rtId));
+        if (ok) ok = CommitTrans(ref intran);
+        EndTrans(intran);
+        return ok;
+    }
+}

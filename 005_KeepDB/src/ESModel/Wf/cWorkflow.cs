@@ -1,0 +1,140 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>A template's workflow (ES_Workflow): PId, its tasks.</summary>
+public class cWorkflow
+{
+    public int PId;
+    public string RtId = "";
+    public string Name = "";
+    public cWfTasks Tasks = new cWfTasks();
+}
+
+/// <summary>What a workflow task may do with one field (ES_wfTaskFld).</summary>
+public class CESType_wftFld
+{
+    public int RtfId;
+    public string RtfName = "";
+    public string DtName = "";
+    public bool Editable;
+    public bool Hidden;
+    public bool DelData;
+    public bool ClearAtBack;
+    public string AutoCommitData = "";
+}
+
+public class cWftFlds : List<CESType_wftFld>
+{
+    public CESType_wftFld ItemById(int rtfId) { return Find(f => f.RtfId == rtfId); }
+    public bool ContainsId(int rtfId) { return ItemById(rtfId) != null; }
+}
+
+/// <summary>A workflow task (ES_wfTask). TType: 0 start, 1 normal, 9 end.</summary>
+public class cWfTask
+{
+    public int TId;
+    public int PId;
+    public string RtId = "";
+    public string TName = "";
+    public int TType;
+    public string TDesc = "";
+    public int Flag;
+    public bool IfReadOnly;
+    public bool CanReturn;
+    public bool NoTempSave;
+    public bool PrtEnabled;
+    public bool PrtReadEnabled;
+    public string SaveCaption = "";
+    /// <summary>The users who may do the task: ",id,id," (empty: everyone).</summary>
+    public string UserIds = "";
+    /// <summary>The task and template data go to on commit (set in the designer).</summary>
+    public int TIdNew;
+    public string RtIdNew = "";
+    public cWftFlds Flds = new cWftFlds();
+}
+
+public class cWfTasks : List<cWfTask>
+{
+    public cWfTask ItemById(int tId) { return Find(t => t.TId == tId); }
+}
+
+/// <summary>The workflows of templates (ES_Workflow, ES_wfTask, ES_wfTaskFld).</summary>
+public class cWorkflowRepo : ESListRepoBase
+{
+    private const string cstTask = "select TId,PId,RtId,TName,TType,TDesc,Flag,IfReadOnly,CanReturn,NoTempSave,PrtEnabled,PrtReadEnabled,SaveCaption,UserIds from ES_wfTask";
+
+    private static cESParams Rt(string rtId) { return ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId); }
+
+    /// <summary>The workflow of a template (key: its RtId), with its tasks when getTasks.</summary>
+    public cWorkflow GetOne(string rtId, bool getTasks, bool getRules, bool getFlds)
+    {
+        cWorkflow wf = _One<cWorkflow>("select PId,RtId,Name from ES_Workflow where RtId=?", Rt(rtId), "模板没有工作流");
+        if (wf == null || !getTasks) return wf;
+        wf.Tasks = _List<cWfTasks, cWfTask>(cstTask + " where PId=? order by TId", ESUserRepo.Pars("PId", ESDataTypes.ESDtInt4, wf.PId));
+        if (wf.Tasks == null) return null;
+        if (getFlds)
+            foreach (cWfTask t in wf.Tasks)
+                if ((t.Flds = GetAllOfWft(t.TId, t.RtId)) == null) return null;
+        return wf;
+    }
+
+    public bool HasWorkflow(string rtId)
+    {
+        try { return Convert.ToInt32(_Scalar("select count(*) from ES_wfTask where RtId=?", Rt(rtId))) > 0; }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    public cWfTask GetOneTask(int tId, bool getFlds)
+    {
+        cWfTask t = _One<cWfTask>(cstTask + " where TId=?", ESUserRepo.Pars("TId", ESDataTypes.ESDtInt4, tId), "工作流任务不存在");
+        if (t != null && getFlds && (t.Flds = GetAllOfWft(t.TId, t.RtId)) == null) return null;
+        return t;
+    }
+
+    /// <summary>The tasks of workflow pId as "id:name|id:name".</summary>
+    public string GetAllTasks(int pId)
+    {
+        cWfTasks l = _List<cWfTasks, cWfTask>(cstTask + " where PId=? order by TId", ESUserRepo.Pars("PId", ESDataTypes.ESDtInt4, pId));
+        return l == null ? "" : string.Join("|", l.ConvertAll(t => t.TId + ":" + t.TName));
+    }
+
+    /// <summary>The template a task belongs to; empty when there is no such task.</summary>
+    public string GetTaskRtId(int tId)
+    {
+        try { return Convert.ToString(_Scalar("select RtId from ES_wfTask where TId=?", ESUserRepo.Pars("TId", ESDataTypes.ESDtInt4, tId))) ?? ""; }
+        catch (Exception ex) { SetErr(ex); return ""; }
+    }
+
+    /// <summary>The tasks of a template other than tId as "name,id,name,id".</summary>
+    public string GetWfTasks(string rtId, int tId)
+    {
+        cWfTasks l = _List<cWfTasks, cWfTask>(cstTask + " where RtId=? and TId<>? order by TId", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "TId", ESDataTypes.ESDtInt4, tId));
+        return l == null ? "" : string.Join(",", l.ConvertAll(t => t.TName + "," + t.TId));
+    }
+
+    /// <summary>The tasks of a template the signed-in user may do (UserIds empty or naming him).</summary>
+    public cWfTasks GetWftsUserCanOperator(string rtId)
+    {
+        cWfTasks l = _List<cWfTasks, cWfTask>(cstTask + " where RtId=? order by TId", Rt(rtId));
+        if (l != null) l.RemoveAll(t => t.UserIds != "" && !t.UserIds.Contains("," + m_oConnState.loginInfo.userId + ","));
+        return l;
+    }
+
+    /// <summary>The fields of a task (rtId: its template).</summary>
+    public cWftFlds GetAllOfWft(int tId, string rtId)
+    {
+        return _List<cWftFlds, CESType_wftFld>("select RtfId,RtfName,DtName,Editable,Hidden,DelData,ClearAtBack,AutoCommitData from ES_wfTaskFld where TId=? and RtId=? order by RtfId", ESUserRepo.Pars("TId", ESDataTypes.ESDtInt4, tId, "RtId", ESDataTypes.ESDtString, rtId));
+    }
+
+    /// <summary>Removes the workflow of a template with its tasks and their fields.</summary>
+    public bool Delete(string rtId)
+    {
+        bool intran = false;
+        BeginTrans(ref intran);
+        bool ok = _Exec("delete from ES_wfTaskFld where RtId=?", Rt(rtId)) && _Exec("delete from ES_wfTask where RtId=?", Rt(rtId)) && _Exec("delete from ES_Workflow where RtId=?", Rt(rtId));
+        if (ok) ok = CommitTrans(ref intran);
+        EndTrans(intran);
+        return ok;
+    }
+}
