@@ -113,7 +113,8 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskFld (
 CREATE TABLE IF NOT EXISTS ESApp.ES_Qry (
     ObjId INT NOT NULL PRIMARY KEY,
     QryNo VARCHAR(50) NOT NULL DEFAULT '',
-    Ds VARCHAR(100) NOT NULL DEFAULT ''
+    DtId VARCHAR(50) NOT NULL DEFAULT '',
+    DtName VARCHAR(100) NOT NULL DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS ESApp.ES_QryFld (
     ObjId INT NOT NULL,
@@ -172,7 +173,7 @@ INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, 'RT_PurContrac
 INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc) VALUES
     (1, 1, 'RT_PurContract', '填写', 0, '填写采购合同'),
     (2, 1, 'RT_PurContract', '审批', 1, '审批采购合同');
-INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo) VALUES (3, 'Q01');
+INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo, DtId, DtName) VALUES (3, 'Q01', 'RT_PurContract', '采购合同');
 INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES
     (3, 1, 'RT_PurContract', 'F1', '合同号', '合同号'),
     (3, 2, 'RT_PurContract', 'F2', '金额', '金额');

@@ -58,6 +58,15 @@ public class CESType_UserOption
 /// </summary>
 public class CESType_AclRule
 {
+    /// <summary>The administrator may design every object.</summary>
+    public bool AdminDesignAll;
+    public bool AdminDesignAllView;
+    public bool ExcludeAdmin;
+    public bool RWHasDesignAuth;
+    /// <summary>Who may be given fill rights: 0 anyone; else RWDeptSet 1 the granter's department, 2 his organisation; RWRoleSet 1 his role only.</summary>
+    public int RWScope;
+    public int RWDeptSet;
+    public int RWRoleSet;
 }
 
 public class ESUser
