@@ -40,7 +40,7 @@ Friend Class frmAdm_SafeAcl
                 .RWRoleSet = chkRWRole.CheckState
             End If
             '文件设计者权限范围
-            .DgnScope = Switch(_optDesignType_0.Checked, 0, _optDesignType_1.Checked, 1, _optDesignType_2.Checked, 2)
+            .DgnScope = Interaction.Switch(_optDesignType_0.Checked, 0, _optDesignType_1.Checked, 1, _optDesignType_2.Checked, 2)
             ' The designer department limit is saved only for option 2.
             If .DgnScope = 2 Then
                 .DgnDeptSet = cboDgnDept.SelectedIndex

@@ -63,6 +63,9 @@ public class CESType_AclRule
     public bool AdminDesignAllView;
     public bool ExcludeAdmin;
     public bool RWHasDesignAuth;
+    /// <summary>Who may design: 0 administrators, 1 designers, 2 a department's (DgnDeptSet) designers.</summary>
+    public int DgnScope;
+    public int DgnDeptSet;
     /// <summary>Who may be given fill rights: 0 anyone; else RWDeptSet 1 the granter's department, 2 his organisation; RWRoleSet 1 his role only.</summary>
     public int RWScope;
     public int RWDeptSet;

@@ -47,8 +47,9 @@ public class cBO
     public int ClassId;
     /// <summary>".id.id." of the object's class and the classes above it; empty without a class.</summary>
     public string ClassPath = "";
+    public string ClassFullName = "";
     public int CreUid;
-    public int OrdNum;
+    public int BoOrdNum;
     public int Id { get { return ObjId; } }
 }
 
@@ -68,18 +69,31 @@ public class cBORepo : ESListRepoBase
         if (!string.IsNullOrEmpty(filter.ObjTypes)) w += " and ObjType in (" + InList(filter.ObjTypes, ps, ESDataTypes.ESDtInt4) + ")";
         if (!string.IsNullOrEmpty(filter.ObjNames)) w += " and Name in (" + InList(filter.ObjNames, ps, ESDataTypes.ESDtString) + ")";
         if (filter.UserId > 0) { w += " and CreUid=?"; ps.SetValue(-1, "CreUid", filter.UserId, ESDataTypes.ESDtInt4, false); }
-        cBOs l = _List<cBOs, cBO>("select ObjId,ObjType,Name,RtId,ClassId,CreUid,OrdNum from ES_Obj where 1=1" + w + " order by OrdNum,ObjId", ps);
+        cBOs l = _List<cBOs, cBO>("select ObjId,ObjType,Name,RtId,ClassId,CreUid,OrdNum as BoOrdNum from ES_Obj where 1=1" + w + " order by OrdNum,ObjId", ps);
         if (l == null) return null;
         ESTmpClassRepo classes = new ESTmpClassRepo();
         classes.dba = m_oDba;
         ESTmpClasss all = classes.GetAll(0);
         if (all == null) { SetErr(classes.ErrDescription); return null; }
-        foreach (cBO o in l) o.ClassPath = all.PathOf(o.ClassId);
+        foreach (cBO o in l)
+        {
+            o.ClassPath = all.PathOf(o.ClassId);
+            ESTmpClass c = all.ItemById(o.ClassId);
+            o.ClassFullName = c == null ? "" : c.FullName;
+        }
         if (filter.rtClassId > 0) l.RemoveAll(o => !o.ClassPath.Contains("." + filter.rtClassId + "."));
         return l;
     }
 
     public cBOs GetAllForDesigner(CESType_FilterObj filter) { return GetAll(filter); }
+
+    /// <summary>Stores each object's BoOrdNum, the order the lists show them in.</summary>
+    public bool UpdateOrder(cBOs objs)
+    {
+        foreach (cBO o in objs)
+            if (!_Exec("update ES_Obj set OrdNum=? where ObjId=?", ESUserRepo.Pars("OrdNum", ESDataTypes.ESDtInt4, o.BoOrdNum, "ObjId", ESDataTypes.ESDtInt4, o.ObjId))) return false;
+        return true;
+    }
 
     private static string InList(string items, cESParams ps, ESDataTypes t)
     {

@@ -2,6 +2,13 @@ using System;
 using System.Collections.Generic;
 using CLDBCommon;
 
+/// <summary>The errors of the query designer's checks: resource ids of their texts.</summary>
+public enum enumQryErrNumber
+{
+    Obj_NameCanNotEmpty = 53957,
+    Obj_NoCanNotEmpty = 53958
+}
+
 /// <summary>A field of a custom query (ES_QryFld): DtId the table, FldId the field.</summary>
 public class cESQryFld
 {

@@ -97,6 +97,12 @@ public class cTmpRepo : ESListRepoBase
 
     public cTmps GetAll_WithWorkflow() { return GetAll("", 0, "", true); }
 
+    /// <summary>The templates that have records the user created.</summary>
+    public cTmps GetAll_HasData(object userId)
+    {
+        return _Tmps(" and exists (select 1 from ES_RepCase c where c.RtId=t.RtId and c.CreUid=?)", ESUserRepo.Pars("CreUid", ESDataTypes.ESDtInt4, Convert.ToInt32(userId)));
+    }
+
     /// <summary>The templates a designer made (designerId 0: all).</summary>
     public cTmps GetAllForDesigner(int designerId, bool dgn, bool qry, bool rewrite, bool map, bool simple, bool withWorkflow)
     {
@@ -113,7 +119,7 @@ public class cTmpRepo : ESListRepoBase
     }
 
     /// <summary>The template by RtId, or by ObjId when keyName is an id and the key a number.</summary>
-    public cTmp GetOne(object key, CESEnum_KeyName keyName, bool getFile)
+    public cTmp GetOne(object key, CESEnum_KeyName keyName, bool getFile, bool getAcl = false)
     {
         int id;
         bool byObj = keyName != CESEnum_KeyName.esByRt && int.TryParse(Convert.ToString(key), out id);
