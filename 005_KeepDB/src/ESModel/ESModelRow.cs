@@ -12,7 +12,7 @@ internal static class ESModelRow
     {
         for (int i = 0; i < rs.fieldCount; i++)
         {
-            FieldInfo f = typeof(T).GetField(rs.get_fieldName(i), BindingFlags.Public | BindingFlags.Instance | BindingFlags.IgnoreCase);
+            FieldInfo f = target.GetType().GetField(rs.get_fieldName(i), BindingFlags.Public | BindingFlags.Instance | BindingFlags.IgnoreCase);
             object v = rs.get_fields(i);
             if (f == null || v == null || v is DBNull) continue;
             f.SetValue(target, To(v, f.FieldType));

@@ -1,0 +1,83 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>The classes of standards (ES_StdClass): a tree by SuperId, ordered by SubOrder.</summary>
+public class ESStdClassRepo : ESRepoBase
+{
+    /// <summary>The classes of this kind (Unknown: every kind) with their Path and FullName; Nothing and the error on failure.</summary>
+    public ESStdClass GetAll(CESEnum_StdType stdType = CESEnum_StdType.Unknown)
+    {
+        try
+        {
+            return Load(m_oDba, stdType);
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    internal static ESStdClass Load(IDBAccessor dba, CESEnum_StdType stdType)
+    {
+        List<ESStdClassItem> all = new List<ESStdClassItem>();
+        string sql = "select ClassId as Id,Name,SuperId,StdType,SubOrder from ES_StdClass" + (stdType == CESEnum_StdType.Unknown ? "" : " where StdType=?") + " order by SubOrder,ClassId";
+        using (IESRecordset rs = dba.ExecQuery(sql, stdType == CESEnum_StdType.Unknown ? null : ESUserRepo.Pars("StdType", ESDataTypes.ESDtInt4, (int)stdType)))
+            for (; !rs.eof; rs.MoveNext()) all.Add(ESModelRow.Fill(new ESStdClassItem(), rs));
+        ESStdClass ret = new ESStdClass();
+        AddChildren(ret, all, 0, ".", "");
+        return ret;
+    }
+
+    private static void AddChildren(ESStdClass ret, List<ESStdClassItem> all, int superId, string path, string fullName)
+    {
+        foreach (ESStdClassItem c in all.FindAll(x => x.SuperId == superId && x.Id != superId))
+        {
+            c.Path = path + c.Id + ".";
+            c.FullName = fullName == "" ? c.Name : fullName + "," + c.Name;
+            ret.Add(c);
+            AddChildren(ret, all, c.Id, c.Path, c.FullName);
+        }
+    }
+
+    public ESStdClassItem GetOne(int id)
+    {
+        ESStdClass all = GetAll();
+        ESStdClassItem c = all == null ? null : all.ItemById(id);
+        if (c == null && all != null) SetErr("分类不存在", CESEnum_ErrType.Customed);
+        return c;
+    }
+
+    /// <summary>Deletes a class that holds neither sub-classes nor standards.</summary>
+    public bool DeleteItem(int id)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_StdClass where SuperId=?", ESUserRepo.Pars("SuperId", ESDataTypes.ESDtInt4, id)))
+                if (rs.get_fieldsInt(0) > 0) { SetErr("分类下还有子分类，不能删除", CESEnum_ErrType.Customed); return false; }
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_Std where ClassId=?", ESUserRepo.Pars("ClassId", ESDataTypes.ESDtInt4, id)))
+                if (rs.get_fieldsInt(0) > 0) { SetErr("分类下还有数据规范，不能删除", CESEnum_ErrType.Customed); return false; }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+        return _Exec("delete from ES_StdClass where ClassId=?", ESUserRepo.Pars("ClassId", ESDataTypes.ESDtInt4, id));
+    }
+
+    /// <summary>Numbers the sub-classes of superId in the order given ("12,7,30": 12 first).</summary>
+    public bool UpdateSubOrder(int superId, string order, CESEnum_StdType stdType)
+    {
+        string[] ids = (order ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries);
+        for (int i = 0; i < ids.Length; i++)
+        {
+            if (!_Exec("update ES_StdClass set SubOrder=? where ClassId=? and SuperId=? and StdType=?",
+                ESUserRepo.Pars("SubOrder", ESDataTypes.ESDtInt4, i + 1, "ClassId", ESDataTypes.ESDtInt4, Convert.ToInt32(ids[i].Trim()),
+                    "SuperId", ESDataTypes.ESDtInt4, superId, "StdType", ESDataTypes.ESDtInt4, (int)stdType)))
+                return false;
+        }
+        return true;
+    }
+}

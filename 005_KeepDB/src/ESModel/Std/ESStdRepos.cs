@@ -1,0 +1,218 @@
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using CLDBCommon;
+
+/// <summary>
+/// The data standards (ES_Std) of one kind T, or of every kind (ESFillStdRepo). A standard's name is
+/// unique among all standards; GetOne takes an id or a name.
+/// </summary>
+public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, new() where TList : ESStdCollection<T>, new()
+{
+    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse";
+
+    /// <summary>The kind this repo keeps (Unknown: every kind).</summary>
+    protected virtual CESEnum_StdType Kind { get { return new T().StdType; } }
+
+    protected virtual T NewStd(CESEnum_StdType kind) { return new T(); }
+
+    /// <summary>The standards the filter lets through, ordered by name; Nothing and the error on failure.</summary>
+    public TList GetAll(CESType_FilterDropdown filter = null)
+    {
+        filter = filter ?? new CESType_FilterDropdown();
+        string where = " where 1=1";
+        cESParams ps = new cESParams();
+        Action<string, string, ESDataTypes, object> add = (cond, name, type, v) => { where += " and " + cond; ps.SetValue(-1, name, v, type); };
+        if (Kind != CESEnum_StdType.Unknown) add("StdType=?", "StdType", ESDataTypes.ESDtInt4, (int)Kind);
+        else if (filter.stdType != CESEnum_StdType.Unknown) add(filter.StdTypeIsExcludeFilter ? "StdType<>?" : "StdType=?", "StdType", ESDataTypes.ESDtInt4, (int)filter.stdType);
+        if (!string.IsNullOrEmpty(filter.StdTypes)) where += " and StdType in (" + IntList(filter.StdTypes) + ")";
+        if (filter.ClassId != 0) add("ClassId=?", "ClassId", ESDataTypes.ESDtInt4, filter.ClassId);
+        if (filter.Id != 0) add("StdId=?", "StdId", ESDataTypes.ESDtInt4, filter.Id);
+        if (!string.IsNullOrEmpty(filter.Ids)) where += " and StdId in (" + IntList(filter.Ids) + ")";
+        if (!string.IsNullOrEmpty(filter.Name)) add("Name=?", "Name", ESDataTypes.ESDtString, filter.Name);
+        if (filter.DesignerId != 0) add("(OtherCanDesign=1 or CreUid=?)", "CreUid", ESDataTypes.ESDtInt4, filter.DesignerId);
+        return _Query(where + " order by Name", ps);
+    }
+
+    /// <summary>The standard with this id (a number) or else this name; Nothing and the error when there is none.</summary>
+    public T GetOne(object key)
+    {
+        string s = Convert.ToString(key, CultureInfo.InvariantCulture) ?? "";
+        int id;
+        TList l = null;
+        if (int.TryParse(s, out id)) l = _Query(" where StdId=?" + KindCond(), ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, id));
+        if (l != null && l.Count == 0) l = _Query(" where Name=?" + KindCond(), ESUserRepo.Pars("Name", ESDataTypes.ESDtString, s));
+        if (l == null) return null;
+        if (l.Count == 0) { SetErr("数据规范不存在: " + s, CESEnum_ErrType.Customed); return null; }
+        return l[0];
+    }
+
+    /// <summary>True when std's name is not empty and no other standard holds it; else false, the reason in msg.</summary>
+    public bool CheckUnique(T std, ref string msg)
+    {
+        return CheckName(std.Name, std.Id, ref msg);
+    }
+
+    /// <summary>True when no standard is named name yet; else false, the reason in msg.</summary>
+    public bool CheckExists(string name, ref string msg)
+    {
+        return CheckName(name, 0, ref msg);
+    }
+
+    private bool CheckName(string name, int ownId, ref string msg)
+    {
+        SetErr("", CESEnum_ErrType.Customed);
+        if (string.IsNullOrWhiteSpace(name)) { msg = "数据规范名称不能为空"; return false; }
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_Std where Name=? and StdId<>?",
+                ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name.Trim(), "StdId", ESDataTypes.ESDtInt4, ownId)))
+                if (rs.get_fieldsInt(0) > 0) { msg = "数据规范 " + name.Trim() + " 已存在"; return false; }
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            msg = ErrDescription;
+            return false;
+        }
+    }
+
+    /// <summary>Adds std as a new standard (its Id set); false, with the error, when the name is taken.</summary>
+    public bool Add(T std)
+    {
+        string msg = "";
+        if (!CheckUnique(std, ref msg)) { if (ErrNumber == 0) SetErr(msg, CESEnum_ErrType.Customed); return false; }
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(StdId),0)+1 from ES_Std"))
+                std.Id = rs.get_fieldsInt(0);
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+        std.Name = std.Name.Trim();
+        std.UpdTime = DateTime.Now;
+        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
+            Values(std, true));
+    }
+
+    /// <summary>A copy of std under its (new) name: added as a new standard.</summary>
+    public bool SaveAs(T std)
+    {
+        std.Id = 0;
+        return Add(std);
+    }
+
+    /// <summary>Saves std: adds it when it has no id yet, else updates its row.</summary>
+    public bool Execute(T std)
+    {
+        if (std.Id == 0) return Add(std);
+        string msg = "";
+        if (!CheckUnique(std, ref msg)) { if (ErrNumber == 0) SetErr(msg, CESEnum_ErrType.Customed); return false; }
+        std.UpdTime = DateTime.Now;
+        return _Exec("update ES_Std set Name=?,StdType=?,ClassId=?,DtName=?,OtherCanDesign=?,CreUid=?,CreUName=?,UpdUName=?,UpdTime=?,Def=?,Ds=?,Style=?,Pattern=?,Reuse=? where StdId=?",
+            Values(std, false));
+    }
+
+    /// <summary>Deletes the standard with this id or name; a built-in one stays.</summary>
+    public bool Delete(object key)
+    {
+        T std = GetOne(key);
+        if (std == null) return false;
+        if (std.BuiltIn) { SetErr("系统内置的数据规范不能删除", CESEnum_ErrType.Customed); return false; }
+        return _Exec("delete from ES_Std where StdId=?", ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, std.Id));
+    }
+
+    private cESParams Values(T std, bool insert)
+    {
+        ESStdList l = std as ESStdList;
+        ESStdTree t = std as ESStdTree;
+        ESStdAutoId a = std as ESStdAutoId;
+        List<object> v = new List<object>();
+        if (insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
+        v.AddRange(new object[] { "Name", ESDataTypes.ESDtString, std.Name, "StdType", ESDataTypes.ESDtInt4, (int)std.StdType,
+            "ClassId", ESDataTypes.ESDtInt4, std.ClassId, "DtName", ESDataTypes.ESDtString, std.DtName ?? "",
+            "OtherCanDesign", ESDataTypes.ESDtInt4, std.OtherCanDesign ? 1 : 0, "CreUid", ESDataTypes.ESDtInt4, std.CreUid,
+            "CreUName", ESDataTypes.ESDtString, std.CreUName ?? "", "UpdUName", ESDataTypes.ESDtString, std.UpdUName ?? "",
+            "UpdTime", ESDataTypes.esDateTime, std.UpdTime, "Def", ESDataTypes.ESDtString, std.Def ?? "",
+            "Ds", ESDataTypes.ESDtString, l == null ? "" : l.Ds ?? "", "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
+            "Pattern", ESDataTypes.ESDtString, a == null ? "" : a.Pattern ?? "", "Reuse", ESDataTypes.ESDtInt4, a == null ? 0 : a.Reuse });
+        if (!insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
+        return ESUserRepo.Pars(v.ToArray());
+    }
+
+    private string KindCond()
+    {
+        return Kind == CESEnum_StdType.Unknown ? "" : " and StdType=" + (int)Kind;
+    }
+
+    /// <summary>"3, 4" as a list of numbers for an in (...) clause; anything else is refused.</summary>
+    private static string IntList(string list)
+    {
+        List<string> r = new List<string>();
+        foreach (string p in list.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            r.Add(int.Parse(p.Trim(), CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture));
+        return r.Count == 0 ? "0" : string.Join(",", r);
+    }
+
+    private TList _Query(string where, cESParams ps)
+    {
+        try
+        {
+            ESStdClass classes = ESStdClassRepo.Load(m_oDba, CESEnum_StdType.Unknown);
+            TList ret = new TList();
+            using (IESRecordset rs = m_oDba.ExecQuery("select " + cstCols + " from ES_Std" + where, ps))
+            {
+                for (; !rs.eof; rs.MoveNext())
+                {
+                    T std = ESModelRow.Fill(NewStd((CESEnum_StdType)rs.get_fieldsInt("StdType")), rs);
+                    ESStdClassItem c = classes.ItemById(std.ClassId);
+                    if (c != null) { std.Path = c.Path; std.ClassFullName = c.FullName; }
+                    ret.Add(std);
+                }
+            }
+            return ret;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}
+
+public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns> { }
+public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists> { }
+public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees> { }
+public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes> { }
+
+public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
+{
+    /// <summary>The auto-id standards of a class (0: every class) that the user may design.</summary>
+    public ESStdAutoIds GetList(int userId, int classId)
+    {
+        return GetAll(new CESType_FilterDropdown { DesignerId = userId, ClassId = classId });
+    }
+}
+
+/// <summary>Standards of every kind, each as its kind's class.</summary>
+public class ESFillStdRepo : ESStdRepoBase<StdBase, ESFillStds>
+{
+    protected override CESEnum_StdType Kind { get { return CESEnum_StdType.Unknown; } }
+
+    protected override StdBase NewStd(CESEnum_StdType kind)
+    {
+        switch (kind)
+        {
+            case CESEnum_StdType.Dropdown: return new ESStdDropdown();
+            case CESEnum_StdType.List: return new ESStdList();
+            case CESEnum_StdType.Tree: return new ESStdTree();
+            case CESEnum_StdType.AutoId: return new ESStdAutoId();
+            case CESEnum_StdType.BarCode2d: return new ESStd2dBarCode();
+            default: return new StdBase { StdType = kind };
+        }
+    }
+}

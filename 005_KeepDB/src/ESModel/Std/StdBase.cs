@@ -1,0 +1,77 @@
+using System;
+using System.Collections.Generic;
+
+/// <summary>
+/// A data standard (ES_Std row): its kind (StdType), class and the kind's own settings. Path is the
+/// dot-delimited chain of class ids (".1.3."), ClassFullName the chain of class names.
+/// </summary>
+public class StdBase
+{
+    public int Id;
+    public string Name = "";
+    public CESEnum_StdType StdType;
+    public int ClassId;
+    public string Path = "";
+    public string ClassFullName = "";
+    public string DtName = "";
+    public bool BuiltIn;
+    public int BuiltInId;
+    public bool OtherCanDesign;
+    public int CreUid;
+    public string CreUName = "";
+    public string UpdUName = "";
+    public DateTime UpdTime;
+    /// <summary>The kind's definition: drop-down/tree items one a line, a list's fields, a 2-D bar code's content.</summary>
+    public string Def = "";
+}
+
+public class ESStdDropdown : StdBase
+{
+    public ESStdDropdown() { StdType = CESEnum_StdType.Dropdown; }
+}
+
+public class ESStdList : StdBase
+{
+    /// <summary>The data source (table) the list shows.</summary>
+    public string Ds = "";
+    public ESStdList() { StdType = CESEnum_StdType.List; }
+}
+
+public class ESStdTree : StdBase
+{
+    public int Style;
+    public ESStdTree() { StdType = CESEnum_StdType.Tree; }
+}
+
+public class ESStdAutoId : StdBase
+{
+    /// <summary>The number's format, e.g. "A{yyyy}-####".</summary>
+    public string Pattern = "";
+    public int Reuse;
+    public ESStdAutoId() { StdType = CESEnum_StdType.AutoId; }
+}
+
+public class ESStd2dBarCode : StdBase
+{
+    public ESStd2dBarCode() { StdType = CESEnum_StdType.BarCode2d; }
+}
+
+/// <summary>A list of standards, read by index (default Item) or by id.</summary>
+public class ESStdCollection<T> : IEnumerable<T> where T : StdBase
+{
+    private readonly List<T> m_oItems = new List<T>();
+    public int Count { get { return m_oItems.Count; } }
+    public T this[int index] { get { return m_oItems[index]; } }
+    public void Add(T std) { m_oItems.Add(std); }
+    /// <summary>The standard with this id; Nothing when the list holds none.</summary>
+    public T ItemById(int id) { return m_oItems.Find(s => s.Id == id); }
+    public IEnumerator<T> GetEnumerator() { return m_oItems.GetEnumerator(); }
+    System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() { return GetEnumerator(); }
+}
+
+public class ESFillStds : ESStdCollection<StdBase> { }
+public class ESStdDropdowns : ESStdCollection<ESStdDropdown> { }
+public class ESStdLists : ESStdCollection<ESStdList> { }
+public class ESStdTrees : ESStdCollection<ESStdTree> { }
+public class ESStdAutoIds : ESStdCollection<ESStdAutoId> { }
+public class ESStd2dBarCodes : ESStdCollection<ESStd2dBarCode> { }
