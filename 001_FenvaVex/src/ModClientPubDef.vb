@@ -2,7 +2,7 @@ Namespace FenvaVex
 ''' <summary>
 ''' Helpers the client's forms call unqualified.
 ''' </summary>
-Public Module ModClientPubDef
+Public Module ModFolder
     ''' <summary>
     ''' Asks for a file with the given extensions ("xls", "xls;*.xlsx" or "xls,xlsx"): an open dialog
     ''' when isOpen, else a save dialog, starting in initDir. "" when the user cancels.

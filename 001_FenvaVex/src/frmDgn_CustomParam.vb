@@ -4,7 +4,7 @@ Public Class frmDgn_CustomParam
     Private m_arrSysVars As New Dictionary(Of String, String)    '系统变量
 
     '传递过来的表达式
-    Public Function ShowAndReturn(ByRef exp As String) As System.Windows.Forms.DialogResult
+    Public Overloads Function ShowAndReturn(ByRef exp As String) As System.Windows.Forms.DialogResult
         m_sExp = exp
         Me.ShowAndReturn()
         ShowAndReturn = DialogResult

@@ -674,8 +674,8 @@ GetStdEx:
                     oRepo.Connect(g_newConnState, "", "")
                     oStd.Name = strStdName
                     If oRepo.CheckUnique(oStd, strStdId) = False Then
-                        If oStd.ErrNumber <> 0 Then
-                            Throw New Exception(oStd.ErrDescription)
+                        If oRepo.ErrNumber <> 0 Then
+                            Throw New Exception(oRepo.ErrDescription)
                         Else
                             Throw New Exception(strStdId)
                         End If

@@ -1,0 +1,145 @@
+using System;
+using System.Collections.Generic;
+using System.Text;
+using CLDBCommon;
+
+namespace ESCore
+{
+    /// <summary>
+    /// The designer's expressions: the functions and system variables they may use (GetOptions,
+    /// GetSysVar) and their check (Verify): quotes and brackets closed, functions known, system
+    /// variables (written &lt;name&gt;) known.
+    /// </summary>
+    public class cExpressionWrapper : BaseDBOperator
+    {
+        private static readonly string[][] s_Funcs =
+        {
+            new[] { "字符串", "Left(s,n)", "Right(s,n)", "Mid(s,start,n)", "Len(s)", "Trim(s)", "Upper(s)", "Lower(s)", "Replace(s,find,with)", "MD5(s)", "BASE64(s)" },
+            new[] { "数值", "Abs(x)", "Round(x,n)", "Int(x)", "Max(a,b)", "Min(a,b)" },
+            new[] { "日期", "Now()", "Date()", "Year(d)", "Month(d)", "Day(d)", "DateAdd(unit,n,d)", "DateDiff(unit,d1,d2)" },
+            new[] { "逻辑", "IIf(cond,a,b)", "IsNull(x)" },
+        };
+
+        private static readonly string[][] s_SysVars =
+        {
+            new[] { "{vUserId}", "用户ID" }, new[] { "{vUserLogin}", "登录名" }, new[] { "{vUserName}", "用户名" },
+            new[] { "{vUserPwd}", "登录密码" }, new[] { "{vDeptName}", "部门" }, new[] { "{vDate}", "当前日期" },
+            new[] { "{vNow}", "当前时间" }, new[] { "{vTimeStamp}", "时间戳" },
+        };
+
+        private string m_sRtId = "";
+        private string m_sDts = "";
+
+        public void Conn(CESTypeConnState st)
+        {
+            m_oConnState = st;
+            m_oDba = DBHelper.CreateDba(st, "");
+        }
+
+        /// <summary>The template (table) whose fields the expressions may name.</summary>
+        public void setRt(string rtId) { m_sRtId = rtId ?? ""; }
+
+        /// <summary>The data tables ("a,b") whose fields the expressions may name.</summary>
+        public void setDts(string dts) { m_sDts = dts ?? ""; }
+
+        /// <summary>The functions by category: &lt;options&gt;&lt;functions&gt;&lt;category name&gt;&lt;fn syntax/&gt;...</summary>
+        public string GetOptions()
+        {
+            StringBuilder sb = new StringBuilder("<options><functions>");
+            foreach (string[] cat in s_Funcs)
+            {
+                sb.Append("<category name=\"").Append(cat[0]).Append("\">");
+                for (int i = 1; i < cat.Length; i++) sb.Append("<fn syntax=\"").Append(cat[i]).Append("\"/>");
+                sb.Append("</category>");
+            }
+            return sb.Append("</functions></options>").ToString();
+        }
+
+        /// <summary>The system variables: names (as written between &lt; &gt;) and their codes, each comma-joined in the same order.</summary>
+        public void GetSysVar(ref string names, ref string codes, bool withValues = false)
+        {
+            List<string> n = new List<string>(), c = new List<string>();
+            foreach (string[] v in s_SysVars) { c.Add(v[0]); n.Add(v[1]); }
+            names = string.Join(",", n);
+            codes = string.Join(",", c);
+        }
+
+        /// <summary>
+        /// Checks exp; true with the trimmed expression in result, else false with the reason in
+        /// ErrDescription and its 1-based position in errPos. An empty expression passes when allowNull.
+        /// </summary>
+        public bool Verify(object resultType, string exp, ref string result, bool allowNull, ref int errPos)
+        {
+            SetErr("", CESEnum_ErrType.Customed);
+            errPos = 0;
+            exp = (exp ?? "").Trim();
+            if (exp == "")
+            {
+                if (allowNull) { result = ""; return true; }
+                return Fail("表达式不能为空", 1, ref errPos);
+            }
+            Stack<KeyValuePair<char, int>> open = new Stack<KeyValuePair<char, int>>();
+            for (int i = 0; i < exp.Length; i++)
+            {
+                char ch = exp[i];
+                if (ch == '"' || ch == '\'')
+                {
+                    int end = exp.IndexOf(ch, i + 1);
+                    if (end < 0) return Fail("引号没有结束", i + 1, ref errPos);
+                    i = end;
+                }
+                else if (ch == '<')
+                {
+                    int end = exp.IndexOf('>', i + 1);
+                    if (end > i + 1 && IsSysVarName(exp.Substring(i + 1, end - i - 1))) i = end;
+                    else if (end > i + 1 && !IsOperatorContext(exp, i)) return Fail("未知的系统变量 " + exp.Substring(i, end - i + 1), i + 1, ref errPos);
+                }
+                else if (ch == '(' || ch == '[') open.Push(new KeyValuePair<char, int>(ch, i));
+                else if (ch == ')' || ch == ']')
+                {
+                    if (open.Count == 0 || open.Pop().Key != (ch == ')' ? '(' : '[')) return Fail("括号不匹配", i + 1, ref errPos);
+                }
+                else if (char.IsLetter(ch) && (i == 0 || !char.IsLetterOrDigit(exp[i - 1]) && exp[i - 1] != '_' && exp[i - 1] != '.'))
+                {
+                    int j = i;
+                    while (j < exp.Length && (char.IsLetterOrDigit(exp[j]) || exp[j] == '_')) j++;
+                    int k = j;
+                    while (k < exp.Length && exp[k] == ' ') k++;
+                    if (k < exp.Length && exp[k] == '(' && !IsFunction(exp.Substring(i, j - i)))
+                        return Fail("未知的函数 " + exp.Substring(i, j - i), i + 1, ref errPos);
+                    i = j - 1;
+                }
+            }
+            if (open.Count > 0) return Fail("括号没有结束", open.Peek().Value + 1, ref errPos);
+            result = exp;
+            return true;
+        }
+
+        private bool Fail(string msg, int pos, ref int errPos)
+        {
+            SetErr(msg, CESEnum_ErrType.Customed);
+            errPos = pos;
+            return false;
+        }
+
+        /// <summary>A '&lt;' that compares (a &lt; b, a &lt;= b, a &lt;&gt; b) rather than opens a variable.</summary>
+        private static bool IsOperatorContext(string exp, int i)
+        {
+            return i + 1 < exp.Length && (exp[i + 1] == ' ' || exp[i + 1] == '=' || exp[i + 1] == '>' || char.IsDigit(exp[i + 1]));
+        }
+
+        private static bool IsSysVarName(string name)
+        {
+            foreach (string[] v in s_SysVars) if (v[1] == name || v[0] == name) return true;
+            return false;
+        }
+
+        private static bool IsFunction(string name)
+        {
+            foreach (string[] cat in s_Funcs)
+                for (int i = 1; i < cat.Length; i++)
+                    if (cat[i].StartsWith(name + "(", StringComparison.OrdinalIgnoreCase)) return true;
+            return false;
+        }
+    }
+}
