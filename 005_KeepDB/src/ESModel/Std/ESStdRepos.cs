@@ -41,7 +41,7 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         int id;
         TList l = null;
         if (int.TryParse(s, out id)) l = _Query(" where StdId=?" + KindCond(), ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, id));
-        if (l != null && l.Count == 0) l = _Query(" where Name=?" + KindCond(), ESUserRepo.Pars("Name", ESDataTypes.ESDtString, s));
+        if (l == null || l.Count == 0) l = _Query(" where Name=?" + KindCond(), ESUserRepo.Pars("Name", ESDataTypes.ESDtString, s));
         if (l == null) return null;
         if (l.Count == 0) { SetErr("数据规范不存在: " + s, CESEnum_ErrType.Customed); return null; }
         return l[0];

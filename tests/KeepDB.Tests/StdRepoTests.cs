@@ -1,0 +1,86 @@
+using CLDBCommon;
+using ESCore;
+using Xunit;
+
+[Collection("db")]
+public class StdRepoTests
+{
+    private static T Repo<T>() where T : ESRepoBase, new()
+    {
+        T r = new T();
+        r.Connect(Db.State());
+        Db.Exec(Db.Dba(), "delete from ES_Std where StdId>5");
+        Db.Exec(Db.Dba(), "delete from ES_StdClass where ClassId>2");
+        return r;
+    }
+
+    // B16: the designer's list of standards (frmDgn_SelectStd): each kind as its own class, with
+    // its class path; a type filter, excluded or as a list.
+    [Fact]
+    public void FillStds_GetAll_KindsPathsAndTypeFilters()
+    {
+        ESFillStdRepo r = Repo<ESFillStdRepo>();
+        ESFillStds all = r.GetAll(new CESType_FilterDropdown());
+        Assert.True(all != null, r.ErrDescription);
+        Assert.Equal(5, all.Count);
+        Assert.Equal("男\n女", Assert.IsType<ESStdDropdown>(all.ItemById(2)).Def);
+        Assert.Equal("ES_Dept", Assert.IsType<ESStdList>(all.ItemById(3)).Ds);
+        Assert.Equal("HT{yyyy}-####", Assert.IsType<ESStdAutoId>(all.ItemById(1)).Pattern);
+        Assert.Equal(".1.", all.ItemById(1).Path);
+        Assert.Equal("通用规范", all.ItemById(1).ClassFullName);
+
+        Assert.Equal(4, r.GetAll(new CESType_FilterDropdown { stdType = CESEnum_StdType.BarCode2d, StdTypeIsExcludeFilter = true }).Count);
+        Assert.Equal(2, r.GetAll(new CESType_FilterDropdown { StdTypes = "4,5" }).Count);
+    }
+
+    // Save-as (frmDgn_SelectStd.btnSaveAs): a taken name is refused with the reason in msg; the
+    // copy keeps the definition under the new name; GetOne takes a name or an id.
+    [Fact]
+    public void Dropdown_CheckUniqueSaveAsDelete()
+    {
+        ESStdDropdownRepo r = Repo<ESStdDropdownRepo>();
+        string msg = "";
+        Assert.False(r.CheckUnique(new ESStdDropdown { Name = "性别" }, ref msg));
+        Assert.Contains("性别", msg);
+        Assert.False(r.CheckUnique(new ESStdDropdown { Name = " " }, ref msg));
+
+        ESStdDropdown d = r.GetOne("性别");
+        d.Name = "性别2";
+        Assert.True(r.SaveAs(d), r.ErrDescription);
+        Assert.NotEqual(2, d.Id);
+        Assert.Equal("男\n女", r.GetOne(d.Id).Def);
+        Assert.False(r.Add(d));
+        Assert.True(r.Delete("性别2"), r.ErrDescription);
+        Assert.Null(r.GetOne("性别2"));
+    }
+
+    // The class order dialog (frmDgn_StdClassOrder) numbers the sub-classes; a class that holds
+    // standards can't be deleted.
+    [Fact]
+    public void StdClass_UpdateSubOrderAndDeleteItem()
+    {
+        ESStdClassRepo r = Repo<ESStdClassRepo>();
+        Db.Exec(Db.Dba(), "insert into ES_StdClass (ClassId,Name,SuperId,StdType,SubOrder) values (3,'A',1,21,1),(4,'B',1,21,2)");
+        Assert.True(r.UpdateSubOrder(1, "4,3", CESEnum_StdType.CES_Data), r.ErrDescription);
+        ESStdClass cs = r.GetAll(CESEnum_StdType.CES_Data);
+        Assert.Equal(new[] { "通用规范", "通用规范,B", "通用规范,A" }, new[] { cs[0].FullName, cs[1].FullName, cs[2].FullName });
+        Assert.Equal(".1.4.", cs[1].Path);
+        Assert.False(r.DeleteItem(1));
+        Assert.True(r.DeleteItem(3), r.ErrDescription);
+    }
+
+    // Verify (frmDgn_EditExpText): the position of an unclosed bracket or an unknown function.
+    [Fact]
+    public void Expression_Verify()
+    {
+        cExpressionWrapper e = new cExpressionWrapper();
+        string res = "";
+        int pos = 0;
+        Assert.True(e.Verify(0, " Left(<登录名>,2) <> 'a(' ", ref res, false, ref pos), e.ErrDescription);
+        Assert.Equal("Left(<登录名>,2) <> 'a('", res);
+        Assert.False(e.Verify(0, "Len((x)", ref res, false, ref pos));
+        Assert.Equal(4, pos);
+        Assert.False(e.Verify(0, "a + Foo(1)", ref res, false, ref pos));
+        Assert.Equal(5, pos);
+    }
+}
