@@ -1,6 +1,5 @@
 Namespace FenvaVex
 Module PubSelectFunc
-#If PUBSEL_FORMS Then ' the selection dialogs these open are out of the build until they come in; drop this #If then.
     ''' <summary>
     ''' Returns True only when the dialog closes with OK. The ByRef arguments carry the current
     ''' selection in and the chosen users out.
@@ -17,6 +16,14 @@ Module PubSelectFunc
         frm = Nothing
         SelectUsers = rtVal
     End Function
+    ''' <summary>The chosen users' ids in ids, their names in users.</summary>
+    Public Function SelectUsers(ByRef ids As String, ByRef users As UserSimples, ByVal rootDeptId As String, _
+            ByVal sameRoleUid As Integer, ByVal exceptUsers As String, ByVal multiSelect As Boolean) As Boolean
+        Dim names As String = ""
+        If Not SelectUsers(ids, names, , , , rootDeptId, sameRoleUid, exceptUsers, multiSelect) Then Return False
+        users = New UserSimples With {.UserNames = names}
+        Return True
+    End Function
     Public Function SelectRole(ByRef ids As String, ByRef roles As String, Optional ByVal cantSelIds As String = "") As Boolean
         Dim frm As New frmPub_SelectRole
         Dim rtVal As Boolean = frm.ShowAndReturn(ids, roles, cantSelIds).Equals(DialogResult.OK)
@@ -32,6 +39,7 @@ Module PubSelectFunc
         frm = Nothing
         SelectDept = rtVal
     End Function
+#If PUBSEL_FORMS Then ' frmPub_SelectTree needs the tree standards (ESStdTree) that are not in yet; drop this #If then.
     ''' <summary>
     ''' 2010-6-21 选择节点
     ''' </summary>
@@ -68,7 +76,6 @@ Module PubSelectFunc
         Return rtVal
     End Function
 
-#If PUBSEL_FORMS Then ' the selection dialogs these open are out of the build until they come in; drop this #If then.
     Public Function SetSchedule(ByRef sch As ESSchedule, Optional ByVal title As String = "") As Boolean
         Dim frm As New frmPub_Schedule
         If frm.ShowAndReturn(sch, title) = Windows.Forms.DialogResult.OK Then
@@ -79,6 +86,7 @@ Module PubSelectFunc
         frm = Nothing
     End Function
 
+#If PUBSEL_FORMS Then ' frmDat_DataFilter is out of the build until it comes in; drop this #If then.
     Public Function DataFilter(ByVal rtId As String, ByRef filter As String, _
     ByVal tp As CESEnum_DataTvType, ByVal tabs As Object) As Boolean
         Dim frm As New frmDat_DataFilter

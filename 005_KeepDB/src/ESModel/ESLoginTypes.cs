@@ -74,6 +74,15 @@ public class ESUser
     /// <summary>0 usable, 1 locked, 2 disabled.</summary>
     public int AccState;
     public bool PwdNoChange;
+    public bool IsDesigner;
+    public bool IsAuthAdmin;
+    public bool BuiltIn;
+    public int OrdNum;
+    public string DispName = "";
+    public string DeptNo = "";
+    public string DeptName = "";
+    public int OrgId;
+    public ESUserRoles Roles = new ESUserRoles();
     public CESType_UserOption Options = new CESType_UserOption();
     public int ErrNumber;
     public string ErrDescription = "";

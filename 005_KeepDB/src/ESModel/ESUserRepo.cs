@@ -6,9 +6,9 @@ using CLDBCommon;
 /// <summary>
 /// The users of the application (ES_User, ES_UserOption).
 /// </summary>
-public class ESUserRepo : ESRepoBase
+public partial class ESUserRepo : ESRepoBase
 {
-    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange";
+    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsAuthAdmin,BuiltIn,OrdNum,DispName";
 
     /// <summary>The stored form of a password: lower-case hex SHA-256 of its UTF-8 bytes.</summary>
     public static string HashPwd(string pwd)
