@@ -444,8 +444,9 @@ public enum CESEnum_StdFormControlType
 public enum CESEnum_AclType//ok
 {
     /// <summary>
-    /// Values start at 1, so 0 is not a valid ACL type.
+    /// empty (0): no ACL check; the ACL types start at 1.
     /// </summary>
+    empty = 0,
     CreDir=1, 
     DownLoadFile, 
     DownLoadFolder, 

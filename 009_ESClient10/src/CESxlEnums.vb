@@ -28,3 +28,46 @@ Public Enum Enum_SendKeysType
     kEnter
     kEsc
 End Enum
+
+''' <summary>
+''' The add-in's file formats of a template or form; xls is 0, as xlOperator.saveBook takes it.
+''' </summary>
+Public Enum CESEnum_fileFormat
+    fmUnknow = -1
+    xls = 0
+    xlsx = 1
+    xlsm = 2
+    xlsb = 3
+    ModelDoc = 4
+    ff_Xls = xls
+    Z_fmt_Xls = xls
+    [default] = xlsx
+    DefaultFileFormat = xlsx
+    XlsmFileFormat = xlsm
+    XlsbFileFormat = xlsb
+End Enum
+
+''' <summary>
+''' How a field's cells are filled: hidden, read-only (-1), typed, or through a picker; the pickers
+''' from ctlTreeFrom to ctlMultiTreeAll pop up over the cell. The numbers are the client's
+''' (CESxlEnum_ctlType in 001).
+''' </summary>
+Public Enum CESxlEnum_ctlType
+    ctlHidden = -3
+    ctlReadOnly = -1
+    ctlGeneral = 0
+    CTRL_TYPE_MANUAL_SELECT = 3
+    ctlTreeFrom = 4
+    CTRL_TYPE_TREE_VIEWER_DN = 4
+    CTRL_TYPE_LIST_VIEWER_DN = 5
+    ctlPopBox = 6
+    ctlHierarchy = 7
+    ctlFldstd = 8
+    CTRL_TYPE_INFO_Collection = 9
+    ctlMultiTreeAll = 9
+    ctlPicture = 10
+    ctlAddLink = 11
+    ctlTimePop = 12
+    CTRL_TYPE_SIGN = 13
+    CTRL_TYPE_OCR = 14
+End Enum

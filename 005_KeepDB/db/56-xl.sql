@@ -1,0 +1,17 @@
+-- The add-in's (009) model: the actions of a template (cTmpActionRepo, 009 TmpAction.vb).
+-- ObjType 1 a field's cells (ObjId the field id), 2 a shape (ObjId its id on SheetName), 3 a field's
+-- link; Type 1 jump (JumpType 1 to Target's cell, 2 to field Target), 2 close, 3 new book, 4
+-- operation group, 5 print, 6 rule, 7 save; Trigger 1 click, 2 right click.
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAction (
+    RtId VARCHAR(50) NOT NULL,
+    ObjType INT NOT NULL,
+    ObjId INT NOT NULL,
+    ObjName VARCHAR(200) NOT NULL DEFAULT '',
+    SheetName VARCHAR(100) NOT NULL DEFAULT '',
+    Type INT NOT NULL DEFAULT 1,
+    `Trigger` INT NOT NULL DEFAULT 2,
+    JumpType INT NOT NULL DEFAULT 1,
+    Target VARCHAR(200) NOT NULL DEFAULT '',
+    TriggerLink TINYINT NOT NULL DEFAULT 0,
+    PRIMARY KEY (RtId, ObjType, ObjId)
+);

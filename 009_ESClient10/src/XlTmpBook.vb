@@ -1,0 +1,115 @@
+''' <summary>
+''' A template being designed. Its tables' fields stand on the sheets as sheet-level names:
+''' "_EST" & table id over the table's cells and "_ESF" & field id over each field's cells.
+''' </summary>
+Public Class XlTmpBook
+    Inherits XlBook
+
+    ''' <summary>The book has changes the template store does not have yet.</summary>
+    Public NeedSave As Boolean
+    ''' <summary>The field ranges as last saved (xlOperator.GetDtRng's fldRng).</summary>
+    Private m_sSavedFldRng As String = ""
+
+    Public Sub New()
+        BookType = CESEnum_BookType.BkTmp
+    End Sub
+
+    Public ReadOnly Property ActiveSheetId As Integer
+        Get
+            Return g_oOperator.activeSheetId
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Before tables or fields are defined: a book never saved to the template store must be saved
+    ''' first (needSave True), with its sheets and field ranges in dtSheet and fldRng.
+    ''' </summary>
+    Public Function BeforeDefFlds(ByRef needSave As Boolean, ByRef dtSheet As String, ByRef fldRng As String) As Boolean
+        needSave = IsNewFile OrElse NeedSave
+        If needSave Then g_oOperator.GetDtRng(dtSheet, fldRng)
+        Return True
+    End Function
+
+    ''' <summary>Whether the field ranges on the sheets differ from those last saved; dtSheet and fldRng get them.</summary>
+    Public Function DtFldRngChanged(ByRef dtSheet As String, ByRef fldRng As String) As Boolean
+        g_oOperator.GetDtRng(dtSheet, fldRng)
+        Dim changed As Boolean = fldRng <> m_sSavedFldRng
+        m_sSavedFldRng = fldRng
+        Return changed
+    End Function
+
+    ''' <summary>Whether the selected cells overlap a field; sheet gets the name of the sheet holding it.</summary>
+    Public Function SelectionHasFlds(ByRef sheet As String) As Boolean
+        Dim sel As Microsoft.Office.Interop.Excel.Range = TryCast(modAddin.m_oXl.Selection, Microsoft.Office.Interop.Excel.Range)
+        If sel Is Nothing Then Return False
+        Dim sh As Microsoft.Office.Interop.Excel.Worksheet = sel.Worksheet
+        Dim r2 As Integer = sel.Row + sel.Rows.Count - 1, c2 As Integer = sel.Column + sel.Columns.Count - 1
+        For Each t As ESRtTable In Tables
+            If t.SheetId <> sh.Index Then Continue For
+            For Each f As ESRtField In t.Fields
+                If f.Rf = 0 Then Continue For
+                If f.Rf <= r2 AndAlso sel.Row <= f.Rt AndAlso f.Cf <= c2 AndAlso sel.Column <= f.Ct Then
+                    sheet = sh.Name
+                    Return True
+                End If
+            Next
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Whether the cells r1:c1-r2:c2 of sheet sheetId lie in a field; fldName gets the field's name
+    ''' and rowSet its table's.
+    ''' </summary>
+    Public Function CheckCellInFld(ByVal sheetId As Integer, ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer,
+                                   ByVal rttId As Integer, ByRef fldName As String, ByRef rowSet As String) As Boolean
+        For Each t As ESRtTable In Tables
+            If t.SheetId <> sheetId OrElse (rttId <> 0 AndAlso t.Id <> rttId) Then Continue For
+            For Each f As ESRtField In t.Fields
+                If f.Rf <> 0 AndAlso f.Rf <= r1 AndAlso r2 <= f.Rt AndAlso f.Cf <= c1 AndAlso c2 <= f.Ct Then
+                    fldName = f.Name
+                    rowSet = t.Name
+                    Return True
+                End If
+            Next
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' After fields were defined in the template store: reads the tables again and names their cells
+    ''' on the sheets (only table rttId's when not 0). False, with ErrDescription, when a field's cells
+    ''' overlap another's or its sheet is missing.
+    ''' </summary>
+    Public Function AfterDefFlds(ByVal rttId As Integer) As Boolean
+        Init(Conn, ESClient10Operator)
+        Dim overlap As String = ""
+        If Tables.FldsOverlap(overlap) Then
+            ErrDescription = overlap
+            Return False
+        End If
+        For Each t As ESRtTable In Tables
+            If rttId <> 0 AndAlso t.Id <> rttId Then Continue For
+            If t.SheetId < 1 OrElse t.SheetId > g_oOperator.sheetCount Then
+                ErrDescription = t.Name & ": " & t.SheetName
+                Return False
+            End If
+            Dim tr1 As Integer = 0, tc1 As Integer = 0, tr2 As Integer = 0, tc2 As Integer = 0
+            For Each f As ESRtField In t.Fields
+                If f.Rf = 0 Then Continue For
+                g_oOperator.setRngName(t.SheetId, f.Rf, f.Cf, f.Rt, f.Ct, "_ESF" & f.Id)
+                If tr1 = 0 OrElse f.Rf < tr1 Then tr1 = f.Rf
+                If tc1 = 0 OrElse f.Cf < tc1 Then tc1 = f.Cf
+                tr2 = Math.Max(tr2, f.Rt) : tc2 = Math.Max(tc2, f.Ct)
+            Next
+            If tr1 > 0 Then g_oOperator.setRngName(t.SheetId, tr1, tc1, tr2, tc2, "_EST" & t.Id)
+        Next
+        Dim dtSheet As String = ""
+        g_oOperator.GetDtRng(dtSheet, m_sSavedFldRng)
+        Return True
+    End Function
+
+    Public Sub LoadTmpActions()
+        TmpActions = g_oXlMain.LoadTmpActions()
+    End Sub
+End Class
