@@ -17,5 +17,16 @@ Partial Public Class CMControl
         newPwd = sPwd1
         Return True
     End Function
+    ''' <summary>Opens the expression editor on exp; True when it was closed with OK.</summary>
+    Public Shared Function InputExp(ByRef exp As String, Optional ByRef expIsFld As Boolean = False, Optional ByRef expType As Enum_ExpDataType = 0,
+                                    Optional ByVal useFor As Enum_esExpUseFor = Enum_esExpUseFor.esExpForAll,
+                                    Optional ByVal typeRequired As Enum_ExpDataType = 0, Optional ByVal sourceTables As String = "",
+                                    Optional ByVal hostRtId As String = "", Optional ByVal formTitle As String = "",
+                                    Optional ByVal createOnly As Boolean = False, Optional ByVal caxDocType As Integer = 0,
+                                    Optional ByVal caxXmlStr As String = "", Optional ByVal enumXml As String = "",
+                                    Optional ByVal arg13 As String = "", Optional ByVal arg14 As Boolean = False) As Boolean
+        Return New frmDgn_Exp().ShowAndReturn(exp, expIsFld, expType, useFor, typeRequired, sourceTables, hostRtId, formTitle,
+                                              createOnly, caxDocType, caxXmlStr, enumXml, arg13, "", arg14) = DialogResult.OK
+    End Function
 End Class
 End Namespace

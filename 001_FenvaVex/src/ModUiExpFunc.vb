@@ -208,7 +208,7 @@ Module ModUiExpFunc
 
         Dim ui As New frmDgn_Exp
         If ui.ShowAndReturn(exp, expIsFld, expType, useFor, typeRequried, sourceTables, hostRtId, formTitle, _
-                createOnly, caxDocType, caxXmlStr, enumXml) Then
+                createOnly, caxDocType, caxXmlStr, enumXml) = DialogResult.OK Then
             InputExp = True
         End If
 L0:
