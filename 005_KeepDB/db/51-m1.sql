@@ -97,12 +97,13 @@ create table if not exists ES_Rtf (
   Rt int not null default 0,
   Ct int not null default 0,
   DataRng nvarchar(100) not null default '',
-  DataFormat nvarchar(100) not null default '',
+  DataFormat nvarchar(2000) not null default '',
   TimeFmt nvarchar(50) not null default '',
   HeadMark nvarchar(100) not null default '',
   Hidden tinyint not null default 0,
   NotNull tinyint not null default 0,
   NotNullCond nvarchar(1000) not null default '',
+  NotNullDistinct tinyint not null default 0,
   Prompt nvarchar(500) not null default '',
   GrpNo int not null default 0,
   GrpOrdType int not null default 0,
@@ -121,7 +122,7 @@ create or replace view ES_v_RTTS as
 
 create or replace view es_v_rtfs as
   select f.RtfId, f.RttId, f.RtId, r.SheetId, f.FldId, d.DtName, fl.FldName, f.Alias, fl.BaseType, fl.L,
-         f.Rf, f.Cf, f.Rt, f.Ct, f.DataRng, f.DataFormat, f.TimeFmt, f.HeadMark, f.Hidden, f.NotNull, f.NotNullCond,
+         f.Rf, f.Cf, f.Rt, f.Ct, f.DataRng, f.DataFormat, f.TimeFmt, f.HeadMark, f.Hidden, f.NotNull, f.NotNullCond, f.NotNullDistinct,
          f.Prompt, f.GrpNo, f.GrpOrdType, f.IsFindFld, f.IsMerge, f.MergeDependFld, f.StdId, f.StdType, f.StdName
   from ES_Rtf f join ES_Rtt r on r.RttId = f.RttId join ES_Dt d on d.DtId = r.DtId join ES_DtFld fl on fl.FldId = f.FldId;
 

@@ -137,7 +137,7 @@ public class ESRtField
     public string HeadMark = "";
     public bool Hidden;
     public bool NotNull;
-    public string NotNullCond = "";
+    public ESNotNullCond NotNullCond = new ESNotNullCond();
     public string Prompt = "";
     public int GrpNo;
     public int GrpOrdType;
@@ -165,4 +165,11 @@ public class ESRtFields : ESKeyedList<ESRtField>
 {
     protected override string KeyOf(ESRtField f) { return f.Name; }
     protected override int IdOf(ESRtField f) { return f.Id; }
+}
+
+/// <summary>When a field must be filled: the condition Cond, and Distinct whether its value must differ from the other records'.</summary>
+public class ESNotNullCond
+{
+    public string Cond = "";
+    public bool Distinct;
 }

@@ -10,7 +10,7 @@ using CLDBCommon;
 public class ESRtTableRepo : ESRepoBase
 {
     private const string cstRttCols = "RttId as Id,RtId,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
-    private const string cstRtfCols = "RtfId as Id,RttId,FldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,NotNullCond,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName";
+    private const string cstRtfCols = "RtfId as Id,RttId,FldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName,NotNullCond as NNCond,NotNullDistinct";
 
     /// <summary>Works on the local database db of this machine (the client's local copy).</summary>
     public void ConnectLocal(string db, string key)
@@ -77,7 +77,12 @@ public class ESRtTableRepo : ESRepoBase
         ESRtFields fs = new ESRtFields();
         using (IESRecordset rs = m_oDba.ExecQuery("select " + cstRtfCols + " from es_v_rtfs where RttId=? order by Rf,Cf,RtfId", ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, rttId)))
             for (; !rs.eof; rs.MoveNext())
-                fs.Add(ESModelRow.Fill(new ESRtField(), rs));
+            {
+                ESRtField f = ESModelRow.Fill(new ESRtField(), rs);
+                f.NotNullCond.Cond = rs.get_fieldsText("NNCond");
+                f.NotNullCond.Distinct = rs.get_fieldsText("NotNullDistinct") == "1";
+                fs.Add(f);
+            }
         return fs;
     }
 
