@@ -72,8 +72,8 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWord (
     SubTmpFile LONGBLOB NULL
 );
 
--- Workflows (one a template), their tasks (TId unique over all workflows; TType 0 start, 1 normal,
--- 9 end; UserIds ",id,id," who may do it, empty: everyone) and the fields a task may fill.
+-- Workflows (one a template), their tasks (TId unique over all workflows; TType CESEnum_wfTaskType, 1 a normal task;
+-- UserIds ",id,id," who may do it, empty: everyone) and the fields a task may fill.
 CREATE TABLE IF NOT EXISTS ESApp.ES_Workflow (
     PId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     RtId VARCHAR(50) NOT NULL UNIQUE,
@@ -127,6 +127,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_QryFld (
     IsFilter TINYINT NOT NULL DEFAULT 0,
     IsGrp TINYINT NOT NULL DEFAULT 0,
     OrdType INT NOT NULL DEFAULT 0,
+    BaseType INT NOT NULL DEFAULT 2,
     PRIMARY KEY (ObjId, FldNo)
 );
 CREATE TABLE IF NOT EXISTS ESApp.ES_QrySubTab (
@@ -174,7 +175,7 @@ INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('RT_PurC
 INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('RT_PurContract', 0, 1), ('RT_SaleContract', 0, 1);
 INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, 'RT_PurContract', '采购合同审批');
 INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc) VALUES
-    (1, 1, 'RT_PurContract', '填写', 0, '填写采购合同'),
+    (1, 1, 'RT_PurContract', '填写', 1, '填写采购合同'),
     (2, 1, 'RT_PurContract', '审批', 1, '审批采购合同');
 INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo, DtId, DtName) VALUES (3, 'Q01', 'RT_PurContract', '采购合同');
 INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES

@@ -20,6 +20,7 @@ public class cESQryFld
     public bool IsFilter;
     public bool IsGrp;
     public int OrdType;
+    public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
     public string DataFormat = "";
     public int StdId;
 }
@@ -28,6 +29,7 @@ public class cESQryFlds : List<cESQryFld>
 {
     /// <summary>Adds under a name and a field id, as the callers' collections do.</summary>
     public void Add(string name, cESQryFld fld, string fldId) { Add(fld); }
+    public cESQryFld ItemById(string fldId) { return Find(f => f.FldId == fldId); }
 }
 
 /// <summary>A sub-table of a custom query (ES_QrySubTab) with its fields.</summary>
@@ -94,7 +96,7 @@ public class ESQryRepo : ESListRepoBase
         if (c != null) { q.ClassName = c.ClassName; q.ClassFullName = c.FullName; }
         if (!getFlds) return q;
         cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, q.ObjId);
-        cESQryFlds all = _List<cESQryFlds, cESQryFld>("select DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType from ES_QryFld where ObjId=? order by FldNo", p);
+        cESQryFlds all = _List<cESQryFlds, cESQryFld>("select DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType from ES_QryFld where ObjId=? order by FldNo", p);
         q.SubTabs = _List<List<cESQrySubTab>, cESQrySubTab>("select DtId,DtName,JoinCond,IsDistinct from ES_QrySubTab where ObjId=? order by DtId", p);
         if (all == null || q.SubTabs == null) return null;
         foreach (cESQryFld f in all)
@@ -168,7 +170,7 @@ public class ESQryRepo : ESListRepoBase
         for (int i = 0; ok && i < flds.Count; i++)
         {
             cESQryFld f = flds[i];
-            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType) values (?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType));
+            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType) values (?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType));
         }
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);

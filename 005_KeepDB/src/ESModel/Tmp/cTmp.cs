@@ -27,8 +27,9 @@ public class cTmp
     public int ObjId;
     public string RtId = "";
     public string Name = "";
-    public string TmpNo = "";
+    public string RtNo = "";
     public int ClassId;
+    public string ClassName = "";
     public string ClassFullName = "";
     /// <summary>".id.id." of its class (cBO.ClassPath).</summary>
     public string Path = "";
@@ -50,7 +51,7 @@ public class cTmps : List<cTmp>
 /// <summary>The templates (ES_Tmp, ES_Obj type 1, ES_TmpProp, ES_TmpSheet, ES_TmpAcl).</summary>
 public class cTmpRepo : ESListRepoBase
 {
-    private const string cstSel = "select o.ObjId,t.RtId,o.Name,t.TmpNo,o.ClassId,t.FileFormat,t.Ver,t.CheckOutBy,t.MbEnable from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.ObjType=1";
+    private const string cstSel = "select o.ObjId,t.RtId,o.Name,t.TmpNo as RtNo,o.ClassId,t.FileFormat,t.Ver,t.CheckOutBy,t.MbEnable from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.ObjType=1";
 
     private cTmps _Tmps(string where, cESParams ps)
     {
@@ -65,6 +66,7 @@ public class cTmpRepo : ESListRepoBase
             t.Path = cs.PathOf(t.ClassId);
             ESTmpClass c = cs.ItemById(t.ClassId);
             t.ClassFullName = c == null ? "" : c.FullName;
+            t.ClassName = c == null ? "" : c.ClassName;
         }
         return l;
     }

@@ -30,14 +30,26 @@ public class cWftFlds : List<CESType_wftFld>
     public bool ContainsId(int rtfId) { return ItemById(rtfId) != null; }
 }
 
-/// <summary>A workflow task (ES_wfTask). TType: 0 start, 1 normal, 9 end.</summary>
+/// <summary>The kinds of workflow tasks; those below Joint are single tasks.</summary>
+public enum CESEnum_wfTaskType
+{
+    cesNormalTask = 1,
+    ceSendOff = 2,
+    cesDataTranTask = 3,
+    wfTaskTypeTransFormData = cesDataTranTask,
+    wfTaskTypeMarking = 4,
+    Joint = 10,
+    wfTaskType_Distribute = 11
+}
+
+/// <summary>A workflow task (ES_wfTask).</summary>
 public class cWfTask
 {
     public int TId;
     public int PId;
     public string RtId = "";
     public string TName = "";
-    public int TType;
+    public CESEnum_wfTaskType TType = CESEnum_wfTaskType.cesNormalTask;
     public string TDesc = "";
     public int Flag;
     public bool IfReadOnly;
