@@ -1,7 +1,8 @@
 -- The ES model of templates, template classes, Word templates, workflow tasks and custom queries
 -- (cTmpRepo, ESTmpClassRepo, ESTmpWordRepo, cWorkflowRepo, ESQryRepo, cBORepo, cRepCaseRepo,
--- ESGlobalSafeRepo), with its seed: the template class 合同, the templates 采购合同 and 销售合同,
--- the workflow of 采购合同 with the tasks 填写 and 审批, and the custom query 合同查询.
+-- ESGlobalSafeRepo), with its seed: the template class 人事, the templates 员工登记 (RtId 1, the template
+-- 51-m1.sql places the table Staff on) and 供应商登记 (RtId 2), the workflow of 员工登记 with the tasks
+-- 填写 and 审批, and the custom query 员工查询 over Staff.
 
 -- Template classes; SuperId 0 for a top class.
 CREATE TABLE IF NOT EXISTS ESApp.ES_TmpClass (
@@ -165,19 +166,19 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_GlobalSafe (
 );
 INSERT IGNORE INTO ESApp.ES_GlobalSafe (Id) VALUES (1);
 
-INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (1, '合同', 0, 1);
+INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (1, '人事', 0, 1);
 INSERT IGNORE INTO ESApp.ES_Obj (ObjId, ObjType, Name, RtId, ClassId, CreUid, CreTime, OrdNum) VALUES
-    (1, 1, '采购合同', 'RT_PurContract', 1, 1, NOW(), 1),
-    (2, 1, '销售合同', 'RT_SaleContract', 1, 1, NOW(), 2),
-    (3, 2, '合同查询', 'RT_PurContract', 1, 1, NOW(), 3);
-INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('RT_PurContract', 1, 'HT01'), ('RT_SaleContract', 2, 'HT02');
-INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('RT_PurContract', 1, 'Sheet1'), ('RT_SaleContract', 1, 'Sheet1');
-INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('RT_PurContract', 0, 1), ('RT_SaleContract', 0, 1);
-INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, 'RT_PurContract', '采购合同审批');
+    (1, 1, '员工登记', '1', 1, 1, NOW(), 1),
+    (2, 1, '供应商登记', '2', 1, 1, NOW(), 2),
+    (3, 2, '员工查询', '1', 1, 1, NOW(), 3);
+INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('1', 1, 'T01'), ('2', 2, 'T02');
+INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('1', 1, 'Sheet1'), ('2', 1, 'Sheet1');
+INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('1', 0, 1), ('2', 0, 1);
+INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, '1', '员工登记审批');
 INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc) VALUES
-    (1, 1, 'RT_PurContract', '填写', 1, '填写采购合同'),
-    (2, 1, 'RT_PurContract', '审批', 1, '审批采购合同');
-INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo, DtId, DtName) VALUES (3, 'Q01', 'RT_PurContract', '采购合同');
+    (1, 1, '1', '填写', 1, '填写员工信息'),
+    (2, 1, '1', '审批', 1, '审批员工信息');
+INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo, DtId, DtName) VALUES (3, 'Q01', '1', 'Staff');
 INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES
-    (3, 1, 'RT_PurContract', 'F1', '合同号', '合同号'),
-    (3, 2, 'RT_PurContract', 'F2', '金额', '金额');
+    (3, 1, '1', '1', 'StaffNo', '工号'),
+    (3, 2, '1', '2', 'StaffName', '姓名');

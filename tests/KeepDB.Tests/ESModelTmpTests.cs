@@ -19,9 +19,9 @@ public class ESModelTmpTests
         cTmpRepo r = Repo<cTmpRepo>();
         cTmps l = r.GetAll("", 1);
         Assert.True(l != null, r.ErrDescription);
-        Assert.Equal(new[] { "采购合同", "销售合同" }, l.ConvertAll(t => t.Name).ToArray());
+        Assert.Equal(new[] { "员工登记", "供应商登记" }, l.ConvertAll(t => t.Name).ToArray());
         Assert.Equal(".1.", l[0].Path);
-        Assert.Equal("合同", l[0].ClassFullName);
+        Assert.Equal("人事", l[0].ClassFullName);
         Assert.Empty(r.GetAll("", 99));
         Assert.Single(r.GetAll_WithWorkflow());
         Assert.False(Repo<ESTmpClassRepo>().DeleteItem(1));
@@ -31,30 +31,30 @@ public class ESModelTmpTests
     public void WorkflowRepo_ReadsTheTasks()
     {
         cWorkflowRepo r = Repo<cWorkflowRepo>();
-        cWorkflow wf = r.GetOne("RT_PurContract", true, false, false);
+        cWorkflow wf = r.GetOne("1", true, false, false);
         Assert.True(wf != null, r.ErrDescription);
         Assert.Equal(new[] { "填写", "审批" }, wf.Tasks.ConvertAll(t => t.TName).ToArray());
         Assert.Equal("1:填写|2:审批", r.GetAllTasks(wf.PId));
-        Assert.Equal("审批,2", r.GetWfTasks("RT_PurContract", 1));
-        Assert.Equal("RT_PurContract", r.GetTaskRtId(2));
-        Assert.False(r.HasWorkflow("RT_SaleContract"));
+        Assert.Equal("审批,2", r.GetWfTasks("1", 1));
+        Assert.Equal("1", r.GetTaskRtId(2));
+        Assert.False(r.HasWorkflow("2"));
     }
 
     [Fact]
     public void QryRepo_CopyKeepsTheFieldsAndNamesMustBeUnique()
     {
         ESQryRepo r = Repo<ESQryRepo>();
-        cESQry q = r.GetOne("合同查询", true, 0, false);
+        cESQry q = r.GetOne("员工查询", true, 0, false);
         Assert.True(q != null, r.ErrDescription);
         q.No = "Q99";
-        Assert.True(r.CopyNew(q, "t_合同查询2"), r.ErrDescription);
+        Assert.True(r.CopyNew(q, "t_员工查询2"), r.ErrDescription);
         try
         {
             string msg = "";
-            Assert.False(r.CheckUnique("t_合同查询2", "", ref msg));
-            cESQry c = r.GetOne("t_合同查询2", true, 0, false);
-            Assert.Equal(new[] { "合同号", "金额" }, c.Flds.ConvertAll(f => f.FldName).ToArray());
-            Assert.Equal("RT_PurContract", c.Ds.DtId);
+            Assert.False(r.CheckUnique("t_员工查询2", "", ref msg));
+            cESQry c = r.GetOne("t_员工查询2", true, 0, false);
+            Assert.Equal(new[] { "StaffNo", "StaffName" }, c.Flds.ConvertAll(f => f.FldName).ToArray());
+            Assert.Equal("1", c.Ds.DtId);
         }
         finally
         {

@@ -11,6 +11,9 @@ public class ESTmpClass
     public int OrdNum;
     /// <summary>The names from the top class down, joined by "\".</summary>
     public string FullName = "";
+    public string SuperFullName = "";
+    /// <summary>".id.id." of the class and those above it, top first.</summary>
+    public string Path = "";
 }
 
 public class ESTmpClasss : List<ESTmpClass>
@@ -39,14 +42,16 @@ public class ESTmpClassRepo : ESListRepoBase
         foreach (ESTmpClass c in all)
         {
             ESTmpClass s = all.ItemById(c.SuperId);
+            c.SuperFullName = s == null ? "" : s.FullName;
             c.FullName = s == null ? c.ClassName : s.FullName + "\\" + c.ClassName;
+            c.Path = all.PathOf(c.ClassId);
         }
         foreach (ESTmpClass c in all)
             if (superId == 0 || all.PathOf(c.ClassId).Contains("." + superId + ".") && c.ClassId != superId) l.Add(c);
         return l;
     }
 
-    /// <summary>The classes of a path ".id.id." (or "id,id"): each named class, top first.</summary>
+    /// <summary>The classes on the paths ".id.id." (joined by ","): each class once, top first.</summary>
     public ESTmpClasss GetTree(string childPath)
     {
         ESTmpClasss all = GetAll(0);
@@ -56,7 +61,7 @@ public class ESTmpClassRepo : ESListRepoBase
         {
             int id;
             ESTmpClass c = int.TryParse(s, out id) ? all.ItemById(id) : null;
-            if (c != null) l.Add(c);
+            if (c != null && !l.Contains(c)) l.Add(c);
         }
         return l;
     }
