@@ -44,3 +44,21 @@ INSERT IGNORE INTO ES_Std (StdId, Name, StdType, ClassId, CreUid, CreUName, UpdU
     (3, '部门列表', 5, 1, 1, 'Administrator', 'Administrator', 'DeptId,DeptName', 'ES_Dept', 0, ''),
     (4, '地区', 4, 1, 1, 'Administrator', 'Administrator', CONCAT('华东', CHAR(10), CHAR(9), '上海', CHAR(10), CHAR(9), '杭州', CHAR(10), '华北', CHAR(10), CHAR(9), '北京'), '', 0, ''),
     (5, '合同二维码', 9, 2, 1, 'Administrator', 'Administrator', '{合同编号}', '', 0, '');
+
+-- The folders of network file servers the application stores files in (NFSFolderRepo), each with
+-- the server's address and account. UseFor: what it stores; DftAttSpace: the default attachment space.
+CREATE TABLE IF NOT EXISTS ES_NFSFolder (
+    FolderId INT NOT NULL PRIMARY KEY,
+    FolderName VARCHAR(100) NOT NULL,
+    Path VARCHAR(500) NOT NULL DEFAULT '',
+    UseFor INT NOT NULL DEFAULT 0,
+    AppID INT NOT NULL DEFAULT 0,
+    DftAttSpace TINYINT NOT NULL DEFAULT 0,
+    isHostDir TINYINT NOT NULL DEFAULT 1,
+    ServerID INT NOT NULL DEFAULT 0,
+    ServerName VARCHAR(100) NOT NULL DEFAULT '',
+    IP VARCHAR(100) NOT NULL DEFAULT '',
+    Port INT NOT NULL DEFAULT 0,
+    WinUser VARCHAR(100) NOT NULL DEFAULT '',
+    WinUserPwd VARCHAR(200) NOT NULL DEFAULT ''
+);

@@ -20,6 +20,7 @@ namespace SqlServerStandIn
                 Database = db ?? "",
                 AllowUserVariables = true,
                 ConvertZeroDateTime = true,
+                NoBackslashEscapes = true,
                 CharacterSet = "utf8mb4"
             };
             MySqlConnection c = new MySqlConnection(b.ConnectionString);

@@ -83,4 +83,21 @@ public class StdRepoTests
         Assert.False(e.Verify(0, "a + Foo(1)", ref res, false, ref pos));
         Assert.Equal(5, pos);
     }
+
+    // Registering a folder (frmAdm_NFSRegFolder): a name taken on the server and a path nested in
+    // another folder's are refused.
+    [Fact]
+    public void NFSFolder_SaveCheckUniqueAndPathCross()
+    {
+        NFSFolderRepo r = Repo<NFSFolderRepo>();
+        Db.Exec(Db.Dba(), "delete from ES_NFSFolder");
+        cNFSFolder f = new cNFSFolder { FolderName = "Docs", Path = @"D:\nfs\docs", ServerID = 1, IP = "nfs-host", DftAttSpace = true };
+        Assert.True(r.Save(f), r.ErrDescription);
+        Assert.False(r.CheckUnique("Docs", 1, true));
+        Assert.True(r.CheckUnique("Docs", 2, true), r.ErrDescription);
+        Assert.False(r.CheckNFSFolderPathCross("nfs-host", @"D:\nfs\docs\2026", 0));
+        Assert.True(r.CheckNFSFolderPathCross("nfs-host", @"D:\nfs\docs2", 0), r.ErrDescription);
+        Assert.False(r.CanDelete(f.FolderId));
+        Assert.Equal("Docs", r.GetOne(f.FolderId).FolderName);
+    }
 }

@@ -1,0 +1,152 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>
+/// A folder of a network file server registered for the application (ES_NFSFolder row), with the
+/// server it lies on. UseFor: what it stores (CES_NFSUseFor); DftAttSpace: the default space for
+/// attachments; isHostDir: a root folder of the server.
+/// </summary>
+public class cNFSFolder
+{
+    public int FolderId;
+    public string FolderName = "";
+    public string Path = "";
+    public int UseFor;
+    public int AppID;
+    public bool DftAttSpace;
+    public bool isHostDir;
+    public int ServerID;
+    public string ServerName = "";
+    public string IP = "";
+    public int Port;
+    public string WinUser = "";
+    /// <summary>The server account's password as stored (encrypted by the caller).</summary>
+    public string WinUserPwd = "";
+}
+
+public class cNFSFolders : List<cNFSFolder> { }
+
+/// <summary>The registered folders (ES_NFSFolder): names and paths unique on a server, paths not nested.</summary>
+public class NFSFolderRepo : ESRepoBase
+{
+    private const string cstCols = "select FolderId,FolderName,Path,UseFor,AppID,DftAttSpace,isHostDir,ServerID,ServerName,IP,Port,WinUser,WinUserPwd from ES_NFSFolder";
+
+    /// <summary>Every folder, by name (useFor, when a number: only folders of that use); Nothing and the error on failure.</summary>
+    public cNFSFolders GetAll(object useFor = null)
+    {
+        return useFor == null ? _Query(cstCols + " order by FolderName", null)
+            : _Query(cstCols + " where UseFor=? order by FolderName", ESUserRepo.Pars("UseFor", ESDataTypes.ESDtInt4, Convert.ToInt32(useFor)));
+    }
+
+    /// <summary>The folder with this id; Nothing and the error when there is none.</summary>
+    public cNFSFolder GetOne(int folderId, int serverId = 0, string name = "", string path = "", bool withAcl = false)
+    {
+        cNFSFolders l = _Query(cstCols + " where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
+        if (l == null) return null;
+        if (l.Count == 0) { SetErr("文件夹不存在", -1, CESEnum_ErrType.Customed); return null; }
+        return l[0];
+    }
+
+    /// <summary>
+    /// True when no folder on the server has this name (byName) or this path; else false with the
+    /// reason in ErrDescription.
+    /// </summary>
+    public bool CheckUnique(string text, int serverId, bool byName)
+    {
+        SetErr("", CESEnum_ErrType.Customed);
+        cNFSFolders l = _Query(cstCols + " where ServerID=? and " + (byName ? "FolderName" : "Path") + "=?",
+            ESUserRepo.Pars("ServerID", ESDataTypes.ESDtInt4, serverId, "Text", ESDataTypes.ESDtString, (text ?? "").Trim()));
+        if (l == null) return false;
+        if (l.Count == 0) return true;
+        SetErr((byName ? "文件夹名称 " : "文件夹路径 ") + text + " 已存在", CESEnum_ErrType.Customed);
+        return false;
+    }
+
+    /// <summary>
+    /// True when no other folder (not folderId) on the address ip has a path that holds this path
+    /// or lies within it; false otherwise (ErrNumber stays 0 unless the check itself failed).
+    /// </summary>
+    public bool CheckNFSFolderPathCross(string ip, string path, int folderId, string a = "", string b = "", int c = 0)
+    {
+        SetErr("", CESEnum_ErrType.Customed);
+        cNFSFolders l = _Query(cstCols + " where IP=? and FolderId<>?", ESUserRepo.Pars("IP", ESDataTypes.ESDtString, ip ?? "", "FolderId", ESDataTypes.ESDtInt4, folderId));
+        if (l == null) return false;
+        string p = Norm(path);
+        return !l.Exists(f => p.StartsWith(Norm(f.Path), StringComparison.OrdinalIgnoreCase) || Norm(f.Path).StartsWith(p, StringComparison.OrdinalIgnoreCase));
+    }
+
+    private static string Norm(string path)
+    {
+        return (path ?? "").Replace('/', '\\').TrimEnd('\\') + "\\";
+    }
+
+    /// <summary>False, with the reason, for the application's default attachment space.</summary>
+    public bool CanDelete(int folderId)
+    {
+        cNFSFolder f = GetOne(folderId);
+        if (f == null) return false;
+        if (f.DftAttSpace) { SetErr("默认附件空间不能删除", CESEnum_ErrType.Customed); return false; }
+        return true;
+    }
+
+    public bool Delete(int folderId)
+    {
+        return _Exec("delete from ES_NFSFolder where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
+    }
+
+    /// <summary>Adds the folder (FolderId 0: it gets the next id) or updates it; one default attachment space only.</summary>
+    public bool Save(cNFSFolder f)
+    {
+        bool intran = false;
+        try
+        {
+            BeginTrans(ref intran);
+            if (f.FolderId == 0)
+            {
+                using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(FolderId),0)+1 from ES_NFSFolder"))
+                    f.FolderId = rs.get_fieldsInt(0);
+                Run("insert into ES_NFSFolder (FolderName,Path,UseFor,AppID,DftAttSpace,isHostDir,ServerID,ServerName,IP,Port,WinUser,WinUserPwd,FolderId) values (?,?,?,?,?,?,?,?,?,?,?,?,?)", f);
+            }
+            else
+                Run("update ES_NFSFolder set FolderName=?,Path=?,UseFor=?,AppID=?,DftAttSpace=?,isHostDir=?,ServerID=?,ServerName=?,IP=?,Port=?,WinUser=?,WinUserPwd=? where FolderId=?", f);
+            if (f.DftAttSpace)
+            {
+                string sql = "update ES_NFSFolder set DftAttSpace=0 where FolderId<>?";
+                m_oDba.ExecSql(ref sql, ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, f.FolderId));
+            }
+            return CommitTrans(ref intran);
+        }
+        catch (Exception ex)
+        {
+            EndTrans(intran);
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    private void Run(string sql, cNFSFolder f)
+    {
+        m_oDba.ExecSql(ref sql, ESUserRepo.Pars("FolderName", ESDataTypes.ESDtString, (f.FolderName ?? "").Trim(), "Path", ESDataTypes.ESDtString, f.Path ?? "",
+            "UseFor", ESDataTypes.ESDtInt4, f.UseFor, "AppID", ESDataTypes.ESDtInt4, f.AppID, "DftAttSpace", ESDataTypes.ESDtInt4, f.DftAttSpace ? 1 : 0,
+            "isHostDir", ESDataTypes.ESDtInt4, f.isHostDir ? 1 : 0, "ServerID", ESDataTypes.ESDtInt4, f.ServerID, "ServerName", ESDataTypes.ESDtString, f.ServerName ?? "",
+            "IP", ESDataTypes.ESDtString, f.IP ?? "", "Port", ESDataTypes.ESDtInt4, f.Port, "WinUser", ESDataTypes.ESDtString, f.WinUser ?? "",
+            "WinUserPwd", ESDataTypes.ESDtString, f.WinUserPwd ?? "", "FolderId", ESDataTypes.ESDtInt4, f.FolderId));
+    }
+
+    private cNFSFolders _Query(string sql, cESParams ps)
+    {
+        try
+        {
+            cNFSFolders l = new cNFSFolders();
+            using (IESRecordset rs = m_oDba.ExecQuery(sql, ps))
+                for (; !rs.eof; rs.MoveNext()) l.Add(ESModelRow.Fill(new cNFSFolder(), rs));
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}
