@@ -24,7 +24,10 @@ public class StdRepoTests
         Assert.True(all != null, r.ErrDescription);
         Assert.Equal(5, all.Count);
         Assert.Equal("男\n女", Assert.IsType<ESStdDropdown>(all.ItemById(2)).Def);
-        Assert.Equal("ES_Dept", Assert.IsType<ESStdList>(all.ItemById(3)).Ds);
+        ESStdList list = Assert.IsType<ESStdList>(all.ItemById(3));
+        Assert.Equal("ES_Dept", list.Ds.DtName);
+        Assert.Equal("部门名称", list.ListFld("2").DispName);
+        Assert.True(list.ListFld(1).IsReturnText);
         Assert.Equal("HT{yyyy}-####", Assert.IsType<ESStdAutoId>(all.ItemById(1)).Pattern);
         Assert.Equal(".1.", all.ItemById(1).Path);
         Assert.Equal("通用规范", all.ItemById(1).ClassFullName);
@@ -48,7 +51,9 @@ public class StdRepoTests
         d.Name = "性别2";
         Assert.True(r.SaveAs(d), r.ErrDescription);
         Assert.NotEqual(2, d.Id);
-        Assert.Equal("男\n女", r.GetOne(d.Id).Def);
+        CLDBCommon.IESRecordset items = r.Execute(r.GetOne(d.Id));
+        Assert.Equal(2, items.rowCount);
+        Assert.Equal("男", items.get_fieldsText("Item"));
         Assert.False(r.Add(d));
         Assert.True(r.Delete("性别2"), r.ErrDescription);
         Assert.Null(r.GetOne("性别2"));

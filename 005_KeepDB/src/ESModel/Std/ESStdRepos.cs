@@ -9,7 +9,7 @@ using CLDBCommon;
 /// </summary>
 public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, new() where TList : ESStdCollection<T>, new()
 {
-    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse";
+    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,DsId,Style,Pattern,Reuse";
 
     /// <summary>The kind this repo keeps (Unknown: every kind).</summary>
     protected virtual CESEnum_StdType Kind { get { return new T().StdType; } }
@@ -95,8 +95,8 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         }
         std.Name = std.Name.Trim();
         std.UpdTime = DateTime.Now;
-        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
-            Values(std, true));
+        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,DsId,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
+            Values(std));
     }
 
     /// <summary>A copy of std under its (new) name: added as a new standard.</summary>
@@ -104,17 +104,6 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     {
         std.Id = 0;
         return Add(std);
-    }
-
-    /// <summary>Saves std: adds it when it has no id yet, else updates its row.</summary>
-    public bool Execute(T std)
-    {
-        if (std.Id == 0) return Add(std);
-        string msg = "";
-        if (!CheckUnique(std, ref msg)) { if (ErrNumber == 0) SetErr(msg, CESEnum_ErrType.Customed); return false; }
-        std.UpdTime = DateTime.Now;
-        return _Exec("update ES_Std set Name=?,StdType=?,ClassId=?,DtName=?,OtherCanDesign=?,CreUid=?,CreUName=?,UpdUName=?,UpdTime=?,Def=?,Ds=?,Style=?,Pattern=?,Reuse=? where StdId=?",
-            Values(std, false));
     }
 
     /// <summary>Deletes the standard with this id or name; a built-in one stays.</summary>
@@ -126,21 +115,20 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         return _Exec("delete from ES_Std where StdId=?", ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, std.Id));
     }
 
-    private cESParams Values(T std, bool insert)
+    private cESParams Values(T std)
     {
         ESStdList l = std as ESStdList;
         ESStdTree t = std as ESStdTree;
         ESStdAutoId a = std as ESStdAutoId;
         List<object> v = new List<object>();
-        if (insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
+        v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
         v.AddRange(new object[] { "Name", ESDataTypes.ESDtString, std.Name, "StdType", ESDataTypes.ESDtInt4, (int)std.StdType,
             "ClassId", ESDataTypes.ESDtInt4, std.ClassId, "DtName", ESDataTypes.ESDtString, std.DtName ?? "",
             "OtherCanDesign", ESDataTypes.ESDtInt4, std.OtherCanDesign ? 1 : 0, "CreUid", ESDataTypes.ESDtInt4, std.CreUid,
             "CreUName", ESDataTypes.ESDtString, std.CreUName ?? "", "UpdUName", ESDataTypes.ESDtString, std.UpdUName ?? "",
             "UpdTime", ESDataTypes.esDateTime, std.UpdTime, "Def", ESDataTypes.ESDtString, std.Def ?? "",
-            "Ds", ESDataTypes.ESDtString, l == null ? "" : l.Ds ?? "", "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
+            "DsId", ESDataTypes.ESDtInt4, l == null ? 0 : l.DsId, "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
             "Pattern", ESDataTypes.ESDtString, a == null ? "" : a.Pattern ?? "", "Reuse", ESDataTypes.ESDtInt4, a == null ? 0 : a.Reuse });
-        if (!insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
         return ESUserRepo.Pars(v.ToArray());
     }
 
@@ -184,7 +172,20 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     }
 }
 
-public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns> { }
+public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns>
+{
+    /// <summary>The drop-down's items (Def's lines), one a row in the column Item; dd's error cleared.</summary>
+    public IESRecordset Execute(ESStdDropdown dd)
+    {
+        dd.ErrNumber = 0;
+        dd.ErrDescription = "";
+        IESRecordset rs = new IESRecordset();
+        rs.AddField("Item", ESDataTypes.ESDtString);
+        foreach (string item in (dd.Def ?? "").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries))
+            if (item.Trim() != "") rs.AddRow(new object[] { item.Trim() });
+        return rs;
+    }
+}
 public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists> { }
 public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees> { }
 public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes> { }

@@ -25,16 +25,42 @@ public class StdBase
     public string Def = "";
 }
 
+/// <summary>A drop-down standard: its items one a line of Def. ErrNumber/ErrDescription: why ESStdDropdownRepo.Execute failed.</summary>
 public class ESStdDropdown : StdBase
 {
+    public int ErrNumber;
+    public string ErrDescription = "";
     public ESStdDropdown() { StdType = CESEnum_StdType.Dropdown; }
 }
 
+/// <summary>A list standard: the data table it shows and its fields, one a line of Def: "FldId,DispName,BaseType,IsReturnText".</summary>
 public class ESStdList : StdBase
 {
-    /// <summary>The data source (table) the list shows.</summary>
-    public string Ds = "";
+    /// <summary>The id of the data table (DtName) the list shows.</summary>
+    public int DsId;
     public ESStdList() { StdType = CESEnum_StdType.List; }
+
+    /// <summary>The data table the list shows.</summary>
+    public ESStdListDs Ds { get { return new ESStdListDs { DtId = DsId, DtName = DtName }; } }
+
+    public int CountListFld { get { return ListFlds().Count; } }
+
+    public CESType_ListFld ListFld(int index) { return ListFlds()[index]; }
+
+    /// <summary>The field with this FldId; Nothing when the list has none.</summary>
+    public CESType_ListFld ListFld(string fldId) { return ListFlds().Find(f => f.FldId.ToString() == (fldId ?? "").Trim()); }
+
+    private List<CESType_ListFld> ListFlds()
+    {
+        List<CESType_ListFld> l = new List<CESType_ListFld>();
+        foreach (string line in (Def ?? "").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries))
+        {
+            string[] p = line.Trim().Split(',');
+            if (p.Length < 2) continue;
+            l.Add(new CESType_ListFld { FldId = int.Parse(p[0]), DispName = p[1], BaseType = p.Length > 2 ? (CESEnum_BaseType)int.Parse(p[2]) : CESEnum_BaseType.esBaseTypeString, IsReturnText = p.Length > 3 && p[3] == "1" });
+        }
+        return l;
+    }
 }
 
 public class ESStdTree : StdBase
@@ -54,6 +80,12 @@ public class ESStdAutoId : StdBase
 public class ESStd2dBarCode : StdBase
 {
     public ESStd2dBarCode() { StdType = CESEnum_StdType.BarCode2d; }
+}
+
+public class ESStdListDs
+{
+    public int DtId;
+    public string DtName = "";
 }
 
 /// <summary>A list of standards, read by index (default Item) or by id.</summary>

@@ -9,7 +9,7 @@ public enum CESEnum_StdType
     AutoId = 2, StdAutoId = 2, EAutoNum = 2, emAutoId = 2, CESEnum_StdType_AutoId = 2, Fstd_Sequence = 2,
     Dropdown = 3, StdDropdown = 3, EDropList = 3, emDropList = 3, CESEnm_StdType_Dropdown = 3, Dropdown_List = 3, Dict = 3,
     Tree = 4, StdTree = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
-    Link_Tree = 4, PopupTree = 4, CESEnm_StdType_Level = 4, LvStd = 4,
+    Link_Tree = 4, PopupTree = 4, CESEnm_StdType_Level = 4, LvStd = 4, CESEnm_StdType_District = 4,
     List = 5, StdList = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
     CESEnum_StdType_ListSelect = 5, CESEnm_StdType_ListFill = 5, CESEnum_StdType_ListMulti = 5, CESEnum_StdType_ListCalc = 5,
     Dynamic = 6, StdType_Pop = 6,
