@@ -59,6 +59,26 @@ public class StdRepoTests
         Assert.Null(r.GetOne("性别2"));
     }
 
+    // An auto-id a template field uses counts as used; the designer's "not referenced" list leaves it out.
+    [Fact]
+    public void AutoId_UsedByAFieldIsNotUnreferenced()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        Db.Exec(Db.Dba(), "update ES_Rtf set StdId=1 where RtfId=1");
+        try
+        {
+            Assert.True(r.CheckBeenUsed("1,3"));
+            Assert.False(r.CheckBeenUsed("3"));
+            ESFillStdRepo f = Repo<ESFillStdRepo>();
+            Assert.Equal(0, f.GetNoRefInfo(CESEnum_StdType.AutoId).Count);
+            Assert.Equal(4, f.GetNoRefInfo(CESEnum_StdType.Unknown).Count);
+        }
+        finally
+        {
+            Db.Exec(Db.Dba(), "update ES_Rtf set StdId=0 where RtfId=1");
+        }
+    }
+
     // The class order dialog (frmDgn_StdClassOrder) numbers the sub-classes; a class that holds
     // standards can't be deleted.
     [Fact]

@@ -138,7 +138,7 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     }
 
     /// <summary>"3, 4" as a list of numbers for an in (...) clause; anything else is refused.</summary>
-    private static string IntList(string list)
+    protected static string IntList(string list)
     {
         List<string> r = new List<string>();
         foreach (string p in list.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
@@ -197,12 +197,48 @@ public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
     {
         return GetAll(new CESType_FilterDropdown { DesignerId = userId, ClassId = classId });
     }
+
+    /// <summary>True when a template field (ES_Rtf) uses one of these auto-id standards ("1,2"); false also on failure, with the error.</summary>
+    public bool CheckBeenUsed(string stdIds)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_Rtf where StdId in (" + IntList(stdIds) + ")"))
+                return rs.get_fieldsInt(0) > 0;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
 }
 
 /// <summary>Standards of every kind, each as its kind's class.</summary>
 public class ESFillStdRepo : ESStdRepoBase<StdBase, ESFillStds>
 {
     protected override CESEnum_StdType Kind { get { return CESEnum_StdType.Unknown; } }
+
+    /// <summary>The standards of this kind (Unknown: every kind) that no template field (ES_Rtf) or Word table field (ES_DtWordFld) uses.</summary>
+    public ESFillStds GetNoRefInfo(CESEnum_StdType stdType)
+    {
+        ESFillStds all = GetAll(new CESType_FilterDropdown { stdType = stdType });
+        if (all == null) return null;
+        ESFillStds ret = new ESFillStds();
+        try
+        {
+            List<int> used = new List<int>();
+            using (IESRecordset rs = m_oDba.ExecQuery("select StdId from ES_Rtf where StdId<>0 union select StdId from ES_DtWordFld where StdId<>0"))
+                for (; !rs.eof; rs.MoveNext()) used.Add(rs.get_fieldsInt(0));
+            foreach (StdBase std in all) if (!used.Contains(std.Id)) ret.Add(std);
+            return ret;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
 
     protected override StdBase NewStd(CESEnum_StdType kind)
     {
