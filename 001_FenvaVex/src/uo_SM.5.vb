@@ -6,7 +6,6 @@ Imports ESBasic.Security
 Imports ESCef
 Imports ICSharpCode.SharpZipLib.Zip
 Imports ICSharpCode.SharpZipLib.Core
-Imports ESFramework2.BusinessFacade
 
 Imports ESDataPortal
 
@@ -33,10 +32,10 @@ Partial Public Class uo_SM
         If Not EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), sItem), ErrorControl.QuestionStyle()).Equals(Windows.Forms.DialogResult.Yes) Then
             Exit Sub
         End If
-        Dim o As New ESMgrCRM.ESAFPlanRepo
-        Dim cst As ESCef.CESTypeConnState = g_newConnState
+        Dim o As New ESAFPlanRepo
+        Dim cst As CESTypeConnState = g_newConnState
         cst.db = "ESSystem"
-        CType(o, ESFramework2.BusinessFacade.BOSet).Connect(cst)
+        o.Connect(cst)
 
         For Each row As DataGridViewRow In Me.grd.SelectedRows
             ' The first failure raises and stops the loop. Rows after it are not deleted, and the
@@ -245,15 +244,15 @@ L0:
 
             Case SMTvType.DelTaskLog
                 Call DeleteDelTaskData(grd.Text(grd.CurrentRowIndex, 1))
-            Case ESMgrCRM.SMTvType.MailWaitSend
+            Case SMTvType.MailWaitSend
 
                 Call DeleteMailWait()
                 
-            Case ESMgrCRM.SMTvType.MailHSend
+            Case SMTvType.MailHSend
 
                 Call DeleteEmailSucc(0, 1)  '发送失败邮件 
 
-            Case ESMgrCRM.SMTvType.MailSuccSend
+            Case SMTvType.MailSuccSend
 
                 DeleteEmailSucc(0, 2)   '发送成功邮件
 
@@ -361,7 +360,7 @@ L0:
             If EchoMsg(ResourceControl.LoadResString(CStr(50211)), System.Windows.Forms.MessageBoxButtons.YesNo) <> System.Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
-            Dim oMailQ As New ESMgrCRM.ESMailQ()
+            Dim oMailQ As New ESMailQ()
 
             oMailQ.Connect(g_newConnState, "ESSystem")
             If Not oMailQ.DeleteMailWait(sIDList) Then
@@ -376,8 +375,8 @@ L0:
     Private Sub DeleteNFSFolder(ByVal key As String, name As String)
         Dim fID As Integer
         Dim aID() As String
-        Dim oFolder As ESMgrCRM.NFSFolderRepo
-        Dim oMFolder As ESMgrCRM.cNFSFolder
+        Dim oFolder As NFSFolderRepo
+        Dim oMFolder As cNFSFolder
         Dim cFolders As cNFSFolders
         Dim i As Integer
         Dim j As Integer
@@ -403,7 +402,7 @@ L0:
 
         If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.No) Then Exit Sub
 
-        oFolder = New ESMgrCRM.NFSFolderRepo
+        oFolder = New NFSFolderRepo
         oFolder.Connect(g_newConnState)
 
         oMFolder = oFolder.GetOne(fID)
@@ -469,13 +468,13 @@ L1:
             Exit Sub
         End If
 
-        Dim oDept As New ESMgrCRM.ESDeptRepo
+        Dim oDept As New ESDeptRepo
         Dim sDel As String = ""
 
         On Error GoTo L1
 
         If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.Yes) Then
-            CType(oDept, ESFramework2.BusinessFacade.BOSet).Connect(g_newConnState)
+            oDept.Connect(g_newConnState)
 
             aID = Split(key, ",")
             ' A single id goes through Delete, a list through Delete_n. Delete_n reports the ids
@@ -522,7 +521,7 @@ L1:
     End Sub
 
     Private Sub DeleteDelTaskData(ByVal name As String)
-        Dim oDelTaskForNFS As New ESMgrCRM.ESDelTaskRepo()
+        Dim oDelTaskForNFS As New ESDelTaskRepo()
         Dim lKey As String
         Dim dbtDeletButton As System.Windows.Forms.MessageBoxButtons
 
@@ -561,7 +560,7 @@ L0:
     '   state: 邮件状态 0:等待发送 ; 1:发送失败 ; 2:发送成功
     Private Sub DeleteEmailSucc(Optional ByVal key As Integer = 0, Optional ByVal state As Integer = 1)
 
-        Dim oMailQ As New ESMgrCRM.ESMailQ
+        Dim oMailQ As New ESMailQ
 
         '确认是否删除
         If Me.UoData.dataGrid.RowCount = 0 Then
@@ -623,7 +622,7 @@ L0:
     '   删除sKey对应的角色或“角色与用户”角色
     '----------------------------------------------
     Private Sub DeleteRole(ByVal key As String, ByVal name As String)
-        Dim oRole As New ESMgrCRM.ESRoleRepo
+        Dim oRole As New ESRoleRepo
 
         Dim s As String = ""
         '   不能删除的角色列表
@@ -631,7 +630,7 @@ L0:
         On Error GoTo L2
 
         ' The connection is opened before the prompt, so it is also opened when the user declines.
-        Call CType(oRole, ESFramework2.BusinessFacade.BOSet).Connect(g_newConnState)
+        Call oRole.Connect(g_newConnState)
 
         If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.Yes) Then
             Dim aId() As String

@@ -235,7 +235,19 @@ public enum CESEnum_SmState
     smwait = 1,//smWait
     smSucc = 2,//smSucc
     smFail = 3,//smFail
-    smRecv = 4//可接收
+    smRecv = 4,//可接收
+    // the names the client's system management uses
+    Baned = smwait,
+    CESEnum_SmState_ToSend = smwait,
+    submited = smSucc,
+    sendSucc = smSucc,
+    CESEnum_SmState_Sended = smSucc,
+    failed = smFail,
+    sendFail = smFail,
+    Received = smRecv,
+    CESEnum_SmState_Sending = 5,
+    record = 6,
+    Resend = 7
 }
 //. 消息状态（消息状态)
 
@@ -269,7 +281,16 @@ public  enum CESEnum_LoginType
 	logWxMini,
 	logESBI,
     logWpsJsCln,//wps.et
-    UidPwd = logPC
+    UidPwd = logPC,
+    // the names the client's session list uses
+    CESEnum_LoginType_PC = logPC,
+    CESEnum_LoginType_Web = logESWeb,
+    CESEnum_LoginType_APP = logIESWeb,
+    CESEnum_LoginType_Wxqy = logWx,
+    CESEnum_LoginType_IOS = logIOS,
+    CESEnum_LoginType_Android = logAndroid,
+    CESEnum_LoginType_WxGzh = logWxMp,
+    CESEnum_LoginType_DingTalk = logDing
 }
 //. 登录方式（登录方式)
 

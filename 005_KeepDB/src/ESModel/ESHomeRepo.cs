@@ -10,7 +10,7 @@ public class ESHomeRepo : ESRepoBase
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select AppTitle,MultiPwd,UseOtpAuth,UseBI,BIUrl,PwdErrLimit,PwdValidDays from ES_Home where Id=1"))
+            using (IESRecordset rs = m_oDba.ExecQuery("select * from ES_Home where Id=1"))
             {
                 if (rs.eof)
                 {

@@ -82,6 +82,34 @@ public class ESUser
     public string DeptNo = "";
     public string DeptName = "";
     public int OrgId;
+    public string DeptFullName = "";
+    public string FirstName = "";
+    public string LastName = "";
+    /// <summary>Set only to change the password (stored hashed).</summary>
+    public string Pwd;
+    /// <summary>The addresses the user may sign in from; "" any.</summary>
+    public string IpList = "";
+    public bool CheckGeneral;
+    public bool CheckLoginFp;
+    public bool CheckFpOnly;
+    public bool IsOuter;
+    public bool SynLogin = true;
+    public bool ExitOnNewLogin;
+    public bool NoAgent;
+    public bool SmsVerify;
+    public string WxAccount = "";
+    public string WxUserId = "";
+    public string DingUserId = "";
+    public bool UseOtpAuth;
+    public string OtpTokenId = "";
+    /// <summary>0 database, 1 domain (AD), 2 local, 3 LDAP.</summary>
+    public int UType;
+    public string Domain = "";
+    public string LdDn = "";
+    public string RoleNames = "";
+    public CESType_UserMgr UserMgr = new CESType_UserMgr();
+    public CESType_UserOuterInfo OuterInfo = new CESType_UserOuterInfo();
+    public CESType_UserAddProp AddProp = new CESType_UserAddProp();
     public ESUserRoles Roles = new ESUserRoles();
     public CESType_UserOption Options = new CESType_UserOption();
     public int ErrNumber;
@@ -102,6 +130,15 @@ public class ESHome
     public int PwdErrLimit;
     /// <summary>Days a password stays valid; 0: forever.</summary>
     public int PwdValidDays;
+    public bool AllowOuter;
+    public bool AllowRoleGrp;
+    public bool DomainUser;
+    public bool NFSEnable;
+    public bool SaveFileInNFS;
+    public bool SmsVerify;
+    public bool UseFingerPrint;
+    public bool UseSms;
+    public bool UseSmtp;
 }
 
 /// <summary>

@@ -166,6 +166,15 @@ public class ESRoleRepo : ESRepoBase
         }
     }
 
+    /// <summary>Deletes the roles (ids); deleted: those that went.</summary>
+    public bool Delete_n(string ids, ref string deleted)
+    {
+        deleted = "";
+        foreach (string id in ids.Split(','))
+            if (Delete(Convert.ToInt32(id))) deleted += (deleted == "" ? "" : ",") + id;
+        return true;
+    }
+
     /// <summary>Deletes a role that is not built in, with its holders and group entries.</summary>
     public bool Delete(int id)
     {
@@ -289,6 +298,8 @@ public class ESRoleGroup
 
 public class ESRoleGroups : List<ESRoleGroup>
 {
+    /// <summary>The group with this name, Nothing when none.</summary>
+    public ESRoleGroup this[string name] { get { return Find(g => g.Name == name); } }
 }
 
 public class ESRoleGroupRepo : ESRepoBase
@@ -336,6 +347,7 @@ public class ESUserRole
     public int DeptScope;
     public string DeptIds = "";
     public string DeptNames = "";
+    public bool RoleBuiltIn;
 }
 
 public class ESUserRoles : List<ESUserRole>

@@ -6,6 +6,26 @@ using CLDBCommon;
 /// </summary>
 public class ESSessionRepo : ESRepoBase
 {
+    /// <summary>The open sessions of the application appNo.</summary>
+    public ESSessions GetList(int appNo)
+    {
+        try
+        {
+            ESSessions l = new ESSessions();
+            using (IESRecordset rs = m_oDba.ExecQuery("select s.SesId as Id,u.UserName,s.Computer,s.Ip,s.LoginTime as BeginTime from ES_Session s left join ES_User u on u.UserId=s.UserId where s.EndTime is null and s.AppNo=? order by s.LoginTime",
+                ESUserRepo.Pars("AppNo", ESDataTypes.ESDtInt4, appNo)))
+            {
+                for (; !rs.eof; rs.MoveNext()) l.Add(ESModelRow.Fill(new ESSession(), rs));
+            }
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
     /// <summary>
     /// Starts a session of userId and returns its id, or "" and the error.
     /// </summary>

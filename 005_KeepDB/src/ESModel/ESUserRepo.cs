@@ -8,7 +8,9 @@ using CLDBCommon;
 /// </summary>
 public partial class ESUserRepo : ESRepoBase
 {
-    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsAuthAdmin,BuiltIn,OrdNum,DispName";
+    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsAuthAdmin,BuiltIn,OrdNum,DispName,"
+        + "FirstName,LastName,IpList,CheckGeneral,CheckLoginFp,CheckFpOnly,IsOuter,SynLogin,ExitOnNewLogin,NoAgent,SmsVerify,WxAccount,WxUserId,DingUserId,UseOtpAuth,OtpTokenId,UType,Domain,LdDn,"
+        + "(select DeptNo from ES_Dept d where d.DeptId=ES_User.DeptId) as DeptNo,(select DeptName from ES_Dept d where d.DeptId=ES_User.DeptId) as DeptName";
 
     /// <summary>The stored form of a password: lower-case hex SHA-256 of its UTF-8 bytes.</summary>
     public static string HashPwd(string pwd)
@@ -34,9 +36,11 @@ public partial class ESUserRepo : ESRepoBase
     /// The user with this id, with the options when getOption is set; Nothing and the error when
     /// there is none.
     /// </summary>
-    public ESUser GetOne(int id, object dba, bool getRoles, bool getOption, bool getAddProp, bool getRecent, object other)
+    public ESUser GetOne(int id, object dba = null, bool getRoles = true, bool getOption = true, bool getAddProp = true, bool getRecent = false, object other = null)
     {
-        return _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
+        ESUser u = _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
+        if (u != null && !_GetMore(u, getRoles, getAddProp)) return null;
+        return u;
     }
 
     /// <summary>The user found by key: a login name for CESEnum_KeyName.Login, else an id.</summary>
