@@ -284,6 +284,17 @@ Public Class MyGridBase
             Return Columns(ColumnIndex(col)).HeaderText
         End Get
     End Property
+
+    ''' <summary>Sets the header of column <paramref name="col"/> (as the older grid's property setter was called).</summary>
+    Public Sub set_HeaderText(ByVal col As Integer, ByVal text As String)
+        Columns(ColumnIndex(col)).HeaderText = text
+    End Sub
+
+    ''' <summary>Sorts by the column named <paramref name="colName"/>; an unknown name leaves the order.</summary>
+    Public Overloads Sub Sort(ByVal colName As String, ByVal order As SortOrder)
+        If Not Columns.Contains(colName) OrElse order = SortOrder.None Then Return
+        Sort(Columns(colName), If(order = SortOrder.Descending, System.ComponentModel.ListSortDirection.Descending, System.ComponentModel.ListSortDirection.Ascending))
+    End Sub
 #End Region
 
 #Region "Data"

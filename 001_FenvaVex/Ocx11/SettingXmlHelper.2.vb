@@ -59,3 +59,45 @@ Partial Public Class SettingXmlHelper
         End Try
     End Sub
 End Class
+
+''' <summary>The switches of Setting.xml the client's screens read.</summary>
+Public Class CustomSetting
+    ''' <summary>Users may register themselves (system management shows the registered users).</summary>
+    Public ReadOnly Property RegUserEnabled As Boolean
+        Get
+            Return SettingXmlHelper.GetSetting("RegUserEnabled") = "1"
+        End Get
+    End Property
+End Class
+
+Partial Public Class SettingXmlHelper
+    ''' <summary>The value of key in Setting.xml, "" when none.</summary>
+    Public Shared Function GetSetting(ByVal key As String) As String
+        If s_hSettings Is Nothing Then GetUiSetting()
+        Dim v As String = ""
+        s_hSettings.TryGetValue(key, v)
+        Return If(v, "")
+    End Function
+
+    ''' <summary>The folder last used for files of this kind (the client's CESEnum_pathType).</summary>
+    Public Shared Function GetDftPath(ByVal pathType As Integer) As String
+        Return GetSetting("DftPath" & pathType)
+    End Function
+
+    ''' <summary>Keeps the folder used for files of this kind in Setting.xml.</summary>
+    Public Shared Sub SetDftPath(ByVal pathType As Integer, ByVal path As String)
+        If s_hSettings Is Nothing Then GetUiSetting()
+        Dim sFile As String = IO.Path.Combine(AppFolder(), "Setting.xml")
+        Dim doc As New XmlDocument
+        If IO.File.Exists(sFile) Then doc.Load(sFile) Else doc.LoadXml("<Setting/>")
+        Dim item As XmlElement = CType(doc.DocumentElement.SelectSingleNode("item[@key='DftPath" & pathType & "']"), XmlElement)
+        If item Is Nothing Then
+            item = doc.CreateElement("item")
+            item.SetAttribute("key", "DftPath" & pathType)
+            doc.DocumentElement.AppendChild(item)
+        End If
+        item.InnerText = path
+        doc.Save(sFile)
+        s_hSettings("DftPath" & pathType) = path
+    End Sub
+End Class

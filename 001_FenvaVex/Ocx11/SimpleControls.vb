@@ -59,6 +59,7 @@ End Class
 ''' <summary>Settings of the control library: the application folder the add-in hands over at start.</summary>
 Public Class SettingXmlHelper
     Private Shared s_sAppPath As String = ""
+    Public Shared m_customSetting As New CustomSetting
 
     Public Shared Sub SetAppPath(ByVal appPath As String)
         s_sAppPath = If(appPath, "")

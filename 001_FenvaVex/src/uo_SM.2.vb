@@ -46,7 +46,7 @@ Namespace FenvaVex
                 Call Err.Raise(oRepo.ErrNumber, , oRepo.ErrDescription)
             End If
 
-            oDataTable = CDSBCL.TransData.TransRs(oRs)
+            oDataTable = TransData.TransRs(oRs)
 
             If Not oDataTable Is Nothing Then
                 Call grd.SetDataSource(oDataTable, "1,7")
@@ -367,7 +367,7 @@ ErrHandle:
             Else
                 strReadState = "1"
             End If
-            oDataTable = CDSBCL.TransData.TransRs(oRs)
+            oDataTable = TransData.TransRs(oRs)
 
             If Not oDataTable Is Nothing Then
                 Call Me.UoData.ShowData(oDataTable, strReadState, sortName, sortMode, "", pageSize, recordCount, pageIndex)

@@ -641,7 +641,7 @@ Err_:
             _rowNum = "1"
         End If
 
-        tm = TransRs(rs)
+        tm = TransData.TransRs(rs)
 
         If tm Is Nothing = False Then
             UoData.ShowData(tm, _rowNum, sortName, sortMode, , pageSize, nTotal, pageIndex)

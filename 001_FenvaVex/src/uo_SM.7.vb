@@ -290,7 +290,7 @@ Partial Public Class uo_SM
             ' "C:\out\" is stored, with its trailing backslash.
             k = InStrRev(fileName, "\")
             If k > 1 Then
-                dftPath1 = Left(fileName, k)
+                dftPath1 = Strings.Left(fileName, k)
                 SettingXmlHelper.SetDftPath(CESEnum_pathType.ExportData, dftPath1)
             End If
 
@@ -375,7 +375,7 @@ Partial Public Class uo_SM
             Dim dftPath1 As String = ""
             k = InStrRev(strFileName, "\")
             If k > 1 Then
-                dftPath1 = Left(strFileName, k)
+                dftPath1 = Strings.Left(strFileName, k)
                 SettingXmlHelper.SetDftPath(CESEnum_pathType.ExportData, dftPath1)
             End If
 

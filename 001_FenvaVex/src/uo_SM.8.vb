@@ -161,7 +161,7 @@ Partial Public Class uo_SM
     Private Sub tPopChgPwd_Click(sender As Object, e As EventArgs) Handles tPopChgPwd.Click
         Dim sPwd As String = ""
         ' Stops when the password dialog is cancelled or returns an empty password.
-        If Not ChgPwdWhenLogin(sPwd) Then Exit Sub
+        If Not CMControl.ChgPwdWhenLogin(sPwd) Then Exit Sub
         If String.IsNullOrEmpty(sPwd) Then Exit Sub
         Dim objNfs As New cNFSServer()
         Dim objNfsMan As New NFSServerRepo

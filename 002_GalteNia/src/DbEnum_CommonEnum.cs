@@ -220,7 +220,20 @@ public enum CESEnum_BaseType
     esBaseTypePic = 6,
     esBaseTypeLink = 7,
     esBaseTypeNText = 8,
-    esBaseTypeFpTmp = 11
+    esBaseTypeFpTmp = 11,
+    // the names the client's user properties use
+    Number = esBaseTypeNum,
+    IntType = esBaseTypeNum,
+    Long_ = esBaseTypeNum,
+    Text = esBaseTypeString,
+    ShortStr = esBaseTypeString,
+    Phone = esBaseTypeString,
+    BigStr = esBaseTypeNText,
+    Datetime = esBaseTypeDate,
+    DateType = esBaseTypeDate,
+    EB_DateTime = esBaseTypeDate,
+    EB_Image = esBaseTypePic,
+    BT_File = esBaseTypeLink
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 

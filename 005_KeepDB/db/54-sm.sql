@@ -159,3 +159,10 @@ CREATE TABLE IF NOT EXISTS ESSystem.ES_SmRecv (
     SmText VARCHAR(2000) NOT NULL DEFAULT '',
     State INT NOT NULL DEFAULT 0
 );
+
+-- Pictures kept in the database by number (cESM.picToLocal).
+CREATE TABLE IF NOT EXISTS ESApp.ES_Pic (
+    PicNo VARCHAR(20) NOT NULL PRIMARY KEY,
+    FileName VARCHAR(260) NOT NULL DEFAULT '',
+    Data LONGBLOB NULL
+);

@@ -14,7 +14,7 @@ Public Class ErrorControl
     End Sub
     '供UI层调用，直接处理错误号相应的错误信息，不需要传递错误描述
     Public Shared Function EchoError( _
-      ByVal errNumber As Integer, Optional ByVal errDesc As String = "", Optional ByVal errSource As String = "", _
+      Optional ByVal errNumber As Integer = -1, Optional ByVal errDesc As String = "", Optional ByVal errSource As String = "", _
       Optional ByVal notLogout As Boolean = True, Optional ByVal hWnd As Int32 = 0) As Boolean
         EchoError = EchoError(hWnd, errNumber, errDesc, errSource, notLogout, False)
     End Function
