@@ -226,7 +226,20 @@ public enum CESEnum_BaseType
     esBaseTypePic = 6,
     esBaseTypeLink = 7,
     esBaseTypeNText = 8,
-    esBaseTypeFpTmp = 11
+    esBaseTypeFpTmp = 11,
+    // the names the client's user properties use
+    Number = esBaseTypeNum,
+    IntType = esBaseTypeNum,
+    Long_ = esBaseTypeNum,
+    Text = esBaseTypeString,
+    ShortStr = esBaseTypeString,
+    Phone = esBaseTypeString,
+    BigStr = esBaseTypeNText,
+    Datetime = esBaseTypeDate,
+    DateType = esBaseTypeDate,
+    EB_DateTime = esBaseTypeDate,
+    EB_Image = esBaseTypePic,
+    BT_File = esBaseTypeLink
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -241,7 +254,19 @@ public enum CESEnum_SmState
     smwait = 1,//smWait
     smSucc = 2,//smSucc
     smFail = 3,//smFail
-    smRecv = 4//可接收
+    smRecv = 4,//可接收
+    // the names the client's system management uses
+    Baned = smwait,
+    CESEnum_SmState_ToSend = smwait,
+    submited = smSucc,
+    sendSucc = smSucc,
+    CESEnum_SmState_Sended = smSucc,
+    failed = smFail,
+    sendFail = smFail,
+    Received = smRecv,
+    CESEnum_SmState_Sending = 5,
+    record = 6,
+    Resend = 7
 }
 //. 消息状态（消息状态)
 
@@ -275,7 +300,16 @@ public  enum CESEnum_LoginType
 	logWxMini,
 	logESBI,
     logWpsJsCln,//wps.et
-    UidPwd = logPC
+    UidPwd = logPC,
+    // the names the client's session list uses
+    CESEnum_LoginType_PC = logPC,
+    CESEnum_LoginType_Web = logESWeb,
+    CESEnum_LoginType_APP = logIESWeb,
+    CESEnum_LoginType_Wxqy = logWx,
+    CESEnum_LoginType_IOS = logIOS,
+    CESEnum_LoginType_Android = logAndroid,
+    CESEnum_LoginType_WxGzh = logWxMp,
+    CESEnum_LoginType_DingTalk = logDing
 }
 //. 登录方式（登录方式)
 
