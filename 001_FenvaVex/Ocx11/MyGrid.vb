@@ -36,7 +36,6 @@ Public Class MyGrid
         Grid_Edit_View = None
         Label = None
         NA = None
-        TextView = None
         cesNone = None
         eReadOnly = None
         eGridColEditStyle_None = None
@@ -58,6 +57,7 @@ Public Class MyGrid
         Grid_Edit_TextBox = Text
         GridEdit_Like = Text
         Normal = Text
+        TextView = Text
         CESGridNormal = Text
         TextBox = Text
         TextBoxCell = Text

@@ -80,7 +80,7 @@ Public Class MyGridBase
 
     ''' <summary>The value of the current cell.</summary>
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-    Public Property Value As Object
+    Public Overloads Property Value As Object
         Get
             If CurrentCell Is Nothing Then Return Nothing
             Return CurrentCell.Value
@@ -340,8 +340,12 @@ Public Class MyGridBase
     End Sub
 
     Private Sub SetCellValue(ByVal c As DataGridViewCell, ByVal v As Object)
+        Dim l As ArrayList = Nothing
         If TypeOf c Is DataGridViewCheckBoxCell Then
             c.Value = ToBool(v)
+        ElseIf TypeOf c Is DataGridViewComboBoxCell AndAlso v IsNot Nothing AndAlso m_oItemData.TryGetValue(c.OwningColumn, l) AndAlso FindData(l, v) >= 0 Then
+            ' A drop-down cell given an item's data shows that item.
+            c.Value = CType(c.OwningColumn, DataGridViewComboBoxColumn).Items(FindData(l, v))
         Else
             c.Value = v
         End If
@@ -367,6 +371,29 @@ Public Class MyGridBase
             Return CStr(c.Value)
         End Get
         Set(value As String)
+            SetCellValue(Cell(row, col), value)
+        End Set
+    End Property
+
+    Private Shared Function FindData(ByVal l As ArrayList, ByVal v As Object) As Integer
+        For i As Integer = 0 To l.Count - 1
+            If l(i) IsNot Nothing AndAlso CStr(l(i)) = CStr(v) Then Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>A cell's value; for a drop-down cell the data of the item it shows (set: the item with that data).</summary>
+    Public Overloads Property Value(ByVal row As Integer, ByVal col As Integer) As Object
+        Get
+            Dim c As DataGridViewCell = Cell(row, col)
+            Dim l As ArrayList = Nothing
+            If TypeOf c Is DataGridViewComboBoxCell AndAlso m_oItemData.TryGetValue(c.OwningColumn, l) Then
+                Dim i As Integer = CType(c.OwningColumn, DataGridViewComboBoxColumn).Items.IndexOf(c.Value)
+                If i >= 0 AndAlso i < l.Count Then Return l(i)
+            End If
+            Return c.Value
+        End Get
+        Set(value As Object)
             SetCellValue(Cell(row, col), value)
         End Set
     End Property

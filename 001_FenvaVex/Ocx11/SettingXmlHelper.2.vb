@@ -58,4 +58,55 @@ Partial Public Class SettingXmlHelper
         Catch ex As Exception
         End Try
     End Sub
+    Private Shared Function GetItem(ByVal key As String) As String
+        If s_hSettings Is Nothing Then GetUiSetting()
+        Dim v As String = ""
+        s_hSettings.TryGetValue(key, v)
+        Return If(v, "")
+    End Function
+
+    ''' <summary>Sets an item of Setting.xml (the file is made when missing).</summary>
+    Private Shared Sub SaveItem(ByVal key As String, ByVal value As String)
+        If s_hSettings Is Nothing Then GetUiSetting()
+        s_hSettings(key) = value
+        Dim sFile As String = IO.Path.Combine(AppFolder(), "Setting.xml")
+        Dim doc As New XmlDocument
+        If IO.File.Exists(sFile) Then doc.Load(sFile) Else doc.AppendChild(doc.CreateElement("Setting"))
+        Dim item As XmlElement = Nothing
+        For Each e As XmlElement In doc.DocumentElement.SelectNodes("item")
+            If String.Equals(e.GetAttribute("key"), key, StringComparison.OrdinalIgnoreCase) Then item = e
+        Next
+        If item Is Nothing Then
+            item = doc.CreateElement("item")
+            item.SetAttribute("key", key)
+            doc.DocumentElement.AppendChild(item)
+        End If
+        item.InnerText = value
+        doc.Save(sFile)
+    End Sub
+
+    ''' <summary>The spreadsheet editor chosen in the personal settings ("" the default), with its program path.</summary>
+    Public Shared Function GetDefaultEditor(ByRef path As String) As String
+        path = GetItem("DefaultEditorPath")
+        Return GetItem("DefaultEditor")
+    End Function
+
+    Public Shared Sub SaveDefaultEditor(ByVal editor As String, ByVal path As String)
+        SaveItem("DefaultEditor", editor)
+        SaveItem("DefaultEditorPath", path)
+    End Sub
+
+    ''' <summary>Puts a dialog where and as large as it was last closed (per form name, key and index).</summary>
+    Public Shared Sub LoadFormSettingsXml(ByVal frm As Form, Optional ByVal key As String = "", Optional ByVal index As Integer = 0)
+        Dim v() As String = GetItem("Form." & frm.Name & "." & key & "." & index).Split(","c)
+        If v.Length <> 4 Then Return
+        frm.StartPosition = FormStartPosition.Manual
+        frm.Bounds = New Rectangle(CInt(v(0)), CInt(v(1)), CInt(v(2)), CInt(v(3)))
+    End Sub
+
+    Public Shared Sub SaveFormSettingsXml(ByVal frm As Form, Optional ByVal key As String = "", Optional ByVal index As Integer = 0)
+        If frm.WindowState <> FormWindowState.Normal Then Return
+        Dim b As Rectangle = frm.Bounds
+        SaveItem("Form." & frm.Name & "." & key & "." & index, b.X & "," & b.Y & "," & b.Width & "," & b.Height)
+    End Sub
 End Class

@@ -7,7 +7,7 @@ Public Class DmControl
         Dim f As frmDm_DMRepositoryProp
         Try
             f = New frmDm_DMRepositoryProp
-            DmControl.RepositoryProp = f.ShowAndReturn(dmId, dmName)
+            RepositoryProp = f.ShowAndReturn(dmId, dmName)
 
         Catch ex As Exception
             Call ErrorControl.EchoError(CLng(-1), ex.Message, ex.Source, True, 0)

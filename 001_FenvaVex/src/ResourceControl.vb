@@ -26,6 +26,11 @@ Public Class ResourceControl
         Return sRet
     End Function
 
+    ''' <summary>A text of one of the resource files: its key as LoadResString(key) has it.</summary>
+    Public Shared Function LoadResString(ByVal file As CstResourceFile, ByVal key As String) As String
+        Return LoadResString(key)
+    End Function
+
     ''' <summary>
     ''' Replaces each "@" of msg, from left to right, with the params in order.
     ''' </summary>
@@ -70,4 +75,9 @@ Public Class ResourceControl
         If sKey <> "" Then ctl.Text = LoadResString(sKey, ctl.Text)
     End Sub
 End Class
+
+''' <summary>The client's resource files (the document texts are in dm).</summary>
+Public Enum CstResourceFile
+    dm
+End Enum
 End Namespace

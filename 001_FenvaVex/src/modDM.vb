@@ -55,7 +55,6 @@ Module modDM
 
     End Function
 
-#If DMS_FORMS Then ' DmFolder, DmDoc, uo_DmsData and the frmDm_* dialogs these use are out of the build until document management comes in; drop this #If then.
     ''' <summary>
     ''' Finds a folder by backslash-separated path. Only error 20011 leads to creation: the parent
     ''' path is resolved recursively, which creates missing ancestors, and the last segment is saved
@@ -114,7 +113,6 @@ Module modDM
 
     End Function
 
-#End If
     ''' <summary>
     ''' ext is returned without its dot. With removeNumExtension, "part.prt.3" gives name "part.prt"
     ''' and ext "prt"; without it, ext is "3". IsNumeric accepts ".3" with its dot. The strip is
@@ -138,7 +136,6 @@ Module modDM
         ext = ext.Substring(1)
     End Sub
 
-#If DMS_FORMS Then ' DmFolder, DmDoc, uo_DmsData and the frmDm_* dialogs these use are out of the build until document management comes in; drop this #If then.
     Sub SetWorkDir()
         Dim f As frmDm_SetWorkDir
         Try
@@ -162,6 +159,5 @@ Module modDM
         f = Nothing
     End Sub
 
-#End If
 End Module
 End Namespace

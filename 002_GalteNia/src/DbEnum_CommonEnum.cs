@@ -618,7 +618,10 @@ public enum CESEnum_CrossTabShowType
 public enum CESEnum_MbFirstPage
 {
     Work = 0,
-    Todo = 1
+    Todo = 1,
+    // The names the client (001) uses.
+    CESMbFirstPageWork = Work,
+    CESMbFirstPageTodo = Todo
 }
 
 public enum CESEnum_UnitSecType

@@ -144,6 +144,10 @@ Public Class ErrorControl
     Public Shared Sub EchoError(ByVal e As Exception, Optional ByVal errNum As Integer = -1, Optional ByVal source As String = "", Optional ByVal hWnd As Int32 = 0)
         EchoError(errNum, e.Message, source, , hWnd)
     End Sub
+    ''' <summary>An error without number: the message with its source as caption.</summary>
+    Public Shared Sub EchoError_New(ByVal errDesc As String, Optional ByVal errSource As String = "")
+        EchoError(-1, errDesc, errSource)
+    End Sub
     ''' <summary>
     ''' Always YesNo. Callers that test for Cancel never see it.
     ''' </summary>

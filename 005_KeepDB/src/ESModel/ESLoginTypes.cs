@@ -51,6 +51,60 @@ public class CESType_UserOption
     public bool PwdNoChange;
     /// <summary>Work with the local database cache.</summary>
     public bool WaQuicken;
+    /// <summary>The page the mobile client opens with.</summary>
+    public CESEnum_MbFirstPage MbFirstPage = CESEnum_MbFirstPage.CESMbFirstPageWork;
+    /// <summary>Lists show page by page, PageSize rows a page.</summary>
+    public bool MultiPage = true;
+    public int PageSize = 50;
+    public bool ShowTodo = true;
+    public bool ShowDoing = true;
+    public CESEnum_ShowDoneWi ShowDoneWi = CESEnum_ShowDoneWi.ALL;
+    /// <summary>With ShowDoneWi.ShowByMap: the done work of the last WiDateNum WiDateUnit.</summary>
+    public int WiDateNum = 1;
+    public int WiDateUnit = 2;
+    public bool ShowRecentUse = true;
+    public int RecentUseNum = 10;
+    /// <summary>The to-do list's default order: field and direction.</summary>
+    public string TodoOrderBy = "";
+    public string TodoOrd = "";
+    public bool TimeOnWork;
+    public bool TimeOnReport;
+    /// <summary>A query-only template opens a new form when clicked.</summary>
+    public bool QryAutoFill;
+    /// <summary>Pickers pop up by themselves: date, tree/list, picture.</summary>
+    public bool UseDateObj = true;
+    public bool UseTreeObj = true;
+    public bool UsePicObj;
+    /// <summary>Where Enter moves: 0 down, 1 right.</summary>
+    public int MoveDirect;
+    /// <summary>The hidden fields of the user's data lists.</summary>
+    public string DataOption = "";
+    public string ShowField = "";
+    /// <summary>The banner the main window opens on (0: the first).</summary>
+    public int FirstBanner;
+    /// <summary>The home page: its title, main and side areas (CESEnum_UserContentType and object id).</summary>
+    public bool ShowHome;
+    public bool ShowTitle;
+    public string PrimaryTitle = "";
+    public int PrimaryContentType;
+    public int PrimaryContent;
+    public bool ShowAssistant;
+    public string AssistantTitle = "";
+    public int AssistantContentType;
+    public int AssistantContent;
+    /// <summary>The template a new form is opened on after sign-in (0: none).</summary>
+    public int NewTmpId;
+    /// <summary>",id,id," of the templates on the quick fill toolbar, and whether the Web shows it.</summary>
+    public string QuickTmpIds = "";
+    public bool QuickFillInWeb;
+}
+
+/// <summary>Which done work items the workbench shows.</summary>
+public enum CESEnum_ShowDoneWi
+{
+    ALL = 0,
+    NONE = 1,
+    ShowByMap = 2
 }
 
 /// <summary>
@@ -75,8 +129,28 @@ public class ESUser
     public int AccState;
     public bool PwdNoChange;
     public CESType_UserOption Options = new CESType_UserOption();
+    /// <summary>The additional properties' values (ES_UserAddProp), by field name.</summary>
+    public CESType_UserAddProp AddProp = new CESType_UserAddProp();
     public int ErrNumber;
     public string ErrDescription = "";
+}
+
+/// <summary>The values of a user's additional properties by field name; a field without a value reads Nothing.</summary>
+public class CESType_UserAddProp
+{
+    public int UserId;
+    public ESValueList List = new ESValueList();
+}
+
+public class ESValueList : System.Collections.Generic.Dictionary<string, string>
+{
+    public ESValueList() : base(StringComparer.OrdinalIgnoreCase) { }
+
+    public new string this[string key]
+    {
+        get { string v; return TryGetValue(key, out v) ? v : null; }
+        set { base[key] = value; }
+    }
 }
 
 /// <summary>

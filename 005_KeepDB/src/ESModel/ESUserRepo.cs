@@ -1,6 +1,7 @@
 using System;
 using System.Security.Cryptography;
 using System.Text;
+using System.Reflection;
 using CLDBCommon;
 
 /// <summary>
@@ -34,7 +35,7 @@ public class ESUserRepo : ESRepoBase
     /// The user with this id, with the options when getOption is set; Nothing and the error when
     /// there is none.
     /// </summary>
-    public ESUser GetOne(int id, object dba, bool getRoles, bool getOption, bool getAddProp, bool getRecent, object other)
+    public ESUser GetOne(int id, object dba = null, bool getRoles = false, bool getOption = false, bool getAddProp = false, bool getRecent = false, object other = null)
     {
         return _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
     }
@@ -167,5 +168,162 @@ public class ESUserRepo : ESRepoBase
             SetErr(ex);
             return "";
         }
+    }
+
+    /// <summary>The user's options: the stored ones over the defaults.</summary>
+    public CESType_UserOption GetOption(int userId)
+    {
+        ESUser u = _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, userId), true);
+        return u == null ? null : u.Options;
+    }
+
+    /// <summary>Stores every option of opt for the user, one ES_UserOption row each.</summary>
+    public bool SetOption(CESType_UserOption opt, int userId)
+    {
+        bool inTran = false;
+        try
+        {
+            BeginTrans(ref inTran);
+            _Exec("delete from ES_UserOption where UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, userId));
+            foreach (FieldInfo f in typeof(CESType_UserOption).GetFields())
+            {
+                object v = f.GetValue(opt);
+                string text = v is bool ? ((bool)v ? "1" : "0") : v is Enum ? Convert.ToInt32(v).ToString() : Convert.ToString(v, System.Globalization.CultureInfo.InvariantCulture);
+                if (!_Exec("insert into ES_UserOption (UserId,OptName,OptValue) values (?,?,?)",
+                    Pars("UserId", ESDataTypes.ESDtInt4, userId, "OptName", ESDataTypes.ESDtString, f.Name, "OptValue", ESDataTypes.ESDtString, text ?? "")))
+                    return false;
+            }
+            return CommitTrans(ref inTran);
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+        finally
+        {
+            EndTrans(inTran);
+        }
+    }
+
+    /// <summary>
+    /// A new six-digit code for the user with this login name, valid for minutes; smsOk comes back
+    /// false when the application sends no SMS (ES_Home.UseSms).
+    /// </summary>
+    public bool SetVerCode(string login, int minutes, ref string verCode, ref bool smsOk)
+    {
+        try
+        {
+            byte[] b = new byte[4];
+            using (RandomNumberGenerator rng = RandomNumberGenerator.Create()) rng.GetBytes(b);
+            string code = (BitConverter.ToUInt32(b, 0) % 1000000).ToString("000000");
+            using (IESRecordset rs = m_oDba.ExecQuery("select UseSms from ES_Home where Id=1"))
+                smsOk = smsOk && !rs.eof && rs.get_fieldsInt("UseSms") != 0;
+            if (!_GetLogin(login)) return false;
+            if (!_Exec("update ES_User set VerCode=?,VerCodeTime=? where UserLogin=?",
+                Pars("VerCode", ESDataTypes.ESDtString, code, "VerCodeTime", ESDataTypes.esDateTime, DateTime.Now.AddMinutes(minutes), "Login", ESDataTypes.ESDtString, login)))
+                return false;
+            verCode = code;
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>
+    /// Mails the code to the user's e-mail address when the application sends mail
+    /// (ES_Home.UseSmtp); false, with the reason, when it can't. other: not used by the client.
+    /// </summary>
+    public bool ResetPwd(string login, string verCode, bool other)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select UseSmtp from ES_Home where Id=1"))
+            {
+                if (rs.eof || rs.get_fieldsInt("UseSmtp") == 0)
+                {
+                    SetErr("系统未启用邮件", CESEnum_ErrType.Customed);
+                    return false;
+                }
+            }
+            using (IESRecordset rs = m_oDba.ExecQuery("select Email from ES_User where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login)))
+            {
+                if (rs.eof || rs.get_fieldsText("Email") == "")
+                {
+                    SetErr("您没有设置邮箱，无法发送验证码", CESEnum_ErrType.Customed);
+                    return false;
+                }
+                ESMessenger.Outbox.SendMail(rs.get_fieldsText("Email"), "验证码", "您的验证码是 " + verCode);
+            }
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>Sends the code by SMS to "name,id,mobile"; throws when it can't be sent.</summary>
+    public void SendVerCode(string recipient, string verCode, int minutes)
+    {
+        string[] p = recipient.Split(',');
+        try
+        {
+            ESMessenger.Outbox.SendSms(p[p.Length - 1], "您的验证码是 " + verCode + "，" + minutes + " 分钟内有效");
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            throw;
+        }
+    }
+
+    /// <summary>
+    /// True when code is the user's code and still valid (it is used up then); otherwise rtn tells
+    /// a wrong or an expired code, 0 another error.
+    /// </summary>
+    public bool VerifyCode(string login, string code, ref CESEnum_LoginErrResult rtn)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select VerCode,VerCodeTime from ES_User where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login)))
+            {
+                if (rs.eof)
+                {
+                    SetErr("用户不存在", CESEnum_ErrType.Customed);
+                    return false;
+                }
+                if (rs.get_fieldsText("VerCode") == "" || rs.get_fieldsText("VerCode") != (code ?? "").Trim())
+                {
+                    rtn = CESEnum_LoginErrResult.ERR_VERCODEWRONG;
+                    return false;
+                }
+                if (Convert.ToDateTime(rs.get_fields("VerCodeTime")) < DateTime.Now)
+                {
+                    rtn = CESEnum_LoginErrResult.ERR_VERCODEEXPIRED;
+                    return false;
+                }
+            }
+            return _Exec("update ES_User set VerCode='' where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login));
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    private bool _GetLogin(string login)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_User where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login)))
+        {
+            if (!rs.eof) return true;
+        }
+        SetErr("用户不存在", CESEnum_ErrType.Customed);
+        return false;
     }
 }
