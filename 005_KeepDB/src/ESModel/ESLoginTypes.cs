@@ -112,6 +112,18 @@ public enum CESEnum_ShowDoneWi
 /// </summary>
 public class CESType_AclRule
 {
+    /// <summary>The administrator may design every object.</summary>
+    public bool AdminDesignAll;
+    public bool AdminDesignAllView;
+    public bool ExcludeAdmin;
+    public bool RWHasDesignAuth;
+    /// <summary>Who may design: 0 administrators, 1 designers, 2 a department's (DgnDeptSet) designers.</summary>
+    public int DgnScope;
+    public int DgnDeptSet;
+    /// <summary>Who may be given fill rights: 0 anyone; else RWDeptSet 1 the granter's department, 2 his organisation; RWRoleSet 1 his role only.</summary>
+    public int RWScope;
+    public int RWDeptSet;
+    public int RWRoleSet;
 }
 
 public class ESUser
@@ -128,6 +140,15 @@ public class ESUser
     /// <summary>0 usable, 1 locked, 2 disabled.</summary>
     public int AccState;
     public bool PwdNoChange;
+    public bool IsDesigner;
+    public bool IsAuthAdmin;
+    public bool BuiltIn;
+    public int OrdNum;
+    public string DispName = "";
+    public string DeptNo = "";
+    public string DeptName = "";
+    public int OrgId;
+    public ESUserRoles Roles = new ESUserRoles();
     public CESType_UserOption Options = new CESType_UserOption();
     /// <summary>The additional properties' values (ES_UserAddProp), by field name.</summary>
     public CESType_UserAddProp AddProp = new CESType_UserAddProp();
