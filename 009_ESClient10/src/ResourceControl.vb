@@ -24,6 +24,15 @@ Public Class ResourceControl
         Return sRet
     End Function
 
+    ''' <summary>Gives ctl (withSelf) and its child controls whose Tag names a resource their text.</summary>
+    Public Shared Sub LoadResStrings(ByVal ctl As Control, ByVal withSelf As Boolean)
+        Dim sKey As String = TryCast(ctl.Tag, String)
+        If withSelf AndAlso sKey <> "" Then ctl.Text = LoadResString(sKey, ctl.Text)
+        For Each child As Control In ctl.Controls
+            LoadResStrings(child, True)
+        Next
+    End Sub
+
     ''' <summary>Replaces each "@" of msg, from left to right, with "[param]".</summary>
     Public Shared Function GetErrMsg(ByVal msg As String, ByVal ParamArray params() As Object) As String
         For Each p As Object In params
