@@ -17,7 +17,7 @@ Public Class XlField
     Public isLock As Boolean
     Public isHidden As Boolean
     Public Status As Boolean
-    Public MergeDependFld As Integer
+    Public MergeDependFld As String = ""
 
     ' Data standard: its kind, name, the object built for it while filling and the field's settings.
     Public StdType As Integer

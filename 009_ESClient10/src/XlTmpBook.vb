@@ -112,4 +112,63 @@ Public Class XlTmpBook
     Public Sub LoadTmpActions()
         TmpActions = g_oXlMain.LoadTmpActions()
     End Sub
+    ''' <summary>
+    ''' The print properties of the template's sheets: &lt;RT&gt;&lt;Sheet sh="index"&gt; with a
+    ''' &lt;P n="name" v="value"/&gt; a property, as saved with the template, else from each sheet's
+    ''' page setup (orientation, margins left|top|right|bottom, paper size).
+    ''' </summary>
+    Public Function Tmp_refreshPrintProp() As Xml.XmlNode
+        Dim doc As New Xml.XmlDocument
+        Dim saved As String = ReadPrintProp()
+        If saved <> "" Then
+            doc.LoadXml(saved)
+            Return doc
+        End If
+        Dim rt As Xml.XmlElement = doc.AppendChild(doc.CreateElement("RT"))
+        For Each sh As Microsoft.Office.Interop.Excel.Worksheet In modAddin.m_oXl.Workbooks.Item(FileName).Worksheets
+            Dim e As Xml.XmlElement = rt.AppendChild(doc.CreateElement("Sheet"))
+            e.SetAttribute("sh", CStr(sh.Index))
+            With sh.PageSetup
+                Dim props As String() = {"Orientation", CStr(.Orientation), "Margin", .LeftMargin & "|" & .TopMargin & "|" & .RightMargin & "|" & .BottomMargin, "PaperSize", CStr(.PaperSize)}
+                For i As Integer = 0 To props.Length - 1 Step 2
+                    Dim n As Xml.XmlElement = e.AppendChild(doc.CreateElement("P"))
+                    n.SetAttribute("n", props(i)) : n.SetAttribute("v", props(i + 1))
+                Next
+            End With
+        Next
+        Return doc
+    End Function
+
+    ''' <summary>Saves the print properties with the template (ES_TmpProp, PrintProp).</summary>
+    Public Sub SavePrintProp()
+        Dim xml As String = Tmp_refreshPrintProp().OuterXml
+        Dim dba As CLDBCommon.IDBAccessor = CLDBCommon.DBHelper.CreateDba(g_newConnState)
+        Try
+            Dim sql As String = "delete from ES_TmpProp where RtId=? and PropName='PrintProp'"
+            dba.ExecSql(sql, PropPars())
+            sql = "insert into ES_TmpProp (RtId,PropName,PropValue) values (?,'PrintProp',?)"
+            Dim ps As CLDBCommon.cESParams = PropPars()
+            ps.SetValue(-1, "PropValue", xml, CLDBCommon.ESDataTypes.ESDtString, False)
+            dba.ExecSql(sql, ps)
+        Finally
+            dba.Close()
+        End Try
+    End Sub
+
+    Private Function ReadPrintProp() As String
+        Dim dba As CLDBCommon.IDBAccessor = CLDBCommon.DBHelper.CreateDba(g_newConnState)
+        Try
+            Using rs As CLDBCommon.IESRecordset = dba.ExecQuery("select PropValue from ES_TmpProp where RtId=? and PropName='PrintProp'", PropPars())
+                Return If(rs.eof, "", rs.get_fieldsText("PropValue"))
+            End Using
+        Finally
+            dba.Close()
+        End Try
+    End Function
+
+    Private Function PropPars() As CLDBCommon.cESParams
+        Dim ps As New CLDBCommon.cESParams
+        ps.SetValue(-1, "RtId", RtId, CLDBCommon.ESDataTypes.ESDtString, False)
+        Return ps
+    End Function
 End Class

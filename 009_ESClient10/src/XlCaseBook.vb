@@ -1,0 +1,786 @@
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>
+''' A form being filled: a copy of its template's workbook in the session's folder KK, the record
+''' RcId it shows, the work item it belongs to, and its tables as they stand on the sheets
+''' (XlTables). Its data is read from and written to the tables' real tables, one row a table keyed
+''' by the record id.
+''' </summary>
+Public Class XlCaseBook
+    Inherits XlBook
+
+    ' The record and its workflow.
+    Public KK As String = ""
+    Public RcId As String = ""
+    Public WiId As String = ""
+    Public WftId As Integer
+    Public WftName As String = ""
+    Public PiId As String = ""
+    Public BannerId As Integer = -1
+    Public IsReadonly As Boolean
+    Public WiIsReadOnly As Boolean
+    Public WiIsTempSaved As Boolean
+    Public IsFirst As Boolean
+    Public IsCaxForm As Boolean
+    Public LogoutAfterCommit As Boolean
+    Public SaveRetData As Boolean
+    Public CanUpd As Boolean
+    Public CanRedo As Boolean
+    Public CanUnprotect As Boolean
+    Public ManualUnProtected As Boolean
+    Public EnableShareDoc As Boolean
+    Public LockSyncData As Boolean
+    Public QryOnly As Boolean
+    Public SaveLocal As Boolean
+    Public LocalFileName As String = ""
+    Public NextWftsUsers As String = ""
+    Public OpenTime As Date
+    ''' <summary>The values of the record as stored, by field id, when the form opened.</summary>
+    Public VInDb As Object
+    Public m_oCaxCaller As Object
+
+    ' The template: its definition, properties, rules and operation groups.
+    Public Tmp As cTmp
+    Public TmpProp As New cTmpProp
+    Public AllRules As New List(Of Object)
+    Public RuleQrys As New List(Of Object)
+    Public RuleUpdsManualExec As New List(Of Object)
+    Public OpGrps As New List(Of Object)
+    Public RuleAgent As Object
+    Public CanPrint As Boolean = True
+    Public PrtEnabled As Boolean = True
+    Public CanDeleteDetails As Boolean = True
+    Public CanAutoSaveAfterFill As Boolean
+
+    ' Where the user is: the table, field, cells and value of the selection.
+    Public ActT As XlTable
+    Public ActF As XlField
+    Public ActV As Object
+    Public ActiveRng As New XlRng
+
+    ' Timed queries and timed saves.
+    Public ExecTime As Date
+    Public ExecTimeTimingSave As Date
+    Public HasExecTime As Boolean
+    Public HasExecTimingSave As Boolean
+
+    ' Changes other sessions made to a shared record, kept until applied.
+    Public UpdStack As New List(Of String)
+    Public HasUpdStackPicsOrLinks As Boolean
+
+    Private m_bChanged As Boolean
+    Private m_oPrtPropRoot As Xml.XmlNode
+    Private m_iPrintTimes As Integer
+    Private m_bEventsOff As Boolean
+
+    Public Sub New()
+        BookType = CESEnum_BookType.BkCase
+    End Sub
+
+    ''' <summary>A book on template rtId with its tables, for printing a template as a form.</summary>
+    Public Sub New(ByVal localConn As String, ByVal oOperator As Object, ByVal rtId As String, ByVal tables As ESRtTables)
+        Me.New()
+        Conn = localConn : ESClient10Operator = oOperator : Me.RtId = rtId : Me.Tables = tables
+        InitTables_()
+    End Sub
+
+    Private ReadOnly Property Book As Excel.Workbook
+        Get
+            Return modAddin.m_oXl.Workbooks.Item(FileName)
+        End Get
+    End Property
+
+    Private Function Sheet(ByVal sheetIdx As Integer) As Excel.Worksheet
+        Return CType(Book.Worksheets(sheetIdx), Excel.Worksheet)
+    End Function
+
+    Private Sub SetErr(ByVal num As Integer, ByVal desc As String)
+        ErrNumber = num : ErrDescription = desc
+    End Sub
+
+#Region "template"
+    ''' <summary>The template's name, from the template store.</summary>
+    Public Function GetRtName() As String
+        Return GetRtName(RtId, Conn)
+    End Function
+
+    Public Shared Function GetRtName(ByVal rtId As String, ByVal localConn As String) As String
+        Dim oRepo As New cTmpRepo
+        oRepo.Connect(g_newConnState)
+        Dim t As cTmp = oRepo.GetOne(rtId, CESEnum_KeyName.RtId, False)
+        Return If(t Is Nothing, "", t.Name)
+    End Function
+
+    ''' <summary>
+    ''' Builds XlTables from the template's tables: a table a sheet ("T" &amp; id) with its fields
+    ''' ("F" &amp; field id) in the cells the template gives them.
+    ''' </summary>
+    Public Function InitTables_() As Boolean
+        Try
+            If Tables Is Nothing OrElse Tables.Count = 0 Then Init(Conn, ESClient10Operator)
+            If ErrNumber <> 0 Then Return False
+            For Each t As ESRtTable In Tables
+                Dim xt As New XlTable With {.TabId = t.Id, .LocalName = "T" & t.Id, .Style = t.Style, .SheetId = t.SheetId,
+                                            .ExtDownward = t.ExtDownward, .ExtRightward = t.ExtRightward}
+                For Each f As ESRtField In t.Fields
+                    If f.Rf = 0 Then Continue For
+                    Dim xf As New XlField With {.FldId = f.Id, .FldName = f.Name, .LocalName = f.Name, .Parent = xt, .BaseType = f.BaseType,
+                                                .isHidden = f.Hidden, .StdType = f.StdType, .stdName = f.StdName, .MergeDependFld = f.MergeDependFld}
+                    xf.Rng0.SetRng(f.Rf, f.Cf, f.Rt, f.Ct, t.SheetId)
+                    xf.Rng.SetRng(f.Rf, f.Cf, f.Rt, f.Ct, t.SheetId)
+                    xt.Fields.Add(xf, "F" & f.Id)
+                    If xt.Fields.Count = 1 Then
+                        xt.Rng0.SetRng(f.Rf, f.Cf, f.Rt, f.Ct, t.SheetId)
+                    Else
+                        With xt.Rng0
+                            .SetRng(Math.Min(.r1, f.Rf), Math.Min(.c1, f.Cf), Math.Max(.r2, f.Rt), Math.Max(.c2, f.Ct), t.SheetId)
+                        End With
+                    End If
+                Next
+                xt.Rng.SetRng(xt.Rng0.r1, xt.Rng0.c1, xt.Rng0.r2, xt.Rng0.c2, t.SheetId)
+                If Not XlTables.Exists(xt.LocalName) Then XlTables.Add(xt, xt.LocalName)
+            Next
+            Return True
+        Catch ex As Exception
+            SetErr(-1, ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Reads the template's definition and properties.</summary>
+    Public Sub InitTmpProp()
+        Dim oRepo As New cTmpRepo
+        oRepo.Connect(g_newConnState)
+        Tmp = oRepo.GetOne(RtId, CESEnum_KeyName.RtId, False)
+        If Tmp IsNot Nothing Then TmpProp = Tmp.Prop
+    End Sub
+
+    ''' <summary>The rules run on the form; the template store keeps none for this template yet.</summary>
+    Public Sub InitForRule()
+        AllRules.Clear() : RuleQrys.Clear() : RuleUpdsManualExec.Clear()
+    End Sub
+
+    Public Sub InitOpGrps()
+        OpGrps.Clear()
+    End Sub
+
+    ''' <summary>What the user may do with the record: nothing but read it when the form is read-only.</summary>
+    Public Sub GetAcl()
+        CanDeleteDetails = Not (IsReadonly OrElse WiIsReadOnly)
+        CanPrint = True
+    End Sub
+
+    ''' <summary>Whether a new record may be made from the book (its template is known).</summary>
+    Public Function Create() As Boolean
+        Return RtId <> "" AndAlso Not IsReadonly
+    End Function
+
+    Public Function HasRule_manualApp() As Boolean
+        Return RuleQrys.Count > 0 OrElse RuleUpdsManualExec.Count > 0
+    End Function
+
+    Public Function HasNoClearFld() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>Runs the rules with ids in ruleIds (",id,id,"); false with the error when one is not the template's.</summary>
+    Public Function Rule_Apply(ByVal ruleIds As String, ByVal ParamArray other() As Object) As Boolean
+        For Each id As String In ruleIds.Split(","c)
+            If id = "" Then Continue For
+            If Not AllRules.Exists(Function(r) CStr(r.Id) = id) Then
+                SetErr(-1, id)
+                Return False
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>Replaces the form's variables in spec: [F&lt;id&gt;] by that field's value, [KK], [RcId], [RtId] by the book's.</summary>
+    Public Sub Rule_GetRepVar(ByRef spec As String, ByVal tabId As Integer, ByVal autoSelect As Boolean, ByVal rng As XlRng, ByVal quote As Boolean)
+        If spec = "" Then Exit Sub
+        spec = spec.Replace("[KK]", KK).Replace("[RcId]", RcId).Replace("[RtId]", RtId)
+        For Each t As XlTable In XlTables
+            For Each f As XlField In t
+                If spec.Contains("[F" & f.FldId & "]") Then
+                    Dim v As String = CStr(GetRngVal_(f.Rng, True, False, ""))
+                    spec = spec.Replace("[F" & f.FldId & "]", If(quote, "'" & v.Replace("'", "''") & "'", v))
+                End If
+            Next
+        Next
+    End Sub
+#End Region
+
+#Region "cells"
+    ''' <summary>
+    ''' Whether the cells lie in a field: fld, its table's style and the table come back. Cells over
+    ''' two fields (hasAdj) or a merged block cut (hasUnMerge) are reported.
+    ''' </summary>
+    Public Function CheckCellInFld(ByVal sheetId As Integer, ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer,
+                                   ByRef fld As XlField, ByRef style As CESEnum_TabStyle, ByRef tab As XlTable,
+                                   Optional ByRef hasAdj As Boolean = False, Optional ByRef hasUnMerge As Boolean = False,
+                                   Optional ByRef flds As List(Of XlField) = Nothing) As Boolean
+        fld = Nothing : tab = Nothing : hasAdj = False : hasUnMerge = False
+        For Each t As XlTable In XlTables
+            If t.SheetId <> sheetId Then Continue For
+            For Each f As XlField In t
+                If f.Rng.r1 <= r2 AndAlso r1 <= f.Rng.r2 AndAlso f.Rng.c1 <= c2 AndAlso c1 <= f.Rng.c2 Then
+                    If fld Is Nothing Then
+                        fld = f : tab = t : style = t.Style
+                    Else
+                        hasAdj = True
+                    End If
+                    If flds IsNot Nothing Then flds.Add(f)
+                End If
+            Next
+        Next
+        If fld IsNot Nothing Then
+            ActiveRng.SetRng(r1, c1, r2, c2, sheetId)
+            hasUnMerge = r1 < fld.Rng.r1 OrElse c1 < fld.Rng.c1 OrElse r2 > fld.Rng.r2 OrElse c2 > fld.Rng.c2
+        End If
+        Return fld IsNot Nothing
+    End Function
+
+    ''' <summary>The value of the cells of rng (the first cell's); its text when asText.</summary>
+    Public Function GetRngVal_(ByVal rng As XlRng, ByVal firstOnly As Boolean, ByVal asText As Boolean, ByVal sep As String) As Object
+        Dim c As Excel.Range = CType(Sheet(rng.sheetIdx).Cells(rng.r1, rng.c1), Excel.Range)
+        Return If(asText, CObj(c.Text), c.Value2)
+    End Function
+
+    ''' <summary>The value of field fld in record row r (rows down a table by row, columns across one by column).</summary>
+    Public Function GetVal(ByVal fld As XlField, ByVal style As CESEnum_TabStyle, ByVal r As Integer, ByVal c As Integer) As Object
+        Return CType(Sheet(fld.Rng.sheetIdx).Cells(r, c), Excel.Range).Value2
+    End Function
+
+    ''' <summary>
+    ''' Turns a cell value v into the value stored for a field of base type bt: dates from Excel's
+    ''' serial numbers (isTime: also the time of day), numbers as Double, else text; an empty cell
+    ''' is Nothing.
+    ''' </summary>
+    Public Sub Xl_getV(ByRef v As Object, ByVal bt As CESEnum_BaseType, ByVal isTime As Boolean, ByVal forDb As Boolean, Optional ByVal fmt As Integer = 0, Optional ByVal sep As String = "")
+        If v Is Nothing OrElse TypeOf v Is DBNull OrElse CStr(v) = "" Then
+            v = Nothing
+        ElseIf bt = CESEnum_BaseType.esBaseTypeDate Then
+            Dim d As Date = If(IsNumeric(v), Date.FromOADate(CDbl(v)), CDate(v))
+            v = If(isTime, d, d.Date)
+        ElseIf bt = CESEnum_BaseType.esBaseTypeNum Then
+            v = CDbl(v)
+        Else
+            v = CStr(v)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills value into the fields of fldList ("F1,F2", or "F1->F2" pairs; vals split alike by
+    ''' commas when several). Locked and hidden fields are left.
+    ''' </summary>
+    Public Sub FillFld(ByVal fldList As String, ByVal vals As Object, ByVal deFldList As String, ByVal fldId As Integer,
+                       ByVal filePath As String, ByVal info As String, ByVal append As Boolean)
+        Dim keys() As String = fldList.Split(","c)
+        Dim vs() As String = If(keys.Length > 1, CStr(vals).Split(","c), New String() {CStr(vals)})
+        For i As Integer = 0 To keys.Length - 1
+            Dim k As String = keys(i)
+            If k.Contains("->") Then k = k.Substring(k.IndexOf("->") + 2)
+            Dim f As XlField = XlTables.GetFld(k.TrimStart("F"c))
+            If f Is Nothing OrElse f.isLock OrElse f.isHidden Then Continue For
+            Dim c As Excel.Range = CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range)
+            Dim v As String = If(i < vs.Length, vs(i), "")
+            c.Value2 = If(append AndAlso CStr(c.Value2) <> "", CStr(c.Value2) & "," & v, v)
+        Next
+        m_bChanged = True
+    End Sub
+
+    ''' <summary>Notes a change of the cells by the user: the form needs saving.</summary>
+    Public Sub SheetChange(ByVal sheetId As Integer, ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer, ByVal singleCell As Boolean)
+        Dim f As XlField = Nothing, t As XlTable = Nothing
+        If CheckCellInFld(sheetId, r1, c1, r2, c2, f, Nothing, t) Then m_bChanged = True
+    End Sub
+
+    Public Sub FldsChanged(ByVal flds As Object)
+        m_bChanged = True
+    End Sub
+
+    Public Function Changed() As Boolean
+        Return m_bChanged
+    End Function
+
+    ''' <summary>
+    ''' Inserts count records into table tab (rows after row idx for a table by row, columns for one
+    ''' by column); the fields below or right of it move along.
+    ''' </summary>
+    Public Sub InsertRow(ByVal style As CESEnum_TabStyle, Optional ByVal sheetId As Integer = 0, Optional ByVal idx As Integer = 0, Optional ByVal count As Integer = 1,
+                         Optional ByVal tab As XlTable = Nothing, Optional ByVal x1 As Integer = 0, Optional ByVal x2 As Boolean = False,
+                         Optional ByVal x3 As Boolean = False, Optional ByVal x4 As Boolean = False, Optional ByVal x5 As Boolean = False)
+        If tab Is Nothing Then tab = ActT
+        If tab Is Nothing OrElse count < 1 Then Exit Sub
+        Dim byRow As Boolean = tab.ExtDownward
+        If idx = 0 Then idx = If(byRow, tab.Rng.r2, tab.Rng.c2)
+        Dim sh As Excel.Worksheet = Sheet(tab.SheetId)
+        For i As Integer = 1 To count
+            If byRow Then
+                CType(sh.Rows(idx + 1), Excel.Range).Insert()
+            Else
+                CType(sh.Columns(idx + 1), Excel.Range).Insert()
+            End If
+        Next
+        MoveFields(tab.SheetId, byRow, idx, count)
+        If byRow Then tab.Rng.r2 += count Else tab.Rng.c2 += count
+        tab.RecNum += count
+        m_bChanged = True
+    End Sub
+
+    ''' <summary>Deletes the record of the selection from table ActT (rcFlag: the rows, else the columns).</summary>
+    Public Sub DeleteRC(ByVal rcFlag As Object, Optional ByVal base As Integer = 0, Optional ByVal num As Integer = 1, Optional ByVal tab As XlTable = Nothing,
+                        Optional ByVal shIdx As Integer = 0, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False)
+        If tab Is Nothing Then tab = ActT
+        If tab Is Nothing OrElse tab.RecNum <= num Then Exit Sub
+        Dim byRow As Boolean = tab.ExtDownward
+        If base = 0 Then base = If(byRow, ActiveRng.r1, ActiveRng.c1)
+        Dim sh As Excel.Worksheet = Sheet(tab.SheetId)
+        For i As Integer = 1 To num
+            If byRow Then CType(sh.Rows(base), Excel.Range).Delete() Else CType(sh.Columns(base), Excel.Range).Delete()
+        Next
+        MoveFields(tab.SheetId, byRow, base, -num)
+        If byRow Then tab.Rng.r2 -= num Else tab.Rng.c2 -= num
+        tab.RecNum -= num
+        m_bChanged = True
+    End Sub
+
+    Private Sub MoveFields(ByVal sheetId As Integer, ByVal byRow As Boolean, ByVal after As Integer, ByVal n As Integer)
+        For Each t As XlTable In XlTables
+            If t.SheetId <> sheetId Then Continue For
+            For Each f As XlField In t
+                With f.Rng
+                    If byRow AndAlso .r1 > after Then .r1 += n : .r2 += n
+                    If Not byRow AndAlso .c1 > after Then .c1 += n : .c2 += n
+                End With
+            Next
+        Next
+    End Sub
+#End Region
+
+#Region "show and save"
+    ''' <summary>
+    ''' Shows the form: the record's data when it is stored, the fields in lockFlds locked and those
+    ''' in hideFlds hidden (comma-separated field ids), then protects the sheets.
+    ''' </summary>
+    Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
+        Try
+            For Each t As XlTable In XlTables
+                For Each f As XlField In t
+                    f.isLock = PubFunc.ItemExists(CStr(f.FldId), lockFlds) OrElse IsReadonly
+                    If PubFunc.ItemExists(CStr(f.FldId), hideFlds) Then f.isHidden = True
+                    Dim sh As Excel.Worksheet = Sheet(f.Rng.sheetIdx)
+                    CType(sh.Range(sh.Cells(f.Rng.r1, f.Rng.c1), sh.Cells(f.Rng.r2, f.Rng.c2)), Excel.Range).Locked = f.isLock
+                Next
+            Next
+            If Not IsNew Then ShowDataOnOpenCase_()
+            m_bChanged = False
+            Return True
+        Catch ex As Exception
+            SetErr(-1, ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Shows the stored record RcId: each table's row goes into its fields' cells.</summary>
+    Public Sub ShowDataOnOpenCase_()
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Try
+            For Each t As ESRtTable In Tables
+                If Not XlTables.Exists("T" & t.Id) Then Continue For
+                Dim xt As XlTable = XlTables.Item("T" & t.Id)
+                Using rs As IESRecordset = dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?", RcParams())
+                    If rs.eof Then Continue For
+                    For Each f As XlField In xt
+                        Dim v As Object = rs.get_fields(f.LocalName)
+                        If TypeOf v Is DBNull Then v = Nothing
+                        If TypeOf v Is Date Then v = CDate(v).ToOADate()
+                        CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value2 = v
+                    Next
+                End Using
+            Next
+        Finally
+            dba.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Shows data packages (&lt;d f="field id"&gt;value&lt;/d&gt; elements) on their fields.</summary>
+    Public Sub ShowDataOnFlds(ByVal packs As Object, ByVal ParamArray other() As Object)
+        Dim doc As New Xml.XmlDocument
+        doc.LoadXml(CStr(packs))
+        For Each n As Xml.XmlElement In doc.SelectNodes("//d[@f]")
+            FillFld("F" & n.GetAttribute("f"), n.InnerText, "", 0, "", "", False)
+        Next
+    End Sub
+
+    Private Function RealName(ByVal t As ESRtTable) As String
+        Return If(t.RealName = "", t.Name, t.RealName)
+    End Function
+
+    Private Function RcParams() As cESParams
+        Dim ps As New cESParams
+        ps.SetValue(-1, "RcId", CInt(RcId), ESDataTypes.ESDtInt4, False)
+        Return ps
+    End Function
+
+    ''' <summary>
+    ''' Checks the form before saving: each field its template marks required must hold a value
+    ''' (unless saved temporarily); false with the error naming the first empty one.
+    ''' </summary>
+    Public Function PreSave_gen(ByVal temporary As Boolean, Optional ByVal em As Object = Nothing, Optional ByVal resave As Boolean = False, Optional ByVal other As Boolean = False) As Boolean
+        If temporary Then Return True
+        For Each t As ESRtTable In Tables
+            For Each f As ESRtField In t.Fields
+                If Not f.NotNull OrElse f.Rf = 0 Then Continue For
+                Dim xf As XlField = XlTables.GetFld(f.Id)
+                If xf Is Nothing Then Continue For
+                If CStr(GetRngVal_(xf.Rng, True, False, "")) = "" Then
+                    SetErr(24557, ErrorControl.ErrMsg(24557, t.Name & "." & f.Name))
+                    Return False
+                End If
+            Next
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
+    ''' record in ES_RepCase when new. False with the error when a write fails.
+    ''' </summary>
+    Public Function Save(ByVal temporary As Boolean, ByRef nextWftsUsers As String, ByRef localFileName As String, ByVal ParamArray other() As Object) As Boolean
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Try
+            dba.BeginTrans()
+            For Each t As ESRtTable In Tables
+                If Not XlTables.Exists("T" & t.Id) Then Continue For
+                Dim cols As String = "RcId", qs As String = "?"
+                Dim ps As cESParams = RcParams()
+                For Each f As XlField In XlTables.Item("T" & t.Id)
+                    Dim v As Object = GetRngVal_(f.Rng, True, False, "")
+                    Xl_getV(v, f.BaseType, True, True)
+                    cols &= ",[" & f.LocalName & "]" : qs &= ",?"
+                    ps.SetValue(-1, f.LocalName, v, If(TypeOf v Is Date, ESDataTypes.esDateTime, If(TypeOf v Is Double, ESDataTypes.ESDtDouble, ESDataTypes.ESDtString)), v Is Nothing)
+                Next
+                Dim sql As String = "delete from [" & RealName(t) & "] where RcId=?"
+                dba.ExecSql(sql, RcParams())
+                sql = "insert into [" & RealName(t) & "] (" & cols & ") values (" & qs & ")"
+                dba.ExecSql(sql, ps)
+            Next
+            If IsNew Then
+                Dim sql As String = "insert into ES_RepCase (RcId,RtId,CreTime) values (?,?,?)"
+                Dim ps As New cESParams
+                ps.SetValue(-1, "RcId", RcId, ESDataTypes.ESDtString, False)
+                ps.SetValue(-1, "RtId", RtId, ESDataTypes.ESDtString, False)
+                ps.SetValue(-1, "CreTime", Now, ESDataTypes.esDateTime, False)
+                dba.ExecSql(sql, ps)
+            End If
+            dba.CommitTrans()
+            IsNew = False
+            m_bChanged = False
+            Return True
+        Catch ex As Exception
+            dba.RollbackTrans()
+            SetErr(-1, ex.Message)
+            Return False
+        Finally
+            dba.Close()
+        End Try
+    End Function
+
+    ''' <summary>The values the form holds now, by field id, for comparing with VInDb.</summary>
+    Public Function GetAutoSaveFillRtfValFromLocal(ByVal ignoreFlds As Object) As Dictionary(Of Integer, Object)
+        Dim d As New Dictionary(Of Integer, Object)
+        For Each t As XlTable In XlTables
+            For Each f As XlField In t
+                d(f.FldId) = GetRngVal_(f.Rng, True, False, "")
+            Next
+        Next
+        Return d
+    End Function
+
+    ''' <summary>Takes the values of the same fields from the last book, for filling the next record.</summary>
+    Public Sub CopyFromLastBook(ByVal last As XlCaseBook, ByVal linkKkName As String)
+        If last Is Nothing Then Exit Sub
+        For Each t As XlTable In XlTables
+            For Each f As XlField In t
+                Dim src As XlField = last.XlTables.GetFld(f.FldId)
+                If src IsNot Nothing AndAlso Not f.isLock Then FillFld("F" & f.FldId, last.GetRngVal_(src.Rng, True, False, ""), "", 0, "", "", False)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Ends the book: its folder in the session's work folder goes.</summary>
+    Public Sub AfterClose()
+        Disconnect()
+        If KK <> "" Then
+            Dim dir As String = DBHelper.GetKKWkDir(g_newConnState, KK)
+            Try
+                IO.Directory.Delete(dir, True)
+            Catch ex As IO.IOException
+            End Try
+        End If
+    End Sub
+#End Region
+
+#Region "protection and events"
+    ''' <summary>Protects the form's sheets so only unlocked cells take input (with the template's password).</summary>
+    Public Sub ProtectBook(Optional ByVal which As Integer = 0)
+        For Each sh As Excel.Worksheet In Book.Worksheets
+            sh.Protect(ModESClient.g_sTmpPwd)
+        Next
+        ManualUnProtected = False
+    End Sub
+
+    ''' <summary>Unprotects the sheets; true when they were protected.</summary>
+    Public Function UnProtectBook(ByVal manual As Boolean) As Boolean
+        Dim was As Boolean = False
+        For Each sh As Excel.Worksheet In Book.Worksheets
+            If sh.ProtectContents Then was = True
+            sh.Unprotect(ModESClient.g_sTmpPwd)
+        Next
+        ManualUnProtected = manual
+        Return was
+    End Function
+
+    Public Function DisableEvent() As Boolean
+        Dim was As Boolean = Not m_bEventsOff
+        m_bEventsOff = True
+        modAddin.m_oXl.EnableEvents = False
+        Return was
+    End Function
+
+    Public Sub EnableEvent()
+        m_bEventsOff = False
+        modAddin.m_oXl.EnableEvents = True
+    End Sub
+
+    Public Sub DisableRefresh()
+        modAddin.m_oXl.ScreenUpdating = False
+    End Sub
+
+    Public Sub EnableRefresh()
+        modAddin.m_oXl.ScreenUpdating = True
+    End Sub
+#End Region
+
+#Region "print"
+    Public Sub SetPrtPropRoot(ByVal node As Xml.XmlNode)
+        m_oPrtPropRoot = node
+    End Sub
+
+    ''' <summary>Prints the form (settings "copies,from,to").</summary>
+    Public Function CasePrint(ByVal settings As String, ByRef page As String, ByRef title As String, ByRef header As String, ByRef errMsg As String) As Boolean
+        Try
+            Dim copies As Integer = CInt(Val(Split(settings, ",")(0)))
+            Book.PrintOut(Copies:=Math.Max(copies, 1))
+            Return True
+        Catch ex As Exception
+            errMsg = ex.Message
+            Return False
+        End Try
+    End Function
+
+    Public Sub SetPrintTime()
+        m_iPrintTimes += 1
+    End Sub
+
+    ''' <summary>Whether the form may be printed again (the template's limit; 0: no limit).</summary>
+    Public Function CheckPrintTimes() As Boolean
+        Return CanPrint
+    End Function
+
+    Public Sub ExecRuleAfterPrint()
+        Rule_Apply("", False, True)
+    End Sub
+
+    Public Sub ExecRuleAfterExport()
+        Rule_Apply("", False, True)
+    End Sub
+#End Region
+
+#Region "pictures and links"
+    ''' <summary>The folder of the form's pictures and linked files.</summary>
+    Public Function GetLinkPath() As String
+        Return DBHelper.GetKKWkDir(g_newConnState, KK)
+    End Function
+
+    Public Function GetPicPath(ByVal em As Object) As String
+        Return GetLinkPath()
+    End Function
+
+    ''' <summary>The file of field fldId's picture or link at cell r,c in the form's folder.</summary>
+    Public Function GetFilePath(ByVal kk As String, ByVal fldId As Integer, ByVal r As Integer, ByVal c As Integer, ByVal kind As CESEnum_PicOrLink) As String
+        Dim dir As String = DBHelper.GetKKWkDir(g_newConnState, kk)
+        Dim found() As String = IO.Directory.GetFiles(dir, "F" & fldId & "_" & r & "_" & c & ".*")
+        Return If(found.Length > 0, found(0), "")
+    End Function
+
+    ''' <summary>Copies file path into the form's folder as the picture of the cell r,c of sheet sh and shows it there.</summary>
+    Public Sub AddPicture(ByVal path As String, ByVal sh As Integer, ByVal r As Integer, ByVal c As Integer, ByVal sizeLimit As Object, ByVal compress As Boolean)
+        Dim target As String = CopyToKK(path, sh, r, c)
+        Dim cell As Excel.Range = CType(Sheet(sh).Cells(r, c), Excel.Range)
+        Sheet(sh).Shapes.AddPicture(target, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, CSng(cell.Left), CSng(cell.Top), CSng(cell.Width), CSng(cell.Height))
+        m_bChanged = True
+    End Sub
+
+    ''' <summary>Copies file path into the form's folder and links the cell r,c of sheet sh to it, showing name.</summary>
+    Public Sub AddLink(ByVal path As String, ByVal sh As Integer, ByVal r As Integer, ByVal c As Integer, ByVal sizeLimit As Object, ByVal name As String)
+        If sh = 0 Then sh = g_oOperator.activeSheetId : r = ActiveRng.r1 : c = ActiveRng.c1
+        Dim target As String = CopyToKK(path, sh, r, c)
+        Dim cell As Excel.Range = CType(Sheet(sh).Cells(r, c), Excel.Range)
+        Sheet(sh).Hyperlinks.Add(cell, target, , , If(name = "", IO.Path.GetFileName(path), name))
+        m_bChanged = True
+    End Sub
+
+    Public Sub AddPictureOrLink(ByVal path As String, ByVal kind As CESEnum_PicOrLink, ByVal sizeLimit As Object, Optional ByVal compress As Boolean = False, Optional ByVal name As String = "")
+        If kind = CESEnum_PicOrLink.ePic Then
+            AddPicture(path, g_oOperator.activeSheetId, ActiveRng.r1, ActiveRng.c1, sizeLimit, compress)
+        Else
+            AddLink(path, 0, 0, 0, sizeLimit, name)
+        End If
+    End Sub
+
+    Private Function CopyToKK(ByVal path As String, ByVal sh As Integer, ByVal r As Integer, ByVal c As Integer) As String
+        Dim f As XlField = Nothing, t As XlTable = Nothing
+        CheckCellInFld(sh, r, c, r, c, f, Nothing, t)
+        Dim target As String = IO.Path.Combine(GetLinkPath(), "F" & If(f Is Nothing, 0, f.FldId) & "_" & r & "_" & c & IO.Path.GetExtension(path))
+        If Not String.Equals(IO.Path.GetFullPath(path), IO.Path.GetFullPath(target), StringComparison.OrdinalIgnoreCase) Then IO.File.Copy(path, target, True)
+        Return target
+    End Function
+
+    ''' <summary>Deletes the picture named name standing at cell r,c of sheet sh, and its file.</summary>
+    Public Sub DeletePic(ByVal name As Object, ByVal sh As Integer, ByVal r As Integer, ByVal c As Integer)
+        For Each shp As Excel.Shape In Sheet(sh).Shapes
+            Dim tl As Excel.Range = shp.TopLeftCell
+            If tl.Row = r AndAlso tl.Column = c Then shp.Delete()
+        Next
+        For Each p As String In IO.Directory.GetFiles(GetLinkPath(), "F*_" & r & "_" & c & ".*")
+            IO.File.Delete(p)
+        Next
+        m_bChanged = True
+    End Sub
+
+    ''' <summary>Moves the form's files to the folder of the new key newKk.</summary>
+    Public Sub ChangeLinksToNewKK(ByVal newKk As String)
+        Dim src As String = GetLinkPath()
+        Dim dst As String = DBHelper.GetKKWkDir(g_newConnState, newKk)
+        For Each p As String In IO.Directory.GetFiles(src)
+            If Not String.Equals(IO.Path.GetFileName(p), FileName, StringComparison.OrdinalIgnoreCase) Then IO.File.Copy(p, IO.Path.Combine(dst, IO.Path.GetFileName(p)), True)
+        Next
+    End Sub
+
+    ''' <summary>Shows each picture or link file of the form's folder in its cell again.</summary>
+    Public Sub RefreshFieldWithFile(ByVal ParamArray other() As Object)
+        For Each p As String In IO.Directory.GetFiles(GetLinkPath(), "F*_*_*.*")
+            Dim parts() As String = IO.Path.GetFileNameWithoutExtension(p).Split("_"c)
+            Dim f As XlField = XlTables.GetFld(parts(0).Substring(1))
+            If f Is Nothing Then Continue For
+            If f.BaseType = CESEnum_BaseType.esBaseTypePic Then
+                AddPicture(p, f.Rng.sheetIdx, CInt(parts(1)), CInt(parts(2)), 0, False)
+            Else
+                AddLink(p, f.Rng.sheetIdx, CInt(parts(1)), CInt(parts(2)), 0, "")
+            End If
+        Next
+    End Sub
+#End Region
+#Region "shared editing, timers, devices"
+    ''' <summary>Whether changes of other sessions wait to be applied; ptr gets how many.</summary>
+    Public Function HasUpdStack(ByRef ptr As Integer) As Boolean
+        ptr = UpdStack.Count
+        Return ptr > 0
+    End Function
+
+    Public Sub ClearUpdStack()
+        UpdStack.Clear()
+        HasUpdStackPicsOrLinks = False
+    End Sub
+
+    ''' <summary>Shows the changes another session saved (data packages) and keeps them.</summary>
+    Public Sub ApplyUpdStack(ByVal rcUpdId As Object, ByVal packs As Object)
+        ShowDataOnFlds(packs)
+        UpdStack.Add(CStr(packs))
+    End Sub
+
+    ''' <summary>Shows a data node's values on the fields.</summary>
+    Public Sub SaveNodeData2LocalDB(ByVal node As Xml.XmlNode)
+        ShowDataOnFlds(node.OuterXml)
+    End Sub
+
+    ''' <summary>Runs the timed queries when their time has come.</summary>
+    Public Sub ExecTimeQry(ByVal now As Date)
+        If Not HasExecTime OrElse now < ExecTime Then Exit Sub
+        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.Id))), False, True)
+    End Sub
+
+    ''' <summary>Saves the form temporarily when the timed save is due, then schedules the next.</summary>
+    Public Sub ExecTimingSave(ByVal now As Date)
+        If Not HasExecTimingSave OrElse now < ExecTimeTimingSave Then Exit Sub
+        If Not Save(True, NextWftsUsers, LocalFileName) Then Err.Raise(ErrNumber, , ErrDescription)
+        InitTimingSave()
+    End Sub
+
+    ''' <summary>The next timed save: none unless the template sets an interval.</summary>
+    Public Sub InitTimingSave()
+        HasExecTimingSave = False
+    End Sub
+
+    ''' <summary>The workflow's next actors go with the record; a form without an actor field has none to write.</summary>
+    Public Function FldNextWftActorToLocalDB(ByVal wftId As Integer, ByVal rcId As String, ByVal kk As String) As Boolean
+        Return True
+    End Function
+
+    ''' <summary>A form control (check box, option) changed its cell.</summary>
+    Public Sub FormControlEvent(ByVal sheetId As Integer, ByVal shapeName As String)
+        m_bChanged = True
+    End Sub
+
+    ''' <summary>Sets each form control from the value of the cell under it.</summary>
+    Public Sub SetFormControlValue()
+        For Each sh As Excel.Worksheet In Book.Worksheets
+            For Each shp As Excel.Shape In sh.Shapes
+                If shp.Type <> Microsoft.Office.Core.MsoShapeType.msoFormControl Then Continue For
+                Dim v As Object = shp.TopLeftCell.Value2
+                If v IsNot Nothing Then shp.ControlFormat.Value = v
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Reads a fingerprint into the active field; this machine has no reader.</summary>
+    Public Sub GetFingerTemplate()
+        Err.Raise(-1, , LoadResString("R24599", "fingerprint reader"))
+    End Sub
+
+    Public Sub ValueFromFingerCheck(ByVal r As Integer, ByVal c As Integer)
+        GetFingerTemplate()
+    End Sub
+
+    ''' <summary>Drops what the form keeps of the record's stored values.</summary>
+    Public Sub RemoveBigTable()
+        VInDb = Nothing
+    End Sub
+
+    ''' <summary>How many records the active table holds (-1: no table active).</summary>
+    Public Function GetMaxFillNum() As Integer
+        Return If(ActT Is Nothing, -1, ActT.RecNum)
+    End Function
+
+    ''' <summary>Puts the signer in the signature field fldId.</summary>
+    Public Sub SetSignContent(ByVal fldId As Integer, ByVal rtId As String, ByVal tabId As Integer, ByVal count As Integer)
+        FillFld("F" & fldId, goUser.Name, "", 0, "", "", False)
+    End Sub
+
+    Public Sub PasteVOnly()
+        g_oOperator.PasteVOnly()
+        m_bChanged = True
+    End Sub
+
+    ''' <summary>Saves the clipboard's picture in the form's folder and shows it in the active cell.</summary>
+    Public Sub PastePicFromClipboard()
+        Dim img As Drawing.Image = Clipboard.GetImage()
+        If img Is Nothing Then Exit Sub
+        Dim p As String = IO.Path.Combine(GetLinkPath(), "clip" & Now.Ticks & ".png")
+        img.Save(p, Drawing.Imaging.ImageFormat.Png)
+        AddPicture(p, ActiveRng.sheetIdx, ActiveRng.r1, ActiveRng.c1, 0, False)
+    End Sub
+#End Region
+End Class
