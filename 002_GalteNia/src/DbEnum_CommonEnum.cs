@@ -220,7 +220,11 @@ public enum CESEnum_BaseType
     esBaseTypePic = 6,
     esBaseTypeLink = 7,
     esBaseTypeNText = 8,
-    esBaseTypeFpTmp = 11
+    esBaseTypeFpTmp = 11,
+    // The add-in's names for them.
+    FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
+    Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
+    Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -334,7 +338,8 @@ public enum CESEnum_PicOrLink
 {
 	none , //'连接设置为图片设置按钮为可见且禁用; 连接设置为文本链接设置按钮为不可见 
 	ePic , //'连接设置为图片设置按钮为可见
-	eLink  //'连接设置为文本链接设置按钮为不可见
+	eLink,  //'连接设置为文本链接设置按钮为不可见
+	Pic = ePic, PL_PICTURE = ePic, Link = eLink, PL_LINK = eLink  // the add-in's names
 }
 
 public enum CESEnum_NodeOpType
