@@ -1,0 +1,50 @@
+Imports System.IO
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>
+''' A5: a client's notices go through its messaging client to the message server (002 GalteNia, in
+''' this process on a database of its own) and what the server sends on shows at the other client.
+''' </summary>
+Public Class IMTests
+    <Fact>
+    Public Sub NoticeOfOneClientReachesAnother()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Dim dba = DBHelper.CreateDba(New CESTypeConnState() With {.db = "ESSystem"}, "")
+        For Each sql As String In {"create database if not exists ESImTest", "create table if not exists ESImTest.ES_ImUser like ESSystem.ES_ImUser",
+                                   "create table if not exists ESImTest.ES_ImQ like ESSystem.ES_ImQ",
+                                   "create table if not exists ESImTest.ES_WxDDApp like ESSystem.ES_WxDDApp", "delete from ESImTest.ES_ImUser"}
+            dba.ExecSql(sql)
+        Next
+        Dim agent As cMsgAgent = Nothing
+        File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Server.ini"), String.Join(vbLf,
+            "[Database]", "db=ESImTest", "[Test]", "imPort=" & port, "[System]", "FWDisabled=1", "[IM]", "USEIM=1", "IMPORT=" & port))
+        Dim t As New Threading.Thread(Sub() agent = New cMsgAgent())
+        t.Start()
+        t.Join()
+
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        ' A second client's session: another user signed in to the same application.
+        Dim stA As CESTypeConnState = g_newConnState
+        g_newConnState.loginInfo.userId = "902"
+        g_newConnState.loginInfo.userName = "Second User"
+        g_newConnState.loginInfo.sesId = Guid.NewGuid().ToString("N")
+        Dim clientB As New FrmPub_SendMsg
+        clientB.NotifyLogin()
+        g_newConnState = stA
+
+        Dim seen As Boolean = False
+        Dim until As Date = Now.AddSeconds(15)
+        While Not seen AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+            seen = Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = "ESIMC" AndAlso f.Controls("txtX").Text.Contains("[12/5] Second User"))
+        End While
+        clientB.Close()
+        Assert.True(ModUIPubDef.LogOut(0, True))
+        Assert.True(seen)
+    End Sub
+End Class
