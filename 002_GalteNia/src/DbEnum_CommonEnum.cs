@@ -151,7 +151,13 @@ public enum CESEnum_KeyName
     esByDingUserId = 6,
     esByWxUserId = 7,
     esByWxMiniOpenId = 8,
-    Login = esbylogin
+    Login = esbylogin,
+    EId = esById,
+    Id = esById,
+    cesId = esById,
+    cesKeyName_Id = esById,
+    RtId = esByRt,
+    RT_ID = esByRt
 }
 //. 主键（主键类型)
 
@@ -444,8 +450,9 @@ public enum CESEnum_StdFormControlType
 public enum CESEnum_AclType//ok
 {
     /// <summary>
-    /// Values start at 1, so 0 is not a valid ACL type.
+    /// empty (0): no ACL check; the ACL types start at 1.
     /// </summary>
+    empty = 0,
     CreDir=1, 
     DownLoadFile, 
     DownLoadFolder, 
