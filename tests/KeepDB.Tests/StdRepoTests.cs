@@ -24,7 +24,10 @@ public class StdRepoTests
         Assert.True(all != null, r.ErrDescription);
         Assert.Equal(5, all.Count);
         Assert.Equal("男\n女", Assert.IsType<ESStdDropdown>(all.ItemById(2)).Def);
-        Assert.Equal("ES_Dept", Assert.IsType<ESStdList>(all.ItemById(3)).Ds);
+        ESStdList list = Assert.IsType<ESStdList>(all.ItemById(3));
+        Assert.Equal("ES_Dept", list.Ds.DtName);
+        Assert.Equal("部门名称", list.ListFld("2").DispName);
+        Assert.True(list.ListFld(1).IsReturnText);
         Assert.Equal("HT{yyyy}-####", Assert.IsType<ESStdAutoId>(all.ItemById(1)).Pattern);
         Assert.Equal(".1.", all.ItemById(1).Path);
         Assert.Equal("通用规范", all.ItemById(1).ClassFullName);
@@ -48,10 +51,32 @@ public class StdRepoTests
         d.Name = "性别2";
         Assert.True(r.SaveAs(d), r.ErrDescription);
         Assert.NotEqual(2, d.Id);
-        Assert.Equal("男\n女", r.GetOne(d.Id).Def);
+        CLDBCommon.IESRecordset items = r.Execute(r.GetOne(d.Id));
+        Assert.Equal(2, items.rowCount);
+        Assert.Equal("男", items.get_fieldsText("Item"));
         Assert.False(r.Add(d));
         Assert.True(r.Delete("性别2"), r.ErrDescription);
         Assert.Null(r.GetOne("性别2"));
+    }
+
+    // An auto-id a template field uses counts as used; the designer's "not referenced" list leaves it out.
+    [Fact]
+    public void AutoId_UsedByAFieldIsNotUnreferenced()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        Db.Exec(Db.Dba(), "update ES_Rtf set StdId=1 where RtfId=1");
+        try
+        {
+            Assert.True(r.CheckBeenUsed("1,3"));
+            Assert.False(r.CheckBeenUsed("3"));
+            ESFillStdRepo f = Repo<ESFillStdRepo>();
+            Assert.Equal(0, f.GetNoRefInfo(CESEnum_StdType.AutoId).Count);
+            Assert.Equal(4, f.GetNoRefInfo(CESEnum_StdType.Unknown).Count);
+        }
+        finally
+        {
+            Db.Exec(Db.Dba(), "update ES_Rtf set StdId=0 where RtfId=1");
+        }
     }
 
     // The class order dialog (frmDgn_StdClassOrder) numbers the sub-classes; a class that holds
@@ -82,5 +107,22 @@ public class StdRepoTests
         Assert.Equal(4, pos);
         Assert.False(e.Verify(0, "a + Foo(1)", ref res, false, ref pos));
         Assert.Equal(5, pos);
+    }
+
+    // Registering a folder (frmAdm_NFSRegFolder): a name taken on the server and a path nested in
+    // another folder's are refused.
+    [Fact]
+    public void NFSFolder_SaveCheckUniqueAndPathCross()
+    {
+        NFSFolderRepo r = Repo<NFSFolderRepo>();
+        Db.Exec(Db.Dba(), "delete from ES_NFSFolder");
+        cNFSFolder f = new cNFSFolder { FolderName = "Docs", Path = @"D:\nfs\docs", ServerID = 1, IP = "nfs-host", DftAttSpace = true };
+        Assert.True(r.Save(f), r.ErrDescription);
+        Assert.False(r.CheckUnique("Docs", 1, true));
+        Assert.True(r.CheckUnique("Docs", 2, true), r.ErrDescription);
+        Assert.False(r.CheckNFSFolderPathCross("nfs-host", @"D:\nfs\docs\2026", 0));
+        Assert.True(r.CheckNFSFolderPathCross("nfs-host", @"D:\nfs\docs2", 0), r.ErrDescription);
+        Assert.False(r.CanDelete(f.FolderId));
+        Assert.Equal("Docs", r.GetOne(f.FolderId).FolderName);
     }
 }

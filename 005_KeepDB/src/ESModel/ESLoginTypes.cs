@@ -51,6 +51,60 @@ public class CESType_UserOption
     public bool PwdNoChange;
     /// <summary>Work with the local database cache.</summary>
     public bool WaQuicken;
+    /// <summary>The page the mobile client opens with.</summary>
+    public CESEnum_MbFirstPage MbFirstPage = CESEnum_MbFirstPage.CESMbFirstPageWork;
+    /// <summary>Lists show page by page, PageSize rows a page.</summary>
+    public bool MultiPage = true;
+    public int PageSize = 50;
+    public bool ShowTodo = true;
+    public bool ShowDoing = true;
+    public CESEnum_ShowDoneWi ShowDoneWi = CESEnum_ShowDoneWi.ALL;
+    /// <summary>With ShowDoneWi.ShowByMap: the done work of the last WiDateNum WiDateUnit.</summary>
+    public int WiDateNum = 1;
+    public int WiDateUnit = 2;
+    public bool ShowRecentUse = true;
+    public int RecentUseNum = 10;
+    /// <summary>The to-do list's default order: field and direction.</summary>
+    public string TodoOrderBy = "";
+    public string TodoOrd = "";
+    public bool TimeOnWork;
+    public bool TimeOnReport;
+    /// <summary>A query-only template opens a new form when clicked.</summary>
+    public bool QryAutoFill;
+    /// <summary>Pickers pop up by themselves: date, tree/list, picture.</summary>
+    public bool UseDateObj = true;
+    public bool UseTreeObj = true;
+    public bool UsePicObj;
+    /// <summary>Where Enter moves: 0 down, 1 right.</summary>
+    public int MoveDirect;
+    /// <summary>The hidden fields of the user's data lists.</summary>
+    public string DataOption = "";
+    public string ShowField = "";
+    /// <summary>The banner the main window opens on (0: the first).</summary>
+    public int FirstBanner;
+    /// <summary>The home page: its title, main and side areas (CESEnum_UserContentType and object id).</summary>
+    public bool ShowHome;
+    public bool ShowTitle;
+    public string PrimaryTitle = "";
+    public int PrimaryContentType;
+    public int PrimaryContent;
+    public bool ShowAssistant;
+    public string AssistantTitle = "";
+    public int AssistantContentType;
+    public int AssistantContent;
+    /// <summary>The template a new form is opened on after sign-in (0: none).</summary>
+    public int NewTmpId;
+    /// <summary>",id,id," of the templates on the quick fill toolbar, and whether the Web shows it.</summary>
+    public string QuickTmpIds = "";
+    public bool QuickFillInWeb;
+}
+
+/// <summary>Which done work items the workbench shows.</summary>
+public enum CESEnum_ShowDoneWi
+{
+    ALL = 0,
+    NONE = 1,
+    ShowByMap = 2
 }
 
 /// <summary>
@@ -94,6 +148,34 @@ public class ESUser
     public string DeptNo = "";
     public string DeptName = "";
     public int OrgId;
+    public string DeptFullName = "";
+    public string FirstName = "";
+    public string LastName = "";
+    /// <summary>Set only to change the password (stored hashed).</summary>
+    public string Pwd;
+    /// <summary>The addresses the user may sign in from; "" any.</summary>
+    public string IpList = "";
+    public bool CheckGeneral;
+    public bool CheckLoginFp;
+    public bool CheckFpOnly;
+    public bool IsOuter;
+    public bool SynLogin = true;
+    public bool ExitOnNewLogin;
+    public bool NoAgent;
+    public bool SmsVerify;
+    public string WxAccount = "";
+    public string WxUserId = "";
+    public string DingUserId = "";
+    public bool UseOtpAuth;
+    public string OtpTokenId = "";
+    /// <summary>0 database, 1 domain (AD), 2 local, 3 LDAP.</summary>
+    public int UType;
+    public string Domain = "";
+    public string LdDn = "";
+    public string RoleNames = "";
+    public CESType_UserMgr UserMgr = new CESType_UserMgr();
+    public CESType_UserOuterInfo OuterInfo = new CESType_UserOuterInfo();
+    public CESType_UserAddProp AddProp = new CESType_UserAddProp();
     public ESUserRoles Roles = new ESUserRoles();
     public CESType_UserOption Options = new CESType_UserOption();
     public int ErrNumber;
@@ -114,6 +196,15 @@ public class ESHome
     public int PwdErrLimit;
     /// <summary>Days a password stays valid; 0: forever.</summary>
     public int PwdValidDays;
+    public bool AllowOuter;
+    public bool AllowRoleGrp;
+    public bool DomainUser;
+    public bool NFSEnable;
+    public bool SaveFileInNFS;
+    public bool SmsVerify;
+    public bool UseFingerPrint;
+    public bool UseSms;
+    public bool UseSmtp;
 }
 
 /// <summary>
