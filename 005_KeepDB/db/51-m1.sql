@@ -1,7 +1,7 @@
 -- The ES model's tables and fields (ESDBTableRepo, ESRtTableRepo, ESDBTableWordRepo,
--- ESDataDomainRepo, ESDataSourceRepo), and the seed: the data types, the user table Staff with
--- four fields (defined, created as the real table ESApp.Staff and placed on sheet 1 of template 1),
--- and the table Supplier, defined but not yet created.
+-- ESDataDomainRepo, ESDataSourceRepo), and the seed: the data types, the user table PurContract
+-- with four fields (defined, created as the real table ESApp.PurContract and placed on sheet 1 of
+-- the template RT_PurContract of 52-m2.sql), and the table Supplier, defined but not yet created.
 
 use ESApp;
 
@@ -14,6 +14,7 @@ create table if not exists ES_DataDomain (
   DataLen int not null default 0,
   TimeFmt nvarchar(50) not null default '',
   IsIdentity tinyint not null default 0,
+  IsSignature tinyint not null default 0,
   LocType int not null default 0
 );
 
@@ -159,26 +160,26 @@ insert ignore into ES_DataDomain (DdId, DdName, BaseType, InnerType, DataLen, Ti
   (4, N'日期', 3, 'datetime', 0, 'yyyy-MM-dd');
 
 insert ignore into ES_Dt (DtId, DtName, RealName, Created, CreTime) values
-  (1, 'Staff', 'Staff', 1, now()),
+  (1, 'PurContract', 'PurContract', 1, now()),
   (2, 'Supplier', 'Supplier', 0, null);
 insert ignore into ES_DtFld (FldId, DtId, No, FldName, RealName, BaseType, DataType, InnerType, L, NotNull) values
-  (1, 1, 1, 'StaffNo', 'StaffNo', 2, 1, 'nvarchar(100)', 20, 1),
-  (2, 1, 2, 'StaffName', 'StaffName', 2, 1, 'nvarchar(100)', 50, 1),
-  (3, 1, 3, 'BirthDate', 'BirthDate', 3, 4, 'datetime', 0, 0),
-  (4, 1, 4, 'Salary', 'Salary', 1, 3, 'float', 0, 0),
+  (1, 1, 1, 'ContractNo', 'ContractNo', 2, 1, 'nvarchar(100)', 20, 1),
+  (2, 1, 2, 'Vendor', 'Vendor', 2, 1, 'nvarchar(100)', 50, 1),
+  (3, 1, 3, 'SignDate', 'SignDate', 3, 4, 'datetime', 0, 0),
+  (4, 1, 4, 'Amount', 'Amount', 1, 3, 'float', 0, 0),
   (5, 2, 1, 'SupplierName', 'SupplierName', 2, 1, 'nvarchar(100)', 100, 1),
   (6, 2, 2, 'Phone', 'Phone', 2, 1, 'nvarchar(100)', 30, 0);
-create table if not exists Staff (
+create table if not exists PurContract (
   RcId int not null auto_increment primary key,
-  StaffNo nvarchar(20) not null,
-  StaffName nvarchar(50) not null,
-  BirthDate datetime null,
-  Salary float null
+  ContractNo nvarchar(20) not null,
+  Vendor nvarchar(50) not null,
+  SignDate datetime null,
+  Amount float null
 );
 
-insert ignore into ES_Rtt (RttId, RtId, DtId, SheetId, SheetName, Alias, Num) values (1, '1', 1, 1, 'Sheet1', N'员工', 1);
+insert ignore into ES_Rtt (RttId, RtId, DtId, SheetId, SheetName, Alias, Num) values (1, 'RT_PurContract', 1, 1, 'Sheet1', N'采购合同', 1);
 insert ignore into ES_Rtf (RtfId, RttId, RtId, FldId, Rf, Cf, Rt, Ct, DataRng, NotNull, IsFindFld) values
-  (1, 1, '1', 1, 2, 2, 2, 2, 'B2', 1, 1),
-  (2, 1, '1', 2, 3, 2, 3, 2, 'B3', 1, 1),
-  (3, 1, '1', 3, 4, 2, 4, 2, 'B4', 0, 0),
-  (4, 1, '1', 4, 5, 2, 5, 2, 'B5', 0, 0);
+  (1, 1, 'RT_PurContract', 1, 2, 2, 2, 2, 'B2', 1, 1),
+  (2, 1, 'RT_PurContract', 2, 3, 2, 3, 2, 'B3', 1, 1),
+  (3, 1, 'RT_PurContract', 3, 4, 2, 4, 2, 'B4', 0, 0),
+  (4, 1, 'RT_PurContract', 4, 5, 2, 5, 2, 'B5', 0, 0);

@@ -4,27 +4,27 @@ using Xunit;
 [Collection("db")]
 public class ESTableRepoTests
 {
-    // The designer reads a template's tables: the seeded Staff on template 1 with its four fields
+    // The designer reads a template's tables: the seeded PurContract on template RT_PurContract with its four fields
     // in cell order, found by index, name and id.
     [Fact]
     public void RtTableRepo_ReadsTheTemplatesTablesWithFields()
     {
         ESRtTableRepo r = new ESRtTableRepo();
         r.Connect(Db.State());
-        ESRtTables ts = r.GetAll("1", true, false, false);
+        ESRtTables ts = r.GetAll("RT_PurContract", true, false, false);
         Assert.True(ts != null, r.ErrDescription);
-        ESRtTable t = ts["Staff"];
+        ESRtTable t = ts["PurContract"];
         Assert.Same(t, ts[0]);
         Assert.True(t.Created);
-        Assert.Equal(new[] { "StaffNo", "StaffName", "BirthDate", "Salary" }, new[] { t.Fields[0].Name, t.Fields[1].Name, t.Fields[2].Name, t.Fields[3].Name });
+        Assert.Equal(new[] { "ContractNo", "Vendor", "SignDate", "Amount" }, new[] { t.Fields[0].Name, t.Fields[1].Name, t.Fields[2].Name, t.Fields[3].Name });
         Assert.Equal("B3", ts.FindFld(2).DataRng);
         string overlap = "";
         Assert.False(ts.FldsOverlap(ref overlap));
-        Assert.Single(r.GetAll(new CESType_FilterRtTable { RtId = "1", ExcludeHidden = true, CreatedOnly = true }, false));
+        Assert.Single(r.GetAll(new CESType_FilterRtTable { RtId = "RT_PurContract", ExcludeHidden = true, CreatedOnly = true }, false));
     }
 
     // Create makes the real table from the field definitions and marks it created; a table a
-    // template places can't be deleted.
+    // template places, and a data type a field uses, can't be deleted.
     [Fact]
     public void Create_MakesTheRealTable_DeleteRefusesAPlacedTable()
     {
@@ -50,8 +50,13 @@ public class ESTableRepoTests
         }
         Assert.False(dr.GetOne(sup.Id).Created);
 
-        Assert.False(dr.Delete(dr.GetOne("Staff", false).Id));
-        Assert.Contains("Staff", dr.ErrDescription);
-        Assert.True(dr.CheckDtExist("Staff"));
+        Assert.False(dr.Delete(dr.GetOne("PurContract", false).Id));
+        Assert.Contains("RT_PurContract", dr.ErrDescription);
+        Assert.True(dr.CheckDtExist("PurContract"));
+
+        ESDataDomainRepo dd = new ESDataDomainRepo();
+        dd.Connect(Db.State());
+        Assert.False(dd.Delete("字符"));
+        Assert.Contains("PurContract.ContractNo", dd.ErrDescription);
     }
 }

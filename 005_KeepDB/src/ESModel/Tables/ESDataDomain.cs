@@ -11,6 +11,7 @@ public class ESDataDomain
     public int DataLen;
     public string TimeFmt = "";
     public bool IsIdentity;
+    public bool IsSignature;
     public int LocType;
 }
 
@@ -36,7 +37,7 @@ public class ESDataDomainRepo : ESRepoBase
         try
         {
             ESDataDomains ds = new ESDataDomains();
-            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,LocType from ES_DataDomain where DdName like ? order by DdId",
+            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,IsSignature,LocType from ES_DataDomain where DdName like ? order by DdId",
                 ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, "%" + (nameLike ?? "") + "%")))
                 for (; !rs.eof; rs.MoveNext())
                     ds.Add(ESModelRow.Fill(new ESDataDomain(), rs));

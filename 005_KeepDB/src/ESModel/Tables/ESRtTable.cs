@@ -124,7 +124,7 @@ public class ESRtField
 {
     public int Id;              // RtfId
     public int RttId;
-    public int FldId;
+    public int BaseFldId;       // the database field (ES_DtFld.FldId)
     public string DtName = "";
     public string Name = "";    // FldName
     public string Alias = "";
