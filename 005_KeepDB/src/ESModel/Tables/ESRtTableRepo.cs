@@ -147,11 +147,26 @@ public class ESRtTableRepo : ESRepoBase
         return true;
     }
 
-    /// <summary>Keeps the order of the system fields (comma-separated names) of table t.</summary>
-    public bool UpdateOrd(ESRtTable t, string sysFldOrd)
+    /// <summary>
+    /// Keeps the record order of table t. ordFlds lists up to three "rtfId[:type]" (type 0 when left
+    /// out; the system fields are -1 filldate, -2 lstfilldate, -3 printtime); it is kept in SysFldOrd
+    /// as "slot:type:name" entries, slot and type counted from 1.
+    /// </summary>
+    public bool UpdateOrd(ESRtTable t, string ordFlds)
     {
-        if (!_Exec("update ES_Rtt set SysFldOrd=? where RttId=?", ESUserRepo.Pars("SysFldOrd", ESDataTypes.ESDtString, sysFldOrd ?? "", "RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
-        t.SysFldOrd = sysFldOrd ?? "";
+        string[] sys = { "", "filldate", "lstfilldate", "printtime" };
+        StringBuilder sb = new StringBuilder();
+        string[] items = (ordFlds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries);
+        for (int i = 0; i < items.Length; i++)
+        {
+            string[] p = items[i].Split(':');
+            int id = Convert.ToInt32(p[0]), type = p.Length > 1 ? Convert.ToInt32(p[1]) : 0;
+            ESRtField f = t.Fields.ItemById(id);
+            string name = id < 0 && -id < sys.Length ? sys[-id] : (f == null ? id.ToString() : f.Name);
+            sb.Append((i == 0 ? "" : ",") + (i + 1) + ":" + (type + 1) + ":" + name);
+        }
+        if (!_Exec("update ES_Rtt set SysFldOrd=? where RttId=?", ESUserRepo.Pars("SysFldOrd", ESDataTypes.ESDtString, sb.ToString(), "RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
+        t.SysFldOrd = sb.ToString();
         return true;
     }
 
