@@ -8,6 +8,7 @@ namespace KeepDB
         esDTypeNone = 0,
         esDTypeNum = 1,
         esDTypeString = 2,
+        etString = esDTypeString,
         esDTypeDate = 3,
         esDTypeLogic = 4,
         esDTypeVar = 5,
