@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.Text;
 using System.Xml;
 
@@ -31,6 +32,17 @@ public class ESRtTable
     public int ErrNumber;
     public string ErrDescription = "";
     public ESRtFields Fields = new ESRtFields();
+
+    /// <summary>The fields in the order the workbench lists them: as they stand on the sheet, row by row, left to right; fields without a cell last.</summary>
+    public ESRtFields OrdFieldsOnWorkbench
+    {
+        get
+        {
+            ESRtFields r = new ESRtFields();
+            foreach (ESRtField f in Fields.Cast<ESRtField>().OrderBy(f => f.Rf == 0 ? int.MaxValue : f.Rf).ThenBy(f => f.Cf)) r.Add(f);
+            return r;
+        }
+    }
 
     /// <summary>The table and its fields as an &lt;rtt&gt; element (read back by ESRtTableRepo.FromXml).</summary>
     public string ToXml()
