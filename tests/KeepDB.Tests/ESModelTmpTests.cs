@@ -61,4 +61,21 @@ public class ESModelTmpTests
             Assert.True(r.Delete(q), r.ErrDescription);
         }
     }
+
+    [Fact]
+    public void RepCaseRepo_OpenLockEndsTheCheckOut()
+    {
+        IDBAccessor dba = Db.Dba();
+        Db.Exec(dba, "delete from ES_RepCase where RcId='t_rc1'");
+        Db.Exec(dba, "insert into ES_RepCase (RcId,RtId,CheckOutBy,LockState) values ('t_rc1','2','admin',1)");
+        cRepCaseRepo r = Repo<cRepCaseRepo>();
+        string who = "";
+        Assert.True(r.HasCheckoutRC("2", ref who));
+        Assert.Equal("admin", who);
+        Assert.True(r.OpenLock("t_rc1", -1, -1), r.ErrDescription);
+        Assert.False(r.HasCheckoutRC("2", ref who));
+        using (IESRecordset rs = dba.ExecQuery("select LockState from ES_RepCase where RcId='t_rc1'"))
+            Assert.Equal(1, rs.get_fieldsInt(0));
+        Db.Exec(dba, "delete from ES_RepCase where RcId='t_rc1'");
+    }
 }

@@ -95,7 +95,7 @@ public class cBORepo : ESListRepoBase
         return true;
     }
 
-    private static string InList(string items, cESParams ps, ESDataTypes t)
+    internal static string InList(string items, cESParams ps, ESDataTypes t)
     {
         string[] a = items.Split(',');
         foreach (string s in a)

@@ -39,6 +39,7 @@ public class cRepCaseRepo : ESListRepoBase
     /// <summary>Frees a checked-out record; lockState/lockDeleteState -1 leave those locks, else set them.</summary>
     public bool OpenLock(string rcId, int lockState, int lockDeleteState)
     {
-        return _Exec("update ES_RepCase set CheckOutBy=''" + (lockState >= 0 ? ",LockState=" + lockState : "") + (lockDeleteState >= 0 ? ",LockDeleteState=" + lockDeleteState : "") + " where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId));
+        return _Exec("update ES_RepCase set CheckOutBy='',LockState=case when ?<0 then LockState else ? end,LockDeleteState=case when ?<0 then LockDeleteState else ? end where RcId=?",
+            ESUserRepo.Pars("L1", ESDataTypes.ESDtInt4, lockState, "L2", ESDataTypes.ESDtInt4, lockState, "D1", ESDataTypes.ESDtInt4, lockDeleteState, "D2", ESDataTypes.ESDtInt4, lockDeleteState, "RcId", ESDataTypes.ESDtString, rcId));
     }
 }

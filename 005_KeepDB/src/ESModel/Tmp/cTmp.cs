@@ -71,18 +71,18 @@ public class cTmpRepo : ESListRepoBase
         return l;
     }
 
-    /// <summary>The templates whose name contains name (empty: all), of class classId (0: any).</summary>
-    public cTmps GetAll(string name, int classId)
+    /// <summary>The templates named in names ("a,b"; empty: all), of class classId (0: any).</summary>
+    public cTmps GetAll(string names, int classId)
     {
-        return GetAll(name, classId, "", false);
+        return GetAll(names, classId, "", false);
     }
 
-    public cTmps GetAll(string name, int classId, string rtIds, bool withWorkflow)
+    public cTmps GetAll(string names, int classId, string rtIds, bool withWorkflow)
     {
         cESParams ps = new cESParams();
         string w = "";
-        if (!string.IsNullOrEmpty(name)) { w += " and o.Name like ?"; ps.SetValue(-1, "Name", "%" + name + "%", ESDataTypes.ESDtString); }
-        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in ('" + rtIds.Replace("'", "").Replace(",", "','") + "')";
+        if (!string.IsNullOrEmpty(names)) w += " and o.Name in (" + cBORepo.InList(names, ps, ESDataTypes.ESDtString) + ")";
+        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in (" + cBORepo.InList(rtIds, ps, ESDataTypes.ESDtString) + ")";
         if (withWorkflow) w += " and exists (select 1 from ES_wfTask k where k.RtId=t.RtId)";
         cTmps l = _Tmps(w, ps);
         if (l != null && classId > 0) l.RemoveAll(t => !t.Path.Contains("." + classId + "."));
