@@ -38,6 +38,7 @@ public class ESModelTmpTests
         Assert.Equal("审批,2", r.GetWfTasks("1", 1));
         Assert.Equal("1", r.GetTaskRtId(2));
         Assert.False(r.HasWorkflow("2"));
+        Assert.Equal(new[] { "StaffNo", "StaffName", "BirthDate", "Salary" }, r.GetDtFlds("1").ConvertAll(d => d.RtfNameTo).ToArray());
     }
 
     [Fact]

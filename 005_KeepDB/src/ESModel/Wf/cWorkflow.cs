@@ -30,6 +30,25 @@ public class cWftFlds : List<CESType_wftFld>
     public bool ContainsId(int rtfId) { return ItemById(rtfId) != null; }
 }
 
+/// <summary>A field of a joint's data condition.</summary>
+public class CESType_wftJointCond
+{
+    public int RtfId;
+    public string RtfName = "";
+    public string DtName = "";
+}
+
+/// <summary>A field data goes to when a task hands data on (RtfIdFrom to RtfIdTo).</summary>
+public class CESType_wftDataTran
+{
+    public string DtName = "";
+    public int RtfIdFrom;
+    public int RtfIdTo;
+    public string RtfNameTo = "";
+}
+
+public class cWftDataTrans : List<CESType_wftDataTran> { }
+
 /// <summary>The kinds of workflow tasks; those below Joint are single tasks.</summary>
 public enum CESEnum_wfTaskType
 {
@@ -53,6 +72,9 @@ public class cWfTask
     public string TDesc = "";
     public int Flag;
     public bool IfReadOnly;
+    /// <summary>A joint waits for the data conditions JointConds.</summary>
+    public bool IfJointData;
+    public List<CESType_wftJointCond> JointConds = new List<CESType_wftJointCond>();
     public bool CanReturn;
     public bool NoTempSave;
     public bool PrtEnabled;
@@ -74,7 +96,7 @@ public class cWfTasks : List<cWfTask>
 /// <summary>The workflows of templates (ES_Workflow, ES_wfTask, ES_wfTaskFld).</summary>
 public class cWorkflowRepo : ESListRepoBase
 {
-    private const string cstTask = "select TId,PId,RtId,TName,TType,TDesc,Flag,IfReadOnly,CanReturn,NoTempSave,PrtEnabled,PrtReadEnabled,SaveCaption,UserIds from ES_wfTask";
+    private const string cstTask = "select TId,PId,RtId,TName,TType,TDesc,Flag,IfReadOnly,IfJointData,CanReturn,NoTempSave,PrtEnabled,PrtReadEnabled,SaveCaption,UserIds from ES_wfTask";
 
     private static cESParams Rt(string rtId) { return ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId); }
 
@@ -131,6 +153,12 @@ public class cWorkflowRepo : ESListRepoBase
         cWfTasks l = _List<cWfTasks, cWfTask>(cstTask + " where RtId=? order by TId", Rt(rtId));
         if (l != null) l.RemoveAll(t => t.UserIds != "" && !t.UserIds.Contains("," + m_oConnState.loginInfo.userId + ","));
         return l;
+    }
+
+    /// <summary>The fields of a template's sheets (es_v_rtfs) that data can go to.</summary>
+    public cWftDataTrans GetDtFlds(string rtId)
+    {
+        return _List<cWftDataTrans, CESType_wftDataTran>("select DtName,RtfId as RtfIdTo,case when Alias<>'' then Alias else FldName end as RtfNameTo from es_v_rtfs where RtId=? order by RtfId", Rt(rtId));
     }
 
     /// <summary>The fields of a task (rtId: its template).</summary>
