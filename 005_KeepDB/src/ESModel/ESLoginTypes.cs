@@ -178,28 +178,8 @@ public class ESUser
     public CESType_UserAddProp AddProp = new CESType_UserAddProp();
     public ESUserRoles Roles = new ESUserRoles();
     public CESType_UserOption Options = new CESType_UserOption();
-    /// <summary>The additional properties' values (ES_UserAddProp), by field name.</summary>
-    public CESType_UserAddProp AddProp = new CESType_UserAddProp();
     public int ErrNumber;
     public string ErrDescription = "";
-}
-
-/// <summary>The values of a user's additional properties by field name; a field without a value reads Nothing.</summary>
-public class CESType_UserAddProp
-{
-    public int UserId;
-    public ESValueList List = new ESValueList();
-}
-
-public class ESValueList : System.Collections.Generic.Dictionary<string, string>
-{
-    public ESValueList() : base(StringComparer.OrdinalIgnoreCase) { }
-
-    public new string this[string key]
-    {
-        get { string v; return TryGetValue(key, out v) ? v : null; }
-        set { base[key] = value; }
-    }
 }
 
 /// <summary>

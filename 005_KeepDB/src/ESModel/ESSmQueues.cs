@@ -1,3 +1,4 @@
+using ESCore;
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -127,6 +128,9 @@ public class ESMailQ : ESQueueRepo
     }
 }
 
+namespace ESCore
+{
+// The client's names for ES_ImQ's states and targets; the message server (002) reads the same columns with its own.
 /// <summary>Messages to the users' clients (ESSystem.ES_ImQ, State 0 waiting, 1 sent, 2 failed).</summary>
 public enum CESEnum_ImQSendState
 {
@@ -142,6 +146,7 @@ public enum CESEnum_ImQTarget
     Client = 0,
     MsgServer = 1,
     MsgSeverBySMS = 2
+}
 }
 
 public class CESType_ImFilter
