@@ -30,7 +30,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Obj (
 -- Templates (the workbook of a form). RtId: the template's main table. CheckOutBy: the designer who has it open.
 CREATE TABLE IF NOT EXISTS ESApp.ES_Tmp (
     RtId VARCHAR(50) NOT NULL PRIMARY KEY,
-    ObjId INT NOT NULL,
+    ObjId INT NOT NULL UNIQUE,
     TmpNo VARCHAR(50) NOT NULL DEFAULT '',
     FileFormat INT NOT NULL DEFAULT 0,
     Ver INT NOT NULL DEFAULT 1,
@@ -62,7 +62,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAcl (
 -- they print; the Word file and its sub-template.
 CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWord (
     RtId VARCHAR(50) NOT NULL PRIMARY KEY,
-    ObjId INT NOT NULL,
+    ObjId INT NOT NULL UNIQUE,
     WordNo VARCHAR(50) NOT NULL DEFAULT '',
     MainRtId VARCHAR(50) NOT NULL DEFAULT '',
     Ext VARCHAR(10) NOT NULL DEFAULT 'docx',
