@@ -3,7 +3,7 @@ Option Explicit On
 Imports ESCore11
 Imports FenvaVex.ModUIPubDef
 Imports ESCore11.ModPubDef
-Imports FenvaVex.ModClientPubDef
+Imports FenvaVex.ModFolder
 
 Imports CLDBCommon
 
