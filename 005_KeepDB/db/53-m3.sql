@@ -63,3 +63,11 @@ CREATE TABLE IF NOT EXISTS ES_NFSFolder (
     WinUser VARCHAR(100) NOT NULL DEFAULT '',
     WinUserPwd VARCHAR(200) NOT NULL DEFAULT ''
 );
+
+-- The numbers an auto-id standard has taken per prefix (ESStdAutoIdRepo.InitMax).
+CREATE TABLE IF NOT EXISTS ES_StdAutoIdMax (
+    StdId INT NOT NULL,
+    Prefix VARCHAR(100) NOT NULL,
+    MaxNum INT NOT NULL DEFAULT 0,
+    PRIMARY KEY (StdId, Prefix)
+);

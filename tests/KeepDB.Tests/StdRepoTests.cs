@@ -1,3 +1,4 @@
+using System.Linq;
 using CLDBCommon;
 using ESCore;
 using Xunit;
@@ -76,6 +77,27 @@ public class StdRepoTests
         finally
         {
             Db.Exec(Db.Dba(), "update ES_Rtf set StdId=0 where RtfId=1");
+        }
+    }
+
+    // Initialising an auto-id from a field's values (frmDgn_ShowInitAutoId, frmDgn_FldStds): the
+    // highest number per prefix among the values that match the pattern.
+    [Fact]
+    public void AutoId_MaxNumFromFieldValues()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        Db.Exec(Db.Dba(), "delete from Staff where RcId>=900");
+        Db.Exec(Db.Dba(), "insert into Staff (RcId,StaffNo,StaffName) values (900,'HT2026-0007','a'),(901,'HT2025-0003','b'),(902,'HT2026-0002','c'),(903,'X1','d')");
+        try
+        {
+            ESStdAutoId id = r.GetOne(1);
+            Assert.True(r.GetMaxNumFromFldValue(id, "1", "1"), r.ErrDescription);
+            Assert.Equal(new[] { "HT2025-0003>0004", "HT2026-0007>0008" }, id.IdRecs.ConvertAll(x => x.Prefix + x.MaxNumTxt + ">" + x.NextNumTxt).OrderBy(x => x).ToArray());
+            Assert.True(r.InitMax(id), r.ErrDescription);
+        }
+        finally
+        {
+            Db.Exec(Db.Dba(), "delete from Staff where RcId>=900");
         }
     }
 

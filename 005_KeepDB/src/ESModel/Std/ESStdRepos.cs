@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Globalization;
+using System.Text.RegularExpressions;
 using CLDBCommon;
 
 /// <summary>
@@ -196,6 +197,64 @@ public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
     public ESStdAutoIds GetList(int userId, int classId)
     {
         return GetAll(new CESType_FilterDropdown { DesignerId = userId, ClassId = classId });
+    }
+
+    /// <summary>
+    /// Fills id.IdRecs from the values the template field rtfId holds: those that match id's
+    /// Pattern ({yyyy}, {yy}, {mm}, {dd} date parts, a run of # the number), the highest number
+    /// per prefix.
+    /// </summary>
+    public bool GetMaxNumFromFldValue(ESStdAutoId id, string rtfId, string stdId)
+    {
+        try
+        {
+            string dt, fld;
+            using (IESRecordset rs = m_oDba.ExecQuery("select DtName,FldName from es_v_rtfs where RtfId=?", ESUserRepo.Pars("RtfId", ESDataTypes.ESDtInt4, Convert.ToInt32(rtfId))))
+            {
+                if (rs.eof) { SetErr("字段不存在", -1, CESEnum_ErrType.Customed); return false; }
+                dt = rs.get_fieldsText("DtName");
+                fld = rs.get_fieldsText("FldName");
+            }
+            Match num = Regex.Match(id.Pattern ?? "", "#+");
+            if (!num.Success) { SetErr("编号格式没有数字部分(#)", -1, CESEnum_ErrType.Customed); return false; }
+            Regex re = new Regex("^(" + PatternRegex(id.Pattern.Substring(0, num.Index)) + ")(\\d+)(" + PatternRegex(id.Pattern.Substring(num.Index + num.Length)) + ")$");
+            id.IdRecs.Clear();
+            using (IESRecordset rs = m_oDba.ExecQuery("select distinct [" + fld + "] from [" + dt + "] where [" + fld + "] is not null"))
+            {
+                for (; !rs.eof; rs.MoveNext())
+                {
+                    Match m = re.Match(rs.get_fieldsText(0));
+                    if (!m.Success) continue;
+                    CESType_IdRec rec = id.IdRecs.Find(r => r.Prefix == m.Groups[1].Value && r.Postfix == m.Groups[3].Value);
+                    if (rec == null) id.IdRecs.Add(rec = new CESType_IdRec { Prefix = m.Groups[1].Value, Postfix = m.Groups[3].Value, NumLen = num.Length });
+                    rec.MaxNum = Math.Max(rec.MaxNum, int.Parse(m.Groups[2].Value));
+                }
+            }
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    private static string PatternRegex(string part)
+    {
+        return Regex.Replace(Regex.Escape(part), @"\\\{(yyyy|yy|mm|dd)}", m => m.Groups[1].Value == "yyyy" ? @"\d{4}" : @"\d{2}");
+    }
+
+    /// <summary>Keeps id's IdRecs as the numbers taken so far (ES_StdAutoIdMax), so the next number of a prefix follows its MaxNum.</summary>
+    public bool InitMax(ESStdAutoId id)
+    {
+        foreach (CESType_IdRec r in id.IdRecs)
+        {
+            cESParams ps = ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, id.Id, "Prefix", ESDataTypes.ESDtString, r.Prefix);
+            if (!_Exec("delete from ES_StdAutoIdMax where StdId=? and Prefix=?", ps)) return false;
+            if (!_Exec("insert into ES_StdAutoIdMax (StdId,Prefix,MaxNum) values (?,?,?)",
+                ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, id.Id, "Prefix", ESDataTypes.ESDtString, r.Prefix, "MaxNum", ESDataTypes.ESDtInt4, r.MaxNum))) return false;
+        }
+        return true;
     }
 
     /// <summary>True when a template field (ES_Rtf) uses one of these auto-id standards ("1,2"); false also on failure, with the error.</summary>

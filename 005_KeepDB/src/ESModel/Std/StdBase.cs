@@ -75,6 +75,20 @@ public class ESStdAutoId : StdBase
     public string Pattern = "";
     public int Reuse;
     public ESStdAutoId() { StdType = CESEnum_StdType.AutoId; }
+
+    /// <summary>The highest number used per prefix (ESStdAutoIdRepo.GetMaxNumFromFldValue).</summary>
+    public List<CESType_IdRec> IdRecs = new List<CESType_IdRec>();
+}
+
+/// <summary>The numbers of an auto-id with one prefix: the highest used and the next, in the pattern's width.</summary>
+public class CESType_IdRec
+{
+    public string Prefix = "";
+    public string Postfix = "";
+    public int MaxNum;
+    public int NumLen;
+    public string MaxNumTxt { get { return MaxNum.ToString().PadLeft(NumLen, '0'); } }
+    public string NextNumTxt { get { return (MaxNum + 1).ToString().PadLeft(NumLen, '0'); } }
 }
 
 public class ESStd2dBarCode : StdBase
