@@ -14,7 +14,7 @@ Public Class ErrorControl
     End Sub
     '供UI层调用，直接处理错误号相应的错误信息，不需要传递错误描述
     Public Shared Function EchoError( _
-      ByVal errNumber As Integer, Optional ByVal errDesc As String = "", Optional ByVal errSource As String = "", _
+      Optional ByVal errNumber As Integer = -1, Optional ByVal errDesc As String = "", Optional ByVal errSource As String = "", _
       Optional ByVal notLogout As Boolean = True, Optional ByVal hWnd As Int32 = 0) As Boolean
         EchoError = EchoError(hWnd, errNumber, errDesc, errSource, notLogout, False)
     End Function
@@ -143,6 +143,10 @@ Public Class ErrorControl
     End Sub
     Public Shared Sub EchoError(ByVal e As Exception, Optional ByVal errNum As Integer = -1, Optional ByVal source As String = "", Optional ByVal hWnd As Int32 = 0)
         EchoError(errNum, e.Message, source, , hWnd)
+    End Sub
+    ''' <summary>An error without number: the message with its source as caption.</summary>
+    Public Shared Sub EchoError_New(ByVal errDesc As String, Optional ByVal errSource As String = "")
+        EchoError(-1, errDesc, errSource)
     End Sub
     ''' <summary>
     ''' Always YesNo. Callers that test for Cancel never see it.
