@@ -109,4 +109,9 @@ Partial Public Class SettingXmlHelper
         Dim b As Rectangle = frm.Bounds
         SaveItem("Form." & frm.Name & "." & key & "." & index, b.X & "," & b.Y & "," & b.Width & "," & b.Height)
     End Sub
+    ''' <summary>What closing the main window does (close, else hide) and whether it asks first.</summary>
+    Public Shared Sub SaveCloseConfig(ByVal close As Boolean, ByVal hint As Boolean)
+        SaveItem("CloseApp", If(close, "1", "0"))
+        SaveItem("CloseHint", If(hint, "1", "0"))
+    End Sub
 End Class

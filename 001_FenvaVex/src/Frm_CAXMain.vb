@@ -8,6 +8,8 @@ Public Class Frm_CAXMain
 
     Private Const cstAppMenu As String = "App_"
     Private Const cstChgPwdMenu As String = "ChgPwd"
+    Private Const cstOptionMenu As String = "SysOption"
+    Private Const cstOptionMbMenu As String = "SysOptionMb"
     ''' <summary>The application the next login dialog offers (switch application).</summary>
     Private m_sNextApp As String = ""
 
@@ -36,6 +38,8 @@ Public Class Frm_CAXMain
                 AddTabPage(banner.BannerId.ToString, banner.BannerName, "", banner.BuiltInId)
             Next
         End If
+        AddMenu(cstOptionMenu, LoadResString("R37601", "个人设置"), "Setting")
+        AddMenu(cstOptionMbMenu, LoadResString("R62200", "移动端个性化设置"), "Setting")
         AddMenu(cstChgPwdMenu, LoadResString("R3004", "修改密码"), "Setting")
         Dim sys As New ESSysSettingRepo
         sys.Connect(g_newConnState, "", "")
@@ -76,6 +80,12 @@ Public Class Frm_CAXMain
         If name = cstChgPwdMenu Then
             Dim f As New frmChgPwd
             f.ShowAndReturn(g_newConnState.loginInfo.userId)
+        ElseIf name = cstOptionMenu Then
+            Dim f As New frmSys_Option
+            f.ShowAndReturn()
+        ElseIf name = cstOptionMbMenu Then
+            Dim f As New frmSys_OptionMb
+            f.ShowAndReturn()
         ElseIf name.StartsWith(cstAppMenu) Then
             m_sNextApp = name.Substring(cstAppMenu.Length)
             ReLogin_()

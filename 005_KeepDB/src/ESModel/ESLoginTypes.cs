@@ -92,10 +92,10 @@ public class CESType_UserOption
     public string AssistantTitle = "";
     public int AssistantContentType;
     public int AssistantContent;
-    /// <summary>The template a new form is opened on after sign-in (0: none).</summary>
-    public int NewTmpId;
-    /// <summary>",id,id," of the templates on the quick fill toolbar, and whether the Web shows it.</summary>
-    public string QuickTmpIds = "";
+    /// <summary>The template (RtId) a new form is opened on after sign-in ("": none).</summary>
+    public string NewTmp = "";
+    /// <summary>",rtId,rtId," of the templates on the quick fill toolbar, and whether the Web shows it.</summary>
+    public string QuickTmps = "";
     public bool QuickFillInWeb;
 }
 
