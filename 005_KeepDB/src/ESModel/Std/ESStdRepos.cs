@@ -9,7 +9,7 @@ using CLDBCommon;
 /// </summary>
 public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, new() where TList : ESStdCollection<T>, new()
 {
-    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse";
+    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,DsId,Style,Pattern,Reuse";
 
     /// <summary>The kind this repo keeps (Unknown: every kind).</summary>
     protected virtual CESEnum_StdType Kind { get { return new T().StdType; } }
@@ -95,8 +95,8 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         }
         std.Name = std.Name.Trim();
         std.UpdTime = DateTime.Now;
-        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
-            Values(std, true));
+        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,DsId,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
+            Values(std));
     }
 
     /// <summary>A copy of std under its (new) name: added as a new standard.</summary>
@@ -104,17 +104,6 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     {
         std.Id = 0;
         return Add(std);
-    }
-
-    /// <summary>Saves std: adds it when it has no id yet, else updates its row.</summary>
-    public bool Execute(T std)
-    {
-        if (std.Id == 0) return Add(std);
-        string msg = "";
-        if (!CheckUnique(std, ref msg)) { if (ErrNumber == 0) SetErr(msg, CESEnum_ErrType.Customed); return false; }
-        std.UpdTime = DateTime.Now;
-        return _Exec("update ES_Std set Name=?,StdType=?,ClassId=?,DtName=?,OtherCanDesign=?,CreUid=?,CreUName=?,UpdUName=?,UpdTime=?,Def=?,Ds=?,Style=?,Pattern=?,Reuse=? where StdId=?",
-            Values(std, false));
     }
 
     /// <summary>Deletes the standard with this id or name; a built-in one stays.</summary>
@@ -126,21 +115,20 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         return _Exec("delete from ES_Std where StdId=?", ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, std.Id));
     }
 
-    private cESParams Values(T std, bool insert)
+    private cESParams Values(T std)
     {
         ESStdList l = std as ESStdList;
         ESStdTree t = std as ESStdTree;
         ESStdAutoId a = std as ESStdAutoId;
         List<object> v = new List<object>();
-        if (insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
+        v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
         v.AddRange(new object[] { "Name", ESDataTypes.ESDtString, std.Name, "StdType", ESDataTypes.ESDtInt4, (int)std.StdType,
             "ClassId", ESDataTypes.ESDtInt4, std.ClassId, "DtName", ESDataTypes.ESDtString, std.DtName ?? "",
             "OtherCanDesign", ESDataTypes.ESDtInt4, std.OtherCanDesign ? 1 : 0, "CreUid", ESDataTypes.ESDtInt4, std.CreUid,
             "CreUName", ESDataTypes.ESDtString, std.CreUName ?? "", "UpdUName", ESDataTypes.ESDtString, std.UpdUName ?? "",
             "UpdTime", ESDataTypes.esDateTime, std.UpdTime, "Def", ESDataTypes.ESDtString, std.Def ?? "",
-            "Ds", ESDataTypes.ESDtString, l == null ? "" : l.Ds ?? "", "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
+            "DsId", ESDataTypes.ESDtInt4, l == null ? 0 : l.DsId, "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
             "Pattern", ESDataTypes.ESDtString, a == null ? "" : a.Pattern ?? "", "Reuse", ESDataTypes.ESDtInt4, a == null ? 0 : a.Reuse });
-        if (!insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
         return ESUserRepo.Pars(v.ToArray());
     }
 
@@ -150,7 +138,7 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     }
 
     /// <summary>"3, 4" as a list of numbers for an in (...) clause; anything else is refused.</summary>
-    private static string IntList(string list)
+    protected static string IntList(string list)
     {
         List<string> r = new List<string>();
         foreach (string p in list.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
@@ -184,7 +172,20 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     }
 }
 
-public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns> { }
+public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns>
+{
+    /// <summary>The drop-down's items (Def's lines), one a row in the column Item; dd's error cleared.</summary>
+    public IESRecordset Execute(ESStdDropdown dd)
+    {
+        dd.ErrNumber = 0;
+        dd.ErrDescription = "";
+        IESRecordset rs = new IESRecordset();
+        rs.AddField("Item", ESDataTypes.ESDtString);
+        foreach (string item in (dd.Def ?? "").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries))
+            if (item.Trim() != "") rs.AddRow(new object[] { item.Trim() });
+        return rs;
+    }
+}
 public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists> { }
 public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees> { }
 public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes> { }
@@ -196,12 +197,48 @@ public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
     {
         return GetAll(new CESType_FilterDropdown { DesignerId = userId, ClassId = classId });
     }
+
+    /// <summary>True when a template field (ES_Rtf) uses one of these auto-id standards ("1,2"); false also on failure, with the error.</summary>
+    public bool CheckBeenUsed(string stdIds)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_Rtf where StdId in (" + IntList(stdIds) + ")"))
+                return rs.get_fieldsInt(0) > 0;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
 }
 
 /// <summary>Standards of every kind, each as its kind's class.</summary>
 public class ESFillStdRepo : ESStdRepoBase<StdBase, ESFillStds>
 {
     protected override CESEnum_StdType Kind { get { return CESEnum_StdType.Unknown; } }
+
+    /// <summary>The standards of this kind (Unknown: every kind) that no template field (ES_Rtf) or Word table field (ES_DtWordFld) uses.</summary>
+    public ESFillStds GetNoRefInfo(CESEnum_StdType stdType)
+    {
+        ESFillStds all = GetAll(new CESType_FilterDropdown { stdType = stdType });
+        if (all == null) return null;
+        ESFillStds ret = new ESFillStds();
+        try
+        {
+            List<int> used = new List<int>();
+            using (IESRecordset rs = m_oDba.ExecQuery("select StdId from ES_Rtf where StdId<>0 union select StdId from ES_DtWordFld where StdId<>0"))
+                for (; !rs.eof; rs.MoveNext()) used.Add(rs.get_fieldsInt(0));
+            foreach (StdBase std in all) if (!used.Contains(std.Id)) ret.Add(std);
+            return ret;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
 
     protected override StdBase NewStd(CESEnum_StdType kind)
     {
