@@ -19,6 +19,7 @@ Partial Class frmPub_Login
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdCA As System.Windows.Forms.Button
     Friend WithEvents cmdProxy As System.Windows.Forms.Button
+    Friend WithEvents lnkForgetPwd As System.Windows.Forms.LinkLabel
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -38,6 +39,7 @@ Partial Class frmPub_Login
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.cmdCA = New System.Windows.Forms.Button()
         Me.cmdProxy = New System.Windows.Forms.Button()
+        Me.lnkForgetPwd = New System.Windows.Forms.LinkLabel()
         Me.SuspendLayout()
         Dim y As Integer = 16
         For Each pair In New Object() {New Object() {lblServer, txtServer, "服务器", "lblServer", "txtServer"},
@@ -84,7 +86,11 @@ Partial Class frmPub_Login
         Me.cmdCancel.Text = "取消"
         Me.cmdCancel.Location = New System.Drawing.Point(231, y)
         Me.cmdCancel.Size = New System.Drawing.Size(85, 27)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkSavePwd, Me.chkAgent, Me.cmdCA, Me.cmdProxy, Me.cmdOk, Me.cmdCancel})
+        Me.lnkForgetPwd.Name = "lnkForgetPwd"
+        Me.lnkForgetPwd.Text = "忘记密码"
+        Me.lnkForgetPwd.Location = New System.Drawing.Point(246, y + 39)
+        Me.lnkForgetPwd.Size = New System.Drawing.Size(70, 20)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkSavePwd, Me.chkAgent, Me.cmdCA, Me.cmdProxy, Me.cmdOk, Me.cmdCancel, Me.lnkForgetPwd})
         Me.AcceptButton = Me.cmdOk
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(340, y + 77)

@@ -133,6 +133,43 @@ Public Class frmPub_Login
         End If
     End Sub
 
+    ''' <summary>
+    ''' Forgot password: a code goes to the user of the application named here (frmPub_ResetPwd),
+    ''' and with it a new password is set.
+    ''' </summary>
+    Private Sub lnkForgetPwd_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkForgetPwd.LinkClicked
+        If txtUser.Text.Trim = "" Then
+            EchoMsg(LoadResString("R52470", "请输入用户名"))
+            txtUser.Focus()
+            Exit Sub
+        End If
+        Dim st As New CESTypeConnState
+        st.server = txtServer.Text.Trim
+        st.dbServer = st.server
+        st.port = CInt(Val(txtPort.Text))
+        st.dbPort = st.port
+        Dim sDb As String = "", iAppId As Integer
+        Dim oUser As New ESUserRepo
+        Try
+            Dim sys As New ESSysSettingRepo
+            sys.Connect(st)
+            If Not sys.GetApp(txtApp.Text.Trim, sDb, iAppId) Then
+                EchoMsg(sys.ErrDescription)
+                Exit Sub
+            End If
+            st.db = sDb
+            oUser.Connect(st)
+        Catch ex As Exception
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
+            Exit Sub
+        End Try
+        Dim f As New frmPub_ResetPwd
+        If f.ShowAndReturn(oUser, txtUser.Text.Trim) = DialogResult.OK Then
+            txtPwd.Text = ""
+            txtPwd.Focus()
+        End If
+    End Sub
+
     Private Sub cmdProxy_Click(sender As Object, e As EventArgs) Handles cmdProxy.Click
         Dim f As New frmPub_LoginProp
         f.ShowAndReturn(Proxy, txtServer.Text.Trim, CInt(Val(txtPort.Text)))
