@@ -70,3 +70,7 @@ INSERT IGNORE INTO ESApp.ES_DmDoc (DocId, FolderId, DocName, FileNameUser, Ext, 
     (1, 1, '产品说明', 'readme.txt', 'txt', 0, 22, 1, NOW(), 'Product description v1'),
     (2, 1, '安装手册', 'install.txt', 'txt', 0, 17, 1, NOW(), 'Install: run it.'),
     (3, 2, '底座图', 'base.dwg', 'dwg', 1, 9, 1, NOW(), 'DWG stub');
+
+-- A user with an e-mail address and a mobile number for the forgot-password test (password ps123).
+INSERT IGNORE INTO ESApp.ES_User (UserId, UserLogin, UserName, Email, MobilePhone, Pwd, PwdTime) VALUES
+    (905, 'pstest', 'PS Test', 'pstest@example.com', '13800000005', SHA2('ps123', 256), NOW());

@@ -1,0 +1,124 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>
+''' Area P: personal settings saved and read back, the forgot-password code, the documents tab's
+''' batch rename; signed in as the seeded administrator (the reset as the seeded user pstest).
+''' </summary>
+Public Class PersonalDocTests
+    ''' <summary>Runs act while a UI-thread timer tries each step on every tick until it returns True.</summary>
+    Private Shared Sub WithSteps(ByVal act As Action, ByVal ParamArray steps() As Func(Of Boolean))
+        Dim i As Integer = 0
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 If i < steps.Length AndAlso steps(i)() Then i += 1
+                             End Sub
+        tmr.Start()
+        act()
+        tmr.Dispose()
+        Assert.Equal(steps.Length, i)
+    End Sub
+
+    Private Shared Function Open(Of T As Form)() As T
+        For Each frm As Form In Application.OpenForms
+            If TypeOf frm Is T AndAlso frm.Visible Then Return CType(frm, T)
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, Optional ByVal name As String = "") As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T AndAlso (name = "" OrElse c.Name = name) Then Return CType(c, T)
+            Dim r As T = Find(Of T)(c, name)
+            If r IsNot Nothing Then Return r
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
+        Dim b As Control = Find(Of Control)(frm, button)
+        frm.BeginInvoke(New Action(Sub() b.GetType().GetMethod("PerformClick").Invoke(b, Nothing)))
+    End Sub
+
+    <Fact>
+    Public Sub OptionsAreSavedAndReadBack()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim size As Integer = If(g_oUserOpt.PageSize = 25, 26, 25)
+        WithSteps(Sub() Call New frmSys_Option().ShowAndReturn(),
+                  Function()
+                      Dim frm = Open(Of frmSys_Option)()
+                      If frm Is Nothing Then Return False
+                      Find(Of Control)(frm, "txtPageSize").Text = size.ToString
+                      Click(frm, "btnOk")
+                      Return True
+                  End Function)
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        Assert.Equal(size, repo.GetOption(g_newConnState.loginInfo.userId).PageSize)
+        Assert.Equal(size, g_oUserOpt.PageSize)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    <Fact>
+    Public Sub ResetPasswordChecksTheCodeSent()
+        Dim outbox As String = IO.Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("ES_OUTBOX", outbox)
+        Dim repo As New ESUserRepo
+        repo.Connect(New CESTypeConnState With {.db = "ESApp"})
+        Dim code As Func(Of String) = Function() IO.File.ReadAllText(outbox).Split(New String() {"验证码是 "}, StringSplitOptions.None).Last.Substring(0, 6)
+        Dim ret As DialogResult
+        WithSteps(Sub() ret = New frmPub_ResetPwd().ShowAndReturn(repo, "pstest"),
+                  Function()
+                      Dim frm = Open(Of frmPub_ResetPwd)()
+                      If frm Is Nothing Then Return False
+                      Find(Of Control)(frm, "tbVerCode").Text = If(code() = "000000", "111111", "000000")
+                      Find(Of Control)(frm, "tbNewPwd").Text = "ps456"
+                      Find(Of Control)(frm, "tbRepPwd").Text = "ps456"
+                      Click(frm, "btnChangePwd")
+                      Return True
+                  End Function,
+                  Function()
+                      ' The wrong code's message; the dialog stays.
+                      For Each f As Form In Application.OpenForms
+                          If Not TypeOf f Is frmPub_ResetPwd Then f.Close() : Return True
+                      Next
+                      Return False
+                  End Function,
+                  Function()
+                      Dim frm = Open(Of frmPub_ResetPwd)()
+                      Find(Of Control)(frm, "tbVerCode").Text = code()
+                      Click(frm, "btnChangePwd")
+                      Return True
+                  End Function)
+        Assert.Equal(DialogResult.OK, ret)
+        Assert.Contains(vbTab & "sms" & vbTab & "13800000005" & vbTab, IO.File.ReadAllText(outbox))
+        Assert.True(repo.ChgPwd("ps456", "ps123", "pstest", Nothing, False))
+    End Sub
+
+    <Fact>
+    Public Sub DocumentsAreListedAndRenamed()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim uo As New uo_DMS
+        uo.InitAll()
+        Dim tv As Ocx11.MyTree = Find(Of Ocx11.MyTree)(uo)
+        tv.SelectedNode = tv.GetNode("F2")
+        Dim grd As Ocx11.MyGrid = Find(Of Ocx11.MyGrid)(uo)
+        Assert.Equal(1, grd.RowCount)
+        Dim sName As String = grd.Text(0, 2)
+        grd.Checked(0) = True
+        WithSteps(Sub() Find(Of ToolStrip)(uo).Items(2).PerformClick(),
+                  Function()
+                      Dim frm = Open(Of frmDm_DmDocReNameBatch)()
+                      If frm Is Nothing Then Return False
+                      Dim g As Ocx11.MyGrid = Find(Of Ocx11.MyGrid)(frm)
+                      g.Text(0, 3) = sName & "-2"
+                      Click(frm, "btnOk")
+                      Return True
+                  End Function)
+        Assert.Equal(sName & "-2", grd.Text(0, 2))
+        Dim repo As New ESDmDocRepo(g_newConnState)
+        Dim doc As ESDmDoc = repo.GetOne(CInt(grd.Text(0, 1)), False)
+        Assert.True(repo.Rename(doc, sName, doc.FileNameUser))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
