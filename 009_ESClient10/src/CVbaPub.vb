@@ -331,7 +331,7 @@ Public Class CVbaPub
             m_oDba.BeginTrans()
         End If
 
-        Dim oldEf As XlField = Nothing
+        Dim oldEf As ESRtField = Nothing
         Dim oldevalue As Object = Nothing
 
         Dim eRoot As XmlElement

@@ -138,6 +138,8 @@ namespace CLDBCommon
             private readonly Func<object, T> m_fGet;
             internal Indexed(Func<object, T> get) { m_fGet = get; }
             public T this[object col] { get { return m_fGet(col); } }
+            /// <summary>The value, or ifNull when the database holds null (rs.fields(i, "")).</summary>
+            public T this[object col, T ifNull] { get { T v = m_fGet(col); return v == null ? ifNull : v; } }
         }
     }
 }

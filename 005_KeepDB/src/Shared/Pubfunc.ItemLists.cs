@@ -3,9 +3,11 @@
 /// </summary>
 public static partial class Pubfunc
 {
-    public static void AppItemToList(string item, ref string itemList, string splitChar = ",", bool ignoreCheckRepeat = false)
+    /// <summary>Adds item to itemList; the list comes back too, as callers also take it as the result.</summary>
+    public static string AppItemToList(string item, ref string itemList, string splitChar = ",", bool ignoreCheckRepeat = false)
     {
         f_appItemToList(item, ref itemList, splitChar, ignoreCheckRepeat);
+        return itemList;
     }
 
     public static void RemoveItemFromList(string item, ref string itemList, string splitChar = ",")

@@ -33,6 +33,7 @@ public abstract class ESKeyedList<T> : IEnumerable where T : class
     }
 
     public bool ContainsKey(string key) { return this[key] != null; }
+    public bool Exists(string key) { return ContainsKey(key); }
     public int IndexOf(T item) { return m_lItems.IndexOf(item); }
     public void Add(T item) { m_lItems.Add(item); }
     public void Add(T item, string key) { m_lItems.Add(item); }
