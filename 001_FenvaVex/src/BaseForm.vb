@@ -30,6 +30,11 @@ Public Class BaseForm
     ''' </summary>
     Public Property UseCustomBackColor() As Boolean
 
+    ''' <summary>Opens the program's help: the .chm beside its assembly.</summary>
+    Public Shared Sub ShowHelp()
+        Help.ShowHelp(Nothing, IO.Path.ChangeExtension(GetType(BaseForm).Assembly.Location, ".chm"))
+    End Sub
+
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         ResourceControl.LoadResStrings(Me, True)
         MyBase.OnLoad(e)

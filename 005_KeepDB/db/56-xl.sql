@@ -15,3 +15,12 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAction (
     TriggerLink TINYINT NOT NULL DEFAULT 0,
     PRIMARY KEY (RtId, ObjType, ObjId)
 );
+
+-- Shared editing of forms (ESSysSettingRepo.GetShareDocSetting): off until set; ServerUrl the
+-- WebSocket server, e.g. ws://127.0.0.1:2012/.
+CREATE TABLE IF NOT EXISTS ESSystem.ES_ShareDocSetting (
+    Id INT NOT NULL PRIMARY KEY,
+    UseShareDoc TINYINT NOT NULL DEFAULT 0,
+    ServerUrl VARCHAR(300) NOT NULL DEFAULT ''
+);
+INSERT IGNORE INTO ESSystem.ES_ShareDocSetting (Id) VALUES (1);

@@ -199,9 +199,11 @@ Public Class ConnectBase
         Help.ShowHelp(Nothing, IO.Path.ChangeExtension(GetType(ConnectBase).Assembly.Location, ".chm"))
     End Sub
 
+    ''' <summary>The about box; no licence is installed, so it names no licensee, users or number.</summary>
     Public Sub ShowAbout()
-        Dim n As Reflection.AssemblyName = GetType(ConnectBase).Assembly.GetName()
-        MessageBox.Show(n.Name & " " & n.Version.ToString, n.Name)
+        Using f As New frm_AboutMe
+            f.ShowAndReturn("", 0, False, 0)
+        End Using
     End Sub
 #End Region
 

@@ -108,5 +108,8 @@ End Class
 
 ''' <summary>Delegates the add-in runs on Excel's thread.</summary>
 Public Module PubDelegate
+    Public Delegate Sub dl_0()
     Public Delegate Sub dl_1(Of T)(ByVal arg As T)
+    Public Delegate Sub dl_2(Of T1, T2)(ByVal arg1 As T1, ByVal arg2 As T2)
+    Public Delegate Sub dl_3(Of T1, T2, T3)(ByVal arg1 As T1, ByVal arg2 As T2, ByVal arg3 As T3)
 End Module

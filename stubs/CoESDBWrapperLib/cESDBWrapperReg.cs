@@ -18,6 +18,16 @@ namespace CoESDBWrapperLib
             return Register(server, port, db, token, isLocal, isWeb, language, sesId, clnVersion);
         }
 
+        /// <summary>
+        /// Registers the session's connection and draws the licence's logo and text into the two
+        /// windows; no licence is installed here, so nothing is drawn.
+        /// </summary>
+        public bool D7BD26C4C(string server, int port, object proxy, string db, string token, object dbmsType, bool isLocal, int flags,
+                              string language, string sesId, string clnVersion, int hLogo, int hDesc)
+        {
+            return Register(server, port, db, token, isLocal, false, language, sesId, clnVersion);
+        }
+
         private bool Register(string server, int port, string db, string token, bool isLocal, bool isWeb, string language, string sesId, string clnVersion)
         {
             errNumber = 0;

@@ -124,6 +124,29 @@ namespace CLDBCommon
             return CreateDba(new CESTypeConnState() { db = db }, "");
         }
 
+        /// <summary>text enciphered with SM4 (ECB, PKCS7) under key (its UTF-8 bytes, cut or padded with zeros to 16), as Base64.</summary>
+        public static string EncryptSM4(string text, string key)
+        {
+            return Convert.ToBase64String(Sm4(true, key, Encoding.UTF8.GetBytes(text)));
+        }
+
+        /// <summary>The text EncryptSM4 gave cipher; "" when cipher is not such a text.</summary>
+        public static string DecryptSM4(string cipher, string key)
+        {
+            try { return Encoding.UTF8.GetString(Sm4(false, key, Convert.FromBase64String(cipher))); }
+            catch (Exception) { return ""; }
+        }
+
+        private static byte[] Sm4(bool encrypt, string key, byte[] data)
+        {
+            byte[] k = new byte[16];
+            byte[] kb = Encoding.UTF8.GetBytes(key);
+            Array.Copy(kb, k, Math.Min(16, kb.Length));
+            var c = new Org.BouncyCastle.Crypto.Paddings.PaddedBufferedBlockCipher(new Org.BouncyCastle.Crypto.Engines.SM4Engine(), new Org.BouncyCastle.Crypto.Paddings.Pkcs7Padding());
+            c.Init(encrypt, new Org.BouncyCastle.Crypto.Parameters.KeyParameter(k));
+            return c.DoFinal(data);
+        }
+
         /// <summary>The session's working folder (workDir\sesId), or its sub-folder of workbook key kk; created when missing.</summary>
         public static string GetKKWkDir(CESTypeConnState st, string kk = "")
         {

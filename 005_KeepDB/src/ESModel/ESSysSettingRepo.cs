@@ -33,6 +33,21 @@ public class ESSysSettingRepo : ESRepoBase
         }
     }
 
+    /// <summary>Whether forms are edited together, and where their server is (ES_ShareDocSetting); null and the error when it can't be read.</summary>
+    public ESShareDocSetting GetShareDocSetting()
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select UseShareDoc,ServerUrl from ES_ShareDocSetting where Id=1"))
+                return rs.eof ? new ESShareDocSetting() : ESModelRow.Fill(new ESShareDocSetting(), rs);
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
     public cESImSetting GetIm()
     {
         try
@@ -89,5 +104,18 @@ public class ESSysSettingRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+}
+
+/// <summary>Shared editing of forms: on or off, and the address of its WebSocket server.</summary>
+public class ESShareDocSetting
+{
+    public bool UseShareDoc;
+    public string ServerUrl = "";
+
+    /// <summary>The server's address; the setting ES_SHAREDOC_URL, where set, points it elsewhere (a local listener).</summary>
+    public string GetShareDocServerUrl(CESTypeConnState st)
+    {
+        return Environment.GetEnvironmentVariable("ES_SHAREDOC_URL") ?? ServerUrl;
     }
 }
