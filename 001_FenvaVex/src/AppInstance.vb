@@ -9,6 +9,10 @@ Public Class AppInstance
         End Get
     End Property
     Private Shared m_iExcelHwnd As Integer
+    ''' <summary>The host program (CESEnum_AppType: Excel or Wps) the add-in runs in.</summary>
+    Public Shared Host As Integer = CESEnum_AppType.Excel
+    ''' <summary>The Excel file format of new books (XlFileFormat.xlOpenXMLWorkbook).</summary>
+    Public Shared XlFileFormat As Integer = 51
 
     Public Shared Sub SetNewHwndInExcel2013(ByVal hwnd As Integer)
         m_iExcelHwnd = hwnd

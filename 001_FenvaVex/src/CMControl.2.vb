@@ -17,5 +17,10 @@ Partial Public Class CMControl
         newPwd = sPwd1
         Return True
     End Function
+
+    ''' <summary>A notice of the add-in goes out through the client's messaging window.</summary>
+    Public Shared Sub SendESMsg(ByVal esop As CESEnum_IMesop, ByVal subject As String, ByVal body As String, ByVal rcId As String, ByVal wiId As String, ByVal backWi As String, ByVal stopSesIds As String)
+        If m_fIM IsNot Nothing Then m_fIM.SendESMsg(esop, subject, body, rcId, wiId, backWi, stopSesIds)
+    End Sub
 End Class
 End Namespace

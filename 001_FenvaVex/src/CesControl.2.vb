@@ -8,8 +8,10 @@ Partial Public Class CesControl
     ''' <summary>The host application the client was started for (Excel or WPS), by name.</summary>
     Public Shared AppName As String = ""
 
+    ''' <summary>The client was started for a host program (app type 1 Excel, 2 Wps): it starts with the add-in.</summary>
     Public Shared Sub GetAppInfo(ByVal appName As String)
         CesControl.AppName = appName
+        StartExcel()
     End Sub
 
     ''' <summary>

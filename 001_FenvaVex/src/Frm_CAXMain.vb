@@ -119,6 +119,44 @@ Public Class Frm_CAXMain
         If page IsNot Nothing Then RemoveTabPageFirstSelect(page.Name)
     End Sub
 
+    ''' <summary>
+    ''' From the add-in: the workbench is refreshed, and brought forward when active.
+    ''' </summary>
+    Public Sub RefreshWorkBench(bookType As Integer, bannerId As Integer, rcId As String, wiId As String, active As Boolean)
+        RefreshWorkBench()
+        If active Then WorkBench("", 0)
+    End Sub
+
+    ''' <summary>From the add-in: the workbench tab comes forward.</summary>
+    Public Sub WorkBench(tmpName As String, nodeType As Integer)
+        Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.BreifLogTabPage)
+        If page IsNot Nothing Then tabMain.SelectedTab = page
+        Activate()
+    End Sub
+
+    ''' <summary>
+    ''' The records before and after the open one in the banner's list: the list is the workbench's
+    ''' (uo_Data), out of the build, so there is none to go to.
+    ''' </summary>
+    Public Sub CasePurview(bannerId As Integer, ByRef prevCase As Boolean, ByRef nextCase As Boolean)
+        prevCase = False
+        nextCase = False
+    End Sub
+
+    Public Sub NextPage(bannerId As Integer, caseReadonly As Boolean)
+        ShowUoData("Banner", bannerId)
+    End Sub
+
+    Public Sub PrevPage(bannerId As Integer, caseReadonly As Boolean)
+        ShowUoData("Banner", bannerId)
+    End Sub
+
+    ''' <summary>The next work item of the banner's to-do list (the workbench's, out of the build): none.</summary>
+    Public Sub DoNextWi(bannerId As Integer, oldWiId As String, ByRef rcId As String, ByRef wiId As String)
+        rcId = ""
+        wiId = ""
+    End Sub
+
     Public Sub RefreshDMSData()
         Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.DMSTabPage)
         If page IsNot Nothing Then RemoveTabPageFirstSelect(page.Name)

@@ -104,7 +104,9 @@ Public Class FenvaVexOperator
     End Sub
 
     Public Sub ShowRules(ByVal rtId As String, ByVal rtName As String) Implements IFenvaVexOperator.ShowRules
+#If UO_DESIGN Then ' the formulas dialog (frmDgn_Rules) is out of the build until the designer comes in; drop this #If then.
         CMControl.ShowRules(rtId, rtName, False)
+#End If
     End Sub
 
     Public Sub NextPage(ByVal bannerId As Integer, ByVal caseReadonly As Boolean) Implements IFenvaVexOperator.NextPage
@@ -116,7 +118,9 @@ Public Class FenvaVexOperator
     End Sub
 
     Public Sub CaseRelaDocs(ByVal rcId As String, ByVal name As String, ByRef caller As Object) Implements IFenvaVexOperator.CaseRelaDocs
+#If DMS_FORMS Then ' the case's documents (DmControl) are out of the build until the documents come in; drop this #If then.
         CMControl.CaseRelaDocs(rcId, name, caller)
+#End If
     End Sub
 
     Public Sub WorkBench(ByVal tmpName As String, ByVal nodeType As Integer) Implements IFenvaVexOperator.WorkBench
@@ -203,6 +207,11 @@ Public Class FenvaVexOperator
         g_fCaxMain.ReLogin_()
     End Sub
 
+    ''' <summary>The add-in brings the main window forward (late bound, as ESXlMain calls it).</summary>
+    Public Sub ActivateCaxMain()
+        CType(g_fCaxMain, Form).Activate()
+    End Sub
+
     Public Sub ShowDesignTmp() Implements IFenvaVexOperator.ShowDesignTmp
         g_fCaxMain.InvokeShowDesignTmp()
     End Sub
@@ -210,7 +219,9 @@ Public Class FenvaVexOperator
     Public Sub TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer) Implements IFenvaVexOperator.TmpProp
         ' Brings the main form forward before the template property dialog is shown.
         CType(g_fCaxMain, Form).Activate()
+#If UO_DESIGN Then ' the template property dialog (frmDgn_TmpProp) is out of the build until the designer comes in; drop this #If then.
         CMControl.TmpProp(rtId, rtName, tabIndex)
+#End If
     End Sub
 
 End Class

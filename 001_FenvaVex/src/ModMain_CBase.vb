@@ -7,6 +7,11 @@ Imports CLDBCommon
 Namespace FenvaVex
 Module ModMain_CBase
     Public m_fIM As frmPub_SendMsg
+    ''' <summary>The add-in's operator (IESClient10Operator), handed over by SetExcelOpt; Nothing until Excel runs with it.</summary>
+    Public m_oESClient10Operator As Object
+    ''' <summary>The sheet's last column and row: Excel 97-2003's until the add-in reports Excel 2007 or later.</summary>
+    Public MaxCol As Integer = 256
+    Public MaxRow As Integer = 65536
 #If UO_DESIGN Then ' the designer's range checks need ESRtTables/ESRtTable, out of the build until the designer comes in; drop this #If then.
     ''' <summary>
     ''' Returns True when no field ranges overlap, or when the user answers Yes to saving despite

@@ -9,6 +9,8 @@ Public Class ConnectBase
     ''' <summary>The application the login dialog offers, as last used.</summary>
     Private m_sAppDb As String = ""
     Private m_sUid As String = ""
+    ''' <summary>The client's operator (FenvaVexOperator) when a client started Excel; the session is then the client's.</summary>
+    Private m_oClient As Object
 
     Public Function GetXlOperator() As Object
         Return g_oOperator
@@ -32,6 +34,15 @@ Public Class ConnectBase
         g_oXlMain = New ESXlMain()
         g_oOperator = New xlOperator()
         LoginStateChanged(False)
+        ' A client that started Excel has its operator running: the add-in works in the client's
+        ' session (InitParams) and hands the client its own operator (SetExcelOpt).
+        Try
+            m_oClient = WinCom.ComClasses.GetActiveObject("FenvaVex.FenvaVexOperator")
+        Catch ex As System.Runtime.InteropServices.COMException
+            Return
+        End Try
+        Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
+        If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub
 
     ''' <summary>Excel is closing: the session ends with it.</summary>
@@ -79,11 +90,18 @@ Public Class ConnectBase
         End If
         m_sAppDb = appDb
         m_sUid = uid
+        Return StartSession(st, fromMacro)
+    End Function
 
+    ''' <summary>
+    ''' The session st (signed in here, or the client's) becomes the add-in's: its local database and
+    ''' user; a session signed in here ends again when that fails.
+    ''' </summary>
+    Private Function StartSession(ByVal st As CESTypeConnState, ByVal fromMacro As Boolean) As Boolean
         Dim oEM As New cESM
         oEM.Connect(st, "", "")
         If Not oEM.OpenLocalDB() Then
-            oEM.TerminateSession(st.loginInfo.sesId)
+            If m_oClient Is Nothing Then oEM.TerminateSession(st.loginInfo.sesId)
             If Not fromMacro Then ShowError(oEM.ErrDescription)
             Return False
         End If
@@ -91,7 +109,7 @@ Public Class ConnectBase
         oUserRepo.Connect(st, "", "")
         Dim oUser As ESUser = oUserRepo.GetOne(st.loginInfo.userId, Nothing, True, True, True, True, Nothing)
         If oUser Is Nothing Then
-            oEM.TerminateSession(st.loginInfo.sesId)
+            If m_oClient Is Nothing Then oEM.TerminateSession(st.loginInfo.sesId)
             If Not fromMacro Then ShowError(oUserRepo.ErrDescription)
             Return False
         End If
@@ -106,7 +124,8 @@ Public Class ConnectBase
     ''' <summary>Ends the session on the server and shows the menus logged out.</summary>
     Public Sub logout()
         If g_oEMnew IsNot Nothing Then
-            g_oEMnew.TerminateSession(g_newConnState.loginInfo.sesId)
+            ' The client's session is the client's to end.
+            If m_oClient Is Nothing Then g_oEMnew.TerminateSession(g_newConnState.loginInfo.sesId)
             g_oEMnew.CloseLocalDB()
         End If
         g_oEMnew = Nothing

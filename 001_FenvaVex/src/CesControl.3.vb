@@ -1,0 +1,50 @@
+Namespace FenvaVex
+Partial Public Class CesControl
+    ''' <summary>The Excel program the client started, Nothing until then.</summary>
+    Private Shared m_oXlApp As Object
+
+    ''' <summary>
+    ''' Starts Excel by its ProgId with the client's operator (FenvaVexOperator) running, so that the
+    ''' add-in, loaded at Excel's start, takes the client's session and hands back its own operator
+    ''' (SetExcelOpt); True once it has. A running Excel with the add-in is used again.
+    ''' </summary>
+    Friend Shared Function StartExcel() As Boolean
+        If m_oESClient10Operator IsNot Nothing Then Return True
+        Try
+            WinCom.ComClasses.CreateInstance(GetType(FenvaVexOperator))
+            Dim t As Type = WinCom.ComClasses.GetTypeFromProgID(IIf(AppInstance.Host = CESEnum_AppType.Wps, "KET.Application", "Excel.Application"))
+            If t Is Nothing Then
+                EchoMsg(LoadResString("R24582", "未找到 Excel.Application 组件"))
+                Return False
+            End If
+            m_oXlApp = WinCom.ComClasses.CreateInstance(t)
+            ' The add-in connects when Excel's window first shows.
+            Dim until As Date = Now.AddSeconds(30)
+            While m_oESClient10Operator Is Nothing AndAlso Now < until
+                System.Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+        Catch ex As Exception
+            EchoError(ex.HResult, ex.Message, "Excel")
+        End Try
+        Return m_oESClient10Operator IsNot Nothing
+    End Function
+
+    Public Shared Sub NewTmp(Optional ByVal classId As Integer = 0)
+        If StartExcel() Then m_oESClient10Operator.TmpNew(classId)
+    End Sub
+
+    Public Shared Sub OpenTmp(Optional ByVal rtId As String = "", Optional ByVal rtName As String = "")
+        If StartExcel() Then m_oESClient10Operator.OpenTmp(rtId, rtName)
+    End Sub
+
+    Public Shared Sub NewCase(ByVal rtId As String, ByVal isNextOne As Boolean, ByVal keyOfLastbook As String, ByVal caller As ICAXCallerForExcel, ByVal bannerId As Integer, ByVal isCaxForm As Boolean)
+        If StartExcel() Then m_oESClient10Operator.NewCase(rtId, "", isNextOne, keyOfLastbook, isCaxForm, False, "", caller, bannerId)
+    End Sub
+
+    Public Shared Sub OpenCase(ByVal rcId As String, ByVal isReadonly As Boolean, ByVal isCaxForm As Boolean, ByVal caller As ICAXCallerForExcel, ByVal bannerId As Integer,
+                               Optional ByVal canUpd As Boolean = False, Optional ByVal canRedo As Boolean = False, Optional ByVal wiId As String = "", Optional ByVal showWi As Boolean = True)
+        If StartExcel() Then m_oESClient10Operator.OpenCase(rcId, isReadonly, isCaxForm, caller, bannerId, canUpd, canRedo, wiId, showWi)
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,24 @@
+// Stands in for Excel started by another program through its ProgId (CreateObject("Excel.Application")):
+// the application object, created in the caller's process, starts the Excel window with the COM add-ins
+// registered for Excel (HKEY_CURRENT_USER\Software\Microsoft\Office\Excel\Addins\<ProgId>, the add-in's
+// file from HKEY_CLASSES_ROOT\<ProgId> "CodeBase"), as Excel loads them at its start.
+using System.IO;
+using System.Linq;
+using Microsoft.Win32;
+using Registry = WinCom.Registry;
+
+namespace ExcelHost
+{
+    public class ExcelApplication : Microsoft.Office.Interop.Excel.Application
+    {
+        private const string cstAddins = @"Software\Microsoft\Office\Excel\Addins";
+
+        public ExcelApplication()
+        {
+            string progId = Registry.GetSubKeyNames(RegistryHive.CurrentUser, RegistryView.Default, cstAddins).FirstOrDefault();
+            string codeBase = progId == null ? null : Registry.GetValue(RegistryHive.ClassesRoot, progId, "CodeBase");
+            AddinHost host = new AddinHost(this, progId ?? "", codeBase == null ? "." : Path.GetDirectoryName(codeBase));
+            new HostForm(host, new string[0], false).Show();
+        }
+    }
+}
