@@ -114,7 +114,7 @@ Public Class StartPathTests
         Dim frm As New Frm_CAXMain
         frm.Show()
         Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
-        Assert.Equal({"1", "4", "3", "2"}, tab.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
+        Assert.Equal({"1", "4", "3", "2", "6"}, tab.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
         Assert.IsType(Of Uo_Navigation)(tab.TabPages("1").Controls(0))
         Dim menu = CType(frm.Controls.Find("mnuMain", True)(0), MenuStrip)
         Assert.True(CType(menu.Items("ChangeApp"), ToolStripMenuItem).DropDownItems.ContainsKey("App_ESApp"))
