@@ -83,11 +83,12 @@ Friend Class FrmPub_SelectUser
 
     Private Sub tv_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tv.AfterSelect
         Dim d As ESDept = CType(e.Node.Tag, ESDept)
-        m_oUsers = m_oRepo.GetList(CStr(d.Id), 0, -1, m_sExcept, True, "", False, 0, False)
+        m_oUsers = m_oRepo.GetList("", 0, -1, CStr(d.Id), True, "", False, 0, False)
         If m_oUsers Is Nothing Then
             ErrorControl.EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, Me.Text)
             Exit Sub
         End If
+        m_oUsers.RemoveAll(Function(u) ("," & m_sExcept & ",").Contains("," & u.Id & ","))
         m_bLoading = True
         grd.RowCount = 0
         For i As Integer = 0 To m_oUsers.Count - 1

@@ -93,7 +93,7 @@ Public Class frmPub_LoginLog
 
             Dim lCount As Integer = 0
             Using rsLog As IESRecordset = oRepo.GetAll(m_oFilter, lCount)
-                Dim dt As DataTable = TransRs(rsLog)
+                Dim dt As DataTable = TransData.TransRs(rsLog)
                 grd.SetDataSource(dt)
             End Using
 

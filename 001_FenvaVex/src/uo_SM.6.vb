@@ -133,19 +133,19 @@ ErrHandler:
     Private Sub ImportItems()
 
         Select Case m_oState.NodType
-            Case NodeType.Dept
+            Case SMTvType.Dept
                 Dim frmCesDept1 As New frmAdm_ImportDept
                 If frmCesDept1.ShowAndReturn("") = Windows.Forms.DialogResult.Cancel Then
                     RefreshForm()
                 End If
-            Case NodeType.RoleClass
+            Case SMTvType.Role
                 ImportRole()
-            Case NodeType.User
+            Case SMTvType.User
                 ImportUser()
         End Select
 
         '刷新用户
-        If m_oState.NodType <> NodeType.User Then
+        If m_oState.NodType <> SMTvType.User Then
             Dim oUsers As New ESUserRepo
             oUsers.Connect(g_newConnState)
             goUser = oUsers.GetOne(g_newConnState.loginInfo.userId)
@@ -189,11 +189,11 @@ ErrHandler:
 
         Select Case m_oState.NodType
             ' Org nodes share the department property dialog.
-            Case NodeType.Dept, NodeType.Org
+            Case SMTvType.Dept, SMTvType.Org
                 DeptProp(m_oState.ItemKey)
-            Case NodeType.NFSFolder
+            Case SMTvType.NFSFolder
                 NFSFolderProp(m_oState.ItemKey)
-            Case NodeType.RoleClass
+            Case SMTvType.Role
                 ' RoleClass keys are numeric and are converted with CInt.
                 EditRoleClass(0, CInt(m_oState.ItemKey))
         End Select
@@ -210,11 +210,11 @@ ErrHandler:
     Private Sub tPopDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tPopDel.Click
         '删除节点
         Select Case m_oState.NodType
-            Case NodeType.Dept
+            Case SMTvType.Dept
                 DeleteDept(m_oState.ItemKey, tv.CurrentNode.Text)
-            Case NodeType.NFSFolder
+            Case SMTvType.NFSFolder
                 DeleteNFSFolder(m_oState.ItemKey, tv.CurrentNode.Text)
-            Case NodeType.RoleClass
+            Case SMTvType.Role
                 DeleteRoleClass()
         End Select
     End Sub
@@ -395,12 +395,12 @@ Err_:
 
 
     Private Sub tbFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If m_oState.NodType = NodeType.SearchLog Or m_oState.NodType = NodeType.LogToday Or _
-            m_oState.NodType = NodeType.LogWeek Or m_oState.NodType = NodeType.LogMonth Then
+        If m_oState.NodType = SMTvType.Log Or m_oState.NodType = SMTvType.LogToday Or _
+            m_oState.NodType = SMTvType.LogWeek Or m_oState.NodType = SMTvType.LogMonth Then
             SearchLog()
-        ElseIf m_oState.NodType = NodeType.SearchMailToday Or m_oState.NodType = NodeType.SearchMailWeek Or _
-            m_oState.NodType = NodeType.SearchMailMonth Or m_oState.NodType = NodeType.MailSearchResult Or _
-            m_oState.NodType = NodeType.MailDefaultSearchResult Then
+        ElseIf m_oState.NodType = SMTvType.MailSodToday Or m_oState.NodType = SMTvType.MailSodWeek Or _
+            m_oState.NodType = SMTvType.MailSodMonth Or m_oState.NodType = SMTvType.MailSearch Or _
+            m_oState.NodType = SMTvType.MailSod Then
 
             SearchMail()
         End If
@@ -431,15 +431,15 @@ Err_:
 
     Private Sub tPopSearchLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tPopSearch.Click
 
-        If m_oState.NodType = NodeType.SearchLog Or m_oState.NodType = NodeType.LogToday Or _
-                m_oState.NodType = NodeType.LogWeek Or m_oState.NodType = NodeType.LogMonth Or _
-                m_oState.NodType = NodeType.SearchLogResult Then
+        If m_oState.NodType = SMTvType.Log Or m_oState.NodType = SMTvType.LogToday Or _
+                m_oState.NodType = SMTvType.LogWeek Or m_oState.NodType = SMTvType.LogMonth Or _
+                m_oState.NodType = SMTvType.LogResult Then
             SearchLog()
-        ElseIf m_oState.NodType = NodeType.SearchMailToday Or m_oState.NodType = NodeType.SearchMailWeek Or _
-            m_oState.NodType = NodeType.SearchMailMonth Or m_oState.NodType = NodeType.MailSearchResult Or _
-            m_oState.NodType = NodeType.MailDefaultSearchResult Then
+        ElseIf m_oState.NodType = SMTvType.MailSodToday Or m_oState.NodType = SMTvType.MailSodWeek Or _
+            m_oState.NodType = SMTvType.MailSodMonth Or m_oState.NodType = SMTvType.MailSearch Or _
+            m_oState.NodType = SMTvType.MailSod Then
             SearchMail()
-        ElseIf m_oState.NodType >= NodeType.SearchImSendWait AndAlso m_oState.NodType <= NodeType.ImSearchResult Then
+        ElseIf m_oState.NodType >= SMTvType.ImWait AndAlso m_oState.NodType <= SMTvType.ImResult Then
             SearchIm()
         End If
     End Sub
@@ -455,35 +455,35 @@ Err_:
                 ' other type, m_oImFilter keeps the values of the previous search and the dialog
                 ' opens with them.
                 Select Case m_oState.NodType
-                    Case NodeType.SearchImSendWait
+                    Case SMTvType.ImWait
                         ' 1900-01-01 serves as an open start date, so these nodes cover everything
                         ' up to today.
                         .StartDate = #1/1/1900#
                         .EndDate = Today
                         .State = CESEnum_ImQSendState.Wait
                         .Target = CESEnum_ImQTarget.MsgSeverBySMS
-                    Case NodeType.SearchImSendWaitFromSvr
+                    Case SMTvType.ImWaitWx
                         .StartDate = #1/1/1900#
                         .EndDate = Today
                         .State = CESEnum_ImQSendState.Wait
                         .Target = CESEnum_ImQTarget.MsgServer
-                    Case NodeType.SearchImSendWaitFromClient
+                    Case SMTvType.ImWaitNormal
                         .StartDate = #1/1/1900#
                         .EndDate = Today
                         .State = CESEnum_ImQSendState.Wait
                         .Target = CESEnum_ImQTarget.Client
 
-                    Case NodeType.SearchImSendFailed
+                    Case SMTvType.ImFail
                         .StartDate = #1/1/1900#
                         .EndDate = Today
                         .State = CESEnum_ImQSendState.Fail
                         .Target = CESEnum_ImQTarget.MsgSeverBySMS
-                    Case NodeType.SearchImSendSvrFailed
+                    Case SMTvType.ImFailWx
                         .StartDate = #1/1/1900#
                         .EndDate = Today
                         .State = CESEnum_ImQSendState.Fail
                         .Target = CESEnum_ImQTarget.MsgServer
-                    Case NodeType.SearchImSendCliFailed
+                    Case SMTvType.ImFailNormal
                         .StartDate = #1/1/1900#
                         .EndDate = Today
                         .State = CESEnum_ImQSendState.Fail
@@ -546,14 +546,14 @@ Err_:
 
                 ' The result node is created once under the SearchIm node and reused for later
                 ' searches.
-                If tv.GetNode(TvNodeKey.NodeKey(NodeType.ImSearchResult)) Is Nothing Then
-                    tv.AddNode(TvNodeKey.NodeKey(NodeType.ImSearchResult), LoadResString(50129), TvNodeKey.NodeKey(NodeType.SearchIm), SMKey.NodeIcon(SMTvType.ImResult))
+                If tv.GetNode(TvNodeKey.NodeKey(SMTvType.ImResult)) Is Nothing Then
+                    tv.AddNode(TvNodeKey.NodeKey(SMTvType.ImResult), LoadResString(50129), TvNodeKey.NodeKey(SMTvType.Im), SMKey.NodeIcon(SMTvType.ImResult))
                 End If
 
                 ' When the result node is already current, the grid is refreshed directly.
                 ' Otherwise, selecting the node is left to load the results.
-                If tv.CurrentNode.Name <> tv.GetNode(TvNodeKey.NodeKey(NodeType.ImSearchResult)).Name Then
-                    tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(NodeType.ImSearchResult))
+                If tv.CurrentNode.Name <> tv.GetNode(TvNodeKey.NodeKey(SMTvType.ImResult)).Name Then
+                    tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(SMTvType.ImResult))
                 Else
                     RefreshGrid()
                 End If
@@ -578,18 +578,18 @@ Err_:
             ' SearchLogResult and other node types leave m_oFilter's dates as the last search set
             ' them.
             Select Case m_oState.NodType
-                Case NodeType.SearchLog
+                Case SMTvType.Log
                     .startDate = #1/1/1900#
                     .endDate = Today
-                Case NodeType.LogToday
+                Case SMTvType.LogToday
 
                     .startDate = Today
                     .endDate = Today
-                Case NodeType.LogWeek
+                Case SMTvType.LogWeek
 
                     .startDate = DateAdd("ww", -1, Today)
                     .endDate = Today
-                Case NodeType.LogMonth
+                Case SMTvType.LogMonth
                     .startDate = DateAdd("m", -1, Today)
                     .endDate = Today
             End Select
@@ -599,12 +599,12 @@ Err_:
 
         ' A False result from CMControl.SearchLog leaves the tree and grid unchanged.
         If CMControl.SearchLog(m_oFilter) Then
-            If tv.GetNode(TvNodeKey.NodeKey(NodeType.LogResult)) Is Nothing Then
-                tv.AddNode(TvNodeKey.NodeKey(NodeType.LogResult), LoadResString(50129), TvNodeKey.NodeKey(NodeType.SearchLog), SMKey.NodeIcon(SMTvType.LogResult))
+            If tv.GetNode(TvNodeKey.NodeKey(SMTvType.LogResult)) Is Nothing Then
+                tv.AddNode(TvNodeKey.NodeKey(SMTvType.LogResult), LoadResString(50129), TvNodeKey.NodeKey(SMTvType.Log), SMKey.NodeIcon(SMTvType.LogResult))
             End If
 
-            If tv.CurrentNode.Name <> tv.GetNode(TvNodeKey.NodeKey(NodeType.LogResult)).Name Then
-                tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(NodeType.LogResult))
+            If tv.CurrentNode.Name <> tv.GetNode(TvNodeKey.NodeKey(SMTvType.LogResult)).Name Then
+                tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(SMTvType.LogResult))
             Else
                 RefreshGrid()
             End If
@@ -709,13 +709,13 @@ Err_:
 
         '角色组支持模式改变时重置菜单
         If g_oHome.AllowRoleGrp Then
-            If tv.GetNode(TvNodeKey.NodeKey(NodeType.RoleGrps)) Is Nothing Then
-                tv.AddNode(TvNodeKey.NodeKey(NodeType.RoleGrps), LoadResString(50004), TvNodeKey.NodeKey(NodeType.RoleClass), SMKey.NodeIcon(SMTvType.RoleGroup))
+            If tv.GetNode(TvNodeKey.NodeKey(SMTvType.RoleGroup)) Is Nothing Then
+                tv.AddNode(TvNodeKey.NodeKey(SMTvType.RoleGroup), LoadResString(50004), TvNodeKey.NodeKey(SMTvType.Role), SMKey.NodeIcon(SMTvType.RoleGroup))
 
             End If
         Else
-            If tv.GetNode(TvNodeKey.NodeKey(NodeType.RoleGrps)) Is Nothing = False Then
-                tv.Remove(TvNodeKey.NodeKey(NodeType.RoleGrps))
+            If tv.GetNode(TvNodeKey.NodeKey(SMTvType.RoleGroup)) Is Nothing = False Then
+                tv.Remove(TvNodeKey.NodeKey(SMTvType.RoleGroup))
             End If
         End If
 
@@ -736,16 +736,16 @@ Err_:
             tv.Nodes(1).Checked = True
         End If
 
-        If m_oState.NodType = NodeType.User Then
+        If m_oState.NodType = SMTvType.User Then
             RefreshNode_(key)
         End If
 
         ' The NFS subtree is always removed and rebuilt by InitNFS. Its grid reloads only when the
         ' NFS root is current.
-        tv.Remove(TvNodeKey.NodeKey(NodeType.NFSRoot))
+        tv.Remove(TvNodeKey.NodeKey(SMTvType.NFS))
         InitNFS()
-        If m_oState.NodType = NodeType.NFSRoot Then
-            RefreshNode_(TvNodeKey.NodeKey(NodeType.NFSRoot))
+        If m_oState.NodType = SMTvType.NFS Then
+            RefreshNode_(TvNodeKey.NodeKey(SMTvType.NFS))
         End If
 
         If Not MenuChanged Then Exit Sub

@@ -26,4 +26,9 @@ public class ESHomeRepo : ESRepoBase
             return null;
         }
     }
+
+    public bool SetAppTitle(string title)
+    {
+        return _Exec("update ES_Home set AppTitle=? where Id=1", ESUserRepo.Pars("AppTitle", ESDataTypes.ESDtString, title ?? ""));
+    }
 }

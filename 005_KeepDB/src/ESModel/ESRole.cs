@@ -198,6 +198,8 @@ public class ESRoleClassItem
     public string Name = "";
     public int SuperId;
     public int OrdNum;
+    /// <summary>Its name after the names of the classes above it, joined by "/".</summary>
+    public string FullName = "";
 }
 
 /// <summary>Role classes, each parent before its children; by position.</summary>
@@ -233,6 +235,8 @@ public class ESRoleClassRepo : ESRepoBase
     {
         foreach (ESRoleClassItem c in rows.FindAll(x => x.SuperId == superId))
         {
+            ESRoleClassItem p = l.ById(superId);
+            c.FullName = p == null ? c.Name : p.FullName + "/" + c.Name;
             l.Add(c);
             _Add(rows, c.Id, l);
         }
@@ -278,8 +282,8 @@ public class ESRoleClassRepo : ESRepoBase
         }
     }
 
-    /// <summary>Numbers the classes with these ids (comma-separated) in that order.</summary>
-    public bool UpdateSubOrder(string ids)
+    /// <summary>Numbers the classes under superId with these ids (comma-separated) in that order.</summary>
+    public bool UpdateSubOrder(int superId, string ids)
     {
         string[] a = ids.Split(',');
         for (int i = 0; i < a.Length; i++)
@@ -326,6 +330,35 @@ public class ESRoleGroupRepo : ESRepoBase
         {
             SetErr(ex);
             return null;
+        }
+    }
+
+    /// <summary>Adds (Id 0; Id is set) or renames a role group, with its roles (RoleIds).</summary>
+    public bool Save(ESRoleGroup g)
+    {
+        if (string.IsNullOrEmpty(g.Name))
+        {
+            SetErr("角色组名称不能为空", -1, CESEnum_ErrType.Customed);
+            return false;
+        }
+        try
+        {
+            if (g.Id == 0)
+            {
+                if (!_Exec("insert into ES_RoleGroup (GroupName) values (?)", ESUserRepo.Pars("GroupName", ESDataTypes.ESDtString, g.Name))) return false;
+                using (IESRecordset rs = m_oDba.ExecQuery("select max(GroupId) as Id from ES_RoleGroup"))
+                    g.Id = rs.get_fieldsInt("Id");
+            }
+            else if (!_Exec("update ES_RoleGroup set GroupName=? where GroupId=?", ESUserRepo.Pars("GroupName", ESDataTypes.ESDtString, g.Name, "GroupId", ESDataTypes.ESDtInt4, g.Id))) return false;
+            if (!_Exec("delete from ES_RoleGroupRole where GroupId=?", ESUserRepo.Pars("GroupId", ESDataTypes.ESDtInt4, g.Id))) return false;
+            foreach (string r in (g.RoleIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+                if (!_Exec("insert into ES_RoleGroupRole (GroupId,RoleId) values (?,?)", ESUserRepo.Pars("GroupId", ESDataTypes.ESDtInt4, g.Id, "RoleId", ESDataTypes.ESDtInt4, Convert.ToInt32(r)))) return false;
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
         }
     }
 

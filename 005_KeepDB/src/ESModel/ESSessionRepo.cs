@@ -105,3 +105,35 @@ public class ESAgentSetRepo : ESRepoBase
         }
     }
 }
+
+/// <summary>Which sign-ins to list: the days (from 1900 none) and the users (ids, "" all).</summary>
+public class CESType_FilterLoginLog
+{
+    public DateTime startDate = new DateTime(1900, 1, 1);
+    public DateTime endDate = new DateTime(1900, 1, 1);
+    public string userIds = "";
+}
+
+/// <summary>The sign-ins of the application: its sessions (ES_Session).</summary>
+public class ESLoginLogRepo : ESRepoBase
+{
+    public IESRecordset GetAll(CESType_FilterLoginLog filter, ref int count)
+    {
+        try
+        {
+            DateTime none = new DateTime(1900, 1, 1);
+            IESRecordset rs = m_oDba.ExecQuery("select u.UserName,u.UserLogin,s.Computer,s.Ip,s.LoginTime,s.EndTime from ES_Session s left join ES_User u on u.UserId=s.UserId"
+                + " where (?=0 or s.LoginTime>=?) and (?=0 or s.LoginTime<?) and (?='' or concat(',',?,',') like concat('%,',s.UserId,',%')) order by s.LoginTime desc",
+                ESUserRepo.Pars("a", ESDataTypes.ESDtInt4, filter.startDate > none ? 1 : 0, "b", ESDataTypes.esDateTime, filter.startDate.Date,
+                    "c", ESDataTypes.ESDtInt4, filter.endDate > none ? 1 : 0, "d", ESDataTypes.esDateTime, filter.endDate.Date.AddDays(1),
+                    "e", ESDataTypes.ESDtString, filter.userIds ?? "", "f", ESDataTypes.ESDtString, filter.userIds ?? ""));
+            count = rs.rowCount;
+            return rs;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}

@@ -242,3 +242,89 @@ public class ESSignatureRepo : ESRepoBase
         return _Exec("delete from ES_Signature where SignId=?", ESUserRepo.Pars("SignId", ESDataTypes.ESDtInt4, Convert.ToInt32(signId)));
     }
 }
+
+/// <summary>A list of scheduled tasks of the system database, for system management's grid.</summary>
+public abstract class ESTaskRepo : ESRepoBase
+{
+    public abstract IESRecordset GetAll(int appId);
+
+    protected IESRecordset Query(string sql, int appId)
+    {
+        try
+        {
+            return m_oDba.ExecQuery(sql, ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, appId));
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}
+
+/// <summary>Tasks that delete old data of a table (ESSystem.ES_DelTask): name, id, table, condition, last run.</summary>
+public class ESDelTaskRepo : ESTaskRepo
+{
+    public override IESRecordset GetAll(int appId)
+    {
+        return Query("select TaskName,TaskId,TableName,Cond,LastRun from ESSystem.ES_DelTask where AppId=? order by TaskName", appId);
+    }
+
+    /// <summary>The task named name: its id, table and condition.</summary>
+    public bool GetOne(string name, ref int id, ref string table, ref string cond)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select TaskId,TableName,Cond from ESSystem.ES_DelTask where TaskName=?", ESUserRepo.Pars("TaskName", ESDataTypes.ESDtString, name)))
+            {
+                if (rs.eof)
+                {
+                    SetErr("任务不存在: " + name, -1, CESEnum_ErrType.Customed);
+                    return false;
+                }
+                id = rs.get_fieldsInt("TaskId");
+                table = rs.get_fieldsText("TableName");
+                cond = rs.get_fieldsText("Cond");
+                return true;
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>Adds (id 0) or updates a task; name and table must be given.</summary>
+    public bool Save(int id, int appId, string name, string table, string cond)
+    {
+        if (string.IsNullOrEmpty(name) || string.IsNullOrEmpty(table))
+        {
+            SetErr("任务名称和数据表不能为空", -1, CESEnum_ErrType.Customed);
+            return false;
+        }
+        cESParams ps = ESUserRepo.Pars("TaskName", ESDataTypes.ESDtString, name, "TableName", ESDataTypes.ESDtString, table, "Cond", ESDataTypes.ESDtString, cond ?? "",
+            "AppId", ESDataTypes.ESDtInt4, appId, "TaskId", ESDataTypes.ESDtInt4, id);
+        if (id != 0) return _Exec("update ESSystem.ES_DelTask set TaskName=?,TableName=?,Cond=?,AppId=? where TaskId=?", ps);
+        return _Exec("insert into ESSystem.ES_DelTask (TaskName,TableName,Cond,AppId) values (?,?,?,?)", ps);
+    }
+
+    public bool Delete(string taskId)
+    {
+        return _Exec("delete from ESSystem.ES_DelTask where TaskId=?", ESUserRepo.Pars("TaskId", ESDataTypes.ESDtInt4, Convert.ToInt32(taskId)));
+    }
+}
+
+/// <summary>Auto-fill plans (ESSystem.ES_AFPlan): id, name, creator, created.</summary>
+public class ESAFPlanRepo : ESTaskRepo
+{
+    public override IESRecordset GetAll(int appId)
+    {
+        return Query("select PlanId,PlanName,CreUName,CreTime from ESSystem.ES_AFPlan where AppId=? order by PlanId", appId);
+    }
+
+    public bool DeleteById(int planId)
+    {
+        return _Exec("delete from ESSystem.ES_AFPlan where PlanId=?", ESUserRepo.Pars("PlanId", ESDataTypes.ESDtInt4, planId));
+    }
+}

@@ -15,27 +15,35 @@ public partial class ESUserRepo
         + "u.IsAdmin as IsAdministrator,u.IsDeptAdmin,u.IsDesigner,u.IsAuthAdmin,u.BuiltIn,u.ChargeDeptIds,u.AccState,u.OrdNum";
 
     /// <summary>
-    /// The users of these departments (ids, comma-separated; "" all; with includeSubDept also those
-    /// under them) holding roleId (0 any), in state accState (-1 any), without exceptIds.
+    /// The users holding the role roleName or roleId ("", 0 any), of type uType (-1 any), of the
+    /// departments deptIds (ids; "" all; withSubDept also those under them), among inUserIds ("" all),
+    /// usable ones only with validOnly, managed by mgrId (0 any).
     /// </summary>
-    public ESUsers GetList(string deptIds, int roleId, int accState, string exceptIds, bool includeSubDept, string userIds, bool getRoles, int uType, bool getAddProp)
+    public ESUsers GetList(string roleName, int roleId, int uType, string deptIds, bool withSubDept, string inUserIds, bool validOnly, int mgrId, bool getAddProp)
     {
         try
         {
-            if (includeSubDept && !string.IsNullOrEmpty(deptIds))
+            if (withSubDept && !string.IsNullOrEmpty(deptIds))
             {
                 ESDepts ds = new ESDeptRepo { dba = m_oDba }.GetList(-1, deptIds);
                 if (ds != null) deptIds = string.Join(",", ds.ConvertAll(d => d.Id.ToString()).ToArray());
             }
             string sql = "select " + cstListCols + " from ES_User u left join ES_Dept d on d.DeptId=u.DeptId where (?='' or concat(',',?,',') like concat('%,',u.DeptId,',%'))"
-                + " and (?=0 or exists(select 1 from ES_UserRole r where r.UserId=u.UserId and r.RoleId=?)) and (?<0 or u.AccState=?)"
-                + " and concat(',',?,',') not like concat('%,',u.UserId,',%') and (?='' or concat(',',?,',') like concat('%,',u.UserId,',%')) order by u.OrdNum,u.UserName";
+                + " and (?=0 and ?='' or exists(select 1 from ES_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=u.UserId and (r.RoleId=? or r.RoleName=?)))"
+                + " and (?<0 or u.UType=?) and (?=0 or u.AccState=0) and (?=0 or u.MgrId=?) and (?='' or concat(',',?,',') like concat('%,',u.UserId,',%')) order by u.OrdNum,u.UserName";
             ESUsers l = new ESUsers();
             using (IESRecordset rs = m_oDba.ExecQuery(sql, Pars("a", ESDataTypes.ESDtString, deptIds ?? "", "b", ESDataTypes.ESDtString, deptIds ?? "",
-                "c", ESDataTypes.ESDtInt4, roleId, "d", ESDataTypes.ESDtInt4, roleId, "e", ESDataTypes.ESDtInt4, accState, "f", ESDataTypes.ESDtInt4, accState,
-                "g", ESDataTypes.ESDtString, exceptIds ?? "", "h", ESDataTypes.ESDtString, userIds ?? "", "i", ESDataTypes.ESDtString, userIds ?? "")))
+                "c", ESDataTypes.ESDtInt4, roleId, "d", ESDataTypes.ESDtString, roleName ?? "", "e", ESDataTypes.ESDtInt4, roleId, "f", ESDataTypes.ESDtString, roleName ?? "",
+                "g", ESDataTypes.ESDtInt4, uType, "h", ESDataTypes.ESDtInt4, uType, "i", ESDataTypes.ESDtInt4, validOnly ? 1 : 0,
+                "j", ESDataTypes.ESDtInt4, mgrId, "k", ESDataTypes.ESDtInt4, mgrId, "l", ESDataTypes.ESDtString, inUserIds ?? "", "m", ESDataTypes.ESDtString, inUserIds ?? "")))
             {
                 for (; !rs.eof; rs.MoveNext()) l.Add(ESModelRow.Fill(new ESUser(), rs));
+            }
+            if (getAddProp)
+            {
+                Dictionary<int, CESType_UserAddProp> p = GetUsersAddProp(string.Join(",", l.ConvertAll(u => u.Id.ToString()).ToArray()), null);
+                if (p == null) return null;
+                foreach (ESUser u in l) if (p.ContainsKey(u.Id)) u.AddProp = p[u.Id];
             }
             return l;
         }
@@ -322,12 +330,67 @@ public partial class ESUserRepo
         return true;
     }
 
-    /// <summary>Stores the order of the users as listed.</summary>
+    /// <summary>Stores each user's OrdNum.</summary>
     public bool UpdateOrderNum(ESUsers users)
     {
-        for (int i = 0; i < users.Count; i++)
-            if (!_Exec("update ES_User set OrdNum=? where UserId=?", Pars("OrdNum", ESDataTypes.ESDtInt4, i + 1, "UserId", ESDataTypes.ESDtInt4, users[i].Id))) return false;
+        foreach (ESUser u in users)
+            if (!_Exec("update ES_User set OrdNum=? where UserId=?", Pars("OrdNum", ESDataTypes.ESDtInt4, u.OrdNum, "UserId", ESDataTypes.ESDtInt4, u.Id))) return false;
         return true;
+    }
+
+    /// <summary>Lets self-registered users (ids) in: approved, with the password still to be changed.</summary>
+    public bool ApproveRegUser(string ids)
+    {
+        return _Exec("update ES_User set RegState=?,MustChgPwd=1 where RegState=? and concat(',',?,',') like concat('%,',UserId,',%')",
+            Pars("RegState", ESDataTypes.ESDtInt4, (int)CESEnum_UserRegState.setSucc, "Reg", ESDataTypes.ESDtInt4, (int)CESEnum_UserRegState.UserReg_State_Reg, "Ids", ESDataTypes.ESDtString, ids));
+    }
+
+    /// <summary>Moves the user to another department.</summary>
+    public bool ChgDept(int userId, int deptId)
+    {
+        return _Exec("update ES_User set DeptId=? where UserId=?", Pars("DeptId", ESDataTypes.ESDtInt4, deptId, "UserId", ESDataTypes.ESDtInt4, userId));
+    }
+
+    /// <summary>The administrators of the department (ids).</summary>
+    public string GetDeptAdmins(int deptId)
+    {
+        string ids = "";
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_User where IsDeptAdmin=1 and concat(',',ChargeDeptIds,',') like ?", Pars("Dept", ESDataTypes.ESDtString, "%," + deptId + ",%")))
+                for (; !rs.eof; rs.MoveNext()) ids += (ids == "" ? "" : ",") + rs.get_fieldsText("UserId");
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+        }
+        return ids;
+    }
+
+    /// <summary>Makes the users (ids) the administrators of the department, and no one else.</summary>
+    public bool SetDeptAdmins(int deptId, string userIds)
+    {
+        string d = "," + deptId + ",";
+        return _Exec("update ES_User set ChargeDeptIds=trim(both ',' from replace(concat(',',ChargeDeptIds,','),?,',')) where concat(',',ChargeDeptIds,',') like ?",
+                Pars("D", ESDataTypes.ESDtString, d, "L", ESDataTypes.ESDtString, "%" + d + "%"))
+            && _Exec("update ES_User set ChargeDeptIds=trim(both ',' from concat(ChargeDeptIds,',',?)) where concat(',',?,',') like concat('%,',UserId,',%')",
+                Pars("Id", ESDataTypes.ESDtString, deptId.ToString(), "Ids", ESDataTypes.ESDtString, userIds ?? ""))
+            && _Exec("update ES_User set IsDeptAdmin=case when ChargeDeptIds='' then 0 else 1 end", null);
+    }
+
+    /// <summary>Sets the option name of the users (ids) to value.</summary>
+    public bool SetOptionOf(string userIds, string name, string value)
+    {
+        foreach (string id in userIds.Split(','))
+            if (!_Exec("replace into ES_UserOption (UserId,OptName,OptValue) values (?,?,?)", Pars("UserId", ESDataTypes.ESDtInt4, Convert.ToInt32(id),
+                "OptName", ESDataTypes.ESDtString, name, "OptValue", ESDataTypes.ESDtString, value))) return false;
+        return true;
+    }
+
+    /// <summary>Makes toId the designer of the templates fromId designs.</summary>
+    public bool HandoverDesign(int fromId, int toId)
+    {
+        return _Exec("update ES_Obj set CreUid=? where CreUid=?", Pars("To", ESDataTypes.ESDtInt4, toId, "From", ESDataTypes.ESDtInt4, fromId));
     }
 
     /// <summary>The designers and administrators.</summary>
