@@ -4,7 +4,7 @@ using CLDBCommon;
 /// <summary>
 /// The client's session on the application database.
 /// </summary>
-public class cESM : ESRepoBase
+public partial class cESM : ESRepoBase
 {
     /// <summary>
     /// Opens the connection the client works on; false and the error when the database can't be

@@ -12,7 +12,32 @@ public class cTmpProp
     public bool UseWfPrintRead;
     public bool WebFillable;
     public bool WebFormCenter;
+    // What the add-in does with a form of the template: saving, closing, pasting, protection, printing.
+    public bool CloseAfterSave;
+    public bool EnableShareDoc;
+    public bool ForbiddenCopyNew;
+    public bool LocalUnprotect;
+    public bool LockFormula;
+    public bool NoPaste;
+    public bool NoPromptAfterSave;
+    public bool NoSaveNoPrint;
+    public bool PasteKeepFormula;
+    public bool PasteVOnly;
+    public bool PopWinOnSave;
+    public bool PromptNext;
+    public bool PromptNextSilent;
+    public bool QryClosePromptSave;
+    public bool QrySaveLocal;
+    public bool LockSyncData;
+    public CESEnum_PromptPrint PromptPrint;
+    public CESEnum_ProtectType ProtectType;
 }
+
+/// <summary>Whether saving a form asks to print it, prints it at once, or neither.</summary>
+public enum CESEnum_PromptPrint { NonePrompt = 0, Prompt = 1, AutoPrint = 2 }
+
+/// <summary>How a template's forms are protected: not at all, or their sheets (cells outside fields locked).</summary>
+public enum CESEnum_ProtectType { None = 0, NotProtected = 0, Sheet = 1 }
 
 /// <summary>A sheet of a template's workbook (ES_TmpSheet).</summary>
 public class cTmpSheet
