@@ -8,6 +8,8 @@ Public Class Frm_CAXMain
 
     Private Const cstAppMenu As String = "App_"
     Private Const cstChgPwdMenu As String = "ChgPwd"
+    Private Const cstOptionMenu As String = "SysOption"
+    Private Const cstOptionMbMenu As String = "SysOptionMb"
     ''' <summary>The application the next login dialog offers (switch application).</summary>
     Private m_sNextApp As String = ""
 
@@ -36,6 +38,8 @@ Public Class Frm_CAXMain
                 AddTabPage(banner.BannerId.ToString, banner.BannerName, "", banner.BuiltInId)
             Next
         End If
+        AddMenu(cstOptionMenu, LoadResString("R37601", "个人设置"), "Setting")
+        AddMenu(cstOptionMbMenu, LoadResString("R62200", "移动端个性化设置"), "Setting")
         AddMenu(cstChgPwdMenu, LoadResString("R3004", "修改密码"), "Setting")
         Dim sys As New ESSysSettingRepo
         sys.Connect(g_newConnState, "", "")
@@ -76,6 +80,12 @@ Public Class Frm_CAXMain
         If name = cstChgPwdMenu Then
             Dim f As New frmChgPwd
             f.ShowAndReturn(g_newConnState.loginInfo.userId)
+        ElseIf name = cstOptionMenu Then
+            Dim f As New frmSys_Option
+            f.ShowAndReturn()
+        ElseIf name = cstOptionMbMenu Then
+            Dim f As New frmSys_OptionMb
+            f.ShowAndReturn()
         ElseIf name.StartsWith(cstAppMenu) Then
             m_sNextApp = name.Substring(cstAppMenu.Length)
             ReLogin_()
@@ -117,6 +127,44 @@ Public Class Frm_CAXMain
     Public Sub RefreshWorkBench()
         Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.BreifLogTabPage)
         If page IsNot Nothing Then RemoveTabPageFirstSelect(page.Name)
+    End Sub
+
+    ''' <summary>
+    ''' From the add-in: the workbench is refreshed, and brought forward when active.
+    ''' </summary>
+    Public Sub RefreshWorkBench(bookType As Integer, bannerId As Integer, rcId As String, wiId As String, active As Boolean)
+        RefreshWorkBench()
+        If active Then WorkBench("", 0)
+    End Sub
+
+    ''' <summary>From the add-in: the workbench tab comes forward.</summary>
+    Public Sub WorkBench(tmpName As String, nodeType As Integer)
+        Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.BreifLogTabPage)
+        If page IsNot Nothing Then tabMain.SelectedTab = page
+        Activate()
+    End Sub
+
+    ''' <summary>
+    ''' The records before and after the open one in the banner's list: the list is the workbench's
+    ''' (uo_Data), out of the build, so there is none to go to.
+    ''' </summary>
+    Public Sub CasePurview(bannerId As Integer, ByRef prevCase As Boolean, ByRef nextCase As Boolean)
+        prevCase = False
+        nextCase = False
+    End Sub
+
+    Public Sub NextPage(bannerId As Integer, caseReadonly As Boolean)
+        ShowUoData("Banner", bannerId)
+    End Sub
+
+    Public Sub PrevPage(bannerId As Integer, caseReadonly As Boolean)
+        ShowUoData("Banner", bannerId)
+    End Sub
+
+    ''' <summary>The next work item of the banner's to-do list (the workbench's, out of the build): none.</summary>
+    Public Sub DoNextWi(bannerId As Integer, oldWiId As String, ByRef rcId As String, ByRef wiId As String)
+        rcId = ""
+        wiId = ""
     End Sub
 
     Public Sub RefreshDMSData()

@@ -239,7 +239,11 @@ public enum CESEnum_BaseType
     DateType = esBaseTypeDate,
     EB_DateTime = esBaseTypeDate,
     EB_Image = esBaseTypePic,
-    BT_File = esBaseTypeLink
+    BT_File = esBaseTypeLink,
+    // The add-in's names for them.
+    FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
+    Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
+    Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -374,7 +378,8 @@ public enum CESEnum_PicOrLink
 {
 	none , //'连接设置为图片设置按钮为可见且禁用; 连接设置为文本链接设置按钮为不可见 
 	ePic , //'连接设置为图片设置按钮为可见
-	eLink  //'连接设置为文本链接设置按钮为不可见
+	eLink,  //'连接设置为文本链接设置按钮为不可见
+	Pic = ePic, PL_PICTURE = ePic, Link = eLink, PL_LINK = eLink  // the add-in's names
 }
 
 public enum CESEnum_NodeOpType
@@ -659,7 +664,10 @@ public enum CESEnum_CrossTabShowType
 public enum CESEnum_MbFirstPage
 {
     Work = 0,
-    Todo = 1
+    Todo = 1,
+    // The names the client (001) uses.
+    CESMbFirstPageWork = Work,
+    CESMbFirstPageTodo = Todo
 }
 
 public enum CESEnum_UnitSecType

@@ -1,7 +1,7 @@
 -- The ES model's tables and fields (ESDBTableRepo, ESRtTableRepo, ESDBTableWordRepo,
 -- ESDataDomainRepo, ESDataSourceRepo), and the seed: the data types, the user table Staff with
--- four fields (defined, created as the real table ESApp.Staff and placed on sheet 1 of template 1),
--- and the table Supplier, defined but not yet created.
+-- four fields (defined, created as the real table ESApp.Staff and placed on sheet 1 of template 1
+-- of 52-m2.sql), and the table Supplier, defined but not yet created.
 
 use ESApp;
 
@@ -14,6 +14,7 @@ create table if not exists ES_DataDomain (
   DataLen int not null default 0,
   TimeFmt nvarchar(50) not null default '',
   IsIdentity tinyint not null default 0,
+  IsSignature tinyint not null default 0,
   LocType int not null default 0
 );
 
@@ -97,12 +98,13 @@ create table if not exists ES_Rtf (
   Rt int not null default 0,
   Ct int not null default 0,
   DataRng nvarchar(100) not null default '',
-  DataFormat nvarchar(100) not null default '',
+  DataFormat nvarchar(2000) not null default '',
   TimeFmt nvarchar(50) not null default '',
   HeadMark nvarchar(100) not null default '',
   Hidden tinyint not null default 0,
   NotNull tinyint not null default 0,
   NotNullCond nvarchar(1000) not null default '',
+  NotNullDistinct tinyint not null default 0,
   Prompt nvarchar(500) not null default '',
   GrpNo int not null default 0,
   GrpOrdType int not null default 0,
@@ -121,7 +123,7 @@ create or replace view ES_v_RTTS as
 
 create or replace view es_v_rtfs as
   select f.RtfId, f.RttId, f.RtId, r.SheetId, f.FldId, d.DtName, fl.FldName, f.Alias, fl.BaseType, fl.L,
-         f.Rf, f.Cf, f.Rt, f.Ct, f.DataRng, f.DataFormat, f.TimeFmt, f.HeadMark, f.Hidden, f.NotNull, f.NotNullCond,
+         f.Rf, f.Cf, f.Rt, f.Ct, f.DataRng, f.DataFormat, f.TimeFmt, f.HeadMark, f.Hidden, f.NotNull, f.NotNullCond, f.NotNullDistinct,
          f.Prompt, f.GrpNo, f.GrpOrdType, f.IsFindFld, f.IsMerge, f.MergeDependFld, f.StdId, f.StdType, f.StdName
   from ES_Rtf f join ES_Rtt r on r.RttId = f.RttId join ES_Dt d on d.DtId = r.DtId join ES_DtFld fl on fl.FldId = f.FldId;
 

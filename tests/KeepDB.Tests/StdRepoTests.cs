@@ -1,3 +1,4 @@
+using System.Linq;
 using CLDBCommon;
 using ESCore;
 using Xunit;
@@ -24,7 +25,10 @@ public class StdRepoTests
         Assert.True(all != null, r.ErrDescription);
         Assert.Equal(5, all.Count);
         Assert.Equal("男\n女", Assert.IsType<ESStdDropdown>(all.ItemById(2)).Def);
-        Assert.Equal("ES_Dept", Assert.IsType<ESStdList>(all.ItemById(3)).Ds);
+        ESStdList list = Assert.IsType<ESStdList>(all.ItemById(3));
+        Assert.Equal("ES_Dept", list.Ds.DtName);
+        Assert.Equal("部门名称", list.ListFld("2").DispName);
+        Assert.True(list.ListFld(1).IsReturnText);
         Assert.Equal("HT{yyyy}-####", Assert.IsType<ESStdAutoId>(all.ItemById(1)).Pattern);
         Assert.Equal(".1.", all.ItemById(1).Path);
         Assert.Equal("通用规范", all.ItemById(1).ClassFullName);
@@ -48,10 +52,53 @@ public class StdRepoTests
         d.Name = "性别2";
         Assert.True(r.SaveAs(d), r.ErrDescription);
         Assert.NotEqual(2, d.Id);
-        Assert.Equal("男\n女", r.GetOne(d.Id).Def);
+        CLDBCommon.IESRecordset items = r.Execute(r.GetOne(d.Id));
+        Assert.Equal(2, items.rowCount);
+        Assert.Equal("男", items.get_fieldsText("Item"));
         Assert.False(r.Add(d));
         Assert.True(r.Delete("性别2"), r.ErrDescription);
         Assert.Null(r.GetOne("性别2"));
+    }
+
+    // An auto-id a template field uses counts as used; the designer's "not referenced" list leaves it out.
+    [Fact]
+    public void AutoId_UsedByAFieldIsNotUnreferenced()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        Db.Exec(Db.Dba(), "update ES_Rtf set StdId=1 where RtfId=1");
+        try
+        {
+            Assert.True(r.CheckBeenUsed("1,3"));
+            Assert.False(r.CheckBeenUsed("3"));
+            ESFillStdRepo f = Repo<ESFillStdRepo>();
+            Assert.Equal(0, f.GetNoRefInfo(CESEnum_StdType.AutoId).Count);
+            Assert.Equal(4, f.GetNoRefInfo(CESEnum_StdType.Unknown).Count);
+        }
+        finally
+        {
+            Db.Exec(Db.Dba(), "update ES_Rtf set StdId=0 where RtfId=1");
+        }
+    }
+
+    // Initialising an auto-id from a field's values (frmDgn_ShowInitAutoId, frmDgn_FldStds): the
+    // highest number per prefix among the values that match the pattern.
+    [Fact]
+    public void AutoId_MaxNumFromFieldValues()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        Db.Exec(Db.Dba(), "delete from Staff where RcId>=900");
+        Db.Exec(Db.Dba(), "insert into Staff (RcId,StaffNo,StaffName) values (900,'HT2026-0007','a'),(901,'HT2025-0003','b'),(902,'HT2026-0002','c'),(903,'X1','d')");
+        try
+        {
+            ESStdAutoId id = r.GetOne(1);
+            Assert.True(r.GetMaxNumFromFldValue(id, "1", "1"), r.ErrDescription);
+            Assert.Equal(new[] { "HT2025-0003>0004", "HT2026-0007>0008" }, id.IdRecs.ConvertAll(x => x.Prefix + x.MaxNumTxt + ">" + x.NextNumTxt).OrderBy(x => x).ToArray());
+            Assert.True(r.InitMax(id), r.ErrDescription);
+        }
+        finally
+        {
+            Db.Exec(Db.Dba(), "delete from Staff where RcId>=900");
+        }
     }
 
     // The class order dialog (frmDgn_StdClassOrder) numbers the sub-classes; a class that holds
@@ -82,5 +129,22 @@ public class StdRepoTests
         Assert.Equal(4, pos);
         Assert.False(e.Verify(0, "a + Foo(1)", ref res, false, ref pos));
         Assert.Equal(5, pos);
+    }
+
+    // Registering a folder (frmAdm_NFSRegFolder): a name taken on the server and a path nested in
+    // another folder's are refused.
+    [Fact]
+    public void NFSFolder_SaveCheckUniqueAndPathCross()
+    {
+        NFSFolderRepo r = Repo<NFSFolderRepo>();
+        Db.Exec(Db.Dba(), "delete from ES_NFSFolder");
+        cNFSFolder f = new cNFSFolder { FolderName = "Docs", Path = @"D:\nfs\docs", ServerID = 1, IP = "nfs-host", DftAttSpace = true };
+        Assert.True(r.Save(f), r.ErrDescription);
+        Assert.False(r.CheckUnique("Docs", 1, true));
+        Assert.True(r.CheckUnique("Docs", 2, true), r.ErrDescription);
+        Assert.False(r.CheckNFSFolderPathCross("nfs-host", @"D:\nfs\docs\2026", 0));
+        Assert.True(r.CheckNFSFolderPathCross("nfs-host", @"D:\nfs\docs2", 0), r.ErrDescription);
+        Assert.False(r.CanDelete(f.FolderId));
+        Assert.Equal("Docs", r.GetOne(f.FolderId).FolderName);
     }
 }

@@ -27,8 +27,9 @@ public class cTmp
     public int ObjId;
     public string RtId = "";
     public string Name = "";
-    public string TmpNo = "";
+    public string RtNo = "";
     public int ClassId;
+    public string ClassName = "";
     public string ClassFullName = "";
     /// <summary>".id.id." of its class (cBO.ClassPath).</summary>
     public string Path = "";
@@ -50,7 +51,7 @@ public class cTmps : List<cTmp>
 /// <summary>The templates (ES_Tmp, ES_Obj type 1, ES_TmpProp, ES_TmpSheet, ES_TmpAcl).</summary>
 public class cTmpRepo : ESListRepoBase
 {
-    private const string cstSel = "select o.ObjId,t.RtId,o.Name,t.TmpNo,o.ClassId,t.FileFormat,t.Ver,t.CheckOutBy,t.MbEnable from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.ObjType=1";
+    private const string cstSel = "select o.ObjId,t.RtId,o.Name,t.TmpNo as RtNo,o.ClassId,t.FileFormat,t.Ver,t.CheckOutBy,t.MbEnable from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.ObjType=1";
 
     private cTmps _Tmps(string where, cESParams ps)
     {
@@ -65,22 +66,23 @@ public class cTmpRepo : ESListRepoBase
             t.Path = cs.PathOf(t.ClassId);
             ESTmpClass c = cs.ItemById(t.ClassId);
             t.ClassFullName = c == null ? "" : c.FullName;
+            t.ClassName = c == null ? "" : c.ClassName;
         }
         return l;
     }
 
-    /// <summary>The templates whose name contains name (empty: all), of class classId (0: any).</summary>
-    public cTmps GetAll(string name, int classId)
+    /// <summary>The templates named in names ("a,b"; empty: all), of class classId (0: any).</summary>
+    public cTmps GetAll(string names, int classId)
     {
-        return GetAll(name, classId, "", false);
+        return GetAll(names, classId, "", false);
     }
 
-    public cTmps GetAll(string name, int classId, string rtIds, bool withWorkflow)
+    public cTmps GetAll(string names, int classId, string rtIds, bool withWorkflow)
     {
         cESParams ps = new cESParams();
         string w = "";
-        if (!string.IsNullOrEmpty(name)) { w += " and o.Name like ?"; ps.SetValue(-1, "Name", "%" + name + "%", ESDataTypes.ESDtString); }
-        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in ('" + rtIds.Replace("'", "").Replace(",", "','") + "')";
+        if (!string.IsNullOrEmpty(names)) w += " and o.Name in (" + cBORepo.InList(names, ps, ESDataTypes.ESDtString) + ")";
+        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in (" + cBORepo.InList(rtIds, ps, ESDataTypes.ESDtString) + ")";
         if (withWorkflow) w += " and exists (select 1 from ES_wfTask k where k.RtId=t.RtId)";
         cTmps l = _Tmps(w, ps);
         if (l != null && classId > 0) l.RemoveAll(t => !t.Path.Contains("." + classId + "."));
