@@ -3,8 +3,8 @@ Namespace FenvaVex
 Friend Class frmAdm_Dept
     Inherits frmAdm_SMForm
 
-    Private ReadOnly txtNo As TextBox = AddField("部门编号", New TextBox)
-    Private ReadOnly txtName As TextBox = AddField("部门名称", New TextBox)
+    Private ReadOnly txtNo As TextBox = AddField("部门编号", New TextBox With {.Name = "txtNo"})
+    Private ReadOnly txtName As TextBox = AddField("部门名称", New TextBox With {.Name = "txtName"})
     Private ReadOnly chkOrg As CheckBox = AddField("", New CheckBox With {.Text = "独立单位"})
     Private ReadOnly m_oRepo As New ESDeptRepo
     Private m_oDept As ESDept

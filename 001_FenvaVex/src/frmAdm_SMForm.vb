@@ -6,8 +6,8 @@ Namespace FenvaVex
 Friend Class frmAdm_SMForm
     Inherits BaseDialogForm
 
-    Protected WithEvents cmdOk As New Button With {.Text = "确定"}
-    Protected WithEvents cmdCancel As New Button With {.Text = "取消"}
+    Protected WithEvents cmdOk As New Button With {.Text = "确定", .Name = "cmdOk"}
+    Protected WithEvents cmdCancel As New Button With {.Text = "取消", .Name = "cmdCancel"}
     Private m_iTop As Integer = 10
 
     Public Sub New()

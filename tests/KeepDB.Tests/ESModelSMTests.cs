@@ -1,0 +1,67 @@
+using System;
+using CLDBCommon;
+using Xunit;
+
+// System management's model: departments, users and roles against the ES database of 005_KeepDB/db.
+[Collection("db")]
+public class ESModelSMTests : IDisposable
+{
+    private readonly ESDeptRepo m_oDepts = new ESDeptRepo();
+    private readonly ESUserRepo m_oUsers = new ESUserRepo();
+
+    public ESModelSMTests()
+    {
+        m_oDepts.Connect(Db.State());
+        m_oUsers.Connect(Db.State());
+        Dispose();
+    }
+
+    public void Dispose()
+    {
+        Db.Exec(Db.Dba(), "delete from ES_User where UserLogin in ('t_sm1','t_sm2')");
+        Db.Exec(Db.Dba(), "delete from ES_Dept where DeptNo in ('T1','T11')");
+    }
+
+    private ESDept Dept(string no, string superNo)
+    {
+        ESDept d = new ESDept { No = no, Name = "部门" + no, SuperNo = superNo };
+        Assert.True(m_oDepts.Save(d), m_oDepts.ErrDescription);
+        return d;
+    }
+
+    [Fact]
+    public void DepartmentsListParentsFirstAndUnderTheirRoot()
+    {
+        Dept("T11", "T1");
+        ESDept top = Dept("T1", "_root");
+        ESDepts l = m_oDepts.GetList(-1, top.Id.ToString());
+        Assert.Equal(new[] { "T1", "T11" }, l.ConvertAll(d => d.No).ToArray());
+        Assert.False(m_oDepts.Save(new ESDept { No = "T1", Name = "x", SuperNo = "_root" }));
+    }
+
+    [Fact]
+    public void ADepartmentWithUsersOrDepartmentsUnderItStays()
+    {
+        ESDept top = Dept("T1", "_root");
+        Dept("T11", "T1");
+        Assert.False(m_oDepts.Delete("T1"));
+        ESUser u = new ESUser { Login = "t_sm1", Name = "甲", DeptId = m_oDepts.GetOne("T11").Id, Pwd = "p1" };
+        Assert.True(m_oUsers.Save(u, false, false, false), m_oUsers.ErrDescription);
+        Assert.False(m_oDepts.Delete("T11"));
+        Assert.True(m_oUsers.Delete(u.Id));
+        Assert.True(m_oDepts.Delete("T11"));
+        Assert.False(m_oDepts.Delete("_root"));
+    }
+
+    [Fact]
+    public void UsersKeepTheirLoginOwnAndTheBuiltInOneStays()
+    {
+        ESUser u1 = new ESUser { Login = "t_sm1", Name = "甲", DeptId = 1 };
+        Assert.True(m_oUsers.Save(u1, false, false, false));
+        Assert.False(m_oUsers.Save(new ESUser { Login = "t_sm1", Name = "乙", DeptId = 1 }, false, false, false));
+        Assert.False(m_oUsers.Delete(1));
+        Db.Exec(Db.Dba(), "update ES_User set AccState=1 where UserLogin='t_sm1'");
+        Assert.True(m_oUsers.UnlockUser(u1.Id));
+        Assert.Equal(0, m_oUsers.GetOne(u1.Id).AccState);
+    }
+}
