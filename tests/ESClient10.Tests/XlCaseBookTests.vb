@@ -1,0 +1,61 @@
+Imports CLDBCommon
+Imports ExcelHost
+Imports ESClient10
+Imports Microsoft.Office.Interop
+
+''' <summary>
+''' A form of the seed template 1 (table Staff on sheet 1: StaffNo B2 and StaffName B3 required,
+''' BirthDate B4, Salary B5) saved to the database and read back (J8), as XlCaseBook does it in
+''' the host's workbook.
+''' </summary>
+<Collection("addin")>
+Public Class XlCaseBookTests
+    Implements IDisposable
+
+    Private ReadOnly m_oHost As AddinHost
+    Private ReadOnly m_oBook As Excel.Workbook
+
+    Public Sub New()
+        m_oHost = New AddinHost(New Excel.Application(), "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+        m_oHost.Start()
+        g_newConnState = New CESTypeConnState() With {.db = "ESApp"}
+        g_newConnState.loginInfo.workDir = IO.Path.GetTempPath()
+        g_newConnState.loginInfo.sesId = "t_xlcase"
+        m_oBook = m_oHost.App.Workbooks.Add()
+        m_oBook.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "t_xlcase.xlsx"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_oHost.Stop()
+    End Sub
+
+    Private Function NewForm(ByVal rcId As String, ByVal isNew As Boolean) As XlCaseBook
+        Dim bk As New XlCaseBook With {.RtId = "1", .FullName = m_oBook.FullName, .RcId = rcId, .IsNew = isNew}
+        bk.Init(g_newConnState.db, Nothing)
+        Assert.True(bk.InitTables_(), bk.ErrDescription)
+        Return bk
+    End Function
+
+    <Fact>
+    Public Sub SavedFormReadsBackFromTheDatabase()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        Dim bk As XlCaseBook = NewForm(DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), True)
+        sh.Range("B2").Value = "S01" : sh.Range("B3").Value = "Ann" : sh.Range("B5").Value = 1200
+        Assert.True(bk.PreSave_gen(False))
+        Assert.True(bk.Save(False, "", ""), bk.ErrDescription)
+
+        sh.Range("B2:B5").ClearContents()
+        NewForm(bk.RcId, False).ShowDataOnOpenCase_()
+        Assert.Equal("Ann", CStr(sh.Range("B3").Value2))
+        Assert.Equal(1200.0, CDbl(sh.Range("B5").Value2))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyRequiredFieldStopsTheSave()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        Dim bk As XlCaseBook = NewForm("0", True)
+        sh.Range("B2").Value = "S02"
+        Assert.False(bk.PreSave_gen(False))
+        Assert.Equal(24557, bk.ErrNumber)
+    End Sub
+End Class
