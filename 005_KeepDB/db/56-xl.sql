@@ -24,3 +24,13 @@ CREATE TABLE IF NOT EXISTS ESSystem.ES_ShareDocSetting (
     ServerUrl VARCHAR(300) NOT NULL DEFAULT ''
 );
 INSERT IGNORE INTO ESSystem.ES_ShareDocSetting (Id) VALUES (1);
+
+-- The templates a user used last (ESUser.RecentFillTmps/RecentDgnTmps; RecType: Enum_URecType).
+CREATE TABLE IF NOT EXISTS ESApp.ES_URecent (
+    UserId INT NOT NULL,
+    RecType INT NOT NULL,
+    ObjId VARCHAR(50) NOT NULL,
+    ObjName VARCHAR(200) NOT NULL DEFAULT '',
+    UseTime DATETIME NOT NULL,
+    PRIMARY KEY (UserId, RecType, ObjId)
+);

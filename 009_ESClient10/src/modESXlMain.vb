@@ -9,6 +9,13 @@ Public Module modESXlMain
     Public g_newConnState As New CESTypeConnState
     Public g_oEMnew As cESM
     Public goUser As ESUser
+    Public g_oUserOpt As CESType_UserOption
+    Public g_oAclRule As CESType_AclRule
+    ''' <summary>The login's command actions (XML) handed over at Init.</summary>
+    Public g_sCmdLoginActionXml As String = ""
+    Public g_oShareDocHelper As New ESShareDocHelper
+    ''' <summary>The client (FenvaVex) the add-in reports to; Nothing when it runs on its own.</summary>
+    Public g_oFenvaVexOperator As Object
     ''' <summary>The application's settings; late bound until ESHome holds WorkSectionPromptStyle.</summary>
     Public g_oHome As Object
     ''' <summary>The xlOperator, made on connection; late bound, as its callers use it (get_sheetId).</summary>

@@ -51,6 +51,10 @@ public class CESType_UserOption
     public bool PwdNoChange;
     /// <summary>Work with the local database cache.</summary>
     public bool WaQuicken;
+    /// <summary>How many recent templates the lists keep.</summary>
+    public int RecentUseNum = 10;
+    /// <summary>Pick dates, trees and pictures in their pop-up windows; move the cursor on after Enter.</summary>
+    public bool UseDateObj = true, UseTreeObj = true, UsePicObj = true, MoveDirect;
 }
 
 /// <summary>
@@ -96,6 +100,21 @@ public class ESUser
     public int OrgId;
     public ESUserRoles Roles = new ESUserRoles();
     public CESType_UserOption Options = new CESType_UserOption();
+    /// <summary>The user's id in the ESSystem database when the account is linked there (0: not linked).</summary>
+    public int LinkId;
+    /// <summary>The templates the user filled or designed last and the shortcuts, as "rtId,name|rtId,name" (ES_URecent).</summary>
+    public string RecentFillTmps = "", RecentDgnTmps = "", ShortCuts = "";
+
+    /// <summary>Puts template rtId first in the recent list of type (fill, design), keeping max entries.</summary>
+    public void AddRecentTmp(Enum_URecType type, string rtId, string rtName, int max = 10)
+    {
+        string list = type == Enum_URecType.tmp1BaseRecentRt ? RecentDgnTmps : RecentFillTmps;
+        System.Collections.Generic.List<string> items = new System.Collections.Generic.List<string>(list.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries));
+        items.RemoveAll(i => i.Split(',')[0] == rtId);
+        items.Insert(0, rtId + "," + rtName);
+        if (max > 0 && items.Count > max) items.RemoveRange(max, items.Count - max);
+        if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = string.Join("|", items); else RecentFillTmps = string.Join("|", items);
+    }
     public int ErrNumber;
     public string ErrDescription = "";
 }

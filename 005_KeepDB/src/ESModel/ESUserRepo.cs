@@ -168,4 +168,27 @@ public partial class ESUserRepo : ESRepoBase
             return "";
         }
     }
+
+    /// <summary>The options of user userId (ES_UserOption).</summary>
+    public CESType_UserOption GetOption(int userId)
+    {
+        CESType_UserOption o = new CESType_UserOption();
+        using (IESRecordset rs = m_oDba.ExecQuery("select OptName,OptValue from ES_UserOption where UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, userId)))
+            for (; !rs.eof; rs.MoveNext()) ESModelRow.SetByName(o, rs.get_fieldsText("OptName"), rs.get_fieldsText("OptValue"));
+        return o;
+    }
+
+    /// <summary>Reads the user's recent templates again (ES_URecent, newest first).</summary>
+    public bool RefreshUiCustom(ESUser u)
+    {
+        try
+        {
+            u.RecentFillTmps = u.RecentDgnTmps = "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select RecType,ObjId,ObjName from ES_URecent where UserId=? order by UseTime", Pars("UserId", ESDataTypes.ESDtInt4, u.Id)))
+                for (; !rs.eof; rs.MoveNext())
+                    u.AddRecentTmp((Enum_URecType)rs.get_fieldsInt("RecType"), rs.get_fieldsText("ObjId"), rs.get_fieldsText("ObjName"), u.Options.RecentUseNum);
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
 }

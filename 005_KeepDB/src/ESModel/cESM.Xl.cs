@@ -170,4 +170,16 @@ public partial class cESM
             ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "UserId", ESDataTypes.ESDtInt4, userId)))
             return !rs.eof;
     }
+
+    /// <summary>Notes that user userId used template rtId (ES_URecent), keeping the newest max of the type.</summary>
+    public bool SaveURecent(int userId, Enum_URecType type, string rtId, int max)
+    {
+        cESParams k = ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId, "RecType", ESDataTypes.ESDtInt4, (int)type, "ObjId", ESDataTypes.ESDtString, rtId);
+        if (!_Exec("delete from ES_URecent where UserId=? and RecType=? and ObjId=?", k)) return false;
+        string name = "";
+        using (IESRecordset rs = m_oDba.ExecQuery("select o.Name from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where t.RtId=?", P("RtId", rtId)))
+            if (!rs.eof) name = rs.get_fieldsText("Name");
+        return _Exec("insert into ES_URecent (UserId,RecType,ObjId,ObjName,UseTime) values (?,?,?,?,?)", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId,
+            "RecType", ESDataTypes.ESDtInt4, (int)type, "ObjId", ESDataTypes.ESDtString, rtId, "ObjName", ESDataTypes.ESDtString, name, "UseTime", ESDataTypes.esDateTime, DateTime.Now));
+    }
 }
