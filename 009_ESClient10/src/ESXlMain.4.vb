@@ -652,7 +652,7 @@ SaveOver:
 
 
     '激活活动文档
-    Private Sub ActiveActBook(ByVal onOpening As Boolean)
+    Private Sub ActiveActBook(Optional ByVal onOpening As Boolean = False)
         Try
             If g_oOperator.WorkbooksCount > 0 Then
                 Call ActiveBookWithObj_(g_oOperator.ActiveWorkbook, onOpening)
@@ -682,7 +682,7 @@ SaveOver:
         Call ActiveBook_(fileName, name, False)
     End Sub
 
-    Private Sub ActiveBook_(ByVal fileName As String, ByVal name As String, ByVal onOpening As Boolean)
+    Private Sub ActiveBook_(ByVal fileName As String, Optional ByVal name As String = "", Optional ByVal onOpening As Boolean = False)
         ' Only books in the collection become active. Anything else clears m_oActBook, and menus
         ' are set as for a general book.
         If Not String.IsNullOrEmpty(fileName) AndAlso m_oBooks.Exists(fileName) Then

@@ -53,7 +53,7 @@ Partial Public Class ESXlMain
 #End Region
 
 #Region "表单过程函数"
-    Private Function CaseSave_(ByVal thenClose As Boolean, Optional ByVal saveChoice As Boolean = True, Optional ByVal temporary As Boolean = False, Optional ByVal askfillNext As Boolean = True, Optional ByVal bResave As Boolean = False, Optional ByRef cancel As Boolean = False) As Boolean
+    Private Function CaseSave_(Optional ByVal thenClose As Boolean = False, Optional ByVal saveChoice As Boolean = True, Optional ByVal temporary As Boolean = False, Optional ByVal askfillNext As Boolean = True, Optional ByVal bResave As Boolean = False, Optional ByRef cancel As Boolean = False) As Boolean
         Dim sLocalFileName As String = ""
 
         Dim bClosed As Boolean

@@ -207,6 +207,10 @@ Public Class ErrorControl
         End If
         GetErrMsg1 = tmpStr
     End Function
+    Public Shared Sub RaiseError(ByVal errNumber As Integer)
+        RaiseError(errNumber, "")
+    End Sub
+
     Public Shared Sub RaiseError(ByVal errNumber As Integer, ByVal errSource As String, ByVal ParamArray params() As Object)
         Dim i As Int32
         Dim uBoundValue As Int32

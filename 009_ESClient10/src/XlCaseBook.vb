@@ -184,7 +184,9 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>Runs the rules with ids in ruleIds (",id,id,"); false with the error when one is not the template's.</summary>
-    Public Function Rule_Apply(ByVal ruleIds As String, ByVal ParamArray other() As Object) As Boolean
+    Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
+                               Optional ByVal x4 As Object = Nothing, Optional ByVal x5 As Object = Nothing, Optional ByVal x6 As String = "", Optional ByVal x7 As Object = Nothing,
+                               Optional ByVal x8 As String = "", Optional ByVal x9 As Boolean = False) As Boolean
         For Each id As String In ruleIds.Split(","c)
             If id = "" Then Continue For
             If Not AllRules.Exists(Function(r) CStr(r.Id) = id) Then
@@ -487,12 +489,12 @@ Public Class XlCaseBook
         End Try
     End Function
 
-    ''' <summary>The values the form holds now, by field id, for comparing with VInDb.</summary>
-    Public Function GetAutoSaveFillRtfValFromLocal(ByVal ignoreFlds As Object) As Dictionary(Of Integer, Object)
-        Dim d As New Dictionary(Of Integer, Object)
+    ''' <summary>The values the form holds now, by "F" &amp; field id, for comparing with VInDb.</summary>
+    Public Function GetAutoSaveFillRtfValFromLocal(ByVal ignoreFlds As Object) As Dictionary(Of String, Object)
+        Dim d As New Dictionary(Of String, Object)
         For Each t As XlTable In XlTables
             For Each f As XlField In t
-                d(f.FldId) = GetRngVal_(f.Rng, True, False, "")
+                d("F" & f.FldId) = GetRngVal_(f.Rng, True, False, "")
             Next
         Next
         Return d

@@ -34,6 +34,8 @@ public partial class ESUserRepo : ESRepoBase
     /// The user with this id, with the options when getOption is set; Nothing and the error when
     /// there is none.
     /// </summary>
+    public ESUser GetOne(int id) { return GetOne(id, null, false, false, false, false, null); }
+
     public ESUser GetOne(int id, object dba, bool getRoles, bool getOption, bool getAddProp, bool getRecent, object other)
     {
         return _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
