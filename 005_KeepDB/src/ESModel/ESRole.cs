@@ -166,6 +166,15 @@ public class ESRoleRepo : ESRepoBase
         }
     }
 
+    /// <summary>Deletes the roles (ids); deleted: those that went.</summary>
+    public bool Delete_n(string ids, ref string deleted)
+    {
+        deleted = "";
+        foreach (string id in ids.Split(','))
+            if (Delete(Convert.ToInt32(id))) deleted += (deleted == "" ? "" : ",") + id;
+        return true;
+    }
+
     /// <summary>Deletes a role that is not built in, with its holders and group entries.</summary>
     public bool Delete(int id)
     {
@@ -189,6 +198,8 @@ public class ESRoleClassItem
     public string Name = "";
     public int SuperId;
     public int OrdNum;
+    /// <summary>Its name after the names of the classes above it, joined by "/".</summary>
+    public string FullName = "";
 }
 
 /// <summary>Role classes, each parent before its children; by position.</summary>
@@ -224,6 +235,8 @@ public class ESRoleClassRepo : ESRepoBase
     {
         foreach (ESRoleClassItem c in rows.FindAll(x => x.SuperId == superId))
         {
+            ESRoleClassItem p = l.ById(superId);
+            c.FullName = p == null ? c.Name : p.FullName + "/" + c.Name;
             l.Add(c);
             _Add(rows, c.Id, l);
         }
@@ -269,8 +282,8 @@ public class ESRoleClassRepo : ESRepoBase
         }
     }
 
-    /// <summary>Numbers the classes with these ids (comma-separated) in that order.</summary>
-    public bool UpdateSubOrder(string ids)
+    /// <summary>Numbers the classes under superId with these ids (comma-separated) in that order.</summary>
+    public bool UpdateSubOrder(int superId, string ids)
     {
         string[] a = ids.Split(',');
         for (int i = 0; i < a.Length; i++)
@@ -289,6 +302,8 @@ public class ESRoleGroup
 
 public class ESRoleGroups : List<ESRoleGroup>
 {
+    /// <summary>The group with this name, Nothing when none.</summary>
+    public ESRoleGroup this[string name] { get { return Find(g => g.Name == name); } }
 }
 
 public class ESRoleGroupRepo : ESRepoBase
@@ -318,6 +333,35 @@ public class ESRoleGroupRepo : ESRepoBase
         }
     }
 
+    /// <summary>Adds (Id 0; Id is set) or renames a role group, with its roles (RoleIds).</summary>
+    public bool Save(ESRoleGroup g)
+    {
+        if (string.IsNullOrEmpty(g.Name))
+        {
+            SetErr("角色组名称不能为空", -1, CESEnum_ErrType.Customed);
+            return false;
+        }
+        try
+        {
+            if (g.Id == 0)
+            {
+                if (!_Exec("insert into ES_RoleGroup (GroupName) values (?)", ESUserRepo.Pars("GroupName", ESDataTypes.ESDtString, g.Name))) return false;
+                using (IESRecordset rs = m_oDba.ExecQuery("select max(GroupId) as Id from ES_RoleGroup"))
+                    g.Id = rs.get_fieldsInt("Id");
+            }
+            else if (!_Exec("update ES_RoleGroup set GroupName=? where GroupId=?", ESUserRepo.Pars("GroupName", ESDataTypes.ESDtString, g.Name, "GroupId", ESDataTypes.ESDtInt4, g.Id))) return false;
+            if (!_Exec("delete from ES_RoleGroupRole where GroupId=?", ESUserRepo.Pars("GroupId", ESDataTypes.ESDtInt4, g.Id))) return false;
+            foreach (string r in (g.RoleIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+                if (!_Exec("insert into ES_RoleGroupRole (GroupId,RoleId) values (?,?)", ESUserRepo.Pars("GroupId", ESDataTypes.ESDtInt4, g.Id, "RoleId", ESDataTypes.ESDtInt4, Convert.ToInt32(r)))) return false;
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
     public bool Delete(long id)
     {
         cESParams ps = ESUserRepo.Pars("GroupId", ESDataTypes.ESDtInt4, (int)id);
@@ -336,6 +380,7 @@ public class ESUserRole
     public int DeptScope;
     public string DeptIds = "";
     public string DeptNames = "";
+    public bool RoleBuiltIn;
 }
 
 public class ESUserRoles : List<ESUserRole>

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Globalization;
+using System.Text.RegularExpressions;
 using CLDBCommon;
 
 /// <summary>
@@ -9,7 +10,7 @@ using CLDBCommon;
 /// </summary>
 public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, new() where TList : ESStdCollection<T>, new()
 {
-    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse";
+    private const string cstCols = "StdId as Id,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,DsId,Style,Pattern,Reuse";
 
     /// <summary>The kind this repo keeps (Unknown: every kind).</summary>
     protected virtual CESEnum_StdType Kind { get { return new T().StdType; } }
@@ -95,8 +96,8 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         }
         std.Name = std.Name.Trim();
         std.UpdTime = DateTime.Now;
-        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,Ds,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
-            Values(std, true));
+        return _Exec("insert into ES_Std (StdId,Name,StdType,ClassId,DtName,BuiltIn,BuiltInId,OtherCanDesign,CreUid,CreUName,UpdUName,UpdTime,Def,DsId,Style,Pattern,Reuse) values (?,?,?,?,?,0,0,?,?,?,?,?,?,?,?,?,?)",
+            Values(std));
     }
 
     /// <summary>A copy of std under its (new) name: added as a new standard.</summary>
@@ -104,17 +105,6 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     {
         std.Id = 0;
         return Add(std);
-    }
-
-    /// <summary>Saves std: adds it when it has no id yet, else updates its row.</summary>
-    public bool Execute(T std)
-    {
-        if (std.Id == 0) return Add(std);
-        string msg = "";
-        if (!CheckUnique(std, ref msg)) { if (ErrNumber == 0) SetErr(msg, CESEnum_ErrType.Customed); return false; }
-        std.UpdTime = DateTime.Now;
-        return _Exec("update ES_Std set Name=?,StdType=?,ClassId=?,DtName=?,OtherCanDesign=?,CreUid=?,CreUName=?,UpdUName=?,UpdTime=?,Def=?,Ds=?,Style=?,Pattern=?,Reuse=? where StdId=?",
-            Values(std, false));
     }
 
     /// <summary>Deletes the standard with this id or name; a built-in one stays.</summary>
@@ -126,21 +116,20 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         return _Exec("delete from ES_Std where StdId=?", ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, std.Id));
     }
 
-    private cESParams Values(T std, bool insert)
+    private cESParams Values(T std)
     {
         ESStdList l = std as ESStdList;
         ESStdTree t = std as ESStdTree;
         ESStdAutoId a = std as ESStdAutoId;
         List<object> v = new List<object>();
-        if (insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
+        v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
         v.AddRange(new object[] { "Name", ESDataTypes.ESDtString, std.Name, "StdType", ESDataTypes.ESDtInt4, (int)std.StdType,
             "ClassId", ESDataTypes.ESDtInt4, std.ClassId, "DtName", ESDataTypes.ESDtString, std.DtName ?? "",
             "OtherCanDesign", ESDataTypes.ESDtInt4, std.OtherCanDesign ? 1 : 0, "CreUid", ESDataTypes.ESDtInt4, std.CreUid,
             "CreUName", ESDataTypes.ESDtString, std.CreUName ?? "", "UpdUName", ESDataTypes.ESDtString, std.UpdUName ?? "",
             "UpdTime", ESDataTypes.esDateTime, std.UpdTime, "Def", ESDataTypes.ESDtString, std.Def ?? "",
-            "Ds", ESDataTypes.ESDtString, l == null ? "" : l.Ds ?? "", "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
+            "DsId", ESDataTypes.ESDtInt4, l == null ? 0 : l.DsId, "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
             "Pattern", ESDataTypes.ESDtString, a == null ? "" : a.Pattern ?? "", "Reuse", ESDataTypes.ESDtInt4, a == null ? 0 : a.Reuse });
-        if (!insert) v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id });
         return ESUserRepo.Pars(v.ToArray());
     }
 
@@ -150,7 +139,7 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     }
 
     /// <summary>"3, 4" as a list of numbers for an in (...) clause; anything else is refused.</summary>
-    private static string IntList(string list)
+    protected static string IntList(string list)
     {
         List<string> r = new List<string>();
         foreach (string p in list.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
@@ -184,7 +173,20 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
     }
 }
 
-public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns> { }
+public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns>
+{
+    /// <summary>The drop-down's items (Def's lines), one a row in the column Item; dd's error cleared.</summary>
+    public IESRecordset Execute(ESStdDropdown dd)
+    {
+        dd.ErrNumber = 0;
+        dd.ErrDescription = "";
+        IESRecordset rs = new IESRecordset();
+        rs.AddField("Item", ESDataTypes.ESDtString);
+        foreach (string item in (dd.Def ?? "").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries))
+            if (item.Trim() != "") rs.AddRow(new object[] { item.Trim() });
+        return rs;
+    }
+}
 public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists> { }
 public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees> { }
 public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes> { }
@@ -196,12 +198,106 @@ public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
     {
         return GetAll(new CESType_FilterDropdown { DesignerId = userId, ClassId = classId });
     }
+
+    /// <summary>
+    /// Fills id.IdRecs from the values the template field rtfId holds: those that match id's
+    /// Pattern ({yyyy}, {yy}, {mm}, {dd} date parts, a run of # the number), the highest number
+    /// per prefix.
+    /// </summary>
+    public bool GetMaxNumFromFldValue(ESStdAutoId id, string rtfId, string stdId)
+    {
+        try
+        {
+            string dt, fld;
+            using (IESRecordset rs = m_oDba.ExecQuery("select DtName,FldName from es_v_rtfs where RtfId=?", ESUserRepo.Pars("RtfId", ESDataTypes.ESDtInt4, Convert.ToInt32(rtfId))))
+            {
+                if (rs.eof) { SetErr("字段不存在", -1, CESEnum_ErrType.Customed); return false; }
+                dt = rs.get_fieldsText("DtName");
+                fld = rs.get_fieldsText("FldName");
+            }
+            Match num = Regex.Match(id.Pattern ?? "", "#+");
+            if (!num.Success) { SetErr("编号格式没有数字部分(#)", -1, CESEnum_ErrType.Customed); return false; }
+            Regex re = new Regex("^(" + PatternRegex(id.Pattern.Substring(0, num.Index)) + ")(\\d+)(" + PatternRegex(id.Pattern.Substring(num.Index + num.Length)) + ")$");
+            id.IdRecs.Clear();
+            using (IESRecordset rs = m_oDba.ExecQuery("select distinct [" + fld + "] from [" + dt + "] where [" + fld + "] is not null"))
+            {
+                for (; !rs.eof; rs.MoveNext())
+                {
+                    Match m = re.Match(rs.get_fieldsText(0));
+                    if (!m.Success) continue;
+                    CESType_IdRec rec = id.IdRecs.Find(r => r.Prefix == m.Groups[1].Value && r.Postfix == m.Groups[3].Value);
+                    if (rec == null) id.IdRecs.Add(rec = new CESType_IdRec { Prefix = m.Groups[1].Value, Postfix = m.Groups[3].Value, NumLen = num.Length });
+                    rec.MaxNum = Math.Max(rec.MaxNum, int.Parse(m.Groups[2].Value));
+                }
+            }
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    private static string PatternRegex(string part)
+    {
+        return Regex.Replace(Regex.Escape(part), @"\\\{(yyyy|yy|mm|dd)}", m => m.Groups[1].Value == "yyyy" ? @"\d{4}" : @"\d{2}");
+    }
+
+    /// <summary>Keeps id's IdRecs as the numbers taken so far (ES_StdAutoIdMax), so the next number of a prefix follows its MaxNum.</summary>
+    public bool InitMax(ESStdAutoId id)
+    {
+        foreach (CESType_IdRec r in id.IdRecs)
+        {
+            cESParams ps = ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, id.Id, "Prefix", ESDataTypes.ESDtString, r.Prefix);
+            if (!_Exec("delete from ES_StdAutoIdMax where StdId=? and Prefix=?", ps)) return false;
+            if (!_Exec("insert into ES_StdAutoIdMax (StdId,Prefix,MaxNum) values (?,?,?)",
+                ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, id.Id, "Prefix", ESDataTypes.ESDtString, r.Prefix, "MaxNum", ESDataTypes.ESDtInt4, r.MaxNum))) return false;
+        }
+        return true;
+    }
+
+    /// <summary>True when a template field (ES_Rtf) uses one of these auto-id standards ("1,2"); false also on failure, with the error.</summary>
+    public bool CheckBeenUsed(string stdIds)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_Rtf where StdId in (" + IntList(stdIds) + ")"))
+                return rs.get_fieldsInt(0) > 0;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
 }
 
 /// <summary>Standards of every kind, each as its kind's class.</summary>
 public class ESFillStdRepo : ESStdRepoBase<StdBase, ESFillStds>
 {
     protected override CESEnum_StdType Kind { get { return CESEnum_StdType.Unknown; } }
+
+    /// <summary>The standards of this kind (Unknown: every kind) that no template field (ES_Rtf) or Word table field (ES_DtWordFld) uses.</summary>
+    public ESFillStds GetNoRefInfo(CESEnum_StdType stdType)
+    {
+        ESFillStds all = GetAll(new CESType_FilterDropdown { stdType = stdType });
+        if (all == null) return null;
+        ESFillStds ret = new ESFillStds();
+        try
+        {
+            List<int> used = new List<int>();
+            using (IESRecordset rs = m_oDba.ExecQuery("select StdId from ES_Rtf where StdId<>0 union select StdId from ES_DtWordFld where StdId<>0"))
+                for (; !rs.eof; rs.MoveNext()) used.Add(rs.get_fieldsInt(0));
+            foreach (StdBase std in all) if (!used.Contains(std.Id)) ret.Add(std);
+            return ret;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
 
     protected override StdBase NewStd(CESEnum_StdType kind)
     {

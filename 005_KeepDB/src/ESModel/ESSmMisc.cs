@@ -1,0 +1,330 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using CLDBCommon;
+
+/// <summary>Which commands of system management's menus and toolbar the selected node and row offer.</summary>
+public class SMMenuState
+{
+    public bool bBatchOptions;
+    public bool bChgDept;
+    public bool bChgPwd;
+    public bool bClassSort;
+    public bool bCompanyInfo;
+    public bool bDel;
+    public bool bDelEmail;
+    public bool bDomain;
+    public bool bExportToExcel;
+    public bool bExportToTxt;
+    public bool bGApprove;
+    public bool bGAuth;
+    public bool bGClear;
+    public bool bGDel;
+    public bool bGDelAll;
+    public bool bGExc;
+    public bool bGFpGather;
+    public bool bGHandover;
+    public bool bGManage;
+    public bool bGNFSAuth;
+    public bool bGProp;
+    public bool bGSetDft;
+    public bool bGSetting;
+    public bool bGStop;
+    public bool bGUnlock;
+    public bool bImport;
+    public bool bLDAP;
+    public bool bMailResend;
+    public bool bManage;
+    public bool bNFSAuth;
+    public bool bNew;
+    public bool bNewClass;
+    public bool bProp;
+    public bool bRePwd;
+    public bool bRoolback;
+    public bool bSavePicOrLinkInNFS;
+    public bool bSearchIm;
+    public bool bSearchLog;
+    public bool bSearchMail;
+    public bool bSendAgain;
+    public bool bSetDft;
+    public bool bSort;
+    public bool bUserAddProp;
+    public bool bUserAuth;
+
+    /// <summary>Offers nothing.</summary>
+    public void Init()
+    {
+        bBatchOptions = false;
+        bChgDept = false;
+        bChgPwd = false;
+        bClassSort = false;
+        bCompanyInfo = false;
+        bDel = false;
+        bDelEmail = false;
+        bDomain = false;
+        bExportToExcel = false;
+        bExportToTxt = false;
+        bGApprove = false;
+        bGAuth = false;
+        bGClear = false;
+        bGDel = false;
+        bGDelAll = false;
+        bGExc = false;
+        bGFpGather = false;
+        bGHandover = false;
+        bGManage = false;
+        bGNFSAuth = false;
+        bGProp = false;
+        bGSetDft = false;
+        bGSetting = false;
+        bGStop = false;
+        bGUnlock = false;
+        bImport = false;
+        bLDAP = false;
+        bMailResend = false;
+        bManage = false;
+        bNFSAuth = false;
+        bNew = false;
+        bNewClass = false;
+        bProp = false;
+        bRePwd = false;
+        bRoolback = false;
+        bSavePicOrLinkInNFS = false;
+        bSearchIm = false;
+        bSearchLog = false;
+        bSearchMail = false;
+        bSendAgain = false;
+        bSetDft = false;
+        bSort = false;
+        bUserAddProp = false;
+        bUserAuth = false;
+    }
+}
+
+/// <summary>
+/// Column numbers and tree node kinds system management's grids use (node kinds as SMTvType's:
+/// Mail 14, Mail_Send 18 ...).
+/// </summary>
+public enum DesignNodeId
+{
+    userMan = 1,
+    userMan_USER = 2,
+    NFS_dl = 1,
+    NFS_dl_folder = 2,
+    Mail = 14,
+    Mail_Send = 18,
+    Mail_sendWeek = 19,
+    Mail_sendMonth = 20,
+    Mail_SearchResult = 21
+}
+
+/// <summary>The column of a network file store folder's name.</summary>
+public enum CES_NFS_DL_txtA
+{
+    txtA0 = 2
+}
+
+/// <summary>What a network file store folder holds: the users' files or the system's data.</summary>
+public enum CfolderUseFor
+{
+    User = 0,
+    System = 1
+}
+
+/// <summary>A user additional property (ES_UserAddPropSetting); RealName "[APFn]".</summary>
+public class ESUserAddPropSetting
+{
+    public int Id;
+    public string Name = "";
+    public string RealName = "";
+    public int DataType;
+    public CESEnum_BaseType BaseType;
+    public string DefaultVal = "";
+    /// <summary>Length.</summary>
+    public int L;
+    public int StdId;
+    public string StdName = "";
+}
+
+public class ESUserAddPropSettings : List<ESUserAddPropSetting>
+{
+    public void RemoveById(int id)
+    {
+        RemoveAll(s => s.Id == id);
+    }
+}
+
+public class ESUserAddPropSettingRepo : ESRepoBase
+{
+    public ESUserAddPropSettings GetAll()
+    {
+        try
+        {
+            ESUserAddPropSettings l = new ESUserAddPropSettings();
+            using (IESRecordset rs = m_oDba.ExecQuery("select * from ES_UserAddPropSetting order by Id"))
+                for (; !rs.eof; rs.MoveNext()) l.Add(ESModelRow.Fill(new ESUserAddPropSetting(), rs));
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}
+
+/// <summary>A user's signature image (ES_Signature); SignatureFilePath: where it is read from.</summary>
+public class ESSignature
+{
+    public int SignId;
+    public int UserId;
+    public string SignDesc = "";
+    public string SignatureName = "";
+    public string SignatureFilePath = "";
+}
+
+public class ESSignatures : List<ESSignature>
+{
+}
+
+public class ESSignatureRepo : ESRepoBase
+{
+    /// <summary>The user's signatures, each image written to a file of the temp folder.</summary>
+    public ESSignatures GetUserSign(int userId)
+    {
+        try
+        {
+            ESSignatures l = new ESSignatures();
+            using (IESRecordset rs = m_oDba.ExecQuery("select SignId,UserId,SignDesc,SignatureName,Img from ES_Signature where UserId=? order by SignId", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
+            {
+                for (; !rs.eof; rs.MoveNext())
+                {
+                    ESSignature s = ESModelRow.Fill(new ESSignature(), rs);
+                    byte[] img = rs.get_fields("Img") as byte[];
+                    if (img != null)
+                    {
+                        s.SignatureFilePath = Path.Combine(Path.GetTempPath(), "ESSign" + s.SignId + Path.GetExtension(s.SignatureName));
+                        File.WriteAllBytes(s.SignatureFilePath, img);
+                    }
+                    l.Add(s);
+                }
+            }
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>Stores the signature with the image of its file; id: the new signature's.</summary>
+    public bool Save(ESSignature s, ref int id)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(SignId),0)+1 as Id from ES_Signature"))
+                id = rs.get_fieldsInt("Id");
+            s.SignId = id;
+            return _Exec("insert into ES_Signature (SignId,UserId,SignDesc,SignatureName,Img) values (?,?,?,?,?)", ESUserRepo.Pars("SignId", ESDataTypes.ESDtInt4, id,
+                "UserId", ESDataTypes.ESDtInt4, s.UserId, "SignDesc", ESDataTypes.ESDtString, s.SignDesc ?? "", "SignatureName", ESDataTypes.ESDtString, s.SignatureName ?? "",
+                "Img", ESDataTypes.DB_BLOB, File.ReadAllBytes(s.SignatureFilePath)));
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    public bool Delete(string signId)
+    {
+        return _Exec("delete from ES_Signature where SignId=?", ESUserRepo.Pars("SignId", ESDataTypes.ESDtInt4, Convert.ToInt32(signId)));
+    }
+}
+
+/// <summary>A list of scheduled tasks of the system database, for system management's grid.</summary>
+public abstract class ESTaskRepo : ESRepoBase
+{
+    public abstract IESRecordset GetAll(int appId);
+
+    protected IESRecordset Query(string sql, int appId)
+    {
+        try
+        {
+            return m_oDba.ExecQuery(sql, ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, appId));
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+}
+
+/// <summary>Tasks that delete old data of a table (ESSystem.ES_DelTask): name, id, table, condition, last run.</summary>
+public class ESDelTaskRepo : ESTaskRepo
+{
+    public override IESRecordset GetAll(int appId)
+    {
+        return Query("select TaskName,TaskId,TableName,Cond,LastRun from ESSystem.ES_DelTask where AppId=? order by TaskName", appId);
+    }
+
+    /// <summary>The task named name: its id, table and condition.</summary>
+    public bool GetOne(string name, ref int id, ref string table, ref string cond)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select TaskId,TableName,Cond from ESSystem.ES_DelTask where TaskName=?", ESUserRepo.Pars("TaskName", ESDataTypes.ESDtString, name)))
+            {
+                if (rs.eof)
+                {
+                    SetErr("任务不存在: " + name, -1, CESEnum_ErrType.Customed);
+                    return false;
+                }
+                id = rs.get_fieldsInt("TaskId");
+                table = rs.get_fieldsText("TableName");
+                cond = rs.get_fieldsText("Cond");
+                return true;
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>Adds (id 0) or updates a task; name and table must be given.</summary>
+    public bool Save(int id, int appId, string name, string table, string cond)
+    {
+        if (string.IsNullOrEmpty(name) || string.IsNullOrEmpty(table))
+        {
+            SetErr("任务名称和数据表不能为空", -1, CESEnum_ErrType.Customed);
+            return false;
+        }
+        cESParams ps = ESUserRepo.Pars("TaskName", ESDataTypes.ESDtString, name, "TableName", ESDataTypes.ESDtString, table, "Cond", ESDataTypes.ESDtString, cond ?? "",
+            "AppId", ESDataTypes.ESDtInt4, appId, "TaskId", ESDataTypes.ESDtInt4, id);
+        if (id != 0) return _Exec("update ESSystem.ES_DelTask set TaskName=?,TableName=?,Cond=?,AppId=? where TaskId=?", ps);
+        return _Exec("insert into ESSystem.ES_DelTask (TaskName,TableName,Cond,AppId) values (?,?,?,?)", ps);
+    }
+
+    public bool Delete(string taskId)
+    {
+        return _Exec("delete from ESSystem.ES_DelTask where TaskId=?", ESUserRepo.Pars("TaskId", ESDataTypes.ESDtInt4, Convert.ToInt32(taskId)));
+    }
+}
+
+/// <summary>Auto-fill plans (ESSystem.ES_AFPlan): id, name, creator, created.</summary>
+public class ESAFPlanRepo : ESTaskRepo
+{
+    public override IESRecordset GetAll(int appId)
+    {
+        return Query("select PlanId,PlanName,CreUName,CreTime from ESSystem.ES_AFPlan where AppId=? order by PlanId", appId);
+    }
+
+    public bool DeleteById(int planId)
+    {
+        return _Exec("delete from ESSystem.ES_AFPlan where PlanId=?", ESUserRepo.Pars("PlanId", ESDataTypes.ESDtInt4, planId));
+    }
+}
