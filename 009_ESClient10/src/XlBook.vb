@@ -41,7 +41,7 @@ Public Class XlBook
         oRepo.Connect(g_newConnState)
         Tables = oRepo.GetAll(RtId, True)
         If Tables Is Nothing Then
-            ErrNumber = oRepo.ErrNumber : ErrDescription = oRepo.ErrDescription
+            ErrNumber = If(oRepo.ErrNumber <> 0, oRepo.ErrNumber, -1) : ErrDescription = oRepo.ErrDescription
             Tables = New ESRtTables
         End If
     End Sub
