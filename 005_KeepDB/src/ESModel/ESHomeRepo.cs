@@ -6,6 +6,8 @@ using CLDBCommon;
 /// </summary>
 public class ESHomeRepo : ESRepoBase
 {
+    public ESHome GetOne(bool full, bool other) { return GetOne(full); }
+
     public ESHome GetOne(bool full)
     {
         try
@@ -25,5 +27,10 @@ public class ESHomeRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    public bool SetAppTitle(string title)
+    {
+        return _Exec("update ES_Home set AppTitle=? where Id=1", ESUserRepo.Pars("AppTitle", ESDataTypes.ESDtString, title ?? ""));
     }
 }

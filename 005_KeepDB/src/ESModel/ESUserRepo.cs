@@ -330,4 +330,18 @@ public partial class ESUserRepo : ESRepoBase
         SetErr("用户不存在", CESEnum_ErrType.Customed);
         return false;
     }
+
+    /// <summary>Reads the user's recent templates again (ES_URecent, newest first).</summary>
+    public bool RefreshUiCustom(ESUser u)
+    {
+        try
+        {
+            u.RecentFillTmps = u.RecentDgnTmps = "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select RecType,ObjId,ObjName from ES_URecent where UserId=? order by UseTime", Pars("UserId", ESDataTypes.ESDtInt4, u.Id)))
+                for (; !rs.eof; rs.MoveNext())
+                    u.AddRecentTmp((Enum_URecType)rs.get_fieldsInt("RecType"), rs.get_fieldsText("ObjId"), rs.get_fieldsText("ObjName"), u.Options.RecentUseNum);
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
 }

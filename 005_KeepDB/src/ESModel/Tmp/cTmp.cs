@@ -12,7 +12,32 @@ public class cTmpProp
     public bool UseWfPrintRead;
     public bool WebFillable;
     public bool WebFormCenter;
+    // What the add-in does with a form of the template: saving, closing, pasting, protection, printing.
+    public bool CloseAfterSave;
+    public bool EnableShareDoc;
+    public bool ForbiddenCopyNew;
+    public bool LocalUnprotect;
+    public bool LockFormula;
+    public bool NoPaste;
+    public bool NoPromptAfterSave;
+    public bool NoSaveNoPrint;
+    public bool PasteKeepFormula;
+    public bool PasteVOnly;
+    public bool PopWinOnSave;
+    public bool PromptNext;
+    public bool PromptNextSilent;
+    public bool QryClosePromptSave;
+    public bool QrySaveLocal;
+    public bool LockSyncData;
+    public CESEnum_PromptPrint PromptPrint;
+    public CESEnum_ProtectType ProtectType;
 }
+
+/// <summary>Whether saving a form asks to print it, prints it at once, or neither.</summary>
+public enum CESEnum_PromptPrint { NonePrompt = 0, Prompt = 1, AutoPrint = 2 }
+
+/// <summary>How a template's forms are protected: not at all, or their sheets (cells outside fields locked).</summary>
+public enum CESEnum_ProtectType { None = 0, NotProtected = 0, Sheet = 1 }
 
 /// <summary>A sheet of a template's workbook (ES_TmpSheet).</summary>
 public class cTmpSheet
@@ -71,18 +96,18 @@ public class cTmpRepo : ESListRepoBase
         return l;
     }
 
-    /// <summary>The templates whose name contains name (empty: all), of class classId (0: any).</summary>
-    public cTmps GetAll(string name, int classId)
+    /// <summary>The templates named in names ("a,b"; empty: all), of class classId (0: any).</summary>
+    public cTmps GetAll(string names, int classId)
     {
-        return GetAll(name, classId, "", false);
+        return GetAll(names, classId, "", false);
     }
 
-    public cTmps GetAll(string name, int classId, string rtIds, bool withWorkflow)
+    public cTmps GetAll(string names, int classId, string rtIds, bool withWorkflow)
     {
         cESParams ps = new cESParams();
         string w = "";
-        if (!string.IsNullOrEmpty(name)) { w += " and o.Name like ?"; ps.SetValue(-1, "Name", "%" + name + "%", ESDataTypes.ESDtString); }
-        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in ('" + rtIds.Replace("'", "").Replace(",", "','") + "')";
+        if (!string.IsNullOrEmpty(names)) w += " and o.Name in (" + cBORepo.InList(names, ps, ESDataTypes.ESDtString) + ")";
+        if (!string.IsNullOrEmpty(rtIds)) w += " and t.RtId in (" + cBORepo.InList(rtIds, ps, ESDataTypes.ESDtString) + ")";
         if (withWorkflow) w += " and exists (select 1 from ES_wfTask k where k.RtId=t.RtId)";
         cTmps l = _Tmps(w, ps);
         if (l != null && classId > 0) l.RemoveAll(t => !t.Path.Contains("." + classId + "."));
