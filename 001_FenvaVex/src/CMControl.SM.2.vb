@@ -29,6 +29,13 @@ Partial Public Class CMControl
         f.ShowAndReturn(inNFS)
     End Sub
 
+    ''' <summary>The rights of the role on templates (saving them needs the templates' rights model).</summary>
+    Public Shared Sub RoleAuth(ByVal roleId As Integer, ByVal roleName As String)
+        Dim aci As cBOAci = Nothing, rtIds As String = "", rtNames As String = ""
+        Dim f As New frmDgn_RoleAuthBatch
+        f.Text = roleName
+        f.ShowAndReturn(roleId, aci, rtIds, rtNames)
+    End Sub
 End Class
 
 Partial Public Class CesControl

@@ -19,7 +19,7 @@ Partial Public Class frmAdm_SysOption
     Private WithEvents chkSms As MetroFramework.Controls.MetroCheckBox
     Private WithEvents SSTab1 As System.Windows.Forms.TabControl
 
-    Private Sub frmAdm_SysOption_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmAdm_SysOption_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
             ' Shown by default; hidden again further down when the feature level is 0 or below.
             chkFinger.Visible = True

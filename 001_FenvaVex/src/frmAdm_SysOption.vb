@@ -39,8 +39,7 @@ Partial Public Class frmAdm_SysOption
     Private m_oESSyncLdap As ESSyncLdap
 #Region " Form Control Event Handlers. "
 
-    Private Sub chkAttLimit_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub chkAttLimit_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAttLimit.CheckedChanged
         On Error Resume Next
 
         txtAttLimit.Enabled = chkAttLimit.Checked
@@ -54,8 +53,7 @@ Partial Public Class frmAdm_SysOption
 
     End Sub
 
-    Private Sub chkLD_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub chkLD_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkLD.CheckedChanged
         Dim oChecked As Boolean = chkLD.Checked
 
         txtLDHost.Enabled = oChecked
@@ -73,11 +71,11 @@ Partial Public Class frmAdm_SysOption
         End If
     End Sub
 
-    Private Sub chkRegUser_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkRegUser_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRegUser.CheckedChanged
         cmdOpt.Enabled = chkRegUser.Checked
     End Sub
 
-    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -87,7 +85,7 @@ Partial Public Class frmAdm_SysOption
     ''' directory sync schedule. Each later step runs only if the earlier ones did not throw, so a
     ''' failure midway leaves the earlier settings already stored.
     ''' </summary>
-    Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
         Dim oHomeRepo As ESHomeRepo
         Dim oESSyncLdapRepo As ESSyncLdapRepo
         Dim oESSheetPropRepo As ESSheetPropRepo
@@ -314,7 +312,7 @@ Partial Public Class frmAdm_SysOption
 #End Region
 
 #Region "外部客户选项"
-    Private Sub cmdOpt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdOpt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOpt.Click
     End Sub
 #End Region
 

@@ -29,7 +29,7 @@ Partial Public Class uo_SM
         For Each row As DataGridViewRow In Me.grd.SelectedRows
             Call AppItemToList(CStr(row.Cells(1).Value), sItem)
         Next
-        If Not EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), sItem), ErrorControl.QuestionStyle()).Equals(Windows.Forms.DialogResult.Yes) Then
+        If Not EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), sItem), ErrorControl.QuestionStyle()).Equals(Windows.Forms.DialogResult.Yes) Then
             Exit Sub
         End If
         Dim o As New ESAFPlanRepo
@@ -112,7 +112,7 @@ Partial Public Class uo_SM
         ' When the department properties cannot be read, error 50001 is raised so that it is shown
         ' by the handler at L0.
         If Not GetDeptProp_(no, key, bNew, lbl, lType) Then
-            Err.Raise(50001, "", GetErrMsg(ResourceControl.LoadResString(CStr(50001)), ""))
+            Err.Raise(50001, "", ErrorControl.GetErrMsg(ResourceControl.LoadResString(CStr(50001)), ""))
         End If
         Call EditDept(no, lbl, bNew, lType)
 
@@ -400,7 +400,7 @@ L0:
 
         On Error GoTo L1
 
-        If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.No) Then Exit Sub
+        If EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.No) Then Exit Sub
 
         oFolder = New NFSFolderRepo
         oFolder.Connect(g_newConnState)
@@ -427,7 +427,7 @@ L0:
                 cFolders = Nothing
                 Exit Sub
             End If
-            If MsgBox(GetErrMsg(ResourceControl.LoadResString(CStr(50232)), name), vbYesNo, ResourceControl.LoadResString(CStr(14))) = MsgBoxResult.No Then
+            If MsgBox(ErrorControl.GetErrMsg(ResourceControl.LoadResString(CStr(50232)), name), vbYesNo, ResourceControl.LoadResString(CStr(14))) = MsgBoxResult.No Then
                 Exit Sub
             End If
         End If
@@ -473,7 +473,7 @@ L1:
 
         On Error GoTo L1
 
-        If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.Yes) Then
+        If EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.Yes) Then
             oDept.Connect(g_newConnState)
 
             aID = Split(key, ",")
@@ -528,7 +528,7 @@ L1:
         On Error GoTo L0
 
         dbtDeletButton = MessageBoxButtons.YesNo
-        If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), dbtDeletButton, ResourceControl.LoadResString("R0000", "CAD服务器")).Equals(Windows.Forms.DialogResult.Yes) Then
+        If EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), dbtDeletButton, ResourceControl.LoadResString("R0000", "CAD服务器")).Equals(Windows.Forms.DialogResult.Yes) Then
 
             If Me.grd.CurrentRowIndex >= 0 Then
                 ' The delete key is in column 2, while the prompt shows the column 1 value the
@@ -574,7 +574,7 @@ L0:
             ' ClearSent removes every mail in this state for the current application, not only the
             ' rows shown or selected.
             If oMailQ.ClearSent(g_newConnState.loginInfo.appId, state) Then
-                EchoMsg(GetErrMsg(ResourceControl.LoadResString("R5524", "操作成功！"), g_newConnState.db))
+                EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R5524", "操作成功！"), g_newConnState.db))
                 Me.RefreshGrid()
             Else
                 Err.Raise(oMailQ.ErrNumber, , oMailQ.ErrDescription)
@@ -596,7 +596,7 @@ L0:
         If sKey = "" Then
             '不做任何操作
         ElseIf sDel = "" Then
-            Call EchoMsg(GetErrMsg(ResourceControl.LoadResString(CStr(50182)), sKey), False)
+            Call EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString(CStr(50182)), sKey), False)
         Else
             s = ""
             aID = Split(sKey, ",")
@@ -611,7 +611,7 @@ L0:
             If s = "" Then
                 '不做任何操作
             Else
-                Call EchoMsg(GetErrMsg(ResourceControl.LoadResString(CStr(50182)), s), False)
+                Call EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString(CStr(50182)), s), False)
             End If
         End If
     End Sub
@@ -632,7 +632,7 @@ L0:
         ' The connection is opened before the prompt, so it is also opened when the user declines.
         Call oRole.Connect(g_newConnState)
 
-        If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.Yes) Then
+        If EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R57741", "确定要删除 @ ?"), name), ErrorControl.QuestionStyle()).Equals(DialogResult.Yes) Then
             Dim aId() As String
 
             aId = Split(key, ",")
@@ -693,7 +693,7 @@ L2:
         If sItem = "" Then
             '不做任何操作
         Else
-            Call EchoMsg(GetErrMsg(ResourceControl.LoadResString(CStr(lNumber)), sItem), False)
+            Call EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString(CStr(lNumber)), sItem), False)
         End If
     End Sub
 

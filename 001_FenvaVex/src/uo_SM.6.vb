@@ -31,7 +31,7 @@ Partial Public Class uo_SM
 
         ' Only an explicit No cancels. The whole comma-separated key is deleted after this one
         ' confirmation.
-        If EchoMsg(GetErrMsg(LoadResString("R57741", "确定要删除 @ ?"), name), QuestionStyle).Equals(Windows.Forms.DialogResult.No) Then Exit Sub
+        If EchoMsg(ErrorControl.GetErrMsg(LoadResString("R57741", "确定要删除 @ ?"), name), QuestionStyle).Equals(Windows.Forms.DialogResult.No) Then Exit Sub
 
         tmpArr = Split(key, ",")
         oRoleGrp.Connect(g_newConnState)
@@ -82,7 +82,7 @@ Err_:
         If UBound(strArr) = 0 Then
 
             If String.IsNullOrEmpty(warnInfo) Then
-                warnInfo = GetErrMsg(LoadResString("R57741", "确定要删除 @ ?"), name)
+                warnInfo = ErrorControl.GetErrMsg(LoadResString("R57741", "确定要删除 @ ?"), name)
             End If
 
             '单个用户删除
@@ -94,7 +94,7 @@ Err_:
             End If
         Else
             If String.IsNullOrEmpty(warnInfo) Then
-                warnInfo = GetErrMsg(LoadResString("R57747", "确实要删除选中的 @ 个用户?"), UBound(strArr) + 1)
+                warnInfo = ErrorControl.GetErrMsg(LoadResString("R57747", "确实要删除选中的 @ 个用户?"), UBound(strArr) + 1)
             End If
             '多个用户删除
             If EchoMsg(warnInfo, QuestionStyle).Equals(Windows.Forms.DialogResult.Yes) Then
@@ -104,7 +104,7 @@ Err_:
                     Err.Raise(oUsers.ErrNumber, , oUsers.ErrDescription)
                 Else
                     If strWarn <> "" Then
-                        EchoMsg(GetErrMsg(LoadResString("R50205"), strWarn), False)
+                        EchoMsg(ErrorControl.GetErrMsg(LoadResString("R50205"), strWarn), False)
                     End If
                 End If
 

@@ -167,7 +167,7 @@ Partial Public Class uo_SM
                 If grd.Checked(i) Then AppItemToList(grd.Text(i, 1), ids)
             Next
             If ids = "" Then Exit Sub
-            If EchoMsg(GetErrMsg(LoadResString("R57741", "确定要删除 @ ?"), ids), QuestionStyle) <> DialogResult.Yes Then Exit Sub
+            If EchoMsg(ErrorControl.GetErrMsg(LoadResString("R57741", "确定要删除 @ ?"), ids), QuestionStyle) <> DialogResult.Yes Then Exit Sub
             Dim st As CESTypeConnState = g_newConnState
             st.db = "ESSystem"
             Dim q As New ESSmsQ
@@ -199,7 +199,7 @@ Partial Public Class uo_SM
         If Not repo.HandoverDesign(userId, CInt(ids)) Then
             EchoError(repo.ErrNumber, repo.ErrDescription, Me.Parent.Text)
         Else
-            EchoMsg(GetErrMsg(LoadResString("R50163", "已移交给 @"), names))
+            EchoMsg(ErrorControl.GetErrMsg(LoadResString("R50163", "已移交给 @"), names))
         End If
     End Sub
 

@@ -205,6 +205,67 @@ public class ESHome
     public bool UseFingerPrint;
     public bool UseSms;
     public bool UseSmtp;
+    public bool ResetPwd;
+    public bool HasAppTitle;
+    public string AppWindowCaption = "";
+    public string AppBackgroundImage = "";
+    /// <summary>The largest attachment: a number and its unit ("10MB"); "" no limit.</summary>
+    public string AttLimit = "";
+    public bool DirectSql;
+    public bool EnableUserAutoTask;
+    public bool HideEditbox;
+    public bool HideGridline;
+    public bool HideHead;
+    public CESEnum_MenuStyle MenuStyle;
+    public bool NFSMenuEnable = true;
+    public bool Security;
+    /// <summary>Minutes an SMS verification code stays valid.</summary>
+    public int SmsValidPeriod = 5;
+    public string TencentCloudId = "";
+    public string TencentCloudKey = "";
+    public bool WfConExec;
+    /// <summary>The look of editable and locked cells (an XML of cellstyle elements).</summary>
+    public string WorkSectionPromptStyle = "";
+    /// <summary>The directory server users sign in with (LDAP).</summary>
+    public bool LDEnable;
+    public string LDHost = "";
+    public short LDPort;
+    public string LDBaseDN = "";
+    public string LDBindDN = "";
+    public string LDPasswd = "";
+    public bool LDUidFirst;
+    public string LDLoginNameProp = "cn";
+    public string LDFilter = "";
+    public CESType_UiOption UiOption = new CESType_UiOption();
+}
+
+public enum CESEnum_MenuStyle
+{
+    cstStyleExplorer = 0,
+    cstStyleXP = 1,
+    emsPercision = cstStyleExplorer,
+    emsEasyUse = cstStyleXP
+}
+
+/// <summary>What a home page panel shows.</summary>
+public enum CESEnum_UserContentType
+{
+    ctNone = 0,
+    ctObject = 1,
+    ctUrl = 2,
+    ctWcm = 3
+}
+
+/// <summary>The users' home page: the main panel and the assistant one (kept as JSON in ES_Home.UiOption).</summary>
+public class CESType_UiOption
+{
+    public string PrimaryTitle = "";
+    public CESEnum_UserContentType PrimaryContentType;
+    public string PrimaryContent = "";
+    public bool AdminDisplayAssistant;
+    public string AssistantTitle = "";
+    public CESEnum_UserContentType AssistantContentType;
+    public string AssistantContent = "";
 }
 
 /// <summary>

@@ -156,6 +156,13 @@ public class ESUserAddPropSettings : List<ESUserAddPropSetting>
 
 public class ESUserAddPropSettingRepo : ESRepoBase
 {
+    public ESUserAddPropSettings GetAll(ref int count)
+    {
+        ESUserAddPropSettings l = GetAll();
+        count = l == null ? 0 : l.Count;
+        return l;
+    }
+
     public ESUserAddPropSettings GetAll()
     {
         try
@@ -216,6 +223,19 @@ public class ESSignatureRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    /// <summary>The first signature of each of the users (ids, comma-separated), by user.</summary>
+    public Dictionary<int, ESSignature> GetUserSign(string userIds)
+    {
+        Dictionary<int, ESSignature> d = new Dictionary<int, ESSignature>();
+        foreach (string id in (userIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+        {
+            ESSignatures l = GetUserSign(Convert.ToInt32(id));
+            if (l == null) return null;
+            if (l.Count > 0) d[l[0].UserId] = l[0];
+        }
+        return d;
     }
 
     /// <summary>Stores the signature with the image of its file; id: the new signature's.</summary>
@@ -326,5 +346,192 @@ public class ESAFPlanRepo : ESTaskRepo
     public bool DeleteById(int planId)
     {
         return _Exec("delete from ESSystem.ES_AFPlan where PlanId=?", ESUserRepo.Pars("PlanId", ESDataTypes.ESDtInt4, planId));
+    }
+}
+
+/// <summary>The kinds of scheduled task: syncing the users (and departments) from the directory server.</summary>
+public enum CESEnum_AutoTaskType
+{
+    cstAutoTaskSyncLdap = 1,
+    cstAutoTaskSyncLdapDept = 2,
+    budSyncLdapDept = cstAutoTaskSyncLdapDept
+}
+
+/// <summary>When an application syncs its users from the directory server (ESSystem.ES_SyncLdap).</summary>
+public class ESSyncLdap
+{
+    public int Id;
+    public int AppId;
+    public CESEnum_AutoTaskType TaskType = CESEnum_AutoTaskType.cstAutoTaskSyncLdap;
+    public ESSchedule Schedule = new ESSchedule();
+}
+
+public class ESSyncLdapRepo : ESRepoBase
+{
+    /// <summary>The sync task of the application; one with Id 0 when it has none.</summary>
+    public ESSyncLdap GetOne(int appId)
+    {
+        ESSyncLdap x = new ESSyncLdap { AppId = appId };
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select Id,TaskType,Schedule from ESSystem.ES_SyncLdap where AppId=?", ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, appId)))
+            {
+                if (rs.eof) return x;
+                x.Id = rs.get_fieldsInt("Id");
+                x.TaskType = (CESEnum_AutoTaskType)rs.get_fieldsInt("TaskType");
+                x.Schedule = Newtonsoft.Json.JsonConvert.DeserializeObject<ESSchedule>(rs.get_fieldsText("Schedule"));
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+        }
+        return x;
+    }
+
+    public bool Save(ESSyncLdap x)
+    {
+        string sch = Newtonsoft.Json.JsonConvert.SerializeObject(x.Schedule);
+        if (x.Schedule.Description == "")
+        {
+            SetErr(x.Schedule.ErrDescription, -1, CESEnum_ErrType.Customed);
+            return false;
+        }
+        if (!_Exec("replace into ESSystem.ES_SyncLdap (AppId,TaskType,Schedule) values (?,?,?)", ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, x.AppId,
+            "TaskType", ESDataTypes.ESDtInt4, (int)x.TaskType, "Schedule", ESDataTypes.ESDtString, sch))) return false;
+        x.Id = GetOne(x.AppId).Id;
+        return true;
+    }
+
+    public bool Delete(int id)
+    {
+        return _Exec("delete from ESSystem.ES_SyncLdap where Id=?", ESUserRepo.Pars("Id", ESDataTypes.ESDtInt4, id));
+    }
+}
+
+/// <summary>The properties of a template's sheet (ES_SheetProp): its watermark; RtId "" the application's.</summary>
+public class ESSheetPropRepo : ESRepoBase
+{
+    public ESWaterMarking GetWaterMarking(string rtId, int sheetId)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select WaterMarking from ES_SheetProp where RtId=? and SheetId=?",
+                ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId ?? "", "SheetId", ESDataTypes.ESDtInt4, sheetId)))
+            {
+                if (rs.eof) return null;
+                System.Xml.XmlDocument doc = new System.Xml.XmlDocument();
+                doc.LoadXml(rs.get_fieldsText("WaterMarking"));
+                ESWaterMarking w = new ESWaterMarking { RtId = rtId ?? "", SheetId = sheetId };
+                w.FromXml(doc.DocumentElement, true);
+                return w;
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    public bool SaveWaterMarking(ESWaterMarking w)
+    {
+        return _Exec("replace into ES_SheetProp (RtId,SheetId,WaterMarking) values (?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, w.RtId ?? "",
+            "SheetId", ESDataTypes.ESDtInt4, w.SheetId, "WaterMarking", ESDataTypes.ESDtString, w.ToXml()));
+    }
+
+    public bool DeleteWaterMarking(string rtId, int sheetId)
+    {
+        return _Exec("delete from ES_SheetProp where RtId=? and SheetId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId ?? "", "SheetId", ESDataTypes.ESDtInt4, sheetId));
+    }
+}
+
+/// <summary>What a file store folder is registered for.</summary>
+public enum CES_NFSUseFor
+{
+    CES_NFSUseForRec = 0,
+    CES_NFSUseForAttach = 1
+}
+
+/// <summary>A file store server (ES_NFSServer): the Windows account its folders are reached with.</summary>
+public class cNFSServer
+{
+    public int ServerID;
+    public string ServerName = "";
+    public string IP = "";
+    public int Port;
+    public string WinUser = "";
+    public string WinUserPwd = "";
+
+    /// <summary>The password as stored: protected for this machine (DPAPI), base64.</summary>
+    public string EncrpytWinUserPwd(string pwd)
+    {
+        return Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(pwd ?? ""), null,
+            System.Security.Cryptography.DataProtectionScope.LocalMachine));
+    }
+}
+
+public class cNFSServers : List<cNFSServer>
+{
+}
+
+public class NFSServerRepo : ESRepoBase
+{
+    private const string cstSql = "select ServerID,ServerName,IP,Port,WinUser,WinUserPwd from ES_NFSServer";
+
+    public cNFSServers GetAll()
+    {
+        try
+        {
+            cNFSServers l = new cNFSServers();
+            using (IESRecordset rs = m_oDba.ExecQuery(cstSql + " order by ServerName"))
+                for (; !rs.eof; rs.MoveNext()) l.Add(ESModelRow.Fill(new cNFSServer(), rs));
+            return l;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>The server named name; a new one (ServerID 0) of that name when there is none.</summary>
+    public cNFSServer GetOne(string name)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery(cstSql + " where ServerName=?", ESUserRepo.Pars("ServerName", ESDataTypes.ESDtString, name ?? "")))
+                return rs.eof ? new cNFSServer { ServerName = name ?? "" } : ESModelRow.Fill(new cNFSServer(), rs);
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>Adds (ServerID 0; it is set) or updates a server; its name must be given.</summary>
+    public bool Save(cNFSServer s)
+    {
+        if (string.IsNullOrEmpty(s.ServerName))
+        {
+            SetErr("服务器名称不能为空", -1, CESEnum_ErrType.Customed);
+            return false;
+        }
+        if (s.ServerID == 0)
+        {
+            if (!_Exec("insert into ES_NFSServer (ServerName) values (?)", ESUserRepo.Pars("ServerName", ESDataTypes.ESDtString, s.ServerName))) return false;
+            s.ServerID = GetOne(s.ServerName).ServerID;
+        }
+        return _Exec("update ES_NFSServer set ServerName=?,IP=?,Port=?,WinUser=?,WinUserPwd=? where ServerID=?", ESUserRepo.Pars("ServerName", ESDataTypes.ESDtString, s.ServerName,
+            "IP", ESDataTypes.ESDtString, s.IP ?? "", "Port", ESDataTypes.ESDtInt4, s.Port, "WinUser", ESDataTypes.ESDtString, s.WinUser ?? "",
+            "WinUserPwd", ESDataTypes.ESDtString, s.WinUserPwd ?? "", "ServerID", ESDataTypes.ESDtInt4, s.ServerID));
+    }
+
+    /// <summary>The Windows password (as stored) of every server and its folders.</summary>
+    public bool UpdatePwd(string storedPwd)
+    {
+        cESParams ps = ESUserRepo.Pars("WinUserPwd", ESDataTypes.ESDtString, storedPwd ?? "");
+        return _Exec("update ES_NFSServer set WinUserPwd=?", ps) && _Exec("update ES_NFSFolder set WinUserPwd=?", ps);
     }
 }

@@ -12,6 +12,12 @@ public class ESSysSettingRepo : ESRepoBase
         base.Connect(st, "ESSystem", "");
     }
 
+    /// <summary>Whether users may reset a forgotten password (for every application).</summary>
+    public bool ResetPwd(bool enabled)
+    {
+        return _Exec("update ES_SysSetting set ResetPwd=? where Id=1", ESUserRepo.Pars("ResetPwd", ESDataTypes.ESDtInt4, enabled ? 1 : 0));
+    }
+
     public cESSysSetting GetOption(bool full)
     {
         try

@@ -90,6 +90,12 @@ public class NFSFolderRepo : ESRepoBase
         return true;
     }
 
+    /// <summary>Makes the folder the one default attachment space.</summary>
+    public bool SetDefault(int folderId)
+    {
+        return _Exec("update ES_NFSFolder set DftAttSpace=case when FolderId=? then 1 else 0 end", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
+    }
+
     public bool Delete(int folderId)
     {
         return _Exec("delete from ES_NFSFolder where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
