@@ -60,6 +60,17 @@ Partial Public Class CMControl
         Return New frmDgn_LogFilter().ShowAndReturn(filter)
     End Function
 
+    ''' <summary>Hands the records the user made over to another user, chosen here.</summary>
+    Public Shared Function HandOverJob(ByVal userId As String, ByVal userName As String) As Boolean
+        Dim ids As String = "", names As String = ""
+        If Not PubSelectFunc.SelectUsers(ids, names, , , , "", 0, userId, False) OrElse ids = "" Then Return False
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState, "", "")
+        If repo.HandOverJob(CInt(userId), CInt(ids)) Then Return True
+        EchoError(repo.ErrNumber, repo.ErrDescription, userName)
+        Return False
+    End Function
+
     ''' <summary>A data-delete task new (name "") or named name.</summary>
     Public Shared Function EditDelTaskData(ByVal name As String) As Boolean
         Return New frmAdm_DelTask().ShowAndReturn(name) = DialogResult.OK

@@ -387,6 +387,12 @@ public partial class ESUserRepo
         return true;
     }
 
+    /// <summary>Makes toId the owner of the records fromId made.</summary>
+    public bool HandOverJob(int fromId, int toId)
+    {
+        return _Exec("update ES_RepCase set CreUid=? where CreUid=?", Pars("To", ESDataTypes.ESDtInt4, toId, "From", ESDataTypes.ESDtInt4, fromId));
+    }
+
     /// <summary>Makes toId the designer of the templates fromId designs.</summary>
     public bool HandoverDesign(int fromId, int toId)
     {
