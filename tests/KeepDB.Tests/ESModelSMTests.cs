@@ -65,3 +65,25 @@ public class ESModelSMTests : IDisposable
         Assert.Equal(0, m_oUsers.GetOne(u1.Id).AccState);
     }
 }
+
+[Collection("db")]
+public class ESLoginLogTests
+{
+    [Fact]
+    public void TheSignInLogListsTheSessionsOfTheUsersAndDays()
+    {
+        ESSessionRepo s = new ESSessionRepo();
+        s.Connect(Db.State());
+        string sesId = s.Add(1, 1, "PC-T", "10.0.0.9");
+        ESLoginLogRepo r = new ESLoginLogRepo();
+        r.Connect(Db.State());
+        int n = 0;
+        CESType_FilterLoginLog f = new CESType_FilterLoginLog { startDate = DateTime.Today, endDate = DateTime.Today, userIds = "1" };
+        using (IESRecordset rs = r.GetAll(f, ref n))
+            Assert.Equal("PC-T", rs.get_fieldsText("Computer"));
+        f.startDate = f.endDate = DateTime.Today.AddDays(-400);
+        using (IESRecordset rs = r.GetAll(f, ref n))
+            Assert.True(rs.eof);
+        Db.Exec(Db.Dba(), "delete from ES_Session where SesId='" + sesId + "'");
+    }
+}

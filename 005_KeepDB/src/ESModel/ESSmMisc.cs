@@ -535,3 +535,43 @@ public class NFSServerRepo : ESRepoBase
         return _Exec("update ES_NFSServer set WinUserPwd=?", ps) && _Exec("update ES_NFSFolder set WinUserPwd=?", ps);
     }
 }
+
+/// <summary>Which requests to the Web API to list: the days and words of the address or the caller.</summary>
+public class CESType_FilterWebApiRequestLog
+{
+    public DateTime startDate = new DateTime(1900, 1, 1);
+    public DateTime endDate = new DateTime(1900, 1, 1);
+    public string likeStr = "";
+}
+
+/// <summary>The requests the application's Web API received (ES_WebApiRequestLog).</summary>
+public class ESWebApiRequestLogRepo : ESRepoBase
+{
+    /// <summary>A page (pageSize 0: all) of the requests, newest first unless sorted by sort.</summary>
+    public IESRecordset GetAll(CESType_FilterWebApiRequestLog f, ref int total, int pageSize, int pageIndex, string sort, System.Windows.Forms.SortOrder order)
+    {
+        DateTime none = new DateTime(1900, 1, 1);
+        string where = " where (?=0 or ReqTime>=?) and (?=0 or ReqTime<?) and (?='' or Url like ? or ClientIp like ?)";
+        Func<cESParams> ps = () => ESUserRepo.Pars("a", ESDataTypes.ESDtInt4, f.startDate > none ? 1 : 0, "b", ESDataTypes.esDateTime, f.startDate.Date,
+            "c", ESDataTypes.ESDtInt4, f.endDate > none ? 1 : 0, "d", ESDataTypes.esDateTime, f.endDate.Date.AddDays(1),
+            "e", ESDataTypes.ESDtString, f.likeStr ?? "", "f", ESDataTypes.ESDtString, "%" + f.likeStr + "%", "g", ESDataTypes.ESDtString, "%" + f.likeStr + "%");
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) as n from ES_WebApiRequestLog" + where, ps()))
+                total = rs.get_fieldsInt("n");
+            string by = string.IsNullOrEmpty(sort) ? "ReqTime desc" : "[" + sort.Replace("]", "") + "]" + (order == System.Windows.Forms.SortOrder.Descending ? " desc" : "");
+            string page = pageSize > 0 ? " limit " + pageSize + " offset " + pageSize * Math.Max(pageIndex - 1, 0) : "";
+            return m_oDba.ExecQuery("select LogId,ReqTime,ClientIp,Method,Url,RespCode,ReqBody,RespBody from ES_WebApiRequestLog" + where + " order by " + by + page, ps());
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    public bool ClearLog()
+    {
+        return _Exec("delete from ES_WebApiRequestLog", null);
+    }
+}
