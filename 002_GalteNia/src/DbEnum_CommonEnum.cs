@@ -496,7 +496,9 @@ public enum CESEnum_AclType//ok
     DownLoadFile, 
     DownLoadFolder, 
     UpLoadFile, 
-    UpLoadFolder
+    UpLoadFolder,
+    // the add-in's names for them
+    DownFile = DownLoadFile, DownFolder = DownLoadFolder, writeFile = UpLoadFile, createFile = UpLoadFolder
 }
 
 

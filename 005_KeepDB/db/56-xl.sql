@@ -34,3 +34,9 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_URecent (
     UseTime DATETIME NOT NULL,
     PRIMARY KEY (UserId, RecType, ObjId)
 );
+
+-- The print settings of a template's sheets (XlTmpBook.SavePrintProp, modPrint's XML).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpPrintProp (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    PropXml TEXT NOT NULL
+);

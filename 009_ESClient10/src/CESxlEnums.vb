@@ -71,3 +71,23 @@ Public Enum CESxlEnum_ctlType
     CTRL_TYPE_SIGN = 13
     CTRL_TYPE_OCR = 14
 End Enum
+
+''' <summary>The add-in's other names of field control types (CESxlEnum_ctlType's values) and a button field.</summary>
+Public Enum CESEnum_CtrlType
+    tmpPic = CESxlEnum_ctlType.ctlPicture
+End Enum
+
+Public Enum CESEnum_CtlType
+    BB_CTRLTYPE_SIGN = CESxlEnum_ctlType.CTRL_TYPE_SIGN
+End Enum
+
+Public Enum CESEnum_CellType
+    Btn = 15
+End Enum
+
+''' <summary>What the add-in runs in (AppInstance.Host): Excel, WPS, or the mobile client.</summary>
+Public Enum CESEnum_AppHost
+    AppHostExcel = 0
+    AppHostWps = 1
+    AppHostMobile = 2
+End Enum

@@ -49,6 +49,9 @@ Public Class XlField
     Public isSignature As Boolean
     Public InputFingerPrint As Boolean
     Public FileSizeLimit As Integer
+    ''' <summary>The extensions a link field takes ("pdf,docx"; "": any) and a date field's format.</summary>
+    Public FileExt As String = ""
+    Public TimeFmt As String = ""
     Public AutoCompress As Boolean
 
     ' Link to another template or a web page.

@@ -113,42 +113,39 @@ Public Class XlTmpBook
         TmpActions = g_oXlMain.LoadTmpActions()
     End Sub
     ''' <summary>
-    ''' The print properties of the template's sheets: &lt;RT&gt;&lt;Sheet sh="index"&gt; with a
-    ''' &lt;P n="name" v="value"/&gt; a property, as saved with the template, else from each sheet's
-    ''' page setup (orientation, margins left|top|right|bottom, paper size).
+    ''' The print properties of the template's sheets (modPrint's form), as saved with the template,
+    ''' else from each sheet's page setup (orientation, left and right margins, paper size).
     ''' </summary>
-    Public Function Tmp_refreshPrintProp() As Xml.XmlNode
+    Public Function Tmp_refreshPrintProp() As Xml.XmlElement
         Dim doc As New Xml.XmlDocument
         Dim saved As String = ReadPrintProp()
         If saved <> "" Then
             doc.LoadXml(saved)
-            Return doc
+            Return doc.DocumentElement
         End If
-        Dim rt As Xml.XmlElement = doc.AppendChild(doc.CreateElement("RT"))
+        Dim root As Xml.XmlElement = doc.AppendChild(doc.CreateElement("PrintProp"))
         For Each sh As Microsoft.Office.Interop.Excel.Worksheet In modAddin.m_oXl.Workbooks.Item(FileName).Worksheets
-            Dim e As Xml.XmlElement = rt.AppendChild(doc.CreateElement("Sheet"))
-            e.SetAttribute("sh", CStr(sh.Index))
             With sh.PageSetup
-                Dim props As String() = {"Orientation", CStr(.Orientation), "Margin", .LeftMargin & "|" & .TopMargin & "|" & .RightMargin & "|" & .BottomMargin, "PaperSize", CStr(.PaperSize)}
-                For i As Integer = 0 To props.Length - 1 Step 2
-                    Dim n As Xml.XmlElement = e.AppendChild(doc.CreateElement("P"))
-                    n.SetAttribute("n", props(i)) : n.SetAttribute("v", props(i + 1))
+                Dim vals() As Object = {.Orientation, .LeftMargin, .RightMargin, .PaperSize}
+                Dim props() As esPropName = {esPropName.ePageOrientation, esPropName.ePageMarginL, esPropName.ePageMarginR, esPropName.ePagePaperSize}
+                For i As Integer = 0 To props.Length - 1
+                    PopulateRTPrintProp(root, New ESSheetProp With {.RtId = RtId, .Sh = sh.Index, .PropName = gaPrintPropName(props(i)), .PropValue1 = CStr(vals(i))})
                 Next
             End With
         Next
-        Return doc
+        Return root
     End Function
 
-    ''' <summary>Saves the print properties with the template (ES_TmpProp, PrintProp).</summary>
+    ''' <summary>Saves the print properties with the template (ES_TmpPrintProp).</summary>
     Public Sub SavePrintProp()
         Dim xml As String = Tmp_refreshPrintProp().OuterXml
         Dim dba As CLDBCommon.IDBAccessor = CLDBCommon.DBHelper.CreateDba(g_newConnState)
         Try
-            Dim sql As String = "delete from ES_TmpProp where RtId=? and PropName='PrintProp'"
+            Dim sql As String = "delete from ES_TmpPrintProp where RtId=?"
             dba.ExecSql(sql, PropPars())
-            sql = "insert into ES_TmpProp (RtId,PropName,PropValue) values (?,'PrintProp',?)"
+            sql = "insert into ES_TmpPrintProp (RtId,PropXml) values (?,?)"
             Dim ps As CLDBCommon.cESParams = PropPars()
-            ps.SetValue(-1, "PropValue", xml, CLDBCommon.ESDataTypes.ESDtString, False)
+            ps.SetValue(-1, "PropXml", xml, CLDBCommon.ESDataTypes.ESDtString, False)
             dba.ExecSql(sql, ps)
         Finally
             dba.Close()
@@ -158,8 +155,8 @@ Public Class XlTmpBook
     Private Function ReadPrintProp() As String
         Dim dba As CLDBCommon.IDBAccessor = CLDBCommon.DBHelper.CreateDba(g_newConnState)
         Try
-            Using rs As CLDBCommon.IESRecordset = dba.ExecQuery("select PropValue from ES_TmpProp where RtId=? and PropName='PrintProp'", PropPars())
-                Return If(rs.eof, "", rs.get_fieldsText("PropValue"))
+            Using rs As CLDBCommon.IESRecordset = dba.ExecQuery("select PropXml from ES_TmpPrintProp where RtId=?", PropPars())
+                Return If(rs.eof, "", rs.get_fieldsText("PropXml"))
             End Using
         Finally
             dba.Close()

@@ -96,6 +96,22 @@ namespace Microsoft.Office.Interop.Excel
         }
 
         public Worksheet Worksheet { get { return m_sh; } }
+
+        /// <summary>The defined name (the sheet's, else the workbook's) that refers to exactly this range; an error when none does.</summary>
+        public object Name
+        {
+            get
+            {
+                foreach (Names ns in new[] { m_sh.Names, m_sh.Parent.Names })
+                    foreach (Name n in ns)
+                    {
+                        Range r;
+                        try { r = n.RefersToRange; } catch (System.Runtime.InteropServices.COMException) { continue; }
+                        if (r.Worksheet.Name == m_sh.Name && r.Row == Row && r.Column == Column && r.LastRow == LastRow && r.LastColumn == LastColumn) return n;
+                    }
+                throw new System.Runtime.InteropServices.COMException("The range has no name.");
+            }
+        }
         public Worksheet Parent { get { return m_sh; } }
         public Application Application { get { return m_sh.Application; } }
         public int Row { get; private set; }

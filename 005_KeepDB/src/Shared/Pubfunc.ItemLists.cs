@@ -27,3 +27,20 @@ public static partial class Pubfunc
         return ret;
     }
 }
+
+public static partial class Pubfunc
+{
+    /// <summary>Ends path with sep unless it ends so already (an empty path stays empty).</summary>
+    public static void AppendPathSplitChar(ref string path, string sep)
+    {
+        if (!string.IsNullOrEmpty(path) && !path.EndsWith(sep)) path += sep;
+    }
+
+    private static readonly string[] s_forbiddenUploads = { ".exe", ".bat", ".cmd", ".com", ".vbs", ".js", ".msi", ".scr", ".ps1", ".dll" };
+
+    /// <summary>Whether file is of a kind that may not be uploaded (programs and scripts).</summary>
+    public static bool IsForbiddonUploadFile(string file)
+    {
+        return System.Array.IndexOf(s_forbiddenUploads, System.IO.Path.GetExtension(file ?? "").ToLowerInvariant()) >= 0;
+    }
+}
