@@ -176,7 +176,8 @@ public enum CESEnum_LogType
     UserOperation = 1,
     ErrorOccur = 2,
     Backup = 3,
-    UserAction = UserOperation
+    UserAction = UserOperation,
+    Caseaction = UserOperation
 }
 //. 日志类型（日志类型)
 

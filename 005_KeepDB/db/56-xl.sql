@@ -40,3 +40,11 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpPrintProp (
     RtId VARCHAR(50) NOT NULL PRIMARY KEY,
     PropXml TEXT NOT NULL
 );
+
+-- The protection of forms' sheets (ESTmpSafeRepo): the password, and whether designers may unprotect.
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSafe (
+    Id INT NOT NULL PRIMARY KEY,
+    Pwd VARCHAR(100) NOT NULL DEFAULT '',
+    AllowUnprotect TINYINT NOT NULL DEFAULT 0
+);
+INSERT IGNORE INTO ESApp.ES_TmpSafe (Id, Pwd) VALUES (1, 'es');

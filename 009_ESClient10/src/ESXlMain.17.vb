@@ -15,6 +15,10 @@ Partial Public Class ESXlMain
     ''' pass it) on Excel's thread: at once when called there or when no thread was captured, else
     ''' waiting for it; with async other than 0 it is queued and the caller goes on.
     ''' </summary>
+    Public Sub Invoke(ByVal d As SendOrPostCallback, ByVal state As Object, ByVal async As Integer)
+        Invoke(CType(d, [Delegate]), state, async)
+    End Sub
+
     Public Sub Invoke(ByVal d As [Delegate], ByVal state As Object, ByVal async As Integer)
         Dim cb As SendOrPostCallback = TryCast(d, SendOrPostCallback)
         If cb Is Nothing Then cb = Sub(s) d.DynamicInvoke()

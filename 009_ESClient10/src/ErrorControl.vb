@@ -211,8 +211,8 @@ Public Class ErrorControl
         End If
         GetErrMsg1 = tmpStr
     End Function
-    Public Shared Sub RaiseError(ByVal errNumber As Integer)
-        RaiseError(errNumber, "")
+    Public Shared Sub RaiseError(ByVal errNumber As Integer, Optional ByVal errSource As String = "", Optional ByVal param As Object = Nothing)
+        RaiseError(errNumber, errSource, New Object() {param})
     End Sub
 
     Public Shared Sub RaiseError(ByVal errNumber As Integer, ByVal errSource As String, ByVal ParamArray params() As Object)

@@ -4,6 +4,38 @@ Imports System.Runtime.InteropServices
 ''' The user32 functions the add-in calls on Excel's window.
 ''' </summary>
 Friend Class NativeMethods
+    ''' <summary>The double-click time, in milliseconds.</summary>
+    Friend Shared ReadOnly Property DbClickTime As Integer
+        Get
+            Return SystemInformation.DoubleClickTime
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Watches the mouse messages of the add-in's own windows between SetHook and Unhook; a click
+    ''' goes to OnMouseClick.
+    ''' </summary>
+    Friend Class MouseHook
+        Implements IMessageFilter
+
+        Protected Sub SetHook()
+            Application.AddMessageFilter(Me)
+        End Sub
+
+        Protected Sub Unhook()
+            Application.RemoveMessageFilter(Me)
+        End Sub
+
+        Protected Overridable Sub OnMouseClick()
+        End Sub
+
+        Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            Const WM_LBUTTONDOWN As Integer = &H201
+            If m.Msg = WM_LBUTTONDOWN Then OnMouseClick()
+            Return False
+        End Function
+    End Class
+
     Friend Enum ShowWindowCommands As Integer
         Normal = 1
         Restore = 9

@@ -203,6 +203,8 @@ public class ESUser
 public class ESHome
 {
     public string AppTitle = "";
+    /// <summary>The account of the OCR service that reads pictures into fields ("": none).</summary>
+    public string TencentCloudId = "", TencentCloudKey = "";
     public bool MultiPwd;
     public bool UseOtpAuth;
     public bool UseBI;

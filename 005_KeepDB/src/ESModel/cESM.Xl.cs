@@ -16,6 +16,8 @@ public class cOpenResult
 public class cSaveResult
 {
     public string nextWiIds = "", nextWiUsers = "", msg = "";
+    /// <summary>Records that must be saved again after a work item went back (comma-separated).</summary>
+    public string ReSaveRcIds = "";
 }
 
 /// <summary>The session's side of the add-in's forms and templates: workbook copies, check-out, records.</summary>

@@ -19,7 +19,10 @@ public enum CESEnum_StdType
     BarCode2d = 9, Barcode_2d = 9, StdBarCode = 9, e2DBarcode = 9, StdType_BarCode = 9, CESEnum_StdType_BarCode = 9, CES_Bcode = 9,
     User = 10, StdUser = 10, CESEnm_StdType_UserInfo = 10, User_Define = 10,
     SubForm = 11, Standard_SubForm = 11, ciSTFormControl = 11, stdFormControl = 11, CESEnum_StdType_FillForm = 11,
-    CES_Ele = 20, CES_Data = 21, CES_Sign = 22, CES_Resource = 23
+    CES_Ele = 20, CES_Data = 21, CES_Sign = 22, CES_Resource = 23,
+    // Fields the system fills and the add-in's other kinds.
+    CreateTime = 30, RegTime = 30, ModTime = 31, SavTime = 31, SysUpdTime = 31, SysUpdOperName = 32, Fstd_EntryCount = 33,
+    att_Relation = 34, stdApproval = 35, stdOCRFld = 36
 }
 
 /// <summary>What a query field's value links to.</summary>

@@ -143,6 +143,7 @@ public class ESRtField
     public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
     public int L;
     public int Rf, Cf, Rt, Ct;  // first row, first column, last row, last column
+    public int SheetId;         // the sheet of its table (es_v_rtfs)
     public string DataRng = "";
     public string DataFormat = "";
     public string TimeFmt = "";

@@ -58,6 +58,8 @@ public class cTmp
     public string ClassFullName = "";
     /// <summary>".id.id." of its class (cBO.ClassPath).</summary>
     public string Path = "";
+    /// <summary>The users who design the template ("id,id"; cTmpRepo.GetDesigners).</summary>
+    public string DesignerIds = "";
     public int FileFormat;
     public int Ver;
     public string CheckOutBy = "";
