@@ -24,7 +24,7 @@ public class ESTableRepoTests
     }
 
     // Create makes the real table from the field definitions and marks it created; a table a
-    // template places can't be deleted.
+    // template places, and a data type a field uses, can't be deleted.
     [Fact]
     public void Create_MakesTheRealTable_DeleteRefusesAPlacedTable()
     {
@@ -53,5 +53,10 @@ public class ESTableRepoTests
         Assert.False(dr.Delete(dr.GetOne("Staff", false).Id));
         Assert.Contains("Staff", dr.ErrDescription);
         Assert.True(dr.CheckDtExist("Staff"));
+
+        ESDataDomainRepo dd = new ESDataDomainRepo();
+        dd.Connect(Db.State());
+        Assert.False(dd.Delete("字符"));
+        Assert.Contains("Staff.StaffName", dd.ErrDescription);
     }
 }

@@ -6,11 +6,13 @@ using CLDBCommon;
 /// </summary>
 public class ESHomeRepo : ESRepoBase
 {
+    public ESHome GetOne(bool full, bool other) { return GetOne(full); }
+
     public ESHome GetOne(bool full)
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select AppTitle,MultiPwd,UseOtpAuth,UseBI,BIUrl,PwdErrLimit,PwdValidDays from ES_Home where Id=1"))
+            using (IESRecordset rs = m_oDba.ExecQuery("select * from ES_Home where Id=1"))
             {
                 if (rs.eof)
                 {
@@ -25,5 +27,10 @@ public class ESHomeRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    public bool SetAppTitle(string title)
+    {
+        return _Exec("update ES_Home set AppTitle=? where Id=1", ESUserRepo.Pars("AppTitle", ESDataTypes.ESDtString, title ?? ""));
     }
 }
