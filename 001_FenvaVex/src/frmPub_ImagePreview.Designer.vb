@@ -1,7 +1,7 @@
 Namespace FenvaVex
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPub_ImagePreview
-    Inherits ESBASE.BaseDialogForm
+    Inherits BaseDialogForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

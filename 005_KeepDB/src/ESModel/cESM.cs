@@ -68,6 +68,34 @@ public class cESM : ESRepoBase
             return false;
         }
     }
+
+    /// <summary>
+    /// Writes the stored picture picNo (ES_Pic) to a file of the temp folder and returns its path;
+    /// "" and the error when there is none.
+    /// </summary>
+    public string picToLocal(string picNo, int n = 0)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select FileName,Data from ES_Pic where PicNo=?", ESUserRepo.Pars("PicNo", ESDataTypes.ESDtString, picNo)))
+            {
+                if (rs.eof)
+                {
+                    SetErr("图片不存在: " + picNo, -1, CESEnum_ErrType.Customed);
+                    return "";
+                }
+                string file = System.IO.Path.Combine(System.IO.Path.GetTempPath(), picNo + System.IO.Path.GetExtension(rs.get_fieldsText("FileName")));
+                System.IO.File.WriteAllBytes(file, (byte[])rs.get_fields("Data"));
+                SetErr("", 0, CESEnum_ErrType.Customed);
+                return file;
+            }
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return "";
+        }
+    }
 }
 
 /// <summary>
@@ -164,34 +192,6 @@ public class cESBannerRepo : ESRepoBase
         {
             SetErr(ex);
             return null;
-        }
-    }
-
-    /// <summary>
-    /// Writes the stored picture picNo (ES_Pic) to a file of the temp folder and returns its path;
-    /// "" and the error when there is none.
-    /// </summary>
-    public string picToLocal(string picNo, int n)
-    {
-        try
-        {
-            using (IESRecordset rs = m_oDba.ExecQuery("select FileName,Data from ES_Pic where PicNo=?", ESUserRepo.Pars("PicNo", ESDataTypes.ESDtString, picNo)))
-            {
-                if (rs.eof)
-                {
-                    SetErr("图片不存在: " + picNo, -1, CESEnum_ErrType.Customed);
-                    return "";
-                }
-                string file = System.IO.Path.Combine(System.IO.Path.GetTempPath(), picNo + System.IO.Path.GetExtension(rs.get_fieldsText("FileName")));
-                System.IO.File.WriteAllBytes(file, (byte[])rs.get_fields("Data"));
-                SetErr("", 0, CESEnum_ErrType.Customed);
-                return file;
-            }
-        }
-        catch (Exception ex)
-        {
-            SetErr(ex);
-            return "";
         }
     }
 }

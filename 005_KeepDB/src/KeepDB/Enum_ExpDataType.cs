@@ -19,5 +19,6 @@ namespace KeepDB
         esDTypeComplex_Char = 10,
         esDTypeFpTmp = 11,
         esDTypeBoolean = 12,
+        esExt_Boolean = esDTypeBoolean,
     }
 }

@@ -1,0 +1,89 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using CLDBCommon;
+
+/// <summary>
+/// Reads a page of a template's records for the workbench: the main table's fields (named by their
+/// alias) with the system columns the grid hides (_rcId, _lstFiller, _lockState ... of ES_RepCase),
+/// limited by the node's data filter (a condition on the table's fields), the search text over the
+/// filter fields, and for work items the items of the task.
+/// </summary>
+public class cGetData : ESRepoBase
+{
+    /// <summary>The template's records; recordAffected gets their number.</summary>
+    public IESRecordset GetData(string rtId, ESRtTables tabs, string tblName, ref int recordAffected, ref string errors, object userOpt,
+        int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
+        SortOrder sortMode, string filterFlds, string other)
+    {
+        return _Page(rtId, tabs, ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", "", null);
+    }
+
+    /// <summary>The records with a work item of the task tId waiting for the user (rtId the template).</summary>
+    public IESRecordset GetData_todo(string rtId, ESRtTables tabs, string tblName, int tId, ref int pageCount, ref string filterFld, object userOpt,
+        int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
+        SortOrder sortMode, string filterFlds)
+    {
+        return _Page(rtId, tabs, ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
+            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char) and w.TId=" + tId + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
+            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,1 as _canReturn", null);
+    }
+
+    /// <summary>The records whose work item of the task tId the user has done.</summary>
+    public IESRecordset GetData_done(string rtId, ESRtTables tabs, string tblName, int tId, ref int pageCount, ref string filterFld, object userOpt,
+        int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
+        SortOrder sortMode, string filterFlds)
+    {
+        return _Page(rtId, tabs, ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
+            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char) and w.TId=" + tId + " and w.State1=2 and w.DoneBy=" + userId,
+            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate", null);
+    }
+
+    /// <summary>The values of the table's first field, each with its number of records (the "..." groups of a node).</summary>
+    public IESRecordset GetGrpTree(ESRtTable tab, int userId, int withFlow, int tId, string other)
+    {
+        try
+        {
+            if (tab.Fields.Count == 0) return new IESRecordset();
+            string f = "t.[" + tab.Fields[0].Name + "]";
+            return m_oDba.ExecQuery("select " + f + " as GrpName,count(*) as Cnt from [" + Real(tab) + "] t group by " + f + " order by " + f);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
+    private static string Real(ESRtTable tab) { return string.IsNullOrEmpty(tab.RealName) ? tab.Name : tab.RealName; }
+
+    private IESRecordset _Page(string rtId, ESRtTables tabs, ref int recordAffected, int pageSize, int pageIndex, string dataFilter,
+        string search, string filterFlds, string sortName, SortOrder sortMode, string join, string sysCols, cESParams unused)
+    {
+        try
+        {
+            ESRtTable tab = tabs[0];
+            List<string> cols = new List<string>();
+            foreach (ESRtField f in tab.Fields) cols.Add("t.[" + f.Name + "] as [" + (f.Alias == "" ? f.Name : f.Alias) + "]");
+            string from = " from [" + Real(tab) + "] t left join ES_RepCase c on c.RcId=cast(t.RcId as char) and c.RtId=@rt" + join.Replace("@rt", "?");
+            cESParams ps = new cESParams();
+            ps.SetValue(-1, "rt", rtId, ESDataTypes.ESDtString);
+            if (join != "") ps.SetValue(-1, "rt2", rtId, ESDataTypes.ESDtString);
+            string where = " where 1=1" + (string.IsNullOrEmpty(dataFilter) ? "" : " and (" + dataFilter + ")");
+            if (!string.IsNullOrEmpty(search))
+            {
+                IEnumerable<ESRtField> sf = tab.Fields.Cast<ESRtField>();
+                if (!string.IsNullOrEmpty(filterFlds)) sf = sf.Where(f => ("," + filterFlds + ",").Contains("," + f.Name + ","));
+                where += " and (" + string.Join(" or ", sf.Select(f => "t.[" + f.Name + "] like ?")) + ")";
+                foreach (ESRtField f in sf) ps.SetValue(-1, "s" + f.Id, "%" + search + "%", ESDataTypes.ESDtString);
+            }
+            from = from.Replace("@rt", "?");
+            object n = null;
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) if (!rs.eof) n = rs.get_fields(0);
+            recordAffected = Convert.ToInt32(n);
+            string order = " order by " + (string.IsNullOrEmpty(sortName) ? "t.RcId" : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
+            string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
+            string sql = "select t.RcId as _rcId,coalesce(c.CreUid,0) as _lstFiller,coalesce(c.LockState,0) as _lockState,coalesce(c.LockDeleteState,0) as _lockDeleteState,"
+                + "1 as _upd,1 as _del,1 as _exp,1 as _prt,1 as _lock,1 as _unlock" + sysCols + "," + string.Join(",", cols) + from + where + order + page;
+            return m_oDba.ExecQuery(sql, ps);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+}
