@@ -73,7 +73,7 @@ public partial class cESM : ESRepoBase
     /// Writes the stored picture picNo (ES_Pic) to a file of the temp folder and returns its path;
     /// "" and the error when there is none.
     /// </summary>
-    public string picToLocal(string picNo, int n)
+    public string picToLocal(string picNo, int n = 0)
     {
         try
         {
@@ -194,5 +194,4 @@ public class cESBannerRepo : ESRepoBase
             return null;
         }
     }
-
 }
