@@ -47,7 +47,7 @@ public class cTmpSheet
 }
 
 /// <summary>A template (ES_Tmp with its ES_Obj row).</summary>
-public class cTmp
+public partial class cTmp
 {
     public int ObjId;
     public string RtId = "";
@@ -74,7 +74,7 @@ public class cTmps : List<cTmp>
 }
 
 /// <summary>The templates (ES_Tmp, ES_Obj type 1, ES_TmpProp, ES_TmpSheet, ES_TmpAcl).</summary>
-public class cTmpRepo : ESListRepoBase
+public partial class cTmpRepo : ESListRepoBase
 {
     private const string cstSel = "select o.ObjId,t.RtId,o.Name,t.TmpNo as RtNo,o.ClassId,t.FileFormat,t.Ver,t.CheckOutBy,t.MbEnable from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.ObjType=1";
 

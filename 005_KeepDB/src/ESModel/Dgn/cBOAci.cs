@@ -1,0 +1,116 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>How far a right to read others' records reaches.</summary>
+public class cBOAdvRead
+{
+    public CESEnum_TmpReadScope ReadScope;
+}
+
+/// <summary>One right on a design object (ES_BOAci): to a role (RoleId), a user (UserId) or everyone
+/// (both 0), in all departments or those of DeptIds; C/U/D/R create, update, delete, read ...</summary>
+public class cBOAci
+{
+    public int Id;
+    public CESEnum_DgnScope AuthBy;
+    public int RoleId;
+    public string RoleName = "";
+    public int UserId;
+    public string UserName = "";
+    public CESEnum_BOAciDeptScope DeptScope;
+    public string DeptIds = "";
+    public string DeptNames = "";
+    public bool C, U, D, R, Prt, CanLock, CanUnlock, SaveLocal, Export, InitData, DeleteDetails, CanWatchWfProc;
+    public cBOAdvRead AdvRead = new cBOAdvRead();
+    public CESEnum_DgnScope enumAuthBy { get { return AuthBy; } set { AuthBy = value; } }
+    /// <summary>The role or user the right is given to.</summary>
+    public int AuthId { get { return RoleId > 0 ? RoleId : UserId; } }
+    public string Name { get { return RoleId > 0 ? RoleName : UserId > 0 ? UserName : "所有人员"; } }
+}
+
+public class cBOAcl : List<cBOAci>
+{
+}
+
+/// <summary>A designer of an object (ES_BODesigner).</summary>
+public class cBODesignAci
+{
+    public int DesignerId;
+    public string DesignerName = "";
+}
+
+public class cBODesignAcl : Dictionary<string, cBODesignAci>
+{
+    public void Add(cBODesignAci aci) { this["K" + aci.DesignerId] = aci; }
+}
+
+public partial class cTmp
+{
+    /// <summary>The rights on the template (cTmpRepo.GetAcl).</summary>
+    public cBOAcl Acl = new cBOAcl();
+    public cBODesignAcl DesignAcl = new cBODesignAcl();
+}
+
+public partial class cTmpRepo
+{
+    private const string cstAci = "select a.Id,a.RoleId,coalesce(r.RoleName,'') as RoleName,a.UserId,coalesce(u.UserName,'') as UserName,a.DeptScope,a.DeptIds,a.DeptNames,"
+        + "a.C,a.U,a.D,a.R,a.Prt,a.CanLock,a.CanUnlock,a.SaveLocal,a.Export,a.InitData,a.DeleteDetails,a.CanWatchWfProc from ES_BOAci a "
+        + "left join ES_Role r on r.RoleId=a.RoleId left join ES_User u on u.UserId=a.UserId where a.ObjId=? order by a.Id";
+
+    /// <summary>Reads the rights and designers of the template named rtName into tmp.</summary>
+    public bool GetAcl(cTmp tmp, string rtName)
+    {
+        if (tmp.ObjId == 0 || tmp.Name != rtName)
+        {
+            cTmps l = GetAll(rtName, 0);
+            if (l == null) return false;
+            if (l.Count == 0) { SetErr("模板不存在", CESEnum_ErrType.Customed); return false; }
+            tmp.ObjId = l[0].ObjId; tmp.RtId = l[0].RtId; tmp.Name = l[0].Name;
+        }
+        cBOAcl acl = _List<cBOAcl, cBOAci>(cstAci, ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId));
+        List<cBODesignAci> d = _List<List<cBODesignAci>, cBODesignAci>("select d.UserId as DesignerId,u.UserName as DesignerName from ES_BODesigner d join ES_User u on u.UserId=d.UserId where d.ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId));
+        if (acl == null || d == null) return false;
+        tmp.Acl = acl;
+        tmp.DesignAcl = new cBODesignAcl();
+        foreach (cBODesignAci x in d) tmp.DesignAcl.Add(x);
+        return true;
+    }
+
+    /// <summary>Writes the template's rights and designers; who may fill it (ES_TmpAcl) follows the rights
+    /// that may create: everyone (0), the users named and the users of the roles named.</summary>
+    public bool SaveAcl(cTmp tmp)
+    {
+        cESParams o = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId);
+        cESParams r = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId);
+        bool intran = false;
+        BeginTrans(ref intran);
+        bool ok = _Exec("delete from ES_BOAci where ObjId=?", o) && _Exec("delete from ES_BODesigner where ObjId=?", o) && _Exec("delete from ES_TmpAcl where RtId=?", r);
+        HashSet<int> fill = new HashSet<int>();
+        foreach (cBOAci a in tmp.Acl)
+        {
+            if (!ok) break;
+            cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "RoleId", ESDataTypes.ESDtInt4, a.RoleId, "UserId", ESDataTypes.ESDtInt4, a.UserId,
+                "DeptScope", ESDataTypes.ESDtInt4, (int)a.DeptScope, "DeptIds", ESDataTypes.ESDtString, a.DeptIds ?? "", "DeptNames", ESDataTypes.ESDtString, a.DeptNames ?? "");
+            foreach (bool b in new[] { a.C, a.U, a.D, a.R, a.Prt, a.CanLock, a.CanUnlock, a.SaveLocal, a.Export, a.InitData, a.DeleteDetails, a.CanWatchWfProc })
+                p.SetValue(-1, "b" + p.count, b ? 1 : 0, ESDataTypes.ESDtInt4, false);
+            ok = _Exec("insert into ES_BOAci (ObjId,RoleId,UserId,DeptScope,DeptIds,DeptNames,C,U,D,R,Prt,CanLock,CanUnlock,SaveLocal,Export,InitData,DeleteDetails,CanWatchWfProc) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", p);
+            if (!ok || !a.C) continue;
+            if (a.RoleId > 0)
+                try
+                {
+                    using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_UserRole where RoleId=?", ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId)))
+                        for (; !rs.eof; rs.MoveNext()) fill.Add(Convert.ToInt32(rs.get_fields(0)));
+                }
+                catch (Exception ex) { SetErr(ex); ok = false; }
+            else fill.Add(a.UserId);
+        }
+        foreach (int u in fill)
+            ok = ok && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "UserId", ESDataTypes.ESDtInt4, u));
+        foreach (cBODesignAci d in tmp.DesignAcl.Values)
+            ok = ok && _Exec("insert into ES_BODesigner (ObjId,UserId) values (?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "UserId", ESDataTypes.ESDtInt4, d.DesignerId));
+        if (ok) ok = CommitTrans(ref intran);
+        EndTrans(intran);
+        return ok;
+    }
+}
