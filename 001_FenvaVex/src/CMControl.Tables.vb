@@ -1,0 +1,13 @@
+Namespace FenvaVex
+' The designer's table, field, data-standard and data-source dialogs, as the designer tree opens them.
+Partial Public Class CMControl
+
+    ''' <summary>Edits the external data source id (0: a new one); True when it was saved, with its id and name.</summary>
+    Public Shared Function EditFDataBase(ByRef id As Integer, ByRef name As String) As Boolean
+        Dim frm As New frmSys_ds
+        EditFDataBase = (frm.ShowAndReturn(id, name) = DialogResult.OK)
+        frm.Dispose()
+    End Function
+
+End Class
+End Namespace
