@@ -1,7 +1,7 @@
 -- The designer's model (area T): the CAD writers' classes (cBOClass, ES_CaxWriterClass), the rights on
 -- design objects (cBOAci, ES_BOAci) and their designers (ES_BODesigner), the views and their classes
 -- (ESDBViewRepo, ES_View, ES_ViewClass), the navigation maps' drawings (ES_Map), the templates' design
--- password (ES_Home.TmpPwd). Seed: a second template class 财务 with the subclass 报销, the rights of
+-- password (ES_TmpSafe of 56-xl.sql). Seed: a second template class 财务 with the subclass 报销, the rights of
 -- the seeded templates (everyone may fill), a view class and a view over Staff.
 CREATE TABLE IF NOT EXISTS ESApp.ES_CaxWriterClass (
     ClassId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -50,8 +50,6 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Map (
     ObjId INT NOT NULL PRIMARY KEY,
     MapXml LONGTEXT NULL
 );
-ALTER TABLE ESApp.ES_Home ADD COLUMN IF NOT EXISTS TmpPwd VARCHAR(100) NOT NULL DEFAULT '',
-    ADD COLUMN IF NOT EXISTS TmpPwdAll TINYINT NOT NULL DEFAULT 0;
 
 INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (2, '财务', 0, 2), (3, '报销', 2, 1);
 INSERT INTO ESApp.ES_BOAci (ObjId, C, U, D, R) SELECT o.ObjId, 1, 1, 1, 1 FROM ESApp.ES_Obj o

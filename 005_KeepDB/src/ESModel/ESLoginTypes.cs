@@ -238,8 +238,6 @@ public class ESHome
     public bool Security;
     /// <summary>Minutes an SMS verification code stays valid.</summary>
     public int SmsValidPeriod = 5;
-    public string TencentCloudId = "";
-    public string TencentCloudKey = "";
     public bool WfConExec;
     /// <summary>The look of editable and locked cells (an XML of cellstyle elements).</summary>
     public string WorkSectionPromptStyle = "";

@@ -15,6 +15,12 @@ public class ESTmpSafeRepo : ESListRepoBase
         return _One<ESTmpSafe>("select AllowUnprotect from ES_TmpSafe where Id=1", null, "没有模板保护设置");
     }
 
+    /// <summary>Sets the sheets' password; forAll: the templates already made take it too.</summary>
+    public bool Save(string pwd, bool forAll)
+    {
+        return _Exec("update ES_TmpSafe set Pwd=?,PwdAll=? where Id=1", ESUserRepo.Pars("Pwd", ESDataTypes.ESDtString, pwd, "PwdAll", ESDataTypes.ESDtInt4, forAll ? 1 : 0));
+    }
+
     /// <summary>The sheets' password for session sesId (a session signed in); false and the error otherwise.</summary>
     public bool GetPwd(string sesId, ref string pwd)
     {

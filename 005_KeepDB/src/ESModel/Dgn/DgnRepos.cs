@@ -121,11 +121,3 @@ public class cESBannerItem
     public string FilterFldName = "";
 }
 
-/// <summary>The password that guards the templates' design (ES_Home.TmpPwd; PwdAll: for all templates).</summary>
-public class ESTmpSafeRepo : ESListRepoBase
-{
-    public bool Save(string pwd, bool forAll)
-    {
-        return _Exec("update ES_Home set TmpPwd=?,TmpPwdAll=? where Id=1", ESUserRepo.Pars("TmpPwd", ESDataTypes.ESDtString, pwd, "TmpPwdAll", ESDataTypes.ESDtInt4, forAll ? 1 : 0));
-    }
-}
