@@ -123,7 +123,7 @@ Public Class StartPathTests
         WithDialogSteps(Sub() CType(menu.Items("Relogin"), ToolStripMenuItem).PerformClick(), LoginWith(cstPwd))
         Assert.True(SessionEnded(firstSes))
         Assert.NotEqual(firstSes, g_newConnState.loginInfo.sesId)
-        Assert.Equal(4, tab.TabCount)
+        Assert.Equal(5, tab.TabCount)
 
         Dim secondSes As String = g_newConnState.loginInfo.sesId
         CType(menu.Items("Logout"), ToolStripMenuItem).PerformClick()
