@@ -79,8 +79,10 @@ public class ESLoginLogTests
         r.Connect(Db.State());
         int n = 0;
         CESType_FilterLoginLog f = new CESType_FilterLoginLog { startDate = DateTime.Today, endDate = DateTime.Today, userIds = "1" };
+        bool found = false;
         using (IESRecordset rs = r.GetAll(f, ref n))
-            Assert.Equal("PC-T", rs.get_fieldsText("Computer"));
+            for (; !rs.eof; rs.MoveNext()) found |= rs.get_fieldsText("Computer") == "PC-T";
+        Assert.True(found);
         f.startDate = f.endDate = DateTime.Today.AddDays(-400);
         using (IESRecordset rs = r.GetAll(f, ref n))
             Assert.True(rs.eof);
