@@ -39,7 +39,6 @@ Module PubSelectFunc
         frm = Nothing
         SelectDept = rtVal
     End Function
-#If PUBSEL_FORMS Then ' frmPub_SelectTree needs the tree standards (ESStdTree) that are not in yet; drop this #If then.
     ''' <summary>
     ''' 2010-6-21 选择节点
     ''' </summary>
@@ -52,7 +51,6 @@ Module PubSelectFunc
         Return False
     End Function
 
-#End If
     ''' <summary>
     ''' Returns "" when the dialog is not confirmed. An empty return can also be confirmed empty
     ''' input, so check isOk to tell the two apart.
