@@ -74,3 +74,27 @@ INSERT IGNORE INTO ESApp.ES_DmDoc (DocId, FolderId, DocName, FileNameUser, Ext, 
 -- A user with an e-mail address and a mobile number for the forgot-password test (password ps123).
 INSERT IGNORE INTO ESApp.ES_User (UserId, UserLogin, UserName, Email, MobilePhone, Pwd, PwdTime) VALUES
     (905, 'pstest', 'PS Test', 'pstest@example.com', '13800000005', SHA2('ps123', 256), NOW());
+
+-- Additional properties: the users' (ES_UserAddPropSetting of 54-sm.sql) get what the settings
+-- dialogs read; a data table's are in ES_AddPropSetting by DtId.
+ALTER TABLE ESApp.ES_UserAddPropSetting
+    ADD COLUMN IF NOT EXISTS No INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS InnerType VARCHAR(50) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS PersonalCanUpd TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS ShowInList TINYINT NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS ESApp.ES_AddPropSetting (
+    Id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    DtId INT NOT NULL,
+    No INT NOT NULL DEFAULT 0,
+    Name VARCHAR(100) NOT NULL,
+    RealName VARCHAR(100) NOT NULL,
+    DataType INT NOT NULL DEFAULT 0,
+    InnerType VARCHAR(50) NOT NULL DEFAULT '',
+    BaseType INT NOT NULL DEFAULT 2,
+    L INT NOT NULL DEFAULT 50,
+    DefaultVal VARCHAR(500) NOT NULL DEFAULT '',
+    StdId INT NOT NULL DEFAULT 0,
+    StdName VARCHAR(200) NOT NULL DEFAULT '',
+    PersonalCanUpd TINYINT NOT NULL DEFAULT 0,
+    ShowInList TINYINT NOT NULL DEFAULT 0
+);

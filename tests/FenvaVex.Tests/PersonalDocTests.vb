@@ -67,10 +67,12 @@ Public Class PersonalDocTests
         repo.Connect(New CESTypeConnState With {.db = "ESApp"})
         Dim code As Func(Of String) = Function() IO.File.ReadAllText(outbox).Split(New String() {"验证码是 "}, StringSplitOptions.None).Last.Substring(0, 6)
         Dim ret As DialogResult
+        Dim before As New List(Of Form)
         WithSteps(Sub() ret = New frmPub_ResetPwd().ShowAndReturn(repo, "pstest"),
                   Function()
                       Dim frm = Open(Of frmPub_ResetPwd)()
                       If frm Is Nothing Then Return False
+                      before.AddRange(Application.OpenForms.Cast(Of Form))
                       Find(Of Control)(frm, "tbVerCode").Text = If(code() = "000000", "111111", "000000")
                       Find(Of Control)(frm, "tbNewPwd").Text = "ps456"
                       Find(Of Control)(frm, "tbRepPwd").Text = "ps456"
@@ -80,7 +82,7 @@ Public Class PersonalDocTests
                   Function()
                       ' The wrong code's message; the dialog stays.
                       For Each f As Form In Application.OpenForms
-                          If Not TypeOf f Is frmPub_ResetPwd Then f.Close() : Return True
+                          If Not before.Contains(f) Then f.Close() : Return True
                       Next
                       Return False
                   End Function,

@@ -114,7 +114,7 @@ Public Class StartPathTests
         Dim frm As New Frm_CAXMain
         frm.Show()
         Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
-        Assert.Equal({"1", "4", "3", "2"}, tab.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
+        Assert.Equal({"1", "4", "3", "2", "6"}, tab.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
         Assert.IsType(Of Uo_Navigation)(tab.TabPages("1").Controls(0))
         Dim menu = CType(frm.Controls.Find("mnuMain", True)(0), MenuStrip)
         Assert.True(CType(menu.Items("ChangeApp"), ToolStripMenuItem).DropDownItems.ContainsKey("App_ESApp"))
@@ -123,7 +123,7 @@ Public Class StartPathTests
         WithDialogSteps(Sub() CType(menu.Items("Relogin"), ToolStripMenuItem).PerformClick(), LoginWith(cstPwd))
         Assert.True(SessionEnded(firstSes))
         Assert.NotEqual(firstSes, g_newConnState.loginInfo.sesId)
-        Assert.Equal(4, tab.TabCount)
+        Assert.Equal(5, tab.TabCount)
 
         Dim secondSes As String = g_newConnState.loginInfo.sesId
         CType(menu.Items("Logout"), ToolStripMenuItem).PerformClick()
