@@ -1,7 +1,7 @@
 -- The ES model's tables and fields (ESDBTableRepo, ESRtTableRepo, ESDBTableWordRepo,
 -- ESDataDomainRepo, ESDataSourceRepo), and the seed: the data types, the user table Staff with
--- four fields (defined, created as the real table ESApp.Staff and placed on sheet 1 of template 1),
--- and the table Supplier, defined but not yet created.
+-- four fields (defined, created as the real table ESApp.Staff and placed on sheet 1 of template 1
+-- of 52-m2.sql), and the table Supplier, defined but not yet created.
 
 use ESApp;
 
@@ -14,6 +14,7 @@ create table if not exists ES_DataDomain (
   DataLen int not null default 0,
   TimeFmt nvarchar(50) not null default '',
   IsIdentity tinyint not null default 0,
+  IsSignature tinyint not null default 0,
   LocType int not null default 0
 );
 

@@ -15,3 +15,38 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAction (
     TriggerLink TINYINT NOT NULL DEFAULT 0,
     PRIMARY KEY (RtId, ObjType, ObjId)
 );
+
+-- Shared editing of forms (ESSysSettingRepo.GetShareDocSetting): off until set; ServerUrl the
+-- WebSocket server, e.g. ws://127.0.0.1:2012/.
+CREATE TABLE IF NOT EXISTS ESSystem.ES_ShareDocSetting (
+    Id INT NOT NULL PRIMARY KEY,
+    UseShareDoc TINYINT NOT NULL DEFAULT 0,
+    ServerUrl VARCHAR(300) NOT NULL DEFAULT ''
+);
+INSERT IGNORE INTO ESSystem.ES_ShareDocSetting (Id) VALUES (1);
+
+-- The templates a user used last (ESUser.RecentFillTmps/RecentDgnTmps; RecType: Enum_URecType).
+CREATE TABLE IF NOT EXISTS ESApp.ES_URecent (
+    UserId INT NOT NULL,
+    RecType INT NOT NULL,
+    ObjId VARCHAR(50) NOT NULL,
+    ObjName VARCHAR(200) NOT NULL DEFAULT '',
+    UseTime DATETIME NOT NULL,
+    PRIMARY KEY (UserId, RecType, ObjId)
+);
+
+-- The print settings of a template's sheets (XlTmpBook.SavePrintProp, modPrint's XML).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpPrintProp (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    PropXml TEXT NOT NULL
+);
+
+-- The protection of forms' sheets (ESTmpSafeRepo): the password, and whether designers may unprotect.
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSafe (
+    Id INT NOT NULL PRIMARY KEY,
+    Pwd VARCHAR(100) NOT NULL DEFAULT '',
+    AllowUnprotect TINYINT NOT NULL DEFAULT 0,
+    PwdAll TINYINT NOT NULL DEFAULT 0
+);
+ALTER TABLE ESApp.ES_TmpSafe ADD COLUMN IF NOT EXISTS PwdAll TINYINT NOT NULL DEFAULT 0;
+INSERT IGNORE INTO ESApp.ES_TmpSafe (Id, Pwd) VALUES (1, 'es');

@@ -3,9 +3,11 @@
 /// </summary>
 public static partial class Pubfunc
 {
-    public static void AppItemToList(string item, ref string itemList, string splitChar = ",", bool ignoreCheckRepeat = false)
+    /// <summary>Adds item to itemList; the list comes back too, as callers also take it as the result.</summary>
+    public static string AppItemToList(string item, ref string itemList, string splitChar = ",", bool ignoreCheckRepeat = false)
     {
         f_appItemToList(item, ref itemList, splitChar, ignoreCheckRepeat);
+        return itemList;
     }
 
     public static void RemoveItemFromList(string item, ref string itemList, string splitChar = ",")
@@ -23,5 +25,22 @@ public static partial class Pubfunc
             foreach (string item in minusSet.Split(new string[] { splitChar }, System.StringSplitOptions.None))
                 f_removeItemFromList(item, ref ret, splitChar);
         return ret;
+    }
+}
+
+public static partial class Pubfunc
+{
+    /// <summary>Ends path with sep unless it ends so already (an empty path stays empty).</summary>
+    public static void AppendPathSplitChar(ref string path, string sep)
+    {
+        if (!string.IsNullOrEmpty(path) && !path.EndsWith(sep)) path += sep;
+    }
+
+    private static readonly string[] s_forbiddenUploads = { ".exe", ".bat", ".cmd", ".com", ".vbs", ".js", ".msi", ".scr", ".ps1", ".dll" };
+
+    /// <summary>Whether file is of a kind that may not be uploaded (programs and scripts).</summary>
+    public static bool IsForbiddonUploadFile(string file)
+    {
+        return System.Array.IndexOf(s_forbiddenUploads, System.IO.Path.GetExtension(file ?? "").ToLowerInvariant()) >= 0;
     }
 }

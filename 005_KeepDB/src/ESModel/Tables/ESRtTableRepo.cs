@@ -10,7 +10,7 @@ using CLDBCommon;
 public class ESRtTableRepo : ESRepoBase
 {
     private const string cstRttCols = "RttId as Id,RtId,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
-    private const string cstRtfCols = "RtfId as Id,RttId,FldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName,NotNullCond as NNCond,NotNullDistinct";
+    private const string cstRtfCols = "RtfId as Id,RttId,SheetId,FldId as BaseFldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName,NotNullCond as NNCond,NotNullDistinct";
 
     /// <summary>Works on the local database db of this machine (the client's local copy).</summary>
     public void ConnectLocal(string db, string key)
@@ -147,11 +147,26 @@ public class ESRtTableRepo : ESRepoBase
         return true;
     }
 
-    /// <summary>Keeps the order of the system fields (comma-separated names) of table t.</summary>
-    public bool UpdateOrd(ESRtTable t, string sysFldOrd)
+    /// <summary>
+    /// Keeps the record order of table t. ordFlds lists up to three "rtfId[:type]" (type 0 when left
+    /// out; the system fields are -1 filldate, -2 lstfilldate, -3 printtime); it is kept in SysFldOrd
+    /// as "slot:type:name" entries, slot and type counted from 1.
+    /// </summary>
+    public bool UpdateOrd(ESRtTable t, string ordFlds)
     {
-        if (!_Exec("update ES_Rtt set SysFldOrd=? where RttId=?", ESUserRepo.Pars("SysFldOrd", ESDataTypes.ESDtString, sysFldOrd ?? "", "RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
-        t.SysFldOrd = sysFldOrd ?? "";
+        string[] sys = { "", "filldate", "lstfilldate", "printtime" };
+        StringBuilder sb = new StringBuilder();
+        string[] items = (ordFlds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries);
+        for (int i = 0; i < items.Length; i++)
+        {
+            string[] p = items[i].Split(':');
+            int id = Convert.ToInt32(p[0]), type = p.Length > 1 ? Convert.ToInt32(p[1]) : 0;
+            ESRtField f = t.Fields.ItemById(id);
+            string name = id < 0 && -id < sys.Length ? sys[-id] : (f == null ? id.ToString() : f.Name);
+            sb.Append((i == 0 ? "" : ",") + (i + 1) + ":" + (type + 1) + ":" + name);
+        }
+        if (!_Exec("update ES_Rtt set SysFldOrd=? where RttId=?", ESUserRepo.Pars("SysFldOrd", ESDataTypes.ESDtString, sb.ToString(), "RttId", ESDataTypes.ESDtInt4, t.Id))) return false;
+        t.SysFldOrd = sb.ToString();
         return true;
     }
 
