@@ -48,3 +48,9 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSafe (
     AllowUnprotect TINYINT NOT NULL DEFAULT 0
 );
 INSERT IGNORE INTO ESApp.ES_TmpSafe (Id, Pwd) VALUES (1, 'es');
+
+-- The style sheet of a template's Web form (cTmpRepo.SaveCss).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpCss (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    Css TEXT NOT NULL
+);

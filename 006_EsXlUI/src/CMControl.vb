@@ -134,6 +134,217 @@ Public Class CMControl
                                 ByVal printer As String, ByRef printed As Boolean)
         printed = errMsg = ""
     End Sub
+    Private Shared ReadOnly Property St As CLDBCommon.CESTypeConnState
+        Get
+            Return CType(m_oConnState, CLDBCommon.CESTypeConnState)
+        End Get
+    End Property
+
+    ''' <summary>A new template: its name asked for; rtId and tmpName come back ("" when cancelled), showxml the workbook to open ("": a new one).</summary>
+    Public Shared Sub TmpNew(ByVal sheetName As String, ByRef rtId As String, ByRef tmpName As String, ByRef showxml As String, ByVal fileFormat As Integer, ByVal classId As Integer)
+        Dim name As String = InputBox("模板名称", "新建模板", "")
+        If name = "" Then Exit Sub
+        Dim repo As New cTmpRepo
+        repo.Connect(St)
+        If Not repo.Create(name, classId, rtId) Then
+            MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            rtId = ""
+            Exit Sub
+        End If
+        tmpName = name : showxml = ""
+    End Sub
+
+    ''' <summary>The options of template rtId in a property grid; saved on OK.</summary>
+    Public Shared Sub TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer)
+        Dim repo As New cTmpRepo
+        repo.Connect(St)
+        Dim t As cTmp = repo.GetOne(rtId, CESEnum_KeyName.esByRt, False)
+        If t Is Nothing Then Exit Sub
+        Using f As New Form With {.Text = t.Name, .ClientSize = New Size(420, 420), .StartPosition = FormStartPosition.CenterScreen}
+            Dim grid As New PropertyGrid With {.Name = "grdProp", .Dock = DockStyle.Top, .Height = 380, .SelectedObject = New FieldsView(t.Prop)}
+            Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(256, 388, 76, 26)}
+            Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(338, 388, 76, 26)}
+            f.Controls.AddRange(New Control() {grid, ok, cancel})
+            If f.ShowDialog() = DialogResult.OK AndAlso Not repo.UpdateProp(t, False, False) Then
+                MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>The public fields of an object as properties, for a PropertyGrid.</summary>
+    Private Class FieldsView
+        Implements System.ComponentModel.ICustomTypeDescriptor
+        Private ReadOnly m_o As Object
+        Public Sub New(ByVal o As Object)
+            m_o = o
+        End Sub
+        Private Function GetProperties(ByVal a() As Attribute) As System.ComponentModel.PropertyDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetProperties
+            Return New System.ComponentModel.PropertyDescriptorCollection(m_o.GetType().GetFields().Select(Function(fi) CType(New FieldDescriptor(fi), System.ComponentModel.PropertyDescriptor)).ToArray())
+        End Function
+        Private Function GetProperties() As System.ComponentModel.PropertyDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetProperties
+            Return GetProperties(Nothing)
+        End Function
+        Private Function GetPropertyOwner(ByVal pd As System.ComponentModel.PropertyDescriptor) As Object Implements System.ComponentModel.ICustomTypeDescriptor.GetPropertyOwner
+            Return m_o
+        End Function
+        Private Function GetAttributes() As System.ComponentModel.AttributeCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetAttributes
+            Return System.ComponentModel.AttributeCollection.Empty
+        End Function
+        Private Function GetClassName() As String Implements System.ComponentModel.ICustomTypeDescriptor.GetClassName
+            Return Nothing
+        End Function
+        Private Function GetComponentName() As String Implements System.ComponentModel.ICustomTypeDescriptor.GetComponentName
+            Return Nothing
+        End Function
+        Private Function GetConverter() As System.ComponentModel.TypeConverter Implements System.ComponentModel.ICustomTypeDescriptor.GetConverter
+            Return Nothing
+        End Function
+        Private Function GetDefaultEvent() As System.ComponentModel.EventDescriptor Implements System.ComponentModel.ICustomTypeDescriptor.GetDefaultEvent
+            Return Nothing
+        End Function
+        Private Function GetDefaultProperty() As System.ComponentModel.PropertyDescriptor Implements System.ComponentModel.ICustomTypeDescriptor.GetDefaultProperty
+            Return Nothing
+        End Function
+        Private Function GetEditor(ByVal t As Type) As Object Implements System.ComponentModel.ICustomTypeDescriptor.GetEditor
+            Return Nothing
+        End Function
+        Private Function GetEvents() As System.ComponentModel.EventDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetEvents
+            Return System.ComponentModel.EventDescriptorCollection.Empty
+        End Function
+        Private Function GetEvents(ByVal a() As Attribute) As System.ComponentModel.EventDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetEvents
+            Return System.ComponentModel.EventDescriptorCollection.Empty
+        End Function
+    End Class
+
+    Private Class FieldDescriptor
+        Inherits System.ComponentModel.PropertyDescriptor
+        Private ReadOnly m_f As Reflection.FieldInfo
+        Public Sub New(ByVal f As Reflection.FieldInfo)
+            MyBase.New(f.Name, Nothing)
+            m_f = f
+        End Sub
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return m_f.DeclaringType
+            End Get
+        End Property
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return m_f.FieldType
+            End Get
+        End Property
+        Public Overrides Function CanResetValue(ByVal c As Object) As Boolean
+            Return False
+        End Function
+        Public Overrides Function GetValue(ByVal c As Object) As Object
+            Return m_f.GetValue(c)
+        End Function
+        Public Overrides Sub ResetValue(ByVal c As Object)
+        End Sub
+        Public Overrides Sub SetValue(ByVal c As Object, ByVal v As Object)
+            m_f.SetValue(c, v)
+        End Sub
+        Public Overrides Function ShouldSerializeValue(ByVal c As Object) As Boolean
+            Return False
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Places fields on the selected cells (spec: xlOperator.SelectCellSpec's &lt;flds sheetId&gt;
+    ''' &lt;simple&gt;&lt;fld address left/&gt;): a table chosen, then a field a cell, proposed by the
+    ''' label left of it. The table's place (RttId), 0 when cancelled or failed.
+    ''' </summary>
+    Public Shared Function DefineFlds(ByVal rtId As String, ByVal rtName As String, ByVal spec As String, ByVal simple As Boolean) As Integer
+        Dim doc As New Xml.XmlDocument
+        doc.LoadXml(spec)
+        Dim sheetId As Integer = CInt(doc.DocumentElement.GetAttribute("sheetId"))
+        Dim dtRepo As New ESDBTableRepo
+        dtRepo.Connect(St)
+        Dim tabs As ESDBTables = dtRepo.GetAll(New CESType_FilterTable With {.createdOnly = True}, True, False)
+        If tabs Is Nothing OrElse tabs.Count = 0 Then Return 0
+        Dim names As New List(Of String)
+        For Each t As ESDBTable In tabs
+            names.Add(t.Name)
+        Next
+        Dim ti As Integer = PickOne("数据表", names, 0)
+        If ti < 0 Then Return 0
+        Dim tab As ESDBTable = tabs.Item(ti)
+        Using f As New Form With {.Text = tab.Name, .ClientSize = New Size(420, 320), .StartPosition = FormStartPosition.CenterScreen}
+            Dim grd As New DataGridView With {.Name = "grdFlds", .Dock = DockStyle.Top, .Height = 280, .AllowUserToAddRows = False, .RowHeadersVisible = False}
+            grd.Columns.Add("colCell", "单元格")
+            grd.Columns.Add("colLabel", "标签")
+            Dim col As New DataGridViewComboBoxColumn With {.Name = "colFld", .HeaderText = "字段", .Width = 160}
+            col.Items.Add("")
+            For Each fld As ESDBField In tab.Fields
+                col.Items.Add(fld.Name)
+            Next
+            grd.Columns.Add(col)
+            For Each e As Xml.XmlElement In doc.SelectNodes("//fld")
+                Dim label As String = e.GetAttribute("left")
+                grd.Rows.Add(e.GetAttribute("address"), label, If(col.Items.Contains(label), label, ""))
+            Next
+            Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(256, 288, 76, 26)}
+            Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(338, 288, 76, 26)}
+            f.Controls.AddRange(New Control() {grd, ok, cancel})
+            If f.ShowDialog() <> DialogResult.OK Then Return 0
+            Dim cells As New List(Of Object())
+            For Each r As DataGridViewRow In grd.Rows
+                Dim fn As String = CStr(r.Cells("colFld").Value)
+                If String.IsNullOrEmpty(fn) Then Continue For
+                Dim r1, c1, r2, c2 As Integer
+                CellBounds(CStr(r.Cells("colCell").Value), r1, c1, r2, c2)
+                cells.Add(New Object() {tab.Fields.Item(fn).Id, r1, c1, r2, c2, CStr(r.Cells("colCell").Value)})
+            Next
+            If cells.Count = 0 Then Return 0
+            Dim repo As New ESRtTableRepo
+            repo.Connect(St)
+            Dim rttId As Integer = repo.PlaceFields(rtId, tab.Id, sheetId, "", cells)
+            If rttId = 0 Then MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return rttId
+        End Using
+    End Function
+
+    ''' <summary>The rows and columns of an address "B2" or "B2:C3".</summary>
+    Private Shared Sub CellBounds(ByVal address As String, ByRef r1 As Integer, ByRef c1 As Integer, ByRef r2 As Integer, ByRef c2 As Integer)
+        Dim parts() As String = address.Split(":"c)
+        CellOf(parts(0), r1, c1)
+        CellOf(parts(parts.Length - 1), r2, c2)
+    End Sub
+
+    Private Shared Sub CellOf(ByVal a As String, ByRef r As Integer, ByRef c As Integer)
+        c = 0
+        Dim i As Integer = 0
+        Do While i < a.Length AndAlso Char.IsLetter(a(i))
+            c = c * 26 + (AscW(Char.ToUpper(a(i))) - 64)
+            i += 1
+        Loop
+        r = CInt(a.Substring(i))
+    End Sub
+
+    ''' <summary>The tables placed on template rtId; the chosen ones can be taken off (deleteIds "rttId,..."); tabRngChanged then.</summary>
+    Public Shared Sub ShowTables(ByVal rtId As String, ByRef deleteIds As String, ByRef tabRngChanged As Boolean, ByVal toRtfId As Integer)
+        Dim repo As New ESRtTableRepo
+        repo.Connect(St)
+        Dim tabs As ESRtTables = repo.GetAll(rtId, True)
+        If tabs Is Nothing Then Exit Sub
+        Dim names As New List(Of String)
+        For Each t As ESRtTable In tabs
+            names.Add(t.Name & " (" & t.Fields.Count & ")")
+        Next
+        Dim i As Integer = PickOne("删除表", names, -1)
+        If i < 0 Then Exit Sub
+        If Not repo.Delete(tabs.Item(i)) Then
+            MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        deleteIds = CStr(tabs.Item(i).Id)
+        tabRngChanged = True
+    End Sub
 End Class
 
 ''' <summary>How the user ends saving a form.</summary>

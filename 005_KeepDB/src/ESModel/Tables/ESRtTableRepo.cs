@@ -188,4 +188,44 @@ public class ESRtTableRepo : ESRepoBase
         }
         return true;
     }
+
+    /// <summary>
+    /// Places fields of table dtId on sheet sheetId of template rtId, each in its cells
+    /// (fldId, first row, first column, last row, last column, address); the table is placed first
+    /// when it is not yet. Its place (RttId), 0 and the error when a write fails.
+    /// </summary>
+    public int PlaceFields(string rtId, int dtId, int sheetId, string sheetName, System.Collections.Generic.IList<object[]> cells)
+    {
+        bool intran = false;
+        try
+        {
+            BeginTrans(ref intran);
+            cESParams k = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "DtId", ESDataTypes.ESDtInt4, dtId);
+            object id = RttId(k);
+            if (id == null)
+            {
+                if (!_Exec("insert into ES_Rtt (RtId,DtId,SheetId,SheetName,Num) values (?,?,?,?,(select count(*)+1 from ES_Rtt r where r.RtId=?))", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId,
+                    "DtId", ESDataTypes.ESDtInt4, dtId, "SheetId", ESDataTypes.ESDtInt4, sheetId, "SheetName", ESDataTypes.ESDtString, sheetName, "RtId2", ESDataTypes.ESDtString, rtId))) return 0;
+                id = RttId(k);
+            }
+            int rttId = Convert.ToInt32(id);
+            foreach (object[] c in cells)
+            {
+                cESParams f = ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, rttId, "FldId", ESDataTypes.ESDtInt4, c[0]);
+                if (!_Exec("delete from ES_Rtf where RttId=? and FldId=?", f)) return 0;
+                if (!_Exec("insert into ES_Rtf (RttId,RtId,FldId,Rf,Cf,Rt,Ct,DataRng) values (?,?,?,?,?,?,?,?)", ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, rttId,
+                    "RtId", ESDataTypes.ESDtString, rtId, "FldId", ESDataTypes.ESDtInt4, c[0], "Rf", ESDataTypes.ESDtInt4, c[1], "Cf", ESDataTypes.ESDtInt4, c[2],
+                    "Rt", ESDataTypes.ESDtInt4, c[3], "Ct", ESDataTypes.ESDtInt4, c[4], "DataRng", ESDataTypes.ESDtString, c[5]))) return 0;
+            }
+            return CommitTrans(ref intran) ? rttId : 0;
+        }
+        catch (Exception ex) { SetErr(ex); return 0; }
+        finally { EndTrans(intran); }
+    }
+
+    private object RttId(cESParams rtIdDtId)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery("select RttId from ES_Rtt where RtId=? and DtId=?", rtIdDtId))
+            return rs.eof ? null : rs.get_fields(0);
+    }
 }

@@ -230,4 +230,97 @@ public class cTmpRepo : ESListRepoBase
         EndTrans(intran);
         return ok;
     }
+
+    /// <summary>
+    /// Takes template rtId for designing by this session; rtName gets its name and, with getFile, its
+    /// workbook is written into workDir (fileName, fileFormat).
+    /// </summary>
+    public bool CheckOut(string rtId, ref string rtName, bool getFile, string workDir, ref string fileName, ref int fileFormat)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select o.Name,t.FileFormat,t.TmpFile from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where t.RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId)))
+            {
+                if (rs.eof) { SetErr("模板不存在: " + rtId); return false; }
+                rtName = rs.get_fieldsText("Name");
+                byte[] b = rs.get_fields("TmpFile") as byte[];
+                if (getFile && b != null && b.Length > 0)
+                {
+                    fileName = Path.Combine(workDir, rtName + ".xlsx");
+                    File.WriteAllBytes(fileName, b);
+                    fileFormat = rs.get_fieldsInt("FileFormat");
+                }
+            }
+            return _Exec("update ES_Tmp set CheckOutBy=? where RtId=?", ESUserRepo.Pars("CheckOutBy", ESDataTypes.ESDtString, m_oConnState.loginInfo.sesId ?? "", "RtId", ESDataTypes.ESDtString, rtId));
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>The template rtId (the add-in's local copy is the database's).</summary>
+    public cTmp GetOne_Local(string rtId, string localConn) { return GetOne(rtId, CESEnum_KeyName.esByRt, false); }
+
+    /// <summary>Puts the users who made and last changed template t (its ES_Obj) into t.DesignerIds.</summary>
+    public bool GetDesigners(cTmp t, string name)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select o.CreUid,o.UpdUid from ES_Obj o join ES_Tmp t on t.ObjId=o.ObjId where t.RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, t.RtId)))
+                t.DesignerIds = rs.eof ? "" : rs.get_fieldsInt("CreUid") + "," + rs.get_fieldsInt("UpdUid");
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>User userId's rights on template rtId: fill (ES_TmpAcl, the user or everyone), unlock (a designer of it).</summary>
+    public bool GetUserAuthData_(string rtId, int userId, int other, ref string actState, cUserTmpAcl acl)
+    {
+        try
+        {
+            acl.canFill = Convert.ToInt32(_Scalar("select count(*) from ES_TmpAcl where RtId=? and UserId in (0,?) and CanFill=1",
+                ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "UserId", ESDataTypes.ESDtInt4, userId))) > 0;
+            cTmp t = new cTmp { RtId = rtId };
+            if (!GetDesigners(t, "")) return false;
+            acl.canUnLock = Array.IndexOf(t.DesignerIds.Split(','), userId.ToString()) >= 0;
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Notes whether template rtId is also filled on the Web (its option MakeWeb).</summary>
+    public bool UpdatePropMakeWeb(string rtId, bool makeWeb)
+    {
+        cESParams k = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId);
+        return _Exec("delete from ES_TmpProp where RtId=? and PropName='MakeWeb'", k)
+            && _Exec("insert into ES_TmpProp (RtId,PropName,PropValue) values (?,'MakeWeb',?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "PropValue", ESDataTypes.ESDtString, makeWeb ? "1" : "0"));
+    }
+
+    /// <summary>Keeps the style sheet of template rtId's Web form (ES_TmpCss).</summary>
+    public bool SaveCss(string rtId, string css)
+    {
+        cESParams k = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId);
+        return _Exec("delete from ES_TmpCss where RtId=?", k)
+            && _Exec("insert into ES_TmpCss (RtId,Css) values (?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "Css", ESDataTypes.ESDtString, css ?? ""));
+    }
+
+    /// <summary>A new template named name in class classId, made by this session's user; rtId gets its id.</summary>
+    public bool Create(string name, int classId, ref string rtId)
+    {
+        if (!IsUnique("", name, false, true)) return false;
+        bool intran = false;
+        try
+        {
+            BeginTrans(ref intran);
+            string id = DBHelper.GetSysId_s(m_oDba, CESEnum_SysId.SysIdTmpId);
+            int uid = m_oConnState.loginInfo.userId;
+            bool ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (1,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name,
+                "RtId", ESDataTypes.ESDtString, id, "ClassId", ESDataTypes.ESDtInt4, classId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now))
+                && _Exec("insert into ES_Tmp (RtId,ObjId) select ?,ObjId from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "Name", ESDataTypes.ESDtString, name))
+                && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "UserId", ESDataTypes.ESDtInt4, uid));
+            if (ok) ok = CommitTrans(ref intran);
+            if (ok) rtId = id;
+            return ok;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+        finally { EndTrans(intran); }
+    }
 }
