@@ -208,6 +208,15 @@ namespace CLDBCommon
             finally { a.Close(); }
         }
 
+        /// <summary>n numbers of the sequence; the first comes back, with the prefix and the digit width the callers format them with.</summary>
+        public static long GetSysId_ns(IDBAccessor dba, CESEnum_SysId idName, int n, ref string prefix, ref int size)
+        {
+            long last = _NextIds(dba, idName, n);
+            prefix = idName == CESEnum_SysId.SysIdPicNo ? "P" : "";
+            size = 12;
+            return last - n + 1;
+        }
+
         /// <summary>A numeric system id.</summary>
         public static int GetSysId(IDBAccessor dba, CESEnum_SysId idName, int n = 1)
         {

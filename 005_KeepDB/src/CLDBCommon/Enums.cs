@@ -88,6 +88,7 @@ namespace CLDBCommon
         SysIdWiId = 6,
         SysIdRcId = 7,
         SysIdPicNo = 8,
+        Ys_Pic = SysIdPicNo,
         SysIdLinkNo = 9,
         enumSyidRole = 101
     }

@@ -15,6 +15,8 @@ namespace KeepDB
 		eAciW = 10,
 		eAciOper = 11,
 		eAciDgn = 12,
-        eAciUnlock = 13
+        eAciUnlock = 13,
+        // the add-in's names
+        Create = eAciC, Update = eAciU, ChgAcl = eAciUnlock
     }
 }

@@ -74,6 +74,14 @@ public class ESRtTable
 /// <summary>A template's tables, by index or by table name.</summary>
 public class ESRtTables : ESKeyedList<ESRtTable>
 {
+    /// <summary>The tables with their fields as &lt;rtts&gt;&lt;rtt .../&gt;...; withHidden: the hidden ones too.</summary>
+    public string GenerateXML(bool withHidden)
+    {
+        StringBuilder sb = new StringBuilder("<rtts>");
+        foreach (ESRtTable t in this) if (withHidden || !t.Hidden) sb.Append(t.ToXml());
+        return sb.Append("</rtts>").ToString();
+    }
+
     public bool bExport;
     public bool bPrint;
     public bool bInitData;

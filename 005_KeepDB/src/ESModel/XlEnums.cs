@@ -1,0 +1,15 @@
+/// <summary>How the actors of a workflow task share it: one of them, all (each finishes alone), or a vote.</summary>
+public enum CESEnum_wftaskCoManner { Single = 0, CoWoSelfFinish = 1, Vote = 2 }
+
+/// <summary>What a rule changes on a form (its Op, a comma list): rows of a detail table, or values.</summary>
+public static class CesRuleOp
+{
+    public const string ChgDtRow = "ChgDtRow";
+    public const string ChgValue = "ChgValue";
+}
+
+/// <summary>The kinds of rules the add-in runs on a form's cells.</summary>
+public enum CasRuleType { HideRows = 1, showRows = 2, SetValue = 3, SetFormula = 4 }
+
+/// <summary>Whether a 2D bar code field is read from a picture by itself (Auto) or only on request.</summary>
+public enum CesEnum_UseTypeOf2dBarcode { Manual = 0, Auto = 1 }
