@@ -185,3 +185,118 @@ public partial class cESM
             "RecType", ESDataTypes.ESDtInt4, (int)type, "ObjId", ESDataTypes.ESDtString, rtId, "ObjName", ESDataTypes.ESDtString, name, "UseTime", ESDataTypes.esDateTime, DateTime.Now));
     }
 }
+
+/// <summary>The add-in's workflow steps and database calls of the session.</summary>
+public partial class cESM
+{
+    private object Scalar(string sql, cESParams ps)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery(sql, ps)) return rs.eof ? null : rs.get_fields(0);
+    }
+
+    /// <summary>The tasks that follow task wftId of template rtId ("TId,TName|..."; "" at the last).</summary>
+    public bool CheckNextWfts(string kk, string rtId, string rcId, object piId, int wftId, ref string nextWfts)
+    {
+        try
+        {
+            nextWfts = "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select TId,TName from ES_wfTask where RtId=? and TId>? order by TId",
+                ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "TId", ESDataTypes.ESDtInt4, wftId)))
+                if (!rs.eof) nextWfts = rs.get_fieldsInt("TId") + "," + rs.get_fieldsText("TName");
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Sends work item wiId back to the task before it: it is marked sent back and its previous item is to do again.</summary>
+    public bool BackWorkItem(string wiId, ref string reSaveRcIds, string rcId, string rtId, string kk, string desc, cSaveResult result)
+    {
+        object prev = Scalar("select PrevWiId from ES_WorkItem where WiId=?", P("WiId", wiId));
+        if (prev == null || Convert.ToString(prev) == "") { SetErr("工作项不能退回: " + wiId); return false; }
+        result.nextWiIds = Convert.ToString(prev);
+        return _Exec("update ES_WorkItem set State=2,DoneTime=? where WiId=?", ESUserRepo.Pars("DoneTime", ESDataTypes.esDateTime, DateTime.Now, "WiId", ESDataTypes.ESDtString, wiId))
+            && _Exec("update ES_WorkItem set State=0,DoneTime=null where WiId=?", P("WiId", result.nextWiIds));
+    }
+
+    /// <summary>Takes back the commit of work item wiId: the items made from it go, and it is to do again.</summary>
+    public bool Undo(string wiId, ref string nextWiId, ref string nextWiId2, cSaveResult result, bool b, object other)
+    {
+        if (Convert.ToInt32(Scalar("select count(*) from ES_WorkItem where PrevWiId=? and State<>0", P("WiId", wiId))) > 0)
+        { SetErr("下一环节已处理，不能撤回"); return false; }
+        nextWiId = wiId;
+        return _Exec("delete from ES_WorkItem where PrevWiId=?", P("PrevWiId", wiId))
+            && _Exec("update ES_WorkItem set State=0,DoneTime=null where WiId=?", P("WiId", wiId));
+    }
+
+    /// <summary>Takes the workflow off template rtId: its tasks and their fields.</summary>
+    public bool RemoveWf(string rtId)
+    {
+        cESParams p = P("RtId", rtId);
+        return _Exec("delete from ES_wfTaskFld where RtId=?", p) && _Exec("delete from ES_wfTask where RtId=?", p) && _Exec("delete from ES_Workflow where RtId=?", p);
+    }
+
+    /// <summary>The user's name, login and department, as a file's properties (watermark, export).</summary>
+    public bool getUserInfo(System.Collections.Generic.Dictionary<string, object> info, int userId, bool withDept)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery("select UserName,UserLogin,DeptId from ES_User where UserId=?", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
+        {
+            if (rs.eof) return false;
+            info["UserName"] = rs.get_fieldsText("UserName");
+            info["UserLogin"] = rs.get_fieldsText("UserLogin");
+            if (withDept) info["DeptId"] = rs.get_fieldsInt("DeptId");
+        }
+        return true;
+    }
+
+    /// <summary>Runs stored procedure name with args; execType 1 returns its rows in rs.</summary>
+    public bool ExecProcedure(string name, int execType, ref IESRecordset rs, object[] args)
+    {
+        return Call("call " + name, execType == 1, ref rs, args);
+    }
+
+    /// <summary>The rows of database function name with args.</summary>
+    public bool getByDBFunction(string name, ref IESRecordset rs, object[] args)
+    {
+        return Call("select " + name, true, ref rs, args);
+    }
+
+    private bool Call(string head, bool rows, ref IESRecordset rs, object[] args)
+    {
+        try
+        {
+            cESParams ps = new cESParams();
+            string q = "";
+            for (int i = 0; args != null && i < args.Length; i++)
+            {
+                ps.SetValue(-1, "p" + i, args[i], args[i] is int ? ESDataTypes.ESDtInt4 : ESDataTypes.ESDtString, args[i] == null);
+                q += (i == 0 ? "?" : ",?");
+            }
+            string sql = head + "(" + q + ")";
+            if (rows) rs = m_oDba.ExecQuery(sql, ps); else m_oDba.ExecSql(ref sql, ps);
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>The file store's system account password: the setting ES_NFS_PASSWORD ("" when unset).</summary>
+    public string GetSysPwd() { return Environment.GetEnvironmentVariable("ES_NFS_PASSWORD") ?? ""; }
+
+    /// <summary>
+    /// The record a link field opens: sql (the link's query, [RcId] for this record) gives the record
+    /// id back in sql; show tells whether one was found.
+    /// </summary>
+    public bool GetLinkCaseRcId(ref string sql, object props, int idx, string linkRtId, ref string linkPara, ref bool show, ref string boxName,
+                                int fldId, bool locked, int editMode)
+    {
+        try
+        {
+            if (string.IsNullOrEmpty(sql)) { show = false; return true; }
+            object v = Scalar(sql, null);
+            show = v != null;
+            sql = Convert.ToString(v);
+            linkPara = sql;
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+}

@@ -193,6 +193,9 @@ public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes>
 
 public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
 {
+    /// <summary>Gives back the numbers record rcId took but did not keep; none are held back here, so there is nothing to free.</summary>
+    public bool FreeOrdered(string rcId, string wiId, string sesId, object other) { return true; }
+
     /// <summary>The auto-id standards of a class (0: every class) that the user may design.</summary>
     public ESStdAutoIds GetList(int userId, int classId)
     {

@@ -39,6 +39,8 @@ public class ESStdList : StdBase
     /// <summary>The id of the data table (DtName) the list shows.</summary>
     public int DsId;
     public ESStdList() { StdType = CESEnum_StdType.List; }
+    /// <summary>The expression that filters the list's rows and the one that groups them.</summary>
+    public string ExpSpec = "", GrpSpec = "";
 
     /// <summary>The data table the list shows.</summary>
     public ESStdListDs Ds { get { return new ESStdListDs { DtId = DsId, DtName = DtName }; } }
@@ -66,6 +68,10 @@ public class ESStdList : StdBase
 public class ESStdTree : StdBase
 {
     public int Style;
+    /// <summary>The expression that filters the tree's nodes, the separator of a node's path, and where its nodes come from (DsType 1: a table).</summary>
+    public string ExpSpec = "";
+    public string SplitChar = "/";
+    public ESStdTreeDs Ds = new ESStdTreeDs();
     public ESStdTree() { StdType = CESEnum_StdType.Tree; }
 }
 
@@ -94,6 +100,11 @@ public class CESType_IdRec
 public class ESStd2dBarCode : StdBase
 {
     public ESStd2dBarCode() { StdType = CESEnum_StdType.BarCode2d; }
+}
+
+public class ESStdTreeDs
+{
+    public int DsType;
 }
 
 public class ESStdListDs

@@ -42,4 +42,60 @@ public class cRepCaseRepo : ESListRepoBase
         return _Exec("update ES_RepCase set CheckOutBy='',LockState=case when ?<0 then LockState else ? end,LockDeleteState=case when ?<0 then LockDeleteState else ? end where RcId=?",
             ESUserRepo.Pars("L1", ESDataTypes.ESDtInt4, lockState, "L2", ESDataTypes.ESDtInt4, lockState, "D1", ESDataTypes.ESDtInt4, lockDeleteState, "D2", ESDataTypes.ESDtInt4, lockDeleteState, "RcId", ESDataTypes.ESDtString, rcId));
     }
+    /// <summary>Record rcId: its template, filler and time, and its open work item; null and the error when there is none.</summary>
+    public cRepCase GetOne(string rcId)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select c.RtId,c.CreTime,c.CreUid,u.UserName,(select max(WiId) from ES_WorkItem w where w.RcId=c.RcId and w.State=0) as WiId from ES_RepCase c left join ES_User u on u.UserId=c.CreUid where c.RcId=?",
+                ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
+            {
+                if (rs.eof) { SetErr("表单不存在: " + rcId); return null; }
+                cRepCase c = new cRepCase { RcId = rcId, RtId = rs.get_fieldsText("RtId"), WiId = rs.get_fieldsText("WiId") };
+                object t = rs.get_fields("CreTime");
+                if (t != null) c.FillDate = Convert.ToDateTime(t);
+                c.Filler.UserName = rs.get_fieldsText("UserName");
+                c.Desc = c.RtId + " " + rcId;
+                return c;
+            }
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
+    /// <summary>Whether record rcId is checked out by a session (locked) and its lock state (actState).</summary>
+    public bool CheckState(string rcId, ref string s1, ref string s2, ref bool changed, ref string s3, ref string s4, ref bool locked, ref bool changed2, ref int actState)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select CheckOutBy,LockState from ES_RepCase where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
+            {
+                if (rs.eof) return false;
+                locked = rs.get_fieldsText("CheckOutBy") != "" || rs.get_fieldsInt("LockState") != 0;
+                actState = rs.get_fieldsInt("LockState");
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+}
+
+/// <summary>A record (form) of a template: who filled it when, and its open work item.</summary>
+public class cRepCase
+{
+    public string RcId = "", RtId = "", WiId = "", Desc = "";
+    public DateTime FillDate;
+    public ESUserName Filler = new ESUserName();
+}
+
+/// <summary>A user as a record names them.</summary>
+public class ESUserName
+{
+    public string UserName = "";
+}
+
+namespace ESRef
+{
+    /// <summary>The add-in's names for the ES model's repositories.</summary>
+    public class cRepCaseRepo : global::cRepCaseRepo { }
+    public class cTmpRepo : global::cTmpRepo { }
 }

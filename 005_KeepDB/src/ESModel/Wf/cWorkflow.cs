@@ -177,4 +177,22 @@ public class cWorkflowRepo : ESListRepoBase
         EndTrans(intran);
         return ok;
     }
+
+    /// <summary>Works on the local database db (the add-in's copy is the application's).</summary>
+    public void ConnectLocal(string db, string key)
+    {
+        m_oDba = DBHelper.CreateDba2Local(db, key);
+        if (m_oDba == null) throw new ESDBException("Cannot connect to the database " + db);
+    }
+
+    /// <summary>The task of the work item of record rcId done last; null when none is done.</summary>
+    public cWfTask GetLastCompleteTask(string rcId)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select TId from ES_WorkItem where RcId=? and State=1 order by DoneTime desc", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
+                return rs.eof ? null : GetOneTask(rs.get_fieldsInt("TId"), false);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
 }
