@@ -57,22 +57,6 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpCss (
     Css TEXT NOT NULL
 );
 
--- The work items of forms in a workflow (cWorkItemRepo, cESM's workflow steps): task TId of record
--- RcId for user UserId (0: anyone the task names); State 0 to do, 1 done, 2 sent back; PrevWiId
--- the item it came from.
-CREATE TABLE IF NOT EXISTS ESApp.ES_WorkItem (
-    WiId VARCHAR(50) NOT NULL PRIMARY KEY,
-    RcId VARCHAR(50) NOT NULL,
-    RtId VARCHAR(50) NOT NULL,
-    TId INT NOT NULL,
-    UserId INT NOT NULL DEFAULT 0,
-    State INT NOT NULL DEFAULT 0,
-    PrevWiId VARCHAR(50) NOT NULL DEFAULT '',
-    BoxName VARCHAR(100) NOT NULL DEFAULT '',
-    CreTime DATETIME NOT NULL,
-    DoneTime DATETIME NULL
-);
-
 -- The changes saved to a shared form (ESBasic.Db.Impl.ESShareDocRepo), one row a save.
 CREATE TABLE IF NOT EXISTS ESApp.ES_ShareDocUpd (
     RcId VARCHAR(50) NOT NULL,

@@ -208,24 +208,43 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Sends work item wiId back to the task before it: it is marked sent back and its previous item is to do again.</summary>
+    /// <summary>
+    /// Sends work item wiId back: it is done, and a new item waits at the task before its own
+    /// (ES_wfTask order) for the user who sent it; false when it stands at the first task.
+    /// </summary>
     public bool BackWorkItem(string wiId, ref string reSaveRcIds, string rcId, string rtId, string kk, string desc, cSaveResult result)
     {
-        object prev = Scalar("select PrevWiId from ES_WorkItem where WiId=?", P("WiId", wiId));
-        if (prev == null || Convert.ToString(prev) == "") { SetErr("工作项不能退回: " + wiId); return false; }
-        result.nextWiIds = Convert.ToString(prev);
-        return _Exec("update ES_WorkItem set State=2,DoneTime=? where WiId=?", ESUserRepo.Pars("DoneTime", ESDataTypes.esDateTime, DateTime.Now, "WiId", ESDataTypes.ESDtString, wiId))
-            && _Exec("update ES_WorkItem set State=0,DoneTime=null where WiId=?", P("WiId", result.nextWiIds));
+        try
+        {
+            int tId, pId, sender;
+            using (IESRecordset rs = m_oDba.ExecQuery("select TId,PId,Sender from ES_WorkItem where WiId=?", P("WiId", wiId)))
+            {
+                if (rs.eof) { SetErr("工作项不存在: " + wiId); return false; }
+                tId = rs.get_fieldsInt("TId"); pId = rs.get_fieldsInt("PId"); sender = rs.get_fieldsInt("Sender");
+            }
+            object prev = Scalar("select max(TId) from ES_wfTask where RtId=? and TId<?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "TId", ESDataTypes.ESDtInt4, tId));
+            if (prev == null || prev is DBNull) { SetErr("工作项不能退回: " + wiId); return false; }
+            result.nextWiIds = DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdWiId);
+            return _Exec("update ES_WorkItem set State1=2,DoneBy=?,DoneTime=? where WiId=?", ESUserRepo.Pars("DoneBy", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId,
+                    "DoneTime", ESDataTypes.esDateTime, DateTime.Now, "WiId", ESDataTypes.ESDtString, wiId))
+                && _Exec("insert into ES_WorkItem (WiId,RtId,PId,TId,RcId,UserId,Sender,State1,CreTime) values (?,?,?,?,?,?,?,0,?)", ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, result.nextWiIds,
+                    "RtId", ESDataTypes.ESDtString, rtId, "PId", ESDataTypes.ESDtInt4, pId, "TId", ESDataTypes.ESDtInt4, Convert.ToInt32(prev), "RcId", ESDataTypes.ESDtString, rcId,
+                    "UserId", ESDataTypes.ESDtInt4, sender, "Sender", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Takes back the commit of work item wiId: the items made from it go, and it is to do again.</summary>
+    /// <summary>Takes back the commit of work item wiId while its record's next items still wait: they go, and it waits again.</summary>
     public bool Undo(string wiId, ref string nextWiId, ref string nextWiId2, cSaveResult result, bool b, object other)
     {
-        if (Convert.ToInt32(Scalar("select count(*) from ES_WorkItem where PrevWiId=? and State<>0", P("WiId", wiId))) > 0)
+        object rc = Scalar("select RcId from ES_WorkItem where WiId=? and State1=2", P("WiId", wiId));
+        if (rc == null) { SetErr("工作项未提交: " + wiId); return false; }
+        cESParams later = ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, Convert.ToString(rc), "WiId", ESDataTypes.ESDtString, wiId);
+        if (Convert.ToInt32(Scalar("select count(*) from ES_WorkItem where RcId=? and WiId<>? and State1<>0 and CreTime>=(select DoneTime from ES_WorkItem x where x.WiId='" + wiId.Replace("'", "''") + "')", later)) > 0)
         { SetErr("下一环节已处理，不能撤回"); return false; }
         nextWiId = wiId;
-        return _Exec("delete from ES_WorkItem where PrevWiId=?", P("PrevWiId", wiId))
-            && _Exec("update ES_WorkItem set State=0,DoneTime=null where WiId=?", P("WiId", wiId));
+        return _Exec("delete from ES_WorkItem where RcId=? and WiId<>? and State1=0", later)
+            && _Exec("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId=?", P("WiId", wiId));
     }
 
     /// <summary>Takes the workflow off template rtId: its tasks and their fields.</summary>

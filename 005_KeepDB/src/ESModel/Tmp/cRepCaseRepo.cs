@@ -47,7 +47,7 @@ public class cRepCaseRepo : ESListRepoBase
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select c.RtId,c.CreTime,c.CreUid,u.UserName,(select max(WiId) from ES_WorkItem w where w.RcId=c.RcId and w.State=0) as WiId from ES_RepCase c left join ES_User u on u.UserId=c.CreUid where c.RcId=?",
+            using (IESRecordset rs = m_oDba.ExecQuery("select c.RtId,c.CreTime,c.CreUid,u.UserName,(select max(WiId) from ES_WorkItem w where w.RcId=c.RcId and w.State1=0) as WiId from ES_RepCase c left join ES_User u on u.UserId=c.CreUid where c.RcId=?",
                 ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
             {
                 if (rs.eof) { SetErr("表单不存在: " + rcId); return null; }

@@ -55,4 +55,17 @@ public class cWorkItemRepo : ESRepoBase
         }
         catch (Exception ex) { SetErr(ex); return false; }
     }
+
+    /// <summary>The last work item of record rcId that user userId did: boxName gets it ("" when none).</summary>
+    public bool GetWiId(int userId, string rcId, ref string boxName)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select WiId from ES_WorkItem where RcId=? and DoneBy=? and State1=2 order by DoneTime desc",
+                ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "DoneBy", ESDataTypes.ESDtInt4, userId)))
+                boxName = rs.eof ? "" : rs.get_fieldsText("WiId");
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
 }

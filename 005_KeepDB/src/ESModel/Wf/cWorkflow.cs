@@ -190,7 +190,7 @@ public class cWorkflowRepo : ESListRepoBase
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select TId from ES_WorkItem where RcId=? and State=1 order by DoneTime desc", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select TId from ES_WorkItem where RcId=? and State1=2 order by DoneTime desc", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
                 return rs.eof ? null : GetOneTask(rs.get_fieldsInt("TId"), false);
         }
         catch (Exception ex) { SetErr(ex); return null; }
