@@ -345,6 +345,83 @@ Public Class CMControl
         deleteIds = CStr(tabs.Item(i).Id)
         tabRngChanged = True
     End Sub
+    ''' <summary>The value of a tree standard typed in (this machine shows no tree of its nodes): treeId gets it; false when cancelled.</summary>
+    Public Shared Function PopTree(ByVal rtId As String, ByVal op As String, ByVal rtnType As Integer, ByVal localConn As String, ByVal std As Object, ByRef treeId As String,
+                                   ByVal separateFill As Boolean, ByVal multiSel As Boolean, ByVal kk As String, ByVal checkDescendant As Boolean, ByVal stdMia As Boolean, ByVal sortByNode As Boolean) As Boolean
+        Dim v As String = InputBox(CStr(std.Name), "ESClient10", treeId)
+        If v = "" Then Return False
+        treeId = v
+        Return True
+    End Function
+
+    ''' <summary>The value of a list standard typed in: value gets it; false when cancelled.</summary>
+    Public Shared Function PopList(ByVal rtId As String, ByVal kk As String, ByVal op As String, ByVal expSpec As String, ByVal outputAll As String, ByVal multiSel As Boolean,
+                                   ByVal grpSpec As String, ByVal localConn As String, ByVal std As Object, ByRef value As Object, ByVal distinct As Integer, ByVal maxFill As Integer,
+                                   ByVal mergeFill As Boolean, ByVal sepChar As String) As Boolean
+        Dim v As String = InputBox(CStr(std.Name), "ESClient10", CStr(value))
+        If v = "" Then Return False
+        value = v
+        Return True
+    End Function
+
+    ''' <summary>PopList beside the cell (left, top, width, height on the screen).</summary>
+    Public Shared Function PopListDropdown(ByVal left As Integer, ByVal top As Integer, ByVal width As Integer, ByVal height As Integer, ByVal rtId As String, ByVal kk As String,
+                                           ByVal op As String, ByVal expSpec As String, ByVal outputAll As String, ByVal multiSel As Boolean, ByVal grpSpec As String,
+                                           ByVal localConn As String, ByVal std As Object, ByRef value As Object, ByVal distinct As Integer, ByVal maxFill As Integer,
+                                           ByVal mergeFill As Boolean, ByVal sepChar As String) As Boolean
+        Return PopList(rtId, kk, op, expSpec, outputAll, multiSel, grpSpec, localConn, std, value, distinct, maxFill, mergeFill, sepChar)
+    End Function
+
+    ''' <summary>The tasks of template rtId's workflow (cWorkflowRepo), in their order.</summary>
+    Public Shared Sub ShowWorkFlow(ByVal rtId As String, ByVal rtName As String)
+        Dim names As New List(Of String)
+        Using rs As CLDBCommon.IESRecordset = CLDBCommon.DBHelper.CreateDba(St).ExecQuery("select TName from ES_wfTask where RtId=? order by TId", Pars(rtId))
+            Do While Not rs.eof
+                names.Add(rs.get_fieldsText("TName"))
+                rs.MoveNext()
+            Loop
+        End Using
+        PickOne(rtName, names, -1)
+    End Sub
+
+    ''' <summary>The actions of template rtId (its operation groups are the actions saved with it).</summary>
+    Public Shared Sub ShowOperationGroup(ByVal rtId As String, ByVal rtName As String)
+        Dim names As New List(Of String)
+        Using rs As CLDBCommon.IESRecordset = CLDBCommon.DBHelper.CreateDba(St).ExecQuery("select ObjName,Target from ES_TmpAction where RtId=?", Pars(rtId))
+            Do While Not rs.eof
+                names.Add(rs.get_fieldsText("ObjName") & " -> " & rs.get_fieldsText("Target"))
+                rs.MoveNext()
+            Loop
+        End Using
+        PickOne(rtName, names, -1)
+    End Sub
+
+    Private Shared Function Pars(ByVal rtId As String) As CLDBCommon.cESParams
+        Dim ps As New CLDBCommon.cESParams
+        ps.SetValue(-1, "RtId", rtId, CLDBCommon.ESDataTypes.ESDtString, False)
+        Return ps
+    End Function
+
+    ''' <summary>
+    ''' The page header (which 0) or footer text of sheet sh in propNode (&lt;RT&gt;&lt;Sheet sh&gt;&lt;Prop
+    ''' PropName PropValue1&gt;), edited; OK when changed.
+    ''' </summary>
+    Public Shared Function ShowPropSetup(ByVal rtId As String, ByVal sheetName As String, ByVal sh As Integer, ByVal which As Integer, ByVal propNode As Xml.XmlElement,
+                                         ByVal eventNode As Xml.XmlElement, ByRef paperChanged As Boolean) As DialogResult
+        Dim name As String = If(which = 0, "PageHeader", "PageFooter")
+        Dim p As Xml.XmlElement = CType(propNode.SelectSingleNode("RT/Sheet[@sh='" & sh & "']/Prop[@PropName='" & name & "']"), Xml.XmlElement)
+        Dim v As String = InputBox(sheetName, name, If(p Is Nothing, "", p.GetAttribute("PropValue1")))
+        If v = "" Then Return DialogResult.Cancel
+        If p Is Nothing Then
+            Dim shNode As Xml.XmlElement = CType(propNode.SelectSingleNode("RT/Sheet[@sh='" & sh & "']"), Xml.XmlElement)
+            If shNode Is Nothing Then Return DialogResult.Cancel
+            p = CType(shNode.AppendChild(propNode.OwnerDocument.CreateElement("Prop")), Xml.XmlElement)
+            p.SetAttribute("PropName", name)
+        End If
+        p.SetAttribute("PropValue1", v)
+        paperChanged = False
+        Return DialogResult.OK
+    End Function
 End Class
 
 ''' <summary>How the user ends saving a form.</summary>

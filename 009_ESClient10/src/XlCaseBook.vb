@@ -65,7 +65,8 @@ Public Class XlCaseBook
     Public HasExecTimingSave As Boolean
 
     ' Changes other sessions made to a shared record, kept until applied.
-    Public UpdStack As New List(Of String)
+    ''' <summary>The data packages other sessions saved, one a line.</summary>
+    Public UpdStack As String = ""
     Public HasUpdStackPicsOrLinks As Boolean
 
     Private m_bChanged As Boolean
@@ -688,19 +689,19 @@ Public Class XlCaseBook
 #Region "shared editing, timers, devices"
     ''' <summary>Whether changes of other sessions wait to be applied; ptr gets how many.</summary>
     Public Function HasUpdStack(ByRef ptr As Integer) As Boolean
-        ptr = UpdStack.Count
+        ptr = If(UpdStack = "", 0, UpdStack.Split(ControlChars.Lf).Length)
         Return ptr > 0
     End Function
 
     Public Sub ClearUpdStack()
-        UpdStack.Clear()
+        UpdStack = ""
         HasUpdStackPicsOrLinks = False
     End Sub
 
     ''' <summary>Shows the changes another session saved (data packages) and keeps them.</summary>
     Public Sub ApplyUpdStack(ByVal rcUpdId As Object, ByVal packs As Object)
         ShowDataOnFlds(packs)
-        UpdStack.Add(CStr(packs))
+        UpdStack &= If(UpdStack = "", "", vbLf) & CStr(packs)
     End Sub
 
     ''' <summary>Shows a data node's values on the fields.</summary>

@@ -259,7 +259,9 @@ public enum CESEnum_MenuStyle
     cstStyleExplorer = 0,
     cstStyleXP = 1,
     emsPercision = cstStyleExplorer,
-    emsEasyUse = cstStyleXP
+    emsEasyUse = cstStyleXP,
+    /// <summary>The add-in's task pane: its ribbon tab stays hidden.</summary>
+    TaskFilePane = 2
 }
 
 /// <summary>What a home page panel shows.</summary>

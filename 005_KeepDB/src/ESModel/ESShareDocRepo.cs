@@ -8,7 +8,7 @@ namespace ESBasic
     {
         public int UpdId;
         public string RcId = "";
-        public System.Collections.Generic.List<string> UpdStack = new System.Collections.Generic.List<string>();
+        public string UpdStack = "";
     }
 }
 
@@ -24,7 +24,7 @@ namespace ESBasic.Db.Impl
             cESParams k = ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, s.RcId, "UpdId", ESDataTypes.ESDtInt4, s.UpdId);
             return _Exec("delete from ES_ShareDocUpd where RcId=? and UpdId=?", k)
                 && _Exec("insert into ES_ShareDocUpd (RcId,UpdId,Stack) values (?,?,?)", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, s.RcId,
-                    "UpdId", ESDataTypes.ESDtInt4, s.UpdId, "Stack", ESDataTypes.ESDtString, string.Join("\n", s.UpdStack)));
+                    "UpdId", ESDataTypes.ESDtInt4, s.UpdId, "Stack", ESDataTypes.ESDtString, s.UpdStack ?? ""));
         }
     }
 }

@@ -47,7 +47,7 @@ public class cRepCaseRepo : ESListRepoBase
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select c.RtId,c.CreTime,c.CreUid,u.UserName,(select max(WiId) from ES_WorkItem w where w.RcId=c.RcId and w.State1=0) as WiId from ES_RepCase c left join ES_User u on u.UserId=c.CreUid where c.RcId=?",
+            using (IESRecordset rs = m_oDba.ExecQuery("select c.RtId,c.CreTime,c.CreUid,c.CheckOutBy,u.UserName,(select max(WiId) from ES_WorkItem w where w.RcId=c.RcId and w.State1=0) as WiId from ES_RepCase c left join ES_User u on u.UserId=c.CreUid where c.RcId=?",
                 ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
             {
                 if (rs.eof) { SetErr("表单不存在: " + rcId); return null; }
@@ -55,6 +55,7 @@ public class cRepCaseRepo : ESListRepoBase
                 object t = rs.get_fields("CreTime");
                 if (t != null) c.FillDate = Convert.ToDateTime(t);
                 c.Filler.UserName = rs.get_fieldsText("UserName");
+                c.Locked = rs.get_fieldsText("CheckOutBy") != "";
                 c.Desc = c.RtId + " " + rcId;
                 return c;
             }
@@ -83,6 +84,8 @@ public class cRepCaseRepo : ESListRepoBase
 public class cRepCase
 {
     public string RcId = "", RtId = "", WiId = "", Desc = "";
+    /// <summary>A session has it checked out.</summary>
+    public bool Locked;
     public DateTime FillDate;
     public ESUserName Filler = new ESUserName();
 }
