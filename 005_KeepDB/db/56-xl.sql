@@ -50,3 +50,17 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSafe (
 );
 ALTER TABLE ESApp.ES_TmpSafe ADD COLUMN IF NOT EXISTS PwdAll TINYINT NOT NULL DEFAULT 0;
 INSERT IGNORE INTO ESApp.ES_TmpSafe (Id, Pwd) VALUES (1, 'es');
+
+-- The style sheet of a template's Web form (cTmpRepo.SaveCss).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpCss (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    Css TEXT NOT NULL
+);
+
+-- The changes saved to a shared form (ESBasic.Db.Impl.ESShareDocRepo), one row a save.
+CREATE TABLE IF NOT EXISTS ESApp.ES_ShareDocUpd (
+    RcId VARCHAR(50) NOT NULL,
+    UpdId INT NOT NULL,
+    Stack TEXT NOT NULL,
+    PRIMARY KEY (RcId, UpdId)
+);
