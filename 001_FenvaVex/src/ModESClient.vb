@@ -207,6 +207,11 @@ Public Class FenvaVexOperator
         g_fCaxMain.ReLogin_()
     End Sub
 
+    ''' <summary>The add-in's case refreshes its tables from the CAD drawing it was opened with (late bound, as ESXlMain calls it).</summary>
+    Public Sub GetCAXData(ByVal caxCaller As Object, ByVal docType As Integer, ByVal tableNames As String, ByRef localDbFileName As String)
+        CaxFunc.GetCAXData(caxCaller, docType, tableNames, localDbFileName)
+    End Sub
+
     ''' <summary>The add-in brings the main window forward (late bound, as ESXlMain calls it).</summary>
     Public Sub ActivateCaxMain()
         CType(g_fCaxMain, Form).Activate()

@@ -227,6 +227,13 @@ public enum CESEnum_BaseType
     esBaseTypeLink = 7,
     esBaseTypeNText = 8,
     esBaseTypeFpTmp = 11,
+    // the names the CAD data dictionaries' readers (CaxFunc, modCaxFunc) use
+    ftNumber = esBaseTypeNum,
+    ftChars = esBaseTypeString,
+    ftDate = esBaseTypeDate,
+    Didb_Integer = esBaseTypeNum,
+    Didb_Double = esBaseTypeNum,
+    Didb_String = esBaseTypeString,
     // the names the client's user properties use
     Number = esBaseTypeNum,
     IntType = esBaseTypeNum,

@@ -13,7 +13,7 @@ namespace ESCaxController
     /// Maps registry version keys, product names, internal add-in versions and ProgIDs for each CAD
     /// type: 1 AutoCAD, 2 Pro/ENGINEER, 3 SolidWorks.
     /// </summary>
-    static class CaxVersion
+    public static class CaxVersion
     {
         private static Dictionary<int, string> m_hCaxRegKey;
 
@@ -321,7 +321,7 @@ namespace ESCaxController
         /// zh-hant and en folders are used; other en-* cultures fall back to en and everything else
         /// to zh-hans.
         /// </summary>
-        internal static string GetDD(int docType)
+        public static string GetDD(int docType)
         {
             string dullCultureName = Thread.CurrentThread.CurrentUICulture.ToString().ToLower();
             if (!Pubfunc.f_itemExists(dullCultureName, "zh-hans|zh-hant|en", "|"))
