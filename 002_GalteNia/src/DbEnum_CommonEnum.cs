@@ -176,7 +176,8 @@ public enum CESEnum_LogType
     UserOperation = 1,
     ErrorOccur = 2,
     Backup = 3,
-    UserAction = UserOperation
+    UserAction = UserOperation,
+    Caseaction = UserOperation
 }
 //. 日志类型（日志类型)
 
@@ -503,7 +504,9 @@ public enum CESEnum_AclType//ok
     DownLoadFile, 
     DownLoadFolder, 
     UpLoadFile, 
-    UpLoadFolder
+    UpLoadFolder,
+    // the add-in's names for them
+    DownFile = DownLoadFile, DownFolder = DownLoadFolder, writeFile = UpLoadFile, createFile = UpLoadFolder
 }
 
 
