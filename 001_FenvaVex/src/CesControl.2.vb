@@ -24,8 +24,13 @@ Partial Public Class CesControl
         Return False
     End Function
 
-    ''' <summary>Ends the Excel side of the session; destroyExcel also forgets its books.</summary>
+    ''' <summary>Ends the Excel side of the session; destroyExcel also ends Excel and forgets its books.</summary>
     Public Shared Function LogOut(ByVal destroyExcel As Boolean) As Boolean
+        If destroyExcel AndAlso m_oXlApp IsNot Nothing Then
+            m_oXlApp.Quit()
+            m_oXlApp = Nothing
+            m_oESClient10Operator = Nothing
+        End If
         If destroyExcel Then m_lOpenBooks.Clear()
         Return m_lOpenBooks.Count = 0
     End Function

@@ -18,7 +18,17 @@ namespace ExcelHost
             string progId = Registry.GetSubKeyNames(RegistryHive.CurrentUser, RegistryView.Default, cstAddins).FirstOrDefault();
             string codeBase = progId == null ? null : Registry.GetValue(RegistryHive.ClassesRoot, progId, "CodeBase");
             AddinHost host = new AddinHost(this, progId ?? "", codeBase == null ? "." : Path.GetDirectoryName(codeBase));
-            new HostForm(host, new string[0], false).Show();
+            m_fHost = new HostForm(host, new string[0], false);
+            m_fHost.Show();
+        }
+
+        private readonly HostForm m_fHost;
+
+        /// <summary>Excel ends: its window closes, the add-in with it.</summary>
+        public new void Quit()
+        {
+            base.Quit();
+            m_fHost.Close();
         }
     }
 }

@@ -29,8 +29,9 @@ Public Class BridgeTests
             Dim xl = Application.OpenForms.Cast(Of Form).First(Function(f) f.Text = "Excel (stand-in)")
             ' The add-in's ribbon shows the client's session signed in.
             Assert.Contains(AllControls(xl), Function(c) TypeOf c Is Button AndAlso c.Text = "Logout" AndAlso c.Visible)
-            xl.Close()
+            ' Signing out ends Excel with the session.
             Assert.True(ModUIPubDef.LogOut(0, True))
+            Assert.True(xl.IsDisposed)
         Finally
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
         End Try
