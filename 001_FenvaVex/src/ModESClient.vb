@@ -219,9 +219,7 @@ Public Class FenvaVexOperator
     Public Sub TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer) Implements IFenvaVexOperator.TmpProp
         ' Brings the main form forward before the template property dialog is shown.
         CType(g_fCaxMain, Form).Activate()
-#If UO_DESIGN Then ' the template property dialog (frmDgn_TmpProp) is out of the build until the designer comes in; drop this #If then.
         CMControl.TmpProp(rtId, rtName, tabIndex)
-#End If
     End Sub
 
 End Class

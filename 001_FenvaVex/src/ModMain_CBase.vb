@@ -12,7 +12,6 @@ Module ModMain_CBase
     ''' <summary>The sheet's last column and row: Excel 97-2003's until the add-in reports Excel 2007 or later.</summary>
     Public MaxCol As Integer = 256
     Public MaxRow As Integer = 65536
-#If UO_DESIGN Then ' the designer's range checks need ESRtTables/ESRtTable, out of the build until the designer comes in; drop this #If then.
     ''' <summary>
     ''' Returns True when no field ranges overlap, or when the user answers Yes to saving despite
     ''' the overlaps listed.
@@ -68,6 +67,5 @@ Module ModMain_CBase
     End Function
 
 
-#End If
 End Module
 End Namespace

@@ -23,13 +23,15 @@ Public Class frmDgn_BOClassOrder
         ClassOrd
     End Enum
     Private Sub frmDgn_BOClassOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Only class types 1, 2 and 3 get a root entry with id 0.
+        ' Template classes (0) and class types 1, 2 and 3 get a root entry with id 0.
         If m_iClassType = 1 Then
             Me.cboSuper.AddItem(0, "AutoCad Writer", True)
         ElseIf m_iClassType = 2 Then
             Me.cboSuper.AddItem(0, "Pro/Engineer Writer", True)
         ElseIf m_iClassType = 3 Then
             Me.cboSuper.AddItem(0, "SolidWorks Writer", True)
+        ElseIf m_iClassType = ESClassType.TmpClass Then
+            Me.cboSuper.AddItem(0, "功能模块", True)
         End If
         m_oBOClasss = m_oBOClassRepo.GetAll(m_iClassType)
         Dim i As Integer

@@ -50,6 +50,8 @@ public partial class cTmp
     /// <summary>The rights on the template (cTmpRepo.GetAcl).</summary>
     public cBOAcl Acl = new cBOAcl();
     public cBODesignAcl DesignAcl = new cBODesignAcl();
+    public string CreUName = "", UpdUName = "";
+    public DateTime CreTime, UpdTime;
 }
 
 public partial class cTmpRepo
@@ -71,21 +73,32 @@ public partial class cTmpRepo
         cBOAcl acl = _List<cBOAcl, cBOAci>(cstAci, ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId));
         List<cBODesignAci> d = _List<List<cBODesignAci>, cBODesignAci>("select d.UserId as DesignerId,u.UserName as DesignerName from ES_BODesigner d join ES_User u on u.UserId=d.UserId where d.ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId));
         if (acl == null || d == null) return false;
+        cTmp who = _One<cTmp>("select coalesce(c.UserName,'') as CreUName,o.CreTime,coalesce(u.UserName,'') as UpdUName,o.UpdTime from ES_Obj o left join ES_User c on c.UserId=o.CreUid left join ES_User u on u.UserId=o.UpdUid where o.ObjId=?",
+            ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId), "模板不存在");
+        if (who == null) return false;
+        tmp.CreUName = who.CreUName; tmp.CreTime = who.CreTime; tmp.UpdUName = who.UpdUName; tmp.UpdTime = who.UpdTime;
         tmp.Acl = acl;
         tmp.DesignAcl = new cBODesignAcl();
         foreach (cBODesignAci x in d) tmp.DesignAcl.Add(x);
         return true;
     }
 
+    /// <summary>Gives the template the number no.</summary>
+    public bool SetNo(string rtId, string no)
+    {
+        return _Exec("update ES_Tmp set TmpNo=? where RtId=?", ESUserRepo.Pars("TmpNo", ESDataTypes.ESDtString, no, "RtId", ESDataTypes.ESDtString, rtId));
+    }
+
     /// <summary>Writes the template's rights and designers; who may fill it (ES_TmpAcl) follows the rights
-    /// that may create: everyone (0), the users named and the users of the roles named.</summary>
-    public bool SaveAcl(cTmp tmp)
+    /// that may create: everyone (0), the users named and the users of the roles named. The updater is updUid.</summary>
+    public bool SaveAcl(cTmp tmp, int updUid)
     {
         cESParams o = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId);
         cESParams r = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId);
         bool intran = false;
         BeginTrans(ref intran);
-        bool ok = _Exec("delete from ES_BOAci where ObjId=?", o) && _Exec("delete from ES_BODesigner where ObjId=?", o) && _Exec("delete from ES_TmpAcl where RtId=?", r);
+        bool ok = _Exec("update ES_Obj set UpdUid=?,UpdTime=? where ObjId=?", ESUserRepo.Pars("UpdUid", ESDataTypes.ESDtInt4, updUid, "UpdTime", ESDataTypes.esDateTime, DateTime.Now, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId))
+            && _Exec("delete from ES_BOAci where ObjId=?", o) && _Exec("delete from ES_BODesigner where ObjId=?", o) && _Exec("delete from ES_TmpAcl where RtId=?", r);
         HashSet<int> fill = new HashSet<int>();
         foreach (cBOAci a in tmp.Acl)
         {
@@ -113,4 +126,26 @@ public partial class cTmpRepo
         EndTrans(intran);
         return ok;
     }
+}
+
+/// <summary>The options frmDgn_TmpProp sets beside the add-in's (stored as ES_TmpProp rows, like them).</summary>
+public partial class cTmpProp
+{
+    /// <summary>0 a form, 1 an account (by period), 2 a static report, 3 a document.</summary>
+    public int TmpType;
+    public bool CaxAutoCAD, CaxProE, CaxSolidWorks;
+    /// <summary>0 none, 1 all sheets, 2 the cells outside the fields.</summary>
+    public int ProtectScope;
+    public bool ProtectByPwd;
+    public string ProtectPwd = "";
+    public bool AllowFormatCells, AllowSelectLocked;
+    public bool SaveCopy, CheckDataType, CheckCells;
+    /// <summary>A record's title: the default, or DigestFormat with its "[field]" items.</summary>
+    public bool DigestCustom;
+    public string DigestFormat = "";
+    public bool LockExpOn;
+    public string LockExp = "";
+    /// <summary>An account's period: 0 the accounting month, 1 the calendar month, 2 by version; Cycle the months.</summary>
+    public int AccountCycle;
+    public int Cycle = 1;
 }

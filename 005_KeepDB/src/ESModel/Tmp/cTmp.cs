@@ -4,7 +4,7 @@ using System.IO;
 using CLDBCommon;
 
 /// <summary>The template's options (ES_TmpProp rows, one a name).</summary>
-public class cTmpProp
+public partial class cTmpProp
 {
     public bool RuleCycle;
     public int ExportFileType;
