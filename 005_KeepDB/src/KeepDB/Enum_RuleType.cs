@@ -107,6 +107,25 @@ namespace KeepDB
         /// <summary>
         /// 锁定
         /// </summary>
-        eLockExp = 30
+        eLockExp = 30,
+
+        // The names the client's formula designer uses for the same kinds.
+        RTypeDgn = eRuleQry,
+        RTypeDgn_Put = eRuleUpd,
+        RTypeDgn_Switch = eRuleNewCase,
+        RTypeDgn_PutDT = eRuleInsDetail,
+        RTypeDgn_PutDtDelOneGrp = eRuleDelDetail,
+        RTypeDgn_SMS = eRuleSms,
+        RTypeDgn_Email = eRuleMail,
+        RTypeDgn_Label = eRuleDelCase,
+        RTypeDgn_LookUp = eRuleQrySimple,
+        RTypeDgn_CadReader = eRuleCaxQry,
+        RTypeDgn_WriteFSO = eRuleCaxWriter,
+        RTypeBackwriteFSO = eRuleCaxWriter,
+        RTypeDgn_NewMsg = eRuleMessage,
+        RTypeDgn_NewWord = eRuleNewWord,
+        RTypeDgn_Summary = eRuleUser,
+        RuleNewCase = eRuleNewCase,
+        RuleMap = eRuleDelCase
     }
 }

@@ -91,6 +91,7 @@ public class cWfTask
 public class cWfTasks : List<cWfTask>
 {
     public cWfTask ItemById(int tId) { return Find(t => t.TId == tId); }
+    public cWfTask this[string tName] { get { return Find(t => t.TName == tName); } }
 }
 
 /// <summary>The workflows of templates (ES_Workflow, ES_wfTask, ES_wfTaskFld).</summary>
