@@ -162,7 +162,7 @@ Public Class MyGridBase
     ''' cell kind (text, drop-down, check box, pop button, image, link); the data type sets how
     ''' values are sorted and shown.
     ''' </summary>
-    Public Function AddCol(ByVal header As String, ByVal width As Integer,
+    Public Function AddCol(ByVal header As String, Optional ByVal width As Integer = 0,
                            Optional ByVal editStyle As MyGrid.CESEnum_GridColEditStyle = MyGrid.CESEnum_GridColEditStyle.Text,
                            Optional ByVal dataType As MyGrid.CESEnum_GridColDataType = MyGrid.CESEnum_GridColDataType.StringType,
                            Optional ByVal alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.MiddleLeft,

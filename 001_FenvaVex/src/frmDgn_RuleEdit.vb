@@ -43,9 +43,6 @@ Friend Class frmDgn_RuleEdit
         AddRow("名称", txtName, y, 25)
         AddRow("执行时机", chkOp, y, 110)
         chkOp.CheckOnClick = True
-        For Each op As enumRuleOP In [Enum].GetValues(GetType(enumRuleOP))
-            chkOp.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", "")))
-        Next
         AddRow("流程任务", grdTask, y, 70)
         AddRow("", cboTarget, y, 25) : lblTarget = Me.Controls(Me.Controls.Count - 2)
         AddRow("", cboTarget2, y, 25) : lblTarget2 = Me.Controls(Me.Controls.Count - 2)
@@ -64,6 +61,20 @@ Friend Class frmDgn_RuleEdit
             Me.Controls.Add(b)
         Next
         Me.ClientSize = New Drawing.Size(620, y + 45)
+    End Sub
+
+    ''' <summary>The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule (item i is code i).</summary>
+    Friend Shared Sub FillOps(ByVal l As CheckedListBox, ByVal ruleType As Integer)
+        l.Items.Clear()
+        If ruleType = Enum_RuleType.RTypeDgn OrElse ruleType = Enum_RuleType.RTypeDgn_CadReader Then
+            For Each op As enumRuleOP In [Enum].GetValues(GetType(enumRuleOP))
+                l.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", "")))
+            Next
+        Else
+            For Each op As Enum_RuleOp In [Enum].GetValues(GetType(Enum_RuleOp))
+                l.Items.Add(LoadResString("R" & (36311 + CInt(op)), op.ToString()))
+            Next
+        End If
     End Sub
 
     Private Sub AddRow(ByVal caption As String, ByVal c As Control, ByRef y As Integer, ByVal h As Integer)
@@ -86,6 +97,7 @@ Friend Class frmDgn_RuleEdit
 
     Private Sub frmDgn_RuleEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
+            FillOps(chkOp, m_iRuleType)
             m_oRule = LoadRule(m_sRuleId)
             If m_oRule Is Nothing Then Me.Close() : Exit Sub
             Me.Text = Me.Text & " - " & m_sRtName

@@ -22,9 +22,6 @@ Friend Class frmDgn_RuleUpdBatch
         MyBase.New()
         Me.Text = "批量修改表间公式"
         chkOp.SetBounds(10, 10, 400, 110) : chkOp.CheckOnClick = True
-        For Each op As enumRuleOP In [Enum].GetValues(GetType(enumRuleOP))
-            chkOp.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", "")))
-        Next
         grdTask.SetBounds(10, 128, 400, 90)
         cmdOk.Text = "保存" : cmdOk.SetBounds(200, 228, 100, 28)
         cmdCancel.Text = "取消" : cmdCancel.SetBounds(310, 228, 100, 28)
@@ -42,6 +39,7 @@ Friend Class frmDgn_RuleUpdBatch
     End Function
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        frmDgn_RuleEdit.FillOps(chkOp, m_iRuleType)
         grdTask.Enabled = m_bHasWf
         If m_bHasWf Then ModUiExpFunc.SetForm_RuleTasks("", m_oWfTasks, grdTask)
     End Sub

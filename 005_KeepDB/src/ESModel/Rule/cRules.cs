@@ -21,6 +21,9 @@ public enum enumRuleOP
     enumRule_Change_TurnOFF = 9
 }
 
+/// <summary>When a write-back rule runs (its Op codes).</summary>
+public enum Enum_RuleOp { RuleOpNew = 0, RuleOpEdit = 1, RuleOpDel = 2, RuleOpApp = 3 }
+
 /// <summary>How a query rule fills a column of its result: NoHead marks an item that names no result column.</summary>
 public enum Enum_RuleFillOp { Fill = 0, NoHead = 1, Append = 2 }
 
@@ -113,6 +116,7 @@ public class cRuleNewCase : cRuleBase
     public string DestRtId = "";
     public string FldSpec = "";
     public bool NotTriggerWi;
+    public bool DistinctFromSelf;
     public cRuleNewCase() { RuleType = (int)Enum_RuleType.RTypeDgn_Switch; }
 }
 
@@ -331,6 +335,8 @@ public abstract class cRuleRepo<T, L> : cRuleBaseRepo where T : cRuleBase, new()
     }
 
     public bool Add(T rule, object other, string a, string b) { return Add(rule); }
+    public bool Update(T rule, object other, string a, string b) { return Update(rule); }
+    public T GetOne(string ruleId, bool other) { return GetOne(ruleId); }
 }
 
 public class cRuleQryRepo : cRuleRepo<cRuleQry, cRuleQrys> { }
