@@ -68,6 +68,10 @@ Public Class Frm_CAXMain
                 uo = New Uo_NFS
             Case CaxMainTabPageName.DMSTabPage
                 uo = New uo_DMS
+            Case CaxMainTabPageName.BreifLogTabPage
+                uo = New uo_Data
+            Case 0
+                uo = New uo_Data With {.BannerId = CInt(Val(name))}
         End Select
         If uo IsNot Nothing Then
             SetTabPageUO(name, uo)

@@ -195,11 +195,9 @@ Module ModUIPubDef
         Dim uo1 As Uo_BaseControl = New Uo_Design
     End Sub
 #End If
-#If UO_DATA Then ' uo_Data is out of the build until its issue lands; drop this #If then.
     Private Sub LoadUO_4()
         Dim uo1 As Uo_BaseControl = New uo_Data
     End Sub
-#End If
     Private Sub LoadUO_5()
         Dim uo1 As Uo_BaseControl = New Uo_NFS
     End Sub

@@ -347,7 +347,7 @@ Err_:
             iTableRtType = 0
         End If
 
-        m_oTabsNew = GetTabs_new_(sTableRtId, iTableRtType)
+        m_oTabsNew = CesControl.GetTabs_new_(sTableRtId, iTableRtType)
         iTabCount = Me.m_oTabsNew.Count
         '至少有一个有用的表
         If iTabCount = 0 Then
@@ -376,7 +376,7 @@ Err_:
         sFilterFld = String.Empty
         iPageCount = 0
 
-        tblName = m_oTabsNew.Item(0).Name()
+        tblName = m_oTabsNew.Item(0).Name
 
         oSet = New cGetData
         oSet.Connect(g_newConnState, "", "")

@@ -597,7 +597,7 @@ err_:
             .ClearCols()
         End With
 
-        Call PrepareDetTbs()
+        Call PrepareDetTbs(0)
 
         Call Me.UoData.ShowPageInfo("", g_oUserOpt.PageSize, 0)
 
@@ -760,7 +760,7 @@ err_:
         End Select
 
         If bShowMap Then
-            RowColChanged()
+            RowColChanged(grd.CurrentRowIndex)
         End If
 
         ' Cleared after loading, so later refreshes of the same item keep their page and sort.

@@ -152,7 +152,7 @@ Partial Public Class uo_Data
     Dim m_sBaRecentIds As String = ""
     Dim m_sBaRecentNames As String = ""
     Private m_BIUrl As String
-    Private m_DashBoardIdList As List(Of DashBoard_New)
+    Private m_DashBoardIdList As String
 
     Public Sub InitBIUrl()
         If (g_newConnState.loginInfo.feature >= 6) Then

@@ -81,7 +81,8 @@ public enum CESEnum_OrdType
 {
     eOrderByNone = 0,
     eOrderByAsc = 1,
-    eOrderByDesc = 2
+    eOrderByDesc = 2,
+    None = eOrderByNone
 }
 //. 字段列排序（全局文法)
 
@@ -214,7 +215,8 @@ public enum CESEnum_SpecialBaseType
     signature = 65,
     ocr = 66,
     file = 70,
-    files = 71
+    files = 71,
+    MultiFile = files, eMultiFile = files
 }
 //. 基本类型（基本类型)
 
@@ -251,7 +253,9 @@ public enum CESEnum_BaseType
     // The add-in's names for them.
     FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
     Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
-    Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp
+    Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp,
+    // the workbench's names for the picture and file columns
+    tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 

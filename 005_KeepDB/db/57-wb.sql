@@ -47,3 +47,14 @@ INSERT IGNORE INTO ES_WorkItem (WiId, RtId, PId, TId, RcId, UserId, Sender, Stat
     ('W1', '1', 1, 2, '1', 0, 1, 0, 0, NOW(), 0, NULL),
     ('W2', '1', 1, 2, '2', 0, 1, 0, 0, NOW(), 0, NULL),
     ('W3', '1', 1, 1, '3', 1, 1, 2, 2, NOW(), 1, NOW());
+
+-- Notices: a record announced with a title for ValidDates days (0: no end); IsTmp a draft.
+CREATE TABLE IF NOT EXISTS ES_Notice (
+    Id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    RtId VARCHAR(50) NOT NULL DEFAULT '',
+    RcId VARCHAR(50) NOT NULL DEFAULT '',
+    Title VARCHAR(200) NOT NULL DEFAULT '',
+    CreTime DATETIME NULL,
+    ValidDates INT NOT NULL DEFAULT 0,
+    IsTmp TINYINT NOT NULL DEFAULT 0
+);

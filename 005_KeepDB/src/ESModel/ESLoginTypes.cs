@@ -129,6 +129,9 @@ public class CESType_AclRule
 public class ESUser
 {
     public int Id;
+    /// <summary>May manage every workflow's items (delete, stop, take back) and every notice.</summary>
+    public bool IsProcAdmin;
+    public bool IsNoticeAdmin;
     public string Login = "";
     public string Name = "";
     public string Email = "";
@@ -202,6 +205,8 @@ public class ESUser
 /// </summary>
 public class ESHome
 {
+    /// <summary>The BI server's address (BIUrl of ES_Home); no BI server runs here.</summary>
+    public string GetBIUrl(string server) { return BIUrl; }
     public string AppTitle = "";
     /// <summary>The account of the OCR service that reads pictures into fields ("": none).</summary>
     public string TencentCloudId = "", TencentCloudKey = "";

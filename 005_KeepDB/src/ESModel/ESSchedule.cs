@@ -5,7 +5,9 @@ public enum CESEnum_TimeUnit
 {
     ETU_Day = 0,
     ETU_Week = 1,
-    ETU_Month = 2
+    ETU_Month = 2,
+    // the names of the workbench's work-item date window (Year its own)
+    Day = ETU_Day, Week = ETU_Week, Month = ETU_Month, Year = 3
 }
 
 /// <summary>

@@ -23,6 +23,9 @@ public class cESQryFld
     public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
     public string DataFormat = "";
     public int StdId;
+    /// <summary>What a link column links to (Enum_LinkType); its picture/file kind by BaseType.</summary>
+    public int LinkType;
+    public CESEnum_SpecialBaseType SpecialBaseType;
 }
 
 public class cESQryFlds : List<cESQryFld>
@@ -39,6 +42,7 @@ public class cESQrySubTab
     public string DtName = "";
     public string JoinCond = "";
     public bool IsDistinct;
+    public int StdId;
     public cESQryFlds Flds = new cESQryFlds();
     public cESQryFld Fld(int i) { return Flds[i]; }
 }
@@ -74,6 +78,14 @@ public class cESQry
     public bool HasGrp { get { return Flds.Exists(f => f.IsGrp); } }
     public cESQryFld Fld(int i) { return Flds[i]; }
     public cESQrySubTab GetSubTab(int i) { return SubTabs[i]; }
+    /// <summary>The main table's fields the sub-table dtId joins on (named in its JoinCond).</summary>
+    public cESQryFlds GetMainTabConfFld(string dtId)
+    {
+        cESQryFlds l = new cESQryFlds();
+        cESQrySubTab t = SubTabs.Find(x => x.DtId == dtId);
+        if (t != null) l.AddRange(Flds.FindAll(f => t.JoinCond.Contains(f.FldName)));
+        return l;
+    }
 }
 
 /// <summary>The custom queries (ES_Qry, ES_QryFld, ES_QrySubTab, ES_Obj type 2).</summary>
@@ -128,6 +140,33 @@ public class ESQryRepo : ESListRepoBase
     }
 
     /// <summary>False, with the reason in msg, when another query has this name or number.</summary>
+    /// <summary>
+    /// A page of the query's rows (its main table, or the sub-table subDtId), filter an XML filter
+    /// of conditions on its fields, dataFilter the node's condition, search a text over filterFlds
+    /// (all its fields when empty); rowCount gets their number. withGrp groups by the first field.
+    /// </summary>
+    public CLDBCommon.IESRecordset GetData(cESQry qry, ref int rowCount, string cols, int pageSize, int pageIndex, string filter, string dataFilter,
+        bool withGrp, string sortName, object sortMode, string search, int x, string subDtId, string filterFlds)
+    {
+        try
+        {
+            cESQrySubTab sub = string.IsNullOrEmpty(subDtId) || subDtId == "0" ? null : qry.SubTabs.Find(t => t.DtId == subDtId);
+            string tab = sub == null ? qry.Ds.DtName : sub.DtName;
+            cESQryFlds flds = sub == null ? qry.Flds : sub.Flds;
+            cESParams ps = new cESParams();
+            string where = " where 1=1" + cGetData.FilterSql(filter, ps) + (string.IsNullOrEmpty(dataFilter) || dataFilter.StartsWith("<") ? cGetData.FilterSql(dataFilter, ps) : " and (" + dataFilter + ")");
+            where += cGetData.SearchSql(flds.ConvertAll(f => f.FldName), search, filterFlds, ps);
+            string sel = withGrp ? "t.[" + flds[0].FldName + "] as GrpName,count(*) as Cnt" : string.Join(",", flds.ConvertAll(f => "t.[" + f.FldName + "] as [" + (f.Alias == "" ? f.FldName : f.Alias) + "]"));
+            string from = " from [" + tab + "] t";
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) rowCount = rs.eof ? 0 : Convert.ToInt32(rs.get_fields(0));
+            string sql = "select " + sel + from + where + (withGrp ? " group by t.[" + flds[0].FldName + "]" : "")
+                + (string.IsNullOrEmpty(sortName) ? "" : " order by [" + sortName + "]" + (Convert.ToInt32(sortMode) == 2 ? " desc" : ""))
+                + (pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "");
+            return m_oDba.ExecQuery(sql, ps);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
     public bool CheckUnique(string name, string no, ref string msg)
     {
         try

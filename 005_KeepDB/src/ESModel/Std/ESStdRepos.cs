@@ -35,6 +35,9 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         return _Query(where + " order by Name", ps);
     }
 
+    /// <summary>The standards the filter lets through (their definitions are read with them).</summary>
+    public TList GetAll(CESType_FilterDropdown filter, bool withDetail, bool other = false) { return GetAll(filter); }
+
     /// <summary>The standard with this id (a number) or else this name; Nothing and the error when there is none.</summary>
     public T GetOne(object key)
     {

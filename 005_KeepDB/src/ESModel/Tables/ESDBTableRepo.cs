@@ -118,6 +118,33 @@ public class ESDBTableRepo : ESRepoBase
     }
 
     /// <summary>Whether a table of this name is defined.</summary>
+    /// <summary>Whether the tables all lie in one linked server (LinkName), so one openquery can read them.</summary>
+    public bool CheckCanUseOpenquery(ESDBTables dts)
+    {
+        string link = null;
+        foreach (ESDBTable t in dts)
+        {
+            if (t.LinkName == "" || (link != null && link != t.LinkName)) return false;
+            link = t.LinkName;
+        }
+        return link != null;
+    }
+
+    /// <summary>The tables a CAD document's XML names (&lt;table name=".."/&gt; elements), with their fields.</summary>
+    public ESDBTables GetAllFromXml(string caxXml, string other, bool withRts)
+    {
+        ESDBTables l = new ESDBTables();
+        System.Xml.XmlDocument d = new System.Xml.XmlDocument();
+        d.LoadXml(caxXml);
+        foreach (System.Xml.XmlElement e in d.SelectNodes("//table[@name]"))
+        {
+            ESDBTable t = GetOne(e.GetAttribute("name"), true, withRts);
+            if (t == null) return null;
+            l.Add(t);
+        }
+        return l;
+    }
+
     public bool CheckDtExist(string dtName)
     {
         using (IESRecordset rs = m_oDba.ExecQuery("select DtId from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, dtName)))

@@ -9,6 +9,8 @@ using CLDBCommon;
 /// </summary>
 public class ESTmpWord
 {
+    /// <summary>It has a sub-template of its own (SubTmpFile).</summary>
+    public bool CustomSubTmp;
     public int ObjId;
     public string RtId = "";
     public string RtName = "";

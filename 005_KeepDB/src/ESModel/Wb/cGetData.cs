@@ -17,7 +17,7 @@ public class cGetData : ESRepoBase
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds, string other)
     {
-        return _Page(rtId, tabs, ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", "", null);
+        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", "", null);
     }
 
     /// <summary>The records with a work item of the task tId waiting for the user (rtId the template).</summary>
@@ -25,7 +25,7 @@ public class cGetData : ESRepoBase
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds)
     {
-        return _Page(rtId, tabs, ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
+        return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
             " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char) and w.TId=" + tId + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
             ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,1 as _canReturn", null);
     }
@@ -35,7 +35,7 @@ public class cGetData : ESRepoBase
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds)
     {
-        return _Page(rtId, tabs, ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
+        return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
             " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char) and w.TId=" + tId + " and w.State1=2 and w.DoneBy=" + userId,
             ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate", null);
     }
@@ -52,28 +52,57 @@ public class cGetData : ESRepoBase
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
+    /// <summary>The rows of the detail table tab that belong to the record rcId.</summary>
+    public IESRecordset GetData(ESRtTable tab, ref int recordCount, ref string hiddenCols, string rcId, string wiId, int pageSize, int pageIndex,
+        string sortName, SortOrder sortMode, string other, string search, string filterFlds)
+    {
+        return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId=" + Convert.ToInt32(rcId), search, filterFlds, sortName, sortMode, "", "", null);
+    }
+
+    /// <summary>An XML filter ("filter" of "cond"s with rtfName, op1 and v1) as conditions, its values parameters.</summary>
+    internal static string FilterSql(string xml, cESParams ps)
+    {
+        if (string.IsNullOrEmpty(xml) || !xml.StartsWith("<")) return "";
+        System.Xml.XmlDocument d = new System.Xml.XmlDocument();
+        d.LoadXml(xml);
+        List<string> l = new List<string>();
+        foreach (System.Xml.XmlNode n in d.DocumentElement.ChildNodes)
+        {
+            System.Xml.XmlElement e = n as System.Xml.XmlElement;
+            if (e == null || e.GetAttribute("rtfName") == "") continue;
+            string op = e.GetAttribute("op1");
+            if (op != "<" && op != ">" && op != "<=" && op != ">=" && op != "<>" && op != "like") op = "=";
+            l.Add("t.[" + e.GetAttribute("rtfName") + "] " + op + " ?");
+            ps.SetValue(-1, "f" + l.Count, op == "like" ? "%" + e.GetAttribute("v1") + "%" : e.GetAttribute("v1"), ESDataTypes.ESDtString);
+        }
+        return l.Count == 0 ? "" : " and (" + string.Join(d.DocumentElement.GetAttribute("op") == "or" ? " or " : " and ", l) + ")";
+    }
+
+    /// <summary>The search text over the fields (those of filterFlds, a comma list, when given).</summary>
+    internal static string SearchSql(List<string> fields, string search, string filterFlds, cESParams ps)
+    {
+        if (string.IsNullOrEmpty(search)) return "";
+        List<string> sf = string.IsNullOrEmpty(filterFlds) ? fields : fields.FindAll(f => ("," + filterFlds + ",").Contains("," + f + ","));
+        if (sf.Count == 0) sf = fields;
+        foreach (string f in sf) ps.SetValue(-1, "s" + f, "%" + search + "%", ESDataTypes.ESDtString);
+        return " and (" + string.Join(" or ", sf.ConvertAll(f => "t.[" + f + "] like ?")) + ")";
+    }
+
     private static string Real(ESRtTable tab) { return string.IsNullOrEmpty(tab.RealName) ? tab.Name : tab.RealName; }
 
-    private IESRecordset _Page(string rtId, ESRtTables tabs, ref int recordAffected, int pageSize, int pageIndex, string dataFilter,
+    private IESRecordset _Page(string rtId, ESRtTable tab, ref int recordAffected, int pageSize, int pageIndex, string dataFilter,
         string search, string filterFlds, string sortName, SortOrder sortMode, string join, string sysCols, cESParams unused)
     {
         try
         {
-            ESRtTable tab = tabs[0];
             List<string> cols = new List<string>();
             foreach (ESRtField f in tab.Fields) cols.Add("t.[" + f.Name + "] as [" + (f.Alias == "" ? f.Name : f.Alias) + "]");
             string from = " from [" + Real(tab) + "] t left join ES_RepCase c on c.RcId=cast(t.RcId as char) and c.RtId=@rt" + join.Replace("@rt", "?");
             cESParams ps = new cESParams();
             ps.SetValue(-1, "rt", rtId, ESDataTypes.ESDtString);
             if (join != "") ps.SetValue(-1, "rt2", rtId, ESDataTypes.ESDtString);
-            string where = " where 1=1" + (string.IsNullOrEmpty(dataFilter) ? "" : " and (" + dataFilter + ")");
-            if (!string.IsNullOrEmpty(search))
-            {
-                IEnumerable<ESRtField> sf = tab.Fields.Cast<ESRtField>();
-                if (!string.IsNullOrEmpty(filterFlds)) sf = sf.Where(f => ("," + filterFlds + ",").Contains("," + f.Name + ","));
-                where += " and (" + string.Join(" or ", sf.Select(f => "t.[" + f.Name + "] like ?")) + ")";
-                foreach (ESRtField f in sf) ps.SetValue(-1, "s" + f.Id, "%" + search + "%", ESDataTypes.ESDtString);
-            }
+            string where = " where 1=1" + (string.IsNullOrEmpty(dataFilter) || dataFilter.StartsWith("<") ? FilterSql(dataFilter, ps) : " and (" + dataFilter + ")");
+            where += SearchSql(tab.Fields.Cast<ESRtField>().Select(f => f.Name).ToList(), search, filterFlds, ps);
             from = from.Replace("@rt", "?");
             object n = null;
             using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) if (!rs.eof) n = rs.get_fields(0);

@@ -1,0 +1,99 @@
+Imports CLDBCommon
+
+Namespace FenvaVex
+''' <summary>What the workbench asks of the add-in side: a template's tables, marking a record open, importing data.</summary>
+Partial Public Class CesControl
+    ''' <summary>The created tables of template rtId with their fields, the main table first.</summary>
+    Public Shared Function GetTabs_new_(ByVal rtId As String, Optional ByVal tId As Integer = 0) As ESRtTables
+        Dim oRepo As New ESRtTableRepo
+        oRepo.Connect(g_newConnState, "", "")
+        Dim tabs As ESRtTables = oRepo.GetAll(rtId, True, True)
+        If tabs Is Nothing Then Throw New Exception(oRepo.ErrDescription)
+        Return tabs
+    End Function
+
+    ''' <summary>Marks record rcId as being edited by this session; false, said when showErr, when another has it.</summary>
+    Public Shared Function MarkOpen(ByVal rcId As String, ByVal wiId As String, ByVal isReadOnly As Boolean, ByVal showErr As Boolean, ByVal ifReadOnly As Boolean, ByVal b2 As Boolean) As Boolean
+        If g_oEMnew.MarkOpen(rcId, wiId, isReadOnly, ifReadOnly) Then Return True
+        If showErr Then EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "", True, 0)
+        Return False
+    End Function
+
+    ''' <summary>Imports data into template rtId's tables: its dialog frmAdm_InitData is out of the build (README), which this says.</summary>
+    Public Shared Sub InitData(ByVal rtId As String, ByVal name As String)
+        EchoMsg("frmAdm_InitData", True, name)
+    End Sub
+End Class
+
+Partial Public Class CMControl
+    ''' <summary>
+    ''' Asks for a data filter on the fields of the tables (or query) obj: field, operator and value;
+    ''' filter gets it as &lt;filter op="and"&gt;&lt;cond rtTName rtfName op1 v1/&gt;&lt;/filter&gt;. False on cancel.
+    ''' </summary>
+    Public Shared Function DataFilter(ByVal rtId As String, ByRef filter As String, ByVal type As CESEnum_DataTvType, ByVal obj As Object) As Boolean
+        Dim f As New Form With {.Text = LoadResString("R27800", "筛选"), .Width = 420, .Height = 150, .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent}
+        Dim cboFld As New ComboBox With {.Name = "cboFld", .DropDownStyle = ComboBoxStyle.DropDownList, .Left = 10, .Top = 15, .Width = 140}
+        Dim cboOp As New ComboBox With {.Name = "cboOp", .DropDownStyle = ComboBoxStyle.DropDownList, .Left = 155, .Top = 15, .Width = 70}
+        Dim txtV As New TextBox With {.Name = "txtV", .Left = 230, .Top = 15, .Width = 160}
+        Dim btnOk As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Left = 230, .Top = 60}
+        Dim btnCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Left = 315, .Top = 60}
+        cboOp.Items.AddRange(New Object() {"=", "<>", ">", ">=", "<", "<=", "like"})
+        cboOp.SelectedIndex = 0
+        If TypeOf obj Is ESRtTables Then
+            Dim tabs As ESRtTables = obj
+            For Each fd As ESRtField In tabs(0).Fields
+                cboFld.Items.Add(fd.Name)
+            Next
+        ElseIf TypeOf obj Is cESQry Then
+            For Each fd As cESQryFld In CType(obj, cESQry).Flds
+                cboFld.Items.Add(fd.FldName)
+            Next
+        End If
+        If cboFld.Items.Count > 0 Then cboFld.SelectedIndex = 0
+        f.Controls.AddRange(New Control() {cboFld, cboOp, txtV, btnOk, btnCancel})
+        f.AcceptButton = btnOk : f.CancelButton = btnCancel
+        If f.ShowDialog() <> DialogResult.OK Then Return False
+        If cboFld.SelectedIndex < 0 OrElse txtV.Text.Trim = "" Then
+            filter = ""
+            Return True
+        End If
+        Dim doc As New Xml.XmlDocument
+        Dim root As Xml.XmlElement = doc.CreateElement("filter")
+        root.SetAttribute("op", "and")
+        Dim cond As Xml.XmlElement = doc.CreateElement("cond")
+        cond.SetAttribute("rtfName", cboFld.Text)
+        cond.SetAttribute("op1", cboOp.Text)
+        cond.SetAttribute("v1", txtV.Text.Trim)
+        root.AppendChild(cond)
+        filter = root.OuterXml
+        Return True
+    End Function
+
+    ''' <summary>Announces record rcId (or edits notice id) with a title; true when one is kept.</summary>
+    Public Shared Function EditNotice(ByVal id As String) As Boolean
+        Dim title As String = InputBox(LoadResString("R27801", "通知标题"), LoadResString("R27802", "通知"))
+        If title.Trim = "" Then Return False
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState, "")
+        Dim sql As String = "insert into ES_Notice (RcId,Title,CreTime) values (?,?,?)"
+        Dim ps As New cESParams
+        ps.SetValue(-1, "RcId", id, ESDataTypes.ESDtString)
+        ps.SetValue(-1, "Title", title.Trim, ESDataTypes.ESDtString)
+        ps.SetValue(-1, "CreTime", Now, ESDataTypes.DB_DATETIME)
+        dba.ExecSql(sql, ps)
+        Return True
+    End Function
+
+    ''' <summary>Shows the work items of the record of work item wiId (who, which task, state, when).</summary>
+    Public Shared Sub ShowwfSchedule(ByVal wiId As String, ByVal n As Integer, ByRef changed As Boolean, ByVal isLocked As Boolean)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState, "")
+        Dim ps As New cESParams
+        ps.SetValue(-1, "WiId", wiId, ESDataTypes.ESDtString)
+        Dim rs As IESRecordset = dba.ExecQuery("select t.TName,w.State1,w.UserId,w.CreTime,w.DoneBy,w.DoneTime from ES_WorkItem w join ES_WorkItem x on x.RtId=w.RtId and x.RcId=w.RcId join ES_wfTask t on t.TId=w.TId where x.WiId=? order by w.CreTime", ps)
+        Dim f As New Form With {.Text = LoadResString("R27803", "流程进度"), .Width = 600, .Height = 300, .StartPosition = FormStartPosition.CenterParent}
+        Dim g As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .DataSource = TransData.TransRs(rs)}
+        f.Controls.Add(g)
+        f.ShowDialog()
+        changed = False
+    End Sub
+End Class
+End Namespace

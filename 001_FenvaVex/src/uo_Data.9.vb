@@ -1,0 +1,205 @@
+Imports CLDBCommon
+Imports System.Xml
+
+Namespace FenvaVex
+''' <summary>The workbench's helpers the other pieces of uo_Data call: search text, column kinds and formats, the record at hand, tree refresh.</summary>
+Partial Public Class uo_Data
+    Inherits Uo_BaseControl
+
+    ''' <summary>Builds the tree once the control shows (queued by Init).</summary>
+    Private Sub bz()
+        InitTree()
+    End Sub
+
+    ''' <summary>The search text of the toolbar.</summary>
+    Private Function GetFilter() As String
+        Return txtFilter.Text.Trim
+    End Function
+
+    ''' <summary>The fields the search text looks in for node id (a comma list; "" all fields).</summary>
+    Private Function GetFilterFlds(ByVal id As String) As String
+        Dim flds As String = ""
+        Dim filterXml As XmlNode = SettingXmlHelper.GetFilterXml(id)
+        If filterXml Is Nothing Then Return ""
+        For Each el As XmlElement In filterXml.SelectNodes(".//*[@rtfName]")
+            AppItemToList(el.GetAttribute("rtfName"), flds, ",", False)
+        Next
+        Return flds
+    End Function
+
+    ''' <summary>The display formats of a table's fields by column name (alias when set).</summary>
+    Private Function GetFieldsDataFormat(ByVal tab As ESRtTable) As Dictionary(Of String, String)
+        Dim d As New Dictionary(Of String, String)
+        For Each f As ESRtField In tab.Fields
+            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.Name, f.Alias)) = f.DataFormat
+        Next
+        Return d
+    End Function
+
+    Private Function GetQryDataFormat(ByVal flds As cESQryFlds) As Dictionary(Of String, String)
+        Dim d As New Dictionary(Of String, String)
+        For Each f As cESQryFld In flds
+            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.FldName, f.Alias)) = f.DataFormat
+        Next
+        Return d
+    End Function
+
+    ''' <summary>Collects the picture, file and multi-file columns of the loaded tables (by column name).</summary>
+    Private Sub GetPicLinkColsInTables()
+        m_sPicCols = "" : m_sLinkCols = "" : m_sMultiFileCols = "" : m_sFldLinkCols = ""
+        If m_oTabsNew Is Nothing Then Exit Sub
+        For t As Integer = 0 To m_oTabsNew.Count - 1
+            For Each f As ESRtField In m_oTabsNew(t).Fields
+                Dim n As String = IIf(f.Alias = "", f.Name, f.Alias)
+                If f.BaseType = CESEnum_BaseType.tPICTURE Then AppItemToList(n, m_sPicCols, ",", False)
+                If f.BaseType = CESEnum_BaseType.tFILE Then AppItemToList(n, m_sLinkCols, ",", False)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>The link numbers of the link columns linkNos (1-based column numbers) for each row, into m_arrLinkNos.</summary>
+    Private Sub MakeLinkNos(ByVal rs As IESRecordset, ByVal linkNos As String, ByVal append As Boolean)
+        m_arrLinkNos = Nothing
+        If linkNos = "" OrElse rs Is Nothing OrElse rs.rowCount = 0 Then Exit Sub
+        Dim cols() As String = linkNos.Split(","c)
+        ReDim m_arrLinkNos(cols.Length - 1, rs.rowCount - 1)
+        rs.MoveFirst()
+        For r As Integer = 0 To rs.rowCount - 1
+            For c As Integer = 0 To cols.Length - 1
+                m_arrLinkNos(c, r) = rs.fieldsText(CInt(cols(c)) - 1, "")
+            Next
+            rs.MoveNext()
+        Next
+        rs.MoveFirst()
+    End Sub
+
+    ''' <summary>The 1-based numbers of the query's picture columns into picNos.</summary>
+    Private Sub MakePicNos(ByVal rs As IESRecordset, ByRef picNos As String)
+        picNos = ""
+        If rs Is Nothing OrElse m_oQry Is Nothing Then Exit Sub
+        For i As Integer = 0 To rs.fieldCount - 1
+            For Each f As cESQryFld In m_oQry.Flds
+                If rs.fieldName(i) = IIf(f.Alias = "", f.FldName, f.Alias) AndAlso f.BaseType = CESEnum_BaseType.tPICTURE Then AppItemToList(i + 1, picNos, ",", False)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Fits the main grid's columns to their text.</summary>
+    Private Sub SetRtFldColumnWidth(ByVal errors As String)
+        UoData.MainGrid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.DisplayedCells)
+    End Sub
+
+    ''' <summary>Fits the columns of the detail table index to their text.</summary>
+    Private Sub SetRtFldColumnWidth(ByVal index As Integer, ByVal hiddenCols As String)
+        If index < UoData.uoDetailTables.tab.TabPages.Count AndAlso UoData.uoDetailTables.tab.TabPages(index).Controls.Count > 0 Then
+            CType(UoData.uoDetailTables.tab.TabPages(index).Controls(0), Uo_PageData).dataGrid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.DisplayedCells)
+        End If
+    End Sub
+
+    Private Sub SetQryColumnWidth()
+        SetRtFldColumnWidth("")
+    End Sub
+
+    ''' <summary>Offers the picture preview when the rows have picture or link columns.</summary>
+    Private Sub InitLinkPic(ByVal rs As IESRecordset, ByVal hiddenCols As String, ByVal sortName As String, ByVal sortMode As SortOrder)
+        UoData.ShowPreviewSelect = (m_sPicCols <> "" OrElse m_sLinkCols <> "")
+    End Sub
+
+    ''' <summary>Whether a record is at hand (rcId set); says so when not.</summary>
+    Private Function IsRcIdExisted(ByVal rcId As String) As Boolean
+        If rcId <> "" AndAlso rcId <> "0" Then Return True
+        EchoMsg(LoadResString(27665), True, LoadResString(14))
+        Return False
+    End Function
+
+    ''' <summary>Opens the record of the row: its work item when the row has one, else the record itself.</summary>
+    Private Sub OpenCaseOrWi(ByVal bReadOnly As Boolean)
+        If m_oState.BEmpty Then Exit Sub
+        If m_oState.WiId <> "" AndAlso Not bReadOnly Then
+            DealWi(False, True)
+        Else
+            OpenCase(bReadOnly)
+        End If
+    End Sub
+
+    ''' <summary>Opens the row's work item in the add-in to be done (or, with readOnly, looked at).</summary>
+    Private Sub DealWi(ByVal isAsync As Boolean, ByVal showWi As Boolean)
+        Dim rcId As String = String.Empty
+        Dim wiId As String = String.Empty
+        GetRcId_(rcId, wiId)
+        If Not IsRcIdExisted(rcId) Then Exit Sub
+        If Not CesControl.MarkOpen(rcId, wiId, False, True, False, True) Then Exit Sub
+        CesControl.OpenCase(rcId, False, False, Nothing, m_iBannerId, True, m_oMenuState.bReDo, wiId, showWi)
+    End Sub
+
+    ''' <summary>Whether the items of task tId may be done together (frmRun_BatchDealWi): a task without fields to fill.</summary>
+    Private Function CanBatchDealWi(ByVal tId As String) As Boolean
+        Dim oRepo As New cWorkflowRepo
+        oRepo.Connect(g_newConnState, "", "")
+        Dim t As cWfTask = oRepo.GetOneTask(CInt(Val(tId)), True)
+        Return t IsNot Nothing AndAlso t.Flds.Count = 0
+    End Function
+
+    ''' <summary>
+    ''' Makes a Word document from the template at hand (reached only with a licence above level 3);
+    ''' its dialog frmDgn_CreateWord is out of the build (README), which this says.
+    ''' </summary>
+    Private Sub CreateWord()
+        EchoMsg("frmDgn_CreateWord", True, LoadResString(14))
+    End Sub
+
+    ''' <summary>Opens or closes the notice of the row's record.</summary>
+    Private Sub ChgNoticeState()
+        If m_oState.BEmpty Then Exit Sub
+        EditNotice(m_oState.RcId)
+    End Sub
+
+    ''' <summary>Rebuilds the tree, keeping the node at hand selected, and its list.</summary>
+    Private Sub RefreshTree(ByVal keepNode As Boolean, ByVal refreshGrid As Boolean)
+        Dim key As String = IIf(keepNode AndAlso tv.CurrentNode IsNot Nothing, m_oState.NodKey, "")
+        InitTree(key)
+        If refreshGrid Then Me.RefreshGrid("", "")
+    End Sub
+
+    Private Sub RefreshForm()
+        RefreshTree(True, True)
+    End Sub
+
+    ''' <summary>The kind of the node at hand and the state of its work items (to do, done, or none: Completed).</summary>
+    Private Sub GetNodeDesc(ByRef nodeType As Integer, ByRef rtState As CESEnum_wiState)
+        nodeType = m_oState.RealType
+        Select Case m_oState.RealType
+            Case CESEnum_DataTvType.Todo, CESEnum_DataTvType.TodoRoot, CESEnum_DataTvType.TodoReadOnly
+                rtState = CESEnum_wiState.ToDo
+            Case CESEnum_DataTvType.Done, CESEnum_DataTvType.DoneRoot
+                rtState = CESEnum_wiState.Done
+            Case Else
+                rtState = CESEnum_wiState.Completed
+        End Select
+    End Sub
+
+    ''' <summary>Adds the data filters the user keeps (ES_DataFilter) under their templates' nodes, of rtId only when given.</summary>
+    Private Sub ShowDataFilters(ByVal rtId As String, ByVal id As Integer)
+        Dim oRs As IESRecordset = Nothing
+        Try
+            Dim sql As String = "select Id,RtId,Name from ES_DataFilter where UserId=" & g_newConnState.loginInfo.userId
+            Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState, "")
+            oRs = dba.ExecQuery(sql)
+            Do While Not oRs.eof
+                Dim r As String = oRs.fieldsText("RtId")
+                If rtId = "" OrElse rtId = r Then
+                    For Each tp As CESEnum_DataTvType In {CESEnum_DataTvType.TmpRWC, CESEnum_DataTvType.TmpRW, CESEnum_DataTvType.TmpRO}
+                        Dim parent As String = TvNodeKey.NodeKey(tp, r)
+                        If tv.GetNode(parent) IsNot Nothing Then
+                            tv.AddNode(TvNodeKey.NodeKey(CESEnum_DataTvType.FilterFolder, r & ":" & oRs.fieldsText("Id")) & "|" & parent, oRs.fieldsText("Name"), parent, DataKey.NodeIcon(CESEnum_DataTvType.FilterFolder))
+                        End If
+                    Next
+                End If
+                oRs.MoveNext()
+            Loop
+        Catch ex As Exception
+            EchoError(-1, ex.Message, "uo_Data.ShowDataFilters", True, 0)
+        End Try
+    End Sub
+End Class
+End Namespace

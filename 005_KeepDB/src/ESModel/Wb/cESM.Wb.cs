@@ -1,0 +1,101 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>What the workbench asks of the records and work items (ES_RepCase, ES_WorkItem and the templates' tables).</summary>
+public partial class cESM
+{
+    /// <summary>Whether a work item that followed wiId (the same record, sent later) is done already.</summary>
+    public bool NextStepsHasCom(string wiId)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from ES_WorkItem n join ES_WorkItem w on w.RtId=n.RtId and w.RcId=n.RcId and n.CreTime>w.CreTime where w.WiId=? and n.State1=2",
+                ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId)))
+                return Convert.ToInt32(rs.get_fields(0)) > 0;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Deletes the records ids (a comma list) of template rtId from its tables, with their work items and check-outs.</summary>
+    public bool CaseDelete(string ids, string rtId, bool b, string other)
+    {
+        try
+        {
+            List<string> tabs = new List<string>();
+            using (IESRecordset rs = m_oDba.ExecQuery("select distinct d.RealName from ES_Rtt r join ES_Dt d on d.DtId=r.DtId where r.RtId=? and d.Created=1", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId)))
+                for (; !rs.eof; rs.MoveNext()) tabs.Add(rs.get_fieldsText(0));
+            foreach (string id in ids.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            {
+                foreach (string t in tabs)
+                    if (!_Exec("delete from [" + t + "] where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, Convert.ToInt32(id)))) return false;
+                if (!_Exec("delete from ES_WorkItem where RtId=? and RcId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "RcId", ESDataTypes.ESDtString, id))) return false;
+                if (!_Exec("delete from ES_RepCase where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, id))) return false;
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Deletes the Word documents ids of the Word template rtId (their check-outs).</summary>
+    public bool CaseDelete_Word(string ids, string rtId, bool b)
+    {
+        foreach (string id in ids.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            if (!_Exec("delete from ES_RepCase where RcId=? and RtId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, id, "RtId", ESDataTypes.ESDtString, rtId))) return false;
+        return true;
+    }
+
+    /// <summary>
+    /// Takes back the done work item wiId: it waits again for the user who did it, and the items
+    /// sent after it that are not done are deleted (delIds gets them); false with msg when one of
+    /// them is done and undoAllNextSteps is not set.
+    /// </summary>
+    public bool Undo(string wiId, ref string delIds, ref string msg, bool undoAllNextSteps, object other)
+    {
+        if (!undoAllNextSteps && NextStepsHasCom(wiId)) { msg = "后续步骤已完成"; return false; }
+        try
+        {
+            delIds = "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select n.WiId from ES_WorkItem n join ES_WorkItem w on w.RtId=n.RtId and w.RcId=n.RcId and n.CreTime>=w.CreTime and n.WiId<>w.WiId where w.WiId=?",
+                ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId)))
+                for (; !rs.eof; rs.MoveNext()) delIds += (delIds == "" ? "" : ",") + rs.get_fieldsText(0);
+            foreach (string id in delIds.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+                if (!_Exec("delete from ES_WorkItem where WiId=?", ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, id))) return false;
+            return _Exec("update ES_WorkItem set State1=1,UserId=DoneBy,DoneTime=null where WiId=?", ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId));
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>The tables of the Word template rtId: those of the template whose data it prints.</summary>
+    public bool GetBenchTmpTable_Word(ref ESRtTables tabs, string rtId, int userId)
+    {
+        try
+        {
+            object main;
+            using (IESRecordset rs = m_oDba.ExecQuery("select MainRtId from ES_TmpWord where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId)))
+                main = rs.eof ? null : rs.get_fields(0);
+            if (main == null) { SetErr("Word模板不存在: " + rtId); return false; }
+            ESRtTableRepo r = new ESRtTableRepo();
+            r.Connect(m_oConnState);
+            tabs = r.GetAll(Convert.ToString(main), true);
+            if (tabs == null) { SetErr(r.ErrDescription); return false; }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>The workbench reads a template's tables anew each time (CesControl.GetTabs_new_); nothing is kept to refresh.</summary>
+    public bool refreshTmpTableWithMap(string rtId) { return true; }
+
+    /// <summary>Forms are saved the one way the add-in here has (the new version), for every template and task.</summary>
+    public bool UseNewVersionOfSaveForm(string rtId, int wftId, ref string errMsg) { return true; }
+
+    /// <summary>The BI dashboards (design objects of type DashBoard) as "|id|id|".</summary>
+    public string GetDashBoardIdList()
+    {
+        string s = "|";
+        using (IESRecordset rs = m_oDba.ExecQuery("select ObjId from ES_Obj where ObjType=?", ESUserRepo.Pars("ObjType", ESDataTypes.ESDtInt4, (int)CESEnum_objType.DashBoard)))
+            for (; !rs.eof; rs.MoveNext()) s += rs.get_fieldsText(0) + "|";
+        return s;
+    }
+}
