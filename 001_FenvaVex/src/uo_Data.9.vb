@@ -201,5 +201,88 @@ Partial Public Class uo_Data
             EchoError(-1, ex.Message, "uo_Data.ShowDataFilters", True, 0)
         End Try
     End Sub
+
+#Region "Handlers"
+    Private Sub btnFilter_Click(sender As Object, e As EventArgs) Handles btnFilter.Click
+        RefreshGrid(1)
+    End Sub
+
+    Private Sub txtFilter_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtFilter.KeyPress
+        If e.KeyChar = ChrW(Keys.Enter) Then
+            e.Handled = True
+            RefreshGrid(1)
+        End If
+    End Sub
+
+    Private Sub btnFilterDown_Click(sender As Object, e As EventArgs) Handles btnFilterDown.Click, mFind.Click, tPopSearch.Click
+        FindData()
+    End Sub
+
+    Private Sub mRefresh_Click(sender As Object, e As EventArgs) Handles mRefresh.Click, tbRefresh.Click, tPopRefresh.Click
+        RefreshTree(True, True)
+    End Sub
+
+    Private Sub mOpen_Click(sender As Object, e As EventArgs) Handles mOpen.Click, mPopOpen.Click, lvRecOpen.DoubleClick
+        OpenCaseOrWi(True)
+    End Sub
+
+    Private Sub grd_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grd.CellDoubleClick
+        If e.RowIndex >= 0 Then OpenCaseOrWi(m_oState.WiId = "")
+    End Sub
+
+    Private Sub mNew_Click(sender As Object, e As EventArgs) Handles mNew.Click, tPopNew.Click
+        NewItem()
+    End Sub
+
+    Private Sub mUpd_Click(sender As Object, e As EventArgs) Handles mUpd.Click, mPopUpd.Click
+        OpenItem()
+    End Sub
+
+    Private Sub mDel_Click(sender As Object, e As EventArgs) Handles mDel.Click, mPopDel.Click
+        DeleteItem()
+    End Sub
+
+    Private Sub mDo_Click(sender As Object, e As EventArgs) Handles mDo.Click, mPopDo.Click, tbDo.Click
+        DealWi(True, True)
+    End Sub
+
+    Private Sub mRedo_Click(sender As Object, e As EventArgs) Handles mRedo.Click, mPopRedo.Click
+        RedoWi()
+    End Sub
+
+    Private Sub mUndo_Click(sender As Object, e As EventArgs) Handles mUndo.Click, mPopUndo.Click
+        UndoWi()
+    End Sub
+
+    Private Sub mProc_Click(sender As Object, e As EventArgs) Handles mProc.Click, mPopProc.Click
+        ProcWi()
+    End Sub
+
+    Private Sub mLock_Click(sender As Object, e As EventArgs) Handles mLock.Click, mUnlock.Click
+        ChgLockState()
+    End Sub
+
+    Private Sub mNotice_Click(sender As Object, e As EventArgs) Handles mNotice.Click
+        ChgNoticeState()
+    End Sub
+
+    Private Sub mImportData_Click(sender As Object, e As EventArgs) Handles mImportData.Click, tPopImportData.Click
+        ImportData()
+    End Sub
+
+    ''' <summary>Another page or order of the main list.</summary>
+    Private Sub UoData_PageIndexChangedWithOrderBy(pageIndex As Integer, pageSize As Integer, sortName As String, sortMode As SortOrder) Handles UoData.PageIndexChangedWithOrderBy
+        RefreshGrid(pageIndex, pageSize, sortName, sortMode)
+    End Sub
+
+    ''' <summary>A field linking to another record: that record opens to be looked at.</summary>
+    Private Sub UoData_OpenLinkCase(r As Integer, c As Integer, linkInfo As String) Handles UoData.OpenLinkCase
+        If linkInfo <> "" Then CesControl.OpenCase(linkInfo, True, False, Nothing, m_iBannerId, False, False, "", False)
+    End Sub
+
+    Private Sub UoMap_EventDoubleClick(toType As String, objId As Integer, itemId As Integer) Handles UoMap.EventDoubleClick
+        RaiseEvent eventDoubleClick(toType, objId, itemId)
+    End Sub
+#End Region
 End Class
 End Namespace
