@@ -60,17 +60,29 @@ public class cMenuRepo : ESListRepoBase
     public cMenus GetWiTree(int userId, CESEnum_wiState state, int agentId, int pId, string filter, string rtId, int bannerId)
     {
         int uid = agentId != 0 ? agentId : userId;
-        bool todo = state == CESEnum_wiState.ToDo || state == CESEnum_wiState.At || state == CESEnum_wiState.Working;
+        cMenus l = new cMenus();
+        // Both: the to-do part and the done part.
+        if (state != CESEnum_wiState.Done && state != CESEnum_wiState.Completed && !_WiTree(l, CESEnum_wiState.ToDo, uid, "", rtId)) return null;
+        if (state != CESEnum_wiState.ToDo && state != CESEnum_wiState.At && state != CESEnum_wiState.Working && !_WiTree(l, CESEnum_wiState.Done, uid, filter, rtId)) return null;
+        return l;
+    }
+
+    private bool _WiTree(cMenus l, CESEnum_wiState state, int uid, string filter, string rtId)
+    {
+        bool todo = state == CESEnum_wiState.ToDo;
         string sql = "select concat(w.RtId,'/',w.TId) as Id,t.TName as Name,o.Name as Path,cast(count(*) as char) as MenuPath,? as Menu"
             + " from ES_WorkItem w join ES_wfTask t on t.TId=w.TId join ES_Tmp m on m.RtId=w.RtId join ES_Obj o on o.ObjId=m.ObjId"
             + (todo ? " where w.State1<2 and (w.UserId=? or w.UserId=0)" : " where w.State1=2 and w.DoneBy=?")
             + (string.IsNullOrEmpty(rtId) ? "" : " and w.RtId=?")
             + DateRange("w.DoneTime", filter)
             + " group by w.RtId,w.TId,t.TName,o.Name order by w.RtId,w.TId";
-        cESParams ps = ESUserRepo.Pars("Menu", ESDataTypes.ESDtInt4, (int)(todo ? CESEnum_wiState.ToDo : CESEnum_wiState.Done), "UserId", ESDataTypes.ESDtInt4, uid);
+        cESParams ps = ESUserRepo.Pars("Menu", ESDataTypes.ESDtInt4, (int)state, "UserId", ESDataTypes.ESDtInt4, uid);
         if (!string.IsNullOrEmpty(rtId)) ps.SetValue(-1, "RtId", rtId, ESDataTypes.ESDtString, false);
         DateRangePars(ps, filter);
-        return _List<cMenus, CESType_ESMenuItem>(sql, ps);
+        cMenus part = _List<cMenus, CESType_ESMenuItem>(sql, ps);
+        if (part == null) return false;
+        l.AddRange(part);
+        return true;
     }
 
     /// <summary>A "start,end" range of the work-item filter (either side may be empty) as a condition on col.</summary>

@@ -1,12 +1,15 @@
-/// <summary>The work states of the workbench's work items (ES_WorkItem.State, as the lists ask for them).</summary>
+/// <summary>
+/// The work states the workbench asks for: ToDo/Done the tree's roots, Both the two at once; a
+/// task's list asks for its items At the user (Working) or Done by them; Hanging the items taken.
+/// </summary>
 public enum CESEnum_wiState
 {
     ToDo = 0,
     Working = 1,
+    At = Working,
     Done = 2,
     Completed = 3,
     Hanging = 4,
-    At = 5,
     Both = 6
 }
 
