@@ -126,7 +126,7 @@ Partial Public Class uo_Data
     Private Sub DealWi(ByVal isAsync As Boolean, ByVal showWi As Boolean)
         Dim rcId As String = String.Empty
         Dim wiId As String = String.Empty
-        GetRcId_(rcId, wiId)
+        If Not m_oState.BEmpty AndAlso grd.CurrentRowIndex >= 0 Then GetRcId_(rcId, wiId)
         If Not IsRcIdExisted(rcId) Then Exit Sub
         If Not CesControl.MarkOpen(rcId, wiId, False, True, False, True) Then Exit Sub
         CesControl.OpenCase(rcId, False, False, Nothing, m_iBannerId, True, m_oMenuState.bReDo, wiId, showWi)
