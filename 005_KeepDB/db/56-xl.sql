@@ -64,3 +64,14 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_ShareDocUpd (
     Stack TEXT NOT NULL,
     PRIMARY KEY (RcId, UpdId)
 );
+
+-- Users' rights on the file store's folders (NFSFolderRepo.GetAcl/CheckAcl; UserId 0 everyone):
+-- Rights 1 list, 2 make folders, 4 create files, 8 change files, 16 download. Seed: everyone may
+-- do all in every folder.
+CREATE TABLE IF NOT EXISTS ESApp.ES_NFSFolderAcl (
+    FolderId INT NOT NULL,
+    UserId INT NOT NULL,
+    Rights INT NOT NULL DEFAULT 0,
+    PRIMARY KEY (FolderId, UserId)
+);
+INSERT IGNORE INTO ESApp.ES_NFSFolderAcl (FolderId, UserId, Rights) SELECT FolderId, 0, 31 FROM ESApp.ES_NFSFolder;

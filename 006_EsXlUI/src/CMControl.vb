@@ -107,11 +107,11 @@ Public Class CMControl
         Return MessageBox.Show("签名", "ESClient10", MessageBoxButtons.OKCancel) = DialogResult.OK
     End Function
 
-    ''' <summary>Picks rules to run (rules with Id and Name); fr gets ",id,id,"; false when cancelled.</summary>
+    ''' <summary>Picks rules to run (cRuleBase: RuleId, RuleName); fr gets ",id,id,"; false when cancelled.</summary>
     Public Shared Function SelectRules(ByVal rules As IEnumerable, ByVal rtId As String, ByRef fr As String, ByVal updRules As IEnumerable) As Boolean
         Dim ids As New List(Of String), names As New List(Of String)
         For Each r As Object In rules
-            ids.Add(CStr(r.Id)) : names.Add(CStr(r.Name))
+            ids.Add(CStr(r.RuleId)) : names.Add(CStr(r.RuleName))
         Next
         Dim i As Integer = PickOne("规则", names, 0)
         If i < 0 Then Return False

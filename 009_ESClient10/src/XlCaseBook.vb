@@ -42,10 +42,10 @@ Public Class XlCaseBook
     ' The template: its definition, properties, rules and operation groups.
     Public Tmp As cTmp
     Public TmpProp As New cTmpProp
-    Public AllRules As New List(Of Object)
+    Public AllRules As New List(Of cRuleBase)
     Public RuleQrys As New List(Of Object)
     Public RuleUpdsManualExec As New List(Of Object)
-    Public OpGrps As New List(Of Object)
+    Public OpGrps As New List(Of cTmpOpGroup)
     Public RuleAgent As Object
     Public CanPrint As Boolean = True
     Public PrtEnabled As Boolean = True
@@ -190,7 +190,7 @@ Public Class XlCaseBook
                                Optional ByVal x8 As String = "", Optional ByVal x9 As Boolean = False) As Boolean
         For Each id As String In ruleIds.Split(","c)
             If id = "" Then Continue For
-            If Not AllRules.Exists(Function(r) CStr(r.Id) = id) Then
+            If Not AllRules.Exists(Function(r) r.RuleId = id) Then
                 SetErr(-1, id)
                 Return False
             End If
@@ -712,7 +712,7 @@ Public Class XlCaseBook
     ''' <summary>Runs the timed queries when their time has come.</summary>
     Public Sub ExecTimeQry(ByVal now As Date)
         If Not HasExecTime OrElse now < ExecTime Then Exit Sub
-        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.Id))), False, True)
+        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.RuleId))), False, True)
     End Sub
 
     ''' <summary>Saves the form temporarily when the timed save is due, then schedules the next.</summary>

@@ -24,6 +24,13 @@ Public Class XlTable
         End Get
     End Property
 
+    ''' <summary>The keys ("F" &amp; field id) of the table's fields.</summary>
+    Public ReadOnly Property FldsList As List(Of String)
+        Get
+            Return (From f As XlField In Fields Select "F" & f.FldId).ToList()
+        End Get
+    End Property
+
     Default Public ReadOnly Property Item(ByVal indexOrKey As Object) As XlField
         Get
             Return Fields.Item(indexOrKey)

@@ -23,9 +23,21 @@ public class cNFSFolder
     public string WinUser = "";
     /// <summary>The server account's password as stored (encrypted by the caller).</summary>
     public string WinUserPwd = "";
+    /// <summary>The rights of the user GetAcl read them for (one entry; none when the user has none).</summary>
+    public List<cNFSFolderAci> Acl = new List<cNFSFolderAci>();
 }
 
 public class cNFSFolders : List<cNFSFolder> { }
+
+/// <summary>A user's rights on a file store folder (ES_NFSFolderAcl.Rights: 1 list, 2 make folders, 4 create files, 8 change files, 16 download).</summary>
+public class cNFSFolderAci
+{
+    public bool ListSub, CreDir, CreFile, UpdFile, DownLoadFile;
+    public cNFSFolderAci(int rights)
+    {
+        ListSub = (rights & 1) != 0; CreDir = (rights & 2) != 0; CreFile = (rights & 4) != 0; UpdFile = (rights & 8) != 0; DownLoadFile = (rights & 16) != 0;
+    }
+}
 
 /// <summary>The registered folders (ES_NFSFolder): names and paths unique on a server, paths not nested.</summary>
 public class NFSFolderRepo : ESRepoBase
@@ -154,5 +166,55 @@ public class NFSFolderRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    private int Rights(int folderId, int userId)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery("select max(Rights) from ES_NFSFolderAcl where FolderId=? and UserId in (0,?)",
+            ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId, "UserId", ESDataTypes.ESDtInt4, userId)))
+            return rs.eof || rs.get_fields(0) == null ? 0 : Convert.ToInt32(rs.get_fields(0));
+    }
+
+    /// <summary>Folder folderName (or the one whose path is path) with user userId's rights in folder.Acl.</summary>
+    public bool GetAcl(string path, int serverId, string folderName, int userId, ref cNFSFolder folder)
+    {
+        folder = GetOne(0, serverId, folderName, folderName == "" ? path : "") ?? new cNFSFolder();
+        folder.Acl.Clear();
+        if (folder.FolderId != 0) folder.Acl.Add(new cNFSFolderAci(Rights(folder.FolderId, userId)));
+        return true;
+    }
+
+    /// <summary>
+    /// Whether user userId may do aclType in the folder remoteSpec begins with ("folder\sub\file"):
+    /// folderName and path get the folder's; false, with the error, when not.
+    /// </summary>
+    public bool CheckAcl(string remoteSpec, int userId, CESEnum_AclType aclType, ref string folderName, ref string path)
+    {
+        string name = (remoteSpec ?? "").Replace('/', '\\').Split('\\')[0];
+        cNFSFolder f = GetOne(0, 0, name);
+        if (f == null) { SetErr("没有此文件目录: " + name); return false; }
+        folderName = f.FolderName; path = f.Path;
+        if (aclType == CESEnum_AclType.empty) return true;
+        cNFSFolderAci a = new cNFSFolderAci(Rights(f.FolderId, userId));
+        bool ok = aclType == CESEnum_AclType.CreDir ? a.CreDir : aclType == CESEnum_AclType.UpLoadFile ? a.CreFile || a.UpdFile
+            : aclType == CESEnum_AclType.UpLoadFolder ? a.CreDir && a.CreFile : a.DownLoadFile;
+        if (!ok) SetErr("没有此文件目录的权限: " + name);
+        return ok;
+    }
+
+    /// <summary>The folders user userId may read (readable) or write (writeable): &lt;folders&gt;&lt;folder name path/&gt;.</summary>
+    public bool NFS_listRemoteDir(int userId, bool readable, bool writeable, ref string data)
+    {
+        cNFSFolders all = GetAll();
+        if (all == null) return false;
+        System.Text.StringBuilder sb = new System.Text.StringBuilder("<folders>");
+        foreach (cNFSFolder f in all)
+        {
+            cNFSFolderAci a = new cNFSFolderAci(Rights(f.FolderId, userId));
+            if ((readable && !a.ListSub) || (writeable && !(a.CreFile || a.UpdFile))) continue;
+            sb.Append("<folder name=\"" + System.Security.SecurityElement.Escape(f.FolderName) + "\" path=\"" + System.Security.SecurityElement.Escape(f.Path) + "\"/>");
+        }
+        data = sb.Append("</folders>").ToString();
+        return true;
     }
 }

@@ -1,0 +1,93 @@
+using System;
+using System.Collections.Generic;
+using CLDBCommon;
+
+/// <summary>
+/// A data standard on a template field (ES_Rtf.StdId/StdType/StdName) with how the field uses it:
+/// pops up by itself (AutoPopup: 1 yes, 0 no, -1 as the user's option), a drop-down list, filters,
+/// several values, where the values go.
+/// </summary>
+public class ESRtFldStd
+{
+    public int StdId;
+    public CESEnum_StdType StdType;
+    public string StdName = "";
+    public int AutoPopup = -1;
+    public bool DropdownMode, StdFilter, StdMia, BarcodeMia, TreeSeparateFill, MultiSel, FilterNoMatch, CheckDescendant, SortByNode;
+    public bool MergeFill, LimitExpand;
+    public int DistinctFromSelf, TreeRtnType;
+    public string StdFilterSpec = "", ListGrpSpec = "", ListFill = "", SeparatorChar = ",";
+    public CesEnum_UseTypeOf2dBarcode UseTypeOf2dBarcode;
+    public ESRtFldSign FldSign = new ESRtFldSign();
+}
+
+/// <summary>How a signature field is signed: on the signature pad, by hand-writing.</summary>
+public class ESRtFldSign
+{
+    public bool UseSignPad, UseHW;
+}
+
+/// <summary>The data standards of a field, by standard id.</summary>
+public class ESRtFldStds : List<ESRtFldStd>
+{
+    public ESRtFldStd ItemById(object stdId) { return Find(s => s.StdId == Convert.ToInt32(stdId)); }
+    public ESRtFldStd Item(int index) { return this[index]; }
+}
+
+/// <summary>A standard that reads a picture by OCR: its kind and the parts of the result it fills (Def: "OCRType" then a part a line).</summary>
+public class ESStdOCR
+{
+    public int StdId;
+    public string Name = "";
+    public int OCRType;
+    public List<ESStdOCRPart> ResultParts = new List<ESStdOCRPart>();
+}
+
+public class ESStdOCRPart
+{
+    public string PartName = "";
+}
+
+public class ESStdOCRRepo : ESRepoBase
+{
+    public void Connect(CESTypeConnState st, string otherDB, string key) { base.Connect(st, otherDB, key); }
+
+    /// <summary>The OCR standard named name (ES_Std); null and the error when there is none.</summary>
+    public ESStdOCR GetOne(string name)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select StdId,Def from ES_Std where Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name ?? "")))
+            {
+                if (rs.eof) { SetErr("数据规范不存在: " + name); return null; }
+                ESStdOCR o = new ESStdOCR { StdId = rs.get_fieldsInt("StdId"), Name = name };
+                string[] lines = rs.get_fieldsText("Def").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries);
+                if (lines.Length > 0) int.TryParse(lines[0].Trim(), out o.OCRType);
+                for (int i = 1; i < lines.Length; i++) o.ResultParts.Add(new ESStdOCRPart { PartName = lines[i].Trim() });
+                return o;
+            }
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+}
+
+/// <summary>An operation group of a template: rules run together, then the form operations FormOp ("1" a step: save, commit, print, ..., lock).</summary>
+public class cTmpOpGroup
+{
+    public string GroupId = "";
+    public int OpGroupId;
+    public string OpGroupName = "";
+    public string FormOp = "000000";
+    public cRules Rules = new cRules();
+}
+
+/// <summary>A field a picked standard item (or an OCR result part) also fills (BindRtfId 0: none).</summary>
+public class ESRtFldStd_BindTo
+{
+    public int BindRtfId;
+    /// <summary>0: a part of the invoice head; else a part of its item lines.</summary>
+    public int OCRPartType;
+}
+
+/// <summary>What an OCR standard reads: a standard VAT invoice, or any other document.</summary>
+public enum CESEnum_OCRType { Standard = 1, General = 2 }
