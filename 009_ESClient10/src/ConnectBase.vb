@@ -31,7 +31,9 @@ Public Class ConnectBase
         g_bIsWps = m_oXl.Caption.ToUpper.Contains("WPS")
         g_bRibbonX = g_bEqualOrGreaterExcel2007
         g_newConnState = New CESTypeConnState
-        g_oXlMain = New ESXlMain()
+        ' The controller runs the commands on Excel's thread (its synchronization context; plain
+        ' calls when the thread has none).
+        g_oXlMain = New ESXlMain(Nothing) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
         g_oOperator = New xlOperator()
         LoginStateChanged(False)
         ' A client that started Excel has its operator running: the add-in works in the client's

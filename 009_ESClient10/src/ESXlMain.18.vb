@@ -4,11 +4,11 @@ Imports System.Threading
 Partial Public Class ESXlMain
     ''' <summary>The timer callbacks: the timed queries and the timed saves are due.</summary>
     Private Sub br(ByVal hwnd As Integer, ByVal uMsg As Integer, ByVal idEvent As Integer, ByVal dwTime As Integer)
-        Invoke(New SendOrPostCallback(Sub(s) ExecTimeQry()), Nothing, 1)
+        Invoke(New SendOrPostCallback(Sub(s) ExecTimeQry()), Nothing, True)
     End Sub
 
     Private Sub bs(ByVal hwnd As Integer, ByVal uMsg As Integer, ByVal idEvent As Integer, ByVal dwTime As Integer)
-        Invoke(New SendOrPostCallback(Sub(s) ExecTimingSave()), Nothing, 1)
+        Invoke(New SendOrPostCallback(Sub(s) ExecTimingSave()), Nothing, True)
     End Sub
 
     ''' <summary>Tables in the order they stand: by sheet, then row, then column.</summary>
@@ -32,7 +32,7 @@ Partial Public Class ESXlMain
 
     ''' <summary>Saves the active form temporarily after filling (pool thread: the save runs on Excel's thread).</summary>
     Private Sub AutoSaveCaseInBackground(ByVal state As Object)
-        Invoke(New SendOrPostCallback(Sub(s) CaseSave_(False, False, True, False)), Nothing, 0)
+        Invoke(New SendOrPostCallback(Sub(s) CaseSave_(False, False, True, False)), Nothing, False)
     End Sub
 
     ''' <summary>Shows what the actions of the active field do, in Excel's status bar.</summary>

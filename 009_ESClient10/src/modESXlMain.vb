@@ -25,8 +25,8 @@ Public Module modESXlMain
     Public g_oHome As Object
     ''' <summary>The xlOperator, made on connection; late bound, as its callers use it (get_sheetId).</summary>
     Public g_oOperator As Object
-    ''' <summary>The ESXlMain controller; late bound while most of its pieces are out of the build.</summary>
-    Public g_oXlMain As Object
+    ''' <summary>The ESXlMain controller that runs the menu commands.</summary>
+    Public g_oXlMain As ESXlMain
     ''' <summary>Adds item to the list set (items joined by sep) unless it is there.</summary>
     Public Sub MergeSet(ByRef items As String, ByVal item As String, ByVal sep As String)
         PubFunc.AppItemToList(item, items, sep, False)
