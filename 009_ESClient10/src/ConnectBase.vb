@@ -116,6 +116,8 @@ Public Class ConnectBase
             Return False
         End If
 
+        ' The controller takes the session: settings, options, access rules and its dialogs'.
+        g_oXlMain.Init(st, "", st.clientInfo.caxAvailable, AppInstance.Host, AppInstance.XlFileFormat, AppDomain.CurrentDomain.BaseDirectory, False, 0, DirectCast(g_oOperator, xlOperator))
         g_newConnState = st
         g_oEMnew = oEM
         goUser = oUser
