@@ -392,7 +392,7 @@ Partial Public Class frmPub_StoreBuyList
             oElmt = oDoc.SelectSingleNode("root/token")
             sName = oElmt.GetAttribute("name")
             If Not String.IsNullOrEmpty(sName) Then
-                m_sToken = ESCore3.ModEncrypt.DecryptMessage(sName, cstKey)
+                m_sToken = ModEncrypt.DecryptMessage(sName, cstKey)
             End If
         Catch ex As Exception
             Return False
@@ -422,7 +422,7 @@ Partial Public Class frmPub_StoreBuyList
         oRootElmt = oDoc.DocumentElement
 
         oElmt = oDoc.SelectSingleNode("root/token")
-        oElmt.SetAttribute("name", ESCore3.ModEncrypt.EncryptMessage(m_sToken, cstKey))
+        oElmt.SetAttribute("name", ModEncrypt.EncryptMessage(m_sToken, cstKey))
 
         oDoc.Save(sPath)
     End Sub
