@@ -34,7 +34,12 @@ internal static class ESModelRow
             string s = Convert.ToString(v, System.Globalization.CultureInfo.InvariantCulture);
             return s == "1" || string.Equals(s, "true", StringComparison.OrdinalIgnoreCase);
         }
-        if (t.IsEnum) return Enum.ToObject(t, Convert.ToInt32(v));
+        if (t.IsEnum)
+        {
+            // an option stored by its name (as the templates' options were) reads as well as by number
+            int n;
+            return v is string && !int.TryParse((string)v, out n) ? Enum.Parse(t, (string)v) : Enum.ToObject(t, Convert.ToInt32(v));
+        }
         return Convert.ChangeType(v, t, System.Globalization.CultureInfo.InvariantCulture);
     }
 }

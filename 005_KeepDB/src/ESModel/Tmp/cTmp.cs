@@ -173,7 +173,7 @@ public partial class cTmpRepo : ESListRepoBase
         foreach (System.Reflection.FieldInfo f in typeof(cTmpProp).GetFields())
         {
             object v = f.GetValue(tmp.Prop);
-            string s = v is bool ? ((bool)v ? "1" : "0") : Convert.ToString(v);
+            string s = v is bool ? ((bool)v ? "1" : "0") : v is Enum ? Convert.ToInt32(v).ToString() : Convert.ToString(v);
             if (!_Exec("delete from ES_TmpProp where RtId=? and PropName=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "PropName", ESDataTypes.ESDtString, f.Name))
                 || !_Exec("insert into ES_TmpProp (RtId,PropName,PropValue) values (?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "PropName", ESDataTypes.ESDtString, f.Name, "PropValue", ESDataTypes.ESDtString, s)))
                 return false;

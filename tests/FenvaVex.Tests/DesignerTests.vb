@@ -1,0 +1,79 @@
+Imports System.Reflection
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area T: the designer's dialogs, signed in as the seeded administrator.</summary>
+Public Class DesignerTests
+    ''' <summary>Opens a dialog with open and, from a timer on the UI thread, fills it with fill and clicks ok
+    ''' (closing it when it stays open).</summary>
+    Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal caption As String, ByVal ok As String, ByVal fill As Action(Of Form)) As T
+        Dim done As Boolean = False
+        Dim tmr As New Timer With {.Interval = 200}, errTmr As New Timer With {.Interval = 300}
+        ' the error a check shows is closed by a timer of its own, the dialog staying open behind it
+        AddHandler errTmr.Tick, Sub()
+                                    For Each e As Form In Application.OpenForms.OfType(Of frmPub_EchoError).ToList()
+                                        e.Close()
+                                    Next
+                                End Sub
+        errTmr.Start()
+        AddHandler tmr.Tick, Sub()
+                                 Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Text = caption)
+                                 If frm Is Nothing OrElse done Then Exit Sub
+                                 done = True
+                                 fill(frm)
+                                 CType(Ctl(frm, ok), Control).Select()
+                                 CType(Ctl(frm, ok), IButtonControl).PerformClick()
+                                 If frm.Visible Then frm.Close()
+                             End Sub
+        tmr.Start()
+        Dim r As T = open()
+        tmr.Dispose()
+        errTmr.Dispose()
+        Assert.True(done)
+        Return r
+    End Function
+
+    ''' <summary>A control of the dialog by its field's name.</summary>
+    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Object
+        Return f.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
+    End Function
+
+    ''' <summary>B6: a template class made under 人事 from its dialog; a second of its name is refused.</summary>
+    <Fact>
+    Public Sub TemplateClassIsMadeAndItsNameKeptUnique()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim id As Integer = 0, superId As Integer = 1, name As String = ""
+        Assert.True(Dialog(Function() CMControl.EditClass(id, superId, name), "定义分类", "btnOk", Sub(f) CType(Ctl(f, "txtName"), Control).Text = "T6分类"))
+        Dim repo As IcBOClassRepo = cBOClassRepoFacotry.Create(ESClassType.TmpClass, g_newConnState)
+        Assert.Equal("人事\T6分类", repo.GetAll(0).ItemById(id).ClassFullName)
+        Assert.False(repo.Save(New cBOClass With {.ClassName = "T6分类", .SuperId = 1}))
+        Assert.True(repo.Delete(id))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B8: template 2's options and rights changed in its properties and read back; an empty name stops the save.</summary>
+    <Fact>
+    Public Sub TemplatePropertiesAreSavedAndReadBack()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim name As String = ""
+        Assert.False(Dialog(Function() CMControl.TmpProp("2", name, 0), "模板属性", "btnOK", Sub(f) CType(Ctl(f, "txtName"), Control).Text = ""))
+        Assert.True(Dialog(Function() CMControl.TmpProp("2", name, 2), "模板属性", "btnOK",
+                           Sub(f)
+                               CType(Ctl(f, "chkAftSvAutoClose"), CheckBox).Checked = True
+                               CType(Ctl(f, "rboProAll"), RadioButton).Checked = True
+                               CType(Ctl(f, "GrdAuth"), Ocx11.MyGrid).CheckedCell(0, 5) = False
+                           End Sub))
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState)
+        Dim t As cTmp = repo.GetOne("2", CESEnum_KeyName.esByRt, False)
+        Assert.True(t.Prop.CloseAfterSave)
+        Assert.Equal(CESEnum_ProtectType.Sheet, t.Prop.ProtectType)
+        Assert.True(repo.GetAcl(t, "供应商登记"))
+        Assert.False(t.Acl(0).C)
+        ' no right to create: nobody may fill it; given back
+        Assert.Equal(0, repo.GetAll(1, 0, True, False).Where(Function(x) x.RtId = "2").Count())
+        t.Prop.CloseAfterSave = False : t.Prop.ProtectScope = 0 : t.Prop.ProtectType = CESEnum_ProtectType.None : t.Acl(0).C = True
+        Assert.True(repo.UpdateProp(t, True, True) AndAlso repo.SaveAcl(t, 1))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
