@@ -1,6 +1,10 @@
 Namespace FenvaVex
 Partial Public Class frmSys_ds
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     ''' <summary>Edits the external data source id (0: a new one); on OK id and name are those saved.</summary>
     Public Overloads Function ShowAndReturn(ByRef id As Integer, ByRef name As String) As DialogResult
         m_oRepo = New ESDataSourceRepo

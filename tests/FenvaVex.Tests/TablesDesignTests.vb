@@ -1,0 +1,87 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area F: the designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
+Public Class TablesDesignTests
+    ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True.</summary>
+    Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
+        Dim frm As Form = Nothing
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 If frm Is Nothing Then
+                                     frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                     If frm IsNot Nothing Then fill(frm)
+                                 Else
+                                     ' Acted on after the tick, so the timer goes on ticking while a dialog act opens is up.
+                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).OrderBy(Function(f) f Is frm).First()
+                                     top.BeginInvoke(Sub() If tmr.Enabled AndAlso act(top) Then tmr.Stop())
+                                 End If
+                             End Sub
+        tmr.Start()
+        Dim r As T = open()
+        tmr.Dispose()
+        Return r
+    End Function
+
+    ''' <summary>Closes a message box (through its button) or another form.</summary>
+    Private Shared Sub Dismiss(ByVal f As Form)
+        Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault()
+        If b IsNot Nothing Then b.PerformClick() Else f.Close()
+    End Sub
+
+    Private Shared Sub FillDs(ByVal f As Form, ByVal name As String, ByVal port As Integer)
+        f.Controls.Find("txtDsname", True)(0).Text = name
+        CType(f.Controls.Find("cboDbmsType", True)(0), ComboBox).SelectedIndex = CESEnum_DBMSType.DBMSType_MSSQLServer
+        f.Controls.Find("txtsrc", True)(0).Text = DBSettings.Server
+        f.Controls.Find("txtPort", True)(0).Text = CStr(port)
+        f.Controls.Find("txtDB", True)(0).Text = "ESApp"
+        CType(f.Controls.Find("RboptUid1", True)(0), RadioButton).Checked = True
+        f.Controls.Find("txtUid", True)(0).Text = DBSettings.User
+        f.Controls.Find("txtPwd", True)(0).Text = DBSettings.Password
+    End Sub
+
+    ''' <summary>B18: an external source on this machine's database server is tested on saving and saved.</summary>
+    <Fact>
+    Public Sub DataSourceOnThisServerIsTestedAndSaved()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim id As Integer, name As String = ""
+        Dim saved As Boolean = Dialog(Function() CMControl.EditFDataBase(id, name), Sub(f) FillDs(f, "T18", DBSettings.Port),
+                                      Function(f)
+                                          If f.Name = "frmSys_ds" Then CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick() Else Dismiss(f)
+                                          Return f.Name <> "frmSys_ds"
+                                      End Function)
+        Assert.True(saved)
+        Dim repo As New ESDataSourceRepo
+        repo.Connect(g_newConnState)
+        Assert.Equal(DBSettings.Port, repo.GetOne("T18").Port)
+        Assert.Equal("T18", name)
+        Assert.True(repo.Delete(id))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B18: a source at a port nothing listens on fails its test with the server's answer, and nothing is saved.</summary>
+    <Fact>
+    Public Sub DataSourceAtAWrongPortFailsItsTest()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim id As Integer, name As String = "", shown As String = Nothing
+        Dim saved As Boolean = Dialog(Function() CMControl.EditFDataBase(id, name), Sub(f) FillDs(f, "T18b", 1),
+                                      Function(f)
+                                          If TypeOf f Is frmPub_EchoError Then
+                                              shown = f.Controls.Find("txtDesc", True)(0).Text
+                                              f.Close()
+                                          ElseIf shown Is Nothing Then
+                                              CType(f.Controls.Find("cmdTest", True)(0), Button).PerformClick()
+                                          Else
+                                              CType(f.Controls.Find("cmdCancel", True)(0), Button).PerformClick()
+                                              Return True
+                                          End If
+                                          Return False
+                                      End Function)
+        Assert.False(saved)
+        Assert.Contains("连接数据源失败", shown)
+        Dim repo As New ESDataSourceRepo
+        repo.Connect(g_newConnState)
+        Assert.Null(repo.GetOne("T18b"))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
