@@ -207,6 +207,11 @@ Public Class FenvaVexOperator
         g_fCaxMain.ReLogin_()
     End Sub
 
+    ''' <summary>The add-in's case refreshes its tables from the CAD drawing it was opened with (late bound, as ESXlMain calls it).</summary>
+    Public Sub GetCAXData(ByVal caxCaller As Object, ByVal docType As Integer, ByVal tableNames As String, ByRef localDbFileName As String)
+        CaxFunc.GetCAXData(caxCaller, docType, tableNames, localDbFileName)
+    End Sub
+
     ''' <summary>The add-in brings the main window forward (late bound, as ESXlMain calls it).</summary>
     Public Sub ActivateCaxMain()
         CType(g_fCaxMain, Form).Activate()
@@ -219,9 +224,7 @@ Public Class FenvaVexOperator
     Public Sub TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer) Implements IFenvaVexOperator.TmpProp
         ' Brings the main form forward before the template property dialog is shown.
         CType(g_fCaxMain, Form).Activate()
-#If UO_DESIGN Then ' the template property dialog (frmDgn_TmpProp) is out of the build until the designer comes in; drop this #If then.
         CMControl.TmpProp(rtId, rtName, tabIndex)
-#End If
     End Sub
 
 End Class

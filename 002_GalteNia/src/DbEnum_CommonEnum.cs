@@ -176,7 +176,8 @@ public enum CESEnum_LogType
     UserOperation = 1,
     ErrorOccur = 2,
     Backup = 3,
-    UserAction = UserOperation
+    UserAction = UserOperation,
+    Caseaction = UserOperation
 }
 //. 日志类型（日志类型)
 
@@ -227,6 +228,13 @@ public enum CESEnum_BaseType
     esBaseTypeLink = 7,
     esBaseTypeNText = 8,
     esBaseTypeFpTmp = 11,
+    // the names the CAD data dictionaries' readers (CaxFunc, modCaxFunc) use
+    ftNumber = esBaseTypeNum,
+    ftChars = esBaseTypeString,
+    ftDate = esBaseTypeDate,
+    Didb_Integer = esBaseTypeNum,
+    Didb_Double = esBaseTypeNum,
+    Didb_String = esBaseTypeString,
     // the names the client's user properties use
     Number = esBaseTypeNum,
     IntType = esBaseTypeNum,
@@ -496,7 +504,9 @@ public enum CESEnum_AclType//ok
     DownLoadFile, 
     DownLoadFolder, 
     UpLoadFile, 
-    UpLoadFolder
+    UpLoadFolder,
+    // the add-in's names for them
+    DownFile = DownLoadFile, DownFolder = DownLoadFolder, writeFile = UpLoadFile, createFile = UpLoadFolder
 }
 
 

@@ -34,3 +34,33 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_URecent (
     UseTime DATETIME NOT NULL,
     PRIMARY KEY (UserId, RecType, ObjId)
 );
+
+-- The print settings of a template's sheets (XlTmpBook.SavePrintProp, modPrint's XML).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpPrintProp (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    PropXml TEXT NOT NULL
+);
+
+-- The protection of forms' sheets (ESTmpSafeRepo): the password, and whether designers may unprotect.
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSafe (
+    Id INT NOT NULL PRIMARY KEY,
+    Pwd VARCHAR(100) NOT NULL DEFAULT '',
+    AllowUnprotect TINYINT NOT NULL DEFAULT 0,
+    PwdAll TINYINT NOT NULL DEFAULT 0
+);
+ALTER TABLE ESApp.ES_TmpSafe ADD COLUMN IF NOT EXISTS PwdAll TINYINT NOT NULL DEFAULT 0;
+INSERT IGNORE INTO ESApp.ES_TmpSafe (Id, Pwd) VALUES (1, 'es');
+
+-- The style sheet of a template's Web form (cTmpRepo.SaveCss).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpCss (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    Css TEXT NOT NULL
+);
+
+-- The changes saved to a shared form (ESBasic.Db.Impl.ESShareDocRepo), one row a save.
+CREATE TABLE IF NOT EXISTS ESApp.ES_ShareDocUpd (
+    RcId VARCHAR(50) NOT NULL,
+    UpdId INT NOT NULL,
+    Stack TEXT NOT NULL,
+    PRIMARY KEY (RcId, UpdId)
+);
