@@ -9,5 +9,14 @@ Partial Public Class CMControl
         frm.Dispose()
     End Function
 
+    ''' <summary>Edits the drop-down standard name ("" for a new one in classId); isNew tells whether one was made.</summary>
+    Public Shared Function EditDropdown(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
+        Dim frm As New frmAdm_StdDropdown
+        isNew = (name = "")
+        EditDropdown = (frm.ShowAndReturn(name, classId, False) = DialogResult.OK)
+        isNew = isNew And EditDropdown
+        frm.Dispose()
+    End Function
+
 End Class
 End Namespace

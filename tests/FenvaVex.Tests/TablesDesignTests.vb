@@ -84,4 +84,32 @@ Public Class TablesDesignTests
         Assert.Null(repo.GetOne("T18b"))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>B16: a drop-down standard made from its dialog; saved with no items first, it is refused and the dialog stays.</summary>
+    <Fact>
+    Public Sub DropdownStandardIsMadeWithItsItems()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESStdDropdownRepo
+        repo.Connect(g_newConnState)
+        repo.Delete("T16颜色")
+        Dim name As String = "", isNew As Boolean, refused As Boolean
+        Dim made As Boolean = Dialog(Function() CMControl.EditDropdown(name, 1, isNew), Sub(f) f.Controls.Find("txtName", True)(0).Text = "T16颜色",
+                                     Function(f)
+                                         If f.Controls.Find("txtItems", True).Length = 0 Then
+                                             refused = True
+                                             Dismiss(f)
+                                         ElseIf refused Then
+                                             f.Controls.Find("txtItems", True)(0).Text = "红" & vbCrLf & "绿" & vbCrLf & "蓝"
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                             Return True
+                                         Else
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                         End If
+                                         Return False
+                                     End Function)
+        Assert.True(made And isNew And refused)
+        Assert.Equal("红" & vbLf & "绿" & vbLf & "蓝", repo.GetOne("T16颜色").Def)
+        Assert.True(repo.Delete("T16颜色"))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class

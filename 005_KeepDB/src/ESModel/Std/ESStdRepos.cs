@@ -100,6 +100,17 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
             Values(std));
     }
 
+    /// <summary>Keeps the changes of std (found by its Id); false, with the error, when its name is empty or taken.</summary>
+    public bool Update(T std)
+    {
+        string msg = "";
+        if (!CheckUnique(std, ref msg)) { if (ErrNumber == 0) SetErr(msg, CESEnum_ErrType.Customed); return false; }
+        std.Name = std.Name.Trim();
+        std.UpdTime = DateTime.Now;
+        return _Exec("update ES_Std set Name=?,StdType=?,ClassId=?,DtName=?,OtherCanDesign=?,CreUid=?,CreUName=?,UpdUName=?,UpdTime=?,Def=?,DsId=?,Style=?,Pattern=?,Reuse=? where StdId=?",
+            Values(std, true));
+    }
+
     /// <summary>A copy of std under its (new) name: added as a new standard.</summary>
     public bool SaveAs(T std)
     {
@@ -116,7 +127,7 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
         return _Exec("delete from ES_Std where StdId=?", ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, std.Id));
     }
 
-    private cESParams Values(T std)
+    private cESParams Values(T std, bool idLast = false)
     {
         ESStdList l = std as ESStdList;
         ESStdTree t = std as ESStdTree;
@@ -130,6 +141,7 @@ public abstract class ESStdRepoBase<T, TList> : ESRepoBase where T : StdBase, ne
             "UpdTime", ESDataTypes.esDateTime, std.UpdTime, "Def", ESDataTypes.ESDtString, std.Def ?? "",
             "DsId", ESDataTypes.ESDtInt4, l == null ? 0 : l.DsId, "Style", ESDataTypes.ESDtInt4, t == null ? 0 : t.Style,
             "Pattern", ESDataTypes.ESDtString, a == null ? "" : a.Pattern ?? "", "Reuse", ESDataTypes.ESDtInt4, a == null ? 0 : a.Reuse });
+        if (idLast) { v.RemoveRange(0, 3); v.AddRange(new object[] { "StdId", ESDataTypes.ESDtInt4, std.Id }); }
         return ESUserRepo.Pars(v.ToArray());
     }
 
