@@ -61,6 +61,7 @@ Friend Class frmDgn_RuleEdit
             Me.Controls.Add(b)
         Next
         Me.ClientSize = New Drawing.Size(620, y + 45)
+        txtName.Name = "txtName" : cboTarget.Name = "cboTarget" : grdFld.Name = "grdFld" : txtCond.Name = "txtCond" : cmdOk.Name = "cmdOk"
     End Sub
 
     ''' <summary>The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule (item i is code i).</summary>

@@ -20,3 +20,15 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Rule (
     Spec MEDIUMTEXT,
     UNIQUE KEY (RtId, RuleName)
 );
+
+-- Seed: one rule of each kind on the templates 员工登记 (1, table Staff) and 供应商登记 (2).
+INSERT IGNORE INTO ESApp.ES_Rule (RuleId, RtId, RuleName, RuleType, Op, RuleDesc, AppOrder, Spec) VALUES
+    ('R001', '1', '取员工', 0, '1', '取员工 (eRuleQry; 1)', 1, '<cRuleQry><RuleSpec>&lt;q t="Staff" f="StaffNo,StaffName" s="StaffNo"/&gt;</RuleSpec><DestTabLocalName>Staff</DestTabLocalName></cRuleQry>'),
+    ('R002', '1', '调工资', 1, '3', '调工资 (eRuleUpd; 3)', 2, '<cRuleUpd><DestTab>Staff</DestTab><UpdSpec>&lt;fs&gt;&lt;f n="Salary" v="Salary*1.1"/&gt;&lt;/fs&gt;</UpdSpec></cRuleUpd>'),
+    ('R003', '1', '新建供应商', 2, '3', '新建供应商 (eRuleNewCase; 3)', 3, '<cRuleNewCase><DestRtId>2</DestRtId></cRuleNewCase>'),
+    ('R004', '1', '插入明细', 3, '3', '插入明细 (eRuleInsDetail; 3)', 4, '<cRuleInsDetail><DestTab>Staff</DestTab></cRuleInsDetail>'),
+    ('R005', '1', '删除明细', 4, '3', '删除明细 (eRuleDelDetail; 3)', 5, '<cRuleDelDetail><DestTab>Staff</DestTab></cRuleDelDetail>'),
+    ('R006', '1', '删除供应商', 7, '2', '删除供应商 (eRuleDelCase; 2)', 6, '<cRuleDelCase><DestRtId>2</DestRtId></cRuleDelCase>'),
+    ('R007', '1', '通知', 11, '3', '通知 (eRuleMessage; 3)', 7, '<cRuleInsDT><Receivers>admin</Receivers><Subject>新员工</Subject></cRuleInsDT>'),
+    ('R008', '2', '取供应商员工', 0, '0', '取供应商员工 (eRuleQry; 0)', 1, '<cRuleQry><RuleSpec>&lt;q t="Staff" f="StaffName" s=""/&gt;</RuleSpec></cRuleQry>'),
+    ('R009', '2', '新建Word', 12, '3', '新建Word (eRuleNewWord; 3)', 2, '<cRuleNewWord/>');

@@ -258,7 +258,7 @@ public abstract class cRuleRepo<T, L> : cRuleBaseRepo where T : cRuleBase, new()
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
-    public L GetAll(CESType_FilterRule f)
+    public new L GetAll(CESType_FilterRule f)
     {
         cESParams ps;
         string w = Where(f, f != null && f.RuleType > 0 ? f.RuleType : Kind, out ps);

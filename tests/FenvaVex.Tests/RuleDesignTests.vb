@@ -1,0 +1,72 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area R: an update rule made in frmDgn_RuleUpd, saved, and read back into the dialog.</summary>
+Public Class RuleDesignTests
+    Private Shared Function Open(Of T As Form)() As T
+        For Each frm As Form In Application.OpenForms
+            If TypeOf frm Is T AndAlso frm.Visible Then Return CType(frm, T)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Shows the dialog; a timer runs each step, one a tick, on the open dialog (and the message box it opened); the dialog's result.</summary>
+    Private Shared Function Run(ByVal show As Func(Of DialogResult), ByVal ParamArray steps() As Action(Of Form)) As DialogResult
+        Dim i As Integer = 0
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f = Open(Of frmDgn_RuleUpd)()
+                                 If f Is Nothing OrElse i >= steps.Length Then Exit Sub
+                                 For Each o As Form In Application.OpenForms
+                                     If o IsNot f AndAlso o.Visible AndAlso o.Modal Then o.Close() : Exit Sub
+                                 Next
+                                 i += 1
+                                 steps(i - 1)(f)
+                             End Sub
+        tmr.Start()
+        Run = show()
+        tmr.Dispose()
+        Assert.Equal(steps.Length, i)
+    End Function
+
+    Private Shared Sub Click(ByVal f As Form)
+        f.BeginInvoke(New Action(Sub() C(Of Button)(f, "cmdOk").PerformClick()))
+    End Sub
+
+    Private Shared Function C(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls(name), T)
+    End Function
+
+    <Fact>
+    Public Sub UpdateRuleIsSavedAndReadBack()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cRuleUpdRepo
+        repo.Connect(g_newConnState)
+        For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_加薪"}) : repo.Delete(r.RuleId) : Next
+        Dim saved As cRuleBase = Nothing
+        Dim res = Run(Function() New frmDgn_RuleUpd().ShowAndReturn("", "1", False, Nothing, False, saved),
+                      Sub(f)
+                          C(Of ComboBox)(f, "cboTarget").SelectedItem = "Staff"
+                          C(Of DataGridView)(f, "grdFld").Rows.Add("Salary", "Salary+1")
+                          Click(f)       ' no name: refused with a message, the dialog stays open
+                      End Sub,
+                      Sub(f)
+                          C(Of TextBox)(f, "txtName").Text = "t_加薪"
+                          Click(f)
+                      End Sub)
+        Assert.Equal(DialogResult.OK, res)
+        Dim back = repo.GetOne(saved.RuleId)
+        Assert.Equal("Staff", back.DestTab)
+        Assert.Contains("Salary+1", back.UpdSpec)
+        Dim cells As String = ""
+        Run(Function() New frmDgn_RuleUpd().ShowAndReturn(saved.RuleId, "1", False, Nothing, False, Nothing),
+            Sub(f)
+                Dim g = C(Of DataGridView)(f, "grdFld")
+                cells = CStr(g.Rows(0).Cells(0).Value) & "=" & CStr(g.Rows(0).Cells(1).Value) & ";" & C(Of TextBox)(f, "txtName").Text
+                f.Close()
+            End Sub)
+        Assert.Equal("Salary=Salary+1;t_加薪", cells)
+        repo.Delete(saved.RuleId)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
