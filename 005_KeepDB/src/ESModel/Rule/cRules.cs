@@ -160,7 +160,16 @@ public class cRuleNewWord : cRuleBase
     public cRuleNewWord() { RuleType = (int)Enum_RuleType.RTypeDgn_NewWord; }
 }
 
+/// <summary>CAD writer rule (RTypeDgn_WriteFSO): writes the template's fields into a drawing of DocType.</summary>
+public class cRuleCadWriter : cRuleBase
+{
+    public CESEnum_CaxDocType DocType;
+    public string FldSpec = "";
+    public cRuleCadWriter() { RuleType = (int)Enum_RuleType.RTypeDgn_WriteFSO; }
+}
+
 public class cRuleQrys : List<cRuleQry> { }
+public class cRuleCadWriters : List<cRuleCadWriter> { }
 public class cRuleUpds : List<cRuleUpd> { }
 public class cRuleNewCases : List<cRuleNewCase> { }
 public class cRuleDelCases : List<cRuleDelCase> { }
@@ -347,3 +356,15 @@ public class cRuleInsDetailRepo : cRuleRepo<cRuleInsDetail, cRuleInsDetails> { }
 public class cRuleDelDetailRepo : cRuleRepo<cRuleDelDetail, cRuleDelDetails> { }
 public class cRuleInsDTRepo : cRuleRepo<cRuleInsDT, cRuleInsDTs> { }
 public class cRuleNewWordRepo : cRuleRepo<cRuleNewWord, cRuleNewWords> { }
+
+public class cRuleCadWriterRepo : cRuleRepo<cRuleCadWriter, cRuleCadWriters>
+{
+    /// <summary>The CAD writer rules for drawings of docType.</summary>
+    public cRuleCadWriters GetAll(CESEnum_CaxDocType docType)
+    {
+        cRuleCadWriters l = GetAll((CESType_FilterRule)null);
+        if (l == null) return null;
+        l.RemoveAll(r => r.DocType != docType);
+        return l;
+    }
+}
