@@ -341,7 +341,7 @@ Public Class frmDgn_OpGrp
             If grd.CurrentRowIndex = -1 Then Exit Sub
             Dim name As String = grd.Text(grd.CurrentRowIndex, 1)
             ' Nothing is deleted unless the user answers Yes.
-            If EchoMsg(GetErrMsg(ResourceControl.LoadResString("R86319", "是否要删除操作组 @ ?"), name),
+            If EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R86319", "是否要删除操作组 @ ?"), name),
                        QuestionStyle(), ResourceControl.LoadResString("14")) <> DialogResult.Yes Then
                 Exit Sub
             End If

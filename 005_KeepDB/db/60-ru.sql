@@ -32,3 +32,26 @@ INSERT IGNORE INTO ESApp.ES_Rule (RuleId, RtId, RuleName, RuleType, Op, RuleDesc
     ('R007', '1', '通知', 11, '3', '通知 (eRuleMessage; 3)', 7, '<cRuleInsDT><Receivers>admin</Receivers><Subject>新员工</Subject></cRuleInsDT>'),
     ('R008', '2', '取供应商员工', 0, '0', '取供应商员工 (eRuleQry; 0)', 1, '<cRuleQry><RuleSpec>&lt;q t="Staff" f="StaffName" s=""/&gt;</RuleSpec></cRuleQry>'),
     ('R009', '2', '新建Word', 12, '3', '新建Word (eRuleNewWord; 3)', 2, '<cRuleNewWord/>');
+
+-- Operation groups of a template (cTmpOpGroupRepo): rules applied together, in the order OrdNo.
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpOpGroup (
+    OpGroupId INT NOT NULL PRIMARY KEY,
+    RtId VARCHAR(50) NOT NULL,
+    OpGroupName VARCHAR(200) NOT NULL,
+    Hide TINYINT NOT NULL DEFAULT 0,
+    FormOp VARCHAR(20) NOT NULL DEFAULT '',
+    CreTime DATETIME NULL,
+    CreUid INT NOT NULL DEFAULT 0,
+    CreUName VARCHAR(100) NOT NULL DEFAULT '',
+    UpdTime DATETIME NULL,
+    UpdUid INT NOT NULL DEFAULT 0,
+    UpdUName VARCHAR(100) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpOpGroupRule (
+    OpGroupId INT NOT NULL,
+    RuleId VARCHAR(50) NOT NULL,
+    RuleType INT NOT NULL,
+    OrdNo INT NOT NULL,
+    UpdTime DATETIME NULL,
+    PRIMARY KEY (OpGroupId, RuleId)
+);

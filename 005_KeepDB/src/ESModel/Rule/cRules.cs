@@ -52,7 +52,26 @@ public class cRuleBase
     public string ExecConSpec = "";
     [XmlIgnore] public string ErrDescription = "";
 
-    [XmlIgnore] public virtual int CONST_RULE_TYPE { get { return RuleType; } }
+    /// <summary>The kinds by the names the operation groups use (the numbers of Enum_RuleType).</summary>
+    public enum CONST_RULE_TYPE
+    {
+        CONST_RULE_GET_DATA_TYPE_GET_DATA = 0,
+        CONST_RULE_GET_DATA_TYPE_EDIT_DATA = 1,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_FORM = 2,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_DETAIL_RECORD = 3,
+        CONST_RULE_GET_DATA_TYPE_DEL_NEW_DETAIL_RECORD = 4,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_MESSAGE = 5,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_EMAIL = 6,
+        CONST_RULE_GET_DATA_TYPE_DEL_FORM_RECORD = 7,
+        CONST_RULE_GET_DATA_TYPE_CADREADER_BROWSE = 9,
+        CONST_RULE_GET_DATA_TYPE_MSG_FORM_RECORD = 11,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_WORD = 12,
+        CONST_RULE_GET_DATA_TYPE_API_CALL_QUERY = 13,
+        CONST_RULE_GET_DATA_TYPE_API_CALL_EXEC = 14,
+        CONST_RULE_GET_DATA_TYPE_ES_SET_USER = 15,
+        CONST_RULE_GET_DATA_TYPE_DATABASE_QUERY = 16,
+        CONST_RULE_GET_DATA_TYPE_DATABASE_EXEC = 17
+    }
 
     /// <summary>The rule's description from its name, kind and when it runs.</summary>
     public virtual void MakeDesc()
