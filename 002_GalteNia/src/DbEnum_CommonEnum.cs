@@ -230,6 +230,8 @@ public enum CESEnum_BaseType
     esBaseTypeFpTmp = 11,
     // the names the client's user properties use
     Number = esBaseTypeNum,
+    CES_Double = esBaseTypeNum,
+    CES_DateTime = esBaseTypeDate,
     IntType = esBaseTypeNum,
     Long_ = esBaseTypeNum,
     Text = esBaseTypeString,
