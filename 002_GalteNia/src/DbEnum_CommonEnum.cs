@@ -239,6 +239,8 @@ public enum CESEnum_BaseType
     Didb_String = esBaseTypeString,
     // the names the client's user properties use
     Number = esBaseTypeNum,
+    CES_Double = esBaseTypeNum,
+    CES_DateTime = esBaseTypeDate,
     IntType = esBaseTypeNum,
     Long_ = esBaseTypeNum,
     Text = esBaseTypeString,
