@@ -32,14 +32,14 @@ Module ModMain_new
             Err.Raise(vbObjectError + 36707, , LoadResString(36707))
         ElseIf Len(tmpNo) > 49 Then
             TmpInputValidation = 1
-            Err.Raise(vbObjectError + 36712, , GetErrMsg(LoadResString("R36712", "模板编号长度不能大于 @ 个字符"), 50))
+            Err.Raise(vbObjectError + 36712, , ErrorControl.GetErrMsg(LoadResString("R36712", "模板编号长度不能大于 @ 个字符"), 50))
         End If
         If tmpName = "" Then
             TmpInputValidation = 2
             Err.Raise(vbObjectError + 36708, , LoadResString(36708))
         ElseIf Len(tmpName) > 49 Then
             TmpInputValidation = 2
-            Err.Raise(vbObjectError + 36713, , GetErrMsg(LoadResString("R36713", "模板名称长度不能大于 @ 个字符"), 50))
+            Err.Raise(vbObjectError + 36713, , ErrorControl.GetErrMsg(LoadResString("R36713", "模板名称长度不能大于 @ 个字符"), 50))
         End If
         ' The file is required only when assignFile is True.
         If assignFile And fileName = "" Then
@@ -72,11 +72,13 @@ hnd:
     End Function
 #Region "控件有关函数"
     Public Function EditTaskAuths(ByRef roles As cWftRoles, ByRef jobName As String) As Boolean
+#If SIMPLEQRY Then ' frmDgn_wfTaskAuth is out of the build until SimpleQry (area W) comes in; drop this #If then.
         Dim frm As New frmDgn_wfTaskAuth
         ' Returns True only when the dialog closes with OK; roles and jobName are passed ByRef to
         ' the dialog.
         EditTaskAuths = (frm.ShowAndReturn(roles, jobName) = DialogResult.OK)
         frm = Nothing
+#End If
     End Function
     ''' <summary>
     ''' op is a comma-separated list of numeric codes, each shown as resource string 36303 + code.
@@ -180,6 +182,7 @@ hnd:
     End Function
 
 
+#If FLD_FORMS Then ' frmDgn_refInfo, frmDgn_FldHpl and frmDgn_FldStds (area F) are out of the build; drop this #If when they come in.
     ''' <summary>
     ''' 参考信息
     ''' </summary>
@@ -202,6 +205,7 @@ hnd:
         frm = Nothing
     End Function
 
+#End If
 #End Region
 End Module
 End Namespace

@@ -336,12 +336,12 @@ errH:
             Case Enum_DataType.Number
                 If IsNumeric(txtData.Text) Then Exit Select
                 msg = LoadResString("R27531")
-                EchoMsg(GetErrMsg(msg, fldName, LoadResString("R27532"), True, LoadResString("R14")))
+                EchoMsg(ErrorControl.GetErrMsg(msg, fldName, LoadResString("R27532"), True, LoadResString("R14")))
                 Cancel = True
             Case Enum_DataType.DateTime
                 If IsDate(txtData.Text) Then Exit Select
                 msg = LoadResString("R27531")
-                EchoMsg(GetErrMsg(msg, fldName, LoadResString("R27533"), True, LoadResString("R14")))
+                EchoMsg(ErrorControl.GetErrMsg(msg, fldName, LoadResString("R27533"), True, LoadResString("R14")))
                 Cancel = True
             Case Enum_DataType.Order
             Case Enum_DataType.Economics

@@ -1,5 +1,5 @@
 /// <summary>How the actors of a workflow task share it: one of them, all (each finishes alone), or a vote.</summary>
-public enum CESEnum_wftaskCoManner { Single = 0, CoWoSelfFinish = 1, Vote = 2 }
+public enum CESEnum_wftaskCoManner { Single = 0, CoWoSelfFinish = 1, Vote = 2, wfTaskNotCollaborative = Single, wfTaskCollaborativeSimple = CoWoSelfFinish, wfTaskCollaborativeSequence = Vote }
 
 /// <summary>What a rule changes on a form (its Op, a comma list): rows of a detail table, or values.</summary>
 public static class CesRuleOp

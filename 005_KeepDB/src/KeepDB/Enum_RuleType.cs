@@ -118,6 +118,9 @@ namespace KeepDB
         RTypeDgn_SMS = eRuleSms,
         RTypeDgn_Email = eRuleMail,
         RTypeDgn_Label = eRuleDelCase,
+        // The workflow designer's names of the formulas that only read (its read grid).
+        Readable = eRuleQry,
+        Deadline = eRuleQrySimple,
         RTypeDgn_LookUp = eRuleQrySimple,
         RTypeDgn_CadReader = eRuleCaxQry,
         RTypeDgn_WriteFSO = eRuleCaxWriter,

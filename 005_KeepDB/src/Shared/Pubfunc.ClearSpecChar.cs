@@ -17,4 +17,10 @@ public static partial class Pubfunc
             if (!char.IsControl(c)) sb.Append(c);
         return sb.ToString().Trim();
     }
+
+    /// <summary>Whether a name holds a character the lists of names are joined with (, | : ' ").</summary>
+    public static bool HasSpecialChar(string s)
+    {
+        return s != null && s.IndexOfAny(new[] { ',', '|', ':', '\'', '"' }) >= 0;
+    }
 }

@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using CLDBCommon;
 
 /// <summary>A template's workflow (ES_Workflow): PId, its tasks.</summary>
-public class cWorkflow
+public partial class cWorkflow
 {
     public int PId;
     public string RtId = "";
@@ -12,7 +12,7 @@ public class cWorkflow
 }
 
 /// <summary>What a workflow task may do with one field (ES_wfTaskFld).</summary>
-public class CESType_wftFld
+public partial class CESType_wftFld
 {
     public int RtfId;
     public string RtfName = "";
@@ -39,7 +39,7 @@ public class CESType_wftJointCond
 }
 
 /// <summary>A field data goes to when a task hands data on (RtfIdFrom to RtfIdTo).</summary>
-public class CESType_wftDataTran
+public partial class CESType_wftDataTran
 {
     public string DtName = "";
     public int RtfIdFrom;
@@ -62,7 +62,7 @@ public enum CESEnum_wfTaskType
 }
 
 /// <summary>A workflow task (ES_wfTask).</summary>
-public class cWfTask
+public partial class cWfTask
 {
     public int TId;
     public int PId;
@@ -95,7 +95,7 @@ public class cWfTasks : List<cWfTask>
 }
 
 /// <summary>The workflows of templates (ES_Workflow, ES_wfTask, ES_wfTaskFld).</summary>
-public class cWorkflowRepo : ESListRepoBase
+public partial class cWorkflowRepo : ESListRepoBase
 {
     private const string cstTask = "select TId,PId,RtId,TName,TType,TDesc,Flag,IfReadOnly,IfJointData,CanReturn,NoTempSave,PrtEnabled,PrtReadEnabled,SaveCaption,UserIds from ES_wfTask";
 
@@ -159,7 +159,7 @@ public class cWorkflowRepo : ESListRepoBase
     /// <summary>The fields of a template's sheets (es_v_rtfs) that data can go to.</summary>
     public cWftDataTrans GetDtFlds(string rtId)
     {
-        return _List<cWftDataTrans, CESType_wftDataTran>("select DtName,RtfId as RtfIdTo,case when Alias<>'' then Alias else FldName end as RtfNameTo from es_v_rtfs where RtId=? order by RtfId", Rt(rtId));
+        return _List<cWftDataTrans, CESType_wftDataTran>("select DtName,RtfId as RtfIdTo,BaseType,case when Alias<>'' then Alias else FldName end as RtfNameTo from es_v_rtfs where RtId=? order by RtfId", Rt(rtId));
     }
 
     /// <summary>The fields of a task (rtId: its template).</summary>
