@@ -71,16 +71,6 @@ public class ESStdOCRRepo : ESRepoBase
     }
 }
 
-/// <summary>An operation group of a template: rules run together, then the form operations FormOp ("1" a step: save, commit, print, ..., lock).</summary>
-public class cTmpOpGroup
-{
-    public string GroupId = "";
-    public int OpGroupId;
-    public string OpGroupName = "";
-    public string FormOp = "000000";
-    public cRules Rules = new cRules();
-}
-
 /// <summary>A field a picked standard item (or an OCR result part) also fills (BindRtfId 0: none).</summary>
 public class ESRtFldStd_BindTo
 {

@@ -21,6 +21,8 @@ public class cTmpOpGroupRules : List<cTmpOpGroupRule> { }
 public class cTmpOpGroup
 {
     public int OpGroupId;
+    /// <summary>The group's id as the add-in's ribbon names it.</summary>
+    public string GroupId { get { return OpGroupId.ToString(); } }
     public string RtId = "";
     public string OpGroupName = "";
     public bool Hide;
