@@ -31,5 +31,40 @@ Partial Public Class CMControl
     Public Shared Function TmpAuth(ByVal rtId As String, ByRef rtName As String) As Boolean
         Return TmpProp(rtId, rtName, 1)
     End Function
+
+    ''' <summary>The condition that locks a template's records (its LockExp option).</summary>
+    Public Shared Function TmpLockExp(ByVal rtId As String, ByVal rtName As String) As Boolean
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim t As cTmp = repo.GetOne(rtId, CESEnum_KeyName.esByRt, False)
+        If t Is Nothing Then
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, rtName, True, 0)
+            Return False
+        End If
+        Dim exp As String = t.Prop.LockExp
+        If Not InputExp(exp, hostRtId:=rtId, formTitle:=rtName) Then Return False
+        t.Prop.LockExp = exp
+        t.Prop.LockExpOn = exp <> ""
+        If repo.UpdateProp(t, False, False) Then Return True
+        ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, rtName, True, 0)
+        Return False
+    End Function
+
+    ''' <summary>Backs up the application (frmAdm_BackupApp).</summary>
+    Public Shared Function BackupDB() As Boolean
+        Return New frmAdm_BackupApp().ShowAndReturn(CStr(g_newConnState.loginInfo.appId)) = DialogResult.OK
+    End Function
+
+    ''' <summary>Restores the application from a backup file, after asking.</summary>
+    Public Shared Function RestoreDB() As Boolean
+        Dim dlg As New OpenFileDialog With {.Filter = "*.bak|*.bak", .Title = "恢复应用"}
+        If dlg.ShowDialog() <> DialogResult.OK Then Return False
+        If ErrorControl.EchoMsg("恢复将覆盖应用的全部数据，确定要恢复吗？", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Return False
+        Dim bk As New ESBackUpRepo
+        bk.Connect(g_newConnState, "", "")
+        If bk.RestoreApp(dlg.FileName) Then Return True
+        ErrorControl.EchoError(bk.ErrNumber, bk.ErrDescription, "", True, 0)
+        Return False
+    End Function
 End Class
 End Namespace

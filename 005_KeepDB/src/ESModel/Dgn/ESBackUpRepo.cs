@@ -60,6 +60,12 @@ public class ESBackUpRepo : ESListRepoBase
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
+    /// <summary>How far download index has come; without a file server none is started, so none is asked for.</summary>
+    public ClESNfs.ClCLSS GetDownloadState(int index)
+    {
+        return new ClESNfs.ClCLSS();
+    }
+
     private static string Literal(object v)
     {
         if (v == null || v is DBNull) return "null";
