@@ -11,10 +11,23 @@ Partial Public Class CMControl
 
     ''' <summary>Edits the drop-down standard name ("" for a new one in classId); isNew tells whether one was made.</summary>
     Public Shared Function EditDropdown(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
-        Dim frm As New frmAdm_StdDropdown
+        Return EditStd(New frmAdm_StdDropdown, name, classId, isNew)
+    End Function
+
+    ''' <summary>Edits the tree standard name, as EditDropdown.</summary>
+    Public Shared Function EditTree(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
+        Return EditStd(New frmAdm_StdTree, name, classId, isNew)
+    End Function
+
+    ''' <summary>Edits the auto-id standard name, as EditDropdown.</summary>
+    Public Shared Function EditAutoId(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
+        Return EditStd(New frmAdm_StdAutoId, name, classId, isNew)
+    End Function
+
+    Private Shared Function EditStd(ByVal frm As Object, ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
         isNew = (name = "")
-        EditDropdown = (frm.ShowAndReturn(name, classId, False) = DialogResult.OK)
-        isNew = isNew And EditDropdown
+        EditStd = (frm.ShowAndReturn(name, classId, False) = DialogResult.OK)
+        isNew = isNew And EditStd
         frm.Dispose()
     End Function
 
