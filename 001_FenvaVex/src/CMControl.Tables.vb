@@ -24,6 +24,15 @@ Partial Public Class CMControl
         Return EditStd(New frmAdm_StdAutoId, name, classId, isNew)
     End Function
 
+    ''' <summary>Edits the 2-D bar code model id (0 for a new one in classId); isNew tells whether one was made.</summary>
+    Public Shared Function Edit2dBarcode(ByVal id As Integer, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
+        Dim frm As New frmAdm_Std2dBarcode
+        Dim name As String = ""
+        Edit2dBarcode = frm.ShowAndReturn(classId, id, False, name)
+        isNew = (id = 0) And Edit2dBarcode
+        frm.Dispose()
+    End Function
+
     Private Shared Function EditStd(ByVal frm As Object, ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
         isNew = (name = "")
         EditStd = (frm.ShowAndReturn(name, classId, False) = DialogResult.OK)
