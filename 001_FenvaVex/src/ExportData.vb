@@ -65,7 +65,7 @@ Public Class ExportData
             Next
             If t_select = 0 Then
                 tmsg = ResourceControl.LoadResString("R27653")
-                EchoMsg(GetErrMsg(tmsg, ResourceControl.LoadResString("R27654")))
+                EchoMsg(ErrorControl.GetErrMsg(tmsg, ResourceControl.LoadResString("R27654")))
                 Exit Sub
             End If
         End If
@@ -357,7 +357,7 @@ ErrLine:
                 End If
             Next
             If t_select = 0 Then
-                EchoMsg(GetErrMsg(ResourceControl.LoadResString("R27653"), ResourceControl.LoadResString("R27654")))
+                EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R27653"), ResourceControl.LoadResString("R27654")))
                 Exit Sub
             End If
         End If
@@ -560,7 +560,7 @@ ErrLine:
         ' rec holds a data array and a column-flag array per sheet, in the same order as
         ' sheetName.
         If rec.Count > 0 Then
-            PopExportExl(filePath, sheetName, rec)
+            CesControl.PopExportExl(filePath, sheetName, rec)
 
             EchoMsg(ResourceControl.LoadResString(27649))
         Else

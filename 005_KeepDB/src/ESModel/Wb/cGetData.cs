@@ -52,11 +52,12 @@ public class cGetData : ESRepoBase
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
-    /// <summary>The rows of the detail table tab that belong to the record rcId.</summary>
-    public IESRecordset GetData(ESRtTable tab, ref int recordCount, ref string hiddenCols, string rcId, string wiId, int pageSize, int pageIndex,
-        string sortName, SortOrder sortMode, string other, string search, string filterFlds)
+    /// <summary>The rows of the detail table tab that belong to the records rcIds (a comma list).</summary>
+    public IESRecordset GetData(ESRtTable tab, ref int recordCount, ref string hiddenCols, string rcIds, string wiId, int pageSize, int pageIndex,
+        string sortName, SortOrder sortMode, string other = "", string search = "", string filterFlds = "")
     {
-        return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId=" + Convert.ToInt32(rcId), search, filterFlds, sortName, sortMode, "", "", null);
+        string ids = string.Join(",", (rcIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(i => Convert.ToInt32(i).ToString()));
+        return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId in (" + (ids == "" ? "0" : ids) + ")", search, filterFlds, sortName, sortMode, "", "", null);
     }
 
     /// <summary>An XML filter ("filter" of "cond"s with rtfName, op1 and v1) as conditions, its values parameters.</summary>
