@@ -284,5 +284,48 @@ Partial Public Class uo_Data
         RaiseEvent eventDoubleClick(toType, objId, itemId)
     End Sub
 #End Region
+
+#Region "Export"
+    ''' <summary>Exports the list (all its pages when all) to text (one file, or a file a table when multiFile) or, with excel, to a workbook.</summary>
+    Private Sub ExportList(ByVal all As Boolean, ByVal excel As Boolean, ByVal multiFile As Boolean)
+        If m_oState.BEmpty Then Exit Sub
+        Dim pageIndex As Integer = UoData.MainCurrentPageIndex
+        If all Then RefreshGrid(1, 0, UoData.MainSortName, UoData.MainSortMode)
+        Dim nodeType As Integer, state As CESEnum_wiState
+        GetNodeDesc(nodeType, state)
+        If excel Then
+            ExportData.ExportExl(m_sName, grd, m_oState.RealType, m_oState.HCols, m_oState.TId, state, CESEnum_wiState1.Waiting, m_oTabsNew,
+                                 m_oGridHeader.rcId, m_oGridHeader.wiId, m_oGridHeader.canExport, m_oMenuState.bExportT)
+        Else
+            ExportData.ExportToTxt(multiFile, m_sName, grd, m_oState.RealType, m_oState.HCols, m_oState.TId, state, CESEnum_wiState1.Waiting, m_oTabsNew,
+                                   m_oGridHeader.rcId, m_oGridHeader.wiId, m_oGridHeader.canExport, m_oMenuState.bExportT)
+        End If
+        If all Then RefreshGrid(pageIndex, ShowData.PageSize, UoData.MainSortName, UoData.MainSortMode)
+    End Sub
+
+    Private Sub mExportExlAll_Click(sender As Object, e As EventArgs) Handles mExportExlAll.Click, tPopExportExlAll.Click
+        ExportList(True, True, False)
+    End Sub
+
+    Private Sub mExportExlCurrentPage_Click(sender As Object, e As EventArgs) Handles mExportExlCurrentPage.Click, tPopExportExlCurrentPage.Click
+        ExportList(False, True, False)
+    End Sub
+
+    Private Sub mExportTxtAll_Click(sender As Object, e As EventArgs) Handles mExportTxtAll.Click, tPopExportTxtAll.Click
+        ExportList(True, False, False)
+    End Sub
+
+    Private Sub mExportTxtCurrentPage_Click(sender As Object, e As EventArgs) Handles mExportTxtCurrentPage.Click, tPopExportTxtCurrentPage.Click
+        ExportList(False, False, False)
+    End Sub
+
+    Private Sub mExportTxtsAll_Click(sender As Object, e As EventArgs) Handles mExportTxtsAll.Click, tPopExportTxtsAll.Click
+        ExportList(True, False, True)
+    End Sub
+
+    Private Sub mExportTxtsCurrentPage_Click(sender As Object, e As EventArgs) Handles mExportTxtsCurrentPage.Click, tPopExportTxtsCurrentPage.Click
+        ExportList(False, False, True)
+    End Sub
+#End Region
 End Class
 End Namespace
