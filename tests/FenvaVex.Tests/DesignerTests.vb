@@ -76,4 +76,21 @@ Public Class DesignerTests
         Assert.True(repo.UpdateProp(t, True, True) AndAlso repo.SaveAcl(t, 1))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>B19: the application backed up from its dialog into a folder, and the file restored into another database.</summary>
+    <Fact>
+    Public Sub ApplicationIsBackedUpAndRestored()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "dg-bak-" & Guid.NewGuid().ToString("N"))
+        Assert.True(Dialog(Function() CMControl.BackupDB(), "备份应用系统", "CmdOK", Sub(f) CType(Ctl(f, "TxtDBPath"), Control).Text = dir))
+        Dim file As String = IO.Directory.GetFiles(dir, "*.bak").Single()
+        Dim bk As New ESBackUpRepo
+        bk.Connect(g_newConnState, "ESAppDgRestore")
+        Assert.True(bk.RestoreApp(file), bk.ErrDescription)
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState, "ESAppDgRestore")
+        Assert.Equal("员工登记", repo.GetOne("1", CESEnum_KeyName.esByRt, False).Name)
+        IO.Directory.Delete(dir, True)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
