@@ -82,7 +82,8 @@ public enum CESEnum_OrdType
     eOrderByNone = 0,
     eOrderByAsc = 1,
     eOrderByDesc = 2,
-    None = eOrderByNone
+    None = eOrderByNone,
+    cesAsc = eOrderByAsc
 }
 //. 字段列排序（全局文法)
 
@@ -257,7 +258,9 @@ public enum CESEnum_BaseType
     Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
     Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp,
     // the workbench's names for the picture and file columns
-    tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink
+    tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink,
+    // the index designer's names for the types no key can hold
+    cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
