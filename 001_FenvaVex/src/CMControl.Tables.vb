@@ -33,6 +33,27 @@ Partial Public Class CMControl
         frm.Dispose()
     End Function
 
+    ''' <summary>The indexes of data table dtId (dtName).</summary>
+    Public Shared Sub ManageIndex(ByVal dtId As Integer, ByVal dtName As String)
+        Dim frm As New frmAdm_ManageIndex
+        frm.ShowAndReturn(dtId, dtName)
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>Orders the standard classes of kind stdType under superId; True when the order was kept.</summary>
+    Public Shared Function OrderStdClass(ByVal superId As Integer, ByVal stdType As CESEnum_StdType) As Boolean
+        Dim frm As New frmDgn_StdClassOrder
+        OrderStdClass = (frm.ShowAndReturn(superId, stdType) = DialogResult.OK)
+        frm.Dispose()
+    End Function
+
+    ''' <summary>Shows the numbers field rtfId already holds under auto-id stdId, from which the standard's next number is set.</summary>
+    Public Shared Function ShowInitAutoId(ByVal stdId As String, ByVal rtfId As String, ByRef autoId As ESStdAutoId) As Boolean
+        Dim frm As New frmDgn_ShowInitAutoId
+        ShowInitAutoId = (frm.ShowAndReturn(stdId, rtfId, autoId) = DialogResult.OK)
+        frm.Dispose()
+    End Function
+
     Private Shared Function EditStd(ByVal frm As Object, ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
         isNew = (name = "")
         EditStd = (frm.ShowAndReturn(name, classId, False) = DialogResult.OK)

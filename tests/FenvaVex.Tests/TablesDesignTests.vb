@@ -112,4 +112,36 @@ Public Class TablesDesignTests
         Assert.True(repo.Delete("T16颜色"))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>B17: an index added to the seeded table Staff from its dialog is made on the real table and read back.</summary>
+    <Fact>
+    Public Sub IndexIsMadeOnTheTable()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESDBIndexRepo
+        repo.Connect(g_newConnState)
+        Dim before As ESDBIndexs = repo.GetAll(1, "")
+        For Each i As ESDBIndex In before
+            i.IsDelete = True
+        Next
+        Assert.True(repo.Save(before))
+        Dim clicked As Boolean
+        Dialog(Of Boolean)(Function()
+                               CMControl.ManageIndex(1, "Staff")
+                               Return True
+                           End Function, Sub(f) CType(f.Controls.Find("cmdAdd", True)(0), Button).PerformClick(),
+                           Function(f)
+                               CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                               clicked = True
+                               Return True
+                           End Function)
+        Dim idxs As ESDBIndexs = repo.GetAll(1, "")
+        Assert.True(clicked)
+        Assert.Equal("IX_Staff_1", idxs.Item(0).Name)
+        Assert.Equal("StaffNo", idxs.Item(0).FldItem(0).FldName)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Assert.False(dba.ExecQuery("show index from Staff where Key_name='IX_Staff_1'").eof)
+        idxs.Item(0).IsDelete = True
+        Assert.True(repo.Save(idxs))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
