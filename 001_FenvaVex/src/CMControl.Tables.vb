@@ -19,6 +19,11 @@ Partial Public Class CMControl
         Return EditStd(New frmAdm_StdTree, name, classId, isNew)
     End Function
 
+    ''' <summary>Edits the list standard name, as EditDropdown.</summary>
+    Public Shared Function EditList(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
+        Return EditStd(New frmAdm_StdList, name, classId, isNew)
+    End Function
+
     ''' <summary>Edits the auto-id standard name, as EditDropdown.</summary>
     Public Shared Function EditAutoId(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
         Return EditStd(New frmAdm_StdAutoId, name, classId, isNew)
@@ -51,6 +56,13 @@ Partial Public Class CMControl
     Public Shared Function ShowInitAutoId(ByVal stdId As String, ByVal rtfId As String, ByRef autoId As ESStdAutoId) As Boolean
         Dim frm As New frmDgn_ShowInitAutoId
         ShowInitAutoId = (frm.ShowAndReturn(stdId, rtfId, autoId) = DialogResult.OK)
+        frm.Dispose()
+    End Function
+
+    ''' <summary>Picks data standards (frmDgn_SelectStd); True on OK with their ids, names, kind(s) and the list's table.</summary>
+    Public Shared Function SelectStds(ByVal find2dBarcode As Boolean, ByVal findSign As Boolean, ByRef stdIds As String, ByRef stdNames As String, ByRef stdType As Integer, ByRef stdTypes As String, ByRef stdDtName As String) As Boolean
+        Dim frm As New frmDgn_SelectStd
+        SelectStds = (frm.ShowAndReturn(find2dBarcode, findSign, stdIds, stdNames, stdType, stdTypes, stdDtName) = DialogResult.OK)
         frm.Dispose()
     End Function
 
