@@ -61,7 +61,7 @@ Friend Class frmDgn_RuleEdit
             Me.Controls.Add(b)
         Next
         Me.ClientSize = New Drawing.Size(620, y + 45)
-        txtName.Name = "txtName" : cboTarget.Name = "cboTarget" : grdFld.Name = "grdFld" : txtCond.Name = "txtCond" : cmdOk.Name = "cmdOk"
+        txtName.Name = "txtName" : chkOp.Name = "chkOp" : cboTarget.Name = "cboTarget" : grdFld.Name = "grdFld" : txtCond.Name = "txtCond" : cmdOk.Name = "cmdOk"
     End Sub
 
     ''' <summary>The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule (item i is code i).</summary>
@@ -202,6 +202,10 @@ Friend Class frmDgn_RuleEdit
             For Each i As Integer In chkOp.CheckedIndices
                 op = PubFunc.AppItemToList(CStr(i), op, ",", False)
             Next
+            If op = "" Then
+                ErrorControl.EchoMsg(LoadResString("R36356", "请选择公式的执行时机"))
+                Exit Sub
+            End If
             r.Op = op
             If m_bHasWf Then
                 Dim tNames As String = "", msg As String = ""

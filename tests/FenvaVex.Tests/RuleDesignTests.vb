@@ -52,6 +52,7 @@ Public Class RuleDesignTests
                       End Sub,
                       Sub(f)
                           C(Of TextBox)(f, "txtName").Text = "t_加薪"
+                          C(Of CheckedListBox)(f, "chkOp").SetItemChecked(1, True)
                           Click(f)
                       End Sub)
         Assert.Equal(DialogResult.OK, res)

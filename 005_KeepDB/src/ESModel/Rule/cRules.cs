@@ -73,10 +73,16 @@ public class cRuleBase
         CONST_RULE_GET_DATA_TYPE_DATABASE_EXEC = 17
     }
 
-    /// <summary>The rule's description from its name, kind and when it runs.</summary>
+    /// <summary>The rule's description from its name, kind, when it runs and its condition, as the designer shows it: &lt;d txt="rtf"/&gt;.</summary>
     public virtual void MakeDesc()
     {
-        RuleDesc = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")";
+        string t = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")" + (string.IsNullOrEmpty(FilterCond) ? "" : " 条件: " + FilterCond);
+        System.Text.StringBuilder rtf = new System.Text.StringBuilder(@"{\rtf1 ");
+        foreach (char c in t) rtf.Append(c < 128 ? (c == '\\' || c == '{' || c == '}' ? "\\" + c : c.ToString()) : @"\u" + (short)c + "?");
+        System.Xml.XmlDocument d = new System.Xml.XmlDocument();
+        d.LoadXml("<d/>");
+        d.DocumentElement.SetAttribute("txt", rtf.Append('}').ToString());
+        RuleDesc = d.OuterXml;
     }
 }
 
