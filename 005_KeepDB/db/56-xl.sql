@@ -50,3 +50,28 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpSafe (
 );
 ALTER TABLE ESApp.ES_TmpSafe ADD COLUMN IF NOT EXISTS PwdAll TINYINT NOT NULL DEFAULT 0;
 INSERT IGNORE INTO ESApp.ES_TmpSafe (Id, Pwd) VALUES (1, 'es');
+
+-- The style sheet of a template's Web form (cTmpRepo.SaveCss).
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpCss (
+    RtId VARCHAR(50) NOT NULL PRIMARY KEY,
+    Css TEXT NOT NULL
+);
+
+-- The changes saved to a shared form (ESBasic.Db.Impl.ESShareDocRepo), one row a save.
+CREATE TABLE IF NOT EXISTS ESApp.ES_ShareDocUpd (
+    RcId VARCHAR(50) NOT NULL,
+    UpdId INT NOT NULL,
+    Stack TEXT NOT NULL,
+    PRIMARY KEY (RcId, UpdId)
+);
+
+-- Users' rights on the file store's folders (NFSFolderRepo.GetAcl/CheckAcl; UserId 0 everyone):
+-- Rights 1 list, 2 make folders, 4 create files, 8 change files, 16 download. Seed: everyone may
+-- do all in every folder.
+CREATE TABLE IF NOT EXISTS ESApp.ES_NFSFolderAcl (
+    FolderId INT NOT NULL,
+    UserId INT NOT NULL,
+    Rights INT NOT NULL DEFAULT 0,
+    PRIMARY KEY (FolderId, UserId)
+);
+INSERT IGNORE INTO ESApp.ES_NFSFolderAcl (FolderId, UserId, Rights) SELECT FolderId, 0, 31 FROM ESApp.ES_NFSFolder;

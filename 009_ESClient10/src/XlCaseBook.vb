@@ -42,10 +42,10 @@ Public Class XlCaseBook
     ' The template: its definition, properties, rules and operation groups.
     Public Tmp As cTmp
     Public TmpProp As New cTmpProp
-    Public AllRules As New List(Of Object)
+    Public AllRules As New List(Of cRuleBase)
     Public RuleQrys As New List(Of Object)
     Public RuleUpdsManualExec As New List(Of Object)
-    Public OpGrps As New List(Of Object)
+    Public OpGrps As New List(Of cTmpOpGroup)
     Public RuleAgent As Object
     Public CanPrint As Boolean = True
     Public PrtEnabled As Boolean = True
@@ -65,7 +65,8 @@ Public Class XlCaseBook
     Public HasExecTimingSave As Boolean
 
     ' Changes other sessions made to a shared record, kept until applied.
-    Public UpdStack As New List(Of String)
+    ''' <summary>The data packages other sessions saved, one a line.</summary>
+    Public UpdStack As String = ""
     Public HasUpdStackPicsOrLinks As Boolean
 
     Private m_bChanged As Boolean
@@ -189,7 +190,7 @@ Public Class XlCaseBook
                                Optional ByVal x8 As String = "", Optional ByVal x9 As Boolean = False) As Boolean
         For Each id As String In ruleIds.Split(","c)
             If id = "" Then Continue For
-            If Not AllRules.Exists(Function(r) CStr(r.Id) = id) Then
+            If Not AllRules.Exists(Function(r) r.RuleId = id) Then
                 SetErr(-1, id)
                 Return False
             End If
@@ -688,19 +689,19 @@ Public Class XlCaseBook
 #Region "shared editing, timers, devices"
     ''' <summary>Whether changes of other sessions wait to be applied; ptr gets how many.</summary>
     Public Function HasUpdStack(ByRef ptr As Integer) As Boolean
-        ptr = UpdStack.Count
+        ptr = If(UpdStack = "", 0, UpdStack.Split(ControlChars.Lf).Length)
         Return ptr > 0
     End Function
 
     Public Sub ClearUpdStack()
-        UpdStack.Clear()
+        UpdStack = ""
         HasUpdStackPicsOrLinks = False
     End Sub
 
     ''' <summary>Shows the changes another session saved (data packages) and keeps them.</summary>
     Public Sub ApplyUpdStack(ByVal rcUpdId As Object, ByVal packs As Object)
         ShowDataOnFlds(packs)
-        UpdStack.Add(CStr(packs))
+        UpdStack &= If(UpdStack = "", "", vbLf) & CStr(packs)
     End Sub
 
     ''' <summary>Shows a data node's values on the fields.</summary>
@@ -711,7 +712,7 @@ Public Class XlCaseBook
     ''' <summary>Runs the timed queries when their time has come.</summary>
     Public Sub ExecTimeQry(ByVal now As Date)
         If Not HasExecTime OrElse now < ExecTime Then Exit Sub
-        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.Id))), False, True)
+        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.RuleId))), False, True)
     End Sub
 
     ''' <summary>Saves the form temporarily when the timed save is due, then schedules the next.</summary>
