@@ -82,7 +82,7 @@ Partial Public Class frmDgn_QryNew
                 End If
             End If
         Catch ex As Exception
-            ErrorControl.EchoError(True, ex.Message, Me.Text, True, 0)
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
     End Sub
     ''' <summary>
@@ -95,7 +95,7 @@ Partial Public Class frmDgn_QryNew
             Call InitTree()
             Call ClearSubTabJoinCond()
         Catch ex As Exception
-            ErrorControl.EchoError(True, ex.Message, Me.Text, True, 0)
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
 
     End Sub
@@ -117,7 +117,7 @@ Partial Public Class frmDgn_QryNew
             Me.cmdDefault.Enabled = Me.chkSch.Checked
             Me.cmdSch.Enabled = Me.chkSch.Checked
         Catch ex As Exception
-            ErrorControl.EchoError(True, ex.Message, Me.Text, True, 0)
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
     End Sub
 
@@ -142,7 +142,7 @@ Partial Public Class frmDgn_QryNew
             ''冻结字段名列
             grdFld.Columns(ResourceControl.LoadResString(CStr(53921), "字段名")).Frozen = True
         Catch ex As Exception
-            ErrorControl.EchoError(True, ex.Message, Me.Text, True, 0)
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
     End Sub
 
@@ -161,7 +161,7 @@ Partial Public Class frmDgn_QryNew
             grdFld.Text(grdFld.RowCount - 1, 4) = 0 ''累加宽度为零
             Call CmdStyle()
         Catch ex As Exception
-            ErrorControl.EchoError(True, ex.Message, Me.Text, True, 0)
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
     End Sub
 

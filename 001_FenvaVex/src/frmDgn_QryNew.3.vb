@@ -181,7 +181,7 @@ ErrorHandler:
 		sClassName = ""
 		sClassFullName = ""
 		sErrorMsg = ""
-		If InputExp(sExp, bHavaParam, eExpType, eUseFor, eBaseTabType, sBaseTabName, sBaseTabFldName, sBaseTabFldValue, bNeedTestBaseTab, lClassId, sClassName, sClassFullName, sErrorMsg) Then
+		If CMControl.InputExp(sExp, bHavaParam, eExpType, eUseFor, eBaseTabType, sBaseTabName, sBaseTabFldName, sBaseTabFldValue, bNeedTestBaseTab, lClassId, sClassName, sClassFullName, sErrorMsg) Then
 			If sExp <> txtfilter.Text Then
 				txtfilter.Text = sExp
 			End If

@@ -188,7 +188,7 @@ Partial Public Class frmDgn_QryNew
         frmPub_SearchGrid.SetHeader(ResourceControl.LoadResString("R53900", "自定义查询"))
         frmPub_SearchGrid.SetMultiSelect(m_bCopyAuth2Outher)
 
-        AddHandler frmPub_SearchGrid.OkHandler, New ESLib.frmPub_SearchGrid.OkHandlerEventHandler(AddressOf CopyAuth)
+        AddHandler frmPub_SearchGrid.OkHandler, New frmPub_SearchGrid.OkHandlerEventHandler(AddressOf CopyAuth)
         '添加数据源头 
         frmPub_SearchGrid.SetDataSource(DTable)
 

@@ -6,6 +6,7 @@ namespace KeepDB
     public enum Enum_ExpDataType
     {
         esDTypeNone = 0,
+        dtNULL = esDTypeNone,
         esDTypeNum = 1,
         esDTypeString = 2,
         etString = esDTypeString,

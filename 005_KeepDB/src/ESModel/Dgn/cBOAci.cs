@@ -23,9 +23,10 @@ public class cBOAci
     public string DeptNames = "";
     public bool C, U, D, R, Prt, CanLock, CanUnlock, SaveLocal, Export, InitData, DeleteDetails, CanWatchWfProc;
     public cBOAdvRead AdvRead = new cBOAdvRead();
-    public CESEnum_DgnScope enumAuthBy { get { return AuthBy; } set { AuthBy = value; } }
-    /// <summary>The role or user the right is given to.</summary>
-    public int AuthId { get { return RoleId > 0 ? RoleId : UserId; } }
+    /// <summary>Whom a right is given to: a role (RoleId) or a user (UserId).</summary>
+    public enum enumAuthBy { enumAuthBy_按角色 = 0, enumAuthBy_按用户 = 1 }
+    /// <summary>The right's record (ES_BOAci.Id; 0: a new one).</summary>
+    public int AuthId { get { return Id; } set { Id = value; } }
     public string Name { get { return RoleId > 0 ? RoleName : UserId > 0 ? UserName : "所有人员"; } }
 }
 

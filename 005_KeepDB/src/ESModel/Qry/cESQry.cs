@@ -26,13 +26,37 @@ public class cESQryFld
     /// <summary>What a link column links to (Enum_LinkType); its picture/file kind by BaseType.</summary>
     public int LinkType;
     public CESEnum_SpecialBaseType SpecialBaseType;
+    /// <summary>The font class of its data format (modFldFormat.CESEnum_FontClass).</summary>
+    public int FormatClass;
+    /// <summary>FldLinks as stored (ES_QryFld.Links, JSON).</summary>
+    public string Links = "";
+    /// <summary>The templates the column's hyperlink opens.</summary>
+    public cQryFldLinks FldLinks = new cQryFldLinks();
+    /// <summary>The names of the linked templates, comma-separated.</summary>
+    public string GetLinkRtName() { return string.Join(",", FldLinks.ConvertAll(l => l.LinkRtName)); }
 }
+
+/// <summary>A template a query column's hyperlink opens, with the condition OpCond and the mapping LinkPara.</summary>
+public class cQryFldLink
+{
+    public string LinkRtId = "";
+    public string LinkRtName = "";
+    public string OpCond = "";
+    public string LinkPara = "";
+    public int LinkEditMode;
+    public bool LinkIgnoreFill;
+    public bool CheckAuth;
+}
+
+public class cQryFldLinks : List<cQryFldLink> { }
 
 public class cESQryFlds : List<cESQryFld>
 {
     /// <summary>Adds under a name and a field id, as the callers' collections do.</summary>
     public void Add(string name, cESQryFld fld, string fldId) { Add(fld); }
     public cESQryFld ItemById(string fldId) { return Find(f => f.FldId == fldId); }
+    public cESQryFld this[string fldName] { get { return Find(f => f.FldName == fldName); } }
+    public bool ContainsKey(string fldName) { return Exists(f => f.FldName == fldName); }
 }
 
 /// <summary>A sub-table of a custom query (ES_QrySubTab) with its fields.</summary>
@@ -52,6 +76,9 @@ public class cESQryDs
 {
     public string DtId = "";
     public string DtName = "";
+    /// <summary>The condition on the main table's rows (an expression).</summary>
+    public string DtFilter = "";
+    public bool IsDistinct;
 }
 
 /// <summary>A custom query (ES_Qry with its ES_Obj row, type 2); queries are known by name.</summary>
@@ -75,7 +102,17 @@ public class cESQry
     public int Id { get { return ObjId; } }
     public int FldCount { get { return Flds.Count; } }
     public int SubTabCount { get { return SubTabs.Count; } }
-    public bool HasGrp { get { return Flds.Exists(f => f.IsGrp); } }
+    /// <summary>Whether the query lists its rows by the class field(s).</summary>
+    public bool HasGrp;
+    /// <summary>The reminder: run on Schedule and notify by IM, mail and/or SMS with these texts.</summary>
+    public bool AutoRmd, RmdByIm, RmdByMail, RmdBySm;
+    public string ImSpec = "", EmailTitle = "", EmailBody = "", SmSpec = "";
+    public ESSchedule Schedule = new ESSchedule();
+    /// <summary>The users who may design the query (ids and names, comma-separated).</summary>
+    public string DesignerIds = "", DesignerNames = "";
+    public string CreUName = "", UpdUName = "";
+    /// <summary>Who may read, export and print the query's rows (ES_BOAci).</summary>
+    public cBOAcl Acl = new cBOAcl();
     public cESQryFld Fld(int i) { return Flds[i]; }
     public cESQrySubTab GetSubTab(int i) { return SubTabs[i]; }
     /// <summary>The main table's fields the sub-table dtId joins on (named in its JoinCond).</summary>
@@ -91,28 +128,38 @@ public class cESQry
 /// <summary>The custom queries (ES_Qry, ES_QryFld, ES_QrySubTab, ES_Obj type 2).</summary>
 public class ESQryRepo : ESListRepoBase
 {
-    private const string cstSel = "select o.ObjId,o.Name,q.QryNo as No,o.ClassId,o.CreUid,o.CreTime,o.UpdUid,o.UpdTime,q.DtId,q.DtName from ES_Qry q join ES_Obj o on o.ObjId=q.ObjId where o.ObjType=2";
+    private const string cstSel = "select o.ObjId,o.Name,q.QryNo as No,o.ClassId,o.CreUid,o.CreTime,o.UpdUid,o.UpdTime,q.DtId,q.DtName,q.DtFilter,q.IsDistinct,q.HasGrp,q.AutoRmd,q.RmdByIm,q.RmdByMail,q.RmdBySm,q.ImSpec,q.EmailTitle,q.EmailBody,q.SmSpec,q.Schedule as ScheduleJson,"
+        + "coalesce(c.UserName,'') as CreUName,coalesce(u.UserName,'') as UpdUName from ES_Qry q join ES_Obj o on o.ObjId=q.ObjId left join ES_User c on c.UserId=o.CreUid left join ES_User u on u.UserId=o.UpdUid where o.ObjType=2";
+    private const string cstAci = "select a.Id,case when a.UserId>0 then 1 else 0 end as AuthBy,a.RoleId,coalesce(r.RoleName,'') as RoleName,a.UserId,coalesce(u.UserName,'') as UserName,a.DeptScope,a.DeptIds,a.DeptNames,a.R,a.Prt,a.Export"
+        + " from ES_BOAci a left join ES_Role r on r.RoleId=a.RoleId left join ES_User u on u.UserId=a.UserId where a.ObjId=? order by a.Id";
 
-    private class Row : cESQry { public string DtId = ""; public string DtName = ""; }
+    private class Row : cESQry { public string DtId = ""; public string DtName = ""; public string DtFilter = ""; public bool IsDistinct; public string ScheduleJson = ""; }
 
     private cESQry _Get(string where, cESParams ps, bool getFlds)
     {
         Row r = _One<Row>(cstSel + where, ps, "查询不存在");
         if (r == null) return null;
-        cESQry q = new cESQry { ObjId = r.ObjId, Name = r.Name, No = r.No, ClassId = r.ClassId, CreUid = r.CreUid, CreTime = r.CreTime, UpdUid = r.UpdUid, UpdTime = r.UpdTime };
+        cESQry q = new cESQry { ObjId = r.ObjId, Name = r.Name, No = r.No, ClassId = r.ClassId, CreUid = r.CreUid, CreTime = r.CreTime, UpdUid = r.UpdUid, UpdTime = r.UpdTime,
+            CreUName = r.CreUName, UpdUName = r.UpdUName, HasGrp = r.HasGrp, AutoRmd = r.AutoRmd, RmdByIm = r.RmdByIm, RmdByMail = r.RmdByMail, RmdBySm = r.RmdBySm,
+            ImSpec = r.ImSpec, EmailTitle = r.EmailTitle, EmailBody = r.EmailBody, SmSpec = r.SmSpec };
         q.Ds.DtId = r.DtId;
         q.Ds.DtName = r.DtName;
+        q.Ds.DtFilter = r.DtFilter;
+        q.Ds.IsDistinct = r.IsDistinct;
+        if (r.ScheduleJson != "") q.Schedule = Newtonsoft.Json.JsonConvert.DeserializeObject<ESSchedule>(r.ScheduleJson);
+        if (!GetAcl(q)) return null;
         ESTmpClassRepo cr = new ESTmpClassRepo { dba = m_oDba };
         ESTmpClasss cs = cr.GetAll(0);
         ESTmpClass c = cs == null ? null : cs.ItemById(q.ClassId);
         if (c != null) { q.ClassName = c.ClassName; q.ClassFullName = c.FullName; }
         if (!getFlds) return q;
         cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, q.ObjId);
-        cESQryFlds all = _List<cESQryFlds, cESQryFld>("select DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType from ES_QryFld where ObjId=? order by FldNo", p);
+        cESQryFlds all = _List<cESQryFlds, cESQryFld>("select DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links from ES_QryFld where ObjId=? order by FldNo", p);
         q.SubTabs = _List<List<cESQrySubTab>, cESQrySubTab>("select DtId,DtName,JoinCond,IsDistinct from ES_QrySubTab where ObjId=? order by DtId", p);
         if (all == null || q.SubTabs == null) return null;
         foreach (cESQryFld f in all)
         {
+            if (f.Links != "") f.FldLinks = Newtonsoft.Json.JsonConvert.DeserializeObject<cQryFldLinks>(f.Links);
             cESQrySubTab s = q.SubTabs.Find(t => t.DtId == f.DtId);
             (s == null ? q.Flds : s.Flds).Add(f);
         }
@@ -198,7 +245,13 @@ public class ESQryRepo : ESListRepoBase
         else
             ok = _Exec("update ES_Obj set Name=?,ClassId=?,UpdUid=?,UpdTime=? where ObjId=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name, "ClassId", ESDataTypes.ESDtInt4, qry.ClassId, "UpdUid", ESDataTypes.ESDtInt4, uid, "UpdTime", ESDataTypes.esDateTime, DateTime.Now, "ObjId", ESDataTypes.ESDtInt4, qry.ObjId));
         cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId);
-        ok = ok && _Exec("update ES_Qry set QryNo=?,DtId=?,DtName=? where ObjId=?", ESUserRepo.Pars("QryNo", ESDataTypes.ESDtString, qry.No, "DtId", ESDataTypes.ESDtString, qry.Ds.DtId, "DtName", ESDataTypes.ESDtString, qry.Ds.DtName, "ObjId", ESDataTypes.ESDtInt4, qry.ObjId))
+        ok = ok && _Exec("update ES_Qry set QryNo=?,DtId=?,DtName=?,DtFilter=?,IsDistinct=?,HasGrp=?,AutoRmd=?,RmdByIm=?,RmdByMail=?,RmdBySm=?,ImSpec=?,EmailTitle=?,EmailBody=?,SmSpec=?,Schedule=? where ObjId=?",
+            ESUserRepo.Pars("QryNo", ESDataTypes.ESDtString, qry.No, "DtId", ESDataTypes.ESDtString, qry.Ds.DtId, "DtName", ESDataTypes.ESDtString, qry.Ds.DtName, "DtFilter", ESDataTypes.ESDtString, qry.Ds.DtFilter,
+                "IsDistinct", ESDataTypes.ESDtInt4, qry.Ds.IsDistinct ? 1 : 0, "HasGrp", ESDataTypes.ESDtInt4, qry.HasGrp ? 1 : 0, "AutoRmd", ESDataTypes.ESDtInt4, qry.AutoRmd ? 1 : 0,
+                "RmdByIm", ESDataTypes.ESDtInt4, qry.RmdByIm ? 1 : 0, "RmdByMail", ESDataTypes.ESDtInt4, qry.RmdByMail ? 1 : 0, "RmdBySm", ESDataTypes.ESDtInt4, qry.RmdBySm ? 1 : 0,
+                "ImSpec", ESDataTypes.ESDtString, qry.ImSpec, "EmailTitle", ESDataTypes.ESDtString, qry.EmailTitle, "EmailBody", ESDataTypes.ESDtString, qry.EmailBody, "SmSpec", ESDataTypes.ESDtString, qry.SmSpec,
+                "Schedule", ESDataTypes.ESDtString, Newtonsoft.Json.JsonConvert.SerializeObject(qry.Schedule), "ObjId", ESDataTypes.ESDtInt4, qry.ObjId))
+            && SaveAcl(qry) && _Exec("delete from ES_BODesigner where ObjId=?", p)
             && _Exec("delete from ES_QryFld where ObjId=?", p) && _Exec("delete from ES_QrySubTab where ObjId=?", p);
         List<cESQryFld> flds = new List<cESQryFld>(qry.Flds);
         foreach (cESQrySubTab s in qry.SubTabs)
@@ -206,14 +259,72 @@ public class ESQryRepo : ESListRepoBase
             flds.AddRange(s.Flds);
             ok = ok && _Exec("insert into ES_QrySubTab (ObjId,DtId,DtName,JoinCond,IsDistinct) values (?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "DtId", ESDataTypes.ESDtString, s.DtId, "DtName", ESDataTypes.ESDtString, s.DtName, "JoinCond", ESDataTypes.ESDtString, s.JoinCond, "IsDistinct", ESDataTypes.ESDtInt4, s.IsDistinct ? 1 : 0));
         }
+        foreach (string d in qry.DesignerIds.Split(','))
+            if (ok && d != "") ok = _Exec("insert ignore into ES_BODesigner (ObjId,UserId) values (?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "UserId", ESDataTypes.ESDtInt4, Convert.ToInt32(d)));
         for (int i = 0; ok && i < flds.Count; i++)
         {
             cESQryFld f = flds[i];
-            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType) values (?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType));
+            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType,
+                "DataFormat", ESDataTypes.ESDtString, f.DataFormat, "StdId", ESDataTypes.ESDtInt4, f.StdId, "FormatClass", ESDataTypes.ESDtInt4, f.FormatClass, "Links", ESDataTypes.ESDtString, f.FldLinks.Count == 0 ? "" : Newtonsoft.Json.JsonConvert.SerializeObject(f.FldLinks)));
         }
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
+    }
+
+    private bool GetAcl(cESQry q)
+    {
+        cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, q.ObjId);
+        q.Acl = _List<cBOAcl, cBOAci>(cstAci, p);
+        List<cBODesignAci> d = _List<List<cBODesignAci>, cBODesignAci>("select d.UserId as DesignerId,u.UserName as DesignerName from ES_BODesigner d join ES_User u on u.UserId=d.UserId where d.ObjId=? order by d.UserId", p);
+        if (q.Acl == null || d == null) return false;
+        q.DesignerIds = string.Join(",", d.ConvertAll(x => x.DesignerId.ToString()));
+        q.DesignerNames = string.Join(",", d.ConvertAll(x => x.DesignerName));
+        return true;
+    }
+
+    /// <summary>Writes the query's rights (Acl) anew.</summary>
+    private bool SaveAcl(cESQry q)
+    {
+        bool ok = _Exec("delete from ES_BOAci where ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, q.ObjId));
+        foreach (cBOAci a in q.Acl)
+            ok = ok && _Exec("insert into ES_BOAci (ObjId,RoleId,UserId,DeptScope,DeptIds,DeptNames,R,Prt,Export) values (?,?,?,?,?,?,?,?,?)",
+                ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, q.ObjId, "RoleId", ESDataTypes.ESDtInt4, a.RoleId, "UserId", ESDataTypes.ESDtInt4, a.UserId, "DeptScope", ESDataTypes.ESDtInt4, (int)a.DeptScope,
+                    "DeptIds", ESDataTypes.ESDtString, a.DeptIds, "DeptNames", ESDataTypes.ESDtString, a.DeptNames, "R", ESDataTypes.ESDtInt4, a.R ? 1 : 0, "Prt", ESDataTypes.ESDtInt4, a.Prt ? 1 : 0, "Export", ESDataTypes.ESDtInt4, a.Export ? 1 : 0));
+        return ok;
+    }
+
+    /// <summary>Saves only the query's rights.</summary>
+    public bool UpdateAcl(cESQry qry)
+    {
+        bool intran = false;
+        BeginTrans(ref intran);
+        bool ok = SaveAcl(qry);
+        if (ok) ok = CommitTrans(ref intran);
+        EndTrans(intran);
+        return ok;
+    }
+
+    /// <summary>Gives qry the rights of the query named fromName (and saves them).</summary>
+    public bool CopyAuth(string fromName, cESQry qry)
+    {
+        cESQry from = GetOne(fromName, false, 0, true);
+        if (from == null) return false;
+        qry.Acl = from.Acl;
+        return qry.ObjId == 0 || UpdateAcl(qry);
+    }
+
+    /// <summary>Gives the queries named in toNames (comma-separated) the rights of qry.</summary>
+    public bool CopyAuth(cESQry qry, string toNames)
+    {
+        foreach (string n in toNames.Split(','))
+        {
+            cESQry to = GetOne(n, false, 0, false);
+            if (to == null) return false;
+            to.Acl = qry.Acl;
+            if (!UpdateAcl(to)) return false;
+        }
+        return true;
     }
 
     /// <summary>Saves a copy of qry under the name newName (its No as set by the caller).</summary>
