@@ -39,4 +39,19 @@ Public Class SysManTests
         Assert.True(repo.Delete("T31"))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>D40: the attachment limit set in the system options is stored and read back.</summary>
+    <Fact>
+    Public Sub SystemOptionIsStoredAndReadBack()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Assert.Equal(DialogResult.OK, Dialog(Function() New frmAdm_SysOption().ShowDialog(), "系统选项",
+                                             Sub(f)
+                                                 CType(f.Controls.Find("chkAttLimit", True)(0), CheckBox).Checked = True
+                                                 f.Controls.Find("txtAttLimit", True)(0).Text = "7"
+                                             End Sub))
+        Dim repo As New ESHomeRepo
+        repo.Connect(g_newConnState)
+        Assert.StartsWith("7", repo.GetOne(True).AttLimit)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class

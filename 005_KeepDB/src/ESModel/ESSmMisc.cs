@@ -335,6 +335,22 @@ public class ESDelTaskRepo : ESTaskRepo
     }
 }
 
+/// <summary>An auto-fill plan: which templates a person fills on what schedule (frmRun_AutoFill).</summary>
+public class ESAFPlan
+{
+    public int Id;
+    public int AppId;
+    public string Name = "";
+    public int UserId;
+    public string UserName = "";
+    public string RtIds = "";
+    public string RtNames = "";
+    public ESSchedule Schedule = new ESSchedule();
+    public int Type;
+    public int CreatorId;
+    public bool ValidNotNull;
+}
+
 /// <summary>Auto-fill plans (ESSystem.ES_AFPlan): id, name, creator, created.</summary>
 public class ESAFPlanRepo : ESTaskRepo
 {
@@ -346,6 +362,66 @@ public class ESAFPlanRepo : ESTaskRepo
     public bool DeleteById(int planId)
     {
         return _Exec("delete from ESSystem.ES_AFPlan where PlanId=?", ESUserRepo.Pars("PlanId", ESDataTypes.ESDtInt4, planId));
+    }
+
+    /// <summary>The plan planId, with the name of its person read from the application's database.</summary>
+    public ESAFPlan GetOnePlan(int planId)
+    {
+        try
+        {
+            ESAFPlan x = new ESAFPlan();
+            using (IESRecordset rs = m_oDba.ExecQuery("select PlanId,AppId,PlanName,UserId,RtIds,RtNames,Schedule,PlanType,CreatorId,ValidNotNull from ESSystem.ES_AFPlan where PlanId=?",
+                ESUserRepo.Pars("PlanId", ESDataTypes.ESDtInt4, planId)))
+            {
+                if (rs.eof) { SetErr("计划不存在: " + planId, -1, CESEnum_ErrType.Customed); return null; }
+                x.Id = rs.get_fieldsInt("PlanId"); x.AppId = rs.get_fieldsInt("AppId"); x.Name = rs.get_fieldsText("PlanName");
+                x.UserId = rs.get_fieldsInt("UserId"); x.RtIds = rs.get_fieldsText("RtIds"); x.RtNames = rs.get_fieldsText("RtNames");
+                x.Schedule = Newtonsoft.Json.JsonConvert.DeserializeObject<ESSchedule>(rs.get_fieldsText("Schedule"));
+                x.Type = rs.get_fieldsInt("PlanType"); x.CreatorId = rs.get_fieldsInt("CreatorId"); x.ValidNotNull = rs.get_fieldsInt("ValidNotNull") != 0;
+            }
+            string db = "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select Db from ESSystem.ES_Application where AppId=?", ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, x.AppId)))
+                if (!rs.eof) db = rs.get_fieldsText("Db");
+            if (db != "")
+                using (IESRecordset rs = m_oDba.ExecQuery("select UserName from " + db + ".ES_User where UserId=?", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, x.UserId)))
+                    if (!rs.eof) x.UserName = rs.get_fieldsText("UserName");
+            return x;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>True when no plan has the name; false with ErrNumber 0 when one has.</summary>
+    public bool CheckUnique(string name)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select PlanId from ESSystem.ES_AFPlan where PlanName=?", ESUserRepo.Pars("PlanName", ESDataTypes.ESDtString, name)))
+                return rs.eof;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>Adds (Id 0, then Id is the new one's) or updates a plan.</summary>
+    public bool Save(ESAFPlan x)
+    {
+        cESParams ps = ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, x.AppId, "PlanName", ESDataTypes.ESDtString, x.Name, "UserId", ESDataTypes.ESDtInt4, x.UserId,
+            "RtIds", ESDataTypes.ESDtString, x.RtIds ?? "", "RtNames", ESDataTypes.ESDtString, x.RtNames ?? "",
+            "Schedule", ESDataTypes.ESDtString, Newtonsoft.Json.JsonConvert.SerializeObject(x.Schedule), "PlanType", ESDataTypes.ESDtInt4, x.Type,
+            "CreatorId", ESDataTypes.ESDtInt4, x.CreatorId, "ValidNotNull", ESDataTypes.ESDtInt4, x.ValidNotNull ? 1 : 0, "PlanId", ESDataTypes.ESDtInt4, x.Id);
+        if (x.Id != 0)
+            return _Exec("update ESSystem.ES_AFPlan set AppId=?,PlanName=?,UserId=?,RtIds=?,RtNames=?,Schedule=?,PlanType=?,CreatorId=?,ValidNotNull=? where PlanId=?", ps);
+        if (!_Exec("insert into ESSystem.ES_AFPlan (AppId,PlanName,UserId,RtIds,RtNames,Schedule,PlanType,CreatorId,ValidNotNull,CreTime) values (?,?,?,?,?,?,?,?,?,now())", ps)) return false;
+        using (IESRecordset rs = m_oDba.ExecQuery("select max(PlanId) as PlanId from ESSystem.ES_AFPlan where PlanName=?", ESUserRepo.Pars("PlanName", ESDataTypes.ESDtString, x.Name)))
+            x.Id = rs.get_fieldsInt("PlanId");
+        return true;
     }
 }
 
@@ -451,6 +527,13 @@ public enum CES_NFSUseFor
 {
     CES_NFSUseForRec = 0,
     CES_NFSUseForAttach = 1
+}
+
+/// <summary>The same UseFor as system management's tree names it: 0 the folders of node 23, 1 the file folders of node 24.</summary>
+public enum NFSUseFor
+{
+    QZ = 0,
+    File = 1
 }
 
 /// <summary>A file store server (ES_NFSServer): the Windows account its folders are reached with.</summary>
