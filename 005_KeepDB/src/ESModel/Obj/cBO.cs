@@ -50,6 +50,13 @@ public class cBO
     public string ClassFullName = "";
     public int CreUid;
     public int BoOrdNum;
+    /// <summary>The object's number (a template's TmpNo, a Word template's WordNo, a query's QryNo).</summary>
+    public string No = "";
+    public string CreUName = "";
+    public string UpdUName = "";
+    public DateTime UpdTime;
+    /// <summary>A template a designer has open (ES_Tmp.CheckOutBy).</summary>
+    public bool CheckOut;
     public int Id { get { return ObjId; } }
 }
 
@@ -66,10 +73,13 @@ public class cBORepo : ESListRepoBase
     {
         cESParams ps = new cESParams();
         string w = "";
-        if (!string.IsNullOrEmpty(filter.ObjTypes)) w += " and ObjType in (" + InList(filter.ObjTypes, ps, ESDataTypes.ESDtInt4) + ")";
-        if (!string.IsNullOrEmpty(filter.ObjNames)) w += " and Name in (" + InList(filter.ObjNames, ps, ESDataTypes.ESDtString) + ")";
-        if (filter.UserId > 0) { w += " and CreUid=?"; ps.SetValue(-1, "CreUid", filter.UserId, ESDataTypes.ESDtInt4, false); }
-        cBOs l = _List<cBOs, cBO>("select ObjId,ObjType,Name,RtId,ClassId,CreUid,OrdNum as BoOrdNum from ES_Obj where 1=1" + w + " order by OrdNum,ObjId", ps);
+        if (!string.IsNullOrEmpty(filter.ObjTypes)) w += " and o.ObjType in (" + InList(filter.ObjTypes, ps, ESDataTypes.ESDtInt4) + ")";
+        if (!string.IsNullOrEmpty(filter.ObjNames)) w += " and o.Name in (" + InList(filter.ObjNames, ps, ESDataTypes.ESDtString) + ")";
+        if (filter.UserId > 0) { w += " and o.CreUid=?"; ps.SetValue(-1, "CreUid", filter.UserId, ESDataTypes.ESDtInt4, false); }
+        cBOs l = _List<cBOs, cBO>("select o.ObjId,o.ObjType,o.Name,o.RtId,o.ClassId,o.CreUid,o.OrdNum as BoOrdNum,coalesce(t.TmpNo,d.WordNo,q.QryNo,'') as No,"
+            + "coalesce(c.UserName,'') as CreUName,coalesce(u.UserName,'') as UpdUName,o.UpdTime,case when coalesce(t.CheckOutBy,'')<>'' then 1 else 0 end as CheckOut from ES_Obj o "
+            + "left join ES_Tmp t on t.ObjId=o.ObjId left join ES_TmpWord d on d.ObjId=o.ObjId left join ES_Qry q on q.ObjId=o.ObjId "
+            + "left join ES_User c on c.UserId=o.CreUid left join ES_User u on u.UserId=o.UpdUid where 1=1" + w + " order by o.OrdNum,o.ObjId", ps);
         if (l == null) return null;
         ESTmpClassRepo classes = new ESTmpClassRepo();
         classes.dba = m_oDba;
