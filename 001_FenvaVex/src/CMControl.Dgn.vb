@@ -66,5 +66,10 @@ Partial Public Class CMControl
         ErrorControl.EchoError(bk.ErrNumber, bk.ErrDescription, "", True, 0)
         Return False
     End Function
+
+    ''' <summary>The notice of template rtId (frmDgn_TmpNotice).</summary>
+    Public Shared Function EditTmpNotice(ByVal rtId As String, ByVal rtName As String) As Boolean
+        Return New frmDgn_TmpNotice().ShowAndReturn(rtId, rtName) = DialogResult.OK
+    End Function
 End Class
 End Namespace

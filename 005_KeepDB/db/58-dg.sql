@@ -59,3 +59,8 @@ INSERT IGNORE INTO ESApp.ES_View (Id, Name, BaseTables, ClassId, CreUid, CreTime
 INSERT IGNORE INTO ESApp.ES_CaxWriterClass (ClassId, ClassName, SuperId, ClassType, OrdNum) VALUES (1, '图框', 0, 1, 1);
 -- The database FenvaVex.Tests restores an application backup into (B19), beside the application's own.
 CREATE DATABASE IF NOT EXISTS ESAppDgRestore CHARACTER SET utf8mb4;
+-- A template's notice (frmDgn_TmpNotice): the condition on its records and how many days they show.
+ALTER TABLE ESApp.ES_TmpNotice ADD COLUMN IF NOT EXISTS AppId INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS Expr VARCHAR(2000) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS HasEndTime TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS ValidDays INT NOT NULL DEFAULT 0;

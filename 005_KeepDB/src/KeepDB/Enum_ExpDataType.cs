@@ -20,5 +20,7 @@ namespace KeepDB
         esDTypeFpTmp = 11,
         esDTypeBoolean = 12,
         esExt_Boolean = esDTypeBoolean,
+        /// <summary>A condition that picks records (a notice's filter).</summary>
+        EsDT_Collection = 13,
     }
 }

@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using CLDBCommon;
 
 /// <summary>A template's notice (ES_TmpNotice): the template RtId whose records are announced.</summary>
-public class ESTmpNotice
+public partial class ESTmpNotice
 {
     public string RtId = "";
     public string RtName = "";
@@ -11,7 +11,7 @@ public class ESTmpNotice
 public class ESTmpNotices : List<ESTmpNotice> { }
 
 /// <summary>The templates' notices (ES_TmpNotice).</summary>
-public class ESTmpNoticeRepo : ESListRepoBase
+public partial class ESTmpNoticeRepo : ESListRepoBase
 {
     /// <summary>The notices of the templates the designer designs (0: all).</summary>
     public ESTmpNotices GetAllForDesigner(int designerId)
