@@ -3,12 +3,21 @@ Imports CLDBCommon
 Namespace FenvaVex
 ''' <summary>What the workbench asks of the add-in side: a template's tables, marking a record open, importing data.</summary>
 Partial Public Class CesControl
-    ''' <summary>The created tables of template rtId with their fields, the main table first.</summary>
+    ''' <summary>The created tables of template rtId with their fields, the main table first; bExport/bPrint/bInitData for who may fill it.</summary>
     Public Shared Function GetTabs_new_(ByVal rtId As String, Optional ByVal tId As Integer = 0) As ESRtTables
         Dim oRepo As New ESRtTableRepo
         oRepo.Connect(g_newConnState, "", "")
         Dim tabs As ESRtTables = oRepo.GetAll(rtId, True, True)
         If tabs Is Nothing Then Throw New Exception(oRepo.ErrDescription)
+        ' Who may fill the template (ES_TmpAcl) may also export, print and import its records.
+        Dim ps As New cESParams
+        ps.SetValue(-1, "RtId", rtId, ESDataTypes.ESDtString)
+        ps.SetValue(-1, "UserId", g_newConnState.loginInfo.userId, ESDataTypes.ESDtInt4)
+        Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select count(*) from ES_TmpAcl where RtId=? and CanFill=1 and (UserId=0 or UserId=?)", ps)
+            tabs.bExport = CInt(rs.fields(0)) > 0
+        End Using
+        tabs.bPrint = tabs.bExport
+        tabs.bInitData = tabs.bExport
         Return tabs
     End Function
 

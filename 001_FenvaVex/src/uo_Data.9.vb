@@ -226,6 +226,11 @@ Partial Public Class uo_Data
         OpenCaseOrWi(True)
     End Sub
 
+    ''' <summary>The row clicked becomes the record at hand (its state and the menus that fit it).</summary>
+    Private Sub grd_MouseClick(sender As Object, e As MouseEventArgs) Handles grd.MouseClick
+        RowColChanged(grd.CurrentRowIndex)
+    End Sub
+
     Private Sub grd_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grd.CellDoubleClick
         If e.RowIndex >= 0 Then OpenCaseOrWi(m_oState.WiId = "")
     End Sub
