@@ -38,4 +38,19 @@ Public Class WorkbenchTests
         host.Close()
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>C23: taking back (撤回) the done work item W3 makes it wait again for admin, in the to-do tree.</summary>
+    <Fact>
+    Public Sub DoneWorkItemTakenBackWaitsAgain()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim delIds As String = "", msg As String = ""
+        Assert.True(g_oEMnew.Undo("W3", delIds, msg, False, Nothing))
+        Dim repo As New cMenuRepo
+        repo.Connect(g_newConnState)
+        Dim todo As cMenus = repo.GetWiTree(1, CESEnum_wiState.ToDo, 0, 0, "", "1", 0)
+        Assert.Contains(todo, Function(m) m.Id = "1/1")
+        Dim sql As String = "update ES_WorkItem set State1=2,DoneTime=now() where WiId='W3'"
+        DBHelper.CreateDba(g_newConnState, "").ExecSql(sql)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
