@@ -19,6 +19,18 @@ public class ESStdClassRepo : ESRepoBase
         }
     }
 
+    /// <summary>The classes of the kinds stdTypes lists ("3,4"; "": every kind).</summary>
+    public ESStdClass GetAll(string stdTypes)
+    {
+        ESStdClass all = GetAll(CESEnum_StdType.Unknown);
+        if (all == null || string.IsNullOrEmpty(stdTypes)) return all;
+        string list = "," + stdTypes.Replace(" ", "") + ",";
+        ESStdClass ret = new ESStdClass();
+        foreach (ESStdClassItem c in all)
+            if (list.Contains("," + (int)c.StdType + ",")) ret.Add(c);
+        return ret;
+    }
+
     internal static ESStdClass Load(IDBAccessor dba, CESEnum_StdType stdType)
     {
         List<ESStdClassItem> all = new List<ESStdClassItem>();
