@@ -6,13 +6,13 @@ Namespace FenvaVex
 Friend Class frmDgn_Workflow
     Inherits BaseDialogForm
 
-    Private WithEvents lst As New ListBox With {.Dock = DockStyle.Fill}
-    Private WithEvents cmdNew As New Button With {.Text = LoadResString("R35040", "新任务")}
-    Private WithEvents cmdJoint As New Button With {.Text = LoadResString("R35041", "新汇合点")}
-    Private WithEvents cmdEdit As New Button With {.Text = LoadResString("R35042", "编辑")}
-    Private WithEvents cmdDel As New Button With {.Text = LoadResString("R35043", "删除")}
-    Private WithEvents cmdProp As New Button With {.Text = LoadResString("R35044", "属性")}
-    Private WithEvents cmdSave As New Button With {.Text = LoadResString("R35045", "保存")}
+    Private WithEvents lst As New ListBox With {.Name = "lst", .Dock = DockStyle.Fill}
+    Private WithEvents cmdNew As New Button With {.Name = "cmdNew", .Text = LoadResString("R35040", "新任务")}
+    Private WithEvents cmdJoint As New Button With {.Name = "cmdJoint", .Text = LoadResString("R35041", "新汇合点")}
+    Private WithEvents cmdEdit As New Button With {.Name = "cmdEdit", .Text = LoadResString("R35042", "编辑")}
+    Private WithEvents cmdDel As New Button With {.Name = "cmdDel", .Text = LoadResString("R35043", "删除")}
+    Private WithEvents cmdProp As New Button With {.Name = "cmdProp", .Text = LoadResString("R35044", "属性")}
+    Private WithEvents cmdSave As New Button With {.Name = "cmdSave", .Text = LoadResString("R35045", "保存")}
     Private m_oRepo As New cWorkflowRepo
     Private m_oWf As cWorkflow
 
@@ -56,7 +56,7 @@ Friend Class frmDgn_Workflow
 
     Private Sub NewTask(ByVal tType As CESEnum_wfTaskType)
         Dim t As New cWfTask With {.RtId = m_oWf.RtId, .PId = m_oWf.PId, .TType = tType}
-        If ModMain_new.EditTask(t, True, OtherNames(Nothing)) Then
+        If ModMain_new.EditTask(t, True, OtherNames(Nothing), tType = CESEnum_wfTaskType.Joint) Then
             m_oWf.Tasks.Add(t)
             ShowTasks()
         End If
@@ -73,7 +73,7 @@ Friend Class frmDgn_Workflow
     Private Sub cmdEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdEdit.Click, lst.DoubleClick
         If lst.SelectedIndex < 0 Then Exit Sub
         Dim t As cWfTask = m_oWf.Tasks(lst.SelectedIndex)
-        If ModMain_new.EditTask(t, False, OtherNames(t)) Then ShowTasks()
+        If ModMain_new.EditTask(t, False, OtherNames(t), t.TType = CESEnum_wfTaskType.Joint) Then ShowTasks()
     End Sub
 
     Private Sub cmdDel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdDel.Click

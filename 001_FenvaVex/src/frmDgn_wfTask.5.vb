@@ -285,7 +285,10 @@ errH:
     End Function
 
     Private Sub txtData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtData.TextChanged
-        grdFlds.Text(grdFlds.RowCount - 1, grdFlds.ColumnCount) = txtData.Text
+        ' The in-place editor's text goes to the current row's auto-commit column (8); none
+        ' while the grid has no row (the designer sets the text before it has any).
+        If grdFlds.CurrentRow Is Nothing Then Exit Sub
+        grdFlds.Text(grdFlds.CurrentRowIndex, 8) = txtData.Text
     End Sub
 
     Private Sub txtData_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtData.KeyDown
