@@ -52,12 +52,37 @@ public class cRuleBase
     public string ExecConSpec = "";
     [XmlIgnore] public string ErrDescription = "";
 
-    [XmlIgnore] public virtual int CONST_RULE_TYPE { get { return RuleType; } }
+    /// <summary>The kinds by the names the operation groups use (the numbers of Enum_RuleType).</summary>
+    public enum CONST_RULE_TYPE
+    {
+        CONST_RULE_GET_DATA_TYPE_GET_DATA = 0,
+        CONST_RULE_GET_DATA_TYPE_EDIT_DATA = 1,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_FORM = 2,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_DETAIL_RECORD = 3,
+        CONST_RULE_GET_DATA_TYPE_DEL_NEW_DETAIL_RECORD = 4,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_MESSAGE = 5,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_EMAIL = 6,
+        CONST_RULE_GET_DATA_TYPE_DEL_FORM_RECORD = 7,
+        CONST_RULE_GET_DATA_TYPE_CADREADER_BROWSE = 9,
+        CONST_RULE_GET_DATA_TYPE_MSG_FORM_RECORD = 11,
+        CONST_RULE_GET_DATA_TYPE_ADD_NEW_WORD = 12,
+        CONST_RULE_GET_DATA_TYPE_API_CALL_QUERY = 13,
+        CONST_RULE_GET_DATA_TYPE_API_CALL_EXEC = 14,
+        CONST_RULE_GET_DATA_TYPE_ES_SET_USER = 15,
+        CONST_RULE_GET_DATA_TYPE_DATABASE_QUERY = 16,
+        CONST_RULE_GET_DATA_TYPE_DATABASE_EXEC = 17
+    }
 
-    /// <summary>The rule's description from its name, kind and when it runs.</summary>
+    /// <summary>The rule's description from its name, kind, when it runs and its condition, as the designer shows it: &lt;d txt="rtf"/&gt;.</summary>
     public virtual void MakeDesc()
     {
-        RuleDesc = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")";
+        string t = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")" + (string.IsNullOrEmpty(FilterCond) ? "" : " 条件: " + FilterCond);
+        System.Text.StringBuilder rtf = new System.Text.StringBuilder(@"{\rtf1 ");
+        foreach (char c in t) rtf.Append(c < 128 ? (c == '\\' || c == '{' || c == '}' ? "\\" + c : c.ToString()) : @"\u" + (short)c + "?");
+        System.Xml.XmlDocument d = new System.Xml.XmlDocument();
+        d.LoadXml("<d/>");
+        d.DocumentElement.SetAttribute("txt", rtf.Append('}').ToString());
+        RuleDesc = d.OuterXml;
     }
 }
 
@@ -160,7 +185,16 @@ public class cRuleNewWord : cRuleBase
     public cRuleNewWord() { RuleType = (int)Enum_RuleType.RTypeDgn_NewWord; }
 }
 
+/// <summary>CAD writer rule (RTypeDgn_WriteFSO): writes the template's fields into a drawing of DocType.</summary>
+public class cRuleCadWriter : cRuleBase
+{
+    public CESEnum_CaxDocType DocType;
+    public string FldSpec = "";
+    public cRuleCadWriter() { RuleType = (int)Enum_RuleType.RTypeDgn_WriteFSO; }
+}
+
 public class cRuleQrys : List<cRuleQry> { }
+public class cRuleCadWriters : List<cRuleCadWriter> { }
 public class cRuleUpds : List<cRuleUpd> { }
 public class cRuleNewCases : List<cRuleNewCase> { }
 public class cRuleDelCases : List<cRuleDelCase> { }
@@ -258,7 +292,7 @@ public abstract class cRuleRepo<T, L> : cRuleBaseRepo where T : cRuleBase, new()
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
-    public L GetAll(CESType_FilterRule f)
+    public new L GetAll(CESType_FilterRule f)
     {
         cESParams ps;
         string w = Where(f, f != null && f.RuleType > 0 ? f.RuleType : Kind, out ps);
@@ -347,3 +381,15 @@ public class cRuleInsDetailRepo : cRuleRepo<cRuleInsDetail, cRuleInsDetails> { }
 public class cRuleDelDetailRepo : cRuleRepo<cRuleDelDetail, cRuleDelDetails> { }
 public class cRuleInsDTRepo : cRuleRepo<cRuleInsDT, cRuleInsDTs> { }
 public class cRuleNewWordRepo : cRuleRepo<cRuleNewWord, cRuleNewWords> { }
+
+public class cRuleCadWriterRepo : cRuleRepo<cRuleCadWriter, cRuleCadWriters>
+{
+    /// <summary>The CAD writer rules for drawings of docType.</summary>
+    public cRuleCadWriters GetAll(CESEnum_CaxDocType docType)
+    {
+        cRuleCadWriters l = GetAll((CESType_FilterRule)null);
+        if (l == null) return null;
+        l.RemoveAll(r => r.DocType != docType);
+        return l;
+    }
+}
