@@ -6,6 +6,11 @@ Partial Public Class CMControl
         Return New frmAdm_Dept().ShowAndReturn(no, key, isOuter, name, isOuterOut, deptId) = DialogResult.OK
     End Function
 
+    ''' <summary>The domain, its server and the account to read it with, from frmConnDomain.</summary>
+    Public Shared Function ConnDomain(ByRef domainName As String, ByRef domainServer As String, ByRef userName As String, ByRef userPwd As String) As Boolean
+        Return New frmConnDomain().ShowAndReturn(domainName, domainServer, userName, userPwd) = DialogResult.OK
+    End Function
+
     ''' <summary>Orders the departments directly under superNo.</summary>
     Public Shared Function OrderDept(ByVal superNo As String) As Boolean
         Dim repo As New ESDeptRepo

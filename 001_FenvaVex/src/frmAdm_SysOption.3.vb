@@ -2,6 +2,10 @@ Namespace FenvaVex
 Partial Public Class frmAdm_SysOption
     ' The option switches that enable the fields they govern, and the checks before saving (handlers.md).
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     ''' <summary>False, with the reason shown, when an option is set wrong.</summary>
     Private Function Valid() As Boolean
         Dim msg As String = ""
