@@ -51,7 +51,10 @@ Public Class SysManTests
                                              End Sub))
         Dim repo As New ESHomeRepo
         repo.Connect(g_newConnState)
-        Assert.StartsWith("7", repo.GetOne(True).AttLimit)
+        Dim h As ESHome = repo.GetOne(True)
+        Assert.StartsWith("7", h.AttLimit)
+        h.AttLimit = ""
+        Assert.True(repo.Save(h, False))
         ModUIPubDef.LogOut(0, True)
     End Sub
 End Class
