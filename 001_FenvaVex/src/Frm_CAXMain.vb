@@ -149,8 +149,8 @@ Public Class Frm_CAXMain
     End Sub
 
     ''' <summary>
-    ''' The records before and after the open one in the banner's list: the list is the workbench's
-    ''' (uo_Data), out of the build, so there is none to go to.
+    ''' The records before and after the open one in the banner's list: the workbench's list (uo_Data)
+    ''' is not asked for them yet, so there is none to go to.
     ''' </summary>
     Public Sub CasePurview(bannerId As Integer, ByRef prevCase As Boolean, ByRef nextCase As Boolean)
         prevCase = False
@@ -165,7 +165,7 @@ Public Class Frm_CAXMain
         ShowUoData("Banner", bannerId)
     End Sub
 
-    ''' <summary>The next work item of the banner's to-do list (the workbench's, out of the build): none.</summary>
+    ''' <summary>The next work item of the banner's to-do list (the workbench's list is not asked yet): none.</summary>
     Public Sub DoNextWi(bannerId As Integer, oldWiId As String, ByRef rcId As String, ByRef wiId As String)
         rcId = ""
         wiId = ""
