@@ -271,6 +271,10 @@ Partial Public Class uo_Data
         ChgNoticeState()
     End Sub
 
+    Private Sub tbCreateWord_Click(sender As Object, e As EventArgs) Handles tbCreateWord.Click, mPopCreateWord.Click
+        If g_newConnState.loginInfo.feature > 3 Then CreateWord()
+    End Sub
+
     Private Sub mImportData_Click(sender As Object, e As EventArgs) Handles mImportData.Click, tPopImportData.Click
         ImportData()
     End Sub
