@@ -27,12 +27,12 @@ Public Class frmDgn_UdtRef
     End Function
 
     Private Sub frmDgn_UdtRef_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Call LoadFormSettingsXml(Me, "", 0)
+        Call SettingXmlHelper.LoadFormSettingsXml(Me, "", 0)
         Call Init()
     End Sub
 
     Private Sub frmDgn_UdtRef_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosing
-        Call SaveFormSettingsXml(Me, "", 0)
+        Call SettingXmlHelper.SaveFormSettingsXml(Me, "", 0)
     End Sub
 
     Private Sub Init()

@@ -260,7 +260,9 @@ public enum CESEnum_BaseType
     // the workbench's names for the picture and file columns
     tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink, File = esBaseTypeLink,
     // the index designer's names for the types no key can hold
-    cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp
+    cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
+    // the field pickers' name for numbers
+    BT_Num = esBaseTypeNum
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
