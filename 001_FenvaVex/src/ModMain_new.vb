@@ -72,13 +72,11 @@ hnd:
     End Function
 #Region "控件有关函数"
     Public Function EditTaskAuths(ByRef roles As cWftRoles, ByRef jobName As String) As Boolean
-#If SIMPLEQRY Then ' frmDgn_wfTaskAuth is out of the build until SimpleQry (area W) comes in; drop this #If then.
         Dim frm As New frmDgn_wfTaskAuth
         ' Returns True only when the dialog closes with OK; roles and jobName are passed ByRef to
         ' the dialog.
         EditTaskAuths = (frm.ShowAndReturn(roles, jobName) = DialogResult.OK)
         frm = Nothing
-#End If
     End Function
     ''' <summary>
     ''' op is a comma-separated list of numeric codes, each shown as resource string 36303 + code.

@@ -173,7 +173,10 @@ public partial class cWorkflowRepo : ESListRepoBase
     {
         bool intran = false;
         BeginTrans(ref intran);
-        bool ok = _Exec("delete from ES_wfTaskFld where RtId=?", Rt(rtId)) && _Exec("delete from ES_wfTask where RtId=?", Rt(rtId)) && _Exec("delete from ES_Workflow where RtId=?", Rt(rtId));
+        bool ok = true;
+        foreach (string tab in new[] { "ES_wfTaskScope", "ES_wfTaskRole", "ES_wfTaskRule", "ES_wfTaskNotice", "ES_wfTaskDataTran", "ES_wfJointCond" })
+            ok = ok && _Exec("delete from " + tab + " where TId in (select TId from ES_wfTask where RtId=?)", Rt(rtId));
+        ok = ok && _Exec("delete from ES_wfSelfAci where PId in (select PId from ES_Workflow where RtId=?)", Rt(rtId)) && _Exec("delete from ES_wfTaskFld where RtId=?", Rt(rtId)) && _Exec("delete from ES_wfTask where RtId=?", Rt(rtId)) && _Exec("delete from ES_Workflow where RtId=?", Rt(rtId));
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
