@@ -198,7 +198,7 @@ Public Class MyGridBase
                 c = tc
         End Select
         c.HeaderText = header
-        c.Name = "col" & Columns.Count
+        c.Name = If(header <> "" AndAlso Not Columns.Contains(header), header, "col" & Columns.Count)
         If width > 0 Then c.Width = width Else c.Visible = False
         c.ReadOnly = (editStyle = MyGrid.CESEnum_GridColEditStyle.None)
         c.DefaultCellStyle.Alignment = alignment
@@ -344,9 +344,9 @@ Public Class MyGridBase
         Dim values() As Object = {v1, v2, v3, v4, v5, v6, v7, v8, v9, v10, v11, v12, v13, v14, v15, v16, v17, v18, v19, v20, v21, v22, v23, v24}
         If TypeOf v1 Is Object() AndAlso v2 Is Nothing Then values = DirectCast(v1, Object())
         If DataSource Is Nothing AndAlso row >= RowCount Then RowCount = row + 1
-        For i As Integer = 0 To Math.Min(values.Length, ColumnCount) - 1
+        For i As Integer = 0 To Math.Min(values.Length, ColumnCount - ChkOffset) - 1
             If values(i) Is Nothing Then Continue For
-            SetCellValue(Rows(row).Cells(i), values(i))
+            SetCellValue(Rows(row).Cells(ColumnIndex(i + 1)), values(i))
         Next
     End Sub
 

@@ -78,7 +78,7 @@ Partial Public Class frmDgn_QryNew
     ''' <summary>Puts the sub-tables of grdSubTab and every table's fields into m_oQry.</summary>
     Private Sub SaveSubTabsAndFlds()
         SaveFlds()
-        m_oQry.Flds = If(CType(m_hFlds(m_oQry.Ds.DtId), cESQryFlds), New cESQryFlds)
+        m_oQry.Flds = If(CType(m_hFlds(CInt(m_oQry.Ds.DtId)), cESQryFlds), New cESQryFlds)
         m_oQry.SubTabs.Clear()
         For i As Integer = 0 To grdSubTab.RowCount - 1
             Dim t As New cESQrySubTab

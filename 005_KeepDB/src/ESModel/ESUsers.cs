@@ -4,6 +4,9 @@ using CLDBCommon;
 
 public class ESUsers : List<ESUser>
 {
+    /// <summary>The user named name; Nothing when none.</summary>
+    public ESUser Item(string name) { return Find(u => u.Name == name); }
+    public ESUser Item(int index) { return this[index]; }
 }
 
 /// <summary>
