@@ -1,0 +1,56 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area W: the workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
+Public Class WorkbenchTests
+    Private Shared Function Open(ByRef host As Form) As uo_Data
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim uo As New uo_Data With {.Dock = DockStyle.Fill}
+        host = New Form With {.Width = 1200, .Height = 800}
+        host.Controls.Add(uo)
+        host.Show()
+        uo.InitAll()
+        Application.DoEvents()
+        Return uo
+    End Function
+
+    ''' <summary>The main grid's rows (first column each).</summary>
+    Private Shared Function Rows(ByVal uo As uo_Data) As List(Of String)
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("StaffNo").Value)).ToList()
+    End Function
+
+    ''' <summary>C21 and C24: the template's node lists the seeded records; the search text S002 leaves 李四 alone.</summary>
+    <Fact>
+    Public Sub TemplateNodeListsRecordsAndSearchFiltersThem()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"))
+        Application.DoEvents()
+        Assert.Contains("S002", Rows(uo))
+        Assert.Contains("S003", Rows(uo))
+        Dim bar As ToolStrip = CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip)
+        bar.Items("txtFilter").Text = "S002"
+        bar.Items("btnFilter").PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"S002"}, Rows(uo))
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>C23: taking back (撤回) the done work item W3 makes it wait again for admin, in the to-do tree.</summary>
+    <Fact>
+    Public Sub DoneWorkItemTakenBackWaitsAgain()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim delIds As String = "", msg As String = ""
+        Assert.True(g_oEMnew.Undo("W3", delIds, msg, False, Nothing))
+        Dim repo As New cMenuRepo
+        repo.Connect(g_newConnState)
+        Dim todo As cMenus = repo.GetWiTree(1, CESEnum_wiState.ToDo, 0, 0, "", "1", 0)
+        Assert.Contains(todo, Function(m) m.Id = "1/1")
+        Dim sql As String = "update ES_WorkItem set State1=2,DoneTime=now() where WiId='W3'"
+        DBHelper.CreateDba(g_newConnState, "").ExecSql(sql)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
