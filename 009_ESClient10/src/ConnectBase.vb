@@ -42,6 +42,13 @@ Public Class ConnectBase
         g_oFenvaVexOperator = m_oClient
         g_oXlMain = New ESXlMain(m_oClient) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
         g_oOperator = New xlOperator()
+        ' Excel's events go to the controller's handlers.
+        AddHandler m_oXl.WorkbookBeforeSave, AddressOf g_oXlMain.Excel_WorkbookBeforeSave
+        AddHandler m_oXl.WorkbookBeforeClose, AddressOf g_oXlMain.Excel_WorkbookBeforeClose
+        AddHandler m_oXl.WorkbookActivate, AddressOf g_oXlMain.Excel_WorkbookActivate
+        AddHandler m_oXl.SheetActivate, AddressOf g_oXlMain.Excel_SheetActivate
+        AddHandler m_oXl.SheetChange, AddressOf g_oXlMain.Excel_SheetChange
+        AddHandler m_oXl.SheetSelectionChange, AddressOf g_oXlMain.Excel_SheetSelectionChange
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
