@@ -312,7 +312,7 @@ Partial Public Class Uo_Design
             If sel = "" Then Exit Sub
 
             Dim msg As String = ResourceControl.LoadResString(61208, "确定要清除模板@的工作流么?")
-            If EchoMsg(GetErrMsg(msg, selName), QuestionStyle(), ResourceControl.LoadResString(14)).Equals(DialogResult.No) Then Exit Sub
+            If EchoMsg(ErrorControl.GetErrMsg(msg, selName), QuestionStyle(), ResourceControl.LoadResString(14)).Equals(DialogResult.No) Then Exit Sub
 
             Dim repo As New cWorkflowRepo
             repo.Connect(g_newConnState, "", "")

@@ -468,15 +468,15 @@ Partial Public Class Uo_Design : Inherits Uo_BaseControl
             ' Drops the trailing comma, e.g. "A,B," becomes "A,B".
             combineTmpStr = combineTmpStr.Substring(0, combineTmpStr.Length - 1)
 
-            combineTmpStr = GetErrMsg(ResourceControl.LoadResString("R50163"), combineTmpStr)
+            combineTmpStr = ErrorControl.GetErrMsg(ResourceControl.LoadResString("R50163"), combineTmpStr)
         End If
         If combineQueryStr <> "" Then
-            combineQueryStr = GetErrMsg(ResourceControl.LoadResString("50285", "是否要删除自定义查询 @？"), combineQueryStr)
+            combineQueryStr = ErrorControl.GetErrMsg(ResourceControl.LoadResString("50285", "是否要删除自定义查询 @？"), combineQueryStr)
         End If
 
         If combineMsgCmdStr.Length > 0 Then
             combineMsgCmdStr = combineMsgCmdStr.Substring(0, combineMsgCmdStr.Length - 1)
-            combineMsgCmdStr = GetErrMsg(ResourceControl.LoadResString("R50279", "是否要删除短信命令 @ ?"), combineMsgCmdStr)
+            combineMsgCmdStr = ErrorControl.GetErrMsg(ResourceControl.LoadResString("R50279", "是否要删除短信命令 @ ?"), combineMsgCmdStr)
         End If
 
         ' The three sections go into a single prompt, and only an explicit Yes continues.
@@ -585,7 +585,7 @@ ErrHandle:
             Err.Raise(g_oEMnew.ErrNumber, , g_oEMnew.ErrDescription)
         End If
 
-        If objTmpWordSrv.Delete(objTmpWord) = False Then
+        If objTmpWordSrv.Delete(objTmpWord.RtId) = False Then
             Err.Raise(objTmpWordSrv.ErrNumber, , objTmpWordSrv.ErrDescription)
 
         End If

@@ -144,6 +144,7 @@ public class ESUser
     public int AccState;
     public bool PwdNoChange;
     public bool IsDesigner;
+    public bool IsDBAdmin;
     public bool IsAuthAdmin;
     public bool BuiltIn;
     public int OrdNum;

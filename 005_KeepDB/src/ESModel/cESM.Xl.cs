@@ -174,7 +174,7 @@ public partial class cESM
     }
 
     /// <summary>Notes that user userId used template rtId (ES_URecent), keeping the newest max of the type.</summary>
-    public bool SaveURecent(int userId, Enum_URecType type, string rtId, int max)
+    public bool SaveURecent(int userId, Enum_URecType type, string rtId, int max = 10)
     {
         cESParams k = ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId, "RecType", ESDataTypes.ESDtInt4, (int)type, "ObjId", ESDataTypes.ESDtString, rtId);
         if (!_Exec("delete from ES_URecent where UserId=? and RecType=? and ObjId=?", k)) return false;

@@ -4,6 +4,7 @@
 /// </summary>
 public enum CESEnum_StdType
 {
+    StdTable = -2, StdView = -1,
     Unknown = 0, NoStd = 0, stdTypeUnknown = 0, S_all = 0, emAll = 0,
     SysVarible = 1, SysVar = 1, emVirable = 1, emFillStdTypeSysVar = 1,
     AutoId = 2, StdAutoId = 2, EAutoNum = 2, emAutoId = 2, CESEnum_StdType_AutoId = 2, Fstd_Sequence = 2,
@@ -13,11 +14,12 @@ public enum CESEnum_StdType
     List = 5, StdList = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
     CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5, CESEnum_StdType_ListMulti = 5, CESEnum_StdType_ListCalc = 5,
     Dynamic = 6, StdType_Pop = 6,
-    CollectEquip = 7, emDeviceDataCollector = 7, eScanInfoCollection = 7, IDCardReader = 7,
+    CollectEquip = 7, MSMap = 7, emDeviceDataCollector = 7, eScanInfoCollection = 7, IDCardReader = 7,
     CESEnum_StdType_IdCardReader = 7, emCollectionTreeStd = 7, CES_Devmodel = 7,
     Sign = 8, Signature = 8, emEsignature = 8, CESEnum_StdType_ESignature = 8, emSignatureTreeStd = 8, CES_Seal = 8,
     BarCode2d = 9, Barcode_2d = 9, StdBarCode = 9, e2DBarcode = 9, StdType_BarCode = 9, CESEnum_StdType_BarCode = 9, CES_Bcode = 9,
     User = 10, StdUser = 10, CESEnm_StdType_UserInfo = 10, User_Define = 10,
+    EXYValue = 12,
     SubForm = 11, Standard_SubForm = 11, ciSTFormControl = 11, stdFormControl = 11, CESEnum_StdType_FillForm = 11,
     CES_Ele = 20, CES_Data = 21, CES_Sign = 22, CES_Resource = 23,
     // Fields the system fills and the add-in's other kinds.

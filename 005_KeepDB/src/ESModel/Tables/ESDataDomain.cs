@@ -13,6 +13,15 @@ public class ESDataDomain
     public bool IsIdentity;
     public bool IsSignature;
     public int LocType;
+    public int DataDec;
+    public string MatchPattern = "";
+    public bool PreDefined;
+    public string CreUName = "";
+    public string UpdUName = "";
+    public object UpdTime;
+    public bool OtherCanDesign;
+    public int FileSizeLimit;
+    public string FileExt = "";
 }
 
 /// <summary>The data types, by index or by name.</summary>
@@ -37,7 +46,7 @@ public class ESDataDomainRepo : ESRepoBase
         try
         {
             ESDataDomains ds = new ESDataDomains();
-            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,IsSignature,LocType from ES_DataDomain where DdName like ? order by DdId",
+            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,IsSignature,LocType,DataDec,MatchPattern,PreDefined,CreUName,UpdUName,UpdTime,OtherCanDesign,FileSizeLimit,FileExt from ES_DataDomain where DdName like ? order by DdId",
                 ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, "%" + (nameLike ?? "") + "%")))
                 for (; !rs.eof; rs.MoveNext())
                     ds.Add(ESModelRow.Fill(new ESDataDomain(), rs));
