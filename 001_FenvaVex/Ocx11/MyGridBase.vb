@@ -386,6 +386,13 @@ Public Class MyGridBase
         End Set
     End Property
 
+    ''' <summary>The text of the current row's cell in column col.</summary>
+    Public Overloads ReadOnly Property Text(ByVal col As Integer) As String
+        Get
+            Return Text(CurrentRowIndex, col)
+        End Get
+    End Property
+
     Private Shared Function FindData(ByVal l As ArrayList, ByVal v As Object) As Integer
         For i As Integer = 0 To l.Count - 1
             If l(i) IsNot Nothing AndAlso CStr(l(i)) = CStr(v) Then Return i

@@ -114,6 +114,20 @@ Partial Public Class SettingXmlHelper
         SaveItem("CloseApp", If(close, "1", "0"))
         SaveItem("CloseHint", If(hint, "1", "0"))
     End Sub
+
+    ''' <summary>The designer grids' sort orders: grid key -> (column, order), kept as "key=column:order;...".</summary>
+    Public Shared Function LoadGridSort() As Dictionary(Of String, KeyValuePair(Of String, SortOrder))
+        Dim d As New Dictionary(Of String, KeyValuePair(Of String, SortOrder))
+        For Each s As String In GetItem("GridSort").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim kv() As String = s.Split("="c), co() As String = If(kv.Length = 2, kv(1).Split(":"c), New String() {})
+            If co.Length = 2 Then d(kv(0)) = New KeyValuePair(Of String, SortOrder)(co(0), CType(CInt(co(1)), SortOrder))
+        Next
+        Return d
+    End Function
+
+    Public Shared Sub SaveGridSort(ByVal sorts As Dictionary(Of String, KeyValuePair(Of String, SortOrder)))
+        SaveItem("GridSort", String.Join(";", sorts.Select(Function(p) p.Key & "=" & p.Value.Key & ":" & CInt(p.Value.Value))))
+    End Sub
 End Class
 
 ''' <summary>The switches of Setting.xml the client's screens read.</summary>

@@ -72,7 +72,7 @@ Partial Public Class Uo_Design
 
                 With oDataDomains.Item(idx)
                     Select Case .BaseType
-                        Case ESpd.System.CESEnum_BaseType.cmdbDate
+                        Case CESEnum_BaseType.cmdbDate
                             sBaseType = ResourceControl.LoadResString("R60050", "日期型")
                             '-----------------时间类型-----------------
                             Select Case .TimeFmt
@@ -90,17 +90,17 @@ Partial Public Class Uo_Design
                                     ' the grid is not rebound.
                                     Throw New Exception("unKnown timeFormat" & .TimeFmt)
                             End Select
-                        Case ESpd.System.CESEnum_BaseType.cmdbHyperLink
+                        Case CESEnum_BaseType.cmdbHyperLink
                             sBaseType = ResourceControl.LoadResString("R60051", "超级链接")
-                        Case ESpd.System.CESEnum_BaseType.cmdbInfine
+                        Case CESEnum_BaseType.cmdbInfine
                             sBaseType = ResourceControl.LoadResString("R60052", "不限长字符")
-                        Case ESpd.System.CESEnum_BaseType.cmdbNumber
+                        Case CESEnum_BaseType.cmdbNumber
                             sBaseType = ResourceControl.LoadResString("R60053", "数字型")
-                        Case ESpd.System.CESEnum_BaseType.cmdbPicture
+                        Case CESEnum_BaseType.cmdbPicture
                             sBaseType = ResourceControl.LoadResString("R60054", "图形")
-                        Case ESpd.System.CESEnum_BaseType.cmdbText
+                        Case CESEnum_BaseType.cmdbText
                             sBaseType = ResourceControl.LoadResString("R60055", "文字型")
-                        Case ESpd.System.CESEnum_BaseType.cmdbFigprint
+                        Case CESEnum_BaseType.cmdbFigprint
                             sBaseType = ResourceControl.LoadResString("R60056", "指纹")
                     End Select
 
@@ -555,7 +555,7 @@ errHandle:
                     RowInst = dtInst.NewRow
                     RowInst(0) = .Id
                     RowInst(1) = .Name
-                    RowInst(2) = .Ds.DtName
+                    RowInst(2) = .DtName
                     RowInst(3) = .ClassFullName
                     RowInst(4) = .CreUName
                     RowInst(5) = .UpdUName

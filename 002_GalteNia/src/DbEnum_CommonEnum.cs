@@ -238,6 +238,9 @@ public enum CESEnum_BaseType
     Didb_Integer = esBaseTypeNum,
     Didb_Double = esBaseTypeNum,
     Didb_String = esBaseTypeString,
+    // the names the designer's data-type list uses
+    cmdbNumber = esBaseTypeNum, cmdbText = esBaseTypeString, cmdbDate = esBaseTypeDate, cmdbPicture = esBaseTypePic,
+    cmdbHyperLink = esBaseTypeLink, cmdbInfine = esBaseTypeNText, cmdbFigprint = esBaseTypeFpTmp,
     // the names the client's user properties use
     Number = esBaseTypeNum,
     CES_Double = esBaseTypeNum,

@@ -197,6 +197,14 @@ public class ESUser
         if (max > 0 && items.Count > max) items.RemoveRange(max, items.Count - max);
         if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = string.Join("|", items); else RecentFillTmps = string.Join("|", items);
     }
+
+    /// <summary>Takes the deleted template rtId off the recent lists.</summary>
+    public void DeleteRecentTmp(string rtId, string rtName)
+    {
+        Func<string, string> drop = l => string.Join("|", Array.FindAll(l.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries), i => i.Split(',')[0] != rtId));
+        RecentDgnTmps = drop(RecentDgnTmps);
+        RecentFillTmps = drop(RecentFillTmps);
+    }
     public int ErrNumber;
     public string ErrDescription = "";
 }

@@ -194,4 +194,19 @@ public class cESBannerRepo : ESRepoBase
             return null;
         }
     }
+
+    /// <summary>Orders the banners as ids lists them ("5,3,9").</summary>
+    public bool SetOrder(string ids)
+    {
+        string[] a = (ids ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries);
+        for (int i = 0; i < a.Length; i++)
+            if (!_Exec("update ES_Banner set OrdNum=? where BannerId=?", ESUserRepo.Pars("OrdNum", ESDataTypes.ESDtInt4, i + 1, "BannerId", ESDataTypes.ESDtInt4, int.Parse(a[i].Trim())))) return false;
+        return true;
+    }
+
+    /// <summary>Deletes the banner bannerId.</summary>
+    public bool Delete(int bannerId)
+    {
+        return _Exec("delete from ES_Banner where BannerId=?", ESUserRepo.Pars("BannerId", ESDataTypes.ESDtInt4, bannerId));
+    }
 }

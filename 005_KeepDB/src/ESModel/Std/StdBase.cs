@@ -31,6 +31,8 @@ public class ESStdDropdown : StdBase
     public int ErrNumber;
     public string ErrDescription = "";
     public ESStdDropdown() { StdType = CESEnum_StdType.Dropdown; }
+    /// <summary>The data table the items come from (DtName), when not from Def.</summary>
+    public ESStdListDs Ds { get { return new ESStdListDs { DtName = DtName }; } }
 }
 
 /// <summary>A list standard: the data table it shows and its fields, one a line of Def: "FldId,DispName,BaseType,IsReturnText".</summary>
@@ -100,6 +102,15 @@ public class CESType_IdRec
 public class ESStd2dBarCode : StdBase
 {
     public ESStd2dBarCode() { StdType = CESEnum_StdType.BarCode2d; }
+    /// <summary>The code's kind, 1-based (1 QR Code ... 7 Ean 13), kept in Style; 0 the default QR Code.</summary>
+    public int CodeType { get { return Math.Max(1, Style); } }
+    /// <summary>Its parts are the lines of Def, joined in the code by the characters of Pattern.</summary>
+    public int PartNum { get { return Parts().Length; } }
+    public string PartsDesc { get { return string.Join("; ", Parts()); } }
+    public string MakeSplitCharsDesc { get { return Pattern; } }
+    public int Style;
+    public string Pattern = "";
+    private string[] Parts() { return (Def ?? "").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries); }
 }
 
 public class ESStdTreeDs

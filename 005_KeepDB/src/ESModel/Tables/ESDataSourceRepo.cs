@@ -14,6 +14,8 @@ public class cESDataSource
     public string Uid = "";
     public string Pwd = "";
     public bool SqlHomeInst;
+    /// <summary>The server as the designer lists it.</summary>
+    public string DataSrc { get { return Server; } }
     public int ErrNumber;
     public string ErrDescription = "";
 }
