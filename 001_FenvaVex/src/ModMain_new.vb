@@ -180,7 +180,7 @@ hnd:
     End Function
 
 
-#If FLD_FORMS Then ' frmDgn_refInfo, frmDgn_FldHpl and frmDgn_FldStds (area F) are out of the build; drop this #If when they come in.
+#If FLD_FORMS Then ' frmDgn_FldHpl and frmDgn_FldStds (area F) are out of the build; drop this #If when they come in.
     ''' <summary>
     ''' 参考信息
     ''' </summary>

@@ -425,7 +425,7 @@ ErrorHandler:
 
 		obj.Connect(g_newConnState)
 		' A failure is raised into the handler, which shows the error and skips removing the row.
-		If Not obj.Delete(key, Nothing) Then
+		If Not obj.Delete(key) Then
 			Err.Raise(obj.ErrNumber, , obj.ErrDescription)
 		End If
 		grd.Rows.RemoveAt(grd.CurrentRowIndex)
@@ -458,7 +458,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 
 		std1.Connect(g_newConnState)
-		If Not std1.Delete(key, "") Then
+		If Not std1.Delete(key) Then
 			Err.Raise(std1.ErrNumber, , std1.ErrDescription)
 		End If
 		grd.Rows.RemoveAt(grd.CurrentRowIndex)

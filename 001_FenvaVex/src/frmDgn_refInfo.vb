@@ -26,9 +26,9 @@ Friend Class frmDgn_refInfo
     Private Sub frmDgn_refInfo_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo L1
 
-        LoadFormSettingsXml(Me, "", 0)
+        SettingXmlHelper.LoadFormSettingsXml(Me, "", 0)
         '初始化标题
-        Me.Text = GetErrMsg(LoadResString("R" & (35990 + IIf(m_bTab, 0, 1))), m_sName)
+        Me.Text = ErrorControl.GetErrMsg(LoadResString("R" & (35990 + IIf(m_bTab, 0, 1))), m_sName)
         '初始化grid
         Call InitGrd()
         Dim rs As CLDBCommon.IESRecordset
@@ -57,7 +57,7 @@ L1:
     End Sub
 
     Private Sub frmDgn_refInfo_Close(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.FormClosing
-        SaveFormSettingsXml(Me, "", 0)
+        SettingXmlHelper.SaveFormSettingsXml(Me, "", 0)
     End Sub
 
     Private Sub InitGrd()
