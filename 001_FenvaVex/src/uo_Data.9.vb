@@ -267,7 +267,7 @@ Partial Public Class uo_Data
         ChgLockState()
     End Sub
 
-    Private Sub mNotice_Click(sender As Object, e As EventArgs) Handles mNotice.Click
+    Private Sub mNotice_Click(sender As Object, e As EventArgs) Handles mNotice.Click, mClose.Click
         ChgNoticeState()
     End Sub
 
@@ -277,6 +277,26 @@ Partial Public Class uo_Data
 
     Private Sub mImportData_Click(sender As Object, e As EventArgs) Handles mImportData.Click, tPopImportData.Click
         ImportData()
+    End Sub
+
+    Private Sub mBack_Click(sender As Object, e As EventArgs) Handles mBack.Click, mPopBack.Click, tbBack.Click
+        BackWi()
+    End Sub
+
+    Private Sub mRelease_Click(sender As Object, e As EventArgs) Handles mRelease.Click, mPopRelease.Click, tbRelease.Click, mRollback.Click, mPopRollback.Click, tbRollback.Click
+        ReleaseWi()
+    End Sub
+
+    Private Sub mRepear_Click(sender As Object, e As EventArgs) Handles mRepear.Click, mPopRepear.Click, tbRepear.Click
+        DeleteCase(False)
+    End Sub
+
+    Private Sub mStopProc_Click(sender As Object, e As EventArgs) Handles mStopProc.Click, mPopStopProc.Click
+        EndProc(True)
+    End Sub
+
+    Private Sub mDelProc_Click(sender As Object, e As EventArgs) Handles mDelProc.Click, mPopDelProc.Click
+        EndProc(False)
     End Sub
 
     ''' <summary>Another page or order of the main list.</summary>
@@ -291,6 +311,45 @@ Partial Public Class uo_Data
 
     Private Sub UoMap_EventDoubleClick(toType As String, objId As Integer, itemId As Integer) Handles UoMap.EventDoubleClick
         RaiseEvent eventDoubleClick(toType, objId, itemId)
+    End Sub
+#End Region
+
+#Region "Work items"
+    ''' <summary>Sends the work item at hand back to the task before its own.</summary>
+    Private Sub BackWi()
+        Dim rcId As String = String.Empty, wiId As String = String.Empty, reSave As String = String.Empty
+        GetRcId_(rcId, wiId)
+        If Not IsRcIdExisted(rcId) Then Exit Sub
+        If Not g_oEMnew.BackWorkItem(wiId, reSave, rcId, m_oState.RtId.Split("/"c)(0), "", "", New cSaveResult) Then
+            EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "uo_Data.BackWi", True, 0)
+            Exit Sub
+        End If
+        RefreshTree(True, True)
+    End Sub
+
+    ''' <summary>The work item the user has taken waits again at its task (release, rollback).</summary>
+    Private Sub ReleaseWi()
+        Dim rcId As String = String.Empty, wiId As String = String.Empty
+        GetRcId_(rcId, wiId)
+        If Not IsRcIdExisted(rcId) Then Exit Sub
+        If Not g_oEMnew.ReleaseWorkItem(wiId) Then
+            EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "uo_Data.ReleaseWi", True, 0)
+            Exit Sub
+        End If
+        RefreshTree(True, True)
+    End Sub
+
+    ''' <summary>Stops (stopOnly) or deletes the process of the record at hand, when the user says so.</summary>
+    Private Sub EndProc(ByVal stopOnly As Boolean)
+        Dim rcId As String = String.Empty, wiId As String = String.Empty
+        GetRcId_(rcId, wiId)
+        If Not IsRcIdExisted(rcId) Then Exit Sub
+        If EchoMsg(IIf(stopOnly, mStopProc.Text, mDelProc.Text) & "?", QuestionStyle(), LoadResString(14)).Equals(DialogResult.No) Then Exit Sub
+        If Not If(stopOnly, g_oEMnew.StopProc(rcId), g_oEMnew.DelProc(rcId)) Then
+            EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "uo_Data.EndProc", True, 0)
+            Exit Sub
+        End If
+        RefreshTree(True, True)
     End Sub
 #End Region
 

@@ -66,6 +66,25 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
+    /// <summary>The taken work item wiId (State1 1) waits again (State1 0) at its task.</summary>
+    public bool ReleaseWorkItem(string wiId)
+    {
+        return _Exec("update ES_WorkItem set State1=0 where WiId=? and State1=1", P("WiId", wiId));
+    }
+
+    /// <summary>Stops the process of record rcId: its work items not done are done by the user now.</summary>
+    public bool StopProc(string rcId)
+    {
+        return _Exec("update ES_WorkItem set State1=2,DoneBy=?,DoneTime=? where RcId=? and State1<2", ESUserRepo.Pars("DoneBy", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId,
+            "DoneTime", ESDataTypes.esDateTime, DateTime.Now, "RcId", ESDataTypes.ESDtString, rcId));
+    }
+
+    /// <summary>Deletes the process of record rcId: all its work items go; the record stays.</summary>
+    public bool DelProc(string rcId)
+    {
+        return _Exec("delete from ES_WorkItem where RcId=?", P("RcId", rcId));
+    }
+
     /// <summary>The tables of the Word template rtId: those of the template whose data it prints.</summary>
     public bool GetBenchTmpTable_Word(ref ESRtTables tabs, string rtId, int userId)
     {
