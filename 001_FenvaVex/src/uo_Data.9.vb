@@ -299,6 +299,10 @@ Partial Public Class uo_Data
         EndProc(False)
     End Sub
 
+    Private Sub mCaseInfo_Click(sender As Object, e As EventArgs) Handles mCaseInfo.Click
+        If Not m_oState.BEmpty Then Call New frmDat_CaseInfo().ShowAndReturn(m_oState.RtId.Split("/"c)(0), m_oState.RcId)
+    End Sub
+
     ''' <summary>Another page or order of the main list.</summary>
     Private Sub UoData_PageIndexChangedWithOrderBy(pageIndex As Integer, pageSize As Integer, sortName As String, sortMode As SortOrder) Handles UoData.PageIndexChangedWithOrderBy
         RefreshGrid(pageIndex, pageSize, sortName, sortMode)

@@ -85,6 +85,18 @@ public partial class cESM
         return _Exec("delete from ES_WorkItem where RcId=?", P("RcId", rcId));
     }
 
+    /// <summary>The rows of table (a system table or view) that belong to record rcId, or to its template rtId where the table has no RcId.</summary>
+    public bool GetCaseInfo(string table, string rcId, string rtId, ref IESRecordset rs)
+    {
+        try
+        {
+            try { rs = m_oDba.ExecQuery("select * from " + table + " where RcId=?", P("RcId", rcId)); }
+            catch (Exception) { rs = m_oDba.ExecQuery("select * from " + table + " where RtId=?", P("RtId", rtId)); }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
     /// <summary>The tables of the Word template rtId: those of the template whose data it prints.</summary>
     public bool GetBenchTmpTable_Word(ref ESRtTables tabs, string rtId, int userId)
     {
