@@ -53,4 +53,25 @@ Public Class WorkbenchTests
         DBHelper.CreateDba(g_newConnState, "").ExecSql(sql)
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>C23: 退回 (tbBack) on a to-do item at 审批 sends it back: it is done, and a new item waits at 填写 for its sender.</summary>
+    <Fact>
+    Public Sub ToDoItemSentBackWaitsAtTaskBefore()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.Todo, "1/2"))
+        Application.DoEvents()
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        Dim rcId As String = CStr(g.Rows(0).Cells("_rcId").Value), wiId As String = CStr(g.Rows(0).Cells("_wiId").Value)
+        CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbBack").PerformClick()
+        Application.DoEvents()
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Assert.Equal(2, CInt(dba.ExecQuery("select State1 from ES_WorkItem where WiId='" & wiId & "'").fields(0)))
+        Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_WorkItem where RcId='" & rcId & "' and TId=1 and UserId=1 and State1=0").fields(0)))
+        dba.ExecSql("delete from ES_WorkItem where RcId='" & rcId & "' and TId=1")
+        dba.ExecSql("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId='" & wiId & "'")
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class

@@ -37,7 +37,7 @@ public class cWorkItemRepo : ESRepoBase
             using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) pageCount = rs.eof ? 0 : Convert.ToInt32(rs.get_fields(0));
             string order = " order by " + (string.IsNullOrEmpty(sortName) ? "w.CreTime desc" : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
             string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
-            return m_oDba.ExecQuery("select w.WiId as _wiId,w.RcId as _rcId,w.TId as _tId,w.State1 as _state1,w.IsFirst as _First,w.Sender as _lstFiller,"
+            return m_oDba.ExecQuery("select w.WiId as _wiId,w.RcId as _rcId,w.TId as _tId,w.State1 as _state1,w.IsFirst as _First,w.Sender as _lstFiller,t.CanReturn as _canReturn,"
                 + "o.Name as [表单],t.TName as [任务],w.CreTime as [接收时间],w.DoneTime as [完成时间]" + from + where + order + page, ps);
         }
         catch (Exception ex) { SetErr(ex); return null; }
