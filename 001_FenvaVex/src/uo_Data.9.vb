@@ -226,6 +226,11 @@ Partial Public Class uo_Data
         OpenCaseOrWi(True)
     End Sub
 
+    ''' <summary>The row clicked becomes the record at hand (its state and the menus that fit it).</summary>
+    Private Sub grd_MouseClick(sender As Object, e As MouseEventArgs) Handles grd.MouseClick
+        RowColChanged(grd.CurrentRowIndex)
+    End Sub
+
     Private Sub grd_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grd.CellDoubleClick
         If e.RowIndex >= 0 Then OpenCaseOrWi(m_oState.WiId = "")
     End Sub
@@ -264,6 +269,10 @@ Partial Public Class uo_Data
 
     Private Sub mNotice_Click(sender As Object, e As EventArgs) Handles mNotice.Click
         ChgNoticeState()
+    End Sub
+
+    Private Sub tbCreateWord_Click(sender As Object, e As EventArgs) Handles tbCreateWord.Click, mPopCreateWord.Click
+        If g_newConnState.loginInfo.feature > 3 Then CreateWord()
     End Sub
 
     Private Sub mImportData_Click(sender As Object, e As EventArgs) Handles mImportData.Click, tPopImportData.Click

@@ -10,6 +10,7 @@ namespace KeepDB
         esDTypeNum = 1,
         esDTypeString = 2,
         etString = esDTypeString,
+        AL_STRING = esDTypeString,
         esDTypeDate = 3,
         esDTypeLogic = 4,
         esDTypeVar = 5,
@@ -21,5 +22,7 @@ namespace KeepDB
         esDTypeFpTmp = 11,
         esDTypeBoolean = 12,
         esExt_Boolean = esDTypeBoolean,
+        /// <summary>A condition that picks records (a notice's filter).</summary>
+        EsDT_Collection = 13,
     }
 }
