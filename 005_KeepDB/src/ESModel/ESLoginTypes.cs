@@ -144,6 +144,7 @@ public class ESUser
     public int AccState;
     public bool PwdNoChange;
     public bool IsDesigner;
+    public bool IsDBAdmin;
     public bool IsAuthAdmin;
     public bool BuiltIn;
     public int OrdNum;
@@ -196,6 +197,14 @@ public class ESUser
         if (max > 0 && items.Count > max) items.RemoveRange(max, items.Count - max);
         if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = string.Join("|", items); else RecentFillTmps = string.Join("|", items);
     }
+
+    /// <summary>Takes the deleted template rtId off the recent lists.</summary>
+    public void DeleteRecentTmp(string rtId, string rtName)
+    {
+        Func<string, string> drop = l => string.Join("|", Array.FindAll(l.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries), i => i.Split(',')[0] != rtId));
+        RecentDgnTmps = drop(RecentDgnTmps);
+        RecentFillTmps = drop(RecentFillTmps);
+    }
     public int ErrNumber;
     public string ErrDescription = "";
 }
@@ -244,6 +253,8 @@ public class ESHome
     /// <summary>Minutes an SMS verification code stays valid.</summary>
     public int SmsValidPeriod = 5;
     public bool WfConExec;
+    /// <summary>A form being opened shows a wait message.</summary>
+    public bool FillCaseOpenPrompt;
     /// <summary>The look of editable and locked cells (an XML of cellstyle elements).</summary>
     public string WorkSectionPromptStyle = "";
     /// <summary>The directory server users sign in with (LDAP).</summary>
