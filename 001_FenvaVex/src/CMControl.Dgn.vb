@@ -22,6 +22,11 @@ Partial Public Class CMControl
         Return New frmDgn_BOClassOrder().ShowAndReturn(repo.GetOne(superId), repo, ESClassType.TmpClass) = DialogResult.OK
     End Function
 
+    ''' <summary>Reads the signed-in user (goUser, its options) again, after the designer deleted templates.</summary>
+    Public Shared Sub UpdateGlobalVariable()
+        Call New FenvaVexOperator().UpdateGlobalVariable()
+    End Sub
+
     ''' <summary>The properties of template rtId (tabIndex: the page shown first).</summary>
     Public Shared Function TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer) As Boolean
         Return New frmDgn_TmpProp().ShowAndReturn(rtId, rtName, tabIndex)

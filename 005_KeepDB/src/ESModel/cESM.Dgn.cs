@@ -17,12 +17,13 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return ""; }
     }
 
-    /// <summary>Deletes the records of template rtId: its work items and cases. inBatch: the batch delete, which names
+    /// <summary>Deletes the records of template rtId: its work items, cases and recent-use entries. inBatch: the batch delete, which names
     /// the template (rtName) in its error.</summary>
     public bool DelTmpData(string rtId, bool inBatch, string rtName)
     {
         cESParams p = P("RtId", rtId);
-        if (_Exec("delete from ES_WorkItem where RtId=?", p) && _Exec("delete from ES_RepCase where RtId=?", p)) return true;
+        if (_Exec("delete from ES_WorkItem where RtId=?", p) && _Exec("delete from ES_RepCase where RtId=?", p)
+            && _Exec("delete from ES_URecent where ObjId=?", P("ObjId", rtId))) return true;
         if (inBatch) SetErr(rtName + ": " + ErrDescription);
         return false;
     }
