@@ -303,6 +303,19 @@ Partial Public Class uo_Data
         If Not m_oState.BEmpty Then Call New frmDat_CaseInfo().ShowAndReturn(m_oState.RtId.Split("/"c)(0), m_oState.RcId)
     End Sub
 
+    Private Sub mSelectHiddenField_Click(sender As Object, e As EventArgs) Handles mSelectHiddenField.Click
+        If m_oTabsNew IsNot Nothing AndAlso New frmRun_selectHiddenField().ShowAndReturn(m_oTabsNew) = DialogResult.OK Then RefreshGrid("", "")
+    End Sub
+
+    ''' <summary>Freezes the columns up to the current one (lock), or frees them all (unlock).</summary>
+    Private Sub mPopLockCol_Click(sender As Object, e As EventArgs) Handles mPopLockCol.Click, mPopUnLockCol.Click
+        If sender Is mPopUnLockCol Then
+            If grd.ColumnCount > 0 Then grd.Columns(0).Frozen = False
+        ElseIf grd.CurrentCell IsNot Nothing Then
+            grd.Columns(grd.CurrentCell.ColumnIndex).Frozen = True
+        End If
+    End Sub
+
     ''' <summary>Another page or order of the main list.</summary>
     Private Sub UoData_PageIndexChangedWithOrderBy(pageIndex As Integer, pageSize As Integer, sortName As String, sortMode As SortOrder) Handles UoData.PageIndexChangedWithOrderBy
         RefreshGrid(pageIndex, pageSize, sortName, sortMode)
