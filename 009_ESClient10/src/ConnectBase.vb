@@ -33,24 +33,16 @@ Public Class ConnectBase
         g_newConnState = New CESTypeConnState
         ' The controller runs the commands on Excel's thread (its synchronization context; plain
         ' calls when the thread has none).
-        ' A client that started Excel has its operator running: the controller calls it, the add-in
-        ' works in the client's session (InitParams) and hands the client its own operator (SetExcelOpt).
+        g_oXlMain = New ESXlMain(Nothing) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
+        g_oOperator = New xlOperator()
+        LoginStateChanged(False)
+        ' A client that started Excel has its operator running: the add-in works in the client's
+        ' session (InitParams) and hands the client its own operator (SetExcelOpt).
         Try
             m_oClient = WinCom.ComClasses.GetActiveObject("FenvaVex.FenvaVexOperator")
         Catch ex As System.Runtime.InteropServices.COMException
+            Return
         End Try
-        g_oFenvaVexOperator = m_oClient
-        g_oXlMain = New ESXlMain(m_oClient) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
-        g_oOperator = New xlOperator()
-        ' Excel's events go to the controller's handlers.
-        AddHandler m_oXl.WorkbookBeforeSave, AddressOf g_oXlMain.Excel_WorkbookBeforeSave
-        AddHandler m_oXl.WorkbookBeforeClose, AddressOf g_oXlMain.Excel_WorkbookBeforeClose
-        AddHandler m_oXl.WorkbookActivate, AddressOf g_oXlMain.Excel_WorkbookActivate
-        AddHandler m_oXl.SheetActivate, AddressOf g_oXlMain.Excel_SheetActivate
-        AddHandler m_oXl.SheetChange, AddressOf g_oXlMain.Excel_SheetChange
-        AddHandler m_oXl.SheetSelectionChange, AddressOf g_oXlMain.Excel_SheetSelectionChange
-        LoginStateChanged(False)
-        If m_oClient Is Nothing Then Return
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
         If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub
