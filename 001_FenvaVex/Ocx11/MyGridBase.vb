@@ -344,9 +344,9 @@ Public Class MyGridBase
         Dim values() As Object = {v1, v2, v3, v4, v5, v6, v7, v8, v9, v10, v11, v12, v13, v14, v15, v16, v17, v18, v19, v20, v21, v22, v23, v24}
         If TypeOf v1 Is Object() AndAlso v2 Is Nothing Then values = DirectCast(v1, Object())
         If DataSource Is Nothing AndAlso row >= RowCount Then RowCount = row + 1
-        For i As Integer = 0 To Math.Min(values.Length, ColumnCount - ChkOffset) - 1
+        For i As Integer = 0 To Math.Min(values.Length, ColumnCount) - 1
             If values(i) Is Nothing Then Continue For
-            SetCellValue(Rows(row).Cells(ColumnIndex(i + 1)), values(i))
+            SetCellValue(Rows(row).Cells(i), values(i))
         Next
     End Sub
 
