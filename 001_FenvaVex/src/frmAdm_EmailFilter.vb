@@ -19,10 +19,7 @@ Friend Class frmAdm_EmailFilter
     End Function
 
     Protected Overrides Function Save() As Boolean
-        If dtpEnd.Value.Date < dtpStart.Value.Date Then
-            ErrorControl.EchoError(-1, "结束日期早于开始日期", Me.Text)
-            Return False
-        End If
+        If Not DatesInOrder(dtpStart, dtpEnd) Then Return False
         m_oFilter.startDate = dtpStart.Value.Date
         m_oFilter.endDate = dtpEnd.Value.Date
         m_oFilter.state = CType(cboState.SelectedIndex, CESEnum_mailState)

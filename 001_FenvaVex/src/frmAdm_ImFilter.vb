@@ -22,10 +22,7 @@ Friend Class frmAdm_ImFilter
     End Function
 
     Protected Overrides Function Save() As Boolean
-        If dtpEnd.Value.Date < dtpStart.Value.Date Then
-            ErrorControl.EchoError(-1, "结束日期早于开始日期", Me.Text)
-            Return False
-        End If
+        If Not DatesInOrder(dtpStart, dtpEnd) Then Return False
         m_oFilter.StartDate = dtpStart.Value.Date
         m_oFilter.EndDate = dtpEnd.Value.Date
         m_oFilter.State = CType(cboState.SelectedIndex, CESEnum_ImQSendState)

@@ -30,6 +30,13 @@ Friend Class frmAdm_SMForm
         Return c
     End Function
 
+    ''' <summary>False, with the message, where the end date lies before the start date.</summary>
+    Protected Function DatesInOrder(ByVal dtpStart As DateTimePicker, ByVal dtpEnd As DateTimePicker) As Boolean
+        If dtpEnd.Value.Date >= dtpStart.Value.Date Then Return True
+        ErrorControl.EchoError(-1, "结束日期早于开始日期", Me.Text)
+        Return False
+    End Function
+
     Protected Overridable Function Save() As Boolean
         Return True
     End Function

@@ -28,10 +28,7 @@ Friend Class frmDgn_LogFilter
     End Sub
 
     Protected Overrides Function Save() As Boolean
-        If dtpEnd.Value.Date < dtpStart.Value.Date Then
-            ErrorControl.EchoError(-1, "结束日期早于开始日期", Me.Text)
-            Return False
-        End If
+        If Not DatesInOrder(dtpStart, dtpEnd) Then Return False
         m_oFilter.startDate = dtpStart.Value.Date
         m_oFilter.endDate = dtpEnd.Value.Date
         m_oFilter.Desc = txtDesc.Text
