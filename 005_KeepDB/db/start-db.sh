@@ -15,7 +15,7 @@ pwd="${ES_DB_PASSWORD:-es}"
 data="$repo/.db"
 sock="$data/mariadbd.sock"
 
-client() { mariadb --protocol=tcp -h "$host" -P "$port" -u "$user" -p"$pwd" "$@"; }
+client() { mariadb --protocol=tcp --default-character-set=utf8mb4 -h "$host" -P "$port" -u "$user" -p"$pwd" "$@"; }
 
 if ! client -e 'select 1' >/dev/null 2>&1; then
   runas=()
