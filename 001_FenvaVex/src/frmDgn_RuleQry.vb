@@ -5,7 +5,7 @@ Namespace FenvaVex
 ''' <summary>
 ''' A fetch rule (cRuleQry): the source table (cboTarget) and its fields in the grid, each with the field
 ''' of the template's table (cboTarget2) it fills; the condition; the sort fields (txtExtra).
-''' RuleSpec: &lt;q t="table" f="field,..." s="sort"/&gt;.
+''' RuleSpec: &lt;q t="table" f="field,..." s="sort" c="condition"/&gt; (cRuleAgent runs it).
 ''' </summary>
 Friend Class frmDgn_RuleQry
     Inherits frmDgn_RuleEdit
@@ -98,6 +98,7 @@ Friend Class frmDgn_RuleQry
         x.DocumentElement.SetAttribute("t", CStr(cboTarget.SelectedItem))
         x.DocumentElement.SetAttribute("f", flds)
         x.DocumentElement.SetAttribute("s", txtExtra.Text)
+        x.DocumentElement.SetAttribute("c", r.FilterCond)
         r.RuleSpec = x.OuterXml
         Dim ok = If(r.RuleId = "", m_oRepo.Add(r), m_oRepo.Update(r))
         If Not ok Then ErrorControl.EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, Me.Text, True, 0)

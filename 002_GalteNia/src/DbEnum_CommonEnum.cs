@@ -265,7 +265,9 @@ public enum CESEnum_BaseType
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
     // the field pickers' name for numbers
-    BT_Num = esBaseTypeNum
+    BT_Num = esBaseTypeNum,
+    // the formulas' input dialog's names
+    CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 

@@ -46,4 +46,32 @@ public class RuleRepoTests
         Assert.Equal("2", Repo<cRuleNewCaseRepo>().GetAll(new CESType_FilterRule { rtIds = "1" })[0].DestRtId);
         Assert.Empty(Repo<cRuleDelCaseRepo>().GetAll(new CESType_FilterRule { rtIds = "2" }));
     }
+
+    [Fact]
+    public void FetchRule_RunsOnTheFormsValuesAndInputs()
+    {
+        cESM m = new cESM();
+        m.Connect(Db.State());
+        Assert.True(m.RefreshTmp("1"), m.ErrDescription);
+        IDBAccessor dba = Db.Dba();
+        string sql = "insert into T1 (kk,F1) values ('t_kk','S002')";
+        dba.ExecSql(ref sql);
+        ESRtTableRepo tr = Repo<ESRtTableRepo>();
+        cRuleAgent a = new cRuleAgent();
+        a.Connect(Db.State());
+        a.InitForApp("1", 1, "", "t_kk", "", tr.GetRtTablesOnRt("1", true), null);
+        string spec = "<q t=\"Staff\" f=\"StaffName\" s=\"StaffNo\" c=\"StaffNo &gt;= 本报表.Staff.StaffNo and Salary &lt; {?max:1}\"/>";
+        Assert.Equal("<vars><t name=\"Staff\"><f id=\"1\" name=\"StaffNo\" /></t></vars>", a.getRepVar(spec));
+        Assert.Equal("max:1", a.getInputVar(spec));
+        a.InputVar = "max:9000";
+        IESRecordset rs = a.ApplySimple(spec, CESRunRuleType.Execute, 1, "", "", "1", "t_kk", null);
+        Assert.True(rs != null, a.ErrDescription);
+        Assert.Equal("王五", rs.get_fieldsText(0));   // S002 earns more than 9000, S001 comes before it
+        Assert.Equal(1, rs.rowCount);
+        Assert.True(a.AnswerIsTrue("本报表.Staff.StaffNo = 'S002'", "1", "", "t_kk", ""));
+        Assert.False(a.AnswerIsTrue("本报表.Staff.Nope = 1", "1", "", "t_kk", ""));
+        Assert.NotEqual(0, a.ErrNumber);   // an unknown field is an error, not a false condition
+        sql = "delete from T1 where kk='t_kk'";
+        dba.ExecSql(ref sql);
+    }
 }

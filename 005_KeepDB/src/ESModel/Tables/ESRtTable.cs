@@ -100,6 +100,13 @@ public class ESRtTables : ESKeyedList<ESRtTable>
         return null;
     }
 
+    /// <summary>The field of table tabName named fldName; Nothing when there is none.</summary>
+    public ESRtField FindFld(string tabName, string fldName)
+    {
+        ESRtTable t = this[tabName];
+        return t == null ? null : t.Fields[fldName];
+    }
+
     /// <summary>
     /// Whether cell ranges of two fields on one sheet overlap; each overlapping pair goes into
     /// overlap as "table.field - table.field", one a line.

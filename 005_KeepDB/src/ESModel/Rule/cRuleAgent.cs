@@ -1,0 +1,166 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Text.RegularExpressions;
+using System.Xml;
+using CLDBCommon;
+
+/// <summary>
+/// Runs formulas for a form (kk) of template rtId. In a rule's spec and conditions, 本报表.table.field
+/// names a field of the form (its value is read from the form's local table T&lt;RttId&gt; by kk, as
+/// cESM.RefreshTmp makes it) and {?name} or {?name:baseType} an input variable (InputVar gives its
+/// value); both go into the statement as parameters. A fetch spec is &lt;q t="table" f="fields"
+/// s="sort" c="condition"/&gt;; any other spec is an expression whose value is fetched.
+/// </summary>
+public class cRuleAgent : BaseDBOperator
+{
+    private const string cstLocal = "本报表";
+    private static readonly Regex s_Ref = new Regex(cstLocal + @"\.(\w+)\.(\w+)|\{\?([^}:]+)(?::(\d+))?\}");
+
+    private string m_sRtId = "";
+    private string m_sKK = "";
+    private ESRtTables m_oRtts;
+    private readonly Queue<cRuleBase> m_oRules = new Queue<cRuleBase>();
+
+    /// <summary>The input variables' values: name InputVarSpiltChar2 value, joined by InputVarSpiltChar1.</summary>
+    public string InputVar = "";
+    public string InputVarSpiltChar1 = ",";
+    public string InputVarSpiltChar2 = ":";
+
+    public void Connect(CESTypeConnState st, string otherDb = "", string localDb = "", string key = "")
+    {
+        m_oConnState = st;
+        m_oDba = DBHelper.CreateDba(st, otherDb);
+    }
+
+    /// <summary>The form the rules run for: template rtId, its tables rtts and its key kk.</summary>
+    public void InitForApp(string rtId, int userId, string rcId, string kk, string wiId, ESRtTables rtts, object other)
+    {
+        m_sRtId = rtId ?? "";
+        m_sKK = kk ?? "";
+        m_oRtts = rtts;
+    }
+
+    public void AppendRuleObj(cRuleBase rule) { m_oRules.Enqueue(rule); }
+    public bool IsEmpty { get { return m_oRules.Count == 0; } }
+    public void Pop(ref cRuleBase rule) { rule = m_oRules.Count == 0 ? null : m_oRules.Dequeue(); }
+
+    private ESRtTable Table(string name)
+    {
+        if (m_oRtts == null) return null;
+        return m_oRtts[name] ?? m_oRtts.Cast<ESRtTable>().FirstOrDefault(t => t.Alias == name);
+    }
+
+    private static ESRtField Field(ESRtTable t, string name)
+    {
+        return t.Fields.Cast<ESRtField>().FirstOrDefault(f => f.Name == name || f.Alias == name);
+    }
+
+    /// <summary>The form's fields the spec names: &lt;vars&gt;&lt;t name&gt;&lt;f id name/&gt;...; "" when none.</summary>
+    public string getRepVar(string spec)
+    {
+        XmlDocument d = new XmlDocument();
+        d.LoadXml("<vars/>");
+        foreach (Match m in s_Ref.Matches(spec ?? ""))
+        {
+            if (!m.Groups[1].Success) continue;
+            ESRtTable t = Table(m.Groups[1].Value);
+            ESRtField f = t == null ? null : Field(t, m.Groups[2].Value);
+            if (f == null) continue;
+            XmlElement te = (XmlElement)d.DocumentElement.SelectSingleNode("t[@name='" + t.Name + "']");
+            if (te == null) { te = d.CreateElement("t"); te.SetAttribute("name", t.Name); d.DocumentElement.AppendChild(te); }
+            if (te.SelectSingleNode("f[@id='" + f.Id + "']") != null) continue;
+            XmlElement fe = d.CreateElement("f");
+            fe.SetAttribute("id", f.Id.ToString());
+            fe.SetAttribute("name", f.Name);
+            te.AppendChild(fe);
+        }
+        return d.DocumentElement.HasChildNodes ? d.OuterXml : "";
+    }
+
+    /// <summary>The input variables the spec names, as name:baseType (string when not given), comma-joined.</summary>
+    public string getInputVar(string spec)
+    {
+        List<string> l = new List<string>();
+        foreach (Match m in s_Ref.Matches(spec ?? ""))
+            if (m.Groups[3].Success && !l.Any(x => x.StartsWith(m.Groups[3].Value + ":")))
+                l.Add(m.Groups[3].Value + ":" + (m.Groups[4].Success ? m.Groups[4].Value : ((int)CESEnum_BaseType.esBaseTypeString).ToString()));
+        return string.Join(",", l);
+    }
+
+    private string InputValue(string name)
+    {
+        foreach (string s in (InputVar ?? "").Split(new[] { InputVarSpiltChar1 }, StringSplitOptions.RemoveEmptyEntries))
+        {
+            int i = s.IndexOf(InputVarSpiltChar2, StringComparison.Ordinal);
+            if (i > 0 && s.Substring(0, i) == name) return s.Substring(i + InputVarSpiltChar2.Length);
+        }
+        return null;
+    }
+
+    /// <summary>The value of the form's field f of table t (its first row of kk); null when there is none.</summary>
+    private object LocalValue(ESRtTable t, ESRtField f, string kk)
+    {
+        string tab = "T" + t.Id + (t.Style == 4 ? "_" + f.HeadMark : "");
+        using (IESRecordset rs = m_oDba.ExecQuery("select F" + f.Id + " from " + tab + " where kk=?", ESUserRepo.Pars("kk", ESDataTypes.ESDtString, kk)))
+            return rs.eof || rs.get_fields(0) is DBNull ? null : rs.get_fields(0);
+    }
+
+    /// <summary>exp with each field of the form and each input variable as a parameter (in ps).</summary>
+    private string Bind(string exp, string kk, cESParams ps)
+    {
+        return s_Ref.Replace(exp ?? "", m =>
+        {
+            object v;
+            if (m.Groups[3].Success) v = InputValue(m.Groups[3].Value);
+            else
+            {
+                ESRtTable t = Table(m.Groups[1].Value);
+                ESRtField f = t == null ? null : Field(t, m.Groups[2].Value);
+                if (f == null) throw new ESDBException("字段不存在: " + m.Value);
+                v = LocalValue(t, f, kk);
+            }
+            ps.SetValue(-1, "p" + ps.count, v, v is double || v is float ? ESDataTypes.ESDtDouble : v is DateTime ? ESDataTypes.esDateTime : ESDataTypes.ESDtString, v == null);
+            return "?";
+        });
+    }
+
+    /// <summary>Whether the condition holds for form kk; false with ErrNumber 0 when it does not, non-zero when it can't be evaluated.</summary>
+    public bool AnswerIsTrue(string cond, string rtId, string rcId, string kk, string wiId)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        try
+        {
+            cESParams ps = new cESParams();
+            string sql = "select case when (" + Bind(cond, kk, ps) + ") then 1 else 0 end";
+            using (IESRecordset rs = m_oDba.ExecQuery(sql, ps))
+                return !rs.eof && Convert.ToInt32(rs.get_fields(0)) == 1;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
+    }
+
+    /// <summary>The rows the spec fetches for form kk (a fetch spec, or the value of an expression); null with the error when it fails.</summary>
+    public IESRecordset ApplySimple(string spec, object runType, int n, string rcId, string wiId, string rtId, string kk, ESRtTables rtts, bool other = false)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        if (rtts != null) m_oRtts = rtts;
+        if (string.IsNullOrEmpty(kk)) kk = m_sKK;
+        try
+        {
+            cESParams ps = new cESParams();
+            string sql;
+            if ((spec ?? "").StartsWith("<"))
+            {
+                XmlDocument d = new XmlDocument();
+                d.LoadXml(spec);
+                XmlElement q = d.DocumentElement;
+                sql = "select " + q.GetAttribute("f") + " from " + q.GetAttribute("t");
+                if (q.GetAttribute("c") != "") sql += " where " + Bind(q.GetAttribute("c"), kk, ps);
+                if (q.GetAttribute("s") != "") sql += " order by " + q.GetAttribute("s");
+            }
+            else sql = "select " + Bind(spec, kk, ps);
+            return m_oDba.ExecQuery(sql, ps);
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return null; }
+    }
+}
