@@ -104,9 +104,7 @@ Public Class FenvaVexOperator
     End Sub
 
     Public Sub ShowRules(ByVal rtId As String, ByVal rtName As String) Implements IFenvaVexOperator.ShowRules
-#If UO_DESIGN Then ' the formulas dialog (frmDgn_Rules) is out of the build until the designer comes in; drop this #If then.
         CMControl.ShowRules(rtId, rtName, False)
-#End If
     End Sub
 
     Public Sub NextPage(ByVal bannerId As Integer, ByVal caseReadonly As Boolean) Implements IFenvaVexOperator.NextPage

@@ -585,7 +585,7 @@ Friend Class frmDgn_RuleWebApiWriter
         End Try
     End Sub
 
-    Private Function GetDBTabs(Optional ByVal dtNames As String = "") As ESCaxController.ESDBTables
+    Private Function GetDBTabs(Optional ByVal dtNames As String = "") As ESDBTables
         Dim tabs As New ESDBTables
         Dim repoTabs As New ESDBTableRepo
         repoTabs.Connect(g_newConnState, "", "")
@@ -594,7 +594,7 @@ Friend Class frmDgn_RuleWebApiWriter
         ' empty ESDBTables is returned.
         Dim dtnames2 As String = IIf(Len(dtNames) > 0, dtNames, m_oRuleApi.Dts)
         If Len(dtnames2) > 0 Then
-            Dim filter As New ESCaxController.CESType_FilterTable
+            Dim filter As New CESType_FilterTable
             filter.dtNames = dtnames2
             tabs = repoTabs.GetAll(filter, False, False)
             If tabs Is Nothing Then

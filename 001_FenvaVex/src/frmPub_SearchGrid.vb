@@ -18,6 +18,12 @@ Public Class frmPub_SearchGrid
         Me.Grid.SetDataSource(dt, hiddenCols, "", SortOrder.None, Nothing)
     End Sub
 
+    ''' <summary>Shows the rows of dt (the columns hiddenCols hidden); the OkHandler subscribers read the chosen row.</summary>
+    Public Overloads Function ShowAndReturn(ByVal dt As DataTable, ByVal hiddenCols As String) As DialogResult
+        SetDataSource(dt, hiddenCols)
+        Return ShowAndReturn()
+    End Function
+
     ''' <summary>
     ''' Multi-select mode is copied to the grid only here, so SetMultiSelect must be called before
     ''' the form loads.

@@ -630,7 +630,11 @@ public enum CESEnum_RtnTypeOnFpMatched
 public enum CESEnum_RuleQryStopCondJudgeAt
 {
     AfterExec = 0,      //指查询完数据库后进行中断条件的判断
-    BeforeExec = 1      //指查询数据库前进行中断条件的判断
+    BeforeExec = 1,     //指查询数据库前进行中断条件的判断
+    // the stored-procedure formulas' names
+    esRQStopCondJudgeAt_AfterExec = AfterExec, esRQStopCondJudgeAt_BeforeExec = BeforeExec,
+    csRQSCJA_AfterEachExec = AfterExec, csRQSCJA_BeforeEachExec = BeforeExec,
+    enumStopCondJudgeAtEndOfQry = AfterExec, enumStopCondJudgeAtStartOfQry = BeforeExec
 }
 //. 规则中查询的中断条件判断的方式的枚举（规则中查询的中断条件判断的方式的枚举)
 

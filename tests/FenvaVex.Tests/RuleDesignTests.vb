@@ -70,4 +70,55 @@ Public Class RuleDesignTests
         repo.Delete(saved.RuleId)
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    Private Shared Function P(ByVal f As Form, ByVal name As String) As Object
+        Return f.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+    End Function
+
+    ''' <summary>B10: a template's formulas listed (CMControl.ShowRules) and a fetch rule test-run: its input asked for, its rows shown.</summary>
+    <Fact>
+    Public Sub RulesAreListedAndAFetchRuleRuns()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cRuleQryRepo
+        repo.Connect(g_newConnState)
+        For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_低薪"}) : repo.Delete(r.RuleId) : Next
+        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1}""/>"}
+        Assert.True(repo.Add(q), repo.ErrDescription)
+        Dim listed As String = "", shown As String = "", started = Now, state = 0
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                     Exit Sub
+                                 End If
+                                 Dim inp = Open(Of frmRun_RuleInput)(), res = Open(Of frmPub_DataGrid)(), lst = Open(Of frmDgn_Rules)()
+                                 If res IsNot Nothing Then
+                                     Dim g = CType(P(res, "Grid"), Ocx11.MyGrid)
+                                     For i = 0 To g.RowCount - 1 : shown &= g.Text(i, 1) & ";" : Next
+                                     res.Close()
+                                 ElseIf inp IsNot Nothing AndAlso state = 1 Then
+                                     state = 2
+                                     CType(P(inp, "grd"), Ocx11.MyGrid).Text(0, 2) = "7500"
+                                     inp.BeginInvoke(New Action(Sub() CType(P(inp, "btnOk"), Button).PerformClick()))
+                                 ElseIf lst IsNot Nothing AndAlso state = 0 Then
+                                     state = 1
+                                     Dim g = CType(P(lst, "grd"), Ocx11.MyGrid)
+                                     For i = 0 To g.RowCount - 1
+                                         listed &= g.Text(i, 1) & ";"
+                                         If g.Text(i, 1) = "t_低薪" Then g.CurrentCell = g.Rows(i).Cells(1)
+                                     Next
+                                     lst.BeginInvoke(New Action(Sub() CType(P(lst, "cmdExec"), Button).PerformClick()))
+                                 ElseIf lst IsNot Nothing AndAlso state = 2 AndAlso shown <> "" Then
+                                     lst.Close()
+                                 End If
+                             End Sub
+        tmr.Start()
+        CMControl.ShowRules("1", "员工登记", True)
+        tmr.Dispose()
+        repo.Delete(q.RuleId)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Contains("取员工;", listed)
+        Assert.Contains("t_低薪;", listed)
+        Assert.Equal("王五;", shown)
+    End Sub
 End Class

@@ -75,3 +75,30 @@ public class RuleRepoTests
         dba.ExecSql(ref sql);
     }
 }
+
+// B11: a stored-procedure formula takes its parameters from the database and is saved and read back with them.
+[Collection("db")]
+public class RuleProcedureTests
+{
+    [Fact]
+    public void ProcedureRule_ParamsReadSavedAndReadBack()
+    {
+        cRuleProceduresRepo r = new cRuleProceduresRepo();
+        r.Connect(Db.State());
+        cRuleProcedure p = new cRuleProcedure { RtId = "1", RuleName = "t_人数", Op = "0" };
+        Assert.False(r.GetSqlObjectInfo("p_nope", p));
+        Assert.True(r.GetSqlObjectInfo("p_StaffCount", p), r.ErrDescription);
+        Assert.Equal("minSalary,cnt", string.Join(",", p.ParamSet.ConvertAll(x => x.Name)));
+        Assert.True(p.ParamSet[1].IsOutput);
+        Assert.Equal("", p.SqlObjectInfo.RecordsetCols);   // a procedure: its output parameters fill the form
+        p.ParamSet[0].InputExpr = "8000";
+        p.ParamSet[1].FillItem.RtfIdDest = 4;
+        foreach (cRuleProcedure o in r.GetAll(new CESType_FilterRule { rtIds = "1", Names = p.RuleName })) r.Delete(o.RuleId);
+        Assert.True(r.Add(p), r.ErrDescription);
+        cRuleProcedure back = r.GetOne(p.RuleId);
+        Assert.Equal("p_StaffCount", back.SqlObjectInfo.Name);
+        Assert.Equal("8000", back.ParamSet[0].InputExpr);
+        Assert.Equal(4, back.ParamSet[1].FillItem.RtfIdDest);
+        Assert.True(r.Delete(p.RuleId));
+    }
+}

@@ -7,7 +7,10 @@ public enum CESEnum_TimeUnit
     ETU_Week = 1,
     ETU_Month = 2,
     // the names of the workbench's work-item date window (Year its own)
-    Day = ETU_Day, Week = ETU_Week, Month = ETU_Month, Year = 3
+    Day = ETU_Day, Week = ETU_Week, Month = ETU_Month, Year = 3,
+    // the units a formula repeats by while a form is open
+    esTimeUnit_Second = 10, esTimeUnit_Minute = 11, csSecond = esTimeUnit_Second, csMinute = esTimeUnit_Minute,
+    TimeUnit_Second = esTimeUnit_Second, TimeUnit_Minute = esTimeUnit_Minute, enumTU_S = esTimeUnit_Second, enumTU_MIN = esTimeUnit_Minute
 }
 
 /// <summary>

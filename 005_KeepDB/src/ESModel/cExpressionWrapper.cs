@@ -141,5 +141,26 @@ namespace ESCore
                     if (cat[i].StartsWith(name + "(", StringComparison.OrdinalIgnoreCase)) return true;
             return false;
         }
+
+        /// <summary>Whether exp names a field of one of the tables dts ("a,b").</summary>
+        public bool checkDtInsExp(string dts, string exp)
+        {
+            foreach (string t in (dts ?? "").Split(',')) if (t != "" && (exp ?? "").Contains(t + ".")) return true;
+            return false;
+        }
+
+        /// <summary>Drops from exp the terms (joined by and / or) that name a field of one of the tables dts ("a,b").</summary>
+        public void removeDt(string dts, ref string exp, int useFor)
+        {
+            string[] parts = System.Text.RegularExpressions.Regex.Split(exp ?? "", @"(\s+(?:and|or)\s+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
+            List<string> keep = new List<string>();
+            for (int i = 0; i < parts.Length; i += 2)
+            {
+                if (checkDtInsExp(dts, parts[i])) continue;
+                if (keep.Count > 0) keep.Add(parts[i - 1]);
+                keep.Add(parts[i]);
+            }
+            exp = string.Join("", keep).Trim();
+        }
     }
 }

@@ -7,13 +7,16 @@ namespace KeepDB
     {
         esDTypeNone = 0,
         dtNULL = esDTypeNone,
+        esdtNone = esDTypeNone,
         esDTypeNum = 1,
         esDTypeString = 2,
         etString = esDTypeString,
+        ES_STRING = esDTypeString, ED_Char = esDTypeString, Text = esDTypeString,
         AL_STRING = esDTypeString,
         esDTypeDate = 3,
         esDTypeLogic = 4,
         esDTypeVar = 5,
+        enumDTCustom = esDTypeVar,
         esDTypePic = 6,
         esDTypeLink = 7,
         esDTypeNText = 8,
@@ -22,6 +25,7 @@ namespace KeepDB
         esDTypeFpTmp = 11,
         esDTypeBoolean = 12,
         esExt_Boolean = esDTypeBoolean,
+        csBoolean = esDTypeBoolean,
         /// <summary>A condition that picks records (a notice's filter).</summary>
         EsDT_Collection = 13,
     }

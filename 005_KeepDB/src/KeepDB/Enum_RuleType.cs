@@ -111,6 +111,9 @@ namespace KeepDB
 
         // The names the client's formula designer uses for the same kinds.
         RTypeDgn = eRuleQry,
+        // the stored-procedure formulas' names: a query fills the form, a proxy only runs it
+        etQuery = eRuleProcedureQry,
+        esDBProxy = eRuleProcedureExec,
         RTypeDgn_Put = eRuleUpd,
         RTypeDgn_Switch = eRuleNewCase,
         RTypeDgn_PutDT = eRuleInsDetail,

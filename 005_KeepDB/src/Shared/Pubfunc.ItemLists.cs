@@ -26,6 +26,16 @@ public static partial class Pubfunc
                 f_removeItemFromList(item, ref ret, splitChar);
         return ret;
     }
+
+    /// <summary>Whether the two lists have an item in common.</summary>
+    public static bool SetsHasIntersection(string set1, string set2, string splitChar = ",")
+    {
+        if (string.IsNullOrEmpty(set1) || string.IsNullOrEmpty(set2)) return false;
+        string[] b = set2.Split(new string[] { splitChar }, System.StringSplitOptions.None);
+        foreach (string item in set1.Split(new string[] { splitChar }, System.StringSplitOptions.None))
+            if (System.Array.IndexOf(b, item) >= 0) return true;
+        return false;
+    }
 }
 
 public static partial class Pubfunc

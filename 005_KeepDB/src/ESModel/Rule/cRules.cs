@@ -100,6 +100,9 @@ public class ESRuleQry_FillItem
     public int RtfIdDest;
     public int HeadMark;
     public Enum_RuleFillOp Op;
+    public Enum_ExpDataType BaseType;
+    /// <summary>Its place among the fills (1, 2 ...).</summary>
+    public int Seq;
 }
 
 /// <summary>The fills of a query rule into table RttIdDest of its template.</summary>
@@ -111,6 +114,20 @@ public class ESRuleQry_FillSet
     public void Clear() { Items.Clear(); }
     [XmlIgnore] public int Count { get { return Items.Count; } }
     public ESRuleQry_FillItem this[int i] { get { return Items[i]; } }
+    public bool IfDelRow, FillIfNotMatch, IfClearDataFld, FillAtTop, UnFilterBeforeClear;
+    /// <summary>The fills as the formula's list shows them: column->field, comma-joined.</summary>
+    public string Desc = "";
+
+    /// <summary>Adds the fill of result column expr into field rtfIdDest (fldName) with operation op.</summary>
+    public void Add(int rtfIdDest, string fldName, string expr, int op, int fillNo, int seq, bool isKey, int baseType, int headMark)
+    {
+        Items.Add(new ESRuleQry_FillItem { RtfIdDest = rtfIdDest, FldName = fldName, Expr = expr, Op = (Enum_RuleFillOp)op, Seq = seq, BaseType = (Enum_ExpDataType)baseType, HeadMark = headMark });
+    }
+
+    /// <summary>The fill of a procedure's result column; Nothing when it fills nothing.</summary>
+    public ESRuleQry_FillItem GetProcFill(string col) { return Items.Find(i => i.Expr == col); }
+
+    public void MakeDesc(bool other = false) { Desc = string.Join(", ", Items.ConvertAll(i => i.Expr + "->" + i.FldName)); }
     public List<ESRuleQry_FillItem>.Enumerator GetEnumerator() { return Items.GetEnumerator(); }
 }
 
@@ -368,7 +385,7 @@ public abstract class cRuleRepo<T, L> : cRuleBaseRepo where T : cRuleBase, new()
         return false;
     }
 
-    public bool Add(T rule, object other, string a, string b) { return Add(rule); }
+    public bool Add(T rule, object other, string a = "", string b = "") { return Add(rule); }
     public bool Update(T rule, object other, string a, string b) { return Update(rule); }
     public T GetOne(string ruleId, bool other) { return GetOne(ruleId); }
 }

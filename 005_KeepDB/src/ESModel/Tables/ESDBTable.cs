@@ -19,6 +19,10 @@ public class ESDBTable
     public string Schem = "";
     public string LinkName = "";
     public bool IsView;
+    /// <summary>A table the system itself keeps (ES_Dt.BuiltIn).</summary>
+    public bool BuiltIn;
+    /// <summary>A view's class and the classes above it, as ".id.superId...." (ES_View, ES_ViewClass); "" for a table.</summary>
+    public string ViewClassPath = "";
     public bool Created;
     public bool CanMap;
     public DateTime CreTime;

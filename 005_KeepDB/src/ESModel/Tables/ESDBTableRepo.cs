@@ -8,7 +8,7 @@ using CLDBCommon;
 /// </summary>
 public class ESDBTableRepo : ESRepoBase
 {
-    private const string cstDtCols = "d.DtId as Id,d.DtName as Name,d.RealName,d.DsId,isnull(s.DsName,'') as FdsName,isnull(s.DbmsType,0) as FdsDbmsType,d.Catalog,d.Schem,d.LinkName,d.IsView,d.Created,d.CanMap,d.CreTime,d.Acl";
+    private const string cstDtCols = "d.DtId as Id,d.DtName as Name,d.RealName,d.DsId,isnull(s.DsName,'') as FdsName,isnull(s.DbmsType,0) as FdsDbmsType,d.Catalog,d.Schem,d.LinkName,d.IsView,d.BuiltIn,d.Created,d.CanMap,d.CreTime,d.Acl";
     private const string cstFldCols = "FldId as Id,No,FldName as Name,RealName,BaseType,DataType,InnerType,L,IsPk,NotNull,IsVirtual,Expr,PicType";
 
     /// <summary>The tables filter lets through, with their fields when withFlds, and the templates placing them when withRts.</summary>
@@ -87,6 +87,11 @@ public class ESDBTableRepo : ESRepoBase
         return ts[0];
     }
 
+    private object Scalar(string sql, cESParams ps)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery(sql, ps)) return rs.eof || rs.get_fields(0) is DBNull ? null : rs.get_fields(0);
+    }
+
     private ESDBTables _GetAll(string where, cESParams ps, bool withFlds, bool withRts)
     {
         try
@@ -107,6 +112,10 @@ public class ESDBTableRepo : ESRepoBase
                         for (; !rs.eof; rs.MoveNext())
                             t.MapByRtIds += (t.MapByRtIds == "" ? "" : ",") + rs.get_fieldsText("RtId");
                 t.MapByRtNames = t.MapByRtIds;
+                if (t.IsView)
+                    for (object c = Scalar("select ClassId from ES_View where Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, t.Name)); c != null && Convert.ToInt32(c) > 0;
+                         c = Scalar("select SuperId from ES_ViewClass where Id=?", ESUserRepo.Pars("Id", ESDataTypes.ESDtInt4, Convert.ToInt32(c))))
+                        t.ViewClassPath += (t.ViewClassPath == "" ? "." : "") + c + ".";
             }
             return ts;
         }

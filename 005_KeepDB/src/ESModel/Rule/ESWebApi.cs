@@ -1,0 +1,270 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using CLDBCommon;
+
+/// <summary>When a WebApi writer formula runs (its Op codes, as frmDgn_RuleWebApiWriter stores them).</summary>
+public enum ERuleOp { EROP_CREATE = 0, EROP_SAVE = 1, EROP_DEL = 2, EROP_DEL_UPD = 3, EROP_MANUAL = 4, EROP_EXPORT = 6, EROP_PRINT = 7, EROP_STOP = 9 }
+
+public enum CESEnum_WebApiTabType { Request = 0, Response = 1 }
+
+/// <summary>A field of a WebApi's request or response table (ES_WebApiFld): its name and JSON path.</summary>
+public class ESWebApiFld
+{
+    public int ApiFId;
+    public int ApiTId;
+    public string FldName = "";
+    public string FldPath = "";
+    public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
+    public ESDataTypes DataType = ESDataTypes.DB_STRING;
+    public string InnerType = "";
+    public int L;
+    public string DefaultVal = "";
+    public string ExpV = "";
+    public bool IgnoreQuotation;
+    public bool IsShow = true;
+    public string SuccCode = "";
+}
+
+/// <summary>A table of a WebApi (ES_WebApiTab): the request's parameters (urlParam, headers, pathParam, body) or a table of its response.</summary>
+public class ESWebApiTab
+{
+    public int ApiTId;
+    public string TabName = "";
+    public string TabPath = "";
+    public CESEnum_WebApiTabType TabType;
+    public bool IsRequest;
+    public int DtId;
+    public List<ESWebApiFld> Flds = new List<ESWebApiFld>();
+}
+
+public class ESWebApiTabs : List<ESWebApiTab> { }
+
+/// <summary>A WebApi the formulas call (ES_WebApi): its address, method and its request and response tables.</summary>
+public class ESWebApi
+{
+    public int Id;
+    public string Name = "";
+    public int ClassId;
+    public string ApiUrl = "";
+    public string Method = "GET";
+    public bool IsDataSource;
+    public bool OtherCanDesign;
+    public bool JsonValueTraverse;
+    public bool RefreshJson;
+    public string RequestData = "";
+    public string ResponseData = "";
+    /// <summary>The request's headers, query parameters and path parameters (its tables headers, urlParam, pathParam); Nothing when it has none.</summary>
+    [System.Xml.Serialization.XmlIgnore] public ESWebApiTab RequestHeaders, RequestQueryParams, PathParams;
+    public ESWebApiTabs RequestTabs = new ESWebApiTabs();
+    public ESWebApiTabs ResponseTabs = new ESWebApiTabs();
+    public string ErrInfo = "";
+}
+
+/// <summary>A class of WebApis (ES_WebApiClass) under SuperId (0: the top).</summary>
+public class ESWebApiClassItem
+{
+    public int Id;
+    public string Name = "";
+    public int SuperId;
+    public string FullName = "";
+}
+
+public class ESWebApiClass : List<ESWebApiClassItem> { }
+
+public class ESWebApiClassRepo : ESListRepoBase
+{
+    /// <summary>The classes, each with its full name (the names from the top, joined by \).</summary>
+    public ESWebApiClass GetAll()
+    {
+        ESWebApiClass l = _List<ESWebApiClass, ESWebApiClassItem>("select Id,Name,SuperId from ES_WebApiClass order by SuperId,Id", null);
+        if (l == null) return null;
+        foreach (ESWebApiClassItem c in l)
+            for (ESWebApiClassItem p = c; p != null; p = l.Find(x => x.Id == p.SuperId && p.SuperId != 0))
+                c.FullName = p.Name + (c.FullName == "" ? "" : "\\" + c.FullName);
+        return l;
+    }
+
+    public ESWebApiClassItem GetOne(int id)
+    {
+        ESWebApiClass l = GetAll();
+        return l == null ? null : l.Find(c => c.Id == id);
+    }
+
+    /// <summary>The class ids from classId up to the top, as ".id.superId...." (a WebApi's Path).</summary>
+    internal static string Path(ESWebApiClass l, int classId)
+    {
+        string p = "";
+        for (ESWebApiClassItem c = l.Find(x => x.Id == classId); c != null; c = l.Find(x => x.Id == c.SuperId && c.SuperId != 0))
+            p += (p == "" ? "." : "") + c.Id + ".";
+        return p;
+    }
+}
+
+public class ESWebApiRepo : ESListRepoBase
+{
+    private const string cstCols = "ApiId as Id,Name,ClassId,ApiUrl,Method,IsDataSource,OtherCanDesign,JsonValueTraverse,RefreshJson,RequestData,ResponseData";
+
+    public string ErrInfo { get { return ErrDescription; } }
+
+    /// <summary>The WebApis for a pick list: ApiId, Name, Path (its classes, ".id.superId..."), ApiUrl.</summary>
+    public IESRecordset GetRs()
+    {
+        try
+        {
+            ESWebApiClassRepo cr = new ESWebApiClassRepo();
+            cr.Connect(m_oConnState);
+            ESWebApiClass cls = cr.GetAll();
+            List<ESWebApi> l = _List<List<ESWebApi>, ESWebApi>("select " + cstCols + " from ES_WebApi order by Name", null);
+            if (cls == null || l == null) { if (cls == null) SetErr(cr.ErrDescription, -1, CESEnum_ErrType.Customed); return null; }
+            IESRecordset rs = new IESRecordset();
+            rs.AddField("ApiId", ESDataTypes.ESDtInt4);
+            rs.AddField("Name", ESDataTypes.ESDtString);
+            rs.AddField("Path", ESDataTypes.ESDtString);
+            rs.AddField("ApiUrl", ESDataTypes.ESDtString);
+            foreach (ESWebApi a in l) rs.AddRow(new object[] { a.Id, a.Name, ESWebApiClassRepo.Path(cls, a.ClassId), a.ApiUrl });
+            return rs;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return null; }
+    }
+
+    /// <summary>WebApi id, with its request and response tables and their fields when withTabs; Nothing and the error when there is none.</summary>
+    public ESWebApi GetOne(int id, bool withTabs = true)
+    {
+        ESWebApi a = _One<ESWebApi>("select " + cstCols + " from ES_WebApi where ApiId=?", ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, id), "WebApi不存在: " + id);
+        if (a == null || !withTabs) return a;
+        List<ESWebApiTab> tabs = _List<List<ESWebApiTab>, ESWebApiTab>("select ApiTId,TabName,TabPath,TabType,IsRequest,DtId from ES_WebApiTab where ApiId=? order by ApiTId", ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, id));
+        if (tabs == null) return null;
+        foreach (ESWebApiTab t in tabs)
+        {
+            t.Flds = _List<List<ESWebApiFld>, ESWebApiFld>("select ApiFId,ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode from ES_WebApiFld where ApiTId=? order by ApiFId", ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, t.ApiTId));
+            if (t.Flds == null) return null;
+            if (!t.IsRequest) a.ResponseTabs.Add(t);
+            else if (t.TabName == "headers") a.RequestHeaders = t;
+            else if (t.TabName == "urlParam") a.RequestQueryParams = t;
+            else if (t.TabName == "pathParam") a.PathParams = t;
+            else a.RequestTabs.Add(t);
+        }
+        return a;
+    }
+
+    /// <summary>True when no other WebApi has its name.</summary>
+    public bool CheckUnique(ESWebApi a)
+    {
+        return _Scalar("select ApiId from ES_WebApi where Name=? and ApiId<>?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, a.Name, "ApiId", ESDataTypes.ESDtInt4, a.Id)) == null;
+    }
+
+    private cESParams Row(ESWebApi a)
+    {
+        return ESUserRepo.Pars("Name", ESDataTypes.ESDtString, a.Name, "ClassId", ESDataTypes.ESDtInt4, a.ClassId, "ApiUrl", ESDataTypes.ESDtString, a.ApiUrl, "Method", ESDataTypes.ESDtString, a.Method,
+            "IsDataSource", ESDataTypes.ESDtInt4, a.IsDataSource ? 1 : 0, "OtherCanDesign", ESDataTypes.ESDtInt4, a.OtherCanDesign ? 1 : 0, "JsonValueTraverse", ESDataTypes.ESDtInt4, a.JsonValueTraverse ? 1 : 0,
+            "RefreshJson", ESDataTypes.ESDtInt4, a.RefreshJson ? 1 : 0, "RequestData", ESDataTypes.ESDtString, a.RequestData ?? "", "ResponseData", ESDataTypes.ESDtString, a.ResponseData ?? "",
+            "ApiId", ESDataTypes.ESDtInt4, a.Id);
+    }
+
+    private const string cstSet = "Name=?,ClassId=?,ApiUrl=?,Method=?,IsDataSource=?,OtherCanDesign=?,JsonValueTraverse=?,RefreshJson=?,RequestData=?,ResponseData=?";
+
+    /// <summary>Adds the WebApi (a new id) with its tables; false when its name is taken.</summary>
+    public bool Add(ESWebApi a)
+    {
+        if (!CheckUnique(a)) { SetErr("WebApi名称已存在: " + a.Name, -1, CESEnum_ErrType.Customed); return false; }
+        a.Id = Convert.ToInt32(_Scalar("select coalesce(max(ApiId),0)+1 from ES_WebApi", null));
+        return _Exec("insert into ES_WebApi set " + cstSet + ",ApiId=?", Row(a)) && SaveTabs(a);
+    }
+
+    public bool Update(ESWebApi a)
+    {
+        if (!CheckUnique(a)) { SetErr("WebApi名称已存在: " + a.Name, -1, CESEnum_ErrType.Customed); return false; }
+        return _Exec("update ES_WebApi set " + cstSet + " where ApiId=?", Row(a)) && SaveTabs(a);
+    }
+
+    private bool SaveTabs(ESWebApi a)
+    {
+        cESParams id = ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, a.Id);
+        if (!_Exec("delete from ES_WebApiFld where ApiTId in (select ApiTId from ES_WebApiTab where ApiId=?)", id) || !_Exec("delete from ES_WebApiTab where ApiId=?", id)) return false;
+        ESWebApiTab[] req = a.RequestTabs.Concat(new[] { a.RequestHeaders, a.RequestQueryParams, a.PathParams }).Where(t => t != null).ToArray();
+        foreach (ESWebApiTab t in req.Concat(a.ResponseTabs))
+        {
+            t.IsRequest = req.Contains(t);
+            if (!_Exec("insert into ES_WebApiTab (ApiId,TabName,TabPath,TabType,IsRequest,DtId) values (?,?,?,?,?,?)", ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, a.Id,
+                "TabName", ESDataTypes.ESDtString, t.TabName, "TabPath", ESDataTypes.ESDtString, t.TabPath, "TabType", ESDataTypes.ESDtInt4, (int)t.TabType,
+                "IsRequest", ESDataTypes.ESDtInt4, t.IsRequest ? 1 : 0, "DtId", ESDataTypes.ESDtInt4, t.DtId))) return false;
+            t.ApiTId = Convert.ToInt32(_Scalar("select max(ApiTId) from ES_WebApiTab where ApiId=?", id));
+            foreach (ESWebApiFld f in t.Flds)
+            {
+                f.ApiTId = t.ApiTId;
+                if (!_Exec("insert into ES_WebApiFld (ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode) values (?,?,?,?,?,?,?,?,?,?,?,?)",
+                    ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, f.ApiTId, "FldName", ESDataTypes.ESDtString, f.FldName, "FldPath", ESDataTypes.ESDtString, f.FldPath,
+                        "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType, "DataType", ESDataTypes.ESDtInt4, (int)f.DataType, "InnerType", ESDataTypes.ESDtString, f.InnerType,
+                        "L", ESDataTypes.ESDtInt4, f.L, "DefaultVal", ESDataTypes.ESDtString, f.DefaultVal, "ExpV", ESDataTypes.ESDtString, f.ExpV,
+                        "IgnoreQuotation", ESDataTypes.ESDtInt4, f.IgnoreQuotation ? 1 : 0, "IsShow", ESDataTypes.ESDtInt4, f.IsShow ? 1 : 0, "SuccCode", ESDataTypes.ESDtString, f.SuccCode))) return false;
+            }
+        }
+        return true;
+    }
+}
+
+/// <summary>A value a WebApi formula sends: the expression Expr into the request field ApiFId (FldName).</summary>
+public class ESRuleApi_FillItem
+{
+    public int ApiFId;
+    public string FldName = "";
+    public string Expr = "";
+    public CESEnum_BaseType BaseType;
+}
+
+/// <summary>What a WebApi formula sends: a value for each request field it fills.</summary>
+public class ESRuleApi_FillManner : List<ESRuleApi_FillItem>
+{
+    public string Desc = "";
+    public void Add(int apiFId, string fldName, string expr, CESEnum_BaseType baseType)
+    {
+        Add(new ESRuleApi_FillItem { ApiFId = apiFId, FldName = fldName, Expr = expr, BaseType = baseType });
+    }
+    public bool ContainsId(int apiFId) { return Exists(i => i.ApiFId == apiFId); }
+    public ESRuleApi_FillItem ItemById(int apiFId) { return Find(i => i.ApiFId == apiFId); }
+    public void MakeDesc() { Desc = string.Join(", ", ConvertAll(i => i.FldName + "=" + i.Expr)); }
+}
+
+/// <summary>
+/// WebApi reader formula (eRuleWebApiReader): calls WebApi WebApiIdDest with the values of FillMannerReq
+/// and fills the form from the response as FillManner says.
+/// </summary>
+public class cRuleWebApiReader : cRuleBase
+{
+    public int WebApiIdDest;
+    public string WebApiNameDest = "";
+    public ESRuleApi_FillManner FillMannerReq = new ESRuleApi_FillManner();
+    public ESRuleQry_FillSet FillManner = new ESRuleQry_FillSet();
+    public string Dts = "";
+    public string JoinCond = "";
+    public string ExecCondition = "";
+    public string RuleRemark = "";
+    public int TopN;
+    public bool IsDistinct, IsDistinctFromSelf, NotAddRcIdRel, IsNullLock, IsUnLock;
+    public int HInterval;
+    public CESEnum_TimeUnit IntervalUnit;
+    public string StartCondText = "";
+    public string StopCondText = "";
+    public CESEnum_RuleQryStopCondJudgeAt StopCondJudgeAt;
+    public cRuleWebApiReader() { RuleType = (int)KeepDB.Enum_RuleType.eRuleWebApiReader; }
+}
+
+/// <summary>WebApi writer formula (eRuleWebApiWriter): sends the form's values (FillManner) to WebApi WebApiIdDest.</summary>
+public class cRuleWebApiWriter : cRuleBase
+{
+    public int WebApiIdDest;
+    public string WebApiNameDest = "";
+    public ESRuleApi_FillManner FillManner = new ESRuleApi_FillManner();
+    public string Dts = "";
+    public string JoinCond = "";
+    public string ExecCond = "";
+    public string RuleRemark = "";
+    public bool DistinctFromSelf;
+    public cRuleWebApiWriter() { RuleType = (int)KeepDB.Enum_RuleType.eRuleWebApiWriter; }
+}
+
+public class cRuleWebApiReaders : List<cRuleWebApiReader> { }
+public class cRuleWebApiWriters : List<cRuleWebApiWriter> { }
+public class cRuleWebApiReaderRepo : cRuleRepo<cRuleWebApiReader, cRuleWebApiReaders> { }
+public class cRuleWebApiWriterRepo : cRuleRepo<cRuleWebApiWriter, cRuleWebApiWriters> { }
