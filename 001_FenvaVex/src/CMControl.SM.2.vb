@@ -24,17 +24,27 @@ Partial Public Class CMControl
         f.ShowAndReturn(True)
     End Sub
 
+    ''' <summary>Moves the records' pictures and links to the file store or back; its dialog frmAdm_SavePicOrLinkInNFS is out of the build (README), which this says.</summary>
     Public Shared Sub SavePicOrLinkInNFS(ByVal inNFS As Boolean)
-        Dim f As New frmAdm_SavePicOrLinkInNFS
-        f.ShowAndReturn(inNFS)
+        EchoMsg("frmAdm_SavePicOrLinkInNFS", True, LoadResString(14))
     End Sub
 
-    ''' <summary>The rights of the role on templates (saving them needs the templates' rights model).</summary>
+    ''' <summary>Gives the role the rights chosen in frmDgn_RoleAuthBatch on the templates chosen there (each template's rights, ES_BOAci).</summary>
     Public Shared Sub RoleAuth(ByVal roleId As Integer, ByVal roleName As String)
         Dim aci As cBOAci = Nothing, rtIds As String = "", rtNames As String = ""
         Dim f As New frmDgn_RoleAuthBatch
         f.Text = roleName
-        f.ShowAndReturn(roleId, aci, rtIds, rtNames)
+        If f.ShowAndReturn(roleId, aci, rtIds, rtNames) <> DialogResult.OK Then Exit Sub
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState, "", "")
+        For Each rtName As String In rtNames.Split(","c)
+            If rtName = "" Then Continue For
+            Dim tmp As New cTmp
+            If Not repo.GetAcl(tmp, rtName) Then Throw New Exception(repo.ErrDescription)
+            aci.RoleId = roleId : aci.RoleName = roleName : aci.UserId = 0
+            tmp.Acl.Add(aci)
+            If Not repo.SaveAcl(tmp, g_newConnState.loginInfo.userId) Then Throw New Exception(repo.ErrDescription)
+        Next
     End Sub
 End Class
 

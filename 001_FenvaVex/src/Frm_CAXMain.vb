@@ -64,6 +64,8 @@ Public Class Frm_CAXMain
         Select Case builtInId
             Case CaxMainTabPageName.NavigationTabPage
                 uo = New Uo_Navigation
+            Case CaxMainTabPageName.SystemTabPage
+                uo = New uo_SM
             Case CaxMainTabPageName.NFSTabPage
                 uo = New Uo_NFS
             Case CaxMainTabPageName.DMSTabPage

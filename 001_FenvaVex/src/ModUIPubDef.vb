@@ -185,11 +185,9 @@ Module ModUIPubDef
     Private Sub LoadUO_1()
         Dim uo1 As Uo_BaseControl = New Uo_Navigation
     End Sub
-#If UO_SM Then ' uo_SM is out of the build until its issue lands; drop this #If then.
     Private Sub LoadUO_2()
         Dim uo1 As Uo_BaseControl = New uo_SM
     End Sub
-#End If
 #If UO_DESIGN Then ' Uo_Design is out of the build until its issue lands; drop this #If then.
     Private Sub LoadUO_3()
         Dim uo1 As Uo_BaseControl = New Uo_Design

@@ -232,7 +232,7 @@ Public Class frmAdm_NFSRegFolder
             SystemFolderChanged = True
             Exit Function
         End If
-        oSysDmCmd = New NFS_Cmd
+        oSysDmCmd = New NFS_CmdClass
         ' A local connection logs in by this machine's name instead of the configured server.
         If g_newConnState.isLocal <> 0 Then
             sTmp = My.Computer.Name
@@ -353,7 +353,7 @@ errProc:
     Private Function CheckPathExist() As Boolean
         Dim oDmCmd As NFS_Cmd
         Dim sTmp As String
-        oDmCmd = New NFS_Cmd
+        oDmCmd = New NFS_CmdClass
         Dim server As String
         server = g_newConnState.server
         oDmCmd.LogIn(server, g_newConnState.port, "", "system", g_oEMnew.GetSysPwd())

@@ -458,7 +458,7 @@ ErrorHandler:
         If eTp = CESEnum_StdType.EST_Field Then
 
             ' 字段建立的子表
-            If PopList(sId, arrTree, "") Then
+            If CMControl.PopList(sId, arrTree, "") Then
                 If Not arrTree Is Nothing Then
                     ' Only the first cell of the pick-list result is stored.
                     grdAddProp.Text(e.RowIndex, 2) = arrTree(0, 0)
@@ -468,7 +468,7 @@ ErrorHandler:
         ElseIf eTp = CESEnum_StdType.EST_Tree Then  '取值于标准树
 
             sTitle = ""
-            If PopTree("", sId, "", 0, Nothing, Nothing, sTitle, True, True, "", False, False) Then
+            If CMControl.PopTree("", sId, "", 0, Nothing, Nothing, sTitle, True, True, "", False, False) Then
                 grdAddProp.Text(e.RowIndex, 2) = sTitle
             End If
         ElseIf sBaseType = CESEnum_BaseType.EB_Image Then

@@ -96,7 +96,7 @@ Public Class frmDgn_ImLog
 
             Dim recCnt As Integer
             Using rs As CLDBCommon.IESRecordset = oDm.GetAll(m_oFilter, recCnt, g_newConnState.loginInfo.appId, 0, 0, "", 0, g_newConnState.loginInfo.userId)
-                Dim dt As DataTable = ESFpCore.TransData.TransRs(rs)
+                Dim dt As DataTable = TransData.TransRs(rs)
 
                 Me.grd.SetDataSource(dt, "1")
             End Using

@@ -210,7 +210,7 @@ Partial Public Class uo_SM
     End Function
 
     Private Function ImportLDAPUser() As Boolean
-        Return New frmAdm_ImportLDUsers3().ShowDialog() = DialogResult.OK
+        Return New frmAdm_ImportLDUsers().ShowDialog() = DialogResult.OK
     End Function
 
     ''' <summary>Signs in to the file store once a session (its folders are this machine's).</summary>

@@ -265,7 +265,10 @@ public enum CESEnum_BaseType
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
     // the field pickers' name for numbers
-    BT_Num = esBaseTypeNum
+    BT_Num = esBaseTypeNum,
+    // the additional properties' names; a measured value is no type of this list
+    ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate, Date = esBaseTypeDate,
+    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -658,6 +661,7 @@ public enum CESEnum_JoinType
     public enum CESEnum_LocType
     {
         other=0,//其它方式
+        ESB_Loc_NA = other,
         address=1,//地址
         location=2//定位字符
     }

@@ -607,6 +607,13 @@ public static partial class Pubfunc
     /// </summary>
     /// <param name="val">字符串</param>
     /// <returns></returns>
+    /// <summary>The whole number val holds; 0 when it holds none.</summary>
+    public static int Str2Int(string val)
+    {
+        int ret;
+        return int.TryParse((val ?? "").Trim(), out ret) ? ret : 0;
+    }
+
     public static bool IsNumeric(string val)
     {
         double ret;

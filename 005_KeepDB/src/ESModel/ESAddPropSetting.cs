@@ -13,8 +13,8 @@ public class ESAddPropSetting
     public int No;
     public string Name = "";
     public string RealName = "";
-    /// <summary>The data type (ESDataDomain id) and its inner type ("nvarchar(50)").</summary>
-    public int DataType;
+    /// <summary>The data type (ESDataDomain name) and its inner type ("nvarchar(50)").</summary>
+    public string DataType = "";
     public string InnerType = "";
     public CESEnum_BaseType BaseType;
     public int L;
@@ -52,5 +52,39 @@ public class ESAddPropSettingRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    /// <summary>Adds (Id 0; Id is set) or updates the property on dba, in a transaction the caller commits.</summary>
+    public bool Save(ESAddPropSetting p, IDBAccessor dba, bool isUser = true)
+    {
+        try
+        {
+            if (!dba.inTrans) dba.BeginTrans();
+            string t = isUser ? "ES_UserAddPropSetting" : "ES_AddPropSetting";
+            string sql = p.Id == 0
+                ? "insert into " + t + " (No,Name,RealName,DataType,InnerType,BaseType,L,DefaultVal,StdId,StdName,PersonalCanUpd,ShowInList" + (isUser ? "" : ",DtId") + ") values (?,?,?,?,?,?,?,?,?,?,?,?" + (isUser ? "" : ",?") + ")"
+                : "update " + t + " set No=?,Name=?,RealName=?,DataType=?,InnerType=?,BaseType=?,L=?,DefaultVal=?,StdId=?,StdName=?,PersonalCanUpd=?,ShowInList=? where Id=?";
+            List<object> a = new List<object> { "No", ESDataTypes.ESDtInt4, p.No, "Name", ESDataTypes.ESDtString, p.Name ?? "", "RealName", ESDataTypes.ESDtString, p.RealName ?? "",
+                "DataType", ESDataTypes.ESDtString, p.DataType ?? "", "InnerType", ESDataTypes.ESDtString, p.InnerType ?? "", "BaseType", ESDataTypes.ESDtInt4, (int)p.BaseType,
+                "L", ESDataTypes.ESDtInt4, p.L, "DefaultVal", ESDataTypes.ESDtString, p.DefaultVal ?? "", "StdId", ESDataTypes.ESDtInt4, p.StdId, "StdName", ESDataTypes.ESDtString, p.StdName ?? "",
+                "PersonalCanUpd", ESDataTypes.ESDtInt4, p.PersonalCanUpd ? 1 : 0, "ShowInList", ESDataTypes.ESDtInt4, p.ShowInList ? 1 : 0 };
+            if (p.Id != 0 || !isUser) a.AddRange(new object[] { "Key", ESDataTypes.ESDtInt4, p.Id == 0 ? p.DtId : p.Id });
+            dba.ExecSql(ref sql, ESUserRepo.Pars(a.ToArray()));
+            return true;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>Deletes the properties ids (comma-separated) and, for the users, their values (realNames).</summary>
+    public bool Delete(string ids, string realNames, bool isUser = true)
+    {
+        const string cstIn = "concat(',',?,',') like concat('%,',{0},',%')";
+        if (isUser && !_Exec("delete from ES_UserAddProp where " + string.Format(cstIn, "replace(replace(PropName,'[',''),']','')"), ESUserRepo.Pars("Names", ESDataTypes.ESDtString, realNames ?? "")))
+            return false;
+        return _Exec("delete from " + (isUser ? "ES_UserAddPropSetting" : "ES_AddPropSetting") + " where " + string.Format(cstIn, "Id"), ESUserRepo.Pars("Ids", ESDataTypes.ESDtString, ids ?? ""));
     }
 }

@@ -15,6 +15,8 @@ public class ESDept
     public bool IsOuter;
     public bool IsOrg;
     public int OrdNum;
+    /// <summary>The names from below the organisation down to this one, joined by "-".</summary>
+    public string FullName = "";
 }
 
 /// <summary>Departments, each parent before its children; by position or by number.</summary>
@@ -129,6 +131,8 @@ public class ESDeptRepo : ESRepoBase
     private static void _AddTree(List<ESDept> rows, ESDept d, ESDepts l)
     {
         if (l.Contains(d)) return;
+        ESDept up = l[d.SuperNo];
+        d.FullName = up == null || up.IsOrg ? d.Name : up.FullName + "-" + d.Name;
         l.Add(d);
         foreach (ESDept c in rows.FindAll(x => x.SuperNo == d.No)) _AddTree(rows, c, l);
     }

@@ -177,6 +177,8 @@ public class ESUser
     public string Domain = "";
     public string LdDn = "";
     public string RoleNames = "";
+    /// <summary>The user's rights on the design objects (ESUserRepo.GetUserAuth).</summary>
+    public System.Collections.Generic.List<UserAuth> AuthList;
     public CESType_UserMgr UserMgr = new CESType_UserMgr();
     public CESType_UserOuterInfo OuterInfo = new CESType_UserOuterInfo();
     public CESType_UserAddProp AddProp = new CESType_UserAddProp();
@@ -265,6 +267,38 @@ public class ESHome
     public bool LDUidFirst;
     public string LDLoginNameProp = "cn";
     public string LDFilter = "";
+
+    /// <summary>
+    /// The entries of the directory server (LDHost:LDPort under LDBaseDN, bound as LDBindDN) that filter (else
+    /// LDFilter, else every person) finds, as &lt;users&gt;&lt;user DN=".." attribute="value" .../&gt;&lt;/users&gt;;
+    /// err "1" and "" when the server cannot be reached.
+    /// </summary>
+    public string GetUsersFromLDSNew(ref string err, string filter)
+    {
+        err = "";
+        string f = !string.IsNullOrEmpty(filter) ? filter : !string.IsNullOrEmpty(LDFilter) ? LDFilter : "objectClass=person";
+        try
+        {
+            using (var root = new System.DirectoryServices.DirectoryEntry("LDAP://" + LDHost + ":" + LDPort + "/" + LDBaseDN, LDBindDN, LDPasswd, System.DirectoryServices.AuthenticationTypes.None))
+            using (var s = new System.DirectoryServices.DirectorySearcher(root, f.StartsWith("(") ? f : "(" + f + ")"))
+            {
+                var users = new System.Xml.Linq.XElement("users");
+                foreach (System.DirectoryServices.SearchResult r in s.FindAll())
+                {
+                    var u = new System.Xml.Linq.XElement("user", new System.Xml.Linq.XAttribute("DN", r.Path.Substring(r.Path.LastIndexOf('/') + 1)));
+                    foreach (string p in r.Properties.PropertyNames)
+                        if (r.Properties[p].Count > 0) u.SetAttributeValue(p.ToLowerInvariant(), Convert.ToString(r.Properties[p][0]));
+                    users.Add(u);
+                }
+                return users.Nodes().GetEnumerator().MoveNext() ? users.ToString() : "";
+            }
+        }
+        catch (Exception)
+        {
+            err = "1";
+            return "";
+        }
+    }
     public CESType_UiOption UiOption = new CESType_UiOption();
 }
 

@@ -137,7 +137,9 @@ public enum CESEnum_ImQSendState
     Wait = 0,
     Succ = 1,
     Fail = 2,
-    ReceiveFail = 3
+    ReceiveFail = 3,
+    // the IM log's name: messages the clients received
+    Recved = Succ
 }
 
 /// <summary>Where a message goes (ES_ImQ.Target).</summary>
@@ -145,7 +147,15 @@ public enum CESEnum_ImQTarget
 {
     Client = 0,
     MsgServer = 1,
-    MsgSeverBySMS = 2
+    MsgSeverBySMS = 2,
+    Local = Client
+}
+
+/// <summary>What made a message (ES_ImQ.SourceType), as the IM log's filter names them.</summary>
+public enum CESEnum_ImQSourceType
+{
+    ES_IMQ_TYPE_CUSTOM = 0, ES_IMQ_TYPE_FOMULAR = 1, ES_IMQ_TYPE_BACKDOC = 2, ES_IMQ_TYPE_UPDOC = 3, ES_IMQ_TYPE_WF_REMAIN = 4,
+    ES_IMQ_TYPE_TASK_MESSAGE = 9, ES_IMQ_TYPE_REQUEST_DOC = 20, ES_IMQ_TYPE_WF_MESSAGE = 21, ES_IMQ_TYPE_INTELLIGENT_MESSAGE = 22
 }
 }
 
@@ -155,6 +165,9 @@ public class CESType_ImFilter
     public DateTime EndDate = DateTime.Today;
     public CESEnum_ImQSendState State;
     public CESEnum_ImQTarget Target;
+    /// <summary>Text the message holds ("": any) and its source (-1: any).</summary>
+    public string Content = "";
+    public CESEnum_ImQSourceType SourceType = (CESEnum_ImQSourceType)(-1);
 }
 
 public class ESImQ : ESQueueRepo
@@ -166,6 +179,23 @@ public class ESImQ : ESQueueRepo
     {
         if (filter == null) return Query(cstSql + "order by ImId", ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, appId));
         return Query(cstSql + "and State=? and Target=? and CreTime>=? and CreTime<? order by ImId", _Pars(filter, appId));
+    }
+
+    /// <summary>
+    /// The messages of appId to userId (0: anyone) in the filter's state and target, made within its dates
+    /// (1900-01-01: open), holding its Content, of its SourceType (-1: any); recCnt their number.
+    /// </summary>
+    public IESRecordset GetAll(CESType_ImFilter f, ref int recCnt, int appId, int pageIndex, int pageSize, string orderBy, int sortMode, int userId)
+    {
+        string sql = cstSql + "and State=? and Target=? and (UserId=? or ?=0) and (CreTime>=? or ?=0) and (CreTime<? or ?=0) and ImBody like ? and (SourceType=? or ?=-1) order by ImId";
+        bool from = f.StartDate.Year > 1900, to = f.EndDate.Year > 1900;
+        cESParams ps = ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, appId, "State", ESDataTypes.ESDtInt4, (int)f.State, "Target", ESDataTypes.ESDtInt4, (int)f.Target,
+            "UserId", ESDataTypes.ESDtInt4, userId, "UserId2", ESDataTypes.ESDtInt4, userId, "StartDate", ESDataTypes.esDateTime, f.StartDate, "HasStart", ESDataTypes.ESDtInt4, from ? 1 : 0,
+            "EndDate", ESDataTypes.esDateTime, f.EndDate.Date.AddDays(1), "HasEnd", ESDataTypes.ESDtInt4, to ? 1 : 0, "Content", ESDataTypes.ESDtString, "%" + (f.Content ?? "") + "%",
+            "SourceType", ESDataTypes.ESDtInt4, (int)f.SourceType, "SourceType2", ESDataTypes.ESDtInt4, (int)f.SourceType);
+        IESRecordset rs = Query(sql, ps);
+        recCnt = rs == null ? 0 : rs.rowCount;
+        return rs;
     }
 
     private static cESParams _Pars(CESType_ImFilter f, int appId)

@@ -7,6 +7,8 @@ public class ESUsers : List<ESUser>
     /// <summary>The user named name; Nothing when none.</summary>
     public ESUser Item(string name) { return Find(u => u.Name == name); }
     public ESUser Item(int index) { return this[index]; }
+    /// <summary>Adds u under key before position before (from 1); 0 adds it at the end.</summary>
+    public void Add(string key, ESUser u, int before) { if (before > 0) Insert(before - 1, u); else Add(u); }
 }
 
 /// <summary>
@@ -131,10 +133,10 @@ public partial class ESUserRepo
 
     /// <summary>
     /// Adds (Id 0; Id is set) or updates a user; with saveMgr its manager, with saveRoles its
-    /// roles; its outer unit's details and its additional properties. Pwd, when set, becomes
+    /// roles, with saveUType its kind, domain and directory name; its outer unit's details and its additional properties. Pwd, when set, becomes
     /// the password.
     /// </summary>
-    public bool Save(ESUser u, bool saveMgr, bool saveOption, bool saveRoles, object dba = null, object settings = null)
+    public bool Save(ESUser u, bool saveMgr = false, bool saveOption = false, bool saveRoles = false, object dba = null, object settings = null, bool saveUType = false)
     {
         if (string.IsNullOrEmpty(u.Login) || string.IsNullOrEmpty(u.Name))
         {
@@ -170,6 +172,9 @@ public partial class ESUserRepo
                 throw new ESDBException(ErrDescription);
             if (saveMgr && !_Exec("update ES_User set MgrType=?,MgrRoleId=?,MgrDeptId=?,MgrId=? where UserId=?", Pars("MgrType", ESDataTypes.ESDtInt4, (int)u.UserMgr.MgrType,
                 "MgrRoleId", ESDataTypes.ESDtInt4, u.UserMgr.RoleId, "MgrDeptId", ESDataTypes.ESDtInt4, u.UserMgr.DeptId, "MgrId", ESDataTypes.ESDtInt4, u.UserMgr.MgrId, "UserId", ESDataTypes.ESDtInt4, u.Id)))
+                throw new ESDBException(ErrDescription);
+            if (saveUType && !_Exec("update ES_User set UType=?,Domain=?,LdDn=? where UserId=?", Pars("UType", ESDataTypes.ESDtInt4, u.UType,
+                "Domain", ESDataTypes.ESDtString, u.Domain ?? "", "LdDn", ESDataTypes.ESDtString, u.LdDn ?? "", "UserId", ESDataTypes.ESDtInt4, u.Id)))
                 throw new ESDBException(ErrDescription);
             if (saveRoles)
             {

@@ -23,20 +23,51 @@ public class cNFSFolder
     public string WinUser = "";
     /// <summary>The server account's password as stored (encrypted by the caller).</summary>
     public string WinUserPwd = "";
+    /// <summary>The password in plain text (WinUserPwd is protected for this machine, as cNFSServer.EncrpytWinUserPwd stores it).</summary>
+    public string WinUserPwdDecrypted
+    {
+        get
+        {
+            if (string.IsNullOrEmpty(WinUserPwd)) return "";
+            return System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(WinUserPwd), null,
+                System.Security.Cryptography.DataProtectionScope.LocalMachine));
+        }
+    }
     /// <summary>The rights of the user GetAcl read them for (one entry; none when the user has none).</summary>
     public List<cNFSFolderAci> Acl = new List<cNFSFolderAci>();
 }
 
 public class cNFSFolders : List<cNFSFolder> { }
 
-/// <summary>A user's rights on a file store folder (ES_NFSFolderAcl.Rights: 1 list, 2 make folders, 4 create files, 8 change files, 16 download).</summary>
+/// <summary>
+/// Rights on a file store folder: a user's (ES_NFSFolderAcl.Rights: 1 list, 2 make folders, 4 create files,
+/// 8 change files, 16 download; 32 delete folders, 64 rename folders, 128 delete files), or one entry of the
+/// folder's list (ES_NFSFolderAci): to a role (AuthType 0, in the departments DeptIds) or a user (1).
+/// </summary>
 public class cNFSFolderAci
 {
-    public bool ListSub, CreDir, CreFile, UpdFile, DownLoadFile;
+    public bool ListSub, CreDir, CreFile, UpdFile, DownLoadFile, DelDir, RenameDir, DelFile;
+    public int AuthId, AuthType, RoleId, UserId, DeptScope;
+    public string RoleName = "", UserName = "", DeptIds = "", DeptNames = "";
+    public cNFSFolderAci() { }
     public cNFSFolderAci(int rights)
     {
         ListSub = (rights & 1) != 0; CreDir = (rights & 2) != 0; CreFile = (rights & 4) != 0; UpdFile = (rights & 8) != 0; DownLoadFile = (rights & 16) != 0;
+        DelDir = (rights & 32) != 0; RenameDir = (rights & 64) != 0; DelFile = (rights & 128) != 0;
     }
+    public int Rights
+    {
+        get
+        {
+            return (ListSub ? 1 : 0) | (CreDir ? 2 : 0) | (CreFile ? 4 : 0) | (UpdFile ? 8 : 0) | (DownLoadFile ? 16 : 0) | (DelDir ? 32 : 0) | (RenameDir ? 64 : 0) | (DelFile ? 128 : 0);
+        }
+    }
+}
+
+/// <summary>Which registered folders NFSFolderRepo.GetAll lists: UseFor -1 all.</summary>
+public class CESType_FolderFilter
+{
+    public int UseFor = -1;
 }
 
 /// <summary>The registered folders (ES_NFSFolder): names and paths unique on a server, paths not nested.</summary>
@@ -47,17 +78,92 @@ public class NFSFolderRepo : ESRepoBase
     /// <summary>Every folder, by name (useFor, when a number: only folders of that use); Nothing and the error on failure.</summary>
     public cNFSFolders GetAll(object useFor = null)
     {
+        if (useFor is CESType_FolderFilter) useFor = ((CESType_FolderFilter)useFor).UseFor < 0 ? null : (object)((CESType_FolderFilter)useFor).UseFor;
         return useFor == null ? _Query(cstCols + " order by FolderName", null)
             : _Query(cstCols + " where UseFor=? order by FolderName", ESUserRepo.Pars("UseFor", ESDataTypes.ESDtInt4, Convert.ToInt32(useFor)));
     }
 
-    /// <summary>The folder with this id; Nothing and the error when there is none.</summary>
+    /// <summary>The folder with this id; with withAcl its list of rights (ES_NFSFolderAci) in Acl; Nothing and the error when there is none.</summary>
     public cNFSFolder GetOne(int folderId, int serverId = 0, string name = "", string path = "", bool withAcl = false)
     {
         cNFSFolders l = _Query(cstCols + " where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
         if (l == null) return null;
         if (l.Count == 0) { SetErr("文件夹不存在", -1, CESEnum_ErrType.Customed); return null; }
-        return l[0];
+        if (!withAcl) return l[0];
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select a.AuthId,a.AuthType,a.RoleId,coalesce(r.RoleName,'') as RoleName,a.UserId,coalesce(u.UserName,'') as UserName,a.DeptScope,a.DeptIds,a.DeptNames,a.Rights"
+                + " from ES_NFSFolderAci a left join ES_Role r on r.RoleId=a.RoleId left join ES_User u on u.UserId=a.UserId where a.FolderId=? order by a.AuthId", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId)))
+                for (; !rs.eof; rs.MoveNext()) l[0].Acl.Add(ESModelRow.Fill(new cNFSFolderAci(rs.get_fieldsInt("Rights")), rs));
+            return l[0];
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
+
+    /// <summary>
+    /// Keeps folder.Acl as the folder's list of rights, and as ES_NFSFolderAcl each user's rights from it:
+    /// a user entry's, and a role entry's for the role's users (in its departments when DeptScope is 1).
+    /// </summary>
+    public bool SetAcl(cNFSFolder folder)
+    {
+        bool intran = false;
+        try
+        {
+            BeginTrans(ref intran);
+            cESParams pf = ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folder.FolderId);
+            string sql = "delete from ES_NFSFolderAci where FolderId=?";
+            m_oDba.ExecSql(ref sql, pf);
+            sql = "delete from ES_NFSFolderAcl where FolderId=?";
+            m_oDba.ExecSql(ref sql, pf);
+            Dictionary<int, int> rights = new Dictionary<int, int>();
+            foreach (cNFSFolderAci a in folder.Acl)
+            {
+                sql = "insert into ES_NFSFolderAci (FolderId,AuthType,RoleId,UserId,DeptScope,DeptIds,DeptNames,Rights) values (?,?,?,?,?,?,?,?)";
+                m_oDba.ExecSql(ref sql, ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folder.FolderId, "AuthType", ESDataTypes.ESDtInt4, a.AuthType,
+                    "RoleId", ESDataTypes.ESDtInt4, a.RoleId, "UserId", ESDataTypes.ESDtInt4, a.UserId, "DeptScope", ESDataTypes.ESDtInt4, a.DeptScope,
+                    "DeptIds", ESDataTypes.ESDtString, a.DeptIds ?? "", "DeptNames", ESDataTypes.ESDtString, a.DeptNames ?? "", "Rights", ESDataTypes.ESDtInt4, a.Rights));
+                List<int> users = new List<int>();
+                if (a.AuthType != 0) users.Add(a.UserId);
+                else
+                    using (IESRecordset rs = m_oDba.ExecQuery("select ur.UserId from ES_UserRole ur join ES_User u on u.UserId=ur.UserId where ur.RoleId=? and (?=0 or concat(',',?,',') like concat('%,',u.DeptId,',%'))",
+                        ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId, "DeptScope", ESDataTypes.ESDtInt4, a.DeptScope, "DeptIds", ESDataTypes.ESDtString, a.DeptIds ?? "")))
+                        for (; !rs.eof; rs.MoveNext()) users.Add(rs.get_fieldsInt(0));
+                foreach (int u in users) rights[u] = (rights.ContainsKey(u) ? rights[u] : 0) | a.Rights;
+            }
+            foreach (KeyValuePair<int, int> r in rights)
+            {
+                sql = "insert into ES_NFSFolderAcl (FolderId,UserId,Rights) values (?,?,?)";
+                m_oDba.ExecSql(ref sql, ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folder.FolderId, "UserId", ESDataTypes.ESDtInt4, r.Key, "Rights", ESDataTypes.ESDtInt4, r.Value));
+            }
+            return CommitTrans(ref intran);
+        }
+        catch (Exception ex)
+        {
+            EndTrans(intran);
+            SetErr(ex);
+            return false;
+        }
+    }
+
+    /// <summary>
+    /// Whether the folder path (on this machine: the store's folders are local) may take the system's files:
+    /// it must stand, and no other folder (not folderId) may hold it or lie within it.
+    /// </summary>
+    public bool CheckSystemFiles(string ip, int port, string user, string pwd, string path, int useFor, int folderId)
+    {
+        SetErr("", CESEnum_ErrType.Customed);
+        if (!System.IO.Directory.Exists((path ?? "").Replace('\\', System.IO.Path.DirectorySeparatorChar)))
+        {
+            SetErr("文件夹路径 " + path + " 不存在", CESEnum_ErrType.Customed);
+            return false;
+        }
+        if (CheckNFSFolderPathCross(ip, path, folderId)) return true;
+        if (ErrNumber == 0) SetErr("文件夹路径 " + path + " 与其他文件夹重叠", CESEnum_ErrType.Customed);
+        return false;
     }
 
     /// <summary>

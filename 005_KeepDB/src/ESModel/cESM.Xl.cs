@@ -173,6 +173,16 @@ public partial class cESM
             return !rs.eof;
     }
 
+    /// <summary>What user userId used last of the type (ES_URecent): the ids, newest first, comma-separated.</summary>
+    public string GetURecent(int userId, Enum_URecType type)
+    {
+        var ids = new System.Collections.Generic.List<string>();
+        using (IESRecordset rs = m_oDba.ExecQuery("select ObjId from ES_URecent where UserId=? and RecType=? order by UseTime desc",
+            ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId, "RecType", ESDataTypes.ESDtInt4, (int)type)))
+            for (; !rs.eof; rs.MoveNext()) ids.Add(rs.get_fieldsText(0));
+        return string.Join(",", ids);
+    }
+
     /// <summary>Notes that user userId used template rtId (ES_URecent), keeping the newest max of the type.</summary>
     public bool SaveURecent(int userId, Enum_URecType type, string rtId, int max = 10)
     {

@@ -12,6 +12,8 @@ public class ESDataDomain
     public string TimeFmt = "";
     public bool IsIdentity;
     public bool IsSignature;
+    /// <summary>A picture type for 2-D bar codes, a type read by OCR.</summary>
+    public bool Is2dBarcode, IsOCR;
     public int LocType;
     public int DataDec;
     public string MatchPattern = "";
