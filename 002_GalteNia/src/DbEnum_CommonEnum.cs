@@ -267,7 +267,10 @@ public enum CESEnum_BaseType
     // the field pickers' name for numbers
     BT_Num = esBaseTypeNum,
     // the formulas' input dialog's names
-    CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate
+    CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate,
+    // the additional properties' names; a measured value is no type of this list
+    ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate, Date = esBaseTypeDate,
+    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -664,6 +667,7 @@ public enum CESEnum_JoinType
     public enum CESEnum_LocType
     {
         other=0,//其它方式
+        ESB_Loc_NA = other,
         address=1,//地址
         location=2//定位字符
     }
