@@ -102,3 +102,31 @@ public class RuleProcedureTests
         Assert.True(r.Delete(p.RuleId));
     }
 }
+
+// B11: a WebApi reader formula over the seeded WebApi 员工信息 keeps what it sends and how it fills the form.
+[Collection("db")]
+public class RuleWebApiTests
+{
+    [Fact]
+    public void WebApiReaderRule_SavedAndReadBack()
+    {
+        ESWebApiRepo w = new ESWebApiRepo();
+        w.Connect(Db.State());
+        ESWebApi api = w.GetOne(1, true);
+        Assert.Equal("staffNo", api.RequestQueryParams.Flds[0].FldName);   // the urlParam table is the query's parameters
+        Assert.Equal("data", api.ResponseTabs[0].TabName);
+        Assert.Null(w.GetOne(99, true));
+        cRuleWebApiReaderRepo r = new cRuleWebApiReaderRepo();
+        r.Connect(Db.State());
+        cRuleWebApiReader q = new cRuleWebApiReader { RtId = "1", RuleName = "t_取员工信息", Op = "7", WebApiIdDest = 1, WebApiNameDest = api.Name };
+        q.FillMannerReq.Add(1, "staffNo", "本报表.Staff.StaffNo", CESEnum_BaseType.esBaseTypeString);
+        q.FillManner.Add(new ESRuleQry_FillItem { FldName = "StaffName", RtfIdDest = 2, Expr = "data.name" });
+        foreach (cRuleWebApiReader o in r.GetAll(new CESType_FilterRule { rtIds = "1", Names = q.RuleName })) r.Delete(o.RuleId);
+        Assert.True(r.Add(q), r.ErrDescription);
+        cRuleWebApiReader back = r.GetOne(q.RuleId);
+        Assert.Equal("本报表.Staff.StaffNo", back.FillMannerReq.ItemById(1).Expr);
+        Assert.Equal("data.name", back.FillManner[0].Expr);
+        Assert.Equal((int)KeepDB.Enum_RuleType.eRuleWebApiReader, back.RuleType);
+        Assert.True(r.Delete(q.RuleId));
+    }
+}
