@@ -121,4 +121,58 @@ Public Class RuleDesignTests
         Assert.Contains("t_低薪;", listed)
         Assert.Equal("王五;", shown)
     End Sub
+
+    Private Shared Sub Press(ByVal f As Form, ByVal name As String)
+        f.BeginInvoke(New Action(Sub() CType(P(f, name), Button).PerformClick()))
+    End Sub
+
+    ''' <summary>B11: a stored-procedure formula made in its dialogs: the procedure's parameters read from the database, one given a value; an empty name refused.</summary>
+    <Fact>
+    Public Sub ProcedureRuleIsMadeFromTheDatabasesParameters()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cRuleProceduresRepo
+        repo.Connect(g_newConnState)
+        For Each r In repo.GetList(New CESType_FilterRule With {.rtIds = "1", .Names = "t_人数"}) : repo.Delete(r.RuleId) : Next
+        Dim started = Now, state = 0, refused = False
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                     Exit Sub
+                                 End If
+                                 Dim fld = Open(Of frmDgn_RuleProcedure_Fld)(), dlg = Open(Of frmDgn_RuleProcedure)()
+                                 Dim err = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Visible AndAlso o IsNot dlg AndAlso o IsNot fld)
+                                 If err IsNot Nothing Then
+                                     refused = True : err.Close()
+                                 ElseIf fld IsNot Nothing AndAlso state = 0 Then
+                                     state = 1
+                                     CType(P(fld, "txtProcedureName"), Control).Text = "p_StaffCount"
+                                     Press(fld, "btnGetSqlObjectInfo")
+                                 ElseIf fld IsNot Nothing AndAlso state = 1 AndAlso CType(P(fld, "grdParam"), Ocx11.MyGrid).RowCount = 2 Then
+                                     state = 2
+                                     CType(P(fld, "grdParam"), Ocx11.MyGrid).Text(0, 6) = "8000"
+                                     Press(fld, "cmdOk")
+                                 ElseIf fld Is Nothing AndAlso dlg IsNot Nothing AndAlso state = 2 Then
+                                     state = 3
+                                     Press(dlg, "cmdOk")           ' no name: refused
+                                 ElseIf dlg IsNot Nothing AndAlso state = 3 AndAlso refused Then
+                                     state = 4
+                                     CType(P(dlg, "txtRuleName"), Control).Text = "t_人数"
+                                     CType(P(dlg, "_chkop_0"), CheckBox).Checked = True
+                                     Press(dlg, "cmdOk")
+                                 End If
+                             End Sub
+        tmr.Start()
+        Dim saved As cRuleBase = Nothing
+        Dim res = New frmDgn_RuleProcedure().ShowAndReturn("", KeepDB.Enum_RuleType.esDBProxy, "1", "员工登记", False, Nothing, False, saved)
+        tmr.Dispose()
+        Dim back = repo.GetList(New CESType_FilterRule With {.rtIds = "1", .Names = "t_人数"})
+        If back.Count > 0 Then repo.Delete(back(0).RuleId)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(DialogResult.OK, res)
+        Assert.True(refused)
+        Assert.Equal("p_StaffCount", back(0).SqlObjectInfo.Name)
+        Assert.Equal("8000", back(0).ParamSet(0).InputExpr)
+        Assert.True(back(0).ParamSet(1).IsOutput)
+    End Sub
 End Class
