@@ -381,7 +381,8 @@ public enum CESEnum_DsType
 {
     AppDb,//'"appDb"
     ForeignDB,// '"foreign"
-    Apphisdb// '"apphisdb"  20181007 增加
+    Apphisdb,// '"apphisdb"  20181007 增加
+    CES_DSTYPE_DBMS = 0 // a registered data source reached through its DBMS (ES_DataSource.DsType's default)
 }
 //. 数据源类型（数据源类型)
 
