@@ -66,6 +66,91 @@ Partial Public Class CMControl
         frm.Dispose()
     End Function
 
+    ''' <summary>Edits view id (0: a new one in classId); True when it was saved, with its name; deleted tells whether it was deleted (offered when canDelete).</summary>
+    Public Shared Function EditView(ByVal id As Integer, ByRef name As String, ByVal canDelete As Boolean, ByVal classId As Integer, ByRef deleted As Boolean) As Boolean
+        Dim frm As New frmDgn_View
+        EditView = frm.ShowAndReturn(id, name, canDelete, classId, deleted)
+        frm.Dispose()
+    End Function
+
+    ''' <summary>A view class: new under superId (classId 0) or the class classId; True with the saved id, parent and name.</summary>
+    Public Shared Function EditViewClass(ByRef superId As Integer, ByRef classId As Integer, ByRef className As String) As Boolean
+        Dim repo As New ESViewClassRepo
+        repo.Connect(g_newConnState)
+        Return EditBOClass(repo, ESClassType.ViewClass, superId, classId, className)
+    End Function
+
+    ''' <summary>Orders the view classes under superId.</summary>
+    Public Shared Function OrderViewClass(ByVal superId As Integer) As Boolean
+        Dim repo As New ESViewClassRepo
+        repo.Connect(g_newConnState)
+        Dim r As IcBOClassRepo = repo
+        Return New frmDgn_BOClassOrder().ShowAndReturn(r.GetOne(superId), r, ESClassType.ViewClass) = DialogResult.OK
+    End Function
+
+    ''' <summary>A standard class of kind stdType: new under superId (classId 0) or the class classId; True with the saved id, parent and name.</summary>
+    Public Shared Function EditStdClass(ByRef classId As Integer, ByRef superId As Integer, ByVal stdType As CESEnum_StdType, ByRef className As String) As Boolean
+        Dim repo As New ESStdClassRepo
+        repo.Connect(g_newConnState)
+        repo.StdType = stdType
+        Return EditBOClass(repo, ESClassType.TmpClass, superId, classId, className)
+    End Function
+
+    Private Shared Function EditBOClass(ByVal repo As IcBOClassRepo, ByVal classType As ESClassType, ByRef superId As Integer, ByRef classId As Integer, ByRef className As String) As Boolean
+        Dim c As cBOClass = If(classId = 0, cBOClassFactory.Create(classType), repo.GetOne(classId))
+        If c Is Nothing Then
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, "", True, 0)
+            Return False
+        End If
+        If classId = 0 Then c.SuperId = superId
+        If New frmDgn_cBOClass().ShowAndReturn(c, repo) <> DialogResult.OK Then Return False
+        classId = c.ClassId : superId = c.SuperId : className = c.ClassName
+        Return True
+    End Function
+
+    ''' <summary>Edits the data type name ("": a new one); True when it was saved.</summary>
+    Public Shared Function EditDataType(ByVal name As String) As Boolean
+        Dim frm As New frmDgn_DataType
+        EditDataType = (frm.ShowAndReturn(name) = DialogResult.OK)
+        frm.Dispose()
+    End Function
+
+    ''' <summary>Shows the rows of view name (frmRun_PopView).</summary>
+    Public Shared Sub PopView(ByVal name As String)
+        Dim frm As New frmRun_PopView
+        frm.ShowAndReturn(name)
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>Runs standard name as a filler meets it, its values in a picker; kind: the designer's node type
+    ''' less 6 (0 drop-down, 1 list, 2 tree).</summary>
+    Public Shared Sub PopStd(ByVal name As String, ByVal kind As Integer)
+        Dim repo As Object
+        Select Case kind
+            Case 0
+                repo = New ESStdDropdownRepo
+            Case 1
+                repo = New ESStdListRepo
+            Case 2
+                repo = New ESStdTreeRepo
+            Case Else
+                Exit Sub
+        End Select
+        repo.Connect(g_newConnState)
+        Dim std As Object = repo.GetOne(name)
+        Dim rs As CLDBCommon.IESRecordset = Nothing
+        If std IsNot Nothing Then rs = repo.Execute(std)
+        If rs Is Nothing Then
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, name, True, 0)
+            Exit Sub
+        End If
+        Dim selected As String = ""
+        Dim frm As New frmDgn_SelectObject
+        frm.Text = name
+        frm.ShowAndReturn(CLDBCommon.TransData.TransRs(rs), False, rs.fieldName(0), selected)
+        frm.Dispose()
+    End Sub
+
     Private Shared Function EditStd(ByVal frm As Object, ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
         isNew = (name = "")
         EditStd = (frm.ShowAndReturn(name, classId, False) = DialogResult.OK)

@@ -23,7 +23,7 @@ Public Class frmDgn_BOClassOrder
         ClassOrd
     End Enum
     Private Sub frmDgn_BOClassOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Template classes (0) and class types 1, 2 and 3 get a root entry with id 0.
+        ' Template classes (0) and class types 1 to 4 get a root entry with id 0.
         If m_iClassType = 1 Then
             Me.cboSuper.AddItem(0, "AutoCad Writer", True)
         ElseIf m_iClassType = 2 Then
@@ -32,6 +32,8 @@ Public Class frmDgn_BOClassOrder
             Me.cboSuper.AddItem(0, "SolidWorks Writer", True)
         ElseIf m_iClassType = ESClassType.TmpClass Then
             Me.cboSuper.AddItem(0, "功能模块", True)
+        ElseIf m_iClassType = ESClassType.ViewClass Then
+            Me.cboSuper.AddItem(0, "视图", True)
         End If
         m_oBOClasss = m_oBOClassRepo.GetAll(m_iClassType)
         Dim i As Integer

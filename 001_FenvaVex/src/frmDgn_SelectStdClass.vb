@@ -115,7 +115,7 @@ Partial Public Class frmDgn_SelectStdClass
 
             Dim mType As CESEnum_StdType
             mType = m_iStdType
-            If EditStdClass(Id, SuperId, mType, SuperName) Then
+            If CMControl.EditStdClass(Id, SuperId, mType, SuperName) Then
                 If SuperId = 0 Then
                     trv.AddNode("S" & Id, SuperName, "", "", "", False, True, False)
                 Else

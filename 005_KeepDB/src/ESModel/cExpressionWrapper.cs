@@ -10,6 +10,16 @@ namespace ESCore
     /// GetSysVar) and their check (Verify): quotes and brackets closed, functions known, system
     /// variables (written &lt;name&gt;) known.
     /// </summary>
+    /// <summary>The variable groups an expression's options offer.</summary>
+    public struct CESType_ExpOptionExists
+    {
+        public bool hasDT_SysVar_Rep;
+        public bool hasInputVar;
+        public bool hasSysVar_Rep;
+        public bool hasSysVar_User;
+        public bool hasSysVar_CurrentForm;
+    }
+
     public class cExpressionWrapper : BaseDBOperator
     {
         private static readonly string[][] s_Funcs =
@@ -26,6 +36,9 @@ namespace ESCore
             new[] { "{vUserPwd}", "登录密码" }, new[] { "{vDeptName}", "部门" }, new[] { "{vDate}", "当前日期" },
             new[] { "{vNow}", "当前时间" }, new[] { "{vTimeStamp}", "时间戳" },
         };
+
+        /// <summary>Which variable groups the options offer (the designers that pick fields turn them all off).</summary>
+        public CESType_ExpOptionExists expOptionExists;
 
         private string m_sRtId = "";
         private string m_sDts = "";
@@ -53,6 +66,21 @@ namespace ESCore
                 sb.Append("</category>");
             }
             return sb.Append("</functions></options>").ToString();
+        }
+
+        /// <summary>A data table's fields as options: &lt;type name="&amp;lt;dt&amp;gt;"&gt;&lt;fn syntax="dt.field"/&gt;...&lt;/type&gt;; "" and the error when the table is unknown.</summary>
+        public string GetOptions_DT(string dtName)
+        {
+            ESDBTableRepo repo = new ESDBTableRepo();
+            repo.dba = m_oDba;
+            ESDBTable t = repo.GetOne(dtName, true);
+            if (t == null) { SetErr(repo.ErrDescription, CESEnum_ErrType.Customed); return ""; }
+            System.Xml.XmlDocument doc = new System.Xml.XmlDocument();
+            System.Xml.XmlElement root = doc.CreateElement("type");
+            root.SetAttribute("name", "<" + t.Name + ">");
+            foreach (ESDBField f in t.Fields)
+                ((System.Xml.XmlElement)root.AppendChild(doc.CreateElement("fn"))).SetAttribute("syntax", t.Name + "." + f.Name);
+            return root.OuterXml;
         }
 
         /// <summary>The system variables: names (as written between &lt; &gt;) and their codes, each comma-joined in the same order.</summary>

@@ -9,7 +9,7 @@ public enum CESEnum_DesignTvType
 
 /// <summary>The kinds of class (cBOClass): template classes (ES_TmpClass) and the CAD writers' classes
 /// of ES_CaxWriterClass (1 AutoCAD, 2 Pro/Engineer, 3 SolidWorks, as frmDgn_BOClassOrder names them).</summary>
-public enum ESClassType { TmpClass = 0, CaxWriter = 1, CaxReader = 2, CaxCommon = 3 }
+public enum ESClassType { TmpClass = 0, CaxWriter = 1, CaxReader = 2, CaxCommon = 3, ViewClass = 4 }
 
 /// <summary>When an auto-id starts its numbers again.</summary>
 public enum CESEnum_IdReuse { emNoReuse = 0, emReuseAtAny, emReuseAtDay, emReuseAtMonth, emReuseAtYear }

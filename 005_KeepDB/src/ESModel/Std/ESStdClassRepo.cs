@@ -2,9 +2,55 @@ using System;
 using System.Collections.Generic;
 using CLDBCommon;
 
-/// <summary>The classes of standards (ES_StdClass): a tree by SuperId, ordered by SubOrder.</summary>
-public class ESStdClassRepo : ESRepoBase
+/// <summary>The classes of standards (ES_StdClass): a tree by SuperId, ordered by SubOrder; as
+/// IcBOClassRepo (the class dialogs) the classes of the kind StdType.</summary>
+public class ESStdClassRepo : ESListRepoBase, IcBOClassRepo
 {
+    public CESEnum_StdType StdType;
+
+    cBOClasss IcBOClassRepo.GetAll(int classType)
+    {
+        ESStdClass all = GetAll(StdType);
+        if (all == null) return null;
+        cBOClasss l = new cBOClasss();
+        foreach (ESStdClassItem c in all)
+            l.Add(new cBOClass { ClassId = c.Id, ClassName = c.Name, SuperId = c.SuperId, OrdNum = c.SubOrder, ClassFullName = c.FullName.Replace(",", "\\") });
+        return l;
+    }
+
+    cBOClass IcBOClassRepo.GetOne(int classId)
+    {
+        cBOClasss all = classId == 0 ? null : ((IcBOClassRepo)this).GetAll(0);
+        return all == null || !all.ContainsId(classId) ? null : all.ItemById(classId);
+    }
+
+    /// <summary>Adds (ClassId 0, last of its siblings) or renames/moves a class of the kind StdType; a sibling's name is refused.</summary>
+    bool IcBOClassRepo.Save(cBOClass c)
+    {
+        try
+        {
+            if (Convert.ToInt32(_Scalar("select count(*) from ES_StdClass where SuperId=? and Name=? and ClassId<>? and StdType=?", ESUserRepo.Pars("SuperId", ESDataTypes.ESDtInt4, c.SuperId,
+                "Name", ESDataTypes.ESDtString, c.ClassName, "ClassId", ESDataTypes.ESDtInt4, c.ClassId, "StdType", ESDataTypes.ESDtInt4, (int)StdType))) > 0)
+            { SetErr("分类名称 " + c.ClassName + " 已存在", CESEnum_ErrType.Customed); return false; }
+            if (c.ClassId != 0)
+                return _Exec("update ES_StdClass set Name=?,SuperId=? where ClassId=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, c.ClassName, "SuperId", ESDataTypes.ESDtInt4, c.SuperId, "ClassId", ESDataTypes.ESDtInt4, c.ClassId));
+            c.ClassId = Convert.ToInt32(_Scalar("select coalesce(max(ClassId),0)+1 from ES_StdClass", null));
+            c.OrdNum = Convert.ToInt32(_Scalar("select coalesce(max(SubOrder),0)+1 from ES_StdClass where SuperId=?", ESUserRepo.Pars("SuperId", ESDataTypes.ESDtInt4, c.SuperId)));
+            return _Exec("insert into ES_StdClass (ClassId,Name,SuperId,StdType,SubOrder) values (?,?,?,?,?)", ESUserRepo.Pars("ClassId", ESDataTypes.ESDtInt4, c.ClassId, "Name", ESDataTypes.ESDtString, c.ClassName,
+                "SuperId", ESDataTypes.ESDtInt4, c.SuperId, "StdType", ESDataTypes.ESDtInt4, (int)StdType, "SubOrder", ESDataTypes.ESDtInt4, c.OrdNum));
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    bool IcBOClassRepo.Delete(int classId) { return DeleteItem(classId); }
+
+    bool IcBOClassRepo.UpdateSubOrder(int superId, cBOClasss classes)
+    {
+        List<string> ids = new List<string>();
+        foreach (cBOClass c in classes) ids.Add(c.ClassId.ToString());
+        return UpdateSubOrder(superId, string.Join(",", ids), StdType);
+    }
+
     /// <summary>The classes of this kind (Unknown: every kind) with their Path and FullName; Nothing and the error on failure.</summary>
     public ESStdClass GetAll(CESEnum_StdType stdType = CESEnum_StdType.Unknown)
     {

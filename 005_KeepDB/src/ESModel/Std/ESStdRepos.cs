@@ -202,8 +202,50 @@ public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns>
         return rs;
     }
 }
-public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists> { }
-public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees> { }
+public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists>
+{
+    /// <summary>The rows of the list's data table, its fields (Def) under their display names; Nothing and the error on failure.</summary>
+    public IESRecordset Execute(ESStdList list)
+    {
+        try
+        {
+            List<string> cols = new List<string>();
+            for (int i = 0; i < list.CountListFld; i++)
+                cols.Add("[" + _Scalar1("select RealName from ES_DtFld where FldId=?", ESUserRepo.Pars("FldId", ESDataTypes.ESDtInt4, list.ListFld(i).FldId)) + "] as [" + list.ListFld(i).DispName + "]");
+            object real = _Scalar1("select RealName from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, list.DtName));
+            if (real == null || cols.Count == 0) { SetErr("列表的数据表或字段不存在: " + list.DtName, CESEnum_ErrType.Customed); return null; }
+            return m_oDba.ExecQuery("select " + string.Join(",", cols) + " from [" + real + "]", null);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
+    private object _Scalar1(string sql, cESParams ps)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery(sql, ps)) return rs.eof ? null : rs.get_fields(0);
+    }
+}
+
+public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees>
+{
+    /// <summary>The tree's nodes (Def's lines, a level deeper by each leading tab), one a row in the column Item as
+    /// its path from the top, joined by SplitChar.</summary>
+    public IESRecordset Execute(ESStdTree tree)
+    {
+        IESRecordset rs = new IESRecordset();
+        rs.AddField("Item", ESDataTypes.ESDtString);
+        List<string> path = new List<string>();
+        foreach (string line in (tree.Def ?? "").Replace("\r", "").Split('\n'))
+        {
+            if (line.Trim() == "") continue;
+            int level = line.Length - line.TrimStart('\t').Length;
+            if (level > path.Count) level = path.Count;
+            path.RemoveRange(level, path.Count - level);
+            path.Add(line.Trim());
+            rs.AddRow(new object[] { string.Join(tree.SplitChar, path) });
+        }
+        return rs;
+    }
+}
 public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes> { }
 
 public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>

@@ -1,3 +1,4 @@
+using System.Linq;
 using System;
 using CLDBCommon;
 
@@ -38,8 +39,28 @@ public class ESDataDomains : ESKeyedList<ESDataDomain>
 }
 
 /// <summary>The data types (ES_DataDomain) and where fields use them (ES_DtFld.InnerType).</summary>
-public class ESDataDomainRepo : ESRepoBase
+public class ESDataDomainRepo : ESListRepoBase
 {
+    /// <summary>Adds d (oldName "") or changes the data type oldName to d; a name another data type holds is refused.</summary>
+    public bool Save(ESDataDomain d, string oldName, string userName)
+    {
+        try
+        {
+            if (Convert.ToInt32(_Scalar("select count(*) from ES_DataDomain where DdName=? and DdName<>?", ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, d.Name, "Old", ESDataTypes.ESDtString, oldName ?? ""))) > 0)
+            { SetErr("数据类型 " + d.Name + " 已存在", CESEnum_ErrType.Customed); return false; }
+            if (!string.IsNullOrEmpty(oldName)) d.Id = Convert.ToInt32(_Scalar("select DdId from ES_DataDomain where DdName=?", ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, oldName)));
+            else d.Id = Convert.ToInt32(_Scalar("select coalesce(max(DdId),0)+1 from ES_DataDomain", null));
+            object[] a = { "DdName", ESDataTypes.ESDtString, d.Name, "BaseType", ESDataTypes.ESDtInt4, (int)d.BaseType, "InnerType", ESDataTypes.ESDtString, d.InnerType,
+                "DataLen", ESDataTypes.ESDtInt4, d.DataLen, "DataDec", ESDataTypes.ESDtInt4, d.DataDec, "TimeFmt", ESDataTypes.ESDtString, d.TimeFmt, "MatchPattern", ESDataTypes.ESDtString, d.MatchPattern,
+                "UpdUName", ESDataTypes.ESDtString, userName, "DdId", ESDataTypes.ESDtInt4, d.Id, "CreUName", ESDataTypes.ESDtString, userName };
+            if (!string.IsNullOrEmpty(oldName))
+                return _Exec("update ES_DataDomain set DdName=?,BaseType=?,InnerType=?,DataLen=?,DataDec=?,TimeFmt=?,MatchPattern=?,UpdUName=?,UpdTime=now() where DdId=?", ESUserRepo.Pars(a.Take(a.Length - 3).ToArray()));
+            return _Exec("insert into ES_DataDomain (DdName,BaseType,InnerType,DataLen,DataDec,TimeFmt,MatchPattern,UpdUName,DdId,CreUName,UpdTime) values (?,?,?,?,?,?,?,?,?,?,now())",
+                ESUserRepo.Pars(a));
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
     /// <summary>The data types, those whose name contains nameLike when given, in id order.</summary>
     public ESDataDomains GetAll(string nameLike)
     {

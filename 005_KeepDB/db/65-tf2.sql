@@ -1,0 +1,19 @@
+-- Area F (tables designer, phase 3): a view's fields (ESDBViewRepo.Save/GetOne); the database view
+-- ES_View.Name is made from them: select Expr as RealName, ... from the view's BaseTables.
+
+use ESApp;
+
+create table if not exists ES_ViewFld (
+  ViewId int not null,
+  No int not null default 0,
+  FldName nvarchar(100) not null,
+  RealName nvarchar(128) not null default '',
+  BaseType int not null default 2,
+  Expr nvarchar(1000) not null default '',
+  primary key (ViewId, No)
+);
+
+-- the seed view v_Staff of 58-dg.sql gets its fields and its database view
+insert ignore into ES_ViewFld (ViewId, No, FldName, RealName, BaseType, Expr) values
+  (1, 0, 'StaffNo', '[StaffNo]', 2, 'Staff.StaffNo'), (1, 1, 'StaffName', '[StaffName]', 2, 'Staff.StaffName');
+create or replace view v_Staff as select Staff.StaffNo as StaffNo, Staff.StaffName as StaffName from Staff Staff;
