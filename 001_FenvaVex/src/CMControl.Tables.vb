@@ -66,6 +66,13 @@ Partial Public Class CMControl
         frm.Dispose()
     End Function
 
+    ''' <summary>Registers table tabName (schem, tabType) of external source dsName (database db) as an ES table; True with its name and id.</summary>
+    Public Shared Function RegTable(ByVal db As String, ByVal dbmsType As Integer, ByVal dsName As String, ByVal tabName As String, ByVal schem As String, ByVal tabType As String, ByRef dispName As String, ByRef tabId As Integer) As Boolean
+        Dim frm As New frmAdm_RegFdsTable
+        RegTable = (frm.ShowAndReturn(db, dbmsType, dsName, tabName, schem, tabType, dispName, tabId) = DialogResult.OK)
+        frm.Dispose()
+    End Function
+
     ''' <summary>Edits view id (0: a new one in classId); True when it was saved, with its name; deleted tells whether it was deleted (offered when canDelete).</summary>
     Public Shared Function EditView(ByVal id As Integer, ByRef name As String, ByVal canDelete As Boolean, ByVal classId As Integer, ByRef deleted As Boolean) As Boolean
         Dim frm As New frmDgn_View

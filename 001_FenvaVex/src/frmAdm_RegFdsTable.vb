@@ -415,7 +415,7 @@ LocalErr:
 		
 		ds = oFds.GetOne(m_sDsName)
         If ds Is Nothing Then
-            Err.Raise(ds.ErrNumber, , ds.ErrDescription)
+            Err.Raise(oFds.ErrNumber, , oFds.ErrDescription)
         End If
         m_iDsId = ds.Id
         
@@ -443,7 +443,7 @@ LocalErr:
 				
                 ' -(nullable = False) is 1 for a non-nullable column, so CBool gives True and the
                 ' Must cell starts checked.
-                grdFld.SetRow(r, col.columnName, col.mapType, CBool(-(col.nullable = False)), col.columnName, " ", " ", CInt(col.baseType), "", col.Length)
+                grdFld.SetRow(r, col.columnName, col.mapType, CBool(-(col.nullable = False)), col.columnName, " ", " ", CInt(col.baseType), CInt(col.dataType), col.Length)
 			Next 
 		End If
 		

@@ -265,7 +265,9 @@ public enum CESEnum_BaseType
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
     // the field pickers' name for numbers
-    BT_Num = esBaseTypeNum
+    BT_Num = esBaseTypeNum,
+    // the registered-table dialog's names: a picture, an attached file, plain and long text
+    PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -381,7 +383,9 @@ public enum CESEnum_DsType
 {
     AppDb,//'"appDb"
     ForeignDB,// '"foreign"
-    Apphisdb// '"apphisdb"  20181007 增加
+    Apphisdb,// '"apphisdb"  20181007 增加
+    // the registered-table dialog's name for a database source (frmSys_ds keeps its sources as 0)
+    ESDataSource = AppDb
 }
 //. 数据源类型（数据源类型)
 

@@ -17,3 +17,6 @@ create table if not exists ES_ViewFld (
 insert ignore into ES_ViewFld (ViewId, No, FldName, RealName, BaseType, Expr) values
   (1, 0, 'StaffNo', '[StaffNo]', 2, 'Staff.StaffNo'), (1, 1, 'StaffName', '[StaffName]', 2, 'Staff.StaffName');
 create or replace view v_Staff as select Staff.StaffNo as StaffNo, Staff.StaffName as StaffName from Staff Staff;
+
+-- a picture field's file type (jpg, png ...), as the registered-table dialog keeps it
+alter table ES_DtFld modify PicType nvarchar(10) not null default '';

@@ -53,7 +53,8 @@ public class ESDBField
     public bool NotNull;
     public bool IsVirtual;
     public string Expr = "";
-    public int PicType;
+    /// <summary>A picture field's file type (jpg, png ...).</summary>
+    public string PicType = "";
 }
 
 /// <summary>A table's fields, by index or by field name.</summary>

@@ -27,7 +27,7 @@ public class cESDataSources : ESKeyedList<cESDataSource>
 }
 
 /// <summary>The external data sources (ES_DataSource); their tables are ES_Dt rows with their DsId.</summary>
-public class ESDataSourceRepo : ESRepoBase
+public partial class ESDataSourceRepo : ESRepoBase
 {
     private const string cstCols = "DsId as Id,DsName as Name,DsType,DbmsType,Server,Port,Db,Uid,Pwd,SqlHomeInst";
 
