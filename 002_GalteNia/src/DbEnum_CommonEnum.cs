@@ -265,7 +265,9 @@ public enum CESEnum_BaseType
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
     // the field pickers' name for numbers
-    BT_Num = esBaseTypeNum
+    BT_Num = esBaseTypeNum,
+    // the registered-table dialog's names: a picture, an attached file, plain and long text
+    PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -382,7 +384,8 @@ public enum CESEnum_DsType
     AppDb,//'"appDb"
     ForeignDB,// '"foreign"
     Apphisdb,// '"apphisdb"  20181007 增加
-    CES_DSTYPE_DBMS = 0 // a registered data source reached through its DBMS (ES_DataSource.DsType's default)
+    // the registered-table dialog's and the designer's names for a database source (frmSys_ds keeps its sources as 0)
+    ESDataSource = AppDb, CES_DSTYPE_DBMS = AppDb
 }
 //. 数据源类型（数据源类型)
 
