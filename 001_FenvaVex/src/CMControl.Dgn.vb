@@ -76,5 +76,33 @@ Partial Public Class CMControl
     Public Shared Function EditTmpNotice(ByVal rtId As String, ByVal rtName As String) As Boolean
         Return New frmDgn_TmpNotice().ShowAndReturn(rtId, rtName) = DialogResult.OK
     End Function
+
+    ''' <summary>A copy of template rtId under a name the user gives; True with its id in newRtId.</summary>
+    Public Shared Function TmpSaveAs(ByVal rtId As String, ByRef newRtId As String) As Boolean
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState)
+        Dim t As cTmp = repo.GetOne(rtId, CESEnum_KeyName.esByRt, False)
+        If t Is Nothing Then
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, "")
+            Return False
+        End If
+        Dim name As String = t.Name
+        Do
+            If New FrmPubInput().ShowAndReturn("新模板名称", "模板另存为 - " & t.Name, name) <> DialogResult.OK Then Return False
+            name = name.Trim
+            If name = "" Then
+                ErrorControl.EchoError(-1, LoadResString("R36708", "模板名称不能为空"), t.Name)
+            ElseIf repo.SaveAs(rtId, name, newRtId) Then
+                Return True
+            Else
+                ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, t.Name)
+            End If
+        Loop
+    End Function
+
+    ''' <summary>The name and number of a query's copy, as the user gives them (frmDgn_QryNewName).</summary>
+    Public Shared Function QrySaveAs(ByRef newQryName As String, ByRef newQryNo As String) As Boolean
+        Return New frmDgn_QryNewName().ShowAndReturn(newQryName, newQryNo) = DialogResult.OK
+    End Function
 End Class
 End Namespace

@@ -2,8 +2,7 @@ Namespace FenvaVex
 ''' <summary>
 ''' The workbench's navigation map: the map MapId (designed in the designer's map list) shown in
 ''' place of the grid; double-clicking one of its items raises EventDoubleClick with the item's
-''' kind, object and item id. Its items come from the designer's map model (cESMap, area T); until
-''' that is in the build, LoadMap shows the map's title only.
+''' kind (Tmp, Qry, Map), object and item id. Its items are the boxes the designer gave the map (frmDgn_Map).
 ''' </summary>
 Public Class Uo_Map
     Inherits UserControl
@@ -22,7 +21,16 @@ Public Class Uo_Map
 
     Public Sub LoadMap()
         lv.Items.Clear()
-        lv.Items.Add(New ListViewItem(CStr(MapId)) With {.Tag = "Map|" & MapId & "|0"})
+        Dim repo As New cESMapRepo
+        repo.Connect(g_newConnState)
+        Dim map As cESMap = repo.GetOne(MapId)
+        If map Is Nothing Then
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, "")
+            Exit Sub
+        End If
+        For Each i As cESMapItem In map.Items
+            lv.Items.Add(New ListViewItem(i.Text) With {.Tag = i.ToType & "|" & i.ObjId & "|" & i.ItemId})
+        Next
     End Sub
 
     Private Sub lv_DoubleClick(sender As Object, e As EventArgs) Handles lv.DoubleClick

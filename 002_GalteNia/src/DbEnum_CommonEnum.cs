@@ -264,6 +264,8 @@ public enum CESEnum_BaseType
     tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink, File = esBaseTypeLink,
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
+    // the dynamic banner's names for the fields a banner may filter by
+    ESBaseString = esBaseTypeString, ESBaseDate = esBaseTypeDate, ESBaseInteger = esBaseTypeNum,
     // the field pickers' name for numbers
     BT_Num = esBaseTypeNum,
     // the registered-table dialog's names: a picture, an attached file, plain and long text

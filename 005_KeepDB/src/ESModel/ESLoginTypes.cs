@@ -320,7 +320,7 @@ public class cESImSetting
 /// <summary>
 /// One tab of the main window (栏目).
 /// </summary>
-public class cESBanner
+public partial class cESBanner
 {
     public int BannerId;
     public string BannerName = "";

@@ -160,7 +160,7 @@ public class ESGridLayout : ESRepoBase
 /// <summary>
 /// The main window's tabs (ES_Banner).
 /// </summary>
-public class cESBannerRepo : ESRepoBase
+public partial class cESBannerRepo : ESListRepoBase
 {
     /// <summary>
     /// The banners in order: builtIn 0 only the user-defined ones, else all; with a userId, without
@@ -178,7 +178,9 @@ public class cESBannerRepo : ESRepoBase
                 hidden = users.GetHiddenBanners(userId);
             }
             cESBanners l = new cESBanners();
-            using (IESRecordset rs = m_oDba.ExecQuery("select BannerId,BannerName,BuiltIn,BuiltInId,IsDynamic from ES_Banner" + (builtIn == 0 ? " where BuiltIn=0" : "") + " order by OrdNum,BannerId"))
+            // with a userId, a banner of the user's own shows to its maker and to those it lets use it (ES_BOAci)
+            string mine = userId > 0 ? " and (BuiltIn=1 or exists (select 1 from ES_Obj o where o.ObjId=BannerId and o.ObjType=8 and o.CreUid=?) or exists (select 1 from ES_BOAci a where a.ObjId=BannerId and a.R=1 and a.UserId in (0,?)))" : "";
+            using (IESRecordset rs = m_oDba.ExecQuery("select BannerId,BannerName,BuiltIn,BuiltInId,IsDynamic from ES_Banner where 1=1" + (builtIn == 0 ? " and BuiltIn=0" : "") + mine + " order by OrdNum,BannerId", ESUserRepo.Pars("CreUid", ESDataTypes.ESDtInt4, userId, "UserId", ESDataTypes.ESDtInt4, userId)))
             {
                 for (; !rs.eof; rs.MoveNext())
                 {
@@ -207,6 +209,7 @@ public class cESBannerRepo : ESRepoBase
     /// <summary>Deletes the banner bannerId.</summary>
     public bool Delete(int bannerId)
     {
-        return _Exec("delete from ES_Banner where BannerId=?", ESUserRepo.Pars("BannerId", ESDataTypes.ESDtInt4, bannerId));
+        cESParams p = ESUserRepo.Pars("BannerId", ESDataTypes.ESDtInt4, bannerId);
+        return _Exec("delete from ES_BannerItem where BannerId=?", p) && _Exec("delete from ES_Obj where ObjType=8 and ObjId=?", p) && _Exec("delete from ES_Banner where BannerId=?", p);
     }
 }

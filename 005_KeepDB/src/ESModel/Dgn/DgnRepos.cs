@@ -202,7 +202,7 @@ public class ESViewClassRepo : ESListRepoBase, IcBOClassRepo
 }
 
 /// <summary>A navigation map (ES_Obj type 5 with its drawing in ES_Map).</summary>
-public class cESMap
+public partial class cESMap
 {
     public int MapId;
     public string MapName = "";
@@ -212,7 +212,7 @@ public class cESMap
     public string ErrDescription = "";
 }
 
-public class cESMapRepo : ESListRepoBase
+public partial class cESMapRepo : ESListRepoBase
 {
     public cESMap GetOne(int mapId)
     {
@@ -231,6 +231,7 @@ public class cESMapRepo : ESListRepoBase
 public class cESBannerItem
 {
     public int ObjId;
+    public string ObjName = "";
     public string FilterFldId = "";
     public string FilterFldName = "";
 }

@@ -105,6 +105,25 @@ public class cBORepo : ESListRepoBase
         return true;
     }
 
+    /// <summary>The users who may use design object objId (a map, a banner): "id,id", 0 everyone (ES_BOAci rows with R).</summary>
+    public string GetReaders(int objId)
+    {
+        cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId);
+        System.Collections.Generic.List<string> l = new System.Collections.Generic.List<string>();
+        using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_BOAci where ObjId=? and R=1 and RoleId=0 order by UserId", p))
+            for (; !rs.eof; rs.MoveNext()) l.Add(rs.get_fieldsText(0));
+        return string.Join(",", l.ToArray());
+    }
+
+    /// <summary>Lets the users userIds ("id,id", 0 everyone) and no others use design object objId.</summary>
+    public bool SetReaders(int objId, string userIds)
+    {
+        if (!_Exec("delete from ES_BOAci where ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId))) return false;
+        foreach (string u in (userIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            if (!_Exec("insert into ES_BOAci (ObjId,UserId,R) values (?,?,1)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId, "UserId", ESDataTypes.ESDtInt4, int.Parse(u)))) return false;
+        return true;
+    }
+
     internal static string InList(string items, cESParams ps, ESDataTypes t)
     {
         string[] a = items.Split(',');

@@ -67,6 +67,12 @@ public class ESRtTableRepo : ESRepoBase
     }
 
     /// <summary>The tables on every template, for the designer's pickers.</summary>
+    /// <summary>The tables as the filter names them (the dynamic banner's form of the call).</summary>
+    public ESRtTables GetAll(CESType_FilterRtTable filter, bool withFlds, bool other, bool other2, bool other3)
+    {
+        return GetAll(filter, withFlds, other);
+    }
+
     public ESRtTables GetAllForDesigner(int userId, bool createdOnly, bool withFlds)
     {
         return GetAll(new CESType_FilterRtTable { CreatedOnly = createdOnly }, withFlds);
