@@ -66,6 +66,13 @@ Partial Public Class CMControl
         frm.Dispose()
     End Function
 
+    ''' <summary>The tables and fields of template rtId (frmDgn_Tables).</summary>
+    Public Shared Sub ShowTables(ByVal rtId As String)
+        Dim frm As New frmDgn_Tables
+        frm.ShowAndReturn(rtId, "", False)
+        frm.Dispose()
+    End Sub
+
     ''' <summary>Registers table tabName (schem, tabType) of external source dsName (database db) as an ES table; True with its name and id.</summary>
     Public Shared Function RegTable(ByVal db As String, ByVal dbmsType As Integer, ByVal dsName As String, ByVal tabName As String, ByVal schem As String, ByVal tabType As String, ByRef dispName As String, ByRef tabId As Integer) As Boolean
         Dim frm As New frmAdm_RegFdsTable

@@ -92,13 +92,13 @@ Partial Friend Class frmDgn_Tables
         End Try
     End Sub
 
-    Private Sub CheckChanged(ByVal focusTabChanged As Boolean, ByRef bResetTab As Boolean)
+    Private Sub CheckChanged(ByVal focusTabChanged As Boolean, Optional ByRef bResetTab As Boolean = True)
         Dim sMsg As String
 
         If Not m_bChangedOnTab Then Exit Sub
 
         sMsg = LoadResString("R35951", "修改了 @ ,要保存吗?")
-        If MsgBox(GetErrMsg(sMsg, GetChgedTypeName()), MsgBoxStyle.YesNo, LoadResString("R14")).Equals(MsgBoxResult.Yes) Then
+        If MsgBox(ErrorControl.GetErrMsg(sMsg, GetChgedTypeName()), MsgBoxStyle.YesNo, LoadResString("R14")).Equals(MsgBoxResult.Yes) Then
             SaveChgOnTabs()
         Else
             ' A declined save resets the tab only if the caller asked for it. It also has to be
@@ -167,7 +167,7 @@ Partial Friend Class frmDgn_Tables
             ' column marks only on column marks.
             If oFld.IsMerge AndAlso oFld.MergeDependFld <> 0 Then
                 If oFld.Id = oFld.MergeDependFld Then
-                    EchoMsg(GetErrMsg(LoadResString("R21310", "字段 @ 之间存在循环依赖关系"), oFld.Name))
+                    EchoMsg(ErrorControl.GetErrMsg(LoadResString("R21310", "字段 @ 之间存在循环依赖关系"), oFld.Name))
                     Return False
                 End If
                 If m_oTab.Style = CESEnum_TabStyle.EXTAB_STYLE_MAP Then
@@ -175,7 +175,7 @@ Partial Friend Class frmDgn_Tables
                     ' as "F12".
                     oFld2 = m_oTab.Fields.Item("F" & oFld.MergeDependFld)
                     If oFld.HeadMark <> oFld2.HeadMark Then
-                        EchoMsg(GetErrMsg(LoadResString("R21313", "字段 @ 依赖错误。行标字段只能依赖行标字段，列标字段只能依赖列标字段。"), oFld.Name))
+                        EchoMsg(ErrorControl.GetErrMsg(LoadResString("R21313", "字段 @ 依赖错误。行标字段只能依赖行标字段，列标字段只能依赖列标字段。"), oFld.Name))
                         Return False
                     End If
                 End If

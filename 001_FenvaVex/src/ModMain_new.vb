@@ -180,7 +180,6 @@ hnd:
     End Function
 
 
-#If FLD_FORMS Then ' frmDgn_FldHpl and frmDgn_FldStds (area F) are out of the build; drop this #If when they come in.
     ''' <summary>
     ''' 参考信息
     ''' </summary>
@@ -203,7 +202,6 @@ hnd:
         frm = Nothing
     End Function
 
-#End If
 #End Region
 End Module
 End Namespace

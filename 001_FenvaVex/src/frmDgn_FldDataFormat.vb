@@ -283,10 +283,10 @@ errProc:
 
         ' This is only the default, chosen by base type: right for numeric, centre for date-time
         ' and counter, left otherwise. A saved level overrides it in InitFromData.
-        If m_oRf.BaseType = ESCore.CESEnum_BaseType.CESBT_Numeric Then
+        If m_oRf.BaseType = CESEnum_BaseType.CESBT_Numeric Then
             cboAlign.SelectedIndex = 2
-        ElseIf m_oRf.BaseType = ESCore.CESEnum_BaseType.CESBT_DateTime Or _
-            m_oRf.BaseType = ESCore.CESEnum_BaseType.CESBT_Counter Then
+        ElseIf m_oRf.BaseType = CESEnum_BaseType.CESBT_DateTime Or _
+            m_oRf.BaseType = CESEnum_BaseType.CESBT_Counter Then
 
             cboAlign.SelectedIndex = 1
         Else

@@ -42,7 +42,7 @@ Partial Friend Class frmDgn_FldStds
                 If (m_iStdType = CESEnum_StdType.AutoID) Then
                     ' Switch returns the value paired with the first checked option, and Nothing
                     ' if none is checked.
-                    .AutoIdGen = Switch(_optAutoIdGen_0.Checked, CesEnum_AutoIdGen.IdGenMercury, _
+                    .AutoIdGen = Microsoft.VisualBasic.Interaction.Switch(_optAutoIdGen_0.Checked, CesEnum_AutoIdGen.IdGenMercury, _
                         _optAutoIdGen_1.Checked, CesEnum_AutoIdGen.IdGenCalcMax, _
                         _optAutoIdGen_2.Checked, CesEnum_AutoIdGen.IdGenExp)
                     .NoBindNoId = chkNoBindNoId.Checked

@@ -104,7 +104,7 @@ Partial Friend Class frmDgn_FldStds
                         sRtnValue += "0->" + grdList.Text(i, 4)
                     ElseIf m_oRt.Fields.Item(i).BaseType = CESEnum_BaseType.Numeric AndAlso oStdList.ListFld(grdList.Text(i, 1)).BaseType <> CESEnum_BaseType.Numeric Then
                         Dim sType As String = LoadResString(29456, "@ 只能与数据类型为数字的字段绑定")
-                        EchoMsg(GetErrMsg(sType, m_oRt.Fields.Item(i).Name), Me.Text)
+                        EchoMsg(ErrorControl.GetErrMsg(sType, m_oRt.Fields.Item(i).Name), Me.Text)
                         sRtnValue += "0->" + grdList.Text(i, 4)
                     Else
                         If Len(sRtnValue) > 0 Then sRtnValue += ","

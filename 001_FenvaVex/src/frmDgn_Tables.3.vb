@@ -479,7 +479,7 @@ ErrHandler:
                 If CheckDtExists(sName) Then
                     grdTable.CurrentCell = grdTable.Rows(i).Cells(1)
                     grdTable.Focus()
-                    Err.Raise(-1, , GetErrMsg(ResourceControl.LoadResString("R27219"), i, sName))
+                    Err.Raise(-1, , ErrorControl.GetErrMsg(ResourceControl.LoadResString("R27219"), i, sName))
                 End If
                 AppItemToList(rt.Id, sTabIds)
                 AppItemToList(rt.DtId, sDtIds)
@@ -693,7 +693,7 @@ ErrHandler:
         If Len(sTabName) > iWidth Then
             sTabName = Strings.Left(sTabName, iWidth) & "..."
         End If
-        Return GetErrMsg(ResourceControl.LoadResString("R35959", "@ 的字段定义："), sTabName) '@ 的字段定义：
+        Return ErrorControl.GetErrMsg(ResourceControl.LoadResString("R35959", "@ 的字段定义："), sTabName) '@ 的字段定义：
     End Function
 End Class
 End Namespace

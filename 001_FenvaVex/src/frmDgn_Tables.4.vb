@@ -269,7 +269,7 @@ Partial Friend Class frmDgn_Tables
         fld = m_oTab.Fields.Item(fldName)
         ' Raises instead of opening the dialog for a field this table does not have.
         If fld Is Nothing Then
-            Err.Raise(-1, , GetErrMsg("R35974", fldName))
+            Err.Raise(-1, , ErrorControl.GetErrMsg("R35974", fldName))
         End If
 
         f = New frmDgn_FldProp()

@@ -267,7 +267,10 @@ public enum CESEnum_BaseType
     // the field pickers' name for numbers
     BT_Num = esBaseTypeNum,
     // the registered-table dialog's names: a picture, an attached file, plain and long text
-    PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText
+    PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText,
+    // the field standard and format dialogs' names; counters, yes/no, diagrams and lists are kinds no data type here has
+    BaseType_Oline = esBaseTypePic, PicFile = esBaseTypePic, Numeric = esBaseTypeNum, CESBT_Numeric = esBaseTypeNum, Date = esBaseTypeDate,
+    CESBT_DateTime = esBaseTypeDate, MultiOption = esBaseTypeString, CESBT_Counter = 4, CESBT_Boolean = 5, esBaseTypeDiagram = 9, CESEnum_BaseType_List = 10
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -472,14 +475,19 @@ public enum CESEnum_IdPartType
     sysVar = 2, //系统变量
     dateVar = 3, //日期控件等
     Num = 4, //数字序列
-    thisCaseVar=5 //本表字段
+    thisCaseVar=5, //本表字段
+    // the field standard dialog's names
+    CESEnum_IdPartType_FixedText = FixText, CESEnum_IdPartType_SystemVariable = sysVar, CESEnum_IdPartType_DateVariable = dateVar,
+    CESEnum_IdPartType_SequentialNo = Num, CESEnum_IdPartType_FldValue = thisCaseVar
 }
 
 public enum CESEnum_IdSysVar
 {
     DeptNo = 1, deptName = 2, DeptDispName = 3, DeptFullName = 4,
     OrgNo = 5, OrgName = 6, OrgDispName = 7, OrgFullName = 8,
-    userName = 9, userLogin = 10
+    userName = 9, userLogin = 10,
+    /// <summary>The last of the organisation variables (the field standard dialog numbers their texts from it).</summary>
+    CESEnum_IdSysVar_Year = OrgFullName
 }
 
 
@@ -663,7 +671,8 @@ public enum CESEnum_JoinType
     {
         other=0,//其它方式
         address=1,//地址
-        location=2//定位字符
+        location=2,//定位字符
+        esLoctypeNone = other
     }
 
 // 工作单图片的用途

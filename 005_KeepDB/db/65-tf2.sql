@@ -20,3 +20,20 @@ create or replace view v_Staff as select Staff.StaffNo as StaffNo, Staff.StaffNa
 
 -- a picture field's file type (jpg, png ...), as the registered-table dialog keeps it
 alter table ES_DtFld modify PicType nvarchar(10) not null default '';
+
+-- a data type that holds a 2-D bar code
+alter table ES_DataDomain add column if not exists Is2dBarcode tinyint not null default 0;
+
+-- a placed field (frmDgn_Tables, frmDgn_FldStds, frmDgn_FldHpl): the field it merges with by id, its standards
+-- (JSON, ESRtFldStds), the parts of its standard that fields fill (JSON), its hyperlink (LinkType: Enum_LinkType,
+-- Links: JSON, ESRtFldLinks) and what the form does with it (not editable, not cleared, kept as text, by fingerprint)
+update ES_Rtf set MergeDependFld = '0' where MergeDependFld = '';
+alter table ES_Rtf modify MergeDependFld int not null default 0;
+alter table ES_Rtf add column if not exists Stds text null;
+alter table ES_Rtf add column if not exists Binds text null;
+alter table ES_Rtf add column if not exists LinkType int not null default 0;
+alter table ES_Rtf add column if not exists Links text null;
+alter table ES_Rtf add column if not exists NoEdit tinyint not null default 0;
+alter table ES_Rtf add column if not exists NoClear tinyint not null default 0;
+alter table ES_Rtf add column if not exists Special tinyint not null default 0;
+alter table ES_Rtf add column if not exists InputFinger tinyint not null default 0;

@@ -18,10 +18,11 @@ public class DmRepository : ESRepoBase
     }
 }
 
-/// <summary>Where a field's value links to for one query value: a record of template LinkRtId, opened as the settings say.</summary>
+/// <summary>Where a field's value links to for one query value: a record of template LinkRtId, opened as the settings say;
+/// or (a field's hyperlink, frmDgn_FldHpl) the URL or program LinkToUrl, or a template under the condition OpCond.</summary>
 public class ESRtFldLink
 {
-    public string LinkRtId = "", LinkRtName = "", LinkPara = "";
+    public string LinkRtId = "", LinkRtName = "", LinkPara = "", LinkToUrl = "", OpCond = "";
     public bool CheckAuth, CloseOriCase, LinkIgnoreFill;
     public int LinkEditMode;
 }

@@ -19,12 +19,25 @@ public class ESRtFldStd
     public string StdFilterSpec = "", ListGrpSpec = "", ListFill = "", SeparatorChar = ",";
     public CesEnum_UseTypeOf2dBarcode UseTypeOf2dBarcode;
     public ESRtFldSign FldSign = new ESRtFldSign();
+    /// <summary>The value is filled again when the form is saved (system variables, 2-D bar codes).</summary>
+    public bool StdValRefresh;
+    public CesEnum_AutoIdGen AutoIdGen;
+    /// <summary>An auto-id: no number while its bound fields are empty; a new number when they change.</summary>
+    public bool NoBindNoId, NewIdBindChg;
+    public bool BarcodeContainFldName;
+    /// <summary>A list's data table; the condition under which a standard chosen by condition applies; its order.</summary>
+    public string DtName = "", OpCond = "";
+    public int No;
+    /// <summary>The fields the standard's parts fill (auto-id parts, 2-D bar code parts, ID card items).</summary>
+    public List<ESRtFldStd_BindTo> BindList = new List<ESRtFldStd_BindTo>();
 }
 
 /// <summary>How a signature field is signed: on the signature pad, by hand-writing.</summary>
 public class ESRtFldSign
 {
     public bool UseSignPad, UseHW;
+    /// <summary>The fields the signature covers, "RttId.RtfId" joined by "||".</summary>
+    public string BindRtfIds = "";
 }
 
 /// <summary>The data standards of a field, by standard id.</summary>
@@ -77,6 +90,24 @@ public class ESRtFldStd_BindTo
     public int BindRtfId;
     /// <summary>0: a part of the invoice head; else a part of its item lines.</summary>
     public int OCRPartType;
+    /// <summary>The part's name (an auto-id part, a bar code part, an ID card item) and the bound field's name.</summary>
+    public string PartName = "", BindRtfName = "";
+    /// <summary>An auto-id part: its kind (CESEnum_IdPartType), content and id.</summary>
+    public int PartType, PartId;
+    public int Type { get { return PartType; } }
+    public string Content = "";
+}
+
+/// <summary>The parts of a field's standard that fields may fill, by index.</summary>
+public class ESRtFldStd_BindTos : List<ESRtFldStd_BindTo>
+{
+    public ESRtFldStd_BindTo Item(int index) { return this[index]; }
+}
+
+/// <summary>What a field's hyperlink opens (ESRtField.FldLinks).</summary>
+public class ESRtFldLinks : List<ESRtFldLink>
+{
+    public ESRtFldLink Item(int index) { return this[index]; }
 }
 
 /// <summary>What an OCR standard reads: a standard VAT invoice, or any other document.</summary>

@@ -12,4 +12,4 @@ public static class CesRuleOp
 public enum CasRuleType { HideRows = 1, showRows = 2, SetValue = 3, SetFormula = 4 }
 
 /// <summary>Whether a 2D bar code field is read from a picture by itself (Auto) or only on request.</summary>
-public enum CesEnum_UseTypeOf2dBarcode { Manual = 0, Auto = 1 }
+public enum CesEnum_UseTypeOf2dBarcode { Manual = 0, Auto = 1, EsUseType1 = Manual, CesEnum_UseTypeOf2dBarcode_Type1 = Manual, EsUseType2 = Auto }

@@ -57,4 +57,43 @@ public partial class cESM
         }
         return true;
     }
+
+    /// <summary>Keeps what the table designer edits of placed table t: its data table's name (the real table renamed
+    /// with it when it stands), and on the template its alias, sheet, order, hidden, extension and required.</summary>
+    public bool SaveTabInfo(ESRtTable t)
+    {
+        const ESDataTypes S = ESDataTypes.ESDtString, I = ESDataTypes.ESDtInt4;
+        try
+        {
+            if (Convert.ToInt32(Scalar("select count(*) from ES_Dt where DtName=? and DtId<>?", ESUserRepo.Pars("DtName", S, t.Name, "DtId", I, t.DtId))) > 0)
+            { SetErr("数据表 " + t.Name + " 已存在"); return false; }
+            string old = Convert.ToString(Scalar("select RealName from ES_Dt where DtId=?", ESUserRepo.Pars("DtId", I, t.DtId)));
+            if (t.Created && old != "" && old != t.RealName && !_Exec("alter table [" + old + "] rename to [" + t.RealName + "]", null)) return false;
+            return _Exec("update ES_Dt set DtName=?,RealName=? where DtId=?", ESUserRepo.Pars("DtName", S, t.Name, "RealName", S, t.RealName, "DtId", I, t.DtId))
+                && _Exec("update ES_Rtt set Alias=?,SheetId=?,SheetName=?,Num=?,Hidden=?,ExtDownward=?,ExtRightward=?,Required=? where RttId=?", ESUserRepo.Pars("Alias", S, t.Alias,
+                    "SheetId", I, t.SheetId, "SheetName", S, t.SheetName, "Num", I, t.Num, "Hidden", I, t.Hidden ? 1 : 0, "ExtDownward", I, t.ExtDownward ? 1 : 0,
+                    "ExtRightward", I, t.ExtRightward ? 1 : 0, "Required", I, t.Required ? 1 : 0, "RttId", I, t.Id));
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>SaveTabInfo for each table, in one transaction.</summary>
+    public bool SaveTabsInfo(ESRtTables ts)
+    {
+        bool intran = false;
+        try
+        {
+            BeginTrans(ref intran);
+            foreach (ESRtTable t in ts) if (!SaveTabInfo(t)) return false;
+            return CommitTrans(ref intran);
+        }
+        finally { EndTrans(intran); }
+    }
+
+    /// <summary>After t's real table was made or dropped: the templates that place it take a new version, so the
+    /// forms open with the table's new state.</summary>
+    public bool RefreshSpecAfterCreateAndUnCreate(ESRtTable t)
+    {
+        return _Exec("update ES_Tmp set Ver=Ver+1 where RtId in (select RtId from ES_Rtt where DtId=?)", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId));
+    }
 }

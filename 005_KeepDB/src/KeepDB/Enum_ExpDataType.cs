@@ -10,6 +10,7 @@ namespace KeepDB
         esDTypeNum = 1,
         esDTypeString = 2,
         etString = esDTypeString,
+        eTokenString = esDTypeString,
         AL_STRING = esDTypeString,
         esDTypeDate = 3,
         esDTypeLogic = 4,

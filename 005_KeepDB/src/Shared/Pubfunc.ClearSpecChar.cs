@@ -23,4 +23,7 @@ public static partial class Pubfunc
     {
         return s != null && s.IndexOfAny(new[] { ',', '|', ':', '\'', '"' }) >= 0;
     }
+
+    /// <summary>Trims s in place.</summary>
+    public static void TTrim(ref string s) { s = (s ?? "").Trim(); }
 }

@@ -24,7 +24,9 @@ public enum CESEnum_StdType
     CES_Ele = 20, CES_Data = 21, CES_Sign = 22, CES_Resource = 23,
     // Fields the system fills and the add-in's other kinds.
     CreateTime = 30, RegTime = 30, ModTime = 31, SavTime = 31, SysUpdTime = 31, SysUpdOperName = 32, Fstd_EntryCount = 33,
-    att_Relation = 34, stdApproval = 35, stdOCRFld = 36
+    att_Relation = 34, stdApproval = 35, stdOCRFld = 36,
+    // the field standard dialog's names: a value the system fills again, standards chosen by condition, no standard
+    Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0
 }
 
 /// <summary>What a query field's value links to.</summary>
@@ -59,3 +61,18 @@ public enum Enum_esExpUseFor
     ufDs = 1024, eupForDsValueFill = 1024,
     ufTRSmsQry = 2048
 }
+
+/// <summary>The date part of an auto-id (its text is resource 53633 + the value).</summary>
+public enum CESEnum_YmdStyle { YYYYMMDD = 0, YYYYMM = 1, YYYY = 2, YYMMDD = 3, YYMM = 4, YY = 5 }
+
+/// <summary>How a tree standard's nodes return: by text only (0), by their code (1) or by a key field (2).</summary>
+public enum CESEnum_TreeStyle { TextOnly = 0, Coded = 1, Keyed = 2 }
+
+/// <summary>How an auto-id field gets its number: made by the system, the highest used plus one, or by its expression (bar code).</summary>
+public enum CesEnum_AutoIdGen
+{
+    IdGenMercury = 0, CESEnum_AutoIdGen_AutoGen = 0, IdGenCalcMax = 1, CESEnum_AutoIdGen_InputNewId = 1, IdGenExp = 2, CESEnum_AutoIdGen_BarCode = 2
+}
+
+/// <summary>The part of an auto-id that a field of the form fills (CESEnum_IdPartType.thisCaseVar).</summary>
+public enum CesEnum_AutoIdGenBindType { IdGenStyleBinded = 5 }

@@ -13,6 +13,7 @@ public class ESDataDomain
     public string TimeFmt = "";
     public bool IsIdentity;
     public bool IsSignature;
+    public bool Is2dBarcode;
     public int LocType;
     public int DataDec;
     public string MatchPattern = "";
@@ -67,7 +68,7 @@ public class ESDataDomainRepo : ESListRepoBase
         try
         {
             ESDataDomains ds = new ESDataDomains();
-            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,IsSignature,LocType,DataDec,MatchPattern,PreDefined,CreUName,UpdUName,UpdTime,OtherCanDesign,FileSizeLimit,FileExt from ES_DataDomain where DdName like ? order by DdId",
+            using (IESRecordset rs = m_oDba.ExecQuery("select DdId as Id,DdName as Name,BaseType,InnerType,DataLen,TimeFmt,IsIdentity,IsSignature,Is2dBarcode,LocType,DataDec,MatchPattern,PreDefined,CreUName,UpdUName,UpdTime,OtherCanDesign,FileSizeLimit,FileExt from ES_DataDomain where DdName like ? order by DdId",
                 ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, "%" + (nameLike ?? "") + "%")))
                 for (; !rs.eof; rs.MoveNext())
                     ds.Add(ESModelRow.Fill(new ESDataDomain(), rs));

@@ -1,7 +1,7 @@
 using CLDBCommon;
 
 /// <summary>The properties of a field placed on a template (ES_Rtf) that the designer's field dialogs keep.</summary>
-public class ESRtFieldRepo : ESRepoBase
+public partial class ESRtFieldRepo : ESRepoBase
 {
     /// <summary>Keeps f's must-fill condition (f.NotNullCond).</summary>
     public bool SaveNotNullCond(ESRtField f)

@@ -164,26 +164,47 @@ public class ESRtField
     public int GrpOrdType;
     public bool IsFindFld;
     public bool IsMerge;
-    public string MergeDependFld = "";
+    public int MergeDependFld;
     public bool IsIdentity;
     public bool IsVirtual;
     public bool IsSignature;
     public bool Is2dBarcode;
     public bool HasBindFld;
-    public string FldIdBinds = "";
-    public string FldLinks = "";
+    /// <summary>The parts of its standard that fields fill (ESRtFieldRepo.GetIdPart and the like read them).</summary>
+    public ESRtFldStd_BindTos FldIdBinds = new ESRtFldStd_BindTos();
+    public ESRtFldLinks FldLinks = new ESRtFldLinks();
+    /// <summary>Its standards (ES_Rtf.Stds, JSON); StdId/StdType/StdName: the first.</summary>
+    public ESRtFldStds FldStdList = new ESRtFldStds();
+    /// <summary>Its definition in its data table (ES_DtFld): column type, key, not made in the table.</summary>
+    public string InnerType = "";
+    public bool IsPk;
+    /// <summary>On the form: not editable, not cleared with the form, special (kept as text), taken by fingerprint.</summary>
+    public bool NoEdit, NoClear, Special, InputFinger;
     public string OpCondSpec = "";
     public string ListFill = "";
     public int LinkType;
     public int StdId;
     public int StdType;
     public string StdName = "";
-    public string StdMia = "";
+    public bool StdMia;
 }
 
 /// <summary>A table's fields, by index or by field name.</summary>
 public class ESRtFields : ESKeyedList<ESRtField>
 {
+    /// <summary>By index, by name, or by "F" and the field's id (as the table designer keys its fields).</summary>
+    public new ESRtField this[object key]
+    {
+        get
+        {
+            ESRtField f = base[key];
+            int id;
+            string s = key as string;
+            if (f == null && s != null && s.StartsWith("F") && int.TryParse(s.Substring(1), out id)) f = ItemById(id);
+            return f;
+        }
+    }
+
     protected override string KeyOf(ESRtField f) { return f.Name; }
     protected override int IdOf(ESRtField f) { return f.Id; }
 }

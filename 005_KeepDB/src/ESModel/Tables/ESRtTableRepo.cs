@@ -83,7 +83,48 @@ public class ESRtTableRepo : ESRepoBase
                 f.NotNullCond.Distinct = rs.get_fieldsText("NotNullDistinct") == "1";
                 fs.Add(f);
             }
+        using (IESRecordset rs = m_oDba.ExecQuery("select f.RtfId,f.Stds,f.Binds,f.LinkType,f.Links,f.NoEdit,f.NoClear,f.Special,f.InputFinger,d.InnerType,d.IsPk,d.IsVirtual"
+            + " from ES_Rtf f join ES_DtFld d on d.FldId=f.FldId where f.RttId=?", ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, rttId)))
+            for (; !rs.eof; rs.MoveNext())
+            {
+                ESRtField f = fs.ItemById(rs.get_fields("RtfId"));
+                ESModelRow.Fill(f, rs);
+                f.FldStdList = ESRtFieldRepo.FromJson<ESRtFldStds>(rs.get_fieldsText("Stds"));
+                f.FldIdBinds = ESRtFieldRepo.FromJson<ESRtFldStd_BindTos>(rs.get_fieldsText("Binds"));
+                f.FldLinks = ESRtFieldRepo.FromJson<ESRtFldLinks>(rs.get_fieldsText("Links"));
+                f.HasBindFld = f.FldIdBinds.Exists(b => b.BindRtfId != 0);
+                if (f.FldStdList.Count > 0) f.StdMia = f.FldStdList[0].StdMia;
+            }
         return fs;
+    }
+
+    /// <summary>
+    /// Keeps what the table designer edits of t's fields, in their order: the definition in the data
+    /// table (ES_DtFld: name, column, data type, key, not null, not made) and the place on the template
+    /// (ES_Rtf: alias, cells, hidden, search, merge, prompt and the form's flags).
+    /// </summary>
+    public bool SaveFlds(ESRtTable t)
+    {
+        const ESDataTypes S = ESDataTypes.ESDtString, I = ESDataTypes.ESDtInt4;
+        bool intran = false;
+        try
+        {
+            BeginTrans(ref intran);
+            int no = 0;
+            foreach (ESRtField f in t.Fields)
+            {
+                if (!_Exec("update ES_DtFld set No=?,FldName=?,RealName=?,InnerType=?,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
+                    "FldName", S, f.Name, "RealName", S, f.Name, "InnerType", S, f.InnerType, "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
+                    "NotNull", I, f.NotNull ? 1 : 0, "IsVirtual", I, f.IsVirtual ? 1 : 0, "FldId", I, f.BaseFldId))) return false;
+                if (!_Exec("update ES_Rtf set Alias=?,DataRng=?,Hidden=?,NotNull=?,IsFindFld=?,IsMerge=?,MergeDependFld=?,Prompt=?,NoEdit=?,NoClear=?,Special=?,InputFinger=? where RtfId=?",
+                    ESUserRepo.Pars("Alias", S, f.Alias, "DataRng", S, f.DataRng, "Hidden", I, f.Hidden ? 1 : 0, "NotNull", I, f.NotNull ? 1 : 0, "IsFindFld", I, f.IsFindFld ? 1 : 0,
+                    "IsMerge", I, f.IsMerge ? 1 : 0, "MergeDependFld", I, f.MergeDependFld, "Prompt", S, f.Prompt, "NoEdit", I, f.NoEdit ? 1 : 0, "NoClear", I, f.NoClear ? 1 : 0,
+                    "Special", I, f.Special ? 1 : 0, "InputFinger", I, f.InputFinger ? 1 : 0, "RtfId", I, f.Id))) return false;
+            }
+            return CommitTrans(ref intran);
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+        finally { EndTrans(intran); }
     }
 
     /// <summary>

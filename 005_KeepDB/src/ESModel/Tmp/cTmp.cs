@@ -44,6 +44,8 @@ public class cTmpSheet
 {
     public int SheetId;
     public string SheetName = "";
+    public int Id { get { return SheetId; } }
+    public string Name { get { return SheetName; } }
 }
 
 /// <summary>A template (ES_Tmp with its ES_Obj row).</summary>

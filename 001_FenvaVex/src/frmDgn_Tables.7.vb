@@ -1,0 +1,157 @@
+Imports Ocx11
+
+Namespace FenvaVex
+' The pages of frmDgn_Tables filled from its tables and read back: the table page, the field grid and the order choices.
+Partial Friend Class frmDgn_Tables
+
+    ''' <summary>The table page from t; all (a table newly chosen): its field, order and grouping pages too.</summary>
+    Private Sub SetForm_TableInfo(ByVal t As ESRtTable, Optional ByVal all As Boolean = True)
+        Dim monitor As Boolean = m_bMonitorChange
+        m_bMonitorChange = False
+        txtTableName.Text = t.Name
+        chkCreated.Checked = t.Created
+        cboSheetName.ItemData = t.SheetId
+        cboStyle.ItemData = t.Style
+        chkExtDown.Checked = t.ExtDownward
+        chkExtDown.Enabled = Not (t.Style = CESEnum_TabStyle.EXTAB_STYLE_LISTCLASS OrElse t.Style = CESEnum_TabStyle.EXTAB_STYLE_LISTVALUE)
+        chkExtRight.Checked = t.ExtRightward
+        chkExtRight.Enabled = Not (t.Style = CESEnum_TabStyle.EXTAB_STYLE_LISTCLASS OrElse t.Style = CESEnum_TabStyle.EXTAB_STYLE_LINE)
+        optHidden.Checked = t.Hidden
+        optVisible.Checked = Not t.Hidden
+        txtAlias.Text = t.Alias
+        txtAlias.Enabled = Not t.Hidden
+        frmRequired.Visible = t.Style <> CESEnum_TabStyle.EXTAB_STYLE_LISTCLASS
+        chkRequired.Checked = t.Required
+        If all Then
+            SetForm_InitTabFlds(t)
+            SetForm_InitTabOrd(t)
+            SetForm_initTabGrp(t)
+        End If
+        m_bMonitorChange = monitor
+    End Sub
+
+    ''' <summary>The field grid from t's fields.</summary>
+    Private Sub SetForm_InitTabFlds(ByVal t As ESRtTable)
+        Dim monitor As Boolean = m_bMonitorChange
+        m_bMonitorChange = False
+        InitGrdFld(t)
+        SetMergeDependDropDown()
+        grdFld.RowCount = t.Fields.Count
+        For i As Integer = 0 To t.Fields.Count - 1
+            SetForm_TabFld1Row(i, t.Fields.Item(i))
+        Next
+        lblTabName.Text = GetCaptionOflblTabName_(t.Name)
+        m_bMonitorChange = monitor
+    End Sub
+
+    ''' <summary>Row r of the field grid from field f, a value a column of CESEnum_Fld.</summary>
+    Private Sub SetForm_TabFld1Row(ByVal r As Integer, ByVal f As ESRtField)
+        Dim dd As ESDataDomain = m_oDDs.GetByInnerType(f.InnerType)
+        Dim link As String = ""
+        For Each l As ESRtFldLink In f.FldLinks
+            AppItemToList(If(l.LinkRtName <> "", l.LinkRtName, l.LinkToUrl), link)
+        Next
+        Dim v() As Object = {f.IsPk, f.Name, f.DataRng, If(dd Is Nothing, Nothing, dd.Name), f.InnerType, f.NotNull, f.NoEdit, f.Hidden, f.IsFindFld, f.StdName,
+            f.NoClear, f.IsMerge, If(f.MergeDependFld = 0, "", CStr(f.MergeDependFld)), f.Special, f.IsVirtual, link, f.Id, CInt(f.BaseType), f.Name, f.StdId,
+            f.Alias, f.Prompt, f.InputFinger, GetDataFormatName(f.DataFormat)}
+        For c As Integer = 1 To v.Length
+            If v(c - 1) IsNot Nothing Then grdFld.Value(r, c) = v(c - 1)
+        Next
+        grdFld.CellReadonly(r, CESEnum_Fld.NotNull) = f.IsPk
+        grdFld.CellReadonly(r, CESEnum_Fld.MergeDependFld) = Not f.IsMerge
+    End Sub
+
+    ''' <summary>The order choices' directions (ascending, descending), and the fields of m_oTab's record order (SysFldOrd) in m_arrOrdNo.</summary>
+    Private Sub InitCbo_Ord()
+        Dim types() As MyNoEditCbo = {_cboOrdType_1, _cboOrdType_2, _cboOrdType_3}
+        For i As Integer = 0 To 2
+            types(i).Items.Clear()
+            types(i).Items.Add(New CboItem(LoadResString("R35960", "升序"), 0))
+            types(i).Items.Add(New CboItem(LoadResString("R35961", "降序"), 1))
+            types(i).SelectedIndex = 0
+            m_arrOrdNo(i) = 0
+            m_arrOrdType(i) = 0
+        Next
+        If m_oTab Is Nothing OrElse m_oTab.SysFldOrd = "" Then Exit Sub
+        For Each s As String In m_oTab.SysFldOrd.Split(","c)
+            Dim p() As String = s.Split(":"c)
+            If p.Length < 3 Then Continue For
+            Dim f As ESRtField = m_oTab.Fields.Item(p(2))
+            If f IsNot Nothing Then m_arrOrdNo(CInt(p(0)) - 1) = f.Id
+        Next
+    End Sub
+
+    ''' <summary>The order page again from m_oTab.</summary>
+    Private Sub SetForm_TabOrdBy()
+        SetForm_InitTabOrd(m_oTab)
+    End Sub
+
+    ''' <summary>Takes the field grid into m_oTab's fields (in the grid's order) and keeps them; False, with the reason shown, when a name is wrong or the save fails.</summary>
+    Private Function SaveTab_Flds() As Boolean
+        Dim flds As New ESRtFields
+        Dim names As String = ""
+        Dim sErr As String = ""
+        grdFld.EndEdit()
+        For i As Integer = 0 To grdFld.RowCount - 1
+            Dim f As ESRtField = m_oTab.Fields.Item(grdFld.Text(i, CESEnum_Fld.OldName))
+            Dim name As String = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.FldName))
+            If ItemExists(name, names) OrElse (name <> f.Name AndAlso Not Valid_ObjName(name, sErr)) Then
+                grdFld.SelectedRow(i)
+                EchoError(-1, If(sErr = "", ErrMsg(35724, name), sErr), Me.Text)
+                Return False
+            End If
+            AppItemToList(name, names)
+            f.Name = name
+            f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
+            f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)
+            Dim dd As ESDataDomain = m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType))
+            If dd IsNot Nothing Then
+                f.InnerType = dd.InnerType
+                f.BaseType = dd.BaseType
+                f.L = dd.DataLen
+            End If
+            f.NotNull = grdFld.CheckedCell(i, CESEnum_Fld.NotNull) OrElse f.IsPk
+            f.NoEdit = grdFld.CheckedCell(i, CESEnum_Fld.NoEdit)
+            f.Hidden = grdFld.CheckedCell(i, CESEnum_Fld.Hidden)
+            f.IsFindFld = grdFld.CheckedCell(i, CESEnum_Fld.IsFindFld)
+            f.NoClear = grdFld.CheckedCell(i, CESEnum_Fld.NoClear)
+            f.IsMerge = grdFld.CheckedCell(i, CESEnum_Fld.IsMerge)
+            f.MergeDependFld = CInt(Val(grdFld.Value(i, CESEnum_Fld.MergeDependFld)))
+            f.Special = grdFld.CheckedCell(i, CESEnum_Fld.Special)
+            f.IsVirtual = grdFld.CheckedCell(i, CESEnum_Fld.IsVirtual)
+            f.Alias = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.AliasName))
+            f.Prompt = grdFld.Text(i, CESEnum_Fld.Prompt)
+            f.InputFinger = grdFld.CheckedCell(i, CESEnum_Fld.InputFinger)
+            flds.Add(f)
+        Next
+        m_oTab.Fields = flds
+        If Not CheckCanMergeDepend() Then Return False
+        If Not m_oRepo.SaveFlds(m_oTab) Then
+            EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, Me.Text)
+            Return False
+        End If
+        Dim monitor As Boolean = m_bMonitorChange
+        m_bMonitorChange = False
+        For i As Integer = 0 To grdFld.RowCount - 1
+            grdFld.Text(i, CESEnum_Fld.OldName) = grdFld.Text(i, CESEnum_Fld.FldName)
+        Next
+        AddColToTree(m_oTab, True)
+        SetForm_InitTabOrd(m_oTab)
+        SetForm_initTabGrp(m_oTab)
+        m_bMonitorChange = monitor
+        m_bTabRngChanged = True
+        Return True
+    End Function
+
+    ''' <summary>A double-click on a field opens its properties; on another node it shows that node's page (as a click does).</summary>
+    Private Sub tv_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles tv.DoubleClick
+        If m_oState.NodType = CESEnum_tvType.Fld AndAlso m_oTab IsNot Nothing Then
+            Try
+                FldProp(m_oState.ItemText, 0)
+            Catch ex As Exception
+                EchoError(ex)
+            End Try
+        End If
+    End Sub
+End Class
+End Namespace
