@@ -272,7 +272,9 @@ public enum CESEnum_BaseType
     PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText,
     // the field standard and format dialogs' names; counters, yes/no, diagrams and lists are kinds no data type here has
     BaseType_Oline = esBaseTypePic, PicFile = esBaseTypePic, Numeric = esBaseTypeNum, CESBT_Numeric = esBaseTypeNum, Date = esBaseTypeDate,
-    CESBT_DateTime = esBaseTypeDate, MultiOption = esBaseTypeString, CESBT_Counter = 4, CESBT_Boolean = 5, esBaseTypeDiagram = 9, CESEnum_BaseType_List = 10
+    CESBT_DateTime = esBaseTypeDate, MultiOption = esBaseTypeString, CESBT_Counter = 4, CESBT_Boolean = 5, esBaseTypeDiagram = 9, CESEnum_BaseType_List = 10,
+    // the formulas' input dialog's names
+    CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -642,7 +644,11 @@ public enum CESEnum_RtnTypeOnFpMatched
 public enum CESEnum_RuleQryStopCondJudgeAt
 {
     AfterExec = 0,      //指查询完数据库后进行中断条件的判断
-    BeforeExec = 1      //指查询数据库前进行中断条件的判断
+    BeforeExec = 1,     //指查询数据库前进行中断条件的判断
+    // the stored-procedure formulas' names
+    esRQStopCondJudgeAt_AfterExec = AfterExec, esRQStopCondJudgeAt_BeforeExec = BeforeExec,
+    csRQSCJA_AfterEachExec = AfterExec, csRQSCJA_BeforeEachExec = BeforeExec,
+    enumStopCondJudgeAtEndOfQry = AfterExec, enumStopCondJudgeAtStartOfQry = BeforeExec
 }
 //. 规则中查询的中断条件判断的方式的枚举（规则中查询的中断条件判断的方式的枚举)
 
