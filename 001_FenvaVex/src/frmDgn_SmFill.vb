@@ -221,7 +221,7 @@ ErrHandler:
         Dim i As Integer
         Dim j As Integer
 
-        If Left(node.Name, 1) = "t" Then
+        If Strings.Left(node.Name, 1) = "t" Then
             If node.Checked Then
                 For i = 0 To node.Nodes.Count - 1
                     ' Only children whose state differs are set, so each field goes through its

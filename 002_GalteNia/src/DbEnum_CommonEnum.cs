@@ -148,6 +148,7 @@ public enum CESEnum_KeyName
     esbylogin=3,
     esByAlias = 4,
     esByRt = 4,
+    ESKN_RTTABLEID = esByRt,
     esByPattern = 3,
     esByObjId = 5,
     esByDingUserId = 6,

@@ -64,6 +64,24 @@ namespace ESCore
             codes = string.Join(",", c);
         }
 
+        /// <summary>True when exp names a field ("table.field") of one of the tables dts (comma-separated).</summary>
+        public bool checkDtInsExp(string dts, string exp)
+        {
+            foreach (string t in (dts ?? "").Split(','))
+                if (t.Trim() != "" && System.Text.RegularExpressions.Regex.IsMatch(exp ?? "", @"(?<![\p{L}\p{N}_])" + System.Text.RegularExpressions.Regex.Escape(t.Trim()) + @"\."))
+                    return true;
+            return false;
+        }
+
+        /// <summary>Drops from exp the conditions (joined by "and") that name the tables dts.</summary>
+        public void removeDt(string dts, ref string exp)
+        {
+            List<string> keep = new List<string>();
+            foreach (string c in System.Text.RegularExpressions.Regex.Split(exp ?? "", @"\s+and\s+", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+                if (!checkDtInsExp(dts, c)) keep.Add(c);
+            exp = string.Join(" and ", keep);
+        }
+
         /// <summary>
         /// Checks exp; true with the trimmed expression in result, else false with the reason in
         /// ErrDescription and its 1-based position in errPos. An empty expression passes when allowNull.

@@ -44,6 +44,8 @@ public class cBODesignAci
 public class cBODesignAcl : Dictionary<string, cBODesignAci>
 {
     public void Add(cBODesignAci aci) { this["K" + aci.DesignerId] = aci; }
+    /// <summary>The i-th designer, as the dialogs walk the list by index.</summary>
+    public cBODesignAci this[int i] { get { return System.Linq.Enumerable.ElementAt(Values, i); } }
 }
 
 public partial class cTmp

@@ -1,0 +1,22 @@
+-- The SMS commands (ESSmCmdQryRepo, ESSmCmdFillRepo): CmdType 0 a query (its design object is the
+-- ES_Obj row of type 3 whose RtId is CmdId), 1 a template's fill command (RtId the template).
+CREATE TABLE IF NOT EXISTS ESApp.ES_SmCmd (
+    CmdId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    AppId VARCHAR(50) NOT NULL DEFAULT '',
+    CmdType INT NOT NULL DEFAULT 0,
+    Name VARCHAR(50) NOT NULL UNIQUE,
+    CmdDesc VARCHAR(200) NOT NULL DEFAULT '',
+    QryParams TEXT NULL,
+    RtnSyntax VARCHAR(500) NOT NULL DEFAULT '',
+    DataSrc VARCHAR(1000) NOT NULL DEFAULT '',
+    JoinCond TEXT NULL,
+    Filter TEXT NULL,
+    FillManner TEXT NULL,
+    QryDesc TEXT NULL,
+    QrySpec TEXT NULL,
+    RtId VARCHAR(50) NOT NULL DEFAULT '',
+    Spec VARCHAR(2000) NOT NULL DEFAULT '',
+    SepaSigT VARCHAR(10) NOT NULL DEFAULT '/',
+    SepaSigR VARCHAR(10) NOT NULL DEFAULT ':',
+    SepaSigF VARCHAR(10) NOT NULL DEFAULT ','
+);
