@@ -5,5 +5,15 @@ Partial Public Class CMControl
     Public Shared Sub ShowMsgFill(ByVal rtId As String)
         Call New frmDgn_SmFill().ShowAdnReturn(rtId)
     End Sub
+
+    ''' <summary>The properties of Word template rtId (frmDgn_TmpNewWord, page tabIndex); True when saved.</summary>
+    Public Shared Function TmpPropWord(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer) As Boolean
+        Return New frmDgn_TmpNewWord().ShowAndReturn(rtId, "", 0, tabIndex) = DialogResult.OK
+    End Function
+
+    ''' <summary>Who may make documents from Word template rtId: its properties' page of rights.</summary>
+    Public Shared Function TmpAuthWord(ByVal rtId As String, ByRef rtName As String) As Boolean
+        Return TmpPropWord(rtId, rtName, 1)
+    End Function
 End Class
 End Namespace

@@ -20,3 +20,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_SmCmd (
     SepaSigR VARCHAR(10) NOT NULL DEFAULT ':',
     SepaSigF VARCHAR(10) NOT NULL DEFAULT ','
 );
+
+-- a Word table's grouping and default order on its Word template ("field:ordType,...")
+ALTER TABLE ESApp.ES_RttWord ADD COLUMN IF NOT EXISTS GrpSpec VARCHAR(1000) NOT NULL DEFAULT '';
+ALTER TABLE ESApp.ES_RttWord ADD COLUMN IF NOT EXISTS OrdSpec VARCHAR(1000) NOT NULL DEFAULT '';

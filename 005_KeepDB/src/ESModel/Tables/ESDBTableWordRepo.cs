@@ -4,7 +4,7 @@ using System.Xml;
 using CLDBCommon;
 
 /// <summary>The Word templates' tables (ES_DtWord, ES_DtWordFld; ES_RttWord places them on a Word template).</summary>
-public class ESDBTableWordRepo : ESRepoBase
+public class ESDBTableWordRepo : ESListRepoBase
 {
     /// <summary>The tables filter lets through (rtId: those on that Word template), with their fields when withFlds.</summary>
     public ESDBTablesWord GetAll(CESType_FilterTable filter, bool withFlds, bool other = false, bool withStdOnly = false)
@@ -36,6 +36,47 @@ public class ESDBTableWordRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    /// <summary>
+    /// Places on Word template rtId the tables and fields its document names ("table.field" each),
+    /// defining those not yet defined; places and fields it no longer names stay.
+    /// </summary>
+    public bool PlaceFields(string rtId, System.Collections.Generic.IEnumerable<string> names)
+    {
+        try
+        {
+            foreach (string n in names)
+            {
+                string t = n.Substring(0, n.IndexOf('.')), f = n.Substring(n.IndexOf('.') + 1);
+                cESParams tp = ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, t);
+                if (_Scalar("select DtId from ES_DtWord where DtName=?", tp) == null && !_Exec("insert into ES_DtWord (DtName) values (?)", tp)) return false;
+                int dtId = Convert.ToInt32(_Scalar("select DtId from ES_DtWord where DtName=?", tp));
+                cESParams fp = ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, dtId, "FldName", ESDataTypes.ESDtString, f);
+                if (_Scalar("select FldId from ES_DtWordFld where DtId=? and FldName=?", fp) == null && !_Exec("insert into ES_DtWordFld (DtId,FldName) values (?,?)", fp)) return false;
+                cESParams rp = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "DtId", ESDataTypes.ESDtInt4, dtId);
+                if (_Scalar("select RttId from ES_RttWord where RtId=? and DtId=?", rp) == null
+                    && !_Exec("insert into ES_RttWord (RtId,DtId,Num) select ?,?,count(*)+1 from ES_RttWord where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "DtId", ESDataTypes.ESDtInt4, dtId, "RtId2", ESDataTypes.ESDtString, rtId))) return false;
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Creates the real table of t (its record id RcId and a text column a field), or drops it when !create.</summary>
+    public bool Create(ESDBTableWord t, bool create)
+    {
+        StringBuilder sql = new StringBuilder("create table [" + t.Name + "] (RcId nvarchar(50) not null");
+        foreach (ESDBFieldWord f in t.Fields) sql.Append(",[").Append(f.Name).Append("] nvarchar(500) null");
+        if (!_Exec(create ? sql.Append(")").ToString() : "drop table [" + t.Name + "]", null)) return false;
+        t.Created = create;
+        return _Exec("update ES_DtWord set Created=? where DtId=?", ESUserRepo.Pars("Created", ESDataTypes.ESDtInt4, create ? 1 : 0, "DtId", ESDataTypes.ESDtInt4, t.Id));
+    }
+
+    /// <summary>Gives table dtId the name name.</summary>
+    public bool Rename(int dtId, string name)
+    {
+        return _Exec("update ES_DtWord set DtName=? where DtId=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, name, "DtId", ESDataTypes.ESDtInt4, dtId));
     }
 
     /// <summary>Removes the table dtId with its fields and places.</summary>

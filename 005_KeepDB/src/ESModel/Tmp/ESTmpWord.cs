@@ -24,6 +24,9 @@ public class ESTmpWord
     public int Ver;
     public string TmpFile = "";
     public string SubTmpFile = "";
+    /// <summary>Who may make documents from it (ES_BOAci, R) and who may design it (ES_BODesigner).</summary>
+    public cBOAcl Acl = new cBOAcl();
+    public cBODesignAcl DesignAcl = new cBODesignAcl();
 
     /// <summary>The file extension, with its dot when withDot.</summary>
     public string FileExt(bool withDot) { return (withDot ? "." : "") + Ext; }
@@ -60,6 +63,12 @@ public class ESTmpWordRepo : ESListRepoBase
         {
             if (getFile) t.TmpFile = _ToLocal("TmpFile", t.RtId, t.RtId + t.FileExt(true));
             if (getSubTmp) t.SubTmpFile = _ToLocal("SubTmpFile", t.RtId, t.RtId + "_sub" + t.FileExt(true));
+            cESParams o = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, t.ObjId);
+            t.Acl = _List<cBOAcl, cBOAci>("select a.Id,case when a.UserId>0 then 1 else 0 end as AuthBy,a.RoleId,coalesce(r.RoleName,'') as RoleName,a.UserId,coalesce(u.UserName,'') as UserName,a.DeptScope,a.DeptIds,a.DeptNames,a.R"
+                + " from ES_BOAci a left join ES_Role r on r.RoleId=a.RoleId left join ES_User u on u.UserId=a.UserId where a.ObjId=? order by a.Id", o);
+            List<cBODesignAci> d = _List<List<cBODesignAci>, cBODesignAci>("select d.UserId as DesignerId,u.UserName as DesignerName from ES_BODesigner d join ES_User u on u.UserId=d.UserId where d.ObjId=? order by d.UserId", o);
+            if (t.Acl == null || d == null) return null;
+            foreach (cBODesignAci x in d) t.DesignAcl.Add(x);
             return t;
         }
         catch (Exception ex) { SetErr(ex); return null; }
@@ -136,15 +145,36 @@ public class ESTmpWordRepo : ESListRepoBase
         bool ok;
         if (tmp.ObjId == 0)
         {
-            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid) values (4,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "RtId", ESDataTypes.ESDtString, tmp.MainRtId, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "CreUid", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId));
+            if (string.IsNullOrEmpty(tmp.RtId)) tmp.RtId = DBHelper.GetSysId_s(m_oDba, CESEnum_SysId.SysIdTmpId);
+            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid) values (4,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "RtId", ESDataTypes.ESDtString, tmp.RtId, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "CreUid", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId));
             if (ok) tmp.ObjId = Convert.ToInt32(_Scalar("select ObjId from ES_Obj where ObjType=4 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName)));
             ok = ok && _Exec("insert into ES_TmpWord (RtId,ObjId,WordNo,MainRtId,Ext,ExportFileType) values (?,?,?,?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "WordNo", ESDataTypes.ESDtString, tmp.WordNo, "MainRtId", ESDataTypes.ESDtString, tmp.MainRtId, "Ext", ESDataTypes.ESDtString, tmp.Ext, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType));
         }
         else
             ok = _Exec("update ES_Obj set Name=?,ClassId=? where ObjId=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId))
-                && _Exec("update ES_TmpWord set WordNo=?,ExportFileType=? where RtId=?", ESUserRepo.Pars("WordNo", ESDataTypes.ESDtString, tmp.WordNo, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType, "RtId", ESDataTypes.ESDtString, tmp.RtId));
+                && _Exec("update ES_TmpWord set WordNo=?,MainRtId=?,ExportFileType=? where RtId=?", ESUserRepo.Pars("WordNo", ESDataTypes.ESDtString, tmp.WordNo, "MainRtId", ESDataTypes.ESDtString, tmp.MainRtId, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType, "RtId", ESDataTypes.ESDtString, tmp.RtId));
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
+        return ok;
+    }
+
+    /// <summary>Writes anew who may make documents from tmp.</summary>
+    public bool SetAcl(ESTmpWord tmp)
+    {
+        cESParams o = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId);
+        bool ok = _Exec("delete from ES_BOAci where ObjId=?", o);
+        foreach (cBOAci a in tmp.Acl)
+            ok = ok && _Exec("insert into ES_BOAci (ObjId,RoleId,UserId,DeptScope,DeptIds,DeptNames,R) values (?,?,?,?,?,?,1)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "RoleId", ESDataTypes.ESDtInt4, a.RoleId,
+                "UserId", ESDataTypes.ESDtInt4, a.UserId, "DeptScope", ESDataTypes.ESDtInt4, (int)a.DeptScope, "DeptIds", ESDataTypes.ESDtString, a.DeptIds ?? "", "DeptNames", ESDataTypes.ESDtString, a.DeptNames ?? ""));
+        return ok;
+    }
+
+    /// <summary>Writes anew who may design tmp.</summary>
+    public bool SetDesigners(ESTmpWord tmp)
+    {
+        bool ok = _Exec("delete from ES_BODesigner where ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId));
+        foreach (cBODesignAci d in tmp.DesignAcl.Values)
+            ok = ok && _Exec("insert into ES_BODesigner (ObjId,UserId) values (?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "UserId", ESDataTypes.ESDtInt4, d.DesignerId));
         return ok;
     }
 
