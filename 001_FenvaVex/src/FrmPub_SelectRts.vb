@@ -87,7 +87,7 @@ ErrHandle:
          Dim otmps As New cTmps
 
          Dim atp As cTmp
-         otmps = SimpleQry.GetTmps(False, sTmpClassNm)
+         otmps = SimpleQry.GetTmps(False, CInt(sTmpClassNm))
           
          lCount = otmps.Count
 

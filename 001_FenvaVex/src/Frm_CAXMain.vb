@@ -72,6 +72,13 @@ Public Class Frm_CAXMain
                 uo = New uo_Data
             Case 0
                 uo = New uo_Data With {.BannerId = CInt(Val(name))}
+            Case CaxMainTabPageName.BITabPage
+                ' The BI page's browser needs Internet Explorer (Uo_QZBI reads its version); without it the page stays empty.
+                Try
+                    uo = New Uo_QZBI
+                Catch ex As Exception
+                    ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
+                End Try
         End Select
         If uo IsNot Nothing Then
             SetTabPageUO(name, uo)

@@ -29,6 +29,7 @@ Partial Public Class Uo_QZBI
         Dim version As Integer = 0
         Using RegKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Internet Explorer",
                 RegistryKeyPermissionCheck.ReadSubTree, System.Security.AccessControl.RegistryRights.QueryValues)
+            If RegKey Is Nothing Then Throw New System.ApplicationException("Microsoft Internet Explorer is required!")
             Dim Ver As Object = RegKey.GetValue("svcVersion")
             If Ver Is Nothing Then
                 Ver = RegKey.GetValue("Version")

@@ -103,7 +103,7 @@ Public Class frmPub_CustomSpec
             Case "S0"
                 Exit Sub
             Case Else
-                If Left(tv.CurrentNode.Name, 1) = "T" Then Exit Sub
+                If Strings.Left(tv.CurrentNode.Name, 1) = "T" Then Exit Sub
         End Select
 
         Node = "<" & tv.CurrentNode.Parent.Text & "." & tv.CurrentNode.Text & ">"

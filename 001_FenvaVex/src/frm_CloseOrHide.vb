@@ -1,4 +1,4 @@
-Imports FenvaVex.SettingXmlHelper
+Imports Ocx11.SettingXmlHelper
 
 Namespace FenvaVex
 Public Class frm_CloseOrHide

@@ -72,7 +72,15 @@ public enum CESEnum_CompOp
     opNotNull = 9,
     opNull = 10,
     opRepeat = 11,
-    opCount = 12
+    opCount = 12,
+    // the names the list filter (frmPub_Filter) uses: it offers comp_Eq..comp_IsNull without the
+    // left/right matches, and the operators up to comp_GtEq, the last comparison, take a value
+    comp_Eq = opEqual,
+    comp_GtEq = opLE,
+    comp_IsNotNull = opNotNull,
+    comp_IsNull = opNull,
+    comp_Like_Left = 13,
+    comp_Like_Right = 14
 }
 //. 比较符号（全局文法)
 
@@ -83,7 +91,8 @@ public enum CESEnum_OrdType
     eOrderByAsc = 1,
     eOrderByDesc = 2,
     None = eOrderByNone,
-    cesAsc = eOrderByAsc
+    cesAsc = eOrderByAsc,
+    ASC = eOrderByAsc
 }
 //. 字段列排序（全局文法)
 

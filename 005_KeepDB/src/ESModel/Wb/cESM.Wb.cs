@@ -115,11 +115,36 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>The workbench reads a template's tables anew each time (CesControl.GetTabs_new_); nothing is kept to refresh.</summary>
-    public bool refreshTmpTableWithMap(string rtId) { return true; }
+    /// <summary>
+    /// After template rtId's design changed: its map of tables and fields (ES_Rtt, ES_Rtf) keeps only
+    /// the places whose table (ES_Dt) and field (ES_DtFld) still stand.
+    /// </summary>
+    public bool refreshTmpTableWithMap(string rtId)
+    {
+        cESParams p = P("RtId", rtId);
+        return _Exec("delete from ES_Rtf where RtId=? and (FldId not in (select FldId from ES_DtFld) or RttId not in (select RttId from ES_Rtt))", p)
+            && _Exec("delete from ES_Rtf where RtId=? and RttId in (select RttId from ES_Rtt where DtId not in (select DtId from ES_Dt))", p)
+            && _Exec("delete from ES_Rtt where RtId=? and DtId not in (select DtId from ES_Dt)", p);
+    }
 
-    /// <summary>Forms are saved the one way the add-in here has (the new version), for every template and task.</summary>
-    public bool UseNewVersionOfSaveForm(string rtId, int wftId, ref string errMsg) { return true; }
+    /// <summary>
+    /// Whether a form of template rtId (at task wftId of its workflow, 0 none) is saved the new way,
+    /// the one the add-in here has: when the template stands and the task is one of its workflow;
+    /// else false, and errMsg says which is missing.
+    /// </summary>
+    public bool UseNewVersionOfSaveForm(string rtId, int wftId, ref string errMsg)
+    {
+        try
+        {
+            using (IESRecordset rs = m_oDba.ExecQuery("select 1 from ES_Tmp where RtId=?", P("RtId", rtId)))
+                if (rs.eof) { errMsg = "模板不存在: " + rtId; return false; }
+            if (wftId != 0)
+                using (IESRecordset rs = m_oDba.ExecQuery("select 1 from ES_wfTask where TId=? and RtId=?", ESUserRepo.Pars("TId", ESDataTypes.ESDtInt4, wftId, "RtId", ESDataTypes.ESDtString, rtId)))
+                    if (rs.eof) { errMsg = "任务不存在: " + wftId; return false; }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); errMsg = ex.Message; return false; }
+    }
 
     /// <summary>The BI dashboards (design objects of type DashBoard) as "|id|id|".</summary>
     public string GetDashBoardIdList()
