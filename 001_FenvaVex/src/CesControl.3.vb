@@ -46,5 +46,27 @@ Partial Public Class CesControl
                                Optional ByVal canUpd As Boolean = False, Optional ByVal canRedo As Boolean = False, Optional ByVal wiId As String = "", Optional ByVal showWi As Boolean = True)
         If StartExcel() Then m_oESClient10Operator.OpenCase(rcId, isReadonly, isCaxForm, caller, bannerId, canUpd, canRedo, wiId, showWi)
     End Sub
+
+    ''' <summary>Whether Excel with the add-in is at hand (started when not).</summary>
+    Public Shared Function GetAppInfo(ByVal showMsg As Boolean) As Boolean
+        Return StartExcel()
+    End Function
+
+    ''' <summary>The add-in opens record rcId and saves it again; True when it saved.</summary>
+    Public Shared Function ResaveCase(ByVal rcId As String) As Boolean
+        Dim ok As Boolean
+        If StartExcel() Then m_oESClient10Operator.ResaveCase(rcId, ok)
+        Return ok
+    End Function
+
+    ''' <summary>The add-in saves the form of record rcId as a file named by nameType (names XML); caseName gets the file's name.</summary>
+    Public Shared Sub SaveAsRep(ByVal rcId As String, ByVal nameType As String, ByVal num As Integer, ByRef caseName As String, ByVal fileType As Integer)
+        If StartExcel() Then m_oESClient10Operator.SaveAsRep(rcId, nameType, num, caseName, fileType)
+    End Sub
+
+    ''' <summary>The add-in prints the form of record rcId (its sheet sheetName, "" all) on printerName.</summary>
+    Public Shared Sub PrintRep(ByVal rcId As String, ByVal sheetName As String, ByVal useCustom As Boolean, ByVal printerName As String)
+        If StartExcel() Then m_oESClient10Operator.PrintRep(rcId, sheetName, useCustom, printerName)
+    End Sub
 End Class
 End Namespace

@@ -412,5 +412,86 @@ Partial Public Class uo_Data
         ExportList(False, False, True)
     End Sub
 #End Region
+
+#Region "Forms, notices, views"
+    ''' <summary>
+    ''' The forms of the checked rows (else of the row at hand) saved to files (opType 0) or printed
+    ''' (1) by the add-in, through frmRun_DataPrint: the main table's fields, the records and the
+    ''' template's sheets.
+    ''' </summary>
+    Private Sub ExportOrPrintRep(ByVal opType As Integer)
+        Dim rcIds As String = ""
+        For r As Integer = 0 To grd.RowCount - 1
+            If m_oGridHeader.rcId <> 0 AndAlso grd.Checked(r) Then AppItemToList(grd.Text(r, m_oGridHeader.rcId), rcIds, ",", False)
+        Next
+        If rcIds = "" AndAlso Not m_oState.BEmpty Then rcIds = m_oState.RcId
+        If Not IsRcIdExisted(rcIds) Then Exit Sub
+        Dim rtId As String = m_oState.RtId.Split("/"c)(0)
+        Dim doc As New Xml.XmlDocument
+        Dim root As Xml.XmlElement = doc.AppendChild(doc.CreateElement("data"))
+        If m_oTabsNew IsNot Nothing AndAlso m_oTabsNew.Count > 0 Then
+            For Each f As ESRtField In m_oTabsNew(0).Fields
+                Dim c As Xml.XmlElement = root.AppendChild(doc.CreateElement("col"))
+                c.SetAttribute("id", CStr(f.Id))
+                c.SetAttribute("name", f.Name)
+            Next
+        End If
+        Dim ids As Xml.XmlElement = root.AppendChild(doc.CreateElement("rcIds"))
+        ids.SetAttribute("num", CStr(rcIds.Split(","c).Length))
+        ids.SetAttribute("noNum", "0")
+        ids.InnerText = rcIds
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim t As cTmp = repo.GetOne(rtId, CESEnum_KeyName.id, False)
+        root.AppendChild(doc.CreateElement("Sheet")).InnerText = If(t Is Nothing, "", String.Join(",", t.Sheets.Select(Function(s) s.SheetName)))
+        Call New frmRun_DataPrint().ShowAndReturn(doc.OuterXml, opType, rtId)
+    End Sub
+
+    Private Sub mExportRep_Click(sender As Object, e As EventArgs) Handles mExportRep.Click, tPopExportRep.Click, mPopExportRepG.Click
+        ExportOrPrintRep(0)
+    End Sub
+
+    Private Sub mPrintRep_Click(sender As Object, e As EventArgs) Handles mPrintRep.Click, tPopPrintRep.Click, mPopPrintRepG.Click
+        ExportOrPrintRep(1)
+    End Sub
+
+    ''' <summary>The record at hand is opened and saved again by the add-in (its rules run anew).</summary>
+    Private Sub mReSave_Click(sender As Object, e As EventArgs) Handles mReSave.Click, mPopResave.Click
+        If Not IsRcIdExisted(m_oState.RcId) Then Exit Sub
+        If CesControl.ResaveCase(m_oState.RcId) Then RefreshGrid(m_oState.RcId, m_oState.WiId)
+    End Sub
+
+    ''' <summary>The log of the record at hand: who opened, saved and printed it (frmRun_RcEditLog).</summary>
+    Private Sub mPopPrintLog_Click(sender As Object, e As EventArgs) Handles mPopPrintLog.Click
+        If IsRcIdExisted(m_oState.RcId) Then Call New frmRun_RcEditLog().ShowAndReturn(m_oState.RcId)
+    End Sub
+
+    ''' <summary>The valid notice at hand (its Id, a draft's RcId, in the last column) expires now.</summary>
+    Private Sub mExpired_Click(sender As Object, e As EventArgs) Handles mExpired.Click, mPopExpired.Click, tbExpired.Click
+        If m_oState.BEmpty OrElse grd.CurrentRowIndex < 0 Then Exit Sub
+        Dim isTmp As Boolean = m_oState.RealType = CESEnum_DataTvType.Tmp OrElse m_oState.RealType = CESEnum_DataTvType.TmpNotice OrElse
+            m_oState.RealType = CESEnum_DataTvType.TmpValidNotice OrElse m_oState.RealType = CESEnum_DataTvType.TmpExpiredNotice
+        Dim repo As New ESNoticeRepo
+        repo.Connect(g_newConnState, "", "")
+        If Not repo.Expire(grd.Text(grd.CurrentRowIndex, grd.ColumnCount - 1), IIf(isTmp, 1, 0)) Then
+            EchoError(repo.ErrNumber, repo.ErrDescription, "uo_Data.Expired", True, 0)
+            Exit Sub
+        End If
+        RefreshGrid("", "")
+    End Sub
+
+    ''' <summary>The recently opened records as large icons (图标) or a list (列表).</summary>
+    Private Sub tbImg_Click(sender As Object, e As EventArgs) Handles tbImg.Click, tbList.Click
+        lvRecOpen.View = IIf(sender Is tbImg, View.LargeIcon, View.List)
+    End Sub
+
+    ''' <summary>Leaving the search box shows its text from the start again (typing right-aligns a long text).</summary>
+    Private Sub txtFilter_LostFocus(sender As Object, e As EventArgs) Handles txtFilter.LostFocus
+        If m_bOnSetFilterTextAlign OrElse txtFilter.TextBoxTextAlign = HorizontalAlignment.Left Then Exit Sub
+        m_bOnSetFilterTextAlign = True
+        txtFilter.TextBoxTextAlign = HorizontalAlignment.Left
+        m_bOnSetFilterTextAlign = False
+    End Sub
+#End Region
 End Class
 End Namespace
