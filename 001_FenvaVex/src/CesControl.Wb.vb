@@ -28,9 +28,9 @@ Partial Public Class CesControl
         Return False
     End Function
 
-    ''' <summary>Imports data into template rtId's tables: its dialog frmAdm_InitData is out of the build (README), which this says.</summary>
+    ''' <summary>Imports data from workbooks into template rtId's tables (frmAdm_InitData).</summary>
     Public Shared Sub InitData(ByVal rtId As String, ByVal name As String)
-        EchoMsg("frmAdm_InitData", True, name)
+        Call New frmAdm_InitData().ShowAndReturn(rtId, name)
     End Sub
 End Class
 

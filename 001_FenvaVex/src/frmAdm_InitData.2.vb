@@ -69,22 +69,22 @@ Partial Public Class frmAdm_InitData
 
 
 
-    Private Sub uoPageInitData_PageIndexChangedWithOrderBy(ByVal pageIndex As Integer, ByVal pageSize As Integer, ByVal sortName As String, ByVal sortMode As System.Windows.Forms.SortOrder)
+    Private Sub uoPageInitData_PageIndexChangedWithOrderBy(ByVal pageIndex As Integer, ByVal pageSize As Integer, ByVal sortName As String, ByVal sortMode As System.Windows.Forms.SortOrder) Handles uoPageInitData.PageIndexChangedWithOrderBy
 
         ShowPageData(Me.uoPageInitData, m_oMainTable, pageIndex, pageSize, sortName, sortMode, m_oDba)
 
     End Sub
 
-    Private Sub Rb_Workflow_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Rb_Workflow_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Rb_nextWorkflow.CheckedChanged
         Me.cbo_WfTask.Enabled = Me.Rb_nextWorkflow.Checked
     End Sub
 
-    Private Sub Chk_SelCfgFile_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Chk_SelCfgFile_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Chk_SelCfgFile.CheckedChanged
         Me.cmd_SelPath.Enabled = Me.Chk_SelCfgFile.Checked
         Me.txt_SaveCfgFilePath.Enabled = Me.Chk_SelCfgFile.Checked
     End Sub
 
-    Private Sub cmd_SelPath_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmd_SelPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmd_SelPath.Click
         Try
             Dim filePath As String = ""
             Dim openFD As New OpenFileDialog()
@@ -104,7 +104,7 @@ Partial Public Class frmAdm_InitData
     ''' Switching detail tables discards the chosen file, the join selections and the preview. The
     ''' join dropdown is then rebuilt from that table's fields.
     ''' </summary>
-    Private Sub cbo_SelTable_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cbo_SelTable_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbo_SelTable.SelectedIndexChanged
         Try
             Me.txt_DetailFile.Text = ""
             Dim arrList As New ArrayList
@@ -133,7 +133,7 @@ Partial Public Class frmAdm_InitData
         End Try
     End Sub
 
-    Private Sub cmdSelDetail_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdSelDetail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSelDetail.Click
         Dim openFD As OpenFileDialog = Nothing
         Dim oRTable As ESRtTable = Nothing
         Try
@@ -214,7 +214,7 @@ Partial Public Class frmAdm_InitData
     ''' Page order is Main, then Wf only when the form has a workflow, then Option. After that, each
     ''' detail table goes to Detail and back to Option.
     ''' </summary>
-    Private Sub cmdNext_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdNext.Click
         Try
             If Me.Tc_Pages.SelectedTab Is Me.Tp_Main Then
                 ' The file is chosen but m_bCanNext is still False, so the preview label text is
@@ -234,7 +234,7 @@ Partial Public Class frmAdm_InitData
                     If Me.Rb_FromFile.Checked And Me.cbo_ReporterFiller.ItemData <> EnumReporterFiller.MySelf Then
                         'check表单填报人 在导入文件中存在
                         If Not CheckColExistFromFile(Me.cbo_MainFields.Text, Me.m_oTableColInfoDic(Me.m_oMainTable.Name)) Then
-                            EchoMsg(GetErrMsg(LoadResString("R54947", "导入数据不存在字段 @，请确定表单填报人或重新选择导入文件！"), Me.cbo_MainFields.ItemData))
+                            EchoMsg(ResourceControl.GetErrMsg(LoadResString("R54947", "导入数据不存在字段 @，请确定表单填报人或重新选择导入文件！"), Me.cbo_MainFields.ItemData))
                             Exit Sub
                         End If
                     End If
@@ -444,7 +444,7 @@ Partial Public Class frmAdm_InitData
     ''' Leaving the option page discards all detail selections and rebuilds the detail table list
     ''' without the main table.
     ''' </summary>
-    Private Sub cmdPrev_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdPrev_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPrev.Click
         Try
             If Me.Tc_Pages.SelectedTab Is Me.Tp_Wf Then
                 Me.Tc_Pages.SelectTab(Me.Tp_Main)

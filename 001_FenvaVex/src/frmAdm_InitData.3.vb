@@ -342,7 +342,7 @@ Partial Public Class frmAdm_InitData
         Return "[" + v + "]"
     End Function
 
-    Private Sub grd_Join_SelectedIndexChanged(ByVal rowIndex As Integer, ByVal columnIndex As Integer, ByVal itemData As Object, ByVal text As String)
+    Private Sub grd_Join_SelectedIndexChanged(ByVal rowIndex As Integer, ByVal columnIndex As Integer, ByVal itemData As Object, ByVal text As String) Handles grd_Join.SelectedIndexChanged
         If cbo_SelTable.Text.Trim.Length = 0 Then
             Exit Sub
         End If

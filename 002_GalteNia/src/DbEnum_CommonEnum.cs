@@ -269,6 +269,8 @@ public enum CESEnum_BaseType
     FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
     Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
     Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp,
+    // the import wizard's (frmAdm_InitData)
+    eString = esBaseTypeString,
     // the workbench's names for the picture and file columns
     tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink, File = esBaseTypeLink,
     // the index designer's names for the types no key can hold

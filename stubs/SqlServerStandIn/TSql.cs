@@ -37,6 +37,7 @@ namespace SqlServerStandIn
             s = Regex.Replace(s, @"\bgetdate\s*\(\s*\)", "now()", I);
             s = Regex.Replace(s, @"\bisnull\s*\(", "ifnull(", I);
             s = Regex.Replace(s, @"(\]|\w)\.\.(\[|\w)", "$1.$2");
+            s = Regex.Replace(s, @"\bcreate\s+table\s+(\[?)#", "create temporary table $1#", I);
             s = Regex.Replace(s, @"#(\w+)", "tmp_$1");
             s = Regex.Replace(s, "(" + Lit + @")\s*\+\s*(\[[^\]]+\](?:\.\[[^\]]+\])*|\w+(?:\.\w+)*)\s*\+\s*(" + Lit + ")", "concat($1,$2,$3)");
 
