@@ -33,16 +33,17 @@ Public Class ConnectBase
         g_newConnState = New CESTypeConnState
         ' The controller runs the commands on Excel's thread (its synchronization context; plain
         ' calls when the thread has none).
-        g_oXlMain = New ESXlMain(Nothing) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
-        g_oOperator = New xlOperator()
-        LoginStateChanged(False)
-        ' A client that started Excel has its operator running: the add-in works in the client's
-        ' session (InitParams) and hands the client its own operator (SetExcelOpt).
+        ' A client that started Excel has its operator running: the controller calls it, the add-in
+        ' works in the client's session (InitParams) and hands the client its own operator (SetExcelOpt).
         Try
             m_oClient = WinCom.ComClasses.GetActiveObject("FenvaVex.FenvaVexOperator")
         Catch ex As System.Runtime.InteropServices.COMException
-            Return
         End Try
+        g_oFenvaVexOperator = m_oClient
+        g_oXlMain = New ESXlMain(m_oClient) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
+        g_oOperator = New xlOperator()
+        LoginStateChanged(False)
+        If m_oClient Is Nothing Then Return
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
         If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub

@@ -440,7 +440,7 @@ L0:
         End If
         ActiveActBook()
         If bNeedRestoreWorkBench AndAlso iBannerId >= 0 Then
-            m_oFenvaVexOperator.RefreshWorkBench(oBkType, iBannerId, sCaseId, sWiId, , bAllowEditCase)
+            m_oFenvaVexOperator.RefreshWorkBench(oBkType, iBannerId, sCaseId, sWiId, bAllowEditCase)
         End If
     End Sub
 

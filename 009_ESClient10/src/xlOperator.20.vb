@@ -72,17 +72,17 @@ Partial Public Class xlOperator
     End Sub
 
     ''' <summary>
-    ''' Saves the active book as fileName, or, without one, beside itself under the extension of
-    ''' fileFormat (0 .xls, else .xlsx); events and alerts are off meanwhile.
+    ''' Saves the active book as fileName, or, without one, beside itself (a new book in wkDir) under the extension of
+    ''' fileFormat (0 .xls, else .xlsx), the name it took coming back; events and alerts are off meanwhile.
     ''' </summary>
-    Public Function saveBook(ByVal wkDir As String, ByVal fileName As String, Optional ByVal savePath As String = "",
+    Public Function saveBook(ByVal wkDir As String, ByRef fileName As String, Optional ByVal savePath As String = "",
                              Optional ByVal saveName As String = "", Optional ByVal closeBook As Boolean = False,
                              Optional ByVal fileFormat As Integer = 1) As Boolean
         Dim bEvent As Boolean = EnableEvent(False)
         Dim bAlerts As Boolean = DisplayAlerts(False)
         Try
             Dim bk As Excel.Workbook = m_oXl.ActiveWorkbook
-            If String.IsNullOrEmpty(fileName) Then fileName = IO.Path.ChangeExtension(bk.FullName, IIf(fileFormat = 0, ".xls", ".xlsx"))
+            If String.IsNullOrEmpty(fileName) Then fileName = IO.Path.Combine(wkDir, IO.Path.ChangeExtension(bk.FullName, IIf(fileFormat = 0, ".xls", ".xlsx")))
             bk.SaveAs(fileName, IIf(fileFormat = 0, 56, Excel.XlFileFormat.xlOpenXMLWorkbook))
             Return True
         Catch ex As Exception
@@ -102,5 +102,35 @@ Partial Public Class xlOperator
     ''' <summary>Alt+F11 (the VBA editor) is off while a case book is active.</summary>
     Private Sub DealHotKey_AltF11()
         If CustomUIState.NotCaseBook Then m_oXl.OnKey("%{F11}") Else m_oXl.OnKey("%{F11}", "")
+    End Sub
+
+    ''' <summary>Opens fileName (under wkDir when relative) as the active book, or a new book when there is none; False when it fails.</summary>
+    Public Function openBook(ByVal wkDir As String, ByVal fileName As String, ByVal bkType As CESEnum_BookType) As Boolean
+        Try
+            If fileName = "" Then m_oXl.Workbooks.Add() Else m_oXl.Workbooks.Open(IO.Path.Combine(wkDir, fileName))
+            Return True
+        Catch ex As Exception
+            ErrorControl.EchoError(ex, -4490, "openBook", AppInstance.ExcelAppHwnd)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Closes book fileName (the active one when ""), saving it unless noSave; closed tells it was.</summary>
+    Public Sub CloseBook(ByVal noSave As Boolean, ByRef closed As Boolean, ByVal fileName As String)
+        Dim b As Excel.Workbook = If(fileName = "", m_oXl.ActiveWorkbook, m_oXl.Workbooks(IO.Path.GetFileName(fileName)))
+        If b IsNot Nothing Then b.Close(Not noSave)
+        closed = b IsNot Nothing
+    End Sub
+
+    ''' <summary>The window's caption.</summary>
+    Public Sub SetWinCaption(ByVal caption As String, Optional ByVal withBook As Boolean = True)
+        m_oXl.Caption = caption
+    End Sub
+
+    ''' <summary>Connects or disconnects the virus scanner's Excel add-in while a book closes.</summary>
+    Public Sub McafeeEnable(ByVal enable As Boolean)
+        For Each a As COMAddIn In m_oXl.COMAddIns
+            If a.ProgId.ToUpper.Contains("MCAFEE") Then a.Connect = enable
+        Next
     End Sub
 End Class

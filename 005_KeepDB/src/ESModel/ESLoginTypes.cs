@@ -253,6 +253,8 @@ public class ESHome
     /// <summary>Minutes an SMS verification code stays valid.</summary>
     public int SmsValidPeriod = 5;
     public bool WfConExec;
+    /// <summary>A form being opened shows a wait message.</summary>
+    public bool FillCaseOpenPrompt;
     /// <summary>The look of editable and locked cells (an XML of cellstyle elements).</summary>
     public string WorkSectionPromptStyle = "";
     /// <summary>The directory server users sign in with (LDAP).</summary>
