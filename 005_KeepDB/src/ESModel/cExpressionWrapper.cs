@@ -101,15 +101,6 @@ namespace ESCore
             return false;
         }
 
-        /// <summary>Drops from exp the conditions (joined by "and") that name the tables dts.</summary>
-        public void removeDt(string dts, ref string exp)
-        {
-            List<string> keep = new List<string>();
-            foreach (string c in System.Text.RegularExpressions.Regex.Split(exp ?? "", @"\s+and\s+", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
-                if (!checkDtInsExp(dts, c)) keep.Add(c);
-            exp = string.Join(" and ", keep);
-        }
-
         /// <summary>
         /// Checks exp; true with the trimmed expression in result, else false with the reason in
         /// ErrDescription and its 1-based position in errPos. An empty expression passes when allowNull.
@@ -188,15 +179,8 @@ namespace ESCore
             return false;
         }
 
-        /// <summary>Whether exp names a field of one of the tables dts ("a,b").</summary>
-        public bool checkDtInsExp(string dts, string exp)
-        {
-            foreach (string t in (dts ?? "").Split(',')) if (t != "" && (exp ?? "").Contains(t + ".")) return true;
-            return false;
-        }
-
         /// <summary>Drops from exp the terms (joined by and / or) that name a field of one of the tables dts ("a,b").</summary>
-        public void removeDt(string dts, ref string exp, int useFor)
+        public void removeDt(string dts, ref string exp, int useFor = 0)
         {
             string[] parts = System.Text.RegularExpressions.Regex.Split(exp ?? "", @"(\s+(?:and|or)\s+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
             List<string> keep = new List<string>();
