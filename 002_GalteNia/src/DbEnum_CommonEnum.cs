@@ -72,7 +72,15 @@ public enum CESEnum_CompOp
     opNotNull = 9,
     opNull = 10,
     opRepeat = 11,
-    opCount = 12
+    opCount = 12,
+    // the names the list filter (frmPub_Filter) uses: it offers comp_Eq..comp_IsNull without the
+    // left/right matches, and the operators up to comp_GtEq, the last comparison, take a value
+    comp_Eq = opEqual,
+    comp_GtEq = opLE,
+    comp_IsNotNull = opNotNull,
+    comp_IsNull = opNull,
+    comp_Like_Left = 13,
+    comp_Like_Right = 14
 }
 //. 比较符号（全局文法)
 
@@ -83,7 +91,8 @@ public enum CESEnum_OrdType
     eOrderByAsc = 1,
     eOrderByDesc = 2,
     None = eOrderByNone,
-    cesAsc = eOrderByAsc
+    cesAsc = eOrderByAsc,
+    ASC = eOrderByAsc
 }
 //. 字段列排序（全局文法)
 
@@ -148,6 +157,7 @@ public enum CESEnum_KeyName
     esbylogin=3,
     esByAlias = 4,
     esByRt = 4,
+    ESKN_RTTABLEID = esByRt,
     esByPattern = 3,
     esByObjId = 5,
     esByDingUserId = 6,
@@ -260,16 +270,25 @@ public enum CESEnum_BaseType
     FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
     Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
     Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp,
+    // the import wizard's (frmAdm_InitData)
+    eString = esBaseTypeString,
     // the workbench's names for the picture and file columns
     tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink, File = esBaseTypeLink,
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
+    // the dynamic banner's names for the fields a banner may filter by
+    ESBaseString = esBaseTypeString, ESBaseDate = esBaseTypeDate, ESBaseInteger = esBaseTypeNum,
     // the field pickers' name for numbers
     BT_Num = esBaseTypeNum,
+    // the registered-table dialog's names: a picture, an attached file, plain and long text
+    PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText,
+    // the field standard and format dialogs' names; counters, yes/no, diagrams and lists are kinds no data type here has
+    BaseType_Oline = esBaseTypePic, PicFile = esBaseTypePic, Numeric = esBaseTypeNum, CESBT_Numeric = esBaseTypeNum, Date = esBaseTypeDate,
+    CESBT_DateTime = esBaseTypeDate, MultiOption = esBaseTypeString, CESBT_Counter = 4, CESBT_Boolean = 5, esBaseTypeDiagram = 9, CESEnum_BaseType_List = 10,
     // the formulas' input dialog's names
     CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate,
     // the additional properties' names; a measured value is no type of this list
-    ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate, Date = esBaseTypeDate,
+    ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
     ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
@@ -386,7 +405,9 @@ public enum CESEnum_DsType
 {
     AppDb,//'"appDb"
     ForeignDB,// '"foreign"
-    Apphisdb// '"apphisdb"  20181007 增加
+    Apphisdb,// '"apphisdb"  20181007 增加
+    // the registered-table dialog's and the designer's names for a database source (frmSys_ds keeps its sources as 0)
+    ESDataSource = AppDb, CES_DSTYPE_DBMS = AppDb
 }
 //. 数据源类型（数据源类型)
 
@@ -473,14 +494,19 @@ public enum CESEnum_IdPartType
     sysVar = 2, //系统变量
     dateVar = 3, //日期控件等
     Num = 4, //数字序列
-    thisCaseVar=5 //本表字段
+    thisCaseVar=5, //本表字段
+    // the field standard dialog's names
+    CESEnum_IdPartType_FixedText = FixText, CESEnum_IdPartType_SystemVariable = sysVar, CESEnum_IdPartType_DateVariable = dateVar,
+    CESEnum_IdPartType_SequentialNo = Num, CESEnum_IdPartType_FldValue = thisCaseVar
 }
 
 public enum CESEnum_IdSysVar
 {
     DeptNo = 1, deptName = 2, DeptDispName = 3, DeptFullName = 4,
     OrgNo = 5, OrgName = 6, OrgDispName = 7, OrgFullName = 8,
-    userName = 9, userLogin = 10
+    userName = 9, userLogin = 10,
+    /// <summary>The last of the organisation variables (the field standard dialog numbers their texts from it).</summary>
+    CESEnum_IdSysVar_Year = OrgFullName
 }
 
 
@@ -669,7 +695,8 @@ public enum CESEnum_JoinType
         other=0,//其它方式
         ESB_Loc_NA = other,
         address=1,//地址
-        location=2//定位字符
+        location=2,//定位字符
+        esLoctypeNone = other
     }
 
 // 工作单图片的用途
