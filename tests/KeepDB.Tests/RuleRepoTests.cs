@@ -54,13 +54,15 @@ public class RuleRepoTests
         m.Connect(Db.State());
         Assert.True(m.RefreshTmp("1"), m.ErrDescription);
         IDBAccessor dba = Db.Dba();
-        string sql = "insert into T1 (kk,F1) values ('t_kk','S002')";
+        string sql = "delete from T1 where kk='t_kk'";
+        dba.ExecSql(ref sql);
+        sql = "insert into T1 (kk,F1) values ('t_kk','S002')";
         dba.ExecSql(ref sql);
         ESRtTableRepo tr = Repo<ESRtTableRepo>();
         cRuleAgent a = new cRuleAgent();
         a.Connect(Db.State());
         a.InitForApp("1", 1, "", "t_kk", "", tr.GetRtTablesOnRt("1", true), null);
-        string spec = "<q t=\"Staff\" f=\"StaffName\" s=\"StaffNo\" c=\"StaffNo &gt;= 本报表.Staff.StaffNo and Salary &lt; {?max:1}\"/>";
+        string spec = "<q t=\"Staff\" f=\"StaffName\" s=\"StaffNo\" c=\"StaffNo &gt;= 本报表.Staff.StaffNo and StaffNo &lt;= 'S003' and Salary &lt; {?max:1}\"/>";
         Assert.Equal("<vars><t name=\"Staff\"><f id=\"1\" name=\"StaffNo\" /></t></vars>", a.getRepVar(spec));
         Assert.Equal("max:1", a.getInputVar(spec));
         a.InputVar = "max:9000";
