@@ -82,7 +82,7 @@ Public Class RuleDesignTests
         Dim repo As New cRuleQryRepo
         repo.Connect(g_newConnState)
         For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_低薪"}) : repo.Delete(r.RuleId) : Next
-        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1}""/>"}
+        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1} and StaffNo like 'S00%'""/>"}
         Assert.True(repo.Add(q), repo.ErrDescription)
         Dim listed As String = "", shown As String = "", started = Now, state = 0
         Dim tmr As New Timer With {.Interval = 300}
