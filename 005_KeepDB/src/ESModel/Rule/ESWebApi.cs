@@ -268,3 +268,47 @@ public class cRuleWebApiReaders : List<cRuleWebApiReader> { }
 public class cRuleWebApiWriters : List<cRuleWebApiWriter> { }
 public class cRuleWebApiReaderRepo : cRuleRepo<cRuleWebApiReader, cRuleWebApiReaders> { }
 public class cRuleWebApiWriterRepo : cRuleRepo<cRuleWebApiWriter, cRuleWebApiWriters> { }
+
+/// <summary>A key under which outside programs may call this application's own WebApi (ES_WebApiSetting): the templates and queries (AllowObjIds) and APIs (Names) it opens.</summary>
+public class ESWebApiSetting
+{
+    public int Id;
+    public string KeyName = "";
+    public bool Enable = true;
+    public string AppKey = "";
+    public string AppSecret = "";
+    public string AllowObjIds = "";
+    public string Names = "";
+
+    private static string Random(int bytes)
+    {
+        byte[] b = new byte[bytes];
+        using (var r = System.Security.Cryptography.RandomNumberGenerator.Create()) r.GetBytes(b);
+        return BitConverter.ToString(b).Replace("-", "").ToLower();
+    }
+    public string CreateAppKey() { return Random(8); }
+    public string CreateAppSecret() { return Random(16); }
+}
+
+public class ESWebApiSettingRepo : ESListRepoBase
+{
+    private const string cstCols = "Id,KeyName,Enable,AppKey,AppSecret,AllowObjIds,Names";
+
+    public ESWebApiSetting GetOne(int id)
+    {
+        return _One<ESWebApiSetting>("select " + cstCols + " from ES_WebApiSetting where Id=?", ESUserRepo.Pars("Id", ESDataTypes.ESDtInt4, id), "WebApi设置不存在: " + id);
+    }
+
+    /// <summary>Adds the key (Id 0) or updates it; false when its name or AppKey is taken.</summary>
+    public bool Save(ESWebApiSetting s)
+    {
+        if (_Scalar("select Id from ES_WebApiSetting where (KeyName=? or AppKey=?) and Id<>?", ESUserRepo.Pars("KeyName", ESDataTypes.ESDtString, s.KeyName, "AppKey", ESDataTypes.ESDtString, s.AppKey, "Id", ESDataTypes.ESDtInt4, s.Id)) != null)
+        { SetErr("名称或AppKey已存在: " + s.KeyName, -1, CESEnum_ErrType.Customed); return false; }
+        cESParams ps = ESUserRepo.Pars("KeyName", ESDataTypes.ESDtString, s.KeyName, "Enable", ESDataTypes.ESDtInt4, s.Enable ? 1 : 0, "AppKey", ESDataTypes.ESDtString, s.AppKey,
+            "AppSecret", ESDataTypes.ESDtString, s.AppSecret, "AllowObjIds", ESDataTypes.ESDtString, s.AllowObjIds ?? "", "Names", ESDataTypes.ESDtString, s.Names ?? "", "Id", ESDataTypes.ESDtInt4, s.Id);
+        if (s.Id != 0) return _Exec("update ES_WebApiSetting set KeyName=?,Enable=?,AppKey=?,AppSecret=?,AllowObjIds=?,Names=? where Id=?", ps);
+        if (!_Exec("insert into ES_WebApiSetting (KeyName,Enable,AppKey,AppSecret,AllowObjIds,Names,Id) values (?,?,?,?,?,?,?)", ps)) return false;
+        s.Id = Convert.ToInt32(_Scalar("select Id from ES_WebApiSetting where AppKey=?", ESUserRepo.Pars("AppKey", ESDataTypes.ESDtString, s.AppKey)));
+        return true;
+    }
+}
