@@ -119,6 +119,8 @@ Public Class RuleDesignTests
         ModUIPubDef.LogOut(0, True)
         Assert.Contains("取员工;", listed)
         Assert.Contains("t_低薪;", listed)
-        Assert.Equal("王五;", shown)
+        ' the seeded staff under 7500 (the add-in's tests may save more cases at the same time)
+        Assert.Contains("王五;", shown)
+        Assert.DoesNotContain("张三", shown)
     End Sub
 End Class
