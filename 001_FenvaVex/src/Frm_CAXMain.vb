@@ -10,6 +10,7 @@ Public Class Frm_CAXMain
     Private Const cstChgPwdMenu As String = "ChgPwd"
     Private Const cstOptionMenu As String = "SysOption"
     Private Const cstOptionMbMenu As String = "SysOptionMb"
+    Private Const cstStoreMenu As String = "StoreBuyList"
     ''' <summary>The application the next login dialog offers (switch application).</summary>
     Private m_sNextApp As String = ""
 
@@ -49,6 +50,7 @@ Public Class Frm_CAXMain
                 AddMenu(cstAppMenu & app, app, "ChangeApp")
             Next
         End If
+        AddMenu(cstStoreMenu, LoadResString("R61800", "应用列表"), "ChangeApp")
         ' Adding the first page selects it, which makes its control; where that raised no
         ' selection change the page is still empty and gets it here.
         If tabMain.TabCount > 0 AndAlso tabMain.TabPages(0).Controls.Count = 0 Then TabPageFirstSelect(tabMain.TabPages(0).Name, CInt(tabMain.TabPages(0).Tag))
@@ -90,6 +92,8 @@ Public Class Frm_CAXMain
         ElseIf name = cstOptionMbMenu Then
             Dim f As New frmSys_OptionMb
             f.ShowAndReturn()
+        ElseIf name = cstStoreMenu Then
+            Call New frmPub_StoreBuyList().ShowAndReturn()
         ElseIf name.StartsWith(cstAppMenu) Then
             m_sNextApp = name.Substring(cstAppMenu.Length)
             ReLogin_()
