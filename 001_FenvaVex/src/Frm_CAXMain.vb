@@ -66,6 +66,8 @@ Public Class Frm_CAXMain
         Select Case builtInId
             Case CaxMainTabPageName.NavigationTabPage
                 uo = New Uo_Navigation
+            Case CaxMainTabPageName.SystemTabPage
+                uo = New uo_SM
             Case CaxMainTabPageName.NFSTabPage
                 uo = New Uo_NFS
             Case CaxMainTabPageName.DMSTabPage
@@ -74,6 +76,13 @@ Public Class Frm_CAXMain
                 uo = New uo_Data
             Case 0
                 uo = New uo_Data With {.BannerId = CInt(Val(name))}
+            Case CaxMainTabPageName.BITabPage
+                ' The BI page's browser needs Internet Explorer (Uo_QZBI reads its version); without it the page stays empty.
+                Try
+                    uo = New Uo_QZBI
+                Catch ex As Exception
+                    ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
+                End Try
         End Select
         If uo IsNot Nothing Then
             SetTabPageUO(name, uo)

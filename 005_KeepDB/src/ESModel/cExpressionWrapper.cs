@@ -92,6 +92,24 @@ namespace ESCore
             codes = string.Join(",", c);
         }
 
+        /// <summary>True when exp names a field ("table.field") of one of the tables dts (comma-separated).</summary>
+        public bool checkDtInsExp(string dts, string exp)
+        {
+            foreach (string t in (dts ?? "").Split(','))
+                if (t.Trim() != "" && System.Text.RegularExpressions.Regex.IsMatch(exp ?? "", @"(?<![\p{L}\p{N}_])" + System.Text.RegularExpressions.Regex.Escape(t.Trim()) + @"\."))
+                    return true;
+            return false;
+        }
+
+        /// <summary>Drops from exp the conditions (joined by "and") that name the tables dts.</summary>
+        public void removeDt(string dts, ref string exp)
+        {
+            List<string> keep = new List<string>();
+            foreach (string c in System.Text.RegularExpressions.Regex.Split(exp ?? "", @"\s+and\s+", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+                if (!checkDtInsExp(dts, c)) keep.Add(c);
+            exp = string.Join(" and ", keep);
+        }
+
         /// <summary>
         /// Checks exp; true with the trimmed expression in result, else false with the reason in
         /// ErrDescription and its 1-based position in errPos. An empty expression passes when allowNull.
@@ -168,6 +186,27 @@ namespace ESCore
                 for (int i = 1; i < cat.Length; i++)
                     if (cat[i].StartsWith(name + "(", StringComparison.OrdinalIgnoreCase)) return true;
             return false;
+        }
+
+        /// <summary>Whether exp names a field of one of the tables dts ("a,b").</summary>
+        public bool checkDtInsExp(string dts, string exp)
+        {
+            foreach (string t in (dts ?? "").Split(',')) if (t != "" && (exp ?? "").Contains(t + ".")) return true;
+            return false;
+        }
+
+        /// <summary>Drops from exp the terms (joined by and / or) that name a field of one of the tables dts ("a,b").</summary>
+        public void removeDt(string dts, ref string exp, int useFor)
+        {
+            string[] parts = System.Text.RegularExpressions.Regex.Split(exp ?? "", @"(\s+(?:and|or)\s+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
+            List<string> keep = new List<string>();
+            for (int i = 0; i < parts.Length; i += 2)
+            {
+                if (checkDtInsExp(dts, parts[i])) continue;
+                if (keep.Count > 0) keep.Add(parts[i - 1]);
+                keep.Add(parts[i]);
+            }
+            exp = string.Join("", keep).Trim();
         }
     }
 }

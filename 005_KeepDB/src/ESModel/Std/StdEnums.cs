@@ -8,10 +8,10 @@ public enum CESEnum_StdType
     Unknown = 0, NoStd = 0, stdTypeUnknown = 0, S_all = 0, emAll = 0,
     SysVarible = 1, SysVar = 1, emVirable = 1, emFillStdTypeSysVar = 1,
     AutoId = 2, StdAutoId = 2, EAutoNum = 2, emAutoId = 2, CESEnum_StdType_AutoId = 2, Fstd_Sequence = 2,
-    Dropdown = 3, StdDropdown = 3, EDropList = 3, emDropList = 3, CESEnm_StdType_Dropdown = 3, Dropdown_List = 3, Dict = 3, EST_Fill = 3,
-    Tree = 4, StdTree = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
+    Dropdown = 3, StdDropdown = 3, ESC_ENUMSTDS = 3, EDropList = 3, emDropList = 3, CESEnm_StdType_Dropdown = 3, Dropdown_List = 3, Dict = 3, EST_Fill = 3,
+    Tree = 4, StdTree = 4, Group = 4, ESC_PATHMASKSTDS = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
     Link_Tree = 4, PopupTree = 4, CESEnm_StdType_Level = 4, LvStd = 4, CESEnm_StdType_District = 4,
-    List = 5, StdList = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
+    List = 5, StdList = 5, ESC_ARRAYSTDS = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
     CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5, CESEnum_StdType_ListMulti = 5, CESEnum_StdType_ListCalc = 5,
     Dynamic = 6, StdType_Pop = 6,
     CollectEquip = 7, MSMap = 7, emDeviceDataCollector = 7, eScanInfoCollection = 7, IDCardReader = 7,
@@ -24,7 +24,9 @@ public enum CESEnum_StdType
     CES_Ele = 20, CES_Data = 21, CES_Sign = 22, CES_Resource = 23,
     // Fields the system fills and the add-in's other kinds.
     CreateTime = 30, RegTime = 30, ModTime = 31, SavTime = 31, SysUpdTime = 31, SysUpdOperName = 32, Fstd_EntryCount = 33,
-    att_Relation = 34, stdApproval = 35, stdOCRFld = 36
+    att_Relation = 34, stdApproval = 35, stdOCRFld = 36,
+    // the field standard dialog's names: a value the system fills again, standards chosen by condition, no standard
+    Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0
 }
 
 /// <summary>What a query field's value links to.</summary>
@@ -51,11 +53,26 @@ public enum Enum_esExpUseFor
     esExpUseFor_MakeBPFld = 4,
     UF_FldDefault = 8,
     ciUseFor_DataCondition = 16, exForSql = 16,
-    csESExpUseFor_RuleConds = 32, ES_EXP_RULE_WHERE = 32,
-    ES_EXPR_EXEC_COND = 64, esExpUseForCaxControlCond = 64,
+    csESExpUseFor_RuleConds = 32, ES_EXP_RULE_WHERE = 32, esExp_WebApiReaderFilterCond = 32,
+    ES_EXPR_EXEC_COND = 64, esExp_RuleExecLogicExp = 64, esExpUseForCaxControlCond = 64,
     VIEWDEFINE = 128, EExpForReadview = 128,
     eReportProduce = 256,
     esExpUseForDataTabCalc = 512, ssefAttchCalc = 512,
     ufDs = 1024, eupForDsValueFill = 1024,
     ufTRSmsQry = 2048
 }
+
+/// <summary>The date part of an auto-id (its text is resource 53633 + the value).</summary>
+public enum CESEnum_YmdStyle { YYYYMMDD = 0, YYYYMM = 1, YYYY = 2, YYMMDD = 3, YYMM = 4, YY = 5 }
+
+/// <summary>How a tree standard's nodes return: by text only (0), by their code (1) or by a key field (2).</summary>
+public enum CESEnum_TreeStyle { TextOnly = 0, Coded = 1, Keyed = 2 }
+
+/// <summary>How an auto-id field gets its number: made by the system, the highest used plus one, or by its expression (bar code).</summary>
+public enum CesEnum_AutoIdGen
+{
+    IdGenMercury = 0, CESEnum_AutoIdGen_AutoGen = 0, IdGenCalcMax = 1, CESEnum_AutoIdGen_InputNewId = 1, IdGenExp = 2, CESEnum_AutoIdGen_BarCode = 2
+}
+
+/// <summary>The part of an auto-id that a field of the form fills (CESEnum_IdPartType.thisCaseVar).</summary>
+public enum CesEnum_AutoIdGenBindType { IdGenStyleBinded = 5 }
