@@ -52,7 +52,7 @@ Friend Class frmDgn_FldProp
         m_oRf.Hidden = chkHidden.Checked
         m_oRf.IsFindFld = chkFind.Checked
         Dim dd As ESDataDomain = m_oDDs.Item(CStr(cboType.SelectedItem))
-        If dd IsNot Nothing Then
+        If dd IsNot Nothing AndAlso dd.InnerType <> m_oRf.InnerType Then
             m_oRf.InnerType = dd.InnerType
             m_oRf.BaseType = dd.BaseType
             m_oRf.L = dd.DataLen

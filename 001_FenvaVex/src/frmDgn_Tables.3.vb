@@ -686,7 +686,7 @@ ErrHandler:
         Dim iWidth As Integer
         iWidth = 20
         ' The width doubles to 40 when resource R99 equals 8.
-        If ResourceControl.LoadResString("R99") = 8 Then
+        If ResourceControl.LoadResString("R99", "0") = 8 Then
             iWidth = iWidth * 2
         End If
         ' For example, a 25-character name becomes its first 20 characters followed by "...".

@@ -105,7 +105,7 @@ Partial Friend Class frmDgn_Tables
             f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
             f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)
             Dim dd As ESDataDomain = m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType))
-            If dd IsNot Nothing Then
+            If dd IsNot Nothing AndAlso dd.InnerType <> f.InnerType Then
                 f.InnerType = dd.InnerType
                 f.BaseType = dd.BaseType
                 f.L = dd.DataLen

@@ -3,12 +3,19 @@ Imports FenvaVex
 
 ''' <summary>Area F: the designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
 Public Class TablesDesignTests
-    ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True.</summary>
+    ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True; after 20 s every open form is closed and the test fails.</summary>
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
         Dim frm As Form = Nothing
         Dim tmr As New Timer With {.Interval = 200}
+        Dim until As Date = Now.AddSeconds(20), timedOut As Boolean
         AddHandler tmr.Tick, Sub()
-                                 If frm Is Nothing Then
+                                 If Now > until Then
+                                     timedOut = True
+                                     tmr.Stop()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                         f.Close()
+                                     Next
+                                 ElseIf frm Is Nothing Then
                                      frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
                                      If frm IsNot Nothing Then fill(frm)
                                  Else
@@ -20,6 +27,7 @@ Public Class TablesDesignTests
         tmr.Start()
         Dim r As T = open()
         tmr.Dispose()
+        Assert.False(timedOut, "a dialog stayed open")
         Return r
     End Function
 
@@ -142,6 +150,51 @@ Public Class TablesDesignTests
         Assert.False(dba.ExecQuery("show index from Staff where Key_name='IX_Staff_1'").eof)
         idxs.Item(0).IsDelete = True
         Assert.True(repo.Save(idxs))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+    ''' <summary>B9: the tables of template 1 open in the designer; a field's alias set on its grid is kept, an empty field name is refused.</summary>
+    <Fact>
+    Public Sub TableFieldsAreEditedAndKept()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim stepNo As Integer
+        Dialog(Of Boolean)(Function()
+                               CMControl.ShowTables("1")
+                               Return True
+                           End Function, Sub(f)
+                                         End Sub,
+                           Function(f)
+                               If f.Name <> "frmDgn_Tables" Then
+                                   If stepNo = 2 Then stepNo = 3
+                                   Dismiss(f)
+                                   Return False
+                               End If
+                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                               Dim save As ToolStripItem = CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save")
+                               stepNo += 1
+                               Select Case stepNo
+                                   Case 1
+                                       Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                       tv.SelectedNode = tv.GetNode("N2_1")
+                                   Case 2
+                                       grd.Text(0, 2) = ""
+                                       save.PerformClick()
+                                   Case 4
+                                       grd.Text(0, 2) = "StaffNo"
+                                       grd.Text(0, 21) = "工号"
+                                       save.PerformClick()
+                                   Case 5
+                                       f.Close()
+                                       Return True
+                               End Select
+                               Return False
+                           End Function)
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        Assert.Equal(5, stepNo)
+        Assert.Equal("工号", t.Fields.Item("StaffNo").Alias)
+        t.Fields.Item("StaffNo").Alias = ""
+        Assert.True(repo.SaveFlds(t))
         ModUIPubDef.LogOut(0, True)
     End Sub
 End Class

@@ -100,7 +100,7 @@ public class ESRtTableRepo : ESRepoBase
 
     /// <summary>
     /// Keeps what the table designer edits of t's fields, in their order: the definition in the data
-    /// table (ES_DtFld: name, column, data type, key, not null, not made) and the place on the template
+    /// table (ES_DtFld: name, data type, key, not null, not made) and the place on the template
     /// (ES_Rtf: alias, cells, hidden, search, merge, prompt and the form's flags).
     /// </summary>
     public bool SaveFlds(ESRtTable t)
@@ -113,8 +113,8 @@ public class ESRtTableRepo : ESRepoBase
             int no = 0;
             foreach (ESRtField f in t.Fields)
             {
-                if (!_Exec("update ES_DtFld set No=?,FldName=?,RealName=?,InnerType=?,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
-                    "FldName", S, f.Name, "RealName", S, f.Name, "InnerType", S, f.InnerType, "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
+                if (!_Exec("update ES_DtFld set No=?,FldName=?,InnerType=?,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
+                    "FldName", S, f.Name, "InnerType", S, f.InnerType, "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
                     "NotNull", I, f.NotNull ? 1 : 0, "IsVirtual", I, f.IsVirtual ? 1 : 0, "FldId", I, f.BaseFldId))) return false;
                 if (!_Exec("update ES_Rtf set Alias=?,DataRng=?,Hidden=?,NotNull=?,IsFindFld=?,IsMerge=?,MergeDependFld=?,Prompt=?,NoEdit=?,NoClear=?,Special=?,InputFinger=? where RtfId=?",
                     ESUserRepo.Pars("Alias", S, f.Alias, "DataRng", S, f.DataRng, "Hidden", I, f.Hidden ? 1 : 0, "NotNull", I, f.NotNull ? 1 : 0, "IsFindFld", I, f.IsFindFld ? 1 : 0,
