@@ -338,6 +338,19 @@ public class ESFillStdRepo : ESStdRepoBase<StdBase, ESFillStds>
 {
     protected override CESEnum_StdType Kind { get { return CESEnum_StdType.Unknown; } }
 
+    /// <summary>Where standard stdId is used: the template fields (ES_Rtf, first or further standard) and the Word tables' fields: RtName, DtName, FldName.</summary>
+    public IESRecordset GetRefInfo(int stdId)
+    {
+        try
+        {
+            return m_oDba.ExecQuery("select coalesce(o.Name,f.RtId) as RtName,d.DtName,fl.FldName from ES_Rtf f join ES_Rtt r on r.RttId=f.RttId join ES_Dt d on d.DtId=r.DtId"
+                + " join ES_DtFld fl on fl.FldId=f.FldId left join ES_Tmp t on t.RtId=f.RtId left join ES_Obj o on o.ObjId=t.ObjId where f.StdId=? or f.Stds like ?"
+                + " union all select '',w.DtName,wf.FldName from ES_DtWordFld wf join ES_DtWord w on w.DtId=wf.DtId where wf.StdId=? order by 1,2,3",
+                ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, stdId, "Stds", ESDataTypes.ESDtString, "%\"StdId\":" + stdId + ",%", "StdId2", ESDataTypes.ESDtInt4, stdId));
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
     /// <summary>The standards of this kind (Unknown: every kind) that no template field (ES_Rtf) or Word table field (ES_DtWordFld) uses.</summary>
     public ESFillStds GetNoRefInfo(CESEnum_StdType stdType)
     {
