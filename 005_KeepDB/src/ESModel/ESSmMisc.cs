@@ -3,8 +3,8 @@ using System.Collections.Generic;
 using System.IO;
 using CLDBCommon;
 
-/// <summary>Which commands of system management's menus and toolbar the selected node and row offer.</summary>
-public class SMMenuState
+/// <summary>Which commands of system management's menus and toolbar the selected node and row offer (a value: the tab holds one, never made with New).</summary>
+public struct SMMenuState
 {
     public bool bBatchOptions;
     public bool bChgDept;
