@@ -11,6 +11,8 @@ Friend Class frmPub_PopStd
     Private WithEvents cmdOk As New Button With {.Text = "确定"}
     Private WithEvents cmdCancel As New Button With {.Text = "取消"}
     Private m_bOnlyLeaf As Boolean
+    ''' <summary>What was chosen, taken on OK (the form's controls forget it once it closes).</summary>
+    Private m_oChosen As New List(Of String)
 
     Public Sub New()
         MyBase.New()
@@ -20,6 +22,7 @@ Friend Class frmPub_PopStd
         cmdOk.SetBounds(292, 344, 75, 26)
         cmdCancel.SetBounds(377, 344, 75, 26)
         Me.Controls.AddRange(New Control() {grd, tv, cmdOk, cmdCancel})
+        Me.AcceptButton = cmdOk
         Me.CancelButton = cmdCancel
     End Sub
 
@@ -48,7 +51,7 @@ Friend Class frmPub_PopStd
         If Me.ShowDialog() <> DialogResult.OK Then Return False
         ReDim rows(0, flds.Count - 1)
         For j As Integer = 0 To flds.Count - 1
-            rows(0, j) = CStr(grd.CurrentRow.Cells(j).Value)
+            rows(0, j) = m_oChosen(j)
         Next
         Return True
     End Function
@@ -70,15 +73,20 @@ Friend Class frmPub_PopStd
         Next
         tv.ExpandAll()
         If Me.ShowDialog() <> DialogResult.OK Then Return False
-        text = tv.SelectedNode.FullPath
+        text = m_oChosen(0)
         Return True
     End Function
 
     Private Sub cmdOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOk.Click, grd.CellDoubleClick, tv.DoubleClick
         If tv.Visible Then
             If tv.SelectedNode Is Nothing OrElse (m_bOnlyLeaf AndAlso tv.SelectedNode.Nodes.Count > 0) Then Exit Sub
+            m_oChosen.Add(tv.SelectedNode.FullPath)
         ElseIf grd.CurrentRow Is Nothing Then
             Exit Sub
+        Else
+            For Each c As DataGridViewCell In grd.CurrentRow.Cells
+                m_oChosen.Add(CStr(c.Value))
+            Next
         End If
         Me.DialogResult = DialogResult.OK
         Me.Close()

@@ -3,21 +3,43 @@ Imports FenvaVex
 
 ''' <summary>Area S: system management's dialogs, signed in as the seeded administrator.</summary>
 Public Class SysManTests
-    ''' <summary>Opens a dialog with open and, from a timer on the UI thread, fills and confirms it with fill.</summary>
-    Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal caption As String, ByVal fill As Action(Of Form)) As T
-        Dim done As Boolean = False
+    ''' <summary>
+    ''' Runs open while a timer on the UI thread hands the first visible form of type F to act; after 20 s
+    ''' (or when act fails) it closes every form and the test fails.
+    ''' </summary>
+    Private Shared Sub OnDialog(Of F As Form)(ByVal open As Action, ByVal act As Action(Of F))
+        Dim done As Boolean = False, err As Exception = Nothing, sw = Diagnostics.Stopwatch.StartNew()
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
-                                 Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Text = caption)
+                                 If sw.Elapsed.TotalSeconds > 20 OrElse err IsNot Nothing Then
+                                     For Each x As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                         x.Close()
+                                     Next
+                                     Exit Sub
+                                 End If
+                                 Dim frm As F = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(x) x.Visible)
                                  If frm Is Nothing OrElse done Then Exit Sub
                                  done = True
-                                 fill(frm)
-                                 CType(frm.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                 Try
+                                     act(frm)
+                                 Catch ex As Exception
+                                     err = ex
+                                 End Try
                              End Sub
         tmr.Start()
-        Dim r As T = open()
+        open()
         tmr.Dispose()
-        Assert.True(done)
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        Assert.True(done AndAlso sw.Elapsed.TotalSeconds < 20)
+    End Sub
+
+    ''' <summary>Opens a dialog with open and, from a timer on the UI thread, fills and confirms it with fill.</summary>
+    Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal caption As String, ByVal fill As Action(Of Form)) As T
+        Dim r As T
+        OnDialog(Of Form)(Sub() r = open(), Sub(frm)
+                                                fill(frm)
+                                                CType(frm.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                            End Sub)
         Return r
     End Function
 
@@ -55,6 +77,79 @@ Public Class SysManTests
         Assert.StartsWith("7", h.AttLimit)
         h.AttLimit = ""
         Assert.True(repo.Save(h, False))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>D31-D41 start: the administrator's system tab makes uo_SM with its tree (organisation, roles, logs, queues ...).</summary>
+    <Fact>
+    Public Sub SystemTabShowsItsTree()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim frm As New Frm_CAXMain
+        frm.Show()
+        Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+        tab.SelectedTab = tab.TabPages("2")
+        Dim uo = Assert.IsType(Of uo_SM)(tab.TabPages("2").Controls(0))
+        Assert.True(CType(uo.Controls.Find("tv", True)(0), TreeView).Nodes.Count >= 5)
+        frm.Dispose()
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>D38: a folder's rights saved from frmNFS_FolderAuth become the user's rights on the folder.</summary>
+    <Fact>
+    Public Sub FolderRightsBecomeTheUsersRights()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New NFSFolderRepo
+        repo.Connect(g_newConnState)
+        Dim folder As New cNFSFolder With {.FolderName = "T38", .Path = IO.Path.GetTempPath()}
+        Assert.True(repo.Save(folder))
+        folder.Acl.Add(New cNFSFolderAci(1 Or 16) With {.AuthType = 1, .UserId = 905, .UserName = "PS Test"})
+        OnDialog(Of frmNFS_FolderAuth)(Sub() Assert.True(New frmNFS_FolderAuth().SetAuth(folder)), Sub(f) f.cmdOk.PerformClick())
+        Assert.Equal(17, repo.GetOne(folder.FolderId, 0, "", "", True).Acl.Single().Rights)
+        Dim name As String = "", path As String = ""
+        Assert.True(repo.CheckAcl("T38\a.txt", 905, CESEnum_AclType.DownLoadFile, name, path))
+        Assert.False(repo.CheckAcl("T38\a.txt", 905, CESEnum_AclType.CreDir, name, path))
+        Assert.True(repo.Delete(folder.FolderId))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>D34: a user's rights list (frmAdm_UserAuth) shows the templates everyone may fill.</summary>
+    <Fact>
+    Public Sub UserRightsListTheTemplates()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim rows As Integer
+        OnDialog(Of frmAdm_UserAuth)(Sub() Call New frmAdm_UserAuth().ShowAndReturn("1"), Sub(f)
+                                                                                          rows = f.grdAuth.RowCount
+                                                                                          f.Close()
+                                                                                      End Sub)
+        Assert.True(rows >= 2)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>D32 (a tree property of a user): PopTree gives the chosen node's path; a node with nodes below is not taken.</summary>
+    <Fact>
+    Public Sub TreeStandardGivesTheLeafsPath()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim value As String = ""
+        OnDialog(Of Form)(Sub() Assert.True(CMControl.PopTree("地区", value)),
+                          Sub(f)
+                              Dim tv = CType(f.Controls.OfType(Of TreeView).Single(), TreeView)
+                              tv.SelectedNode = tv.Nodes(0)
+                              CType(f.AcceptButton, Button).PerformClick()
+                              Assert.True(f.Visible)
+                              tv.SelectedNode = tv.Nodes(0).Nodes(1)
+                              CType(f.AcceptButton, Button).PerformClick()
+                          End Sub)
+        Assert.Equal("华东/杭州", value)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>D33: with no directory server here, reading its users fails as the import dialog reports it ("1").</summary>
+    <Fact>
+    Public Sub DirectoryServerNotReachedIsReported()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim err As String = ""
+        Assert.Equal("", g_oHome.GetUsersFromLDSNew(err, ""))
+        Assert.Equal("1", err)
         ModUIPubDef.LogOut(0, True)
     End Sub
 End Class

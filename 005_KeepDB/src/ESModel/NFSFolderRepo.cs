@@ -83,10 +83,11 @@ public class NFSFolderRepo : ESRepoBase
             : _Query(cstCols + " where UseFor=? order by FolderName", ESUserRepo.Pars("UseFor", ESDataTypes.ESDtInt4, Convert.ToInt32(useFor)));
     }
 
-    /// <summary>The folder with this id; with withAcl its list of rights (ES_NFSFolderAci) in Acl; Nothing and the error when there is none.</summary>
+    /// <summary>The folder with this id (0: of this name, else of this path); with withAcl its list of rights (ES_NFSFolderAci) in Acl; Nothing and the error when there is none.</summary>
     public cNFSFolder GetOne(int folderId, int serverId = 0, string name = "", string path = "", bool withAcl = false)
     {
-        cNFSFolders l = _Query(cstCols + " where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
+        cNFSFolders l = folderId != 0 ? _Query(cstCols + " where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId))
+            : _Query(cstCols + (string.IsNullOrEmpty(name) ? " where Path=?" : " where FolderName=?"), ESUserRepo.Pars("Key", ESDataTypes.ESDtString, string.IsNullOrEmpty(name) ? path ?? "" : name));
         if (l == null) return null;
         if (l.Count == 0) { SetErr("文件夹不存在", -1, CESEnum_ErrType.Customed); return null; }
         if (!withAcl) return l[0];
@@ -214,9 +215,11 @@ public class NFSFolderRepo : ESRepoBase
         return _Exec("update ES_NFSFolder set DftAttSpace=case when FolderId=? then 1 else 0 end", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
     }
 
+    /// <summary>Deletes the folder with its rights.</summary>
     public bool Delete(int folderId)
     {
-        return _Exec("delete from ES_NFSFolder where FolderId=?", ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId));
+        cESParams p = ESUserRepo.Pars("FolderId", ESDataTypes.ESDtInt4, folderId);
+        return _Exec("delete from ES_NFSFolderAci where FolderId=?", p) && _Exec("delete from ES_NFSFolderAcl where FolderId=?", p) && _Exec("delete from ES_NFSFolder where FolderId=?", p);
     }
 
     /// <summary>Adds the folder (FolderId 0: it gets the next id) or updates it; one default attachment space only.</summary>
