@@ -78,6 +78,7 @@ Partial Public Class frmAdm_InitData
         Try
             For Each t As ESRtTable In m_oTabs
                 m_oDba.ExecSql("drop table if exists " & BracketFormat(t.Name))
+                m_oDba.ExecSql("drop table if exists " & BracketFormat(t.Name & "_Old"))
             Next
         Catch ex As Exception
             EchoError(-1, ex.Message, "frmAdm_InitData.FormClosing", True, 0)
@@ -97,7 +98,7 @@ Partial Public Class frmAdm_InitData
     ''' <summary>The database fields of table t (from 1; 0 is the staged row's number rowId), with RcId first when withRcId.</summary>
     Private Function TableCols(ByVal t As ESRtTable, ByVal withRcId As Boolean) As List(Of ColInfo)
         Dim l As New List(Of ColInfo) From {New ColInfo With {.Name = "rowId", .DataType = ESDataTypes.ESDtInt4}}
-        If withRcId Then l.Add(New ColInfo With {.Name = "RcId", .DataType = ESDataTypes.ESDtInt4})
+        If withRcId Then l.Add(New ColInfo With {.Name = "RcId", .DataType = ESDataTypes.ESDtInt4, .InnerType = DBHelper.InnerType(g_newConnState.dbmsType, ESDataTypes.ESDtInt4)})
         Dim ps As New cESParams
         ps.SetValue(-1, "DtId", t.DtId, ESDataTypes.ESDtInt4)
         Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select FldName,RealName,DataType,L,IsPk from ES_DtFld where DtId=? and IsVirtual=0 order by No,FldId", ps)
@@ -141,7 +142,7 @@ Partial Public Class frmAdm_InitData
             For r As Integer = 1 To rows.GetUpperBound(0)
                 Dim ps As New cESParams
                 For i As Integer = 1 To arrCol.Length - 1
-                    Dim v As String = IIf(arrCol(i).Name = "RcId" AndAlso isMain, DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), CStr(rows(r, arrCol(i).ColIndex)))
+                    Dim v As String = If(arrCol(i).Name = "RcId" AndAlso isMain, DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), CStr(rows(r, arrCol(i).ColIndex)))
                     ps.SetValue(-1, arrCol(i).Name, v, ESDataTypes.ESDtString, v = "")
                 Next
                 m_oDba.ExecSql(sql, ps)
@@ -240,6 +241,9 @@ Partial Public Class frmAdm_InitData
         For r As Integer = 0 To grd_Option.RowCount - 1
             Dim t As ESRtTable = m_oTabs.Item(grd_Option.Text(r, 1))
             If Not m_oTableColInfoDic.ContainsKey(t.Name) Then Continue For
+            ' The rows the table holds already (name_Old) are left out as repeated keys too.
+            m_oDba.ExecSql("drop table if exists " & BracketFormat(t.Name & "_Old"))
+            m_oDba.ExecSql("create table " & BracketFormat(t.Name & "_Old") & " select * from " & BracketFormat(g_newConnState.db) & "." & BracketFormat(t.RefName))
             If Not DelRepetitiveData(m_oDba, t.Name, m_oTableColInfoDic(t.Name)) Then Exit Sub
             SaveLocalDataToDB(t, m_oTableColInfoDic(t.Name), oDba)
         Next
@@ -252,7 +256,7 @@ Partial Public Class frmAdm_InitData
                 Using x As IESRecordset = oDba.ExecQuery("select count(*) from " & BracketFormat(m_oMainTable.RefName) & " where RcId=?", ps)
                     If CInt(x.fields(0)) > 0 Then
                         rcIds.Add(rs.fieldsText(0))
-                        userIds.Add(IIf(byFld, UserIdOf(oDba, rs.fieldsText(1)), g_newConnState.loginInfo.userId))
+                        userIds.Add(If(byFld, UserIdOf(oDba, rs.fieldsText(1)), g_newConnState.loginInfo.userId))
                     End If
                 End Using
                 rs.MoveNext()
@@ -270,7 +274,7 @@ Partial Public Class frmAdm_InitData
         ps.SetValue(-1, "UserName", name, ESDataTypes.ESDtString)
         ps.SetValue(-1, "UserLogin", name, ESDataTypes.ESDtString)
         Using rs As IESRecordset = dba.ExecQuery("select UserId from ES_User where UserName=? or UserLogin=?", ps)
-            Return IIf(rs.eof, g_newConnState.loginInfo.userId, CInt(rs.fields(0)))
+            Return If(rs.eof, g_newConnState.loginInfo.userId, CInt(rs.fields(0)))
         End Using
     End Function
 End Class

@@ -4,3 +4,7 @@
 CREATE DATABASE IF NOT EXISTS ESAppInit CHARACTER SET utf8mb4;
 ALTER TABLE ESApp.Staff ADD COLUMN IF NOT EXISTS ExcelServerRn INT NULL;
 UPDATE ESApp.ES_DtFld SET IsPk = 1 WHERE DtId = 1 AND FldName = 'StaffNo';
+-- Record ids handed out from now on stay clear of the seeded records'.
+INSERT INTO ESSystem.ES_SysId (IdName, CurVal) SELECT 'SysIdRcId', 100 FROM DUAL
+    WHERE NOT EXISTS (SELECT 1 FROM ESSystem.ES_SysId WHERE IdName = 'SysIdRcId');
+UPDATE ESSystem.ES_SysId SET CurVal = 100 WHERE IdName = 'SysIdRcId' AND CurVal < 100;

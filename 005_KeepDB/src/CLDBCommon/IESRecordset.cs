@@ -125,9 +125,9 @@ namespace CLDBCommon
         }
 
         // The indexed views the VB callers use: rs.fields(i), rs.fieldsText("x") ...
-        public Indexed<object> fields { get { return new Indexed<object>(get_fields); } }
+        public Indexed<object> fields { get { return new Indexed<object>(get_fields, (c, d) => get_fields(c) ?? d); } }
         public Indexed<string> fieldsText { get { return new Indexed<string>(get_fieldsText, (c, d) => get_fields(c) == null ? Convert.ToString(d) : get_fieldsText(c)); } }
-        public Indexed<int> fieldsInt { get { return new Indexed<int>(get_fieldsInt); } }
+        public Indexed<int> fieldsInt { get { return new Indexed<int>(get_fieldsInt, (c, d) => get_fields(c) == null ? Convert.ToInt32(d) : get_fieldsInt(c)); } }
         public Indexed<string> fieldName { get { return new Indexed<string>(c => get_fieldName(Convert.ToInt32(c))); } }
         public Indexed<ESDataTypes> fieldType { get { return new Indexed<ESDataTypes>(c => get_fieldType(Convert.ToInt32(c))); } }
         public Indexed<int> fieldScale { get { return new Indexed<int>(c => get_fieldScale(Convert.ToInt32(c))); } }

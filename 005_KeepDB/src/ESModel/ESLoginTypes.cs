@@ -184,26 +184,34 @@ public class ESUser
     public CESType_UserOption Options = new CESType_UserOption();
     /// <summary>The user's id in the ESSystem database when the account is linked there (0: not linked).</summary>
     public int LinkId;
-    /// <summary>The templates the user filled or designed last and the shortcuts, as "rtId,name|rtId,name" (ES_URecent).</summary>
+    /// <summary>The templates the user filled or designed last and the shortcuts, as "ids|names" ("1,2|A,B", ES_URecent), as the workbench and the add-in read them.</summary>
     public string RecentFillTmps = "", RecentDgnTmps = "", ShortCuts = "";
 
     /// <summary>Puts template rtId first in the recent list of type (fill, design), keeping max entries.</summary>
     public void AddRecentTmp(Enum_URecType type, string rtId, string rtName, int max = 10)
     {
-        string list = type == Enum_URecType.tmp1BaseRecentRt ? RecentDgnTmps : RecentFillTmps;
-        System.Collections.Generic.List<string> items = new System.Collections.Generic.List<string>(list.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries));
-        items.RemoveAll(i => i.Split(',')[0] == rtId);
-        items.Insert(0, rtId + "," + rtName);
-        if (max > 0 && items.Count > max) items.RemoveRange(max, items.Count - max);
-        if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = string.Join("|", items); else RecentFillTmps = string.Join("|", items);
+        if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = EditRecent(RecentDgnTmps, rtId, rtName, max);
+        else RecentFillTmps = EditRecent(RecentFillTmps, rtId, rtName, max);
     }
 
     /// <summary>Takes the deleted template rtId off the recent lists.</summary>
     public void DeleteRecentTmp(string rtId, string rtName)
     {
-        Func<string, string> drop = l => string.Join("|", Array.FindAll(l.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries), i => i.Split(',')[0] != rtId));
-        RecentDgnTmps = drop(RecentDgnTmps);
-        RecentFillTmps = drop(RecentFillTmps);
+        RecentDgnTmps = EditRecent(RecentDgnTmps, rtId, null, 0);
+        RecentFillTmps = EditRecent(RecentFillTmps, rtId, null, 0);
+    }
+
+    /// <summary>The list "ids|names" without rtId, and with it first (named rtName) unless rtName is null.</summary>
+    private static string EditRecent(string list, string rtId, string rtName, int max)
+    {
+        string[] parts = list.Split(new[] { '|' }, 2);
+        System.Collections.Generic.List<string> ids = new System.Collections.Generic.List<string>(parts[0].Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries));
+        System.Collections.Generic.List<string> names = new System.Collections.Generic.List<string>(parts.Length > 1 ? parts[1].Split(',') : new string[0]);
+        int i = ids.IndexOf(rtId);
+        if (i >= 0) { ids.RemoveAt(i); if (i < names.Count) names.RemoveAt(i); }
+        if (rtName != null) { ids.Insert(0, rtId); names.Insert(0, rtName); }
+        if (max > 0 && ids.Count > max) { ids.RemoveRange(max, ids.Count - max); if (names.Count > max) names.RemoveRange(max, names.Count - max); }
+        return ids.Count == 0 ? "" : string.Join(",", ids) + "|" + string.Join(",", names);
     }
     public int ErrNumber;
     public string ErrDescription = "";
