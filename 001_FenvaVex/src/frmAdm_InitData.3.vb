@@ -228,7 +228,7 @@ Partial Public Class frmAdm_InitData
                 End If
 
 
-                fromTempTableToRealTable &= " where " & crt
+                If crt <> "" Then fromTempTableToRealTable &= " where " & crt
 
 
                 Dim batchIndex As Integer = 0

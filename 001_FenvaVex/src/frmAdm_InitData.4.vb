@@ -88,7 +88,12 @@ Partial Public Class frmAdm_InitData
     Private Sub cmd_SelMainFile_Click(sender As Object, e As EventArgs) Handles cmd_SelMainFile.Click
         Dim openFD As New OpenFileDialog With {.Filter = "(*.xls;*.xlsx)|*.xls;*.xlsx"}
         If openFD.ShowDialog() <> DialogResult.OK Then Exit Sub
-        txt_MainFile.Text = openFD.FileName
+        LoadMainFile(openFD.FileName)
+    End Sub
+
+    ''' <summary>The main table's rows are read from fileName (and previewed).</summary>
+    Private Sub LoadMainFile(ByVal fileName As String)
+        txt_MainFile.Text = fileName
         Dim arrColInfo() As ColInfo = Nothing
         If m_oTableColInfoDic.ContainsKey(m_oMainTable.Name) Then m_oTableColInfoDic.Remove(m_oMainTable.Name)
         If ReadXls2LocalDB(txt_MainFile.Text, m_oMainTable, uoPageInitData, arrColInfo, lbl_PreviewData) Then m_oTableColInfoDic.Add(m_oMainTable.Name, arrColInfo)
@@ -265,7 +270,7 @@ Partial Public Class frmAdm_InitData
         If Not g_oEMnew.InitDataCases(m_sRtId, rcIds.ToArray, userIds.ToArray, CInt(m_oPara.GetAttribute("wf")), CInt(Val(m_oPara.GetAttribute("tId")))) Then
             Throw New Exception(g_oEMnew.ErrDescription)
         End If
-        EchoMsg(ResourceControl.GetErrMsg(LoadResString("R54930", "导入 @ 条记录"), rcIds.Count))
+                EchoMsg(ResourceControl.GetErrMsg(LoadResString("R54930", "导入 @ 条记录"), rcIds.Count))
     End Sub
 
     ''' <summary>The user named (name or login) in a reporter cell; the signed-in user when none is.</summary>
