@@ -177,6 +177,8 @@ public class ESUser
     public string Domain = "";
     public string LdDn = "";
     public string RoleNames = "";
+    /// <summary>The user's rights on the design objects (ESUserRepo.GetUserAuth).</summary>
+    public System.Collections.Generic.List<UserAuth> AuthList;
     public CESType_UserMgr UserMgr = new CESType_UserMgr();
     public CESType_UserOuterInfo OuterInfo = new CESType_UserOuterInfo();
     public CESType_UserAddProp AddProp = new CESType_UserAddProp();
@@ -261,6 +263,8 @@ public class ESHome
     /// <summary>Minutes an SMS verification code stays valid.</summary>
     public int SmsValidPeriod = 5;
     public bool WfConExec;
+    /// <summary>A form being opened shows a wait message.</summary>
+    public bool FillCaseOpenPrompt;
     /// <summary>The look of editable and locked cells (an XML of cellstyle elements).</summary>
     public string WorkSectionPromptStyle = "";
     /// <summary>The directory server users sign in with (LDAP).</summary>
@@ -273,6 +277,38 @@ public class ESHome
     public bool LDUidFirst;
     public string LDLoginNameProp = "cn";
     public string LDFilter = "";
+
+    /// <summary>
+    /// The entries of the directory server (LDHost:LDPort under LDBaseDN, bound as LDBindDN) that filter (else
+    /// LDFilter, else every person) finds, as &lt;users&gt;&lt;user DN=".." attribute="value" .../&gt;&lt;/users&gt;;
+    /// err "1" and "" when the server cannot be reached.
+    /// </summary>
+    public string GetUsersFromLDSNew(ref string err, string filter)
+    {
+        err = "";
+        string f = !string.IsNullOrEmpty(filter) ? filter : !string.IsNullOrEmpty(LDFilter) ? LDFilter : "objectClass=person";
+        try
+        {
+            using (var root = new System.DirectoryServices.DirectoryEntry("LDAP://" + LDHost + ":" + LDPort + "/" + LDBaseDN, LDBindDN, LDPasswd, System.DirectoryServices.AuthenticationTypes.None))
+            using (var s = new System.DirectoryServices.DirectorySearcher(root, f.StartsWith("(") ? f : "(" + f + ")"))
+            {
+                var users = new System.Xml.Linq.XElement("users");
+                foreach (System.DirectoryServices.SearchResult r in s.FindAll())
+                {
+                    var u = new System.Xml.Linq.XElement("user", new System.Xml.Linq.XAttribute("DN", r.Path.Substring(r.Path.LastIndexOf('/') + 1)));
+                    foreach (string p in r.Properties.PropertyNames)
+                        if (r.Properties[p].Count > 0) u.SetAttributeValue(p.ToLowerInvariant(), Convert.ToString(r.Properties[p][0]));
+                    users.Add(u);
+                }
+                return users.Nodes().GetEnumerator().MoveNext() ? users.ToString() : "";
+            }
+        }
+        catch (Exception)
+        {
+            err = "1";
+            return "";
+        }
+    }
     public CESType_UiOption UiOption = new CESType_UiOption();
 }
 
@@ -328,7 +364,7 @@ public class cESImSetting
 /// <summary>
 /// One tab of the main window (栏目).
 /// </summary>
-public class cESBanner
+public partial class cESBanner
 {
     public int BannerId;
     public string BannerName = "";
