@@ -132,13 +132,29 @@ Partial Public Class uo_Data
         CesControl.OpenCase(rcId, False, False, Nothing, m_iBannerId, True, m_oMenuState.bReDo, wiId, showWi)
     End Sub
 
-    ''' <summary>Whether the items of task tId may be done together (frmRun_BatchDealWi): a task without fields to fill.</summary>
+    ''' <summary>Whether the items of task tId may be done together (frmRun_BatchDealWi): the task's 允许批量办理 (CanBatchDealWi).</summary>
     Private Function CanBatchDealWi(ByVal tId As String) As Boolean
-        Dim oRepo As New cWorkflowRepo
-        oRepo.Connect(g_newConnState, "", "")
-        Dim t As cWfTask = oRepo.GetOneTask(CInt(Val(tId)), True)
-        Return t IsNot Nothing AndAlso t.Flds.Count = 0
+        Dim ps As New cESParams
+        ps.SetValue(-1, "TId", CInt(Val(tId)), ESDataTypes.ESDtInt4)
+        Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select CanBatchDealWi from ES_wfTask where TId=?", ps)
+            Return Not rs.eof AndAlso CInt(rs.fields(0)) = 1
+        End Using
     End Function
+
+    ''' <summary>The checked work items are done together: the values frmRun_BatchDealWi asks for go into their records, and each goes on to the next task.</summary>
+    Private Sub BatchDealWi()
+        Dim wiIds As New List(Of String), rcIds As New List(Of String)
+        For r As Integer = 0 To grd.RowCount - 1
+            If grd.Checked(r) Then wiIds.Add(grd.Text(r, m_oGridHeader.wiId)) : rcIds.Add(grd.Text(r, m_oGridHeader.rcId))
+        Next
+        Dim datas As String = ""
+        If New frmRun_BatchDealWi().ShowAndReturn(m_oTabsNew, m_oState.RtId, datas) <> DialogResult.OK Then Exit Sub
+        If Not g_oEMnew.BatchDealWi(m_oState.RtId.Split("/"c)(0), wiIds.ToArray, rcIds.ToArray, datas) Then
+            EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "uo_Data.BatchDealWi", True, 0)
+            Exit Sub
+        End If
+        RefreshTree(True, True)
+    End Sub
 
     ''' <summary>
     ''' Makes a Word document from the template at hand (reached only with a licence above level 3);
@@ -248,6 +264,7 @@ Partial Public Class uo_Data
     End Sub
 
     Private Sub mDo_Click(sender As Object, e As EventArgs) Handles mDo.Click, mPopDo.Click, tbDo.Click
+        If UoData.ShowMultiSelect AndAlso grd.CheckedRowsCount > 1 Then BatchDealWi() : Exit Sub
         DealWi(True, True)
     End Sub
 

@@ -8,3 +8,5 @@ UPDATE ESApp.ES_DtFld SET IsPk = 1 WHERE DtId = 1 AND FldName = 'StaffNo';
 INSERT INTO ESSystem.ES_SysId (IdName, CurVal) SELECT 'SysIdRcId', 100 FROM DUAL
     WHERE NOT EXISTS (SELECT 1 FROM ESSystem.ES_SysId WHERE IdName = 'SysIdRcId');
 UPDATE ESSystem.ES_SysId SET CurVal = 100 WHERE IdName = 'SysIdRcId' AND CurVal < 100;
+-- The task 审批 of 员工登记 may do its work items together (批量办理).
+UPDATE ESApp.ES_wfTask SET CanBatchDealWi = 1 WHERE TId = 2 AND RtId = '1';

@@ -26,7 +26,9 @@ public enum CESEnum_StdType
     CreateTime = 30, RegTime = 30, ModTime = 31, SavTime = 31, SysUpdTime = 31, SysUpdOperName = 32, Fstd_EntryCount = 33,
     att_Relation = 34, stdApproval = 35, stdOCRFld = 36,
     // the field standard dialog's names: a value the system fills again, standards chosen by condition, no standard
-    Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0
+    Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0,
+    // the batch dialogs' (frmRun_BatchDealWi): a drop-down's values offered, a system variable (the user's info) filled in
+    StdType_Std = 3, StdType_Funcmode = 1
 }
 
 /// <summary>What a query field's value links to.</summary>
