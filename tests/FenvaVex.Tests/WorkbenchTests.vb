@@ -105,4 +105,37 @@ Public Class WorkbenchTests
         dba.ExecSql("delete from Staff where RcId=" & rcId)
         ModUIPubDef.LogOut(0, True)
     End Sub
+    ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
+    <Fact>
+    Public Sub CheckedToDoItemsAreDoneTogether()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.Todo, "1/2"))
+        Application.DoEvents()
+        Dim data As Uo_MainDetailData = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData)
+        data.MultiChecked = True
+        Dim g As Ocx11.MyGrid = data.MainGrid
+        For r As Integer = 0 To g.RowCount - 1
+            g.Checked(r) = {"W1", "W2"}.Contains(CStr(g.Rows(r).Cells("_wiId").Value))
+        Next
+        Dim until As Date = Now.AddSeconds(20), seen As Boolean = False
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If TypeOf o Is frmRun_BatchDealWi AndAlso o.Visible Then seen = True : CType(o.Controls.Find("cmdOk", True)(0), Button).PerformClick() : Exit Sub
+                                     If o IsNot host AndAlso o.Visible AndAlso (o.Modal OrElse Now > until) Then o.Close() : Exit Sub
+                                 Next
+                             End Sub
+        tmr.Start()
+        CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbDo").PerformClick()
+        tmr.Dispose()
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim done As Integer = CInt(dba.ExecQuery("select count(*) from ES_WorkItem where WiId in ('W1','W2') and State1=2").fields(0))
+        dba.ExecSql("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId in ('W1','W2')")
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(seen)
+        Assert.Equal(2, done)
+    End Sub
 End Class
