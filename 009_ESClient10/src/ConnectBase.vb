@@ -11,6 +11,7 @@ Public Class ConnectBase
     Private m_sUid As String = ""
     ''' <summary>The client's operator (FenvaVexOperator) when a client started Excel; the session is then the client's.</summary>
     Private m_oClient As Object
+    Private m_bEventsJoined As Boolean
 
     Public Function GetXlOperator() As Object
         Return g_oOperator
@@ -119,6 +120,16 @@ Public Class ConnectBase
 
         ' The controller takes the session: settings, options, access rules and its dialogs'.
         g_oXlMain.Init(st, "", st.clientInfo.caxAvailable, AppInstance.Host, AppInstance.XlFileFormat, AppDomain.CurrentDomain.BaseDirectory, False, 0, DirectCast(g_oOperator, xlOperator))
+        ' From the first session on, Excel's events go to the controller's handlers (they read its settings).
+        If Not m_bEventsJoined Then
+            AddHandler m_oXl.WorkbookBeforeSave, AddressOf g_oXlMain.Excel_WorkbookBeforeSave
+            AddHandler m_oXl.WorkbookBeforeClose, AddressOf g_oXlMain.Excel_WorkbookBeforeClose
+            AddHandler m_oXl.WorkbookActivate, AddressOf g_oXlMain.Excel_WorkbookActivate
+            AddHandler m_oXl.SheetActivate, AddressOf g_oXlMain.Excel_SheetActivate
+            AddHandler m_oXl.SheetChange, AddressOf g_oXlMain.Excel_SheetChange
+            AddHandler m_oXl.SheetSelectionChange, AddressOf g_oXlMain.Excel_SheetSelectionChange
+            m_bEventsJoined = True
+        End If
         g_newConnState = st
         g_oEMnew = oEM
         goUser = oUser

@@ -15,6 +15,8 @@ namespace ExcelHost
 
         public ExcelApplication()
         {
+            // Excel 2010's version: like it, this Excel shows every book in its one window (no window a book, as from 2013 on).
+            Version = "14.0";
             string progId = Registry.GetSubKeyNames(RegistryHive.CurrentUser, RegistryView.Default, cstAddins).FirstOrDefault();
             string codeBase = progId == null ? null : Registry.GetValue(RegistryHive.ClassesRoot, progId, "CodeBase");
             AddinHost host = new AddinHost(this, progId ?? "", codeBase == null ? "." : Path.GetDirectoryName(codeBase));

@@ -32,6 +32,7 @@ namespace ExcelHost
             MenuStrip menu = new MenuStrip();
             ToolStripMenuItem file = new ToolStripMenuItem("File");
             file.DropDownItems.Add("New workbook", null, delegate { Run(() => m_oHost.App.Workbooks.Add()); });
+            file.DropDownItems.Add("Save workbook", null, delegate { Run(() => { if (m_oHost.App.ActiveWorkbook != null) m_oHost.App.ActiveWorkbook.Save(); }); });
             file.DropDownItems.Add("Close workbook", null, delegate { Run(() => { if (m_oHost.App.ActiveWorkbook != null) m_oHost.App.ActiveWorkbook.Close(false); }); });
             file.DropDownItems.Add("Exit", null, delegate { Close(); });
             menu.Items.Add(file);

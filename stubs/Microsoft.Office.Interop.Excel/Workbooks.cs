@@ -46,7 +46,8 @@ namespace Microsoft.Office.Interop.Excel
 
         public Workbook Open(string Filename, object UpdateLinks = null, object ReadOnly = null)
         {
-            string full = Path.GetFullPath(Filename);
+            // A full path stays as given, as Excel names the book (Mono's GetFullPath under MONO_IOMAP would turn its backslashes).
+            string full = Path.IsPathRooted(Filename) ? Filename : Path.GetFullPath(Filename);
             foreach (Workbook w in m_items)
                 if (string.Equals(w.FullName, full, StringComparison.OrdinalIgnoreCase)) { w.Activate(); return w; }
             Workbook wb = new Workbook(m_app, new XLWorkbook(full), full, Path.GetFileName(full));
@@ -134,7 +135,7 @@ namespace Microsoft.Office.Interop.Excel
         public void SaveAs(object Filename = null, object FileFormat = null)
         {
             if (m_app.RaiseBeforeSave(this, Filename == null)) return;
-            string full = System.IO.Path.GetFullPath(Filename.ToString());
+            string full = System.IO.Path.IsPathRooted(Filename.ToString()) ? Filename.ToString() : System.IO.Path.GetFullPath(Filename.ToString());
             Xl.SaveAs(full);
             FullName = full;
             Name = System.IO.Path.GetFileName(full);
