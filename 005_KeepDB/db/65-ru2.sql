@@ -49,7 +49,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_WebApiFld (
 );
 -- Seed: the class 人事接口 and the WebApi 员工信息 on this machine (a staff number in, name and salary out).
 INSERT IGNORE INTO ESApp.ES_WebApiClass (Id, Name, SuperId) VALUES (1, '人事接口', 0);
-INSERT IGNORE INTO ESApp.ES_WebApi (ApiId, Name, ClassId, ApiUrl, Method) VALUES (1, '员工信息', 1, 'http://127.0.0.1:8091/staff', 'GET');
+INSERT IGNORE INTO ESApp.ES_WebApi (ApiId, Name, ClassId, ApiUrl, Method, IsDataSource) VALUES (1, '员工信息', 1, 'http://127.0.0.1:8091/staff', 'GET', 1);
 INSERT IGNORE INTO ESApp.ES_WebApiTab (ApiTId, ApiId, TabName, TabType, IsRequest) VALUES (1, 1, 'urlParam', 0, 1), (2, 1, 'data', 1, 0);
 INSERT IGNORE INTO ESApp.ES_WebApiFld (ApiFId, ApiTId, FldName, FldPath, BaseType) VALUES (1, 1, 'staffNo', 'staffNo', 2), (2, 2, 'name', 'data.name', 2), (3, 2, 'salary', 'data.salary', 1);
 -- The keys outside programs call this application's WebApi with (ESWebApiSettingRepo); Id 0 on insert takes the next number.
