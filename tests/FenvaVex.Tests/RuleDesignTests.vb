@@ -177,4 +177,56 @@ Public Class RuleDesignTests
         Assert.Equal("8000", back(0).ParamSet(0).InputExpr)
         Assert.True(back(0).ParamSet(1).IsOutput)
     End Sub
+
+    ''' <summary>B11: a WebApi reader formula made in its dialogs: the WebApi picked, the value it sends, the field its answer fills.</summary>
+    <Fact>
+    Public Sub WebApiRuleIsMadeInItsDialogs()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cRuleWebApiReaderRepo
+        repo.Connect(g_newConnState)
+        For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_员工信息"}) : repo.Delete(r.RuleId) : Next
+        Dim started = Now, state = 0
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                     Exit Sub
+                                 End If
+                                 Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                                 If top Is Nothing Then Exit Sub
+                                 Select Case True
+                                     Case TypeOf top Is frmDgn_RuleWebApiReader
+                                         state += 1
+                                         If state = 1 Then Press(top, "cmdSelApi")
+                                         If state = 3 Then Press(top, "cmdSetManner")
+                                         If state = 5 Then Press(top, "cmdSelFld")
+                                         If state = 7 Then
+                                             CType(P(top, "txtRuleName"), Control).Text = "t_员工信息"
+                                             CType(P(top, "_chkop_0"), CheckBox).Checked = True
+                                             Press(top, "cmdOk")
+                                         End If
+                                     Case TypeOf top Is frmDgn_SelectWebApi
+                                         state += 1 : Press(top, "cmdOk")
+                                     Case TypeOf top Is frmDgn_RuleWebApi_Fill
+                                         state += 1
+                                         Dim g = CType(top.GetType().GetField("m_arrGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(top), Ocx11.MyGrid())(0)
+                                         g.Text(0, 1) = "本报表.Staff.StaffNo"
+                                         Press(top, "cmdOk")
+                                     Case TypeOf top Is frmDgn_RuleQry_Fld
+                                         state += 1
+                                         CType(top.Controls("grd"), DataGridView).Rows(1).Cells(1).Value = "data.name"
+                                         Press(top, "cmdOk")
+                                 End Select
+                             End Sub
+        tmr.Start()
+        Dim res = New frmDgn_RuleWebApiReader().ShowAndReturn("", "1", "员工登记", False, Nothing, False, Nothing)
+        tmr.Dispose()
+        Dim back = repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_员工信息"})
+        If back.Count > 0 Then repo.Delete(back(0).RuleId)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(DialogResult.OK, res)
+        Assert.Equal(1, back(0).WebApiIdDest)
+        Assert.Equal("本报表.Staff.StaffNo", back(0).FillMannerReq(0).Expr)
+        Assert.Equal("StaffName=data.name", back(0).FillManner(0).FldName & "=" & back(0).FillManner(0).Expr)
+    End Sub
 End Class
