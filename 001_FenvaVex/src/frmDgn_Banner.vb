@@ -101,10 +101,7 @@ Namespace FenvaVex
 Module DgnSelectFunc
     ''' <summary>The dynamic banner's pick of one data standard of the kinds stdTypes ("1,2"); stdId, stdName and stdType get it.</summary>
     Public Function SelectStds(ByRef stdId As Integer, ByRef stdName As String, ByRef stdType As Integer, ByVal stdTypes As String, ByVal excludeIds As String, ByVal other As Object) As Boolean
-        Dim ids As String = CStr(stdId), dtName As String = ""
-        If Not CMControl.SelectStds(False, False, ids, stdName, stdType, stdTypes, dtName) Then Return False
-        stdId = CInt(ids)
-        Return True
+        Return CMControl.SelectStds(stdId, stdName, stdType, stdTypes, excludeIds)
     End Function
 End Module
 End Namespace

@@ -186,26 +186,35 @@ public class ESUser
     public CESType_UserOption Options = new CESType_UserOption();
     /// <summary>The user's id in the ESSystem database when the account is linked there (0: not linked).</summary>
     public int LinkId;
-    /// <summary>The templates the user filled or designed last and the shortcuts, as "rtId,name|rtId,name" (ES_URecent).</summary>
+    /// <summary>The templates the user filled or designed last and the shortcuts, as "ids|names", two comma lists in
+    /// matching order, newest first ("12,7|A,B"), as the workbench, the designer and the add-in read them (ES_URecent).</summary>
     public string RecentFillTmps = "", RecentDgnTmps = "", ShortCuts = "";
 
     /// <summary>Puts template rtId first in the recent list of type (fill, design), keeping max entries.</summary>
     public void AddRecentTmp(Enum_URecType type, string rtId, string rtName, int max = 10)
     {
-        string list = type == Enum_URecType.tmp1BaseRecentRt ? RecentDgnTmps : RecentFillTmps;
-        System.Collections.Generic.List<string> items = new System.Collections.Generic.List<string>(list.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries));
-        items.RemoveAll(i => i.Split(',')[0] == rtId);
-        items.Insert(0, rtId + "," + rtName);
-        if (max > 0 && items.Count > max) items.RemoveRange(max, items.Count - max);
-        if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = string.Join("|", items); else RecentFillTmps = string.Join("|", items);
+        if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = _Recent(RecentDgnTmps, rtId, rtName, max); else RecentFillTmps = _Recent(RecentFillTmps, rtId, rtName, max);
     }
 
     /// <summary>Takes the deleted template rtId off the recent lists.</summary>
     public void DeleteRecentTmp(string rtId, string rtName)
     {
-        Func<string, string> drop = l => string.Join("|", Array.FindAll(l.Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries), i => i.Split(',')[0] != rtId));
-        RecentDgnTmps = drop(RecentDgnTmps);
-        RecentFillTmps = drop(RecentFillTmps);
+        RecentDgnTmps = _Recent(RecentDgnTmps, rtId, null, 0);
+        RecentFillTmps = _Recent(RecentFillTmps, rtId, null, 0);
+    }
+
+    /// <summary>list without rtId, and with rtId/rtName first unless rtName is null, cut to max entries (0: all).</summary>
+    private static string _Recent(string list, string rtId, string rtName, int max)
+    {
+        string[] p = (list ?? "").Split('|');
+        System.Collections.Generic.List<string> ids = new System.Collections.Generic.List<string>(p[0].Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries));
+        System.Collections.Generic.List<string> names = new System.Collections.Generic.List<string>(p.Length > 1 ? p[1].Split(',') : new string[0]);
+        while (names.Count < ids.Count) names.Add("");
+        int k = ids.IndexOf(rtId);
+        if (k >= 0) { ids.RemoveAt(k); names.RemoveAt(k); }
+        if (rtName != null) { ids.Insert(0, rtId); names.Insert(0, rtName); }
+        if (max > 0 && ids.Count > max) { ids.RemoveRange(max, ids.Count - max); names.RemoveRange(max, names.Count - max); }
+        return ids.Count == 0 ? "" : string.Join(",", ids) + "|" + string.Join(",", names.GetRange(0, ids.Count));
     }
     public int ErrNumber;
     public string ErrDescription = "";

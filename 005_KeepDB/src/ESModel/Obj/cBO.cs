@@ -64,6 +64,8 @@ public class cBOs : List<cBO>
 {
     public cBO ItemById(int objId) { return Find(o => o.ObjId == objId); }
     public void RemoveById(int objId) { RemoveAll(o => o.ObjId == objId); }
+    /// <summary>The object of key "O_" + ObjId (the designer's lists look them up so); null when none.</summary>
+    public cBO this[string key] { get { return Find(o => "O_" + o.ObjId == key); } }
 }
 
 /// <summary>The design objects (ES_Obj) by filter.</summary>
