@@ -15,5 +15,10 @@ Partial Public Class CMControl
     Public Shared Function TmpAuthWord(ByVal rtId As String, ByRef rtName As String) As Boolean
         Return TmpPropWord(rtId, rtName, 1)
     End Function
+
+    ''' <summary>The tables and fields of Word template rtId (frmDgn_TablesWord).</summary>
+    Public Shared Sub ShowTablesWord(ByVal rtId As String)
+        Call New frmDgn_TablesWord().ShowAndReturn(rtId)
+    End Sub
 End Class
 End Namespace

@@ -119,8 +119,9 @@ Friend Class frmDgn_SmFill
                 If sTs(i) <> "" Then
                     sRs = Split(sTs(i), ",")
                     For j = 1 To UBound(sRs)
-                        ' Checking a field here fires the tree handler, which fills the grid.
+                        ' Checking a field here runs the tree handler, which fills the grid (MyTree raises it for the user's checks only).
                         tv.GetNode("f_" & sRs(j)).Checked = True
+                        tv_NodeCheckChanged(tv.GetNode("f_" & sRs(j)))
                     Next j
                 End If
             Next i

@@ -480,7 +480,7 @@ ErrHandler:
         AppItemToList(CStr(1), sTypes, ",", False)
         AppItemToList(CStr(3), sTypes, ",", False)
         AppItemToList(CStr(4), sTypes, ",", False)
-        SetFldStd = SelectStds(False, False, stdId, stdName, iStdType, sTypes, sFilter)
+        SetFldStd = CMControl.SelectStds(False, False, stdId, stdName, iStdType, sTypes, sFilter)
     End Function
     '´¦Àíµã¿Ø¼þoptHidden_CheckedChanged
     Private Sub optHidden_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optHidden.CheckedChanged

@@ -165,7 +165,7 @@ Friend Class frmDgn_TmpNewWord
         End If
         m_oTmp.RtName = name
         m_oTmp.WordNo = Trim(txtNo.Text)
-        m_oTmp.MainRtId = CStr(txtMainTmp.Tag)
+        m_oTmp.MainRtId = CStr(If(txtMainTmp.Tag, ""))
         m_oTmp.Acl.Clear()
         For i As Integer = 0 To grdAcl.RowCount - 1
             Dim a As New cBOAci

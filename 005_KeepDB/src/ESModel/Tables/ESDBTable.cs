@@ -82,6 +82,8 @@ public class ESDBFieldWord
     public int StdId;
     public string StdName = "";
     public int StdType;
+    /// <summary>Not shown on the workbench.</summary>
+    public bool Hidden;
 }
 
 public class ESDBFieldsWord : ESKeyedList<ESDBFieldWord>

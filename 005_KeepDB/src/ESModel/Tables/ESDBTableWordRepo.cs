@@ -25,7 +25,7 @@ public class ESDBTableWordRepo : ESListRepoBase
                     ts.Add(ESModelRow.Fill(new ESDBTableWord(), rs));
             if (withFlds)
                 foreach (ESDBTableWord t in ts)
-                    using (IESRecordset rs = m_oDba.ExecQuery("select FldId as Id,FldName as Name,BaseType,DataType,StdId,StdType,StdName from ES_DtWordFld where DtId=?" + (withStdOnly ? " and StdId<>0" : "") + " order by FldId",
+                    using (IESRecordset rs = m_oDba.ExecQuery("select FldId as Id,FldName as Name,BaseType,DataType,StdId,StdType,StdName,Hidden from ES_DtWordFld where DtId=?" + (withStdOnly ? " and StdId<>0" : "") + " order by FldId",
                         ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.Id)))
                         for (; !rs.eof; rs.MoveNext())
                             t.Fields.Add(ESModelRow.Fill(new ESDBFieldWord(), rs));

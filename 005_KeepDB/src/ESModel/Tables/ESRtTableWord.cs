@@ -4,7 +4,7 @@ using CLDBCommon;
 
 /// <summary>
 /// A Word templates' table placed on a Word template (ES_RttWord): Style (1 a single record, 2 a list),
-/// Hidden, Num its order; GrpSpec and OrdSpec "field:ordType,..." its grouping and default order.
+/// Hidden, Num its order; GrpSpec and OrdSpec "fieldId:ordType,..." its grouping and default order.
 /// </summary>
 public class ESRtTableWord
 {
@@ -97,8 +97,8 @@ public class ESRtFieldWordRepo : ESRepoBase
 {
     public bool Delete(ESRtTableWord rtt, string fldId, string fldName)
     {
-        rtt.GrpSpec = _Drop(rtt.GrpSpec, fldName);
-        rtt.OrdSpec = _Drop(rtt.OrdSpec, fldName);
+        rtt.GrpSpec = _Drop(rtt.GrpSpec, fldId);
+        rtt.OrdSpec = _Drop(rtt.OrdSpec, fldId);
         return _Exec("update ES_RttWord set GrpSpec=?,OrdSpec=? where RttId=?", ESUserRepo.Pars("GrpSpec", ESDataTypes.ESDtString, rtt.GrpSpec, "OrdSpec", ESDataTypes.ESDtString, rtt.OrdSpec, "RttId", ESDataTypes.ESDtInt4, rtt.Id));
     }
 
@@ -128,7 +128,7 @@ public class ESDBFieldWordRepo : ESRepoBase
     /// <summary>Writes a field's name, types and data standard.</summary>
     public bool Save(ESDBFieldWord f)
     {
-        return _Exec("update ES_DtWordFld set FldName=?,BaseType=?,DataType=?,StdId=?,StdType=?,StdName=? where FldId=?", ESUserRepo.Pars("FldName", ESDataTypes.ESDtString, f.Name,
+        return _Exec("update ES_DtWordFld set FldName=?,Hidden=?,BaseType=?,DataType=?,StdId=?,StdType=?,StdName=? where FldId=?", ESUserRepo.Pars("FldName", ESDataTypes.ESDtString, f.Name, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0,
             "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType, "DataType", ESDataTypes.ESDtInt4, (int)f.DataType, "StdId", ESDataTypes.ESDtInt4, f.StdId, "StdType", ESDataTypes.ESDtInt4, f.StdType,
             "StdName", ESDataTypes.ESDtString, f.StdName ?? "", "FldId", ESDataTypes.ESDtInt4, f.Id));
     }

@@ -1,0 +1,123 @@
+Imports System.Reflection
+Imports CLDBCommon
+Imports DocumentFormat.OpenXml.Packaging
+Imports W = DocumentFormat.OpenXml.Wordprocessing
+Imports FenvaVex
+
+''' <summary>Area Q: Word templates and SMS commands, signed in as the seeded administrator.</summary>
+Public Class WordSmsTests
+    ''' <summary>Opens a dialog with open; a timer on the UI thread gives act the dialog captioned caption
+    ''' (closing it when it stays open, and message boxes in its way); after 20 s every form is closed.</summary>
+    Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal caption As String, ByVal act As Action(Of Form)) As T
+        Dim done As Boolean = False, acted As Boolean = False, started As DateTime = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Text = caption)
+                                 ' a message in the way: its first button answers it
+                                 For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f IsNot frm).ToList()
+                                     Dim b As Button = m.Controls.OfType(Of Button).FirstOrDefault()
+                                     If b IsNot Nothing Then b.PerformClick() Else m.Close()
+                                 Next
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+                                 ElseIf frm IsNot Nothing AndAlso Not done Then
+                                     done = True
+                                     ' after the tick, so the timer goes on while what act opens is up
+                                     frm.BeginInvoke(Sub()
+                                                         act(frm)
+                                                         acted = True
+                                                     End Sub)
+                                 ElseIf frm IsNot Nothing AndAlso acted Then
+                                     frm.Close()
+                                 End If
+                             End Sub
+        tmr.Start()
+        Dim r As T = open()
+        tmr.Dispose()
+        Assert.True(acted)
+        Return r
+    End Function
+
+    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Object
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim p As PropertyInfo = f.GetType().GetProperty(name, fl)
+        Return If(p IsNot Nothing, p.GetValue(f), f.GetType().GetField(name, fl).GetValue(f))
+    End Function
+
+    Private Shared Function Click(ByVal f As Form, ByVal name As String) As Boolean
+        CType(Ctl(f, name), Button).PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>B13: a Word template made from its dialog with a document naming {Contract.Title} and
+    ''' {Contract.Amount}; its table Contract is created from the tables' dialog. An empty name is refused.</summary>
+    <Fact>
+    Public Sub WordTemplateIsMadeAndItsTableCreated()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim doc As String = IO.Path.Combine(IO.Path.GetTempPath(), "w13.docx")
+        Using d As WordprocessingDocument = WordprocessingDocument.Create(doc, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            d.AddMainDocumentPart().Document = New W.Document(New W.Body(New W.Paragraph(New W.Run(New W.Text("合同 {Contract.Title} 金额 {Contract.Amount}")))))
+        End Using
+        Dim repo As New ESTmpWordRepo
+        repo.Connect(g_newConnState)
+        For Each old As ESTmpWord In repo.GetAll().FindAll(Function(x) x.RtName = "W13合同") : repo.Delete(old.RtId) : Next
+        Assert.False(Dialog(Function() CesControl.NewTmpWord(1), "Word模板", Sub(f) Click(f, "btnOk")))
+        Assert.True(Dialog(Function() CesControl.NewTmpWord(1), "Word模板",
+                           Sub(f)
+                               CType(Ctl(f, "txtName"), TextBox).Text = "W13合同"
+                               CType(Ctl(f, "txtFile"), TextBox).Text = doc
+                               Click(f, "btnOk")
+                           End Sub))
+        Dim t As ESTmpWord = repo.GetAll().Find(Function(x) x.RtName = "W13合同")
+        Dim tr As New ESDBTableWordRepo
+        tr.Connect(g_newConnState)
+        Dim tabs As ESDBTablesWord = tr.GetAll(New CESType_FilterTable With {.rtId = t.RtId}, True)
+        Assert.Equal("Title,Amount", String.Join(",", tabs.Item("Contract").Fields.Cast(Of ESDBFieldWord).Select(Function(x) x.Name)))
+        Dialog(Function()
+                   CMControl.ShowTablesWord(t.RtId)
+                   Return True
+               End Function, "管理数据表 35900",
+               Sub(f)
+                   CType(Ctl(f, "tv"), TreeView).SelectedNode = CType(Ctl(f, "tv"), Ocx11.MyTree).GetNode("N1_" & tabs.Item("Contract").Id)
+                   CType(Ctl(f, "create"), ToolStripItem).PerformClick()
+               End Sub)
+        Dim c As ESDBTableWord = tr.GetAll(New CESType_FilterTable With {.rtId = t.RtId}, True).Item("Contract")
+        Assert.True(c.Created)
+        Assert.True(tr.Create(c, False) AndAlso tr.Delete(c.Id) AndAlso repo.Delete(t.RtId))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B15: template 1 filled by SMS: its fields StaffNo and StaffName under the code YG, saved and
+    ''' read back; a message in that form is read, one naming another field is not.</summary>
+    <Fact>
+    Public Sub SmsFillCommandIsSavedAndReadsAMessage()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESSmCmdFillRepo
+        repo.Connect(g_newConnState)
+        Dialog(Function()
+                   CMControl.ShowMsgFill("1")
+                   Return True
+               End Function, "28200 设置短信 填报格式",
+               Sub(f)
+                   CType(Ctl(f, "chkAllow"), CheckBox).Checked = True
+                   Dim tv As Ocx11.MyTree = CType(Ctl(f, "tv"), Ocx11.MyTree)
+                   For Each n As TreeNode In tv.Nodes(0).Nodes
+                       If n.Text <> "StaffNo" AndAlso n.Text <> "StaffName" Then Continue For
+                       n.Checked = True
+                       ' as the user's check raises it
+                       f.GetType().GetMethod("tv_NodeCheckChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {n})
+                   Next
+                   CType(Ctl(f, "txtAlias"), Control).Text = "YG"
+                   CType(Ctl(f, "cmdOK"), Control).Enabled = True
+                   Click(f, "cmdOK")
+               End Sub)
+        Dim c As ESSmCmd_Fill = repo.GetOne(CESEnum_KeyName.ESKN_RTTABLEID, "1", False)
+        Assert.Equal("YG", c.CmdName)
+        Dim dtls As String = ""
+        Assert.True(repo.parseXml2(c, "YG # StaffNo 9 ,StaffName 王五", dtls))
+        Assert.Contains(">王五<", dtls)
+        Assert.False(repo.parseXml2(c, "YG # Salary 9", dtls))
+        Assert.True(repo.Delete(c.CmdId))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
