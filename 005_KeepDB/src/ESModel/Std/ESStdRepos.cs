@@ -202,8 +202,50 @@ public class ESStdDropdownRepo : ESStdRepoBase<ESStdDropdown, ESStdDropdowns>
         return rs;
     }
 }
-public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists> { }
-public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees> { }
+public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists>
+{
+    /// <summary>The rows of the list's data table, its fields (Def) under their display names; Nothing and the error on failure.</summary>
+    public IESRecordset Execute(ESStdList list)
+    {
+        try
+        {
+            List<string> cols = new List<string>();
+            for (int i = 0; i < list.CountListFld; i++)
+                cols.Add("[" + _Scalar1("select RealName from ES_DtFld where FldId=?", ESUserRepo.Pars("FldId", ESDataTypes.ESDtInt4, list.ListFld(i).FldId)) + "] as [" + list.ListFld(i).DispName + "]");
+            object real = _Scalar1("select RealName from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, list.DtName));
+            if (real == null || cols.Count == 0) { SetErr("列表的数据表或字段不存在: " + list.DtName, CESEnum_ErrType.Customed); return null; }
+            return m_oDba.ExecQuery("select " + string.Join(",", cols) + " from [" + real + "]", null);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
+    private object _Scalar1(string sql, cESParams ps)
+    {
+        using (IESRecordset rs = m_oDba.ExecQuery(sql, ps)) return rs.eof ? null : rs.get_fields(0);
+    }
+}
+
+public class ESStdTreeRepo : ESStdRepoBase<ESStdTree, ESStdTrees>
+{
+    /// <summary>The tree's nodes (Def's lines, a level deeper by each leading tab), one a row in the column Item as
+    /// its path from the top, joined by SplitChar.</summary>
+    public IESRecordset Execute(ESStdTree tree)
+    {
+        IESRecordset rs = new IESRecordset();
+        rs.AddField("Item", ESDataTypes.ESDtString);
+        List<string> path = new List<string>();
+        foreach (string line in (tree.Def ?? "").Replace("\r", "").Split('\n'))
+        {
+            if (line.Trim() == "") continue;
+            int level = line.Length - line.TrimStart('\t').Length;
+            if (level > path.Count) level = path.Count;
+            path.RemoveRange(level, path.Count - level);
+            path.Add(line.Trim());
+            rs.AddRow(new object[] { string.Join(tree.SplitChar, path) });
+        }
+        return rs;
+    }
+}
 public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes> { }
 
 public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
@@ -295,6 +337,19 @@ public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
 public class ESFillStdRepo : ESStdRepoBase<StdBase, ESFillStds>
 {
     protected override CESEnum_StdType Kind { get { return CESEnum_StdType.Unknown; } }
+
+    /// <summary>Where standard stdId is used: the template fields (ES_Rtf, first or further standard) and the Word tables' fields: RtName, DtName, FldName.</summary>
+    public IESRecordset GetRefInfo(int stdId)
+    {
+        try
+        {
+            return m_oDba.ExecQuery("select coalesce(o.Name,f.RtId) as RtName,d.DtName,fl.FldName from ES_Rtf f join ES_Rtt r on r.RttId=f.RttId join ES_Dt d on d.DtId=r.DtId"
+                + " join ES_DtFld fl on fl.FldId=f.FldId left join ES_Tmp t on t.RtId=f.RtId left join ES_Obj o on o.ObjId=t.ObjId where f.StdId=? or f.Stds like ?"
+                + " union all select '',w.DtName,wf.FldName from ES_DtWordFld wf join ES_DtWord w on w.DtId=wf.DtId where wf.StdId=? order by 1,2,3",
+                ESUserRepo.Pars("StdId", ESDataTypes.ESDtInt4, stdId, "Stds", ESDataTypes.ESDtString, "%\"StdId\":" + stdId + ",%", "StdId2", ESDataTypes.ESDtInt4, stdId));
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
 
     /// <summary>The standards of this kind (Unknown: every kind) that no template field (ES_Rtf) or Word table field (ES_DtWordFld) uses.</summary>
     public ESFillStds GetNoRefInfo(CESEnum_StdType stdType)

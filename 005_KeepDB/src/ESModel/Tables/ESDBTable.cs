@@ -19,6 +19,10 @@ public class ESDBTable
     public string Schem = "";
     public string LinkName = "";
     public bool IsView;
+    /// <summary>A table the system itself keeps (ES_Dt.BuiltIn).</summary>
+    public bool BuiltIn;
+    /// <summary>A view's class and the classes above it, as ".id.superId...." (ES_View, ES_ViewClass); "" for a table.</summary>
+    public string ViewClassPath = "";
     public bool Created;
     public bool CanMap;
     public DateTime CreTime;
@@ -53,7 +57,8 @@ public class ESDBField
     public bool NotNull;
     public bool IsVirtual;
     public string Expr = "";
-    public int PicType;
+    /// <summary>A picture field's file type (jpg, png ...).</summary>
+    public string PicType = "";
 }
 
 /// <summary>A table's fields, by index or by field name.</summary>
