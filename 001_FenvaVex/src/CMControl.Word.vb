@@ -20,5 +20,10 @@ Partial Public Class CMControl
     Public Shared Sub ShowTablesWord(ByVal rtId As String)
         Call New frmDgn_TablesWord().ShowAndReturn(rtId)
     End Sub
+
+    ''' <summary>The SMS query command id (0: a new one), or only its rights (onlyAuth); True when saved.</summary>
+    Public Shared Function EditSMQry(ByVal id As Integer, ByVal onlyAuth As Boolean) As Boolean
+        Return New frmDgn_smQry().ShowAndReturn(id, onlyAuth) = DialogResult.OK
+    End Function
 End Class
 End Namespace

@@ -44,6 +44,14 @@ Public Class WordSmsTests
         Return If(p IsNot Nothing, p.GetValue(f), f.GetType().GetField(name, fl).GetValue(f))
     End Function
 
+    ''' <summary>The id of the SMS query command name (its design object's RtId), 0 when none.</summary>
+    Private Shared Function CmdId(ByVal name As String) As Integer
+        Dim r As New cBORepo
+        r.Connect(g_newConnState)
+        Dim l As cBOs = r.GetAll(New CESType_FilterObj With {.ObjTypes = "3", .ObjNames = name})
+        Return If(l.Count = 0, 0, CInt(l(0).RtId))
+    End Function
+
     Private Shared Function Click(ByVal f As Form, ByVal name As String) As Boolean
         CType(Ctl(f, name), Button).PerformClick()
         Return True
@@ -118,6 +126,39 @@ Public Class WordSmsTests
         Assert.Contains(">王五<", dtls)
         Assert.False(repo.parseXml2(c, "YG # Salary 9", dtls))
         Assert.True(repo.Delete(c.CmdId))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+    ''' <summary>B15: the SMS query command CXYG (parameter no, Staff filtered by it, the reply naming the staff's
+    ''' name) saved for the role 所有人员 and read back; run on "CXYG#S002" it answers with 李四. A reply
+    ''' without a value for its variable is refused.</summary>
+    <Fact>
+    Public Sub SmsQueryCommandIsSavedAndAnswers()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESSmCmdQryRepo
+        repo.Connect(g_newConnState)
+        If CmdId("CXYG") > 0 Then repo.Delete(CmdId("CXYG"))
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim fill As Action(Of Form, String) =
+            Sub(f, vars)
+                f.GetType().GetField("m_sParams", fl).SetValue(f, "<params><option name=""no""/></params>")
+                f.GetType().GetField("m_sDS", fl).SetValue(f, "Staff")
+                f.GetType().GetField("m_sFilter", fl).SetValue(f, "Staff.StaffNo=no")
+                f.GetType().GetField("m_sVars", fl).SetValue(f, vars)
+                CType(Ctl(f, "txtCmd"), System.Windows.Forms.Control).Text = "CXYG"
+                CType(Ctl(f, "txtRecv"), System.Windows.Forms.Control).Text = "姓名 ${name}"
+                Dim g As Ocx11.MyGrid = CType(Ctl(f, "grdQry"), Ocx11.MyGrid)
+                g.RowCount = 1
+                g.Text(0, 1) = "所有人员" : g.Text(0, 3) = "1" : g.Text(0, 6) = "0"
+                Click(f, "cmdOk")
+            End Sub
+        Assert.False(Dialog(Function() CMControl.EditSMQry(0, False), "命令设计 21616", Sub(f) fill(f, "")))
+        Assert.True(Dialog(Function() CMControl.EditSMQry(0, False), "命令设计 21616", Sub(f) fill(f, "<vars><var name=""name"">Staff.StaffName</var></vars>")))
+        Dim id As Integer = CmdId("CXYG")
+        Dim m As ESSmCmdQry = repo.GetOne(id, True)
+        Assert.Equal(1, m.Acl(0).RoleId)
+        Assert.True(repo.Execute_Test(m, "CXYG#S002"))
+        Assert.Equal("姓名 李四", m.RtnVars)
+        Assert.True(repo.Delete(id))
         ModUIPubDef.LogOut(0, True)
     End Sub
 End Class
