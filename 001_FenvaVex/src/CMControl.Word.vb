@@ -25,5 +25,10 @@ Partial Public Class CMControl
     Public Shared Function EditSMQry(ByVal id As Integer, ByVal onlyAuth As Boolean) As Boolean
         Return New frmDgn_smQry().ShowAndReturn(id, onlyAuth) = DialogResult.OK
     End Function
+
+    ''' <summary>The query formulas and parameters of Word template rtId (frmDgn_RulesWord).</summary>
+    Public Shared Sub ShowRulesWord(ByVal rtId As String, ByVal rtName As String)
+        Call New frmDgn_RulesWord().ShowAndReturn(rtId, rtName)
+    End Sub
 End Class
 End Namespace

@@ -373,7 +373,7 @@ Error_Renamed:
             For i = 0 To .RowCount - 1
                 Dim oParam As ESWordParam = New ESWordParam()
                 oParam.ParamName = .Text(i, CESEnum_Param.ParamName)
-                oParam.ParamType = .Text(i, CESEnum_Param.ParamType)
+                oParam.ParamType = .Value(i, CESEnum_Param.ParamType)
                 oParam.ParamDesc = .Text(i, CESEnum_Param.ParamDesc)
                 ' An empty StdId or ParamId becomes 0. This is the case for rows added since the
                 ' last load.

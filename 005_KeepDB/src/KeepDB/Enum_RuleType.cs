@@ -9,6 +9,8 @@ namespace KeepDB
         /// 案件查询规则
         /// </summary>
         eRuleQry = 0,
+        /// <summary>A Word template's query formula (frmDgn_RulesWord).</summary>
+        TBL_COL = eRuleQry,
 
         /// <summary>
         /// 案件规则

@@ -387,6 +387,7 @@ public abstract class cRuleRepo<T, L> : cRuleBaseRepo where T : cRuleBase, new()
 
     public bool Add(T rule, object other, string a = "", string b = "") { return Add(rule); }
     public bool Update(T rule, object other, string a, string b) { return Update(rule); }
+    public bool Delete(string ruleId, object other) { return Delete(ruleId); }
     public T GetOne(string ruleId, bool other) { return GetOne(ruleId); }
 }
 

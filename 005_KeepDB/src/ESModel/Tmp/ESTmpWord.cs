@@ -7,7 +7,7 @@ using CLDBCommon;
 /// A Word template (ES_TmpWord with its ES_Obj row, type 4): RtId its own id, MainRtId the template
 /// whose data it prints. TmpFile and SubTmpFile: the local copies GetOne wrote (empty when none).
 /// </summary>
-public class ESTmpWord
+public partial class ESTmpWord
 {
     /// <summary>It has a sub-template of its own (SubTmpFile).</summary>
     public bool CustomSubTmp;
@@ -69,6 +69,9 @@ public class ESTmpWordRepo : ESListRepoBase
             List<cBODesignAci> d = _List<List<cBODesignAci>, cBODesignAci>("select d.UserId as DesignerId,u.UserName as DesignerName from ES_BODesigner d join ES_User u on u.UserId=d.UserId where d.ObjId=? order by d.UserId", o);
             if (t.Acl == null || d == null) return null;
             foreach (cBODesignAci x in d) t.DesignAcl.Add(x);
+            ESWordParams ps = _List<ESWordParams, ESWordParam>("select ParamId,ParamNo,ParamName,ParamType,ParamDesc,StdId,StdName,StdType,MultiLine from ES_TmpWordParam where RtId=? order by ParamNo", Rt(t.RtId));
+            if (ps == null) return null;
+            t.Params = ps;
             return t;
         }
         catch (Exception ex) { SetErr(ex); return null; }
@@ -153,6 +156,11 @@ public class ESTmpWordRepo : ESListRepoBase
         else
             ok = _Exec("update ES_Obj set Name=?,ClassId=? where ObjId=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId))
                 && _Exec("update ES_TmpWord set WordNo=?,MainRtId=?,ExportFileType=? where RtId=?", ESUserRepo.Pars("WordNo", ESDataTypes.ESDtString, tmp.WordNo, "MainRtId", ESDataTypes.ESDtString, tmp.MainRtId, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType, "RtId", ESDataTypes.ESDtString, tmp.RtId));
+        ok = ok && _Exec("delete from ES_TmpWordParam where RtId=?", Rt(tmp.RtId));
+        foreach (ESWordParam p in tmp.Params)
+            ok = ok && _Exec("insert into ES_TmpWordParam (RtId,ParamNo,ParamName,ParamType,ParamDesc,StdId,StdName,StdType,MultiLine) values (?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId,
+                "ParamNo", ESDataTypes.ESDtInt4, p.ParamNo, "ParamName", ESDataTypes.ESDtString, p.ParamName, "ParamType", ESDataTypes.ESDtInt4, p.ParamType, "ParamDesc", ESDataTypes.ESDtString, p.ParamDesc ?? "",
+                "StdId", ESDataTypes.ESDtInt4, p.StdId, "StdName", ESDataTypes.ESDtString, p.StdName ?? "", "StdType", ESDataTypes.ESDtInt4, p.StdType, "MultiLine", ESDataTypes.ESDtInt4, p.MultiLine ? 1 : 0));
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
