@@ -10,6 +10,7 @@ Public Class Frm_CAXMain
     Private Const cstChgPwdMenu As String = "ChgPwd"
     Private Const cstOptionMenu As String = "SysOption"
     Private Const cstOptionMbMenu As String = "SysOptionMb"
+    Private Const cstUserInfoMenu As String = "ChgUserInfo"
     ''' <summary>The application the next login dialog offers (switch application).</summary>
     Private m_sNextApp As String = ""
 
@@ -41,6 +42,7 @@ Public Class Frm_CAXMain
         AddMenu(cstOptionMenu, LoadResString("R37601", "个人设置"), "Setting")
         AddMenu(cstOptionMbMenu, LoadResString("R62200", "移动端个性化设置"), "Setting")
         AddMenu(cstChgPwdMenu, LoadResString("R3004", "修改密码"), "Setting")
+        AddMenu(cstUserInfoMenu, "个人信息", "Setting")
         Dim sys As New ESSysSettingRepo
         sys.Connect(g_newConnState, "", "")
         Dim apps As List(Of String) = sys.GetAppNames()
@@ -93,6 +95,9 @@ Public Class Frm_CAXMain
         If name = cstChgPwdMenu Then
             Dim f As New frmChgPwd
             f.ShowAndReturn(g_newConnState.loginInfo.userId)
+        ElseIf name = cstUserInfoMenu Then
+            Dim f As New frmSys_ChgUserInfo
+            f.ShowAndReturn()
         ElseIf name = cstOptionMenu Then
             Dim f As New frmSys_Option
             f.ShowAndReturn()

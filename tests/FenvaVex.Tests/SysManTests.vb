@@ -152,4 +152,46 @@ Public Class SysManTests
         Assert.Equal("1", err)
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>D32: a user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department).</summary>
+    <Fact>
+    Public Sub UserIsMadeInTheDepartment()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        Dim ok As Boolean
+        OnDialog(Of frmAdm_User)(Sub() ok = CMControl.EditUser(0, "_root", False),
+                                 Sub(f)
+                                     f.Controls.Find("txtUserLogin", True)(0).Text = "t32"
+                                     f.Controls.Find("txtUserName", True)(0).Text = "用户32"
+                                     CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                 End Sub)
+        Assert.True(ok)
+        Dim u As ESUser = repo.GetOne("t32", ESCore.CSEnumeratedType.CESEnum_UserFilterType.User_Login)
+        Assert.Equal("用户32", u.Name)
+        Assert.True(repo.Delete(u.Id))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>E42: the user's own e-mail changed in 个人信息 (frmSys_ChgUserInfo, from the 个人设置 menu) is stored.</summary>
+    <Fact>
+    Public Sub OwnInformationIsStored()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "pstest", "ps123"))
+        Dim frm As New Frm_CAXMain
+        frm.Show()
+        Dim menu = CType(CType(frm.Controls.Find("mnuMain", True)(0), MenuStrip).Items("Setting"), ToolStripMenuItem)
+        OnDialog(Of frmSys_ChgUserInfo)(Sub() menu.DropDownItems("ChgUserInfo").PerformClick(),
+                                        Sub(f)
+                                            f.Controls.Find("txtEmail", True)(0).Text = "ps2@example.com"
+                                            CType(f.Controls.Find("btnOk", True)(0), Button).PerformClick()
+                                        End Sub)
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        Dim u As ESUser = repo.GetOne(905, Nothing, False, False, False)
+        Assert.Equal("ps2@example.com", u.Email)
+        u.Email = "pstest@example.com"
+        Assert.True(repo.Save(u))
+        frm.Dispose()
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
