@@ -64,6 +64,11 @@ Partial Public Class CesControl
         If StartExcel() Then m_oESClient10Operator.SaveAsRep(rcId, nameType, num, caseName, fileType)
     End Sub
 
+    ''' <summary>The add-in (Excel) prints the workbook fileName.</summary>
+    Public Shared Sub PrintBook(ByVal fileName As String)
+        If StartExcel() Then m_oESClient10Operator.PrintBook(fileName)
+    End Sub
+
     ''' <summary>The add-in prints the form of record rcId (its sheet sheetName, "" all) on printerName.</summary>
     Public Shared Sub PrintRep(ByVal rcId As String, ByVal sheetName As String, ByVal useCustom As Boolean, ByVal printerName As String)
         If StartExcel() Then m_oESClient10Operator.PrintRep(rcId, sheetName, useCustom, printerName)

@@ -483,6 +483,22 @@ Partial Public Class uo_Data
         If IsRcIdExisted(m_oState.RcId) Then Call New frmRun_RcEditLog().ShowAndReturn(m_oState.RcId)
     End Sub
 
+    ''' <summary>打印数据清单: the list as it shows (its visible columns, a row a record) goes into a workbook the add-in prints.</summary>
+    Private Sub tPopPrint_Click(sender As Object, e As EventArgs) Handles tPopPrint.Click
+        If m_oState.BEmpty Then Exit Sub
+        Dim cols As List(Of DataGridViewColumn) = grd.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Width > 0 AndAlso Not TypeOf c Is DataGridViewCheckBoxColumn).ToList
+        Dim a(grd.RowCount, cols.Count - 1) As String
+        For c As Integer = 0 To cols.Count - 1
+            a(0, c) = cols(c).HeaderText
+            For r As Integer = 0 To grd.RowCount - 1
+                a(r + 1, c) = CStr(grd.Rows(r).Cells(cols(c).Index).FormattedValue)
+            Next
+        Next
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), m_sName & ".xlsx")
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {a})
+        CesControl.PrintBook(file)
+    End Sub
+
     ''' <summary>The valid notice at hand (its Id, a draft's RcId, in the last column) expires now.</summary>
     Private Sub mExpired_Click(sender As Object, e As EventArgs) Handles mExpired.Click, mPopExpired.Click, tbExpired.Click
         If m_oState.BEmpty OrElse grd.CurrentRowIndex < 0 Then Exit Sub
