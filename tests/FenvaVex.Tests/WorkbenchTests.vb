@@ -138,4 +138,21 @@ Public Class WorkbenchTests
         Assert.True(seen)
         Assert.Equal(2, done)
     End Sub
+    ''' <summary>C28: 到期 makes a valid notice expire: it leaves the valid list for the expired one.</summary>
+    <Fact>
+    Public Sub ExpiredNoticeMovesToTheExpiredList()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_Notice (RtId,RcId,Title,CreTime,ValidDates,IsTmp) values ('1','1','wb3 notice',now(),30,0)")
+        Dim id As String = CStr(dba.ExecQuery("select max(Id) from ES_Notice where Title='wb3 notice'").fields(0))
+        Dim repo As New ESNoticeRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim validBefore As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
+        Assert.True(repo.Expire(id, 0))
+        Dim valid As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
+        Dim expired As Boolean = repo.GetAll(-1, 0, "").Any(Function(n) n.Id = CInt(id) AndAlso n.ValidDates = -1)
+        dba.ExecSql("delete from ES_Notice where Id=" & id)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(validBefore AndAlso Not valid AndAlso expired)
+    End Sub
 End Class
