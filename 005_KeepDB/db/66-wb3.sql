@@ -10,3 +10,6 @@ INSERT INTO ESSystem.ES_SysId (IdName, CurVal) SELECT 'SysIdRcId', 100 FROM DUAL
 UPDATE ESSystem.ES_SysId SET CurVal = 100 WHERE IdName = 'SysIdRcId' AND CurVal < 100;
 -- The task 审批 of 员工登记 may do its work items together (批量办理).
 UPDATE ESApp.ES_wfTask SET CanBatchDealWi = 1 WHERE TId = 2 AND RtId = '1';
+-- A template's own auto-fill plan (frmRun_AutoFillTmp): whom it fills for, and reminders (1) or filling (2).
+ALTER TABLE ESSystem.ES_AFPlan ADD COLUMN IF NOT EXISTS UserIds VARCHAR(4000) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS FillType INT NOT NULL DEFAULT 2;

@@ -349,6 +349,14 @@ public class ESAFPlan
     public int Type;
     public int CreatorId;
     public bool ValidNotNull;
+    /// <summary>A template's own plan (frmRun_AutoFillTmp): the users it fills for ("" all who may fill) and 1 to-do reminders, 2 filled in automatically.</summary>
+    public string UserIds = "";
+    public int FillType = 2;
+}
+
+public class ESAFPlans : System.Collections.Generic.List<ESAFPlan>
+{
+    public ESAFPlan Item(int i) { return this[i]; }
 }
 
 /// <summary>Auto-fill plans (ESSystem.ES_AFPlan): id, name, creator, created.</summary>
@@ -370,7 +378,7 @@ public class ESAFPlanRepo : ESTaskRepo
         try
         {
             ESAFPlan x = new ESAFPlan();
-            using (IESRecordset rs = m_oDba.ExecQuery("select PlanId,AppId,PlanName,UserId,RtIds,RtNames,Schedule,PlanType,CreatorId,ValidNotNull from ESSystem.ES_AFPlan where PlanId=?",
+            using (IESRecordset rs = m_oDba.ExecQuery("select PlanId,AppId,PlanName,UserId,RtIds,RtNames,Schedule,PlanType,CreatorId,ValidNotNull,UserIds,FillType from ESSystem.ES_AFPlan where PlanId=?",
                 ESUserRepo.Pars("PlanId", ESDataTypes.ESDtInt4, planId)))
             {
                 if (rs.eof) { SetErr("计划不存在: " + planId, -1, CESEnum_ErrType.Customed); return null; }
@@ -378,6 +386,7 @@ public class ESAFPlanRepo : ESTaskRepo
                 x.UserId = rs.get_fieldsInt("UserId"); x.RtIds = rs.get_fieldsText("RtIds"); x.RtNames = rs.get_fieldsText("RtNames");
                 x.Schedule = Newtonsoft.Json.JsonConvert.DeserializeObject<ESSchedule>(rs.get_fieldsText("Schedule"));
                 x.Type = rs.get_fieldsInt("PlanType"); x.CreatorId = rs.get_fieldsInt("CreatorId"); x.ValidNotNull = rs.get_fieldsInt("ValidNotNull") != 0;
+                x.UserIds = rs.get_fieldsText("UserIds"); x.FillType = rs.get_fieldsInt("FillType");
             }
             string db = "";
             using (IESRecordset rs = m_oDba.ExecQuery("select Db from ESSystem.ES_Application where AppId=?", ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, x.AppId)))
@@ -392,6 +401,29 @@ public class ESAFPlanRepo : ESTaskRepo
             SetErr(ex);
             return null;
         }
+    }
+
+    /// <summary>The plans of application appId that user userId made, of type (PlanType), with their schedules.</summary>
+    public ESAFPlans GetListPlan(int appId, int userId, int type)
+    {
+        try
+        {
+            ESAFPlans l = new ESAFPlans();
+            using (IESRecordset rs = m_oDba.ExecQuery("select PlanId from ESSystem.ES_AFPlan where AppId=? and CreatorId=? and PlanType=? order by PlanId",
+                ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, appId, "CreatorId", ESDataTypes.ESDtInt4, userId, "PlanType", ESDataTypes.ESDtInt4, type)))
+                for (; !rs.eof; rs.MoveNext()) l.Add(GetOnePlan(rs.get_fieldsInt("PlanId")));
+            return l;
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
+    /// <summary>The plan the template designer keeps for templates rtIds (named tmp_dgn_fill...); a new one for them when there is none.</summary>
+    public ESAFPlan GetOneTmpDesignPlan(string rtIds)
+    {
+        object id = null;
+        using (IESRecordset rs = m_oDba.ExecQuery("select PlanId from ESSystem.ES_AFPlan where RtIds=? and PlanName like 'tmp_dgn_fill%'", ESUserRepo.Pars("RtIds", ESDataTypes.ESDtString, rtIds)))
+            if (!rs.eof) id = rs.get_fields(0);
+        return id == null ? new ESAFPlan { RtIds = rtIds, Name = "tmp_dgn_fill" + rtIds } : GetOnePlan(Convert.ToInt32(id));
     }
 
     /// <summary>True when no plan has the name; false with ErrNumber 0 when one has.</summary>
@@ -415,10 +447,11 @@ public class ESAFPlanRepo : ESTaskRepo
         cESParams ps = ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, x.AppId, "PlanName", ESDataTypes.ESDtString, x.Name, "UserId", ESDataTypes.ESDtInt4, x.UserId,
             "RtIds", ESDataTypes.ESDtString, x.RtIds ?? "", "RtNames", ESDataTypes.ESDtString, x.RtNames ?? "",
             "Schedule", ESDataTypes.ESDtString, Newtonsoft.Json.JsonConvert.SerializeObject(x.Schedule), "PlanType", ESDataTypes.ESDtInt4, x.Type,
-            "CreatorId", ESDataTypes.ESDtInt4, x.CreatorId, "ValidNotNull", ESDataTypes.ESDtInt4, x.ValidNotNull ? 1 : 0, "PlanId", ESDataTypes.ESDtInt4, x.Id);
+            "CreatorId", ESDataTypes.ESDtInt4, x.CreatorId, "ValidNotNull", ESDataTypes.ESDtInt4, x.ValidNotNull ? 1 : 0, "UserIds", ESDataTypes.ESDtString, x.UserIds ?? "",
+            "FillType", ESDataTypes.ESDtInt4, x.FillType, "PlanId", ESDataTypes.ESDtInt4, x.Id);
         if (x.Id != 0)
-            return _Exec("update ESSystem.ES_AFPlan set AppId=?,PlanName=?,UserId=?,RtIds=?,RtNames=?,Schedule=?,PlanType=?,CreatorId=?,ValidNotNull=? where PlanId=?", ps);
-        if (!_Exec("insert into ESSystem.ES_AFPlan (AppId,PlanName,UserId,RtIds,RtNames,Schedule,PlanType,CreatorId,ValidNotNull,CreTime) values (?,?,?,?,?,?,?,?,?,now())", ps)) return false;
+            return _Exec("update ESSystem.ES_AFPlan set AppId=?,PlanName=?,UserId=?,RtIds=?,RtNames=?,Schedule=?,PlanType=?,CreatorId=?,ValidNotNull=?,UserIds=?,FillType=? where PlanId=?", ps);
+        if (!_Exec("insert into ESSystem.ES_AFPlan (AppId,PlanName,UserId,RtIds,RtNames,Schedule,PlanType,CreatorId,ValidNotNull,UserIds,FillType,CreTime) values (?,?,?,?,?,?,?,?,?,?,?,now())", ps)) return false;
         using (IESRecordset rs = m_oDba.ExecQuery("select max(PlanId) as PlanId from ESSystem.ES_AFPlan where PlanName=?", ESUserRepo.Pars("PlanName", ESDataTypes.ESDtString, x.Name)))
             x.Id = rs.get_fieldsInt("PlanId");
         return true;
