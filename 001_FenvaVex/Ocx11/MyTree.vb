@@ -23,7 +23,7 @@ Public Class MyTree
                                         Optional ByVal bold As Boolean = False, Optional ByVal ensureVisible As Boolean = False,
                                         Optional ByVal checked As Boolean = False, Optional ByVal color As Object = Nothing,
                                         Optional ByVal index As Integer = -1) As TreeNode
-        Dim node As New TreeNode(text)
+        Dim node As New TreeNode(text) With {.ToolTipText = text} ' the caption as first given; the workbench adds its counts to it
         node.Name = CStr(key)
         If Not String.IsNullOrEmpty(icon) Then
             node.ImageKey = icon
