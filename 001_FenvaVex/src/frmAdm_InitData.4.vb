@@ -226,6 +226,7 @@ Partial Public Class frmAdm_InitData
     Private Sub cmdOk_Click(sender As Object, e As EventArgs) Handles cmdOk.Click
         If Not CheckCanOk() Then Close() : Exit Sub
         Try
+            m_oPara.SetAttribute("file", txt_MainFile.Text)
             m_oPara.SetAttribute("reporter", CStr(cbo_ReporterFiller.ItemData))
             m_oPara.SetAttribute("reporterFld", cbo_MainFields.Text)
             m_oPara.SetAttribute("wf", IIf(Rb_nextWorkflow.Checked, 2, IIf(Rb_TemporarilySave.Checked, 1, 0)))

@@ -37,7 +37,7 @@ Public Class frmAdm_InitDataTask
         End If
         If m_oRepo.Save(m_oInitDataTask) = False Then Err.Raise(m_oRepo.ErrNumber, , m_oRepo.ErrDescription)
         ' The server is told to reload only after a successful save.
-        SendESMsg(CESEnum_IMesop.Op_ReLoadAuTasks, "", "", "", "", "", "")
+        ModMain_CBase.m_fIM.SendESMsg(CESEnum_IMesop.Op_ReLoadAuTasks, "", "", "", "", "", "")
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -108,7 +108,7 @@ Error_Handler:
         If txtName.Text = "" Then RaiseError(24710, "")
 
         If Trim(txtName.Text).Length > 49 Then
-            EchoMsg(GetErrMsg(LoadResString("R24719", "任务名称的长度不能大于 @"), 50))
+            EchoMsg(ResourceControl.GetErrMsg(LoadResString("R24719", "任务名称的长度不能大于 @"), 50))
         Else
             If txtSch.Text = "" Then RaiseError(24718, "")
             If txtDesc.Text = "" Then

@@ -13,3 +13,12 @@ UPDATE ESApp.ES_wfTask SET CanBatchDealWi = 1 WHERE TId = 2 AND RtId = '1';
 -- A template's own auto-fill plan (frmRun_AutoFillTmp): whom it fills for, and reminders (1) or filling (2).
 ALTER TABLE ESSystem.ES_AFPlan ADD COLUMN IF NOT EXISTS UserIds VARCHAR(4000) NOT NULL DEFAULT '',
     ADD COLUMN IF NOT EXISTS FillType INT NOT NULL DEFAULT 2;
+-- Imports run on a schedule (frmAdm_InitDataTask): the import wizard's settings for a template.
+CREATE TABLE IF NOT EXISTS ESSystem.ES_InitDataTask (
+    TaskId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    AppId INT NOT NULL DEFAULT 0,
+    TaskName VARCHAR(100) NOT NULL,
+    RtId VARCHAR(50) NOT NULL DEFAULT '',
+    XmlData LONGTEXT NULL,
+    Schedule TEXT NULL
+);
