@@ -10,16 +10,7 @@ Imports FenvaVex
 Public Class BridgeTests
     <Fact>
     Public Sub ClientStartsExcelWithTheAddinAndGetsItsOperator()
-        Dim root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
-        Dim reg As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel.reg")
-        File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00",
-            "[HKEY_CLASSES_ROOT\Excel.Application]", """Class""=""ExcelHost.ExcelApplication""",
-            """CodeBase""=""" & Path.Combine(root, "stubs/ExcelHost/bin/Debug/ExcelHost.exe") & """",
-            "[HKEY_CURRENT_USER\Software\Microsoft\Office\Excel\Addins\ESClient10.EsExcelAddIn]",
-            "[HKEY_CLASSES_ROOT\ESClient10.EsExcelAddIn]", """CodeBase""=""" & Path.Combine(root, "009_ESClient10/src/bin/Debug/ESClient10.dll") & """",
-            "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
-            """CodeBase""=""" & GetType(FenvaVexOperator).Assembly.Location & """"))
-        Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
+        UseExcel()
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
             CesControl.GetAppInfo("Excel")
@@ -35,6 +26,65 @@ Public Class BridgeTests
         Finally
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' J5/J8: a record of template 1 (table Staff) made from the client, filled in the Excel stand-in and
+    ''' saved by Excel's Save, which the add-in takes to the database; without the required name it is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub NewRecordFromTheClientIsFilledAndSaved()
+        UseExcel()
+        Dim no As String = "T" & (Now.Ticks Mod 100000000)
+        Dim stuck As Boolean = False, start As Date = Now
+        ' The add-in's messages (saved, or the check's error) are closed as they come; after 20 s every form.
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               stuck = Now > start.AddSeconds(20)
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse stuck).ToList()
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.NewCase("1", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            Assert.Equal("员工登记.xlsx", xl.ActiveWorkbook.Name)
+            xl.ActiveSheet.Range("B2").Value = no
+            xl.ActiveWorkbook.Save()
+            Assert.Null(StaffName(no))
+            xl.ActiveSheet.Range("B3").Value = "Bob"
+            xl.ActiveWorkbook.Save()
+            Assert.Equal("Bob", StaffName(no))
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+        End Try
+        Assert.False(stuck)
+    End Sub
+
+    Private Shared Function StaffName(ByVal no As String) As String
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select StaffName from Staff where StaffNo=?", ps)
+            Return If(rs.eof, Nothing, rs.get_fieldsText("StaffName"))
+        End Using
+    End Function
+
+    ''' <summary>Registers the Excel stand-in with the add-in and the client's operator in the registry file ES_REGISTRY names.</summary>
+    Private Shared Sub UseExcel()
+        Dim root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
+        Dim reg As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel.reg")
+        File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00",
+            "[HKEY_CLASSES_ROOT\Excel.Application]", """Class""=""ExcelHost.ExcelApplication""",
+            """CodeBase""=""" & Path.Combine(root, "stubs/ExcelHost/bin/Debug/ExcelHost.exe") & """",
+            "[HKEY_CURRENT_USER\Software\Microsoft\Office\Excel\Addins\ESClient10.EsExcelAddIn]",
+            "[HKEY_CLASSES_ROOT\ESClient10.EsExcelAddIn]", """CodeBase""=""" & Path.Combine(root, "009_ESClient10/src/bin/Debug/ESClient10.dll") & """",
+            "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
+            """CodeBase""=""" & GetType(FenvaVexOperator).Assembly.Location & """"))
+        Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
     End Sub
 
     Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
