@@ -24,3 +24,18 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_SmCmd (
 -- a Word table's grouping and default order on its Word template ("field:ordType,...")
 ALTER TABLE ESApp.ES_RttWord ADD COLUMN IF NOT EXISTS GrpSpec VARCHAR(1000) NOT NULL DEFAULT '';
 ALTER TABLE ESApp.ES_RttWord ADD COLUMN IF NOT EXISTS OrdSpec VARCHAR(1000) NOT NULL DEFAULT '';
+ALTER TABLE ESApp.ES_DtWordFld ADD COLUMN IF NOT EXISTS Hidden TINYINT NOT NULL DEFAULT 0;
+
+-- the parameters a Word template asks for when a document is made (ParamType: 1 text, 2 number, 3 date)
+CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWordParam (
+    ParamId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    RtId VARCHAR(50) NOT NULL,
+    ParamNo INT NOT NULL DEFAULT 0,
+    ParamName VARCHAR(100) NOT NULL,
+    ParamType INT NOT NULL DEFAULT 1,
+    ParamDesc VARCHAR(500) NOT NULL DEFAULT '',
+    StdId INT NOT NULL DEFAULT 0,
+    StdName VARCHAR(100) NOT NULL DEFAULT '',
+    StdType INT NOT NULL DEFAULT 0,
+    MultiLine TINYINT NOT NULL DEFAULT 0
+);
