@@ -248,6 +248,7 @@ public class cRuleWebApiReader : cRuleBase
     public string StopCondText = "";
     public CESEnum_RuleQryStopCondJudgeAt StopCondJudgeAt;
     public cRuleWebApiReader() { RuleType = (int)KeepDB.Enum_RuleType.eRuleWebApiReader; }
+    protected override string Detail() { FillMannerReq.MakeDesc(); FillManner.MakeDesc(); return " WebApi: " + WebApiNameDest + " 请求: " + FillMannerReq.Desc + " 填充: " + FillManner.Desc; }
 }
 
 /// <summary>WebApi writer formula (eRuleWebApiWriter): sends the form's values (FillManner) to WebApi WebApiIdDest.</summary>
@@ -262,6 +263,7 @@ public class cRuleWebApiWriter : cRuleBase
     public string RuleRemark = "";
     public bool DistinctFromSelf;
     public cRuleWebApiWriter() { RuleType = (int)KeepDB.Enum_RuleType.eRuleWebApiWriter; }
+    protected override string Detail() { FillManner.MakeDesc(); return " WebApi: " + WebApiNameDest + " 请求: " + FillManner.Desc; }
 }
 
 public class cRuleWebApiReaders : List<cRuleWebApiReader> { }

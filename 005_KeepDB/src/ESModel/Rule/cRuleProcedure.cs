@@ -74,6 +74,7 @@ public class cRuleProcedure : cRuleBase
     public string StopCondText = "";
     public int StopCondJudgeAt;
     public cRuleProcedure() { RuleType = (int)Enum_RuleType.etQuery; }
+    protected override string Detail() { ParamSet.MakeDesc(); FillManner.MakeDesc(); return " " + SqlObjectInfo.Name + "(" + ParamSet.Desc + ")" + (FillManner.Count > 0 ? " 填充: " + FillManner.Desc : ""); }
 }
 
 public class cRuleProcedures : List<cRuleProcedure> { }

@@ -74,9 +74,12 @@ public class cRuleBase
     }
 
     /// <summary>The rule's description from its name, kind, when it runs and its condition, as the designer shows it: &lt;d txt="rtf"/&gt;.</summary>
+    /// <summary>What the kind adds to the description (its target, what it sends and fills).</summary>
+    protected virtual string Detail() { return ""; }
+
     public virtual void MakeDesc()
     {
-        string t = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")" + (string.IsNullOrEmpty(FilterCond) ? "" : " 条件: " + FilterCond);
+        string t = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")" + Detail() + (string.IsNullOrEmpty(FilterCond) ? "" : " 条件: " + FilterCond);
         System.Text.StringBuilder rtf = new System.Text.StringBuilder(@"{\rtf1 ");
         foreach (char c in t) rtf.Append(c < 128 ? (c == '\\' || c == '{' || c == '}' ? "\\" + c : c.ToString()) : @"\u" + (short)c + "?");
         System.Xml.XmlDocument d = new System.Xml.XmlDocument();
