@@ -121,7 +121,7 @@ Partial Class frmDgn_FldStds
 #End Region
 
 #Region "Grid与下拉事件"
-    Private Sub grdDynamic_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdDynamic.CellEndEdit
+    Private Sub grdDynamic_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
         ' The popup button is used only on rows whose dtName column is filled. Other rows keep
         ' plain text editing.
         If grdDynamic.Text(grdDynamic.CurrentRowIndex, 7) <> "" Then
@@ -129,7 +129,7 @@ Partial Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub grdDynamic_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles grdDynamic.EditingControlShowing
+    Private Sub grdDynamic_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
         If grdDynamic.Text(grdDynamic.CurrentRowIndex, 7) <> "" Then
             ShowPop(sender, e)
         End If
@@ -184,7 +184,7 @@ Partial Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub grdDynamic_popClear(ByVal rowIndex As Integer, ByVal columnIndex As Integer) Handles grdDynamic.popClear
+    Private Sub grdDynamic_popClear(ByVal rowIndex As Integer, ByVal columnIndex As Integer)
         grdDynamic.Text(rowIndex, grdDynamic.RealColumnIndex(columnIndex)) = ""
 
         ' Clearing the dynamic condition also clears the filter spec and filter list group
@@ -199,7 +199,7 @@ Partial Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub grdDynamic_popup(ByVal sender As Object, ByVal e As Ocx11.BtnPopupEventArgs) Handles grdDynamic.popup
+    Private Sub grdDynamic_popup(ByVal sender As Object, ByVal e As Ocx11.BtnPopupEventArgs)
         Dim sTitle As String = ""
         Dim sStdExp As String = ""
         Dim bMulti As Boolean = False
@@ -260,7 +260,7 @@ Partial Class frmDgn_FldStds
 #End Region
 
 #Region "角色：grid行变化时事件与设置"
-    Private Sub grdDynamic_CellMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdDynamic.CellMouseClick
+    Private Sub grdDynamic_CellMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
         RowColChanged(grdDynamic.CurrentRowIndex)
     End Sub
 

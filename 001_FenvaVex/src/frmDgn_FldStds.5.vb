@@ -409,7 +409,8 @@ Partial Friend Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub ChkNoMatchList_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNoMatchList.CheckedChanged
+    Private Sub ChkNoMatchList_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
         If grdDynamic.CurrentRow Is Nothing Then
             Exit Sub
         End If
@@ -421,7 +422,7 @@ Partial Friend Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub ChkNoMatchTree_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNoMatchTree.CheckedChanged
+    Private Sub ChkNoMatchTree_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If grdDynamic.CurrentRow Is Nothing Then
             Exit Sub
         End If
@@ -433,19 +434,21 @@ Partial Friend Class frmDgn_FldStds
 
     End Sub
 
-    Private Sub Radio_text_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio_text.CheckedChanged
+    Private Sub Radio_text_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Column 16 stores 0 when Radio_text is selected and 1 otherwise.
         grdDynamic.Text(grdDynamic.CurrentRowIndex, 16) = IIf(Radio_text.Checked, 0, 1)
     End Sub
    
-    Private Sub grd2dBarcodeBind_popClear(ByVal rowIndex As Int32, ByVal columnIndex As Int32) Handles grd2dBarcodeBind.popClear
+    Private Sub grd2dBarcodeBind_popClear(ByVal rowIndex As Int32, ByVal columnIndex As Int32)
+
         grd2dBarcodeBind.Text(rowIndex, columnIndex) = ""
         grd2dBarcodeBind.Text(rowIndex, CESEnum_GH2dBarcode.RtfId) = ""
 
     End Sub
 
 
-    Private Sub grd2dBarcodeBind_popup(ByVal sender As Object, ByVal e As Ocx11.BtnPopupEventArgs) Handles grd2dBarcodeBind.popup
+    Private Sub grd2dBarcodeBind_popup(ByVal sender As Object, ByVal e As Ocx11.BtnPopupEventArgs)
+
         Dim arrList As New List(Of ESRtFields)
 
         For i As Int32 = 0 To m_oTabs.Count - 1
@@ -510,14 +513,16 @@ Partial Friend Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub grdInfoCollection_SelectedIndexChanged(ByVal rowIndex As Int32, ByVal columnIndex As Int32, ByVal itemData As Object, ByVal text As String) Handles grdInfoCollection.SelectedIndexChanged
+    Private Sub grdInfoCollection_SelectedIndexChanged(ByVal rowIndex As Int32, ByVal columnIndex As Int32, ByVal itemData As Object, ByVal text As String)
+
         If columnIndex = 2 Then
             Me.grdInfoCollection.Text(Me.grdInfoCollection.CurrentRowIndex, 4) = itemData
         End If
 
     End Sub
 
-    Private Sub chkTreeMultiSel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTreeMultiSel.CheckedChanged
+    Private Sub chkTreeMultiSel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
         ' Fill options apply only to multi-select on a table that is not multi-record.
         If m_oRt.Style <> CESEnum_TabStyle.MultiRecord And chkTreeMultiSel.Checked Then
             Me._optTreeFill_0.Enabled = True
@@ -540,7 +545,7 @@ Partial Friend Class frmDgn_FldStds
 
     End Sub
 
-    Private Sub optUseType1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optUseType1.CheckedChanged
+    Private Sub optUseType1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Refresh is only meaningful for use type 1. Input string and containing the field name
         ' are mutually exclusive between the two types.
         Me.chkRefresh.Enabled = optUseType1.Checked
@@ -557,7 +562,8 @@ Partial Friend Class frmDgn_FldStds
 
     End Sub
 
-    Private Sub btnInitAutoId_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInitAutoId.Click
+    Private Sub btnInitAutoId_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
         Try
             ' An auto number that is already in use cannot be initialised again. The refusal is
             ' shown through EchoError rather than raised.
@@ -594,13 +600,15 @@ Partial Friend Class frmDgn_FldStds
 
     End Sub
 
-    Private Sub chkDistinctFromSelf_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDistinctFromSelf.CheckedChanged
+    Private Sub chkDistinctFromSelf_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
         Dim row As Int32 = grdDynamic.CurrentRowIndex
         grdDynamic.Text(row, 17) = IIf(chkDistinctFromSelf.Checked, "1", "0")
 
     End Sub
 
-    Private Sub chkCheckDescendant_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCheckDescendant.CheckedChanged
+    Private Sub chkCheckDescendant_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
         If chkCheckDescendant.Checked Then
             grdDynamic.Text(grdDynamic.CurrentRowIndex, 18) = "1"
         Else
@@ -609,7 +617,7 @@ Partial Friend Class frmDgn_FldStds
 
     End Sub
 
-    Private Sub tvSign_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvSign.AfterCheck
+    Private Sub tvSign_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
         If e.Node.Nodes.Count > 0 Then
             If e.Node.Checked Then
                 Dim oChild As TreeNode
@@ -630,7 +638,7 @@ Partial Friend Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub chkListMia_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkListMia.CheckedChanged
+    Private Sub chkListMia_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i As Int32
         For i = 0 To Me.grdList.RowCount - 1
             If CDbl(Me.grdList.Text(i, 4)) = m_oRf.Id Then
@@ -640,7 +648,7 @@ Partial Friend Class frmDgn_FldStds
 
     End Sub
 
-    Private Sub chkSignPad_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSignPad.CheckedChanged
+    Private Sub chkSignPad_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If chkSignPad.Checked Then
             chkHW.Enabled = True
         Else
@@ -649,7 +657,7 @@ Partial Friend Class frmDgn_FldStds
         End If
     End Sub
 
-    Private Sub btnMatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMatch.Click
+    Private Sub btnMatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim oStdList As ESStdList = GetList(CInt(grdDynamic.Text(grdDynamic.CurrentRowIndex, 5)))
         For i As Integer = 0 To grdList.Rows.Count - 1
             ' Only rows without a bound list field are auto-matched, by comparing the list field's

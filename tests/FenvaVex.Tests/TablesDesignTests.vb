@@ -7,7 +7,7 @@ Public Class TablesDesignTests
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
         Dim frm As Form = Nothing
         Dim tmr As New Timer With {.Interval = 200}
-        Dim until As Date = Now.AddSeconds(20), timedOut As Boolean
+        Dim until As Date = Now.AddSeconds(20), timedOut As Boolean, failure As String = Nothing
         AddHandler tmr.Tick, Sub()
                                  If Now > until Then
                                      timedOut = True
@@ -17,17 +17,33 @@ Public Class TablesDesignTests
                                      Next
                                  ElseIf frm Is Nothing Then
                                      frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
-                                     If frm IsNot Nothing Then fill(frm)
+                                     ' Run after the tick, as a modal dialog fill opens would hold the tick (and so the timer) until it closes.
+                                     If frm IsNot Nothing Then frm.BeginInvoke(Sub()
+                                                                                   Try
+                                                                                       fill(frm)
+                                                                                   Catch ex As Exception
+                                                                                       failure = ex.Message
+                                                                                       until = Now
+                                                                                   End Try
+                                                                               End Sub)
                                  Else
                                      ' Acted on after the tick, so the timer goes on ticking while a dialog act opens is up.
-                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).OrderBy(Function(f) f Is frm).First()
-                                     top.BeginInvoke(Sub() If tmr.Enabled AndAlso act(top) Then tmr.Stop())
+                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).OrderBy(Function(f) f Is frm).FirstOrDefault()
+                                     If top Is Nothing Then Exit Sub
+                                     top.BeginInvoke(Sub()
+                                                         Try
+                                                             If tmr.Enabled AndAlso act(top) Then tmr.Stop()
+                                                         Catch ex As Exception
+                                                             failure = ex.Message
+                                                             until = Now
+                                                         End Try
+                                                     End Sub)
                                  End If
                              End Sub
         tmr.Start()
         Dim r As T = open()
         tmr.Dispose()
-        Assert.False(timedOut, "a dialog stayed open")
+        Assert.False(timedOut, If(failure, "a dialog stayed open"))
         Return r
     End Function
 
@@ -195,6 +211,46 @@ Public Class TablesDesignTests
         Assert.Equal("工号", t.Fields.Item("StaffNo").Alias)
         t.Fields.Item("StaffNo").Alias = ""
         Assert.True(repo.SaveFlds(t))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B16: a drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
+    <Fact>
+    Public Sub FieldStandardIsSetAndCleared()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim tabs As ESRtTables = repo.GetAll("1", True)
+        Dim rf As ESRtField = tabs.Item("Staff").Fields.Item("StaffName")
+        Dim set1 As Boolean = Dialog(Function() ModMain_new.SetStd(tabs.Item("Staff"), tabs, rf), Sub(f) CType(f.Controls.Find("cmdSelStd", True)(0), Button).PerformClick(),
+                                     Function(f)
+                                         If f.Name = "frmDgn_SelectStd" Then
+                                             Dim tv As Object = f.Controls.Find("tv", True)(0)
+                                             tv.SelectedNode = tv.GetNode("k" & CInt(CESEnum_StdType.Dropdown))
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                         ElseIf f.Name = "frmDgn_FldStds" Then
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                             Return True
+                                         Else
+                                             Dismiss(f)
+                                         End If
+                                         Return False
+                                     End Function)
+        Assert.True(set1, "set")
+        rf = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName")
+        Assert.Equal("性别", rf.StdName)
+        Dim cleared As Boolean = Dialog(Function() ModMain_new.SetStd(tabs.Item("Staff"), tabs, rf), Sub(f)
+                                                                                                    End Sub,
+                                        Function(f)
+                                            If f.Name <> "frmDgn_FldStds" Then
+                                                Dismiss(f)
+                                            ElseIf f.Controls.Find("cmdClearStd", True)(0).Visible Then
+                                                CType(f.Controls.Find("cmdClearStd", True)(0), Button).PerformClick()
+                                            End If
+                                            Return False
+                                        End Function)
+        Assert.True(cleared, "clear")
+        Assert.Equal(0, repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").StdId)
         ModUIPubDef.LogOut(0, True)
     End Sub
 End Class

@@ -12,7 +12,7 @@ public enum CESEnum_StdType
     Tree = 4, StdTree = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
     Link_Tree = 4, PopupTree = 4, CESEnm_StdType_Level = 4, LvStd = 4, CESEnm_StdType_District = 4,
     List = 5, StdList = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
-    CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5, CESEnum_StdType_ListMulti = 5, CESEnum_StdType_ListCalc = 5,
+    CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5,
     Dynamic = 6, StdType_Pop = 6,
     CollectEquip = 7, MSMap = 7, emDeviceDataCollector = 7, eScanInfoCollection = 7, IDCardReader = 7,
     CESEnum_StdType_IdCardReader = 7, emCollectionTreeStd = 7, CES_Devmodel = 7,
@@ -26,7 +26,9 @@ public enum CESEnum_StdType
     CreateTime = 30, RegTime = 30, ModTime = 31, SavTime = 31, SysUpdTime = 31, SysUpdOperName = 32, Fstd_EntryCount = 33,
     att_Relation = 34, stdApproval = 35, stdOCRFld = 36,
     // the field standard dialog's names: a value the system fills again, standards chosen by condition, no standard
-    Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0
+    Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0,
+    // the drop-down (its values typed in too) and the standards chosen by condition (their condition column)
+    CESEnum_StdType_ListMulti = 3, CESEnum_StdType_ListCalc = 6
 }
 
 /// <summary>What a query field's value links to.</summary>
