@@ -119,8 +119,9 @@ Friend Class frmDgn_SmFill
                 If sTs(i) <> "" Then
                     sRs = Split(sTs(i), ",")
                     For j = 1 To UBound(sRs)
-                        ' Checking a field here fires the tree handler, which fills the grid.
+                        ' Checking a field here runs the tree handler, which fills the grid (MyTree raises it for the user's checks only).
                         tv.GetNode("f_" & sRs(j)).Checked = True
+                        tv_NodeCheckChanged(tv.GetNode("f_" & sRs(j)))
                     Next j
                 End If
             Next i
@@ -221,7 +222,7 @@ ErrHandler:
         Dim i As Integer
         Dim j As Integer
 
-        If Left(node.Name, 1) = "t" Then
+        If Strings.Left(node.Name, 1) = "t" Then
             If node.Checked Then
                 For i = 0 To node.Nodes.Count - 1
                     ' Only children whose state differs are set, so each field goes through its

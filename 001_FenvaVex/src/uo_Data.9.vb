@@ -132,13 +132,29 @@ Partial Public Class uo_Data
         CesControl.OpenCase(rcId, False, False, Nothing, m_iBannerId, True, m_oMenuState.bReDo, wiId, showWi)
     End Sub
 
-    ''' <summary>Whether the items of task tId may be done together (frmRun_BatchDealWi): a task without fields to fill.</summary>
+    ''' <summary>Whether the items of task tId may be done together (frmRun_BatchDealWi): the task's 允许批量办理 (CanBatchDealWi).</summary>
     Private Function CanBatchDealWi(ByVal tId As String) As Boolean
-        Dim oRepo As New cWorkflowRepo
-        oRepo.Connect(g_newConnState, "", "")
-        Dim t As cWfTask = oRepo.GetOneTask(CInt(Val(tId)), True)
-        Return t IsNot Nothing AndAlso t.Flds.Count = 0
+        Dim ps As New cESParams
+        ps.SetValue(-1, "TId", CInt(Val(tId)), ESDataTypes.ESDtInt4)
+        Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select CanBatchDealWi from ES_wfTask where TId=?", ps)
+            Return Not rs.eof AndAlso CInt(rs.fields(0)) = 1
+        End Using
     End Function
+
+    ''' <summary>The checked work items are done together: the values frmRun_BatchDealWi asks for go into their records, and each goes on to the next task.</summary>
+    Private Sub BatchDealWi()
+        Dim wiIds As New List(Of String), rcIds As New List(Of String)
+        For r As Integer = 0 To grd.RowCount - 1
+            If grd.Checked(r) Then wiIds.Add(grd.Text(r, m_oGridHeader.wiId)) : rcIds.Add(grd.Text(r, m_oGridHeader.rcId))
+        Next
+        Dim datas As String = ""
+        If New frmRun_BatchDealWi().ShowAndReturn(m_oTabsNew, m_oState.RtId, datas) <> DialogResult.OK Then Exit Sub
+        If Not g_oEMnew.BatchDealWi(m_oState.RtId.Split("/"c)(0), wiIds.ToArray, rcIds.ToArray, datas) Then
+            EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "uo_Data.BatchDealWi", True, 0)
+            Exit Sub
+        End If
+        RefreshTree(True, True)
+    End Sub
 
     ''' <summary>
     ''' Makes a Word document from the template at hand (reached only with a licence above level 3);
@@ -248,6 +264,7 @@ Partial Public Class uo_Data
     End Sub
 
     Private Sub mDo_Click(sender As Object, e As EventArgs) Handles mDo.Click, mPopDo.Click, tbDo.Click
+        If UoData.ShowMultiSelect AndAlso grd.CheckedRowsCount > 1 Then BatchDealWi() : Exit Sub
         DealWi(True, True)
     End Sub
 
@@ -410,6 +427,103 @@ Partial Public Class uo_Data
 
     Private Sub mExportTxtsCurrentPage_Click(sender As Object, e As EventArgs) Handles mExportTxtsCurrentPage.Click, tPopExportTxtsCurrentPage.Click
         ExportList(False, False, True)
+    End Sub
+#End Region
+
+#Region "Forms, notices, views"
+    ''' <summary>
+    ''' The forms of the checked rows (else of the row at hand) saved to files (opType 0) or printed
+    ''' (1) by the add-in, through frmRun_DataPrint: the main table's fields, the records and the
+    ''' template's sheets.
+    ''' </summary>
+    Private Sub ExportOrPrintRep(ByVal opType As Integer)
+        Dim rcIds As String = ""
+        For r As Integer = 0 To grd.RowCount - 1
+            If m_oGridHeader.rcId <> 0 AndAlso grd.Checked(r) Then AppItemToList(grd.Text(r, m_oGridHeader.rcId), rcIds, ",", False)
+        Next
+        If rcIds = "" AndAlso Not m_oState.BEmpty Then rcIds = m_oState.RcId
+        If Not IsRcIdExisted(rcIds) Then Exit Sub
+        Dim rtId As String = m_oState.RtId.Split("/"c)(0)
+        Dim doc As New Xml.XmlDocument
+        Dim root As Xml.XmlElement = doc.AppendChild(doc.CreateElement("data"))
+        If m_oTabsNew IsNot Nothing AndAlso m_oTabsNew.Count > 0 Then
+            For Each f As ESRtField In m_oTabsNew(0).Fields
+                Dim c As Xml.XmlElement = root.AppendChild(doc.CreateElement("col"))
+                c.SetAttribute("id", CStr(f.Id))
+                c.SetAttribute("name", f.Name)
+            Next
+        End If
+        Dim ids As Xml.XmlElement = root.AppendChild(doc.CreateElement("rcIds"))
+        ids.SetAttribute("num", CStr(rcIds.Split(","c).Length))
+        ids.SetAttribute("noNum", "0")
+        ids.InnerText = rcIds
+        Dim repo As New cTmpRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim t As cTmp = repo.GetOne(rtId, CESEnum_KeyName.id, False)
+        root.AppendChild(doc.CreateElement("Sheet")).InnerText = If(t Is Nothing, "", String.Join(",", t.Sheets.Select(Function(s) s.SheetName)))
+        Call New frmRun_DataPrint().ShowAndReturn(doc.OuterXml, opType, rtId)
+    End Sub
+
+    Private Sub mExportRep_Click(sender As Object, e As EventArgs) Handles mExportRep.Click, tPopExportRep.Click, mPopExportRepG.Click
+        ExportOrPrintRep(0)
+    End Sub
+
+    Private Sub mPrintRep_Click(sender As Object, e As EventArgs) Handles mPrintRep.Click, tPopPrintRep.Click, mPopPrintRepG.Click
+        ExportOrPrintRep(1)
+    End Sub
+
+    ''' <summary>The record at hand is opened and saved again by the add-in (its rules run anew).</summary>
+    Private Sub mReSave_Click(sender As Object, e As EventArgs) Handles mReSave.Click, mPopResave.Click
+        If Not IsRcIdExisted(m_oState.RcId) Then Exit Sub
+        If CesControl.ResaveCase(m_oState.RcId) Then RefreshGrid(m_oState.RcId, m_oState.WiId)
+    End Sub
+
+    ''' <summary>The log of the record at hand: who opened, saved and printed it (frmRun_RcEditLog).</summary>
+    Private Sub mPopPrintLog_Click(sender As Object, e As EventArgs) Handles mPopPrintLog.Click
+        If IsRcIdExisted(m_oState.RcId) Then Call New frmRun_RcEditLog().ShowAndReturn(m_oState.RcId)
+    End Sub
+
+    ''' <summary>打印数据清单: the list as it shows (its visible columns, a row a record) goes into a workbook the add-in prints.</summary>
+    Private Sub tPopPrint_Click(sender As Object, e As EventArgs) Handles tPopPrint.Click
+        If m_oState.BEmpty Then Exit Sub
+        Dim cols As List(Of DataGridViewColumn) = grd.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Width > 0 AndAlso Not TypeOf c Is DataGridViewCheckBoxColumn).ToList
+        Dim a(grd.RowCount, cols.Count - 1) As String
+        For c As Integer = 0 To cols.Count - 1
+            a(0, c) = cols(c).HeaderText
+            For r As Integer = 0 To grd.RowCount - 1
+                a(r + 1, c) = CStr(grd.Rows(r).Cells(cols(c).Index).FormattedValue)
+            Next
+        Next
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), m_sName & ".xlsx")
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {a})
+        CesControl.PrintBook(file)
+    End Sub
+
+    ''' <summary>The valid notice at hand (its Id, a draft's RcId, in the last column) expires now.</summary>
+    Private Sub mExpired_Click(sender As Object, e As EventArgs) Handles mExpired.Click, mPopExpired.Click, tbExpired.Click
+        If m_oState.BEmpty OrElse grd.CurrentRowIndex < 0 Then Exit Sub
+        Dim isTmp As Boolean = m_oState.RealType = CESEnum_DataTvType.Tmp OrElse m_oState.RealType = CESEnum_DataTvType.TmpNotice OrElse
+            m_oState.RealType = CESEnum_DataTvType.TmpValidNotice OrElse m_oState.RealType = CESEnum_DataTvType.TmpExpiredNotice
+        Dim repo As New ESNoticeRepo
+        repo.Connect(g_newConnState, "", "")
+        If Not repo.Expire(grd.Text(grd.CurrentRowIndex, grd.ColumnCount - 1), IIf(isTmp, 1, 0)) Then
+            EchoError(repo.ErrNumber, repo.ErrDescription, "uo_Data.Expired", True, 0)
+            Exit Sub
+        End If
+        RefreshGrid("", "")
+    End Sub
+
+    ''' <summary>The recently opened records as large icons (图标) or a list (列表).</summary>
+    Private Sub tbImg_Click(sender As Object, e As EventArgs) Handles tbImg.Click, tbList.Click
+        lvRecOpen.View = IIf(sender Is tbImg, View.LargeIcon, View.List)
+    End Sub
+
+    ''' <summary>Leaving the search box shows its text from the start again (typing right-aligns a long text).</summary>
+    Private Sub txtFilter_LostFocus(sender As Object, e As EventArgs) Handles txtFilter.LostFocus
+        If m_bOnSetFilterTextAlign OrElse txtFilter.TextBoxTextAlign = HorizontalAlignment.Left Then Exit Sub
+        m_bOnSetFilterTextAlign = True
+        txtFilter.TextBoxTextAlign = HorizontalAlignment.Left
+        m_bOnSetFilterTextAlign = False
     End Sub
 #End Region
 End Class

@@ -72,7 +72,15 @@ public enum CESEnum_CompOp
     opNotNull = 9,
     opNull = 10,
     opRepeat = 11,
-    opCount = 12
+    opCount = 12,
+    // the names the list filter (frmPub_Filter) uses: it offers comp_Eq..comp_IsNull without the
+    // left/right matches, and the operators up to comp_GtEq, the last comparison, take a value
+    comp_Eq = opEqual,
+    comp_GtEq = opLE,
+    comp_IsNotNull = opNotNull,
+    comp_IsNull = opNull,
+    comp_Like_Left = 13,
+    comp_Like_Right = 14
 }
 //. 比较符号（全局文法)
 
@@ -83,7 +91,8 @@ public enum CESEnum_OrdType
     eOrderByAsc = 1,
     eOrderByDesc = 2,
     None = eOrderByNone,
-    cesAsc = eOrderByAsc
+    cesAsc = eOrderByAsc,
+    ASC = eOrderByAsc
 }
 //. 字段列排序（全局文法)
 
@@ -148,6 +157,7 @@ public enum CESEnum_KeyName
     esbylogin=3,
     esByAlias = 4,
     esByRt = 4,
+    ESKN_RTTABLEID = esByRt,
     esByPattern = 3,
     esByObjId = 5,
     esByDingUserId = 6,
@@ -260,17 +270,26 @@ public enum CESEnum_BaseType
     FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
     Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
     Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp,
+    // the import wizard's (frmAdm_InitData)
+    eString = esBaseTypeString,
     // the workbench's names for the picture and file columns
     tPICTURE = esBaseTypePic, B_ESInfo3_Picture = esBaseTypePic, tFILE = esBaseTypeLink, B_ESInfo3_File = esBaseTypeLink, File = esBaseTypeLink,
     // the index designer's names for the types no key can hold
     cesImage = esBaseTypePic, cesLongChar = esBaseTypeNText, cesLongBinary = esBaseTypeFpTmp,
+    // the dynamic banner's names for the fields a banner may filter by
+    ESBaseString = esBaseTypeString, ESBaseDate = esBaseTypeDate, ESBaseInteger = esBaseTypeNum,
     // the field pickers' name for numbers
     BT_Num = esBaseTypeNum,
     // the registered-table dialog's names: a picture, an attached file, plain and long text
     PicAttach = esBaseTypePic, Appendix = esBaseTypeLink, PlainText = esBaseTypeString, LongText = esBaseTypeNText,
     // the field standard and format dialogs' names; counters, yes/no, diagrams and lists are kinds no data type here has
     BaseType_Oline = esBaseTypePic, PicFile = esBaseTypePic, Numeric = esBaseTypeNum, CESBT_Numeric = esBaseTypeNum, Date = esBaseTypeDate,
-    CESBT_DateTime = esBaseTypeDate, MultiOption = esBaseTypeString, CESBT_Counter = 4, CESBT_Boolean = 5, esBaseTypeDiagram = 9, CESEnum_BaseType_List = 10
+    CESBT_DateTime = esBaseTypeDate, MultiOption = esBaseTypeString, CESBT_Counter = 4, CESBT_Boolean = 5, esBaseTypeDiagram = 9, CESEnum_BaseType_List = 10,
+    // the formulas' input dialog's names
+    CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate,
+    // the additional properties' names; a measured value is no type of this list
+    ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
+    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -387,8 +406,8 @@ public enum CESEnum_DsType
     AppDb,//'"appDb"
     ForeignDB,// '"foreign"
     Apphisdb,// '"apphisdb"  20181007 增加
-    // the registered-table dialog's name for a database source (frmSys_ds keeps its sources as 0)
-    ESDataSource = AppDb
+    // the registered-table dialog's and the designer's names for a database source (frmSys_ds keeps its sources as 0)
+    ESDataSource = AppDb, CES_DSTYPE_DBMS = AppDb
 }
 //. 数据源类型（数据源类型)
 
@@ -640,7 +659,11 @@ public enum CESEnum_RtnTypeOnFpMatched
 public enum CESEnum_RuleQryStopCondJudgeAt
 {
     AfterExec = 0,      //指查询完数据库后进行中断条件的判断
-    BeforeExec = 1      //指查询数据库前进行中断条件的判断
+    BeforeExec = 1,     //指查询数据库前进行中断条件的判断
+    // the stored-procedure formulas' names
+    esRQStopCondJudgeAt_AfterExec = AfterExec, esRQStopCondJudgeAt_BeforeExec = BeforeExec,
+    csRQSCJA_AfterEachExec = AfterExec, csRQSCJA_BeforeEachExec = BeforeExec,
+    enumStopCondJudgeAtEndOfQry = AfterExec, enumStopCondJudgeAtStartOfQry = BeforeExec
 }
 //. 规则中查询的中断条件判断的方式的枚举（规则中查询的中断条件判断的方式的枚举)
 
@@ -670,6 +693,7 @@ public enum CESEnum_JoinType
     public enum CESEnum_LocType
     {
         other=0,//其它方式
+        ESB_Loc_NA = other,
         address=1,//地址
         location=2,//定位字符
         esLoctypeNone = other

@@ -11,6 +11,7 @@ Public Class ConnectBase
     Private m_sUid As String = ""
     ''' <summary>The client's operator (FenvaVexOperator) when a client started Excel; the session is then the client's.</summary>
     Private m_oClient As Object
+    Private m_bEventsJoined As Boolean
 
     Public Function GetXlOperator() As Object
         Return g_oOperator
@@ -33,16 +34,17 @@ Public Class ConnectBase
         g_newConnState = New CESTypeConnState
         ' The controller runs the commands on Excel's thread (its synchronization context; plain
         ' calls when the thread has none).
-        g_oXlMain = New ESXlMain(Nothing) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
-        g_oOperator = New xlOperator()
-        LoginStateChanged(False)
-        ' A client that started Excel has its operator running: the add-in works in the client's
-        ' session (InitParams) and hands the client its own operator (SetExcelOpt).
+        ' A client that started Excel has its operator running: the controller calls it, the add-in
+        ' works in the client's session (InitParams) and hands the client its own operator (SetExcelOpt).
         Try
             m_oClient = WinCom.ComClasses.GetActiveObject("FenvaVex.FenvaVexOperator")
         Catch ex As System.Runtime.InteropServices.COMException
-            Return
         End Try
+        g_oFenvaVexOperator = m_oClient
+        g_oXlMain = New ESXlMain(m_oClient) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
+        g_oOperator = New xlOperator()
+        LoginStateChanged(False)
+        If m_oClient Is Nothing Then Return
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
         If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub
@@ -118,6 +120,16 @@ Public Class ConnectBase
 
         ' The controller takes the session: settings, options, access rules and its dialogs'.
         g_oXlMain.Init(st, "", st.clientInfo.caxAvailable, AppInstance.Host, AppInstance.XlFileFormat, AppDomain.CurrentDomain.BaseDirectory, False, 0, DirectCast(g_oOperator, xlOperator))
+        ' From the first session on, Excel's events go to the controller's handlers (they read its settings).
+        If Not m_bEventsJoined Then
+            AddHandler m_oXl.WorkbookBeforeSave, AddressOf g_oXlMain.Excel_WorkbookBeforeSave
+            AddHandler m_oXl.WorkbookBeforeClose, AddressOf g_oXlMain.Excel_WorkbookBeforeClose
+            AddHandler m_oXl.WorkbookActivate, AddressOf g_oXlMain.Excel_WorkbookActivate
+            AddHandler m_oXl.SheetActivate, AddressOf g_oXlMain.Excel_SheetActivate
+            AddHandler m_oXl.SheetChange, AddressOf g_oXlMain.Excel_SheetChange
+            AddHandler m_oXl.SheetSelectionChange, AddressOf g_oXlMain.Excel_SheetSelectionChange
+            m_bEventsJoined = True
+        End If
         g_newConnState = st
         g_oEMnew = oEM
         goUser = oUser

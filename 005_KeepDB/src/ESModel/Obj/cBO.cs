@@ -64,6 +64,8 @@ public class cBOs : List<cBO>
 {
     public cBO ItemById(int objId) { return Find(o => o.ObjId == objId); }
     public void RemoveById(int objId) { RemoveAll(o => o.ObjId == objId); }
+    /// <summary>The object of key "O_" + ObjId (the designer's lists look them up so); null when none.</summary>
+    public cBO this[string key] { get { return Find(o => "O_" + o.ObjId == key); } }
 }
 
 /// <summary>The design objects (ES_Obj) by filter.</summary>
@@ -102,6 +104,25 @@ public class cBORepo : ESListRepoBase
     {
         foreach (cBO o in objs)
             if (!_Exec("update ES_Obj set OrdNum=? where ObjId=?", ESUserRepo.Pars("OrdNum", ESDataTypes.ESDtInt4, o.BoOrdNum, "ObjId", ESDataTypes.ESDtInt4, o.ObjId))) return false;
+        return true;
+    }
+
+    /// <summary>The users who may use design object objId (a map, a banner): "id,id", 0 everyone (ES_BOAci rows with R).</summary>
+    public string GetReaders(int objId)
+    {
+        cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId);
+        System.Collections.Generic.List<string> l = new System.Collections.Generic.List<string>();
+        using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_BOAci where ObjId=? and R=1 and RoleId=0 order by UserId", p))
+            for (; !rs.eof; rs.MoveNext()) l.Add(rs.get_fieldsText(0));
+        return string.Join(",", l.ToArray());
+    }
+
+    /// <summary>Lets the users userIds ("id,id", 0 everyone) and no others use design object objId.</summary>
+    public bool SetReaders(int objId, string userIds)
+    {
+        if (!_Exec("delete from ES_BOAci where ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId))) return false;
+        foreach (string u in (userIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            if (!_Exec("insert into ES_BOAci (ObjId,UserId,R) values (?,?,1)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId, "UserId", ESDataTypes.ESDtInt4, int.Parse(u)))) return false;
         return true;
     }
 

@@ -8,10 +8,10 @@ public enum CESEnum_StdType
     Unknown = 0, NoStd = 0, stdTypeUnknown = 0, S_all = 0, emAll = 0,
     SysVarible = 1, SysVar = 1, emVirable = 1, emFillStdTypeSysVar = 1,
     AutoId = 2, StdAutoId = 2, EAutoNum = 2, emAutoId = 2, CESEnum_StdType_AutoId = 2, Fstd_Sequence = 2,
-    Dropdown = 3, StdDropdown = 3, EDropList = 3, emDropList = 3, CESEnm_StdType_Dropdown = 3, Dropdown_List = 3, Dict = 3, EST_Fill = 3,
-    Tree = 4, StdTree = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
+    Dropdown = 3, StdDropdown = 3, ESC_ENUMSTDS = 3, EDropList = 3, emDropList = 3, CESEnm_StdType_Dropdown = 3, Dropdown_List = 3, Dict = 3, EST_Fill = 3,
+    Tree = 4, StdTree = 4, Group = 4, ESC_PATHMASKSTDS = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
     Link_Tree = 4, PopupTree = 4, CESEnm_StdType_Level = 4, LvStd = 4, CESEnm_StdType_District = 4,
-    List = 5, StdList = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
+    List = 5, StdList = 5, ESC_ARRAYSTDS = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
     CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5,
     Dynamic = 6, StdType_Pop = 6,
     CollectEquip = 7, MSMap = 7, emDeviceDataCollector = 7, eScanInfoCollection = 7, IDCardReader = 7,
@@ -28,7 +28,9 @@ public enum CESEnum_StdType
     // the field standard dialog's names: a value the system fills again, standards chosen by condition, no standard
     Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0,
     // the drop-down (its values typed in too) and the standards chosen by condition (their condition column)
-    CESEnum_StdType_ListMulti = 3, CESEnum_StdType_ListCalc = 6
+    CESEnum_StdType_ListMulti = 3, CESEnum_StdType_ListCalc = 6,
+    // the batch dialogs' (frmRun_BatchDealWi): a drop-down's values offered, a system variable (the user's info) filled in
+    StdType_Std = 3, StdType_Funcmode = 1
 }
 
 /// <summary>What a query field's value links to.</summary>
@@ -55,8 +57,8 @@ public enum Enum_esExpUseFor
     esExpUseFor_MakeBPFld = 4,
     UF_FldDefault = 8,
     ciUseFor_DataCondition = 16, exForSql = 16,
-    csESExpUseFor_RuleConds = 32, ES_EXP_RULE_WHERE = 32,
-    ES_EXPR_EXEC_COND = 64, esExpUseForCaxControlCond = 64,
+    csESExpUseFor_RuleConds = 32, ES_EXP_RULE_WHERE = 32, esExp_WebApiReaderFilterCond = 32,
+    ES_EXPR_EXEC_COND = 64, esExp_RuleExecLogicExp = 64, esExpUseForCaxControlCond = 64,
     VIEWDEFINE = 128, EExpForReadview = 128,
     eReportProduce = 256,
     esExpUseForDataTabCalc = 512, ssefAttchCalc = 512,
