@@ -31,7 +31,8 @@ Friend Class frmDgn_DataType
 
     Protected Overrides Function Save() As Boolean
         Dim sErr As String = ""
-        If Not Valid_ObjName(txtName.Text.Trim, sErr) Then
+        If txtName.Text.Trim = "" Then sErr = "请输入名称"
+        If sErr <> "" OrElse Not Valid_ObjName(txtName.Text.Trim, sErr) Then
             ErrorControl.EchoError(-1, sErr, Me.Text)
             Return False
         End If

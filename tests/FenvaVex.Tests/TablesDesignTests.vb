@@ -253,4 +253,75 @@ Public Class TablesDesignTests
         Assert.Equal(0, repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").StdId)
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>B17: a view over Staff made from the view dialog with its fields (frmDgn_ViewFld) stands in the database; a view without a name is refused.</summary>
+    <Fact>
+    Public Sub ViewIsMadeFromPickedFields()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim name As String = "", deleted As Boolean, refused As Boolean
+        Dim made As Boolean = Dialog(Function() CMControl.EditView(0, name, True, 1, deleted), Sub(f) f.Controls.Find("txtTables", True)(0).Text = "Staff",
+                                     Function(f)
+                                         Dim click = Sub(c As String) CType(f.Controls.Find(c, True)(0), Button).PerformClick()
+                                         Select Case f.GetType().Name
+                                             Case "frmDgn_View"
+                                                 If Not refused Then
+                                                     click("cmdOk")
+                                                 ElseIf f.Controls.Find("txtName", True)(0).Text = "" Then
+                                                     f.Controls.Find("txtName", True)(0).Text = "v_T17"
+                                                     click("btnFlds")
+                                                 Else
+                                                     click("cmdOk")
+                                                     Return True
+                                                 End If
+                                             Case "frmDgn_ViewFld"
+                                                 Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                                                 click("cmdAdd")
+                                                 click("cmdAdd")
+                                                 grd.SetRow(0, False, "Staff.StaffNo", "No", "", 2)
+                                                 grd.SetRow(1, False, "Staff.StaffName", "Name", "", 2)
+                                                 click("cmdOk")
+                                             Case Else
+                                                 refused = True
+                                                 f.Close()
+                                         End Select
+                                         Return False
+                                     End Function)
+        Assert.True(made And refused)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Assert.Equal(2, dba.ExecQuery("select * from v_T17").fieldCount)
+        Dim repo As New ESDBViewRepo
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Delete(repo.GetAllForDesigner(0).Find(Function(v) v.Name = "v_T17").Id))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B18: table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
+    <Fact>
+    Public Sub SourceTableIsRegistered()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim fds As New ESDataSourceRepo
+        fds.Connect(g_newConnState)
+        Dim ds As New cESDataSource With {.Name = "T18r", .DbmsType = CESEnum_DBMSType.DBMSType_MSSQLServer, .Server = DBSettings.Server, .Port = DBSettings.Port, .Db = "ESApp", .Uid = DBSettings.User, .Pwd = DBSettings.Password}
+        Assert.True(fds.RegisterFDS(ds))
+        Dim dispName As String = "", id As Integer
+        Dim reg As Boolean = Dialog(Function() CMControl.RegTable("ESApp", CESEnum_DBMSType.DBMSType_MSSQLServer, "T18r", "Staff", "", "T", dispName, id), Sub(f)
+                                                                                                                                                        End Sub,
+                                    Function(f)
+                                        If f.Name <> "frmAdm_RegFdsTable" Then
+                                            Dismiss(f)
+                                        ElseIf CType(f.Controls.Find("tsp", True)(0), TabControl).SelectedIndex = 0 Then
+                                            CType(f.Controls.Find("tsp", True)(0), TabControl).SelectedIndex = 1
+                                        Else
+                                            CType(f.Controls.Find("grdAuth", True)(0), Ocx11.MyGrid).Text(0, 3) = "True"
+                                            CType(f.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                        End If
+                                        Return False
+                                    End Function)
+        Dim t As ESDBTable = New ESDBTableRepo With {.dba = fds.dba}.GetOne("T18r_Staff", True)
+        Assert.True(reg)
+        Assert.Equal("[StaffName]", t.Fields.Item("StaffName").RealName)
+        Assert.Equal(ds.Id, t.DsId)
+        Assert.True(New ESDBTableRepo With {.dba = fds.dba}.Delete(t.Id) And fds.Delete(ds.Id))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
