@@ -7,7 +7,7 @@ Public Class TablesDesignTests
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
         Dim frm As Form = Nothing
         Dim tmr As New Timer With {.Interval = 200}
-        Dim until As Date = Now.AddSeconds(20), timedOut As Boolean
+        Dim until As Date = Now.AddSeconds(20), timedOut As Boolean, failure As String = Nothing
         AddHandler tmr.Tick, Sub()
                                  If Now > until Then
                                      timedOut = True
@@ -17,17 +17,33 @@ Public Class TablesDesignTests
                                      Next
                                  ElseIf frm Is Nothing Then
                                      frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
-                                     If frm IsNot Nothing Then fill(frm)
+                                     ' Run after the tick, as a modal dialog fill opens would hold the tick (and so the timer) until it closes.
+                                     If frm IsNot Nothing Then frm.BeginInvoke(Sub()
+                                                                                   Try
+                                                                                       fill(frm)
+                                                                                   Catch ex As Exception
+                                                                                       failure = ex.Message
+                                                                                       until = Now
+                                                                                   End Try
+                                                                               End Sub)
                                  Else
                                      ' Acted on after the tick, so the timer goes on ticking while a dialog act opens is up.
-                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).OrderBy(Function(f) f Is frm).First()
-                                     top.BeginInvoke(Sub() If tmr.Enabled AndAlso act(top) Then tmr.Stop())
+                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).OrderBy(Function(f) f Is frm).FirstOrDefault()
+                                     If top Is Nothing Then Exit Sub
+                                     top.BeginInvoke(Sub()
+                                                         Try
+                                                             If tmr.Enabled AndAlso act(top) Then tmr.Stop()
+                                                         Catch ex As Exception
+                                                             failure = ex.Message
+                                                             until = Now
+                                                         End Try
+                                                     End Sub)
                                  End If
                              End Sub
         tmr.Start()
         Dim r As T = open()
         tmr.Dispose()
-        Assert.False(timedOut, "a dialog stayed open")
+        Assert.False(timedOut, If(failure, "a dialog stayed open"))
         Return r
     End Function
 
@@ -195,6 +211,117 @@ Public Class TablesDesignTests
         Assert.Equal("工号", t.Fields.Item("StaffNo").Alias)
         t.Fields.Item("StaffNo").Alias = ""
         Assert.True(repo.SaveFlds(t))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B16: a drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
+    <Fact>
+    Public Sub FieldStandardIsSetAndCleared()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim tabs As ESRtTables = repo.GetAll("1", True)
+        Dim rf As ESRtField = tabs.Item("Staff").Fields.Item("StaffName")
+        Dim set1 As Boolean = Dialog(Function() ModMain_new.SetStd(tabs.Item("Staff"), tabs, rf), Sub(f) CType(f.Controls.Find("cmdSelStd", True)(0), Button).PerformClick(),
+                                     Function(f)
+                                         If f.Name = "frmDgn_SelectStd" Then
+                                             Dim tv As Object = f.Controls.Find("tv", True)(0)
+                                             tv.SelectedNode = tv.GetNode("k" & CInt(CESEnum_StdType.Dropdown))
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                         ElseIf f.Name = "frmDgn_FldStds" Then
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                             Return True
+                                         Else
+                                             Dismiss(f)
+                                         End If
+                                         Return False
+                                     End Function)
+        Assert.True(set1, "set")
+        rf = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName")
+        Assert.Equal("性别", rf.StdName)
+        Dim cleared As Boolean = Dialog(Function() ModMain_new.SetStd(tabs.Item("Staff"), tabs, rf), Sub(f)
+                                                                                                    End Sub,
+                                        Function(f)
+                                            If f.Name <> "frmDgn_FldStds" Then
+                                                Dismiss(f)
+                                            ElseIf f.Controls.Find("cmdClearStd", True)(0).Visible Then
+                                                CType(f.Controls.Find("cmdClearStd", True)(0), Button).PerformClick()
+                                            End If
+                                            Return False
+                                        End Function)
+        Assert.True(cleared, "clear")
+        Assert.Equal(0, repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").StdId)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B17: a view over Staff made from the view dialog with its fields (frmDgn_ViewFld) stands in the database; a view without a name is refused.</summary>
+    <Fact>
+    Public Sub ViewIsMadeFromPickedFields()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim name As String = "", deleted As Boolean, refused As Boolean
+        Dim made As Boolean = Dialog(Function() CMControl.EditView(0, name, True, 1, deleted), Sub(f) f.Controls.Find("txtTables", True)(0).Text = "Staff",
+                                     Function(f)
+                                         Dim click = Sub(c As String) CType(f.Controls.Find(c, True)(0), Button).PerformClick()
+                                         Select Case f.GetType().Name
+                                             Case "frmDgn_View"
+                                                 If Not refused Then
+                                                     click("cmdOk")
+                                                 ElseIf f.Controls.Find("txtName", True)(0).Text = "" Then
+                                                     f.Controls.Find("txtName", True)(0).Text = "v_T17"
+                                                     click("btnFlds")
+                                                 Else
+                                                     click("cmdOk")
+                                                     Return True
+                                                 End If
+                                             Case "frmDgn_ViewFld"
+                                                 Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                                                 click("cmdAdd")
+                                                 click("cmdAdd")
+                                                 grd.SetRow(0, False, "Staff.StaffNo", "No", "", 2)
+                                                 grd.SetRow(1, False, "Staff.StaffName", "Name", "", 2)
+                                                 click("cmdOk")
+                                             Case Else
+                                                 refused = True
+                                                 f.Close()
+                                         End Select
+                                         Return False
+                                     End Function)
+        Assert.True(made And refused)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Assert.Equal(2, dba.ExecQuery("select * from v_T17").fieldCount)
+        Dim repo As New ESDBViewRepo
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Delete(repo.GetAllForDesigner(0).Find(Function(v) v.Name = "v_T17").Id))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B18: table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
+    <Fact>
+    Public Sub SourceTableIsRegistered()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim fds As New ESDataSourceRepo
+        fds.Connect(g_newConnState)
+        Dim ds As New cESDataSource With {.Name = "T18r", .DbmsType = CESEnum_DBMSType.DBMSType_MSSQLServer, .Server = DBSettings.Server, .Port = DBSettings.Port, .Db = "ESApp", .Uid = DBSettings.User, .Pwd = DBSettings.Password}
+        Assert.True(fds.RegisterFDS(ds))
+        Dim dispName As String = "", id As Integer
+        Dim reg As Boolean = Dialog(Function() CMControl.RegTable("ESApp", CESEnum_DBMSType.DBMSType_MSSQLServer, "T18r", "Staff", "", "T", dispName, id), Sub(f)
+                                                                                                                                                        End Sub,
+                                    Function(f)
+                                        If f.Name <> "frmAdm_RegFdsTable" Then
+                                            Dismiss(f)
+                                        ElseIf CType(f.Controls.Find("tsp", True)(0), TabControl).SelectedIndex = 0 Then
+                                            CType(f.Controls.Find("tsp", True)(0), TabControl).SelectedIndex = 1
+                                        Else
+                                            CType(f.Controls.Find("grdAuth", True)(0), Ocx11.MyGrid).Text(0, 3) = "True"
+                                            CType(f.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                        End If
+                                        Return False
+                                    End Function)
+        Dim t As ESDBTable = New ESDBTableRepo With {.dba = fds.dba}.GetOne("T18r_Staff", True)
+        Assert.True(reg)
+        Assert.Equal("[StaffName]", t.Fields.Item("StaffName").RealName)
+        Assert.Equal(ds.Id, t.DsId)
+        Assert.True(New ESDBTableRepo With {.dba = fds.dba}.Delete(t.Id) And fds.Delete(ds.Id))
         ModUIPubDef.LogOut(0, True)
     End Sub
 End Class
