@@ -161,4 +161,34 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(id))
         ModUIPubDef.LogOut(0, True)
     End Sub
+    ''' <summary>B13: a Word template's parameter 合同号 (a number) added in its formulas' dialog, saved and read
+    ''' back; a parameter without a name is refused first.</summary>
+    <Fact>
+    Public Sub WordTemplateParameterIsSaved()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESTmpWordRepo
+        repo.Connect(g_newConnState)
+        For Each old As ESTmpWord In repo.GetAll().FindAll(Function(x) x.RtName = "W13参数") : repo.Delete(old.RtId) : Next
+        Dim t As New ESTmpWord With {.RtName = "W13参数", .ClassId = 1}
+        Assert.True(repo.Save(t))
+        Dialog(Function()
+                   CMControl.ShowRulesWord(t.RtId, t.RtName)
+                   Return True
+               End Function, "表间公式",
+               Sub(f)
+                   Dim tv As Ocx11.MyTree = CType(Ctl(f, "tv"), Ocx11.MyTree)
+                   tv.SelectedNode = tv.GetNode("1")
+                   Click(f, "cmdAdd")
+                   Click(f, "cmdOk")
+                   Dim g As Ocx11.MyGrid = CType(Ctl(f, "grd"), Ocx11.MyGrid)
+                   g.Text(0, 1) = "合同号"
+                   g.Value(0, 2) = 2
+                   Click(f, "cmdOk")
+               End Sub)
+        Dim p As ESWordParam = repo.GetOne(t.RtId, CESEnum_KeyName.esByRt, False, "", True, False).Param(0)
+        Assert.Equal("合同号", p.ParamName)
+        Assert.Equal(CInt(ESEnum_WordParamType.Number), p.ParamType)
+        Assert.True(repo.Delete(t.RtId))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class

@@ -50,13 +50,12 @@ public class ESTmpWordRepo : ESListRepoBase
     }
 
     /// <summary>
-    /// The Word template by RtId (or ObjId for an id key that is a number); with getFile its file, and
+    /// The Word template by RtId (by ObjId with esByObjId); with getFile its file, and
     /// with getSubTmp its sub-template, written to the work folder.
     /// </summary>
     public ESTmpWord GetOne(object key, CESEnum_KeyName keyName, bool getFile, string other, bool getParams, bool getSubTmp)
     {
-        int id;
-        bool byObj = keyName != CESEnum_KeyName.esByRt && int.TryParse(Convert.ToString(key), out id);
+        bool byObj = keyName == CESEnum_KeyName.esByObjId;
         ESTmpWord t = _One<ESTmpWord>(cstSel + (byObj ? " and o.ObjId=?" : " and w.RtId=?"), byObj ? ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, Convert.ToInt32(key)) : Rt(Convert.ToString(key)), "Word模板不存在");
         if (t == null) return null;
         try
