@@ -272,6 +272,19 @@ Partial Public Class frmDgn_QryNew
         End If
         If pnl3.Visible Then txtMessage3.Text = s
     End Sub
+    ''' <summary>The format cell opens frmDgn_FldDataFormat on the field (its base type, format and font
+    ''' class); the link cell waits for frmDgn_QryFldHpl.</summary>
+    Private Sub grdFld_popup(ByVal sender As Object, ByVal e As Ocx11.BtnPopupEventArgs) Handles grdFld.popup
+        If e.ColumnIndex <> CESEnum_GrdFld.FormatName OrElse grdFld.Text(e.RowIndex, CESEnum_GrdFld.FldName) = "" Then Exit Sub
+        SaveFlds()
+        Dim f As cESQryFld = CType(m_hFlds(m_iDtId), cESQryFlds).ItemById(grdFld.Text(e.RowIndex, CESEnum_GrdFld.FldName))
+        Dim rf As New ESRtField With {.BaseType = f.BaseType, .DataFormat = f.DataFormat}
+        Dim fc As modFldFormat.CESEnum_FontClass = CType(f.FormatClass, modFldFormat.CESEnum_FontClass)
+        If New frmDgn_FldDataFormat().ShowAndReturn(rf, fc) <> DialogResult.OK Then Exit Sub
+        f.FormatClass = fc
+        grdFld.Text(e.RowIndex, CESEnum_GrdFld.DataFormat) = rf.DataFormat
+        grdFld.Text(e.RowIndex, CESEnum_GrdFld.FormatName) = modFldFormat.GetFontClassName(fc)
+    End Sub
 #End Region
 End Class
 End Namespace
