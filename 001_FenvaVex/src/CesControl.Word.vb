@@ -39,7 +39,7 @@ Partial Public Class CesControl
         Dim names As New List(Of String)
         Using doc As WordprocessingDocument = WordprocessingDocument.Open(file, False)
             For Each p As Paragraph In doc.MainDocumentPart.Document.Body.Descendants(Of Paragraph)()
-                For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(p.InnerText, "\{([^{}.]+)\.([^{}]+)\}")
+                For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(p.InnerText, "\{([\p{L}\p{N}_]+)\.([\p{L}\p{N}_]+)\}")
                     Dim n As String = m.Groups(1).Value & "." & m.Groups(2).Value
                     If Not names.Contains(n) Then names.Add(n)
                 Next
