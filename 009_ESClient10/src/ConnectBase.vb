@@ -169,11 +169,11 @@ Public Class ConnectBase
     End Function
 
     ''' <summary>
-    ''' The menus of a login state, as the Excel operator sets them (no recent lists yet); the
+    ''' The menus of a login state (the design menus for designers), as the Excel operator sets them (no recent lists yet); the
     ''' ribbon then asks its callbacks again.
     ''' </summary>
     Private Sub LoginStateChanged(ByVal bLogin As Boolean)
-        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, False, "", "", "")
+        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, bLogin AndAlso g_oXlMain.IsDesigner, "", "", "")
         CustomMenu.Invalidate()
     End Sub
 #End Region

@@ -104,10 +104,13 @@ Partial Public Class xlOperator
         If CustomUIState.NotCaseBook Then m_oXl.OnKey("%{F11}") Else m_oXl.OnKey("%{F11}", "")
     End Sub
 
-    ''' <summary>Opens fileName (under wkDir when relative) as the active book, or a new book when there is none; False when it fails.</summary>
-    Public Function openBook(ByVal wkDir As String, ByVal fileName As String, ByVal bkType As CESEnum_BookType) As Boolean
+    ''' <summary>
+    ''' Opens fileName (under wkDir when relative) as the active book, or a new book when there is none,
+    ''' fileName coming back as the book's name (the key its caller registers it under); False when it fails.
+    ''' </summary>
+    Public Function openBook(ByVal wkDir As String, ByRef fileName As String, ByVal bkType As CESEnum_BookType) As Boolean
         Try
-            If fileName = "" Then m_oXl.Workbooks.Add() Else m_oXl.Workbooks.Open(IO.Path.Combine(wkDir, fileName))
+            fileName = If(fileName = "", m_oXl.Workbooks.Add(), m_oXl.Workbooks.Open(IO.Path.Combine(wkDir, fileName))).FullName
             Return True
         Catch ex As Exception
             ErrorControl.EchoError(ex, -4490, "openBook", AppInstance.ExcelAppHwnd)
@@ -118,7 +121,13 @@ Partial Public Class xlOperator
     ''' <summary>Closes book fileName (the active one when ""), saving it unless noSave; closed tells it was.</summary>
     Public Sub CloseBook(ByVal noSave As Boolean, ByRef closed As Boolean, ByVal fileName As String)
         Dim b As Excel.Workbook = If(fileName = "", m_oXl.ActiveWorkbook, m_oXl.Workbooks(IO.Path.GetFileName(fileName)))
-        If b IsNot Nothing Then b.Close(Not noSave)
+        ' The add-in's own close passes Excel's BeforeClose by (PassClose).
+        g_bPassClose = True
+        Try
+            If b IsNot Nothing Then b.Close(Not noSave)
+        Finally
+            g_bPassClose = False
+        End Try
         closed = b IsNot Nothing
     End Sub
 
