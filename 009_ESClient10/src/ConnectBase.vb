@@ -46,6 +46,8 @@ Public Class ConnectBase
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
+        AppInstance.Host = p("xlhost")
+        AppInstance.XlFileFormat = p("xlformat")
         If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub
 

@@ -72,17 +72,20 @@ Partial Public Class xlOperator
     End Sub
 
     ''' <summary>
-    ''' Saves the active book as fileName, or, without one, beside itself (a new book in wkDir) under the extension of
-    ''' fileFormat (0 .xls, else .xlsx), the name it took coming back; events and alerts are off meanwhile.
+    ''' Saves the active book as fileName (itself without one; under wkDir when relative) with the extension of
+    ''' fileFormat (0 .xls, else .xlsx), the name it took coming back in fileName and the one it had in saveName;
+    ''' events and alerts are off meanwhile.
     ''' </summary>
     Public Function saveBook(ByVal wkDir As String, ByRef fileName As String, Optional ByVal savePath As String = "",
-                             Optional ByVal saveName As String = "", Optional ByVal closeBook As Boolean = False,
+                             Optional ByRef saveName As String = "", Optional ByVal closeBook As Boolean = False,
                              Optional ByVal fileFormat As Integer = 1) As Boolean
         Dim bEvent As Boolean = EnableEvent(False)
         Dim bAlerts As Boolean = DisplayAlerts(False)
         Try
             Dim bk As Excel.Workbook = m_oXl.ActiveWorkbook
-            If String.IsNullOrEmpty(fileName) Then fileName = IO.Path.Combine(wkDir, IO.Path.ChangeExtension(bk.FullName, IIf(fileFormat = 0, ".xls", ".xlsx")))
+            saveName = bk.FullName
+            If String.IsNullOrEmpty(fileName) Then fileName = bk.FullName
+            fileName = IO.Path.Combine(wkDir, IO.Path.ChangeExtension(fileName, IIf(fileFormat = 0, ".xls", ".xlsx")))
             bk.SaveAs(fileName, IIf(fileFormat = 0, 56, Excel.XlFileFormat.xlOpenXMLWorkbook))
             Return True
         Catch ex As Exception
