@@ -36,16 +36,7 @@ Public Class BridgeTests
     Public Sub NewRecordFromTheClientIsFilledAndSaved()
         UseExcel()
         Dim no As String = "T" & (Now.Ticks Mod 100000000)
-        Dim stuck As Boolean = False, start As Date = Now
-        ' The add-in's messages (saved, or the check's error) are closed as they come; after 20 s every form.
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               stuck = Now > start.AddSeconds(20)
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse stuck).ToList()
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
+        Dim t As Timer = AnswerDialogs("")
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
             CesControl.NewCase("1", False, "", Nothing, 0, False)
@@ -62,8 +53,63 @@ Public Class BridgeTests
             t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
         End Try
-        Assert.False(stuck)
+        Assert.False(m_bStuck)
     End Sub
+
+    ''' <summary>J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined.</summary>
+    <Fact>
+    Public Sub NewTemplateFromTheClientIsStoredWhenItsTablesAreDefined()
+        UseExcel()
+        Dim name As String = "T" & (Now.Ticks Mod 100000000)
+        Dim t As Timer = AnswerDialogs(name)
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "dgn", "dgn123"))
+            CesControl.NewTmp(0)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = "Menu_24"})
+            Dim ps As New cESParams()
+            ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
+            Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select length(t.TmpFile) n from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.Name=?", ps)
+                Assert.True(rs.get_fieldsInt("n") > 0)
+            End Using
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
+    Private Class Ctl
+        Implements Microsoft.Office.Core.IRibbonControl
+        Public Property Id As String Implements Microsoft.Office.Core.IRibbonControl.Id
+        Public ReadOnly Property Context As Object Implements Microsoft.Office.Core.IRibbonControl.Context
+        Public ReadOnly Property Tag As String Implements Microsoft.Office.Core.IRibbonControl.Tag
+    End Class
+
+    Private Shared m_bStuck As Boolean
+
+    ''' <summary>
+    ''' Answers the dialogs as they come: a new template's name is name, the add-in's messages are closed;
+    ''' after 20 s every form is closed and m_bStuck set.
+    ''' </summary>
+    Private Shared Function AnswerDialogs(ByVal name As String) As Timer
+        Dim start As Date = Now, t As New Timer With {.Interval = 300}
+        m_bStuck = False
+        AddHandler t.Tick, Sub()
+                               m_bStuck = Now > start.AddSeconds(20)
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse m_bStuck).ToList()
+                                   If f.Text = "新建模板" AndAlso Not m_bStuck Then
+                                       AllControls(f).OfType(Of TextBox).First().Text = name
+                                       AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 
     Private Shared Function StaffName(ByVal no As String) As String
         Dim ps As New cESParams()
