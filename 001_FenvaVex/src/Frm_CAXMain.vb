@@ -10,6 +10,8 @@ Public Class Frm_CAXMain
     Private Const cstChgPwdMenu As String = "ChgPwd"
     Private Const cstOptionMenu As String = "SysOption"
     Private Const cstOptionMbMenu As String = "SysOptionMb"
+    Private Const cstStoreMenu As String = "StoreBuyList"
+    Private Const cstUserInfoMenu As String = "ChgUserInfo"
     ''' <summary>The application the next login dialog offers (switch application).</summary>
     Private m_sNextApp As String = ""
 
@@ -41,6 +43,7 @@ Public Class Frm_CAXMain
         AddMenu(cstOptionMenu, LoadResString("R37601", "个人设置"), "Setting")
         AddMenu(cstOptionMbMenu, LoadResString("R62200", "移动端个性化设置"), "Setting")
         AddMenu(cstChgPwdMenu, LoadResString("R3004", "修改密码"), "Setting")
+        AddMenu(cstUserInfoMenu, "个人信息", "Setting")
         Dim sys As New ESSysSettingRepo
         sys.Connect(g_newConnState, "", "")
         Dim apps As List(Of String) = sys.GetAppNames()
@@ -49,6 +52,7 @@ Public Class Frm_CAXMain
                 AddMenu(cstAppMenu & app, app, "ChangeApp")
             Next
         End If
+        AddMenu(cstStoreMenu, LoadResString("R61800", "应用列表"), "ChangeApp")
         ' Adding the first page selects it, which makes its control; where that raised no
         ' selection change the page is still empty and gets it here.
         If tabMain.TabCount > 0 AndAlso tabMain.TabPages(0).Controls.Count = 0 Then TabPageFirstSelect(tabMain.TabPages(0).Name, CInt(tabMain.TabPages(0).Tag))
@@ -64,6 +68,8 @@ Public Class Frm_CAXMain
         Select Case builtInId
             Case CaxMainTabPageName.NavigationTabPage
                 uo = New Uo_Navigation
+            Case CaxMainTabPageName.SystemTabPage
+                uo = New uo_SM
             Case CaxMainTabPageName.NFSTabPage
                 uo = New Uo_NFS
             Case CaxMainTabPageName.DMSTabPage
@@ -72,6 +78,13 @@ Public Class Frm_CAXMain
                 uo = New uo_Data
             Case 0
                 uo = New uo_Data With {.BannerId = CInt(Val(name))}
+            Case CaxMainTabPageName.BITabPage
+                ' The BI page's browser needs Internet Explorer (Uo_QZBI reads its version); without it the page stays empty.
+                Try
+                    uo = New Uo_QZBI
+                Catch ex As Exception
+                    ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
+                End Try
         End Select
         If uo IsNot Nothing Then
             SetTabPageUO(name, uo)
@@ -84,12 +97,17 @@ Public Class Frm_CAXMain
         If name = cstChgPwdMenu Then
             Dim f As New frmChgPwd
             f.ShowAndReturn(g_newConnState.loginInfo.userId)
+        ElseIf name = cstUserInfoMenu Then
+            Dim f As New frmSys_ChgUserInfo
+            f.ShowAndReturn()
         ElseIf name = cstOptionMenu Then
             Dim f As New frmSys_Option
             f.ShowAndReturn()
         ElseIf name = cstOptionMbMenu Then
             Dim f As New frmSys_OptionMb
             f.ShowAndReturn()
+        ElseIf name = cstStoreMenu Then
+            Call New frmPub_StoreBuyList().ShowAndReturn()
         ElseIf name.StartsWith(cstAppMenu) Then
             m_sNextApp = name.Substring(cstAppMenu.Length)
             ReLogin_()

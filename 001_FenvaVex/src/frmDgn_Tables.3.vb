@@ -479,7 +479,7 @@ ErrHandler:
                 If CheckDtExists(sName) Then
                     grdTable.CurrentCell = grdTable.Rows(i).Cells(1)
                     grdTable.Focus()
-                    Err.Raise(-1, , GetErrMsg(ResourceControl.LoadResString("R27219"), i, sName))
+                    Err.Raise(-1, , ErrorControl.GetErrMsg(ResourceControl.LoadResString("R27219"), i, sName))
                 End If
                 AppItemToList(rt.Id, sTabIds)
                 AppItemToList(rt.DtId, sDtIds)
@@ -686,14 +686,14 @@ ErrHandler:
         Dim iWidth As Integer
         iWidth = 20
         ' The width doubles to 40 when resource R99 equals 8.
-        If ResourceControl.LoadResString("R99") = 8 Then
+        If ResourceControl.LoadResString("R99", "0") = 8 Then
             iWidth = iWidth * 2
         End If
         ' For example, a 25-character name becomes its first 20 characters followed by "...".
         If Len(sTabName) > iWidth Then
             sTabName = Strings.Left(sTabName, iWidth) & "..."
         End If
-        Return GetErrMsg(ResourceControl.LoadResString("R35959", "@ 的字段定义："), sTabName) '@ 的字段定义：
+        Return ErrorControl.GetErrMsg(ResourceControl.LoadResString("R35959", "@ 的字段定义："), sTabName) '@ 的字段定义：
     End Function
 End Class
 End Namespace

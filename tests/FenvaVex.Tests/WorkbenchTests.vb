@@ -74,4 +74,85 @@ Public Class WorkbenchTests
         host.Close()
         ModUIPubDef.LogOut(0, True)
     End Sub
+    ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记.</summary>
+    <Fact>
+    Public Sub ImportWizardMakesRecordsOfWorkbookRows()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb3-import.xlsx")
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"StaffNo", "StaffName"}, {"T901", "导入甲"}}})
+        Dim steps() As Action(Of frmAdm_InitData) = {
+            Sub(f) GetType(frmAdm_InitData).GetMethod("LoadMainFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {file}), ' what the file picker (cmd_SelMainFile) hands on
+            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+            Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()))}
+        Dim i As Integer = 0, until As Date = Now.AddSeconds(20)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f = Application.OpenForms.OfType(Of frmAdm_InitData).FirstOrDefault(Function(x) x.Visible)
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then o.Close() : Exit Sub
+                                 Next
+                                 If f IsNot Nothing AndAlso i < steps.Length Then i += 1 : steps(i - 1)(f)
+                             End Sub
+        tmr.Start()
+        CesControl.InitData("1", "员工登记")
+        tmr.Dispose()
+        Assert.Equal(steps.Length, i)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim rcId As String = CStr(dba.ExecQuery("select RcId from Staff where StaffNo='T901' and StaffName='导入甲'").fields(0))
+        Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_RepCase where RtId='1' and RcId='" & rcId & "'").fields(0)))
+        dba.ExecSql("delete from ES_RepCase where RcId='" & rcId & "'")
+        dba.ExecSql("delete from Staff where RcId=" & rcId)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+    ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
+    <Fact>
+    Public Sub CheckedToDoItemsAreDoneTogether()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.Todo, "1/2"))
+        Application.DoEvents()
+        Dim data As Uo_MainDetailData = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData)
+        data.MultiChecked = True
+        Dim g As Ocx11.MyGrid = data.MainGrid
+        For r As Integer = 0 To g.RowCount - 1
+            g.Checked(r) = {"W1", "W2"}.Contains(CStr(g.Rows(r).Cells("_wiId").Value))
+        Next
+        Dim until As Date = Now.AddSeconds(20), seen As Boolean = False
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If TypeOf o Is frmRun_BatchDealWi AndAlso o.Visible Then seen = True : CType(o.Controls.Find("cmdOk", True)(0), Button).PerformClick() : Exit Sub
+                                     If o IsNot host AndAlso o.Visible AndAlso (o.Modal OrElse Now > until) Then o.Close() : Exit Sub
+                                 Next
+                             End Sub
+        tmr.Start()
+        CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbDo").PerformClick()
+        tmr.Dispose()
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim done As Integer = CInt(dba.ExecQuery("select count(*) from ES_WorkItem where WiId in ('W1','W2') and State1=2").fields(0))
+        dba.ExecSql("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId in ('W1','W2')")
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(seen)
+        Assert.Equal(2, done)
+    End Sub
+    ''' <summary>C28: 到期 makes a valid notice expire: it leaves the valid list for the expired one.</summary>
+    <Fact>
+    Public Sub ExpiredNoticeMovesToTheExpiredList()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_Notice (RtId,RcId,Title,CreTime,ValidDates,IsTmp) values ('1','1','wb3 notice',now(),30,0)")
+        Dim id As String = CStr(dba.ExecQuery("select max(Id) from ES_Notice where Title='wb3 notice'").fields(0))
+        Dim repo As New ESNoticeRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim validBefore As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
+        Assert.True(repo.Expire(id, 0))
+        Dim valid As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
+        Dim expired As Boolean = repo.GetAll(-1, 0, "").Any(Function(n) n.Id = CInt(id) AndAlso n.ValidDates = -1)
+        dba.ExecSql("delete from ES_Notice where Id=" & id)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(validBefore AndAlso Not valid AndAlso expired)
+    End Sub
 End Class

@@ -9,6 +9,8 @@ namespace KeepDB
         /// 案件查询规则
         /// </summary>
         eRuleQry = 0,
+        /// <summary>A Word template's query formula (frmDgn_RulesWord).</summary>
+        TBL_COL = eRuleQry,
 
         /// <summary>
         /// 案件规则
@@ -111,6 +113,9 @@ namespace KeepDB
 
         // The names the client's formula designer uses for the same kinds.
         RTypeDgn = eRuleQry,
+        // the stored-procedure formulas' names: a query fills the form, a proxy only runs it
+        etQuery = eRuleProcedureQry,
+        esDBProxy = eRuleProcedureExec,
         RTypeDgn_Put = eRuleUpd,
         RTypeDgn_Switch = eRuleNewCase,
         RTypeDgn_PutDT = eRuleInsDetail,
