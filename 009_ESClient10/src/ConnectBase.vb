@@ -46,6 +46,8 @@ Public Class ConnectBase
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
+        AppInstance.Host = p("xlhost")
+        AppInstance.XlFileFormat = p("xlformat")
         If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub
 
@@ -169,11 +171,11 @@ Public Class ConnectBase
     End Function
 
     ''' <summary>
-    ''' The menus of a login state, as the Excel operator sets them (no recent lists yet); the
+    ''' The menus of a login state (the design menus for designers), as the Excel operator sets them (no recent lists yet); the
     ''' ribbon then asks its callbacks again.
     ''' </summary>
     Private Sub LoginStateChanged(ByVal bLogin As Boolean)
-        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, False, "", "", "")
+        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, bLogin AndAlso g_oXlMain.IsDesigner, "", "", "")
         CustomMenu.Invalidate()
     End Sub
 #End Region
