@@ -192,31 +192,29 @@ Public Class RuleDesignTests
                                      For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
                                      Exit Sub
                                  End If
-                                 Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
-                                 If top Is Nothing Then Exit Sub
-                                 Select Case True
-                                     Case TypeOf top Is frmDgn_RuleWebApiReader
-                                         state += 1
-                                         If state = 1 Then Press(top, "cmdSelApi")
-                                         If state = 3 Then Press(top, "cmdSetManner")
-                                         If state = 5 Then Press(top, "cmdSelFld")
-                                         If state = 7 Then
-                                             CType(P(top, "txtRuleName"), Control).Text = "t_员工信息"
-                                             CType(P(top, "_chkop_0"), CheckBox).Checked = True
-                                             Press(top, "cmdOk")
-                                         End If
-                                     Case TypeOf top Is frmDgn_SelectWebApi
-                                         state += 1 : Press(top, "cmdOk")
-                                     Case TypeOf top Is frmDgn_RuleWebApi_Fill
-                                         state += 1
-                                         Dim g = CType(top.GetType().GetField("m_arrGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(top), Ocx11.MyGrid())(0)
-                                         g.Text(0, 1) = "本报表.Staff.StaffNo"
-                                         Press(top, "cmdOk")
-                                     Case TypeOf top Is frmDgn_RuleQry_Fld
-                                         state += 1
-                                         CType(top.Controls("grd"), DataGridView).Rows(1).Cells(1).Value = "data.name"
-                                         Press(top, "cmdOk")
-                                 End Select
+                                 Dim sel As Form = Open(Of frmDgn_SelectWebApi)(), fill As Form = Open(Of frmDgn_RuleWebApi_Fill)(), fld As Form = Open(Of frmDgn_RuleQry_Fld)(), dlg As Form = Open(Of frmDgn_RuleWebApiReader)()
+                                 If sel IsNot Nothing Then
+                                     state += 1 : Press(sel, "cmdOk")
+                                 ElseIf fill IsNot Nothing Then
+                                     state += 1
+                                     Dim g = CType(fill.GetType().GetField("m_arrGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fill), Ocx11.MyGrid())(0)
+                                     g.Text(0, 1) = "本报表.Staff.StaffNo"
+                                     Press(fill, "cmdOk")
+                                 ElseIf fld IsNot Nothing Then
+                                     state += 1
+                                     CType(fld.Controls("grd"), DataGridView).Rows(1).Cells(1).Value = "data.name"
+                                     Press(fld, "cmdOk")
+                                 ElseIf dlg IsNot Nothing Then
+                                     state += 1
+                                     If state = 1 Then Press(dlg, "cmdSelApi")
+                                     If state = 3 Then Press(dlg, "cmdSetManner")
+                                     If state = 5 Then Press(dlg, "cmdSelFld")
+                                     If state = 7 Then
+                                         CType(P(dlg, "txtRuleName"), Control).Text = "t_员工信息"
+                                         CType(P(dlg, "_chkop_0"), CheckBox).Checked = True
+                                         Press(dlg, "cmdOk")
+                                     End If
+                                 End If
                              End Sub
         tmr.Start()
         Dim res = New frmDgn_RuleWebApiReader().ShowAndReturn("", "1", "员工登记", False, Nothing, False, Nothing)
