@@ -324,4 +324,34 @@ Public Class TablesDesignTests
         Assert.True(New ESDBTableRepo With {.dba = fds.dba}.Delete(t.Id) And fds.Delete(ds.Id))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>B17: a data type made from its dialog (an empty name refused first) is kept with its column type.</summary>
+    <Fact>
+    Public Sub DataTypeIsMade()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim refused As Boolean
+        Dim made As Boolean = Dialog(Function() CMControl.EditDataType(""), Sub(f)
+                                                                              End Sub,
+                                     Function(f)
+                                         If f.GetType().Name <> "frmDgn_DataType" Then
+                                             refused = True
+                                             f.Close()
+                                         ElseIf refused Then
+                                             f.Controls.Find("txtName", True)(0).Text = "T17金额"
+                                             CType(f.Controls.Find("cboBaseType", True)(0), ComboBox).SelectedIndex = 0
+                                             CType(f.Controls.Find("txtDec", True)(0), NumericUpDown).Value = 2
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                             Return True
+                                         Else
+                                             CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                         End If
+                                         Return False
+                                     End Function)
+        Dim repo As New ESDataDomainRepo
+        repo.Connect(g_newConnState)
+        Assert.True(made And refused)
+        Assert.Equal("decimal(18,2)", repo.GetAll("T17金额").Item("T17金额").InnerType)
+        Assert.True(repo.Delete("T17金额"))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
