@@ -15,10 +15,10 @@ Public Class frmDgn_BOClassOrder
 
     End Function
     ''' <summary>
-    ''' Values are grid column indexes and must match the AddCol order below.
+    ''' Values are grid column numbers (counted from 1, as the grid's Text takes them) and must match the AddCol order below.
     ''' </summary>
     Private Enum CESEnum_Col
-        ClassId
+        ClassId = 1
         ClassName
         ClassOrd
     End Enum
