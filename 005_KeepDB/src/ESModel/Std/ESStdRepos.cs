@@ -210,9 +210,13 @@ public class ESStdListRepo : ESStdRepoBase<ESStdList, ESStdLists>
         try
         {
             List<string> cols = new List<string>();
-            for (int i = 0; i < list.CountListFld; i++)
-                cols.Add("[" + _Scalar1("select RealName from ES_DtFld where FldId=?", ESUserRepo.Pars("FldId", ESDataTypes.ESDtInt4, list.ListFld(i).FldId)) + "] as [" + list.ListFld(i).DispName + "]");
             object real = _Scalar1("select RealName from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, list.DtName));
+            // a defined table's fields by their FldId; a table of the system (not in ES_Dt) by the column's place, from 0
+            for (int i = 0; i < list.CountListFld; i++)
+                cols.Add("[" + (real != null ? _Scalar1("select RealName from ES_DtFld where FldId=?", ESUserRepo.Pars("FldId", ESDataTypes.ESDtInt4, list.ListFld(i).FldId))
+                    : _Scalar1("select column_name from information_schema.columns where table_schema=database() and table_name=? and ordinal_position=?",
+                        ESUserRepo.Pars("T", ESDataTypes.ESDtString, list.DtName, "P", ESDataTypes.ESDtInt4, list.ListFld(i).FldId + 1))) + "] as [" + list.ListFld(i).DispName + "]");
+            if (real == null && !cols.Exists(c => c.StartsWith("[] "))) real = list.DtName;
             if (real == null || cols.Count == 0) { SetErr("列表的数据表或字段不存在: " + list.DtName, CESEnum_ErrType.Customed); return null; }
             return m_oDba.ExecQuery("select " + string.Join(",", cols) + " from [" + real + "]", null);
         }
