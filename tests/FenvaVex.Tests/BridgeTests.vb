@@ -48,6 +48,14 @@ Public Class BridgeTests
             xl.ActiveSheet.Range("B3").Value = "Bob"
             xl.ActiveWorkbook.Save()
             Assert.Equal("Bob", StaffName(no))
+            ' J5: the record opened again from the client shows what was saved.
+            Dim rcId As String
+            Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select RcId r from ES_RepCase where RtId='1' order by length(RcId) desc, RcId desc limit 1", New cESParams())
+                rcId = rs.get_fieldsText("r")
+            End Using
+            xl.ActiveWorkbook.Close()
+            CesControl.OpenCase(rcId, False, False, Nothing, 0)
+            Assert.Equal("Bob", CStr(xl.ActiveSheet.Range("B3").Value))
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
