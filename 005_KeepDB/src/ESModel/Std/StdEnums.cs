@@ -12,7 +12,7 @@ public enum CESEnum_StdType
     Tree = 4, StdTree = 4, Group = 4, ESC_PATHMASKSTDS = 4, ETree = 4, emTree = 4, EST_Tree = 4, TreeStd = 4, StdType_Tree = 4, stdTypeTree = 4,
     Link_Tree = 4, PopupTree = 4, CESEnm_StdType_Level = 4, LvStd = 4, CESEnm_StdType_District = 4,
     List = 5, StdList = 5, ESC_ARRAYSTDS = 5, eStd_List = 5, emList = 5, EListSelect = 5, PopupList = 5, stdTypeListView = 5,
-    CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5, CESEnum_StdType_ListMulti = 5, CESEnum_StdType_ListCalc = 5,
+    CESEnum_StdType_ListSelect = 5, EST_Field = 5, CESEnm_StdType_ListFill = 5,
     Dynamic = 6, StdType_Pop = 6,
     CollectEquip = 7, MSMap = 7, emDeviceDataCollector = 7, eScanInfoCollection = 7, IDCardReader = 7,
     CESEnum_StdType_IdCardReader = 7, emCollectionTreeStd = 7, CES_Devmodel = 7,
@@ -27,6 +27,8 @@ public enum CESEnum_StdType
     att_Relation = 34, stdApproval = 35, stdOCRFld = 36,
     // the field standard dialog's names: a value the system fills again, standards chosen by condition, no standard
     Repeat = 1, CESEnum_StdType_NumCalc = 1, CompositValue = 6, CESEnum_STDTYPE_STR = 0,
+    // the drop-down (its values typed in too) and the standards chosen by condition (their condition column)
+    CESEnum_StdType_ListMulti = 3, CESEnum_StdType_ListCalc = 6,
     // the batch dialogs' (frmRun_BatchDealWi): a drop-down's values offered, a system variable (the user's info) filled in
     StdType_Std = 3, StdType_Funcmode = 1
 }
