@@ -89,14 +89,8 @@ Partial Public Class CMControl
         Dim name As String = t.Name
         Do
             If New FrmPubInput().ShowAndReturn("新模板名称", "模板另存为 - " & t.Name, name) <> DialogResult.OK Then Return False
-            name = name.Trim
-            If name = "" Then
-                ErrorControl.EchoError(-1, LoadResString("R36708", "模板名称不能为空"), t.Name)
-            ElseIf repo.SaveAs(rtId, name, newRtId) Then
-                Return True
-            Else
-                ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, t.Name)
-            End If
+            If repo.SaveAs(rtId, name, newRtId) Then Return True
+            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, t.Name)
         Loop
     End Function
 
