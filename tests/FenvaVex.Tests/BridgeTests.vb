@@ -10,16 +10,7 @@ Imports FenvaVex
 Public Class BridgeTests
     <Fact>
     Public Sub ClientStartsExcelWithTheAddinAndGetsItsOperator()
-        Dim root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
-        Dim reg As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel.reg")
-        File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00",
-            "[HKEY_CLASSES_ROOT\Excel.Application]", """Class""=""ExcelHost.ExcelApplication""",
-            """CodeBase""=""" & Path.Combine(root, "stubs/ExcelHost/bin/Debug/ExcelHost.exe") & """",
-            "[HKEY_CURRENT_USER\Software\Microsoft\Office\Excel\Addins\ESClient10.EsExcelAddIn]",
-            "[HKEY_CLASSES_ROOT\ESClient10.EsExcelAddIn]", """CodeBase""=""" & Path.Combine(root, "009_ESClient10/src/bin/Debug/ESClient10.dll") & """",
-            "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
-            """CodeBase""=""" & GetType(FenvaVexOperator).Assembly.Location & """"))
-        Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
+        UseExcel()
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
             CesControl.GetAppInfo("Excel")
@@ -35,6 +26,111 @@ Public Class BridgeTests
         Finally
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' J5/J8: a record of template 1 (table Staff) made from the client, filled in the Excel stand-in and
+    ''' saved by Excel's Save, which the add-in takes to the database; without the required name it is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub NewRecordFromTheClientIsFilledAndSaved()
+        UseExcel()
+        Dim no As String = "T" & (Now.Ticks Mod 100000000)
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.NewCase("1", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            Assert.Equal("员工登记.xlsx", xl.ActiveWorkbook.Name)
+            xl.ActiveSheet.Range("B2").Value = no
+            xl.ActiveWorkbook.Save()
+            Assert.Null(StaffName(no))
+            xl.ActiveSheet.Range("B3").Value = "Bob"
+            xl.ActiveWorkbook.Save()
+            Assert.Equal("Bob", StaffName(no))
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
+    ''' <summary>J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined.</summary>
+    <Fact>
+    Public Sub NewTemplateFromTheClientIsStoredWhenItsTablesAreDefined()
+        UseExcel()
+        Dim name As String = "T" & (Now.Ticks Mod 100000000)
+        Dim t As Timer = AnswerDialogs(name)
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "dgn", "dgn123"))
+            CesControl.NewTmp(0)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = "Menu_24"})
+            Dim ps As New cESParams()
+            ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
+            Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select length(t.TmpFile) n from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.Name=?", ps)
+                Assert.True(rs.get_fieldsInt("n") > 0)
+            End Using
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
+    Private Class Ctl
+        Implements Microsoft.Office.Core.IRibbonControl
+        Public Property Id As String Implements Microsoft.Office.Core.IRibbonControl.Id
+        Public ReadOnly Property Context As Object Implements Microsoft.Office.Core.IRibbonControl.Context
+        Public ReadOnly Property Tag As String Implements Microsoft.Office.Core.IRibbonControl.Tag
+    End Class
+
+    Private Shared m_bStuck As Boolean
+
+    ''' <summary>
+    ''' Answers the dialogs as they come: a new template's name is name, the add-in's messages are closed;
+    ''' after 20 s every form is closed and m_bStuck set.
+    ''' </summary>
+    Private Shared Function AnswerDialogs(ByVal name As String) As Timer
+        Dim start As Date = Now, t As New Timer With {.Interval = 300}
+        m_bStuck = False
+        AddHandler t.Tick, Sub()
+                               m_bStuck = Now > start.AddSeconds(20)
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse m_bStuck).ToList()
+                                   If f.Text = "新建模板" AndAlso Not m_bStuck Then
+                                       AllControls(f).OfType(Of TextBox).First().Text = name
+                                       AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Shared Function StaffName(ByVal no As String) As String
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select StaffName from Staff where StaffNo=?", ps)
+            Return If(rs.eof, Nothing, rs.get_fieldsText("StaffName"))
+        End Using
+    End Function
+
+    ''' <summary>Registers the Excel stand-in with the add-in and the client's operator in the registry file ES_REGISTRY names.</summary>
+    Private Shared Sub UseExcel()
+        Dim root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
+        Dim reg As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel.reg")
+        File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00",
+            "[HKEY_CLASSES_ROOT\Excel.Application]", """Class""=""ExcelHost.ExcelApplication""",
+            """CodeBase""=""" & Path.Combine(root, "stubs/ExcelHost/bin/Debug/ExcelHost.exe") & """",
+            "[HKEY_CURRENT_USER\Software\Microsoft\Office\Excel\Addins\ESClient10.EsExcelAddIn]",
+            "[HKEY_CLASSES_ROOT\ESClient10.EsExcelAddIn]", """CodeBase""=""" & Path.Combine(root, "009_ESClient10/src/bin/Debug/ESClient10.dll") & """",
+            "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
+            """CodeBase""=""" & GetType(FenvaVexOperator).Assembly.Location & """"))
+        Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
     End Sub
 
     Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
