@@ -70,6 +70,8 @@ Public Class Frm_CAXMain
                 uo = New Uo_Navigation
             Case CaxMainTabPageName.SystemTabPage
                 uo = New uo_SM
+            Case CaxMainTabPageName.DesignTabPage
+                uo = New Uo_Design
             Case CaxMainTabPageName.NFSTabPage
                 uo = New Uo_NFS
             Case CaxMainTabPageName.DMSTabPage

@@ -188,11 +188,9 @@ Module ModUIPubDef
     Private Sub LoadUO_2()
         Dim uo1 As Uo_BaseControl = New uo_SM
     End Sub
-#If UO_DESIGN Then ' Uo_Design is out of the build until its issue lands; drop this #If then.
     Private Sub LoadUO_3()
         Dim uo1 As Uo_BaseControl = New Uo_Design
     End Sub
-#End If
     Private Sub LoadUO_4()
         Dim uo1 As Uo_BaseControl = New uo_Data
     End Sub
