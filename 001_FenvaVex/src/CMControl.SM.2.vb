@@ -37,7 +37,7 @@ Partial Public Class CMControl
         If f.ShowAndReturn(roleId, aci, rtIds, rtNames) <> DialogResult.OK Then Exit Sub
         Dim repo As New cTmpRepo
         repo.Connect(g_newConnState, "", "")
-        For Each rtName As String In rtNames.Split(","c)
+        For Each rtName As String In If(rtNames, "").Split(","c)
             If rtName = "" Then Continue For
             Dim tmp As New cTmp
             If Not repo.GetAcl(tmp, rtName) Then Throw New Exception(repo.ErrDescription)

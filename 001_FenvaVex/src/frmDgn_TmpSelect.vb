@@ -52,21 +52,24 @@ Public Class frmDgn_TmpSelect
         Next
         If lvTmp.SelectedItems.Count > 0 Then lvTmp.SelectedItems(0).EnsureVisible()
         If Me.ShowDialog() <> DialogResult.OK Then Return DialogResult.Cancel
-        Dim sIds As String = "", sNames As String = ""
-        For Each it As ListViewItem In If(multi, CType(lvTmp.CheckedItems, IEnumerable), lvTmp.SelectedItems)
-            AppItemToList(CStr(it.Tag), sIds, ",", True)
-            AppItemToList(it.Text, sNames, ",", True)
-        Next
-        ids = sIds
-        names = sNames
+        ids = m_sIds
+        names = m_sNames
         Return DialogResult.OK
     End Function
 
+    Private m_sIds As String = "", m_sNames As String = ""
+
+    ''' <summary>Takes the ticked templates, or else the selected one, while the list still stands.</summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         If lvTmp.CheckedItems.Count = 0 AndAlso lvTmp.SelectedItems.Count = 0 Then
             EchoMsg(ResourceControl.LoadResString("R60015", "请选择模板。"), Me.Text)
             Return
         End If
+        m_sIds = "" : m_sNames = ""
+        For Each it As ListViewItem In If(lvTmp.CheckedItems.Count > 0, CType(lvTmp.CheckedItems, IEnumerable), lvTmp.SelectedItems)
+            AppItemToList(CStr(it.Tag), m_sIds, ",", True)
+            AppItemToList(it.Text, m_sNames, ",", True)
+        Next
         Me.DialogResult = DialogResult.OK
     End Sub
 End Class
