@@ -8,17 +8,15 @@ Public Class EchoErrorTests
         Dim seen As String = Nothing
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If TypeOf frm Is frmPub_EchoError Then
-                                         tmr.Stop()
-                                         seen = frm.Controls.Find("txtDesc", True)(0).Text
-                                         frm.Close()
-                                         Exit For
-                                     End If
-                                     ' Any other window (the lost-connection message box) is closed unread.
+                                 Dim frm As Form = Application.OpenForms.OfType(Of frmPub_EchoError).FirstOrDefault()
+                                 If frm IsNot Nothing Then
+                                     tmr.Stop()
+                                     seen = frm.Controls.Find("txtDesc", True)(0).Text
                                      frm.Close()
-                                     Exit For
-                                 Next
+                                 ElseIf Application.OpenForms.Count > 0 Then
+                                     ' Any other window (the lost-connection message box) is closed unread, the top one first.
+                                     Application.OpenForms(Application.OpenForms.Count - 1).Close()
+                                 End If
                              End Sub
         tmr.Start()
         shown = ErrorControl.EchoError(errNumber, desc, "Test")

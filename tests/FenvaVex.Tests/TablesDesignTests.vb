@@ -7,7 +7,7 @@ Public Class TablesDesignTests
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
         Dim frm As Form = Nothing
         Dim tmr As New Timer With {.Interval = 200}
-        Dim until As Date = Now.AddSeconds(20), timedOut As Boolean, failure As String = Nothing
+        Dim until As Date = Now.AddSeconds(20), timedOut, acted As Boolean, failure As String = Nothing
         AddHandler tmr.Tick, Sub()
                                  If Now > until Then
                                      timedOut = True
@@ -15,6 +15,8 @@ Public Class TablesDesignTests
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                          f.Close()
                                      Next
+                                 ElseIf acted Then
+                                     ' done: the timer stays only to close what the last step left open
                                  ElseIf frm Is Nothing Then
                                      frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
                                      ' Run after the tick, as a modal dialog fill opens would hold the tick (and so the timer) until it closes.
@@ -32,7 +34,7 @@ Public Class TablesDesignTests
                                      If top Is Nothing Then Exit Sub
                                      top.BeginInvoke(Sub()
                                                          Try
-                                                             If tmr.Enabled AndAlso act(top) Then tmr.Stop()
+                                                             If Not acted AndAlso act(top) Then acted = True
                                                          Catch ex As Exception
                                                              failure = ex.Message
                                                              until = Now
