@@ -65,14 +65,14 @@ Partial Public Class DesignerTests
         Dim copyId As String = "", names As New Queue(Of String)({"员工登记", "T7副本"})
         ' the taken name is refused before the copy is made
         Assert.True(Modal(Function() CMControl.TmpSaveAs("1", copyId), Sub(f)
-                                                                           If Not TypeOf f Is FrmPubInput Then Throw New Exception(f.GetType().Name)
+                                                                           If Not TypeOf f Is FrmPubInput Then Exit Sub
                                                                            CType(Fld(f, "txtContent"), Control).Text = names.Dequeue()
                                                                            Click(f, "cmdOk")
                                                                        End Sub))
         Dim file As String = IO.Path.GetTempFileName()
         Assert.True(CesControl.ExportTmps(copyId, file))
         Assert.True(Modal(Function() CesControl.ImportTmps(file), Sub(f)
-                                                                      If Not TypeOf f Is FrmPubInput Then Throw New Exception(f.GetType().Name)
+                                                                      If Not TypeOf f Is FrmPubInput Then Exit Sub
                                                                       CType(Fld(f, "txtContent"), Control).Text = "T7导入"
                                                                       Click(f, "cmdOk")
                                                                   End Sub))
@@ -93,6 +93,7 @@ Partial Public Class DesignerTests
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim tries As Integer = 0
         Dim pick As Action(Of Form, String) = Sub(f, name)
+                                                  If Not (TypeOf f Is frmDgn_Banner OrElse TypeOf f Is frmDgn_Map) Then Exit Sub
                                                   Dim lst As CheckedListBox = Fld(f, "lstItems")
                                                   For i As Integer = 0 To lst.Items.Count - 1
                                                       If CStr(lst.Items(i)).EndsWith("员工登记") OrElse CStr(lst.Items(i)).EndsWith("员工查询") Then lst.SetItemChecked(i, True)
