@@ -659,10 +659,13 @@ Public Class MyGridBase
         End If
     End Sub
 
+    Private m_oEditValue As Object
+
     ''' <summary>Pop cells take no typing: their value comes from the popup.</summary>
     Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
         If StyleOf(Columns(e.ColumnIndex)) = MyGrid.CESEnum_GridColEditStyle.Pop Then e.Cancel = True
         MyBase.OnCellBeginEdit(e)
+        m_oEditValue = Rows(e.RowIndex).Cells(e.ColumnIndex).Value
     End Sub
 
     Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
@@ -718,6 +721,11 @@ Public Class MyGridBase
 
     ''' <summary>Keeps the checks of the "_chkMultiSelect" column across a re-sort of bound rows.</summary>
     Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+        ' Mono commits the cell being edited on leaving it even when unchanged; as in .NET, that changes nothing.
+        If e.RowIndex >= 0 AndAlso IsCurrentCellInEditMode AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then
+            If Object.Equals(CurrentCell.Value, m_oEditValue) Then Return
+            m_oEditValue = CurrentCell.Value
+        End If
         MyBase.OnCellValueChanged(e)
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
         Dim combo As DataGridViewComboBoxColumn = TryCast(Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
