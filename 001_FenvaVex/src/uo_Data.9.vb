@@ -320,6 +320,11 @@ Partial Public Class uo_Data
         If Not m_oState.BEmpty Then Call New frmDat_CaseInfo().ShowAndReturn(m_oState.RtId.Split("/"c)(0), m_oState.RcId)
     End Sub
 
+    ''' <summary>The Word template's own sub-template (frmDgn_WordSubTmp); once one is set the template is read anew.</summary>
+    Private Sub mWordSubTmp_Click(sender As Object, e As EventArgs) Handles mWordSubTmp.Click
+        If m_oESTmpWord IsNot Nothing AndAlso New frmDgn_WordSubTmp().ShowAndReturn(m_oESTmpWord) = DialogResult.OK Then GetTmpWord_(m_oESTmpWord.RtId)
+    End Sub
+
     Private Sub mSelectHiddenField_Click(sender As Object, e As EventArgs) Handles mSelectHiddenField.Click
         If m_oTabsNew IsNot Nothing AndAlso New frmRun_selectHiddenField().ShowAndReturn(m_oTabsNew) = DialogResult.OK Then RefreshGrid("", "")
     End Sub
