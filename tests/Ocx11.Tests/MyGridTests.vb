@@ -180,4 +180,24 @@ Public Class MyGridTests
             Assert.Equal("c", g.Text(2, 1))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EditLeftUnchangedRaisesNoValueChanged()
+        Dim g As New MyGrid With {.EditMode = DataGridViewEditMode.EditOnEnter}
+        Using Placed(g)
+            g.AddCol("n", 50)
+            g.RowCount = 1
+            g.Text(0, 1) = "Staff"
+            Dim changed As Integer = 0
+            AddHandler g.CellValueChanged, Sub(s, e) changed += 1
+            g.CurrentCell = g.Rows(0).Cells(g.ColumnIndex(1))
+            g.BeginEdit(False)
+            g.EndEdit()
+            Assert.Equal(0, changed)
+            g.BeginEdit(False)
+            g.EditingControl.Text = "Staff2"
+            g.EndEdit()
+            Assert.Equal(1, changed)
+        End Using
+    End Sub
 End Class
