@@ -360,8 +360,8 @@ Public Class MyGridBase
         Else
             c.Value = v
         End If
-        ' The editor of a cell being edited shows the new value (else it writes its old text back).
-        If c.IsInEditMode Then RefreshEdit()
+        ' The editor of a cell being edited shows the new value (else it writes its old text back); a check box has no editor.
+        If c.IsInEditMode AndAlso EditingControl IsNot Nothing Then RefreshEdit()
     End Sub
 
     Private Shared Function ToBool(ByVal v As Object) As Boolean

@@ -200,4 +200,17 @@ Public Class MyGridTests
             Assert.Equal(1, changed)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CheckBoxBeingEditedTakesAValue()
+        Dim g As New MyGrid With {.EditMode = DataGridViewEditMode.EditOnEnter}
+        Using Placed(g)
+            g.AddCol("pk", 40, MyGrid.CESEnum_GridColEditStyle.GridEditStyleCheckBox)
+            g.RowCount = 1
+            g.CurrentCell = g.Rows(0).Cells(g.ColumnIndex(1))
+            g.BeginEdit(False)
+            g.Value(0, 1) = True
+            Assert.True(CBool(g.Value(0, 1)))
+        End Using
+    End Sub
 End Class
