@@ -180,4 +180,37 @@ Public Class MyGridTests
             Assert.Equal("c", g.Text(2, 1))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EditLeftUnchangedRaisesNoValueChanged()
+        Dim g As New MyGrid With {.EditMode = DataGridViewEditMode.EditOnEnter}
+        Using Placed(g)
+            g.AddCol("n", 50)
+            g.RowCount = 1
+            g.Text(0, 1) = "Staff"
+            Dim changed As Integer = 0
+            AddHandler g.CellValueChanged, Sub(s, e) changed += 1
+            g.CurrentCell = g.Rows(0).Cells(g.ColumnIndex(1))
+            g.BeginEdit(False)
+            g.EndEdit()
+            Assert.Equal(0, changed)
+            g.BeginEdit(False)
+            g.EditingControl.Text = "Staff2"
+            g.EndEdit()
+            Assert.Equal(1, changed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckBoxBeingEditedTakesAValue()
+        Dim g As New MyGrid With {.EditMode = DataGridViewEditMode.EditOnEnter}
+        Using Placed(g)
+            g.AddCol("pk", 40, MyGrid.CESEnum_GridColEditStyle.GridEditStyleCheckBox)
+            g.RowCount = 1
+            g.CurrentCell = g.Rows(0).Cells(g.ColumnIndex(1))
+            g.BeginEdit(False)
+            g.Value(0, 1) = True
+            Assert.True(CBool(g.Value(0, 1)))
+        End Using
+    End Sub
 End Class
