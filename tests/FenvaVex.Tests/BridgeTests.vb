@@ -17,7 +17,7 @@ Public Class BridgeTests
             Assert.NotNull(m_oESClient10Operator)
             ' SetExcelOpt: the stand-in is a later Excel than 2003.
             Assert.Equal(1048576, MaxRow)
-            Dim xl = Application.OpenForms.Cast(Of Form).First(Function(f) f.Text = "Excel (stand-in)")
+            Dim xl = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
             ' The add-in's ribbon shows the client's session signed in.
             Assert.Contains(AllControls(xl), Function(c) TypeOf c Is Button AndAlso c.Text = "Logout" AndAlso c.Visible)
             ' Signing out ends Excel with the session.
