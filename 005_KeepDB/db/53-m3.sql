@@ -1,6 +1,6 @@
 -- The data standards (ESStdClassRepo, ESFillStdRepo, ESStd*Repo): their classes and the standards,
 -- with a standard class and one standard of each kind the designer lists.
--- StdType (CESEnum_StdType): 2 auto-id, 3 drop-down, 4 tree, 5 list, 9 2-D bar code; 21 the class
+-- StdType (CESEnum_StdType): 2 auto-id, 3 drop-down, 4 tree, 5 list, 9 2-D bar code; a class (ES_StdClass) groups the standards of one kind
 -- kind of data standards. Def holds a kind's definition (drop-down/tree items one a line, a tree's
 -- levels indented by a tab; a list's fields "FldId,DispName,BaseType,IsReturnText" one a line; a bar
 -- code's content); DtName/DsId a list's data table; Pattern an auto-id's format.
@@ -36,7 +36,7 @@ CREATE TABLE IF NOT EXISTS ES_Std (
 );
 
 INSERT IGNORE INTO ES_StdClass (ClassId, Name, SuperId, StdType, SubOrder) VALUES
-    (1, '通用规范', 0, 21, 1),
+    (1, '通用规范', 0, 3, 1),
     (2, '二维码模型', 0, 9, 1);
 
 INSERT IGNORE INTO ES_Std (StdId, Name, StdType, ClassId, CreUid, CreUName, UpdUName, Def, DtName, DsId, Style, Pattern) VALUES

@@ -107,9 +107,9 @@ public class StdRepoTests
     public void StdClass_UpdateSubOrderAndDeleteItem()
     {
         ESStdClassRepo r = Repo<ESStdClassRepo>();
-        Db.Exec(Db.Dba(), "insert into ES_StdClass (ClassId,Name,SuperId,StdType,SubOrder) values (3,'A',1,21,1),(4,'B',1,21,2)");
-        Assert.True(r.UpdateSubOrder(1, "4,3", CESEnum_StdType.CES_Data), r.ErrDescription);
-        ESStdClass cs = r.GetAll(CESEnum_StdType.CES_Data);
+        Db.Exec(Db.Dba(), "insert into ES_StdClass (ClassId,Name,SuperId,StdType,SubOrder) values (3,'A',1,3,1),(4,'B',1,3,2)");
+        Assert.True(r.UpdateSubOrder(1, "4,3", CESEnum_StdType.Dropdown), r.ErrDescription);
+        ESStdClass cs = r.GetAll(CESEnum_StdType.Dropdown);
         Assert.Equal(new[] { "通用规范", "通用规范,B", "通用规范,A" }, new[] { cs[0].FullName, cs[1].FullName, cs[2].FullName });
         Assert.Equal(".1.4.", cs[1].Path);
         Assert.False(r.DeleteItem(1));
