@@ -60,6 +60,8 @@ Public Class BridgeTests
         Finally
             t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            ' no window of this test stays up over the next test's dialogs
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
         End Try
         Assert.False(m_bStuck)
     End Sub
@@ -84,6 +86,8 @@ Public Class BridgeTests
         Finally
             t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            ' no window of this test stays up over the next test's dialogs
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
         End Try
         Assert.False(m_bStuck)
     End Sub
