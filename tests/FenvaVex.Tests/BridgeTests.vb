@@ -56,6 +56,7 @@ Public Class BridgeTests
             xl.ActiveWorkbook.Close()
             CesControl.OpenCase(rcId, False, False, Nothing, 0)
             Assert.Equal("Bob", CStr(xl.ActiveSheet.Range("B3").Value))
+            xl.ActiveWorkbook.Close()
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
@@ -80,6 +81,7 @@ Public Class BridgeTests
             Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select length(t.TmpFile) n from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.Name=?", ps)
                 Assert.True(rs.get_fieldsInt("n") > 0)
             End Using
+            xl.ActiveWorkbook.Close()
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
