@@ -17,7 +17,7 @@ public class cGetData : ESRepoBase
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds, string other)
     {
-        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", "", null);
+        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", ",'' as _wiId", null);
     }
 
     /// <summary>The records with a work item of the task tId waiting for the user (rtId the template).</summary>
