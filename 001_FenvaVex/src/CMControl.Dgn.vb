@@ -4,16 +4,7 @@ Partial Public Class CMControl
     ''' <summary>A template class: new under superId (classId 0) or the class classId; True with the saved
     ''' id, parent and name.</summary>
     Public Shared Function EditClass(ByRef classId As Integer, ByRef superId As Integer, ByRef className As String) As Boolean
-        Dim repo As IcBOClassRepo = cBOClassRepoFacotry.Create(ESClassType.TmpClass, g_newConnState)
-        Dim c As cBOClass = If(classId = 0, cBOClassFactory.Create(ESClassType.TmpClass), repo.GetOne(classId))
-        If c Is Nothing Then
-            ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, "", True, 0)
-            Return False
-        End If
-        If classId = 0 Then c.SuperId = superId
-        If New frmDgn_cBOClass().ShowAndReturn(c, repo) <> DialogResult.OK Then Return False
-        classId = c.ClassId : superId = c.SuperId : className = c.ClassName
-        Return True
+        Return EditBOClass(cBOClassRepoFacotry.Create(ESClassType.TmpClass, g_newConnState), ESClassType.TmpClass, superId, classId, className)
     End Function
 
     ''' <summary>Orders the template classes under superId.</summary>
