@@ -11,6 +11,7 @@ Public Class BridgeTests
     <Fact>
     Public Sub ClientStartsExcelWithTheAddinAndGetsItsOperator()
         UseExcel()
+        Dim t As Timer = AnswerDialogs("")
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
             CesControl.GetAppInfo("Excel")
@@ -24,8 +25,10 @@ Public Class BridgeTests
             Assert.True(ModUIPubDef.LogOut(0, True))
             Assert.True(xl.IsDisposed)
         Finally
+            t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
         End Try
+        Assert.False(m_bStuck)
     End Sub
 
     ''' <summary>
