@@ -39,6 +39,11 @@ Partial Public Class CMControl
         Return True
     End Function
 
+    ''' <summary>The same, as the field standard dialogs call it (other: unused).</summary>
+    Public Shared Function SelectStds(ByRef stdId As Integer, ByRef stdName As String, ByRef stdType As Integer, ByVal stdTypes As String, ByVal excludeIds As String, ByVal other As Object) As Boolean
+        Return SelectStds(stdId, stdName, stdType, stdTypes, excludeIds)
+    End Function
+
     Public Shared Function PopTree(ByVal std As String, ByRef value As String) As Boolean
         Return PopTree("", std, "", 0, Nothing, Nothing, value)
     End Function

@@ -171,7 +171,7 @@ Module ModUIPubDef
             If Not g_newConnState.loginInfo.loginOk Then Exit Sub
             g_fCaxMain = New Frm_CAXMain()
             g_fCaxMain.WindowState = FormWindowState.Maximized
-            MetroFramework.DpiHelper.GetDpi(g_fCaxMain)
+            ResourceControl.m_fDpi = MetroFramework.DpiHelper.GetDpi(g_fCaxMain).X / 96
             Application.Run(g_fCaxMain)
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -7,6 +7,8 @@ Namespace FenvaVex
 ''' </summary>
 Public Class ResourceControl
     Private Shared m_bNoResources As Boolean
+    ''' <summary>The display's scale (its DPI / 96), as Main reads it from the main window.</summary>
+    Public Shared m_fDpi As Single = 1
 
     Public Shared Function LoadResString(ByVal key As Object, Optional ByVal defaultText As String = Nothing) As String
         Dim sKey As String = CStr(key)

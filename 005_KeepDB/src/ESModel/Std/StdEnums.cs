@@ -30,7 +30,9 @@ public enum CESEnum_StdType
     // the drop-down (its values typed in too) and the standards chosen by condition (their condition column)
     CESEnum_StdType_ListMulti = 3, CESEnum_StdType_ListCalc = 6,
     // the batch dialogs' (frmRun_BatchDealWi): a drop-down's values offered, a system variable (the user's info) filled in
-    StdType_Std = 3, StdType_Funcmode = 1
+    StdType_Std = 3, StdType_Funcmode = 1,
+    // the Word field standard dialog's: no standard chosen yet (it opens the picker at once)
+    eStd_Nth_Ntuple = 0
 }
 
 /// <summary>What a query field's value links to.</summary>
