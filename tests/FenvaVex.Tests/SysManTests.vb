@@ -173,6 +173,34 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>D32: a user stopped in frmAdm_User (属性 of the tab's user) cannot sign in; enabled again, can.</summary>
+    <Fact>
+    Public Sub StoppedUserCannotSignInUntilEnabled()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        Dim u As New ESUser With {.Login = "t32s", .Name = "停用测试", .Pwd = "pw32", .CheckGeneral = True}
+        Assert.True(repo.Save(u))
+        Try
+            For Each state As Integer In {2, 0}
+                Dim ok As Boolean
+                OnDialog(Of frmAdm_User)(Sub() ok = CMControl.EditUser(u.Id, "", False),
+                                         Sub(f)
+                                             CType(f.Controls.Find("cboState", True)(0), Ocx11.MyNoEditCbo).ItemData = state
+                                             CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                         End Sub)
+                Assert.True(ok)
+                Dim st As New CESTypeConnState, ret As New CESTypeConnRet
+                Dim signedIn As Boolean = New ESUserConnRepo().GetInitConn(New CESTypeConnApplyInfo With {.server = DBSettings.Server, .port = DBSettings.Port, .db = "ESApp", .loginName = "t32s", .pwd = "pw32", .AppNo = 1}, ret, st)
+                Assert.Equal(state = 0, signedIn)
+                If state = 2 Then Assert.Equal(CESEnum_LoginErrResult.kLoginAcctCanNotUse, ret.loginErrResult)
+            Next
+        Finally
+            repo.Delete(u.Id)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>E42: the user's own e-mail changed in 个人信息 (frmSys_ChgUserInfo, from the 个人设置 menu) is stored.</summary>
     <Fact>
     Public Sub OwnInformationIsStored()
