@@ -24,9 +24,9 @@ Partial Public Class CMControl
         f.ShowAndReturn(True)
     End Sub
 
-    ''' <summary>Moves the records' pictures and links to the file store or back; its dialog frmAdm_SavePicOrLinkInNFS is out of the build (README), which this says.</summary>
+    ''' <summary>Moves the records' pictures and links to the file store or back (frmAdm_SavePicOrLinkInNFS).</summary>
     Public Shared Sub SavePicOrLinkInNFS(ByVal inNFS As Boolean)
-        EchoMsg("frmAdm_SavePicOrLinkInNFS", True, LoadResString(14))
+        Call New frmAdm_SavePicOrLinkInNFS().ShowAndReturn(inNFS)
     End Sub
 
     ''' <summary>Gives the role the rights chosen in frmDgn_RoleAuthBatch on the templates chosen there (each template's rights, ES_BOAci).</summary>

@@ -70,14 +70,15 @@ public partial class cESM : ESRepoBase
     }
 
     /// <summary>
-    /// Writes the stored picture picNo (ES_Pic) to a file of the temp folder and returns its path;
+    /// Writes the stored picture picNo (ES_Pic, or its file in the store) to a file of the temp folder and returns its path;
     /// "" and the error when there is none.
     /// </summary>
     public string picToLocal(string picNo, int n = 0)
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select FileName,Data from ES_Pic where PicNo=?", ESUserRepo.Pars("PicNo", ESDataTypes.ESDtString, picNo)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select p.FileName,p.Data,p.FolderId,coalesce(f.Path,'') as Path from ES_Pic p left join ES_NFSFolder f on f.FolderId=p.FolderId where p.PicNo=?",
+                ESUserRepo.Pars("PicNo", ESDataTypes.ESDtString, picNo)))
             {
                 if (rs.eof)
                 {
@@ -85,7 +86,10 @@ public partial class cESM : ESRepoBase
                     return "";
                 }
                 string file = System.IO.Path.Combine(System.IO.Path.GetTempPath(), picNo + System.IO.Path.GetExtension(rs.get_fieldsText("FileName")));
-                System.IO.File.WriteAllBytes(file, (byte[])rs.get_fields("Data"));
+                if (rs.get_fieldsInt("FolderId") != 0)
+                    System.IO.File.Copy(System.IO.Path.Combine(rs.get_fieldsText("Path"), System.IO.Path.GetFileName(file)), file, true);
+                else
+                    System.IO.File.WriteAllBytes(file, (byte[])rs.get_fields("Data"));
                 SetErr("", 0, CESEnum_ErrType.Customed);
                 return file;
             }
