@@ -453,6 +453,8 @@ Public Class MyGridBase
             Return ToBool(Cell(row, col).EditedFormattedValue)
         End Get
         Set(value As Boolean)
+            ' A check box being edited reads its editing value (EditedFormattedValue): the edit ends first.
+            If Cell(row, col).IsInEditMode Then EndEdit()
             Cell(row, col).Value = value
         End Set
     End Property

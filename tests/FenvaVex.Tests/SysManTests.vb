@@ -201,6 +201,51 @@ Public Class SysManTests
         End Try
     End Sub
 
+    ''' <summary>D38: 图片/附件转存网盘 (frmAdm_SavePicOrLinkInNFS) moves the pictures of a template's records into the system store's folder.</summary>
+    <Fact>
+    Public Sub RecordPicturesAreMovedToTheStore()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        g_oHome.NFSEnable = True
+        g_oHome.SaveFileInNFS = True
+        Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "wq3nfs")).FullName
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim run = Sub(sqls As String())
+                      For Each s As String In sqls
+                          dba.ExecSql(s, New cESParams())
+                      Next
+                  End Sub
+        Dim clean = {"delete from ES_Rtt where RttId=9067", "delete from ES_NFSFolder where FolderId=9067", "delete from ES_Pic where PicNo in ('P9067','P9068')",
+                     "delete from ES_DtFld where FldId=9067", "delete from ES_Dt where DtId=9067", "drop table if exists T_PicRec"}
+        run(clean)
+        run({"insert into ES_Dt (DtId,DtName,RealName,Created) values (9067,'T_PicRec','T_PicRec',1)", "insert into ES_DtFld (FldId,DtId,No,FldName,RealName,BaseType) values (9067,9067,1,'Photo','Photo',6)",
+             "create table T_PicRec (RcId varchar(50), Photo varchar(20))", "insert into T_PicRec values ('r1','P9067'),('r2','P9068')",
+             "insert into ES_Pic (PicNo,FileName,Data) values ('P9067','a.png',X'0102'),('P9068','b.png',X'0304')", "insert into ES_Rtt (RttId,RtId,DtId) values (9067,'2',9067)",
+             "insert into ES_NFSFolder (FolderId,FolderName,Path,UseFor,DftAttSpace) values (9067,'T67','" & dir & "',1,1)"})
+        Try
+            Dim closer As New Timer With {.Interval = 300}
+            AddHandler closer.Tick, Sub()
+                                        For Each x As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not TypeOf o Is frmAdm_SavePicOrLinkInNFS).ToArray()
+                                            x.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            OnDialog(Of frmAdm_SavePicOrLinkInNFS)(Sub() CMControl.SavePicOrLinkInNFS(True),
+                                                   Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                       f.cmdOk.PerformClick()
+                                                                                       f.Close()
+                                                                                   End Sub)))
+            closer.Dispose()
+            Assert.Equal(New Byte() {3, 4}, IO.File.ReadAllBytes(IO.Path.Combine(dir, "P9068.png")))
+            Dim rcIds As String = ""
+            Assert.True(g_oEMnew.GetRcIdsExsitsLinkAndPicInNFS("2", rcIds))
+            Assert.Equal("r1,r2", rcIds)
+        Finally
+            run(clean)
+            IO.Directory.Delete(dir, True)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>E42: the user's own e-mail changed in 个人信息 (frmSys_ChgUserInfo, from the 个人设置 menu) is stored.</summary>
     <Fact>
     Public Sub OwnInformationIsStored()
