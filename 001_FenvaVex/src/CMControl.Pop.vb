@@ -42,12 +42,10 @@ Partial Public Class CMControl
     Public Shared Function PopTree(ByVal std As String, ByRef value As String) As Boolean
         Return PopTree("", std, "", 0, Nothing, Nothing, value)
     End Function
-End Class
 
-Module PopStdFunc
     ''' <summary>Chooses templates of tmps to fill (frmDgn_TmpSelect); rtIds and rtNames get them, comma-separated.</summary>
-    Public Function ShowForm_SelectTmpToFill(ByVal tmps As cTmps, ByVal focusId As String, ByRef rtIds As String, ByRef rtNames As String, ByVal multi As Boolean) As Boolean
+    Public Shared Function ShowForm_SelectTmpToFill(ByVal tmps As cTmps, ByVal focusId As String, ByRef rtIds As String, ByRef rtNames As String, ByVal multi As Boolean) As Boolean
         Return New frmDgn_TmpSelect().ShowAndReturn(tmps, focusId, rtIds, rtNames, multi) = DialogResult.OK
     End Function
-End Module
+End Class
 End Namespace

@@ -34,6 +34,16 @@ Public Class frmDgn_CustomNoticeRmd
         Return bRet
     End Function
 
+    ''' <summary>The same for a template's table (frmRun_TmpRmd): its fields flds are offered as &lt;table.field&gt;.</summary>
+    Public Overloads Function ShowAndReturn(ByVal showQryDataDetail As Boolean, ByVal hasNewLine As Boolean, ByVal flds As ESRtFields, ByRef sysVarNames() As String, ByRef desc As String) As Boolean
+        Dim q As New cESQry
+        For Each f As ESRtField In flds
+            q.Name = f.DtName
+            q.Flds.Add(New cESQryFld With {.FldId = CStr(f.Id), .FldName = f.Name})
+        Next
+        Return ShowAndReturn(showQryDataDetail, hasNewLine, q, sysVarNames, desc)
+    End Function
+
     Private Sub CmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.No
         Me.Close()

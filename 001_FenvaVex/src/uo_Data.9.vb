@@ -156,12 +156,9 @@ Partial Public Class uo_Data
         RefreshTree(True, True)
     End Sub
 
-    ''' <summary>
-    ''' Makes a Word document from the template at hand (reached only with a licence above level 3);
-    ''' its dialog frmDgn_CreateWord is out of the build (README), which this says.
-    ''' </summary>
+    ''' <summary>Makes a Word document from the Word template at hand (frmDgn_CreateWord; reached only with a licence above level 3).</summary>
     Private Sub CreateWord()
-        EchoMsg("frmDgn_CreateWord", True, LoadResString(14))
+        Call New frmDgn_CreateWord().ShowAndReturn(m_oState.RtId)
     End Sub
 
     ''' <summary>Opens or closes the notice of the row's record.</summary>

@@ -289,7 +289,9 @@ public enum CESEnum_BaseType
     CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate,
     // the additional properties' names; a measured value is no type of this list
     ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
-    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
+    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12,
+    // the reminders' date fields
+    EBT_DateDetail = esBaseTypeDate
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -608,7 +610,11 @@ public enum  CESEnum_ExportFileType
     Z_Excel = WordOrExcelOnly,
     Z_Pdf_Report = PdfOnly,
     Z_Pdf_Opinion = 3,
-    LocalFile = 4
+    LocalFile = 4,
+    // what a Word template's documents are made as: Word (.docx) or PDF
+    doc = WordOrExcelOnly,
+    pdf = PdfOnly,
+    openxml = 5
 }
 //. 回退输出文件类型（回退输出文件类型)
 

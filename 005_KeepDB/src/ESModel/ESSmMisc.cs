@@ -458,12 +458,13 @@ public class ESAFPlanRepo : ESTaskRepo
     }
 }
 
-/// <summary>The kinds of scheduled task: syncing the users (and departments) from the directory server.</summary>
+/// <summary>The kinds of scheduled task: syncing the users (and departments) from the directory server, a template's reminder.</summary>
 public enum CESEnum_AutoTaskType
 {
     cstAutoTaskSyncLdap = 1,
     cstAutoTaskSyncLdapDept = 2,
-    budSyncLdapDept = cstAutoTaskSyncLdapDept
+    budSyncLdapDept = cstAutoTaskSyncLdapDept,
+    ETT_TmpRmd = 3
 }
 
 /// <summary>When an application syncs its users from the directory server (ESSystem.ES_SyncLdap).</summary>

@@ -265,7 +265,7 @@ public partial class cESM
     }
 
     /// <summary>The user's name, login and department, as a file's properties (watermark, export).</summary>
-    public bool getUserInfo(System.Collections.Generic.Dictionary<string, object> info, int userId, bool withDept)
+    public bool getUserInfo(System.Collections.Generic.Dictionary<string, object> info, int userId, bool withDept = true)
     {
         using (IESRecordset rs = m_oDba.ExecQuery("select UserName,UserLogin,DeptId from ES_User where UserId=?", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId)))
         {

@@ -18,6 +18,7 @@ namespace KeepDB
         esDTypeDate = 3,
         esDTypeLogic = 4,
         ftBool = esDTypeLogic,
+        EDT__Logic = esDTypeLogic,
         esDTypeVar = 5,
         enumDTCustom = esDTypeVar,
         esDTypePic = 6,

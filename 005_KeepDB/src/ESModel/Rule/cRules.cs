@@ -112,6 +112,8 @@ public class ESRuleQry_FillItem
 public class ESRuleQry_FillSet
 {
     public int RttIdDest;
+    /// <summary>The style of table RttIdDest (CESEnum_TabStyle: 1 one record, else a list).</summary>
+    public int DestTabStyle = 1;
     public List<ESRuleQry_FillItem> Items = new List<ESRuleQry_FillItem>();
     public void Add(ESRuleQry_FillItem item) { Items.Add(item); }
     public void Clear() { Items.Clear(); }
@@ -133,6 +135,9 @@ public class ESRuleQry_FillSet
     public void MakeDesc(bool other = false) { Desc = string.Join(", ", Items.ConvertAll(i => i.Expr + "->" + i.FldName)); }
     public List<ESRuleQry_FillItem>.Enumerator GetEnumerator() { return Items.GetEnumerator(); }
 }
+
+/// <summary>The families of rules a rule list may be asked for (CESType_FilterRule.SuperRuleType).</summary>
+public enum CESEnum_SuperRuleType { srtQuery = 1 }
 
 /// <summary>Fetch rule (RTypeDgn): RuleSpec the query (table, fields, condition, sort), filled into DestTabLocalName.</summary>
 public class cRuleQry : cRuleBase

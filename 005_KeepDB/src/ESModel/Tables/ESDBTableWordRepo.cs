@@ -7,7 +7,7 @@ using CLDBCommon;
 public class ESDBTableWordRepo : ESListRepoBase
 {
     /// <summary>The tables filter lets through (rtId: those on that Word template), with their fields when withFlds.</summary>
-    public ESDBTablesWord GetAll(CESType_FilterTable filter, bool withFlds, bool other = false, bool withStdOnly = false)
+    public ESDBTablesWord GetAll(CESType_FilterTable filter, bool withFlds = true, bool other = false, bool withStdOnly = false)
     {
         cESParams ps = new cESParams();
         StringBuilder w = new StringBuilder(" where 1=1");

@@ -26,7 +26,7 @@ public class ESRtTableRepo : ESRepoBase
     }
 
     /// <summary>The tables on the templates of filter.RtId (comma-separated; empty: all templates).</summary>
-    public ESRtTables GetAll(CESType_FilterRtTable filter, bool withFlds, bool other = false)
+    public ESRtTables GetAll(CESType_FilterRtTable filter, bool withFlds = true, bool other = false)
     {
         cESParams ps = new cESParams();
         StringBuilder w = new StringBuilder(" where 1=1");

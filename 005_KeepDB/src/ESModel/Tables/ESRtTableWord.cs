@@ -39,15 +39,15 @@ public class ESRtTablesWord : ESKeyedList<ESRtTableWord>
     protected override string KeyOf(ESRtTableWord t) { return t.Name; }
     protected override int IdOf(ESRtTableWord t) { return t.Id; }
 
-    /// <summary>The name of field rtfId, "" when no table has it.</summary>
-    public string GetFieldNameByRtfId(int rtfId)
+    /// <summary>The field rtfId (its name and types), Nothing when no table has it.</summary>
+    public ESDBFieldWord GetFieldNameByRtfId(int rtfId)
     {
         foreach (ESRtTableWord t in m_lItems)
         {
             ESRtFieldWord f = t.Fields.ItemById(rtfId);
-            if (f != null) return f.Name;
+            if (f != null) return new ESDBFieldWord { Id = f.Id, Name = f.Name, BaseType = f.BaseType, DataType = f.DataType };
         }
-        return "";
+        return null;
     }
 }
 

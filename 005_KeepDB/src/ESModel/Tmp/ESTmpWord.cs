@@ -38,7 +38,7 @@ public class ESTmpWords : List<ESTmpWord>
 }
 
 /// <summary>The Word templates (ES_TmpWord, ES_Obj type 4).</summary>
-public class ESTmpWordRepo : ESListRepoBase
+public partial class ESTmpWordRepo : ESListRepoBase
 {
     private const string cstSel = "select o.ObjId,w.RtId,o.Name as RtName,w.WordNo,w.MainRtId,o.ClassId,w.Ext,w.FileFormat,w.ExportFileType,w.Ver from ES_TmpWord w join ES_Obj o on o.ObjId=w.ObjId where o.ObjType=4";
 
