@@ -41,7 +41,7 @@ Public Class WordRmdTests
     End Function
 
     ''' <summary>C27: a Word template naming {WB6.Sex} (standard 性别, a drop-down the user fills in the dialog)
-    ''' makes a document in the chosen folder with the value put in. A template that is no .docx is refused (-1).</summary>
+    ''' makes a document in the chosen folder with the value put in; a list table's row is repeated per value. A template that is no .docx is refused (-1).</summary>
     <Fact>
     Public Sub WordDocumentIsMadeWithTheValueFilledIn()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -72,6 +72,15 @@ Public Class WordRmdTests
         Assert.StartsWith("WB6性别_女_", IO.Path.GetFileName(made))
         Using d As WordprocessingDocument = WordprocessingDocument.Open(made, False)
             Assert.Equal("员工性别 女", d.MainDocumentPart.Document.Body.InnerText)
+        End Using
+        ' a list table (style 2) repeats its row for each value
+        Using d As WordprocessingDocument = WordprocessingDocument.Create(doc, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            d.AddMainDocumentPart().Document = New W.Document(New W.Body(New W.Table(New W.TableRow(New W.TableCell(New W.Paragraph(New W.Run(New W.Text("{L.A}"))))))))
+        End Using
+        Dim vals As New ArrayList From {New WordData With {.Val = "x"}, New WordData With {.Val = "y"}}
+        Assert.Equal(0, XmlWord.FillDataToWord(New ESTmpWord With {.TmpFile = doc}, New Hashtable From {{"L|2", New Hashtable From {{"A", vals}}}}, IO.Path.Combine(dir, "l.docx"), g_newConnState, True))
+        Using d As WordprocessingDocument = WordprocessingDocument.Open(IO.Path.Combine(dir, "l.docx"), False)
+            Assert.Equal({"x", "y"}, d.MainDocumentPart.Document.Body.Descendants(Of W.TableRow).Select(Function(r) r.InnerText))
         End Using
         IO.File.WriteAllText(doc, "not a document")
         Assert.Equal(-1, XmlWord.FillDataToWord(New ESTmpWord With {.TmpFile = doc}, New Hashtable, IO.Path.Combine(dir, "x.docx"), g_newConnState, True))
