@@ -171,6 +171,12 @@ public class ESQryRepo : ESListRepoBase
         return _Get(" and o.Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name), getFlds);
     }
 
+    /// <summary>The query of design object objId (the workbench's query node carries it).</summary>
+    public cESQry GetOne(int objId, bool getFlds, int userId, bool getAcl)
+    {
+        return GetOneByObjId(objId, getFlds);
+    }
+
     public cESQry GetOneByObjId(int objId, bool getFlds)
     {
         return _Get(" and o.ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, objId), getFlds);
