@@ -137,7 +137,7 @@ Public Class BridgeTests
     End Function
 
     ''' <summary>Registers the Excel stand-in with the add-in and the client's operator in the registry file ES_REGISTRY names.</summary>
-    Private Shared Sub UseExcel()
+    Friend Shared Sub UseExcel()
         Dim root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
         Dim reg As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel.reg")
         File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00",

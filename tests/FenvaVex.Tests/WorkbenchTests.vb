@@ -155,4 +155,61 @@ Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
         Assert.True(validBefore AndAlso Not valid AndAlso expired)
     End Sub
+    ''' <summary>C22: a double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
+    <Fact>
+    Public Sub DoubleClickedRecordOpensInExcel()
+        BridgeTests.UseExcel()
+        Dim host As Form = Nothing, name As String = Nothing, until As Date = Now.AddSeconds(20)
+        Dim tmr As Timer = Watchdog(until)
+        Try
+            Dim uo As uo_Data = Open(host)
+            Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+            tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"))
+            Application.DoEvents()
+            Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+            Dim r As Integer = Rows(uo).IndexOf("S002")
+            g.CurrentCell = g.Rows(r).Cells("StaffNo")
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(0, r)})
+            Application.DoEvents() ' the open is queued on the workbench's message loop
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            name = CStr(xl.ActiveSheet.Range("B3").Value)
+            xl.ActiveWorkbook.Close()
+        Finally
+            tmr.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+        End Try
+        Assert.True(Now < until)
+        Assert.Equal("李四", name)
+    End Sub
+
+    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows.</summary>
+    <Fact>
+    Public Sub QueryNodeListsItsRows()
+        Dim host As Form = Nothing, until As Date = Now.AddSeconds(20)
+        Dim tmr As Timer = Watchdog(until)
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.View, "3"))
+        Application.DoEvents()
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        Dim nos As List(Of String) = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
+        tmr.Dispose()
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Contains("S002", nos)
+    End Sub
+
+    ''' <summary>Closes the dialogs (modal forms) as they come, and after until every form.</summary>
+    Private Shared Function Watchdog(ByVal until As Date) As Timer
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If o.Visible AndAlso (o.Modal OrElse Now > until) Then o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
+    End Function
 End Class
