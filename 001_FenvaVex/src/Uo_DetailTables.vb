@@ -242,7 +242,7 @@ Public Class Uo_DetailTables
         RemovePage(Me.tab.TabCount, 0)
     End Sub
     '显示单表
-    Private Function ShowUo(ByRef tab As TabPage) As Uo_PageData
+    Public Function ShowUo(ByRef tab As TabPage) As Uo_PageData
         '创建一个通用单表用户控件，通用单表用户控件中含有所有代码表共用的属性和事件
         Dim Uo As New Uo_PageData
         Uo.Location = New Point(0, 0)

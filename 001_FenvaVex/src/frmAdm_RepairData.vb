@@ -183,7 +183,7 @@ Public Class frmAdm_RepairData
             rcId = m_hRcIds(rtId)
         End If
 
-        Dim rc As CLDBCommon.IDBAccessor = New CLDBCommon.IDBAccessor
+        Dim rc As CLDBCommon.IDBAccessor = Nothing ' GetRtData hands over the accessor that holds the rows
 
         If Not m_oESRtTableRepo.GetRtData(rc, rtId, rt, False, rcId) Then
             ErrorControl.EchoError(-1, m_oESRtTableRepo.ErrDescription)

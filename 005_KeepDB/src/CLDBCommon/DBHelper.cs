@@ -8,7 +8,7 @@ namespace CLDBCommon
     /// <summary>
     /// Helpers of the data layer: parameters, system ids, type mapping, the delete journal, accessors.
     /// </summary>
-    public static class DBHelper
+    public static partial class DBHelper
     {
         /// <summary>The database of the system tables (system log, task schedule, id sequences).</summary>
         public const string SystemDb = "ESSystem";

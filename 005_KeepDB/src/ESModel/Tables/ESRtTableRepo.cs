@@ -7,7 +7,7 @@ using CLDBCommon;
 /// The tables placed on templates (ES_Rtt, ES_Rtf; read through the views ES_v_RTTS and es_v_rtfs)
 /// and the creation of their real tables (ES_Dt.Created).
 /// </summary>
-public class ESRtTableRepo : ESRepoBase
+public partial class ESRtTableRepo : ESRepoBase
 {
     private const string cstRttCols = "RttId as Id,RtId,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
     private const string cstRtfCols = "RtfId as Id,RttId,SheetId,FldId as BaseFldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName,NotNullCond as NNCond,NotNullDistinct";
