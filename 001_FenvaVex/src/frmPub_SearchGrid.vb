@@ -24,6 +24,12 @@ Public Class frmPub_SearchGrid
         Return ShowAndReturn()
     End Function
 
+    ''' <summary>As ShowAndReturn(dt, hiddenCols); with addBlank an empty last column "_blank" fills the grid's width.</summary>
+    Public Overloads Function ShowAndReturn(ByVal dt As DataTable, ByVal hiddenCols As String, ByVal addBlank As Boolean) As DialogResult
+        If addBlank Then dt.Columns.Add("_blank")
+        Return ShowAndReturn(dt, hiddenCols)
+    End Function
+
     ''' <summary>
     ''' Multi-select mode is copied to the grid only here, so SetMultiSelect must be called before
     ''' the form loads.

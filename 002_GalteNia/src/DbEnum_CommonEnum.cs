@@ -289,7 +289,9 @@ public enum CESEnum_BaseType
     CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate,
     // the additional properties' names; a measured value is no type of this list
     ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
-    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
+    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12,
+    // the export of the records' pictures and attachments (frmRun_ExportLinkPic)
+    TinyLinkPic = esBaseTypePic, TinyLinkAttach = esBaseTypeLink
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
