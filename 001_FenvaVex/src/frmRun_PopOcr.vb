@@ -94,9 +94,9 @@ Public Class frmRun_PopOcr
     Private Sub frmDgn_StdOcr_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any failure reading settings is shown, and the dialog stays open without grid columns.
         On Error GoTo L1
-        Dim oRepo As AppRepo(Of ESHome, ESHome.PrimaryKey)
+        Dim oRepo As ESHomeRepo
         Dim oHome As ESHome
-        oRepo = New ESBaseRepo.ESHomeRepo
+        oRepo = New ESHomeRepo
         oRepo.Connect(g_newConnState, "")
         oHome = oRepo.GetOne
         m_sID = oHome.TencentCloudId

@@ -6,6 +6,8 @@ using CLDBCommon;
 /// </summary>
 public class ESHomeRepo : ESRepoBase
 {
+    public ESHome GetOne() { return GetOne(false); }
+
     public ESHome GetOne(bool full, bool other) { return GetOne(full); }
 
     public ESHome GetOne(bool full)

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using CLDBCommon;
+using ESSDKBase10;
 
 /// <summary>
 /// A data standard on a template field (ES_Rtf.StdId/StdType/StdName) with how the field uses it:
@@ -47,19 +48,29 @@ public class ESRtFldStds : List<ESRtFldStd>
     public ESRtFldStd Item(int index) { return this[index]; }
 }
 
-/// <summary>A standard that reads a picture by OCR: its kind and the parts of the result it fills (Def: "OCRType" then a part a line).</summary>
-public class ESStdOCR
+namespace ESSDKBase10
 {
-    public int StdId;
-    public string Name = "";
-    public int OCRType;
-    public List<ESStdOCRPart> ResultParts = new List<ESStdOCRPart>();
+    /// <summary>A standard that reads a picture by OCR: its kind and the parts of the result it fills (Def: "OCRType" then a part a line).</summary>
+    public class ESStdOCR
+    {
+        public int StdId;
+        public string Name = "";
+        public string OCRName { get { return Name; } }
+        public int OCRType;
+        public List<ESOCRPart> ResultParts = new List<ESOCRPart>();
+    }
+
+    /// <summary>A part of the result: PartId its place; the invoice head's parts come first, the item lines' (from place 42 on) after.</summary>
+    public class ESOCRPart
+    {
+        public string PartName = "";
+        public int PartId;
+        public ESEnum_OCRRes_PartType PartType;
+    }
 }
 
-public class ESStdOCRPart
-{
-    public string PartName = "";
-}
+/// <summary>Where an OCR result part stands: the invoice head, or its item lines (as ESRtFldStd_BindTo.OCRPartType).</summary>
+public enum ESEnum_OCRRes_PartType { Main = 0, Detail = 1 }
 
 public class ESStdOCRRepo : ESRepoBase
 {
@@ -76,7 +87,7 @@ public class ESStdOCRRepo : ESRepoBase
                 ESStdOCR o = new ESStdOCR { StdId = rs.get_fieldsInt("StdId"), Name = name };
                 string[] lines = rs.get_fieldsText("Def").Split(new[] { '\n' }, StringSplitOptions.RemoveEmptyEntries);
                 if (lines.Length > 0) int.TryParse(lines[0].Trim(), out o.OCRType);
-                for (int i = 1; i < lines.Length; i++) o.ResultParts.Add(new ESStdOCRPart { PartName = lines[i].Trim() });
+                for (int i = 1; i < lines.Length; i++) o.ResultParts.Add(new ESOCRPart { PartName = lines[i].Trim(), PartId = i - 1, PartType = i > 42 ? ESEnum_OCRRes_PartType.Detail : ESEnum_OCRRes_PartType.Main });
                 return o;
             }
         }
@@ -111,4 +122,4 @@ public class ESRtFldLinks : List<ESRtFldLink>
 }
 
 /// <summary>What an OCR standard reads: a standard VAT invoice, or any other document.</summary>
-public enum CESEnum_OCRType { Standard = 1, General = 2 }
+public enum CESEnum_OCRType { Standard = 1, VatInvoiceOCR = Standard, General = 2 }
