@@ -291,7 +291,9 @@ public enum CESEnum_BaseType
     ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
     ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12,
     // the reminders' date fields
-    EBT_DateDetail = esBaseTypeDate
+    EBT_DateDetail = esBaseTypeDate,
+    // the export of the records' pictures and attachments (frmRun_ExportLinkPic)
+    TinyLinkPic = esBaseTypePic, TinyLinkAttach = esBaseTypeLink
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
