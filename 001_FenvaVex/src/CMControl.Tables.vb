@@ -29,6 +29,17 @@ Partial Public Class CMControl
         Return EditStd(New frmAdm_StdAutoId, name, classId, isNew)
     End Function
 
+    ''' <summary>Edits the form-control standard name, as EditDropdown.</summary>
+    Public Shared Function EditFormControl(ByRef name As String, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
+        Return EditStd(New frmAdm_StdFormControl, name, classId, isNew)
+    End Function
+
+    ''' <summary>Picks a table the user may design, as ModDgnSelect.SelectTable.</summary>
+    Public Shared Function SelectTable(ByRef tableId As String, ByVal includeCollect As Boolean, ByVal noSys As Boolean, ByVal setMbObj As Boolean,
+                                       ByRef resetTable As Boolean, ByVal tableType As String, ByVal createdOnly As Boolean, ByRef sqlTableName As String) As Boolean
+        Return ModDgnSelect.SelectTable(tableId, includeCollect, noSys, setMbObj, resetTable, tableType, createdOnly, sqlTableName)
+    End Function
+
     ''' <summary>Edits the 2-D bar code model id (0 for a new one in classId); isNew tells whether one was made.</summary>
     Public Shared Function Edit2dBarcode(ByVal id As Integer, ByVal classId As Integer, ByRef isNew As Boolean) As Boolean
         Dim frm As New frmAdm_Std2dBarcode
@@ -42,6 +53,13 @@ Partial Public Class CMControl
     Public Shared Sub ManageIndex(ByVal dtId As Integer, ByVal dtName As String)
         Dim frm As New frmAdm_ManageIndex
         frm.ShowAndReturn(dtId, dtName)
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>The backup rows of data table dtId, to look through and delete.</summary>
+    Public Shared Sub TableBak(ByVal dtId As Integer)
+        Dim frm As New frmAdm_TableBak
+        frm.ShowAndReturn(dtId)
         frm.Dispose()
     End Sub
 

@@ -29,5 +29,13 @@ Module ModDgnSelect
         sqlTableName = picked
         Return True
     End Function
+
+    ''' <summary>Picks a standard class of kind stdType (newAllowed: one may be made there, then addNew); True with its id and name.</summary>
+    Public Function EditSelectStdClass(ByVal stdType As CESEnum_StdType, ByRef classId As Integer, ByRef className As String,
+                                       ByVal hideClass As String, ByVal newAllowed As Boolean, ByRef addNew As Boolean) As Boolean
+        Dim frm As New frmDgn_SelectStdClass
+        EditSelectStdClass = (frm.ShowAndReturn(stdType, classId, className, hideClass, newAllowed, addNew) = DialogResult.OK)
+        frm.Dispose()
+    End Function
 End Module
 End Namespace

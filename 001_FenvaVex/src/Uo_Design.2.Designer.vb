@@ -52,6 +52,7 @@ Partial Class Uo_Design
     Private WithEvents mPopUnreg As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mPopSepIndex As System.Windows.Forms.ToolStripSeparator
     Private WithEvents mPopIndex As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents mPopTableBak As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mPopSepTable As System.Windows.Forms.ToolStripSeparator
     Private WithEvents mPopTable As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mPopRule As System.Windows.Forms.ToolStripMenuItem

@@ -74,6 +74,7 @@ Partial Public Class Uo_Design
         mPopUnreg.Visible = m_oMenuState.bGUnreg
         '个性化设置排序
         mPopIndex.Visible = m_oMenuState.bGIndex
+        mPopTableBak.Visible = m_oMenuState.bGIndex
 
         ' 编辑主菜单项可见性控制
         '编辑器

@@ -43,6 +43,8 @@ Partial Public Class Uo_Design
 				EditTree("", IIf(m_oState.ItemKey = "", 0, m_oState.ItemKey))
 			Case CESEnum_StdType.StdList
 				EditList("", IIf(m_oState.ItemKey = "", 0, m_oState.ItemKey))
+			Case CESEnum_StdType.stdFormControl
+				EditFormControl("", IIf(m_oState.ItemKey = "", 0, m_oState.ItemKey))
 		End Select
 	End Sub
 
@@ -106,6 +108,14 @@ ErrorHandler:
 		If bIsNew Then
 			RemoveStd()
 			AddStd_Class(CESEnum_StdType.StdList)
+		End If
+	End Sub
+
+	Private Sub EditFormControl(Optional ByVal name As String = "", Optional ByVal classId As Integer = 0)
+		Dim bIsNew As Boolean = False
+
+		If CMControl.EditFormControl(name, classId, bIsNew) Then
+			RefreshNode_()
 		End If
 	End Sub
 

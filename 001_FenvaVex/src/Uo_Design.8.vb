@@ -127,6 +127,8 @@ Partial Public Class Uo_Design : Inherits Uo_BaseControl
                 EditTree(name, classId)
             Case 5
                 EditList(name, classId)
+            Case CESEnum_StdType.stdFormControl
+                EditFormControl(name, classId)
 
             ' Type 8 is keyed by id, while the other types are keyed by name.
             Case 8

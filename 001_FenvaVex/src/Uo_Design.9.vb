@@ -132,6 +132,16 @@ ErrorHandler:
             CMControl.ManageIndex(tableId, tableName)
         End Sub
 
+        Private Sub mPopTableBak_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mPopTableBak.Click
+            Dim tableId As Integer = 0
+            Dim tableName As String = ""
+            GetProp(tableId, tableName, 1)
+            If tableId = 0 Then
+                Exit Sub
+            End If
+            CMControl.TableBak(tableId)
+        End Sub
+
         Private Sub tPopUnreg_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tPopUnreg.Click
             ' ItemKey must be numeric here, because CInt throws on an empty or non-numeric key.
             UnregisterDS(CInt(m_oState.ItemKey), tv.CurrentNode().Text)

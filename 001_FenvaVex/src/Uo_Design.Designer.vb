@@ -79,6 +79,7 @@ Partial Class Uo_Design
         Me.mPopUnreg = New System.Windows.Forms.ToolStripMenuItem()
         Me.mPopSepIndex = New System.Windows.Forms.ToolStripSeparator()
         Me.mPopIndex = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mPopTableBak = New System.Windows.Forms.ToolStripMenuItem()
         Me.tbDesign = New Ocx11.MyToolStrip()
         Me.tbRefresh = New System.Windows.Forms.ToolStripButton()
         Me.tbSepHelp = New System.Windows.Forms.ToolStripSeparator()
@@ -342,7 +343,7 @@ Partial Class Uo_Design
         'popGrid
         '
         Me.popGrid.Font = New System.Drawing.Font("微软雅黑", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(134, Byte))
-        Me.popGrid.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mPopNew_T, Me.mPopNew, Me.mPopOpen, Me.mPopSaveAs, Me.mPopDel, Me.mPopSepProp, Me.mPopProp, Me.mPopClass, Me.mPopReplaceTmpFile, Me.mPopDesign, Me.mPopAuth, Me.mPopSepInit, Me.mPopInit, Me.mPopSepDelData, Me.mPopDelData, Me.mPopSepDelWorkFlow, Me.mPopDelWorkFlow, Me.mPopSepTable, Me.mPopTable, Me.mPopWorkFlow, Me.mPopRule, Me.mPopRule1, Me.mPopSepMsgFill, Me.mPopMsgFill, Me.mPopSepLockExp, Me.mPopLockExp, Me.mPopNoticeExp, Me.mPopSepImport, Me.mPopExportWordFile, Me.mPopExport, Me.mPopImport, Me.mPopSepClose, Me.mPopClose, Me.mPopSepExec, Me.mPopExec, Me.mPopSepRefers, Me.mPopRefers, Me.mPopSepReg, Me.mPopReg, Me.mPopUnreg, Me.mPopSepIndex, Me.mPopIndex})
+        Me.popGrid.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mPopNew_T, Me.mPopNew, Me.mPopOpen, Me.mPopSaveAs, Me.mPopDel, Me.mPopSepProp, Me.mPopProp, Me.mPopClass, Me.mPopReplaceTmpFile, Me.mPopDesign, Me.mPopAuth, Me.mPopSepInit, Me.mPopInit, Me.mPopSepDelData, Me.mPopDelData, Me.mPopSepDelWorkFlow, Me.mPopDelWorkFlow, Me.mPopSepTable, Me.mPopTable, Me.mPopWorkFlow, Me.mPopRule, Me.mPopRule1, Me.mPopSepMsgFill, Me.mPopMsgFill, Me.mPopSepLockExp, Me.mPopLockExp, Me.mPopNoticeExp, Me.mPopSepImport, Me.mPopExportWordFile, Me.mPopExport, Me.mPopImport, Me.mPopSepClose, Me.mPopClose, Me.mPopSepExec, Me.mPopExec, Me.mPopSepRefers, Me.mPopRefers, Me.mPopSepReg, Me.mPopReg, Me.mPopUnreg, Me.mPopSepIndex, Me.mPopIndex, Me.mPopTableBak})
         Me.popGrid.Name = "popGrid"
         Me.popGrid.Size = New System.Drawing.Size(143, 720)
         '
@@ -671,6 +672,12 @@ Partial Class Uo_Design
         Me.mPopIndex.Size = New System.Drawing.Size(142, 22)
         Me.mPopIndex.Tag = "46024"
         Me.mPopIndex.Text = "索引"
+        '
+        'mPopTableBak
+        '
+        Me.mPopTableBak.Name = "mPopTableBak"
+        Me.mPopTableBak.Size = New System.Drawing.Size(142, 22)
+        Me.mPopTableBak.Text = "Bak表数据"
         '
         'tbDesign
         '

@@ -172,6 +172,20 @@ Public Class Uo_PageData
             chkStatistic.Checked = value
         End Set
     End Property
+    ''' <summary>Whether the multi-select box can be ticked.</summary>
+    Public Property MultiSelectEnabled As Boolean
+        Get
+            Return chkMulti.Enabled
+        End Get
+        Set(value As Boolean)
+            chkMulti.Enabled = value
+        End Set
+    End Property
+    ''' <summary>Designer settings of a statistic row and a search box, which this page bar does not draw.</summary>
+    Public Property GrdStatisticVisible As Boolean
+    Public Property ShowSearchBox As Boolean
+    Public Property StatisticPos As CESEnum_StatisticPos
+    Public Property StatisticType As CESEnum_StatisticType
     Public Property ClickCellToChecked As Boolean
         Get
             Return dataGrid.ClickCellToChecked

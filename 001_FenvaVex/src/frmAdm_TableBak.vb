@@ -165,7 +165,7 @@ Public Class frmAdm_TableBak
             dic = New Dictionary(Of String, String)
 
             ' The first failing row ends the loop, and rows deleted before it stay deleted.
-            For i = 0 To Me.uoPageData.dataGrid.RowCount
+            For i = 0 To Me.uoPageData.dataGrid.RowCount - 1
                 If (multiSelect AndAlso Me.uoPageData.dataGrid.Checked(i)) OrElse
                     (Not multiSelect AndAlso Me.uoPageData.dataGrid.CurrentRowIndex() = i) Then
 

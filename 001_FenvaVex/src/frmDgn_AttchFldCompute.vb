@@ -131,10 +131,10 @@ Public Class frmDgn_AttchFldCompute
             m_oFld.AttchExpr = txtExpr.Text.Trim
             ' In new-field mode the name must not match a table field or alias; it must also not
             ' match another attach field, the one being edited excluded by Id.
-            If Me.rboAttch.Checked AndAlso Not m_oTab.Fields.FindByNameOrAlias(m_oFld.Name) Is Nothing OrElse _
-               m_oTab.AttchFields.Exists(Function(it) it.Name = m_oFld.Name AndAlso it.Id <> m_oFld.Id) Then
+            If Me.rboAttch.Checked AndAlso (Not m_oTab.Fields.FindByNameOrAlias(m_oFld.Name) Is Nothing OrElse _
+               m_oTab.AttchFields.Exists(Function(it) it.Name = m_oFld.Name AndAlso it.Id <> m_oFld.Id)) Then
 
-                EchoMsg(GetErrMsg(ResourceControl.LoadResString("R25673", "字段名 @ 在数据表 @ 上已定义成其他字段或者别名，请重新输入名称。"), m_oFld.Name, m_oTab.Name))
+                EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R25673", "字段名 @ 在数据表 @ 上已定义成其他字段或者别名，请重新输入名称。"), m_oFld.Name, m_oTab.Name))
                 Exit Sub
             End If
             Dim oRepo As New ESAttchFieldRepo

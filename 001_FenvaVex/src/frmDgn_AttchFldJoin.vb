@@ -267,11 +267,11 @@ Public Class frmDgn_AttchFldJoin
                 ' it is always counted once against itself, so a count above 1 means a real
                 ' duplicate. Only bound entries are compared here.
                 If attchToadd.Where(Function(t) it.BindRtfId <> 0 AndAlso t.BindRtfId = it.BindRtfId).Count > 1 Then
-                    EchoMsg(GetErrMsg(LoadResString("R87221", "字段 @ 绑定重复，请重新选择。"), m_oTab.Fields.ItemById(it.BindRtfId).Name))
+                    EchoMsg(ErrorControl.GetErrMsg(LoadResString("R87221", "字段 @ 绑定重复，请重新选择。"), m_oTab.Fields.ItemById(it.BindRtfId).Name))
                     Exit Sub
                 End If
                 If attchToadd.Where(Function(t) it.BindRtfId = 0 AndAlso t.Name = it.Name).Count > 1 Then
-                    EchoMsg(GetErrMsg(LoadResString("R87218", "字段名 @ 重复，请重新输入名称。"), it.Name))
+                    EchoMsg(ErrorControl.GetErrMsg(LoadResString("R87218", "字段名 @ 重复，请重新输入名称。"), it.Name))
                     Exit Sub
                 End If
                 ' Names inside the edited group are not checked here. They can clash only with
@@ -279,7 +279,7 @@ Public Class frmDgn_AttchFldJoin
                 If it.BindRtfId = 0 Then
                     If Not m_oTab.Fields.FindByNameOrAlias(it.Name) Is Nothing OrElse _
                         oNames.Contains(it.Name) Then
-                        EchoMsg(GetErrMsg(LoadResString("R25673", "字段名 @ 在数据表 @ 上已定义成其他字段或者别名，请重新输入名称。"), it.Name, m_oTab.Name))
+                        EchoMsg(ErrorControl.GetErrMsg(LoadResString("R25673", "字段名 @ 在数据表 @ 上已定义成其他字段或者别名，请重新输入名称。"), it.Name, m_oTab.Name))
                         Exit Sub
                     End If
                 End If

@@ -99,6 +99,9 @@ Partial Class frmDgn_Tables
 		Me._Label8_0 = New MetroFramework.Controls.MetroLabel
 		Me.tv = New Ocx11.MyNewTree
 		Me.mnuTreeMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+		Me.mnuFldMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+		Me.mnuAttchCompute = New System.Windows.Forms.ToolStripMenuItem
+		Me.mnuAttchJoin = New System.Windows.Forms.ToolStripMenuItem
 		Me.mnuTreePop0 = New System.Windows.Forms.ToolStripMenuItem
 		Me.mnuTreePop1 = New System.Windows.Forms.ToolStripMenuItem
 		Me.mnuTreePop2 = New System.Windows.Forms.ToolStripMenuItem
@@ -727,6 +730,7 @@ Partial Class frmDgn_Tables
 		Me.grdFld.Location = New System.Drawing.Point(0, 35)
 		Me.grdFld.MultiSelectChecked = False
 		Me.grdFld.Name = "grdFld"
+		Me.grdFld.ContextMenuStrip = Me.mnuFldMenu
 		DataGridViewCellStyle4.BackColor = System.Drawing.Color.FromArgb(CType(CType(239, Byte), Integer), CType(CType(239, Byte), Integer), CType(CType(240, Byte), Integer))
 		DataGridViewCellStyle4.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(134, Byte))
 		DataGridViewCellStyle4.ForeColor = System.Drawing.SystemColors.WindowText
@@ -1188,6 +1192,15 @@ Partial Class frmDgn_Tables
 		Me.mnuTreeMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTreePop0, Me.mnuTreePop1, Me.mnuTreePop2, Me.mnuTreePop3, Me.mnuTreePop4, Me.mnuTreePop5, Me.mnuTreePop6, Me.mnuTreePop7, Me.mnuTreePop8, Me.mnuTreePop9})
 		Me.mnuTreeMenu.Name = "treeMenu"
 		Me.mnuTreeMenu.Size = New System.Drawing.Size(115, 224)
+		'
+		'mnuFldMenu
+		'
+		Me.mnuFldMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAttchCompute, Me.mnuAttchJoin})
+		Me.mnuFldMenu.Name = "mnuFldMenu"
+		Me.mnuAttchCompute.Name = "mnuAttchCompute"
+		Me.mnuAttchCompute.Text = "计算字段..."
+		Me.mnuAttchJoin.Name = "mnuAttchJoin"
+		Me.mnuAttchJoin.Text = "引用字段..."
 		'
 		'mnuTreePop0
 		'

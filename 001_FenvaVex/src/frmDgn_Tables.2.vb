@@ -17,6 +17,9 @@ Partial Friend Class frmDgn_Tables
     Private WithEvents cboSheetName As Ocx11.MyNoEditCbo
     Private WithEvents unCreate As System.Windows.Forms.ToolStripButton
     Private WithEvents mnuTreeMenu As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents mnuFldMenu As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents mnuAttchCompute As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents mnuAttchJoin As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnuTreePop0 As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnuTreePop1 As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnuTreePop2 As System.Windows.Forms.ToolStripMenuItem

@@ -143,6 +143,24 @@ Partial Friend Class frmDgn_Tables
         Return True
     End Function
 
+    ''' <summary>The field grid's menu: a new computed or joined (attached) field of the table shown.</summary>
+    Private Sub mnuAttch_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAttchCompute.Click, mnuAttchJoin.Click
+        If m_oTab Is Nothing Then Exit Sub
+        Dim repo As New ESAttchFieldRepo
+        repo.Connect(g_newConnState, "", "")
+        If Not repo.GetAll(m_oTab) Then
+            EchoError(repo.ErrNumber, repo.ErrDescription, Me.Text)
+        ElseIf sender Is mnuAttchCompute Then
+            Dim f As New frmDgn_AttchFldCompute
+            f.ShowAndReturn(m_oTab)
+            f.Dispose()
+        Else
+            Dim f As New frmDgn_AttchFldJoin
+            f.ShowAndReturn(m_oTab)
+            f.Dispose()
+        End If
+    End Sub
+
     ''' <summary>A double-click on a field opens its properties; on another node it shows that node's page (as a click does).</summary>
     Private Sub tv_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles tv.DoubleClick
         If m_oState.NodType = CESEnum_tvType.Fld AndAlso m_oTab IsNot Nothing Then

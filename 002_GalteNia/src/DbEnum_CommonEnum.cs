@@ -92,7 +92,8 @@ public enum CESEnum_OrdType
     eOrderByDesc = 2,
     None = eOrderByNone,
     cesAsc = eOrderByAsc,
-    ASC = eOrderByAsc
+    ASC = eOrderByAsc,
+    ciOrder_Descending = eOrderByDesc
 }
 //. 字段列排序（全局文法)
 
@@ -289,7 +290,9 @@ public enum CESEnum_BaseType
     CESEnm_DataType_Int = esBaseTypeNum, CESEnm_DataType_DateTime = esBaseTypeDate,
     // the additional properties' names; a measured value is no type of this list
     ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
-    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12
+    ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12,
+    // the form-control standard's names for the kinds its option fields may be
+    ciBase_Int = esBaseTypeNum, ciBase_Real = esBaseTypeNum, ciBase_Char = esBaseTypeString, ciBase_Boolean = CESBT_Boolean
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -570,7 +573,10 @@ public enum CESEnum_AttchFldType
 {
     None = 0,
     ComputeFld = 1,
-    JoinFld = 2
+    JoinFld = 2,
+    // the names the table designer's dialogs use
+    CESEnum_RtTableAttchFld = ComputeFld,
+    Join = JoinFld
 }
 //. 附加字段控件类型
 

@@ -31,5 +31,7 @@ namespace KeepDB
         csBoolean = esDTypeBoolean,
         /// <summary>A condition that picks records (a notice's filter).</summary>
         EsDT_Collection = 13,
+        // the table designer's names: a yes/no condition, a value of any type (a computed field)
+        ciData_YesNo = esDTypeLogic, edtL = esDTypeVar, edtUnknow = esDTypeNone,
     }
 }

@@ -69,6 +69,41 @@ public class ESDBTableRepo : ESRepoBase
         return _GetOne(" where d.DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, dtId), true, false);
     }
 
+    /// <summary>The table with this id, with its fields when withFlds and the templates placing it when withRts.</summary>
+    public ESDBTable GetOne(int dtId, bool withFlds, bool withRts = false, bool other = false)
+    {
+        return _GetOne(" where d.DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, dtId), withFlds, withRts);
+    }
+
+    /// <summary>
+    /// The backup table of t: its name with "_bak", the rows taken out of t kept there with their
+    /// row number _rn, record id _rcId and the time _ct they were kept.
+    /// </summary>
+    public static string BakName(ESDBTable t) { return (t.RealName == "" ? t.Name : t.RealName) + "_bak"; }
+
+    /// <summary>Empties the backup table of t.</summary>
+    public bool DelBakData(ESDBTable t) { return _Exec("delete from [" + BakName(t) + "]", null); }
+
+    /// <summary>Deletes the backup rows of t kept before the time before.</summary>
+    public bool DelBakData(ESDBTable t, DateTime before)
+    {
+        return _Exec("delete from [" + BakName(t) + "] where _ct<?", ESUserRepo.Pars("ct", ESDataTypes.esDateTime, before));
+    }
+
+    /// <summary>Deletes the backup row of t that row holds (column, value); by its row number _rn when it is given.</summary>
+    public bool DelBakData(ESDBTable t, System.Collections.Generic.Dictionary<string, string> row)
+    {
+        cESParams ps = new cESParams();
+        StringBuilder w = new StringBuilder(" where 1=1");
+        foreach (var kv in row)
+        {
+            if (row.ContainsKey("_rn") && kv.Key != "_rn") continue;
+            w.Append(" and [" + kv.Key.Replace("]", "") + "]=?");
+            ps.SetValue(-1, "c" + ps.count, kv.Value, ESDataTypes.ESDtString);
+        }
+        return _Exec("delete from [" + BakName(t) + "]" + w, ps);
+    }
+
     /// <summary>The table of this name; Nothing and the error when there is none.</summary>
     public ESDBTable GetOne(string name, bool withFlds, bool withRts = false, bool other = false)
     {

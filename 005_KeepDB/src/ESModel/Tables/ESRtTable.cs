@@ -32,6 +32,8 @@ public class ESRtTable
     public int ErrNumber;
     public string ErrDescription = "";
     public ESRtFields Fields = new ESRtFields();
+    /// <summary>The table's attached (computed and joined) fields, as ESAttchFieldRepo.GetAll reads them.</summary>
+    public System.Collections.Generic.List<ESAttchField> AttchFields = new System.Collections.Generic.List<ESAttchField>();
 
     /// <summary>The fields in the order the workbench lists them: as they stand on the sheet, row by row, left to right; fields without a cell last.</summary>
     public ESRtFields OrdFieldsOnWorkbench
@@ -214,6 +216,12 @@ public class ESRtFields : ESKeyedList<ESRtField>
 
     protected override string KeyOf(ESRtField f) { return f.Name; }
     protected override int IdOf(ESRtField f) { return f.Id; }
+
+    /// <summary>The field named name or shown under the alias name (case-insensitive); Nothing when none.</summary>
+    public ESRtField FindByNameOrAlias(string name)
+    {
+        return m_lItems.Find(f => string.Equals(f.Name, name, System.StringComparison.OrdinalIgnoreCase) || (f.Alias != "" && string.Equals(f.Alias, name, System.StringComparison.OrdinalIgnoreCase)));
+    }
 }
 
 /// <summary>When a field must be filled: the condition Cond, and Distinct whether its value must differ from the other records'.</summary>

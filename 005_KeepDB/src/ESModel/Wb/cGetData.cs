@@ -60,6 +60,19 @@ public class cGetData : ESRepoBase
         return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId in (" + (ids == "" ? "0" : ids) + ")", search, filterFlds, sortName, sortMode, "", "", null);
     }
 
+    /// <summary>A page of the backup rows of table t (ESDBTableRepo.BakName), newest first unless sorted; recordCount gets their number.</summary>
+    public IESRecordset GetDataBak(ESDBTable t, ref int recordCount, int pageSize, int pageIndex, string sortName, SortOrder sortMode)
+    {
+        try
+        {
+            string from = " from [" + ESDBTableRepo.BakName(t) + "]";
+            using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from)) recordCount = rs.get_fieldsInt(0);
+            string order = string.IsNullOrEmpty(sortName) ? " order by _rn desc" : " order by [" + sortName.Replace("]", "") + "]" + (sortMode == SortOrder.Descending ? " desc" : "");
+            return m_oDba.ExecQuery("select *" + from + order + " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize);
+        }
+        catch (Exception ex) { SetErr(ex); return null; }
+    }
+
     /// <summary>An XML filter ("filter" of "cond"s with rtfName, op1 and v1) as conditions, its values parameters.</summary>
     internal static string FilterSql(string xml, cESParams ps)
     {
