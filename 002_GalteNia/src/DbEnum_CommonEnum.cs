@@ -292,7 +292,9 @@ public enum CESEnum_BaseType
     ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
     ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12,
     // the form-control standard's names for the kinds its option fields may be
-    ciBase_Int = esBaseTypeNum, ciBase_Real = esBaseTypeNum, ciBase_Char = esBaseTypeString, ciBase_Boolean = CESBT_Boolean
+    ciBase_Int = esBaseTypeNum, ciBase_Real = esBaseTypeNum, ciBase_Char = esBaseTypeString, ciBase_Boolean = CESBT_Boolean,
+    // the reminders' date fields
+    EBT_DateDetail = esBaseTypeDate
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -614,7 +616,11 @@ public enum  CESEnum_ExportFileType
     Z_Excel = WordOrExcelOnly,
     Z_Pdf_Report = PdfOnly,
     Z_Pdf_Opinion = 3,
-    LocalFile = 4
+    LocalFile = 4,
+    // what a Word template's documents are made as: Word (.docx) or PDF
+    doc = WordOrExcelOnly,
+    pdf = PdfOnly,
+    openxml = 5
 }
 //. 回退输出文件类型（回退输出文件类型)
 
