@@ -82,7 +82,20 @@ public class ESStdFormControlRepo : ESStdRepoBase<ESStdFormControl, ESStdFormCon
         return s;
     }
 
-    public new bool Add(ESStdFormControl std) { std.Pack(); return base.Add(std); }
+    /// <summary>Adds std, made and last changed by the signed-in user.</summary>
+    public new bool Add(ESStdFormControl std)
+    {
+        std.CreUid = m_oConnState.loginInfo.userId;
+        std.CreUName = std.UpdUName = m_oConnState.loginInfo.userName;
+        std.Pack();
+        return base.Add(std);
+    }
 
-    public new bool Update(ESStdFormControl std) { std.Pack(); return base.Update(std); }
+    /// <summary>Keeps std's changes, last changed by the signed-in user.</summary>
+    public new bool Update(ESStdFormControl std)
+    {
+        std.UpdUName = m_oConnState.loginInfo.userName;
+        std.Pack();
+        return base.Update(std);
+    }
 }
