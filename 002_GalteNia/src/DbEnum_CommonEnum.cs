@@ -92,7 +92,8 @@ public enum CESEnum_OrdType
     eOrderByDesc = 2,
     None = eOrderByNone,
     cesAsc = eOrderByAsc,
-    ASC = eOrderByAsc
+    ASC = eOrderByAsc,
+    ciOrder_Descending = eOrderByDesc
 }
 //. 字段列排序（全局文法)
 
@@ -290,6 +291,8 @@ public enum CESEnum_BaseType
     // the additional properties' names; a measured value is no type of this list
     ESB_Digit = esBaseTypeNum, ESB_Char = esBaseTypeString, ESB_DateTime = esBaseTypeDate,
     ESB_Image = esBaseTypePic, Image = esBaseTypePic, ESB_File = esBaseTypeLink, ESB_MeasurementValue = 12,
+    // the form-control standard's names for the kinds its option fields may be
+    ciBase_Int = esBaseTypeNum, ciBase_Real = esBaseTypeNum, ciBase_Char = esBaseTypeString, ciBase_Boolean = CESBT_Boolean,
     // the reminders' date fields
     EBT_DateDetail = esBaseTypeDate,
     // the export of the records' pictures and attachments (frmRun_ExportLinkPic)
@@ -574,7 +577,10 @@ public enum CESEnum_AttchFldType
 {
     None = 0,
     ComputeFld = 1,
-    JoinFld = 2
+    JoinFld = 2,
+    // the names the table designer's dialogs use
+    CESEnum_RtTableAttchFld = ComputeFld,
+    Join = JoinFld
 }
 //. 附加字段控件类型
 
