@@ -562,6 +562,7 @@ Partial Public Class frmDgn_QryFldHpl
         ' Links are rebuilt from every grdTmp row in grid order. Only this path changes m_oQryFld,
         ' so Cancel leaves it as it was. LinkToUrl is always emptied.
         m_oQryFld.FldLinks.Clear()
+        m_oQryFld.LinkType = CInt(cboLinkType.SelectedValue)
         For i = 0 To grdTmp.RowCount - 1
 
             oLink = New cQryFldLink

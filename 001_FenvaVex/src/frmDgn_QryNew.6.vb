@@ -69,6 +69,7 @@ Partial Public Class frmDgn_QryNew
                 f.StdId = old.StdId
                 f.FormatClass = old.FormatClass
                 f.FldLinks = old.FldLinks
+                f.LinkType = old.LinkType
             End If
             flds.Add(f.FldName, f, f.FldId)
         Next
@@ -273,8 +274,15 @@ Partial Public Class frmDgn_QryNew
         If pnl3.Visible Then txtMessage3.Text = s
     End Sub
     ''' <summary>The format cell opens frmDgn_FldDataFormat on the field (its base type, format and font
-    ''' class); the link cell waits for frmDgn_QryFldHpl.</summary>
+    ''' class); the link cell frmDgn_QryFldHpl (the templates the column's hyperlink opens).</summary>
     Private Sub grdFld_popup(ByVal sender As Object, ByVal e As Ocx11.BtnPopupEventArgs) Handles grdFld.popup
+        If e.ColumnIndex = CESEnum_GrdFld.Link AndAlso grdFld.Text(e.RowIndex, CESEnum_GrdFld.FldName) <> "" Then
+            SaveFlds()
+            Dim flds As cESQryFlds = CType(m_hFlds(m_iDtId), cESQryFlds)
+            Dim lf As cESQryFld = flds.ItemById(grdFld.Text(e.RowIndex, CESEnum_GrdFld.FldName))
+            If New frmDgn_QryFldHpl().ShowAndReturn(lf, flds, m_oTab.Name) = DialogResult.OK Then grdFld.Text(e.RowIndex, CESEnum_GrdFld.Link) = lf.GetLinkRtName()
+            Exit Sub
+        End If
         If e.ColumnIndex <> CESEnum_GrdFld.FormatName OrElse grdFld.Text(e.RowIndex, CESEnum_GrdFld.FldName) = "" Then Exit Sub
         SaveFlds()
         Dim f As cESQryFld = CType(m_hFlds(m_iDtId), cESQryFlds).ItemById(grdFld.Text(e.RowIndex, CESEnum_GrdFld.FldName))

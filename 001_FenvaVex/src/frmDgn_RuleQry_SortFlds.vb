@@ -34,7 +34,7 @@ Public Class frmDgn_RuleQry_SortFlds
 
     Private Sub frmDgn_RuleQry_SortFlds_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
         Try
-            Dim oDBTableRepo As New ESCore.ESDBTableRepo
+            Dim oDBTableRepo As New ESDBTableRepo
             oDBTableRepo.Connect(g_newConnState, "", "")
 
             ' An empty table list gives an empty table set with no query, so the table drop-down

@@ -115,7 +115,7 @@ ErrorHandler:
             Exit Sub
         End If
         If m_iRuleType = Enum_RuleType.emTmpAdjustWord Then
-            oTmpWord = m_oTmpWords.Item(m_sRtIdDest)
+            oTmpWord = m_oTmpWords.ItemById(m_sRtIdDest)
             If Not oTmpWord Is Nothing Then
                 oNode = tv.GetNode("C" & oTmpWord.ClassId)
                 If oNode IsNot Nothing Then
@@ -130,7 +130,7 @@ ErrorHandler:
                 End If
             End If
         Else
-            oTmp = m_oTmps.Item(m_sRtIdDest)
+            oTmp = m_oTmps.ItemById(m_sRtIdDest)
             If Not oTmp Is Nothing Then
                 oNode = tv.GetNode("C" & oTmp.ClassId)
                 If oNode IsNot Nothing Then

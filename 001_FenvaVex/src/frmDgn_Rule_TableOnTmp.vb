@@ -136,7 +136,7 @@ Friend Class frmDgn_Rule_TableOnTmp
         fDgn_Exp = New frmDgn_Exp
 
         ' Only an OK result refreshes the text box. Cancel leaves it as it was.
-        If fDgn_Exp.ShowAndReturn(m_sCond, False, Enum_ExpDataType.EDT_Char, CESEnum.Enum_esExpUseFor.EExpForReadview, CESEnum.Enum_ExpDataType.EDT_Char, tabs, m_sRtId, "", False, 0, "", "", "", "") = System.Windows.Forms.DialogResult.OK Then
+        If fDgn_Exp.ShowAndReturn(m_sCond, False, Enum_ExpDataType.EDT_Char, Enum_esExpUseFor.EExpForReadview, Enum_ExpDataType.EDT_Char, tabs, m_sRtId, "", False, 0, "", "", "", "") = System.Windows.Forms.DialogResult.OK Then
             If m_sCond <> txtcondition.Text Then
                 '重写明细主表条件
                 txtcondition.Text = m_sCond
@@ -361,7 +361,7 @@ ErrHandler:
     End Sub
 
     Private Sub SetFraCondCaption()
-        fraCond.Text = GetErrMsg(ResourceControl.LoadResString("R37504"), m_sRtNameDest, m_sDtNameDest)
+        fraCond.Text = ErrorControl.GetErrMsg(ResourceControl.LoadResString("R37504"), m_sRtNameDest, m_sDtNameDest)
     End Sub
 
     Private Sub optType_click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _optType_0.Click, _optType_1.Click

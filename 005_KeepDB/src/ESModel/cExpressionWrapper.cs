@@ -83,6 +83,25 @@ namespace ESCore
             return root.OuterXml;
         }
 
+        /// <summary>The tables of template rtId as options, each field as 本报表.table.field: &lt;types&gt;&lt;type name="&amp;lt;本报表.table&amp;gt;"&gt;&lt;fn syntax/&gt;...; "" and the error when they can't be read.</summary>
+        public string GetOptions_rtts(string rtId, bool withHidden, bool other)
+        {
+            ESRtTableRepo repo = new ESRtTableRepo();
+            repo.dba = m_oDba;
+            ESRtTables ts = repo.GetRtTablesOnRt(rtId, true);
+            if (ts == null) { SetErr(repo.ErrDescription, CESEnum_ErrType.Customed); return ""; }
+            System.Xml.XmlDocument doc = new System.Xml.XmlDocument();
+            System.Xml.XmlElement root = doc.CreateElement("types");
+            foreach (ESRtTable t in ts)
+            {
+                System.Xml.XmlElement e = (System.Xml.XmlElement)root.AppendChild(doc.CreateElement("type"));
+                e.SetAttribute("name", "<本报表." + t.Name + ">");
+                foreach (ESRtField f in t.Fields)
+                    if (withHidden || !f.Hidden) ((System.Xml.XmlElement)e.AppendChild(doc.CreateElement("fn"))).SetAttribute("syntax", "本报表." + t.Name + "." + f.Name);
+            }
+            return root.OuterXml;
+        }
+
         /// <summary>The system variables: names (as written between &lt; &gt;) and their codes, each comma-joined in the same order.</summary>
         public void GetSysVar(ref string names, ref string codes, bool withValues = false)
         {

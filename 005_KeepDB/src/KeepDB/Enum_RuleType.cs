@@ -134,6 +134,14 @@ namespace KeepDB
         RTypeDgn_NewWord = eRuleNewWord,
         RTypeDgn_Summary = eRuleUser,
         RuleNewCase = eRuleNewCase,
-        RuleMap = eRuleDelCase
+        RuleMap = eRuleDelCase,
+        // The template pickers' names: the template a record is made in / deleted from, the Word
+        // template a document is made from (frmDgn_Rule_SelTmp), the other template's detail table
+        // whose rows are deleted / appended (frmDgn_Rule_TableOnTmp).
+        emTmpNew = eRuleNewCase,
+        emTmpDel = eRuleDelCase,
+        emTmpAdjustWord = eRuleNewWord,
+        ERTT_TableOnTmp = eRuleDelDetail,
+        ERTT_TransToTmp = eRuleInsDetail
     }
 }

@@ -46,7 +46,11 @@ public class cQryFldLink
     public int LinkEditMode;
     public bool LinkIgnoreFill;
     public bool CheckAuth;
+    public string LinkToUrl = "";
 }
+
+/// <summary>Where a query column's linked template opens (cQryFldLink.LinkEditMode).</summary>
+public enum CESEnum_linkOpenType { OT_InCurrent = 0 }
 
 public class cQryFldLinks : List<cQryFldLink> { }
 
@@ -154,7 +158,7 @@ public class ESQryRepo : ESListRepoBase
         if (c != null) { q.ClassName = c.ClassName; q.ClassFullName = c.FullName; }
         if (!getFlds) return q;
         cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, q.ObjId);
-        cESQryFlds all = _List<cESQryFlds, cESQryFld>("select DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links from ES_QryFld where ObjId=? order by FldNo", p);
+        cESQryFlds all = _List<cESQryFlds, cESQryFld>("select DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links,LinkType from ES_QryFld where ObjId=? order by FldNo", p);
         q.SubTabs = _List<List<cESQrySubTab>, cESQrySubTab>("select DtId,DtName,JoinCond,IsDistinct from ES_QrySubTab where ObjId=? order by DtId", p);
         if (all == null || q.SubTabs == null) return null;
         foreach (cESQryFld f in all)
@@ -264,8 +268,8 @@ public class ESQryRepo : ESListRepoBase
         for (int i = 0; ok && i < flds.Count; i++)
         {
             cESQryFld f = flds[i];
-            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType,
-                "DataFormat", ESDataTypes.ESDtString, f.DataFormat, "StdId", ESDataTypes.ESDtInt4, f.StdId, "FormatClass", ESDataTypes.ESDtInt4, f.FormatClass, "Links", ESDataTypes.ESDtString, f.FldLinks.Count == 0 ? "" : Newtonsoft.Json.JsonConvert.SerializeObject(f.FldLinks)));
+            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links,LinkType) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType,
+                "DataFormat", ESDataTypes.ESDtString, f.DataFormat, "StdId", ESDataTypes.ESDtInt4, f.StdId, "FormatClass", ESDataTypes.ESDtInt4, f.FormatClass, "Links", ESDataTypes.ESDtString, f.FldLinks.Count == 0 ? "" : Newtonsoft.Json.JsonConvert.SerializeObject(f.FldLinks), "LinkType", ESDataTypes.ESDtInt4, f.LinkType));
         }
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);

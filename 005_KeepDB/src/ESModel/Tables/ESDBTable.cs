@@ -7,13 +7,10 @@ using CLDBCommon;
 /// A database table the application defines (ES_Dt) with its fields (ES_DtFld); Created when the
 /// real table RealName stands in the database. A table of an external data source names DsId/FdsName.
 /// </summary>
-public class ESDBTable
+public class ESDBTable : cPureDt
 {
-    public int Id;              // DtId
-    public string Name = "";    // DtName
     public string RealName = "";
     public int DsId;
-    public string FdsName = "";
     public int FdsDbmsType;
     public string Catalog = "";
     public string Schem = "";
@@ -30,6 +27,14 @@ public class ESDBTable
     public string MapByRtIds = "";
     public string Acl = "";
     public ESDBFields Fields = new ESDBFields();
+}
+
+/// <summary>What the table pickers read of a table: its id (DtId), name (DtName) and external data source.</summary>
+public class cPureDt
+{
+    public int Id;
+    public string Name = "";
+    public string FdsName = "";
 }
 
 /// <summary>The database tables, by index or by table name.</summary>

@@ -3,6 +3,17 @@ using CLDBCommon;
 /// <summary>The properties of a field placed on a template (ES_Rtf) that the designer's field dialogs keep.</summary>
 public partial class ESRtFieldRepo : ESRepoBase
 {
+    /// <summary>The fields of every table placed on template rtId; null with the error when they can't be read.</summary>
+    public ESRtFields GetAllFldsInTmp(string rtId)
+    {
+        ESRtTableRepo r = new ESRtTableRepo { dba = m_oDba };
+        ESRtTables ts = r.GetRtTablesOnRt(rtId, true);
+        if (ts == null) { SetErr(r.ErrDescription, CESEnum_ErrType.Customed); return null; }
+        ESRtFields l = new ESRtFields();
+        foreach (ESRtTable t in ts) foreach (ESRtField f in t.Fields) l.Add(f);
+        return l;
+    }
+
     /// <summary>Keeps f's must-fill condition (f.NotNullCond).</summary>
     public bool SaveNotNullCond(ESRtField f)
     {

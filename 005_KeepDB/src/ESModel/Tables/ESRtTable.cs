@@ -184,6 +184,8 @@ public class ESRtField
     public ESRtFldStds FldStdList = new ESRtFldStds();
     /// <summary>Its definition in its data table (ES_DtFld): column type, key, not made in the table.</summary>
     public string InnerType = "";
+    /// <summary>Its column type, as the expression editor's caption shows it.</summary>
+    public string DataType { get { return InnerType; } }
     public bool IsPk;
     /// <summary>On the form: not editable, not cleared with the form, special (kept as text), taken by fingerprint.</summary>
     public bool NoEdit, NoClear, Special, InputFinger;

@@ -18,6 +18,8 @@ public partial class ESTmpWord
     public string MainRtId = "";
     public int ClassId;
     public string ClassFullName = "";
+    /// <summary>".id.id." of its class, as a template's Path.</summary>
+    public string Path = "";
     public string Ext = "docx";
     public int FileFormat;
     public int ExportFileType;
@@ -46,7 +48,19 @@ public class ESTmpWordRepo : ESListRepoBase
 
     public ESTmpWords GetAll()
     {
-        return _List<ESTmpWords, ESTmpWord>(cstSel + " order by o.OrdNum,o.ObjId", null);
+        ESTmpWords l = _List<ESTmpWords, ESTmpWord>(cstSel + " order by o.OrdNum,o.ObjId", null);
+        if (l == null) return null;
+        ESTmpClassRepo cr = new ESTmpClassRepo();
+        cr.dba = m_oDba;
+        ESTmpClasss cs = cr.GetAll(0);
+        if (cs == null) { SetErr(cr.ErrDescription); return null; }
+        foreach (ESTmpWord t in l)
+        {
+            ESTmpClass c = cs.ItemById(t.ClassId);
+            t.Path = cs.PathOf(t.ClassId);
+            t.ClassFullName = c == null ? "" : c.FullName;
+        }
+        return l;
     }
 
     /// <summary>
