@@ -24,7 +24,7 @@ Friend Class frmDgn_RuleCase
 
     Protected Overrides Function LoadRule(ByVal ruleId As String) As cRuleBase
         Me.Text = If(IsNew, LoadResString("R36348", "回写公式(新建报表)"), LoadResString("R36349", "回写公式(删除报表)"))
-        lblTarget.Text = "目标模板" : lblTarget2.Visible = False : cboTarget2.Visible = False : lblExtra.Visible = False : txtExtra.Visible = False
+        lblTarget.Text = "目标模板" : cmdTarget.Visible = True : lblTarget2.Visible = False : cboTarget2.Visible = False : lblExtra.Visible = False : txtExtra.Visible = False
         grdFld.Enabled = IsNew
         Dim tRepo As New cTmpRepo
         tRepo.Connect(g_newConnState, "", "")
@@ -60,6 +60,14 @@ Friend Class frmDgn_RuleCase
             For Each f As ESRtField In t.Fields : names.Add(t.Name & "." & f.Name) : Next
         Next
         SetFieldChoices(names)
+    End Sub
+
+    ''' <summary>"..." picks the template in frmDgn_Rule_SelTmp (by class).</summary>
+    Private Sub cmdTarget_Click(sender As Object, e As EventArgs) Handles cmdTarget.Click
+        Dim rt As String = m_sRtId, destId As String = "", destName As String = CStr(cboTarget.SelectedItem)
+        Dim t As Enum_RuleType = If(IsNew, Enum_RuleType.emTmpNew, Enum_RuleType.emTmpDel)
+        If cboTarget.SelectedIndex >= 0 Then destId = m_oTmps(cboTarget.SelectedIndex).RtId
+        If New frmDgn_Rule_SelTmp().ShowAndReturn(rt, destId, destName, t) = DialogResult.OK Then cboTarget.SelectedIndex = m_oTmps.FindIndex(Function(x) x.RtId = destId)
     End Sub
 
     Protected Overrides Function SaveRule(ByVal rule As cRuleBase) As Boolean

@@ -24,7 +24,7 @@ Friend Class frmDgn_RuleDet
 
     Protected Overrides Function LoadRule(ByVal ruleId As String) As cRuleBase
         Me.Text = If(IsIns, LoadResString("R36346", "回写公式(插入明细)"), LoadResString("R36347", "回写公式(删除明细)"))
-        lblTarget.Text = "数据表" : lblTarget2.Visible = False : cboTarget2.Visible = False : lblExtra.Visible = False : txtExtra.Visible = False
+        lblTarget.Text = "数据表" : cmdTarget.Visible = True : lblTarget2.Visible = False : cboTarget2.Visible = False : lblExtra.Visible = False : txtExtra.Visible = False
         grdFld.Enabled = IsIns
         Dim dtRepo As New ESDBTableRepo
         dtRepo.Connect(g_newConnState, "", "")
@@ -49,6 +49,16 @@ Friend Class frmDgn_RuleDet
 
     Private Sub cboTarget_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTarget.SelectedIndexChanged
         SetFieldChoices(m_oDts.Item(CStr(cboTarget.SelectedItem)).Fields.Cast(Of ESDBField)().Select(Function(f) f.Name))
+    End Sub
+
+    ''' <summary>"..." picks a detail table of a template in frmDgn_Rule_TableOnTmp; for a delete, with the condition on the rows.</summary>
+    Private Sub cmdTarget_Click(sender As Object, e As EventArgs) Handles cmdTarget.Click
+        Dim f As New frmDgn_Rule_TableOnTmp, dtId As String = "", dtName As String = "", rtId As String = "", rtName As String = "", cond As String = ""
+        f.SetPubVar(0, CStr(cboTarget.SelectedItem), "", "", Not IsIns AndAlso txtCond.Text <> "", txtCond.Text)
+        If f.ShowAndReturn(m_sRtId, If(IsIns, Enum_RuleType.ERTT_TransToTmp, Enum_RuleType.ERTT_TableOnTmp)) <> DialogResult.OK Then Exit Sub
+        f.GetPubVar(dtId, dtName, rtId, rtName, cond)
+        cboTarget.SelectedItem = dtName
+        If Not IsIns Then txtCond.Text = cond
     End Sub
 
     Protected Overrides Function SaveRule(ByVal rule As cRuleBase) As Boolean

@@ -26,6 +26,10 @@ Friend Class frmDgn_RuleEdit
     Protected WithEvents cmdOk As New Button
     Protected WithEvents cmdSaveAs As New Button
     Protected WithEvents cmdCancel As New Button
+    ''' <summary>The pickers beside cboTarget, cboTarget2 and txtExtra; a dialog that has one shows it.</summary>
+    Protected WithEvents cmdTarget As New Button With {.Name = "cmdTarget"}
+    Protected WithEvents cmdTarget2 As New Button With {.Name = "cmdTarget2"}
+    Protected WithEvents cmdExtra As New Button With {.Name = "cmdExtra"}
     Protected m_sRuleId As String = ""
     Protected m_sRtId As String = ""
     Protected m_sRtName As String = ""
@@ -61,6 +65,11 @@ Friend Class frmDgn_RuleEdit
             Me.Controls.Add(b)
         Next
         Me.ClientSize = New Drawing.Size(620, y + 45)
+        For Each p In {Tuple.Create(CType(cboTarget, Control), cmdTarget), Tuple.Create(CType(cboTarget2, Control), cmdTarget2), Tuple.Create(CType(txtExtra, Control), cmdExtra)}
+            p.Item1.Width -= 40
+            p.Item2.Text = "..." : p.Item2.Visible = False
+            p.Item2.SetBounds(p.Item1.Right + 5, p.Item1.Top, 35, 25) : Me.Controls.Add(p.Item2)
+        Next
         txtName.Name = "txtName" : chkOp.Name = "chkOp" : cboTarget.Name = "cboTarget" : grdFld.Name = "grdFld" : txtCond.Name = "txtCond" : cmdOk.Name = "cmdOk"
     End Sub
 

@@ -24,6 +24,7 @@ Friend Class frmDgn_RuleQry
     Protected Overrides Function LoadRule(ByVal ruleId As String) As cRuleBase
         Me.Text = LoadResString("R36343", "取数公式")
         lblTarget.Text = "数据表" : lblTarget2.Text = "填入本表" : lblExtra.Text = "排序字段"
+        cmdTarget2.Visible = True : cmdExtra.Visible = True
         grdFld.Columns(1).HeaderText = "填入字段"
         m_oRepo.Connect(g_newConnState, "", "")
         Dim dtRepo As New ESDBTableRepo
@@ -74,6 +75,51 @@ Friend Class frmDgn_RuleQry
         s.LoadXml(keep)
         For Each x As Xml.XmlElement In s.DocumentElement.ChildNodes
             grdFld.Rows.Add(x.GetAttribute("n"), If(c.Items.Contains(x.GetAttribute("v")), x.GetAttribute("v"), ""))
+        Next
+    End Sub
+
+    ''' <summary>"..." beside the sort edits it in frmDgn_RuleQry_SortFlds ("table.field [desc]," here, &lt;sorts&gt; there).</summary>
+    Private Sub cmdExtra_Click(sender As Object, e As EventArgs) Handles cmdExtra.Click
+        Dim t As String = CStr(cboTarget.SelectedItem)
+        If t = "" Then ErrorControl.EchoMsg("请选择数据表") : Exit Sub
+        Dim x As New Xml.XmlDocument
+        x.LoadXml("<sorts/>")
+        For Each s In txtExtra.Text.Split(","c)
+            Dim p = s.Trim().Split(" "c)
+            If p(0) = "" Then Continue For
+            Dim el = x.CreateElement("sort")
+            el.SetAttribute("fld", If(p(0).Contains("."), p(0), t & "." & p(0)))
+            If p.Length > 1 AndAlso LCase(p(p.Length - 1)) = "desc" Then el.SetAttribute("desc", "1")
+            x.DocumentElement.AppendChild(el)
+        Next
+        Dim sort As String = If(x.DocumentElement.HasChildNodes, x.OuterXml, "")
+        If New frmDgn_RuleQry_SortFlds().ShowAndReturn(t, sort, CesEnum_SortFldUseType.ordRule) <> DialogResult.OK Then Exit Sub
+        Dim l As New List(Of String)
+        If sort <> "" Then
+            x.LoadXml(sort)
+            For Each el As Xml.XmlElement In x.DocumentElement.ChildNodes : l.Add(el.GetAttribute("fld") & If(el.GetAttribute("desc") = "1", " desc", "")) : Next
+        End If
+        txtExtra.Text = String.Join(",", l)
+    End Sub
+
+    ''' <summary>"..." beside the form's table fills its fields in frmDgn_RuleQuery_Fld_Simple; a field filled by a column of the
+    ''' data table becomes a row of the grid (other expressions are not kept: the spec selects columns).</summary>
+    Private Sub cmdTarget2_Click(sender As Object, e As EventArgs) Handles cmdTarget2.Click
+        Dim t As String = CStr(cboTarget.SelectedItem)
+        Dim dest As ESRtTable = m_oRtts.Item(CStr(cboTarget2.SelectedItem))
+        If t = "" OrElse dest Is Nothing Then ErrorControl.EchoMsg("请选择数据表") : Exit Sub
+        Dim fs As New ESRuleQry_FillSet With {.RttIdDest = dest.Id}, outFs As ESRuleQry_FillSet = Nothing
+        For Each row As DataGridViewRow In grdFld.Rows
+            If row.IsNewRow OrElse CStr(row.Cells(0).Value) = "" OrElse CStr(row.Cells(1).Value) = "" Then Continue For
+            Dim f As ESRtField = dest.Fields.Item(CStr(row.Cells(1).Value))
+            fs.Add(New ESRuleQry_FillItem With {.FldName = f.Name, .RtfIdDest = f.Id, .Expr = t & "." & CStr(row.Cells(0).Value)})
+        Next
+        If New frmDgn_RuleQuery_Fld_Simple().ShowAndReturn(dest, fs, t, Enum_ExpDataType.esDTypeNone, outFs) <> DialogResult.OK Then Exit Sub
+        Dim src = m_oDts.Item(t).Fields.Cast(Of ESDBField)().Select(Function(f) f.Name).ToList()
+        grdFld.Rows.Clear()
+        For Each it As ESRuleQry_FillItem In outFs.Items
+            Dim col As String = Mid(it.Expr, Len(t) + 2)
+            If it.Expr.StartsWith(t & ".") AndAlso src.Contains(col) Then grdFld.Rows.Add(col, it.FldName)
         Next
     End Sub
 

@@ -18,7 +18,7 @@ Friend Class frmDgn_RuleUpd
 
     Protected Overrides Function LoadRule(ByVal ruleId As String) As cRuleBase
         Me.Text = LoadResString("R36345", "回写公式(修改)")
-        lblTarget.Text = "修改数据表" : lblTarget2.Visible = False : cboTarget2.Visible = False : lblExtra.Visible = False : txtExtra.Visible = False
+        lblTarget.Text = "修改数据表" : cmdTarget.Visible = True : lblTarget2.Visible = False : cboTarget2.Visible = False : lblExtra.Visible = False : txtExtra.Visible = False
         m_oRepo.Connect(g_newConnState, "", "")
         Dim dtRepo As New ESDBTableRepo
         dtRepo.Connect(g_newConnState, "", "")
@@ -35,6 +35,12 @@ Friend Class frmDgn_RuleUpd
 
     Private Sub cboTarget_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTarget.SelectedIndexChanged
         SetFieldChoices(m_oDts.Item(CStr(cboTarget.SelectedItem)).Fields.Cast(Of ESDBField)().Select(Function(f) f.Name))
+    End Sub
+
+    ''' <summary>"..." picks the table in frmDgn_RuleUpd_Table (by the templates it is on).</summary>
+    Private Sub cmdTarget_Click(sender As Object, e As EventArgs) Handles cmdTarget.Click
+        Dim id As Integer, name As String = CStr(cboTarget.SelectedItem), rtIds As String = m_sRtId
+        If New frmDgn_RuleUpd_Table().ShowAndReturn(id, name, rtIds) = DialogResult.OK Then cboTarget.SelectedItem = name
     End Sub
 
     Protected Overrides Function SaveRule(ByVal rule As cRuleBase) As Boolean
