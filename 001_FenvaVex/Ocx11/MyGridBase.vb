@@ -228,6 +228,8 @@ Public Class MyGridBase
     Public Sub SetDropDown(ByVal col As Integer, ByVal items As ArrayList)
         Dim c As DataGridViewComboBoxColumn = TryCast(Columns(ColumnIndex(col)), DataGridViewComboBoxColumn)
         If c Is Nothing Then c = ToComboColumn(Columns(ColumnIndex(col)))
+        ' Mono: a change of the items syncs the combo being edited, which fails while it has no value
+        If IsCurrentCellInEditMode Then EndEdit()
         c.Items.Clear()
         Dim data As New ArrayList
         For Each o As Object In items
