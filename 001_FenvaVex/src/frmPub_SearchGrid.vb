@@ -18,9 +18,8 @@ Public Class frmPub_SearchGrid
         Me.Grid.SetDataSource(dt, hiddenCols, "", SortOrder.None, Nothing)
     End Sub
 
-    ''' <summary>Shows the rows of dt (the columns hiddenCols hidden); the OkHandler subscribers read the chosen row (rows when multi).</summary>
-    Public Overloads Function ShowAndReturn(ByVal dt As DataTable, ByVal hiddenCols As String, Optional ByVal multi As Boolean = False) As DialogResult
-        If multi Then m_bMultiSelect = True
+    ''' <summary>Shows the rows of dt (the columns hiddenCols hidden); the OkHandler subscribers read the chosen row.</summary>
+    Public Overloads Function ShowAndReturn(ByVal dt As DataTable, ByVal hiddenCols As String) As DialogResult
         SetDataSource(dt, hiddenCols)
         Return ShowAndReturn()
     End Function

@@ -35,7 +35,7 @@ public partial class ESTmpWord
             foreach (string v in first.Values) { s += "_" + v; break; }
         }
         s += "_" + DateTime.Now.ToString("yyyyMMddHHmmss");
-        foreach (char c in Path.GetInvalidFileNameChars()) s = s.Replace(c, '_');
+        foreach (char c in System.IO.Path.GetInvalidFileNameChars()) s = s.Replace(c, '_');
         return s;
     }
 }
