@@ -40,14 +40,16 @@ public partial class cESM
 
     private bool PicToDir(string picNo, string name, string dir, bool unzip)
     {
-        using (IESRecordset rs = m_oDba.ExecQuery("select FileName,Data from ES_Pic where PicNo=?", ESUserRepo.Pars("PicNo", ESDataTypes.ESDtString, picNo)))
+        using (IESRecordset rs = m_oDba.ExecQuery("select p.FileName,p.Data,p.FolderId,coalesce(f.Path,'') as Path from ES_Pic p left join ES_NFSFolder f on f.FolderId=p.FolderId where p.PicNo=?",
+            ESUserRepo.Pars("PicNo", ESDataTypes.ESDtString, picNo)))
         {
             if (rs.eof) { SetErr("图片/附件不存在: " + picNo, -1, CESEnum_ErrType.Customed); return false; }
             string stored = rs.get_fieldsText("FileName"), ext = Path.GetExtension(stored);
             if (name == "") name = stored == "" ? picNo : Path.GetFileNameWithoutExtension(stored);
             string file = Path.Combine(dir, name + ext);
             if (File.Exists(file) || Directory.Exists(Path.Combine(dir, name))) file = Path.Combine(dir, name + "_" + picNo + ext);
-            File.WriteAllBytes(file, (byte[])rs.get_fields("Data"));
+            // one moved to the file store (cESM.SavePicOrLinkToNFS) is its file there
+            File.WriteAllBytes(file, rs.get_fieldsInt("FolderId") != 0 ? File.ReadAllBytes(Path.Combine(rs.get_fieldsText("Path"), picNo + ext)) : (byte[])rs.get_fields("Data"));
             if (unzip && ext.Equals(".zip", StringComparison.OrdinalIgnoreCase))
             {
                 System.IO.Compression.ZipFile.ExtractToDirectory(file, Path.Combine(dir, Path.GetFileNameWithoutExtension(file)));
