@@ -108,7 +108,7 @@ Public Class frmRun_ExportLinkPic
                If dependRtfId = "" Then dependRtfId = "0"
                With grd
                   Me.grd.RowCount += 1
-                  Me.grd.SetRow(Me.grd.RowCount - 1, rtt.Name, rtf.Name, dependRtfName, rtt.Id, rtf.Id, dependRtfId, Prefix)
+                  Me.grd.SetRow(Me.grd.RowCount - 1, Nothing, rtt.Name, rtf.Name, dependRtfName, rtt.Id, rtf.Id, dependRtfId, Prefix) ' column 0 is the check column
                End With
             Else
 
@@ -254,7 +254,7 @@ Public Class frmRun_ExportLinkPic
                .SetHeader(ResourceControl.LoadResString("R32600", "选择字段"))
                AddHandler .OkHandler, Sub(g As Ocx11.MyGrid)
                                          Dim txt As String = "", txt2 As String = ""
-                                         For i = 0 To g.Rows.Count
+                                         For i = 0 To g.Rows.Count - 1
                                             If g.Checked(i) Then
                                                ' Columns 1 and 2 of the picker match the name and
                                                ' DependRtfId columns of the field table.

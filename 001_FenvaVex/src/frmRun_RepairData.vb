@@ -54,7 +54,7 @@ Friend Class frmRun_RepairData : Inherits BaseDialogForm
             ' Column numbers follow CESEnum_Col (Op = 2, RtId = 3), so reordering the AddCol calls
             ' in InitGrid breaks this read-back.
             oStep.RtId = grd.Text(i, 3)
-            oStep.Op = grd.Text(i, 2)
+            oStep.Op = grd.Value(i, 2) ' the data of the drop-down item
             m_oX.Steps.Add(oStep)
         Next i
 
@@ -172,7 +172,7 @@ ErrHandler:
                     oTmp = m_oTmps.Item(oStep.RtId)
                     If Not oTmp Is Nothing Then
                         grd.RowCount = grd.RowCount + 1
-                        grd.SetRow(grd.RowCount - 1, oTmp.Name, CInt(oStep.Op), oTmp.RtId)
+                        grd.SetRow(grd.RowCount - 1, Nothing, oTmp.Name, CInt(oStep.Op), oTmp.RtId) ' column 0 is the check column
                     End If
                 Next i
 
@@ -287,7 +287,7 @@ ErrHandler:
                     grd.RowCount = grd.RowCount + 1
                     ' New steps start as repair (0). The drop-down holds 0 for repair and 1 for
                     ' delete.
-                    grd.SetRow(grd.RowCount - 1, arySubNames(i), 0, aryIds(i))
+                    grd.SetRow(grd.RowCount - 1, Nothing, arySubNames(i), 0, aryIds(i))
                 End If
             Next i
             grd.SelectedRow(grd.RowCount - 1)

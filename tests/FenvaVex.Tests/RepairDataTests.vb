@@ -1,0 +1,72 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>C29 repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData).</summary>
+Public Class RepairDataTests
+    ''' <summary>Runs dlg while a timer does act once on the first visible form of type T, answers Yes to questions, closes other dialogs, after 20 s every form.</summary>
+    Private Shared Function Drive(Of T As Form)(ByVal act As Action(Of T), ByVal dlg As Func(Of DialogResult)) As DialogResult
+        Dim until As Date = Now.AddSeconds(20), done As Boolean = False
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Now > until Then
+                                         f.Close()
+                                     ElseIf TypeOf f Is T AndAlso f.Visible AndAlso Not done Then
+                                         done = True : Dim x As T = CType(f, T) : f.BeginInvoke(New Action(Sub() act(x))) ' its dialogs run in the form's loop, not in this tick
+                                     ElseIf f.GetType().Name = "MessageBoxForm" Then
+                                         f.DialogResult = DialogResult.Yes
+                                     ElseIf Not TypeOf f Is T AndAlso f.Visible AndAlso f.Modal Then
+                                         f.Close()
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Return dlg()
+        Finally
+            tmr.Dispose()
+            Assert.True(Now < until)
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub RepairTaskIsSavedWithItsSteps()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim name As String = "wb7修复" & (Now.Ticks Mod 100000)
+        Dim r As DialogResult = Drive(Of frmRun_RepairData)(
+            Sub(f)
+                f.Controls.Find("txtName", True)(0).Text = name
+                f.Controls.Find("txtSche", True)(0).Text = New ESSchedule().Description
+                Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                g.RowCount = 1
+                g.SetRow(0, Nothing, "员工登记", 1, "1") ' as the dialog adds a template: column 0 is the check column
+                CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+            End Sub, Function() New frmRun_RepairData().ShowAndReturn(""))
+        Dim repo As New ESRepairDataTaskRepo
+        repo.Connect(g_newConnState)
+        Dim x As ESRepairDataTask = repo.GetOne(name)
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ESSystem.ES_RepairDataTask where TaskName='" & name & "'")
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(DialogResult.OK, r)
+        Assert.Equal("1", x.Step(0).RtId)
+        Assert.Equal(1, x.Step(0).Op)
+    End Sub
+
+    <Fact>
+    Public Sub StaffRowWithoutSystemDataBecomesRecordAgain()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into Staff (RcId,StaffNo,StaffName) values (99701,'W701','修复甲')")
+        Dim r As DialogResult = Drive(Of frmAdm_RepairData)(Sub(f) CType(f.Controls.Find("btnRepair", True)(0), Button).PerformClick(),
+                                                            Function() New frmAdm_RepairData().ShowAndReturn(New List(Of String) From {"1"}))
+        Dim cases As Integer = CInt(dba.ExecQuery("select count(*) from ES_RepCase where RcId='99701' and RtId='1'").fields(0))
+        Dim items As Integer = CInt(dba.ExecQuery("select count(*) from ES_WorkItem where RcId='99701' and UserId=1 and State1=0").fields(0))
+        dba.ExecSql("delete from ES_WorkItem where RcId='99701'")
+        dba.ExecSql("delete from ES_RepCase where RcId='99701'")
+        dba.ExecSql("delete from Staff where RcId=99701")
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(DialogResult.OK, r)
+        Assert.Equal(1, cases)
+        Assert.Equal(1, items)
+    End Sub
+End Class
