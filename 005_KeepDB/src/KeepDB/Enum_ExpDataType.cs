@@ -7,17 +7,18 @@ namespace KeepDB
     {
         esDTypeNone = 0,
         dtNULL = esDTypeNone,
-        esdtNone = esDTypeNone,
+        esdtNone = esDTypeNone, DT_None = esDTypeNone,
         esDTypeNum = 1,
         esDTypeString = 2,
         etString = esDTypeString,
         eTokenString = esDTypeString,
-        ES_STRING = esDTypeString, ED_Char = esDTypeString, Text = esDTypeString,
+        ES_STRING = esDTypeString, ED_Char = esDTypeString, EDT_Char = esDTypeString, DT_String = esDTypeString, Text = esDTypeString,
         eddString = esDTypeString,
         AL_STRING = esDTypeString,
         esDTypeDate = 3,
         esDTypeLogic = 4,
         ftBool = esDTypeLogic,
+        EDT__Logic = esDTypeLogic,
         esDTypeVar = 5,
         enumDTCustom = esDTypeVar,
         esDTypePic = 6,
@@ -31,5 +32,7 @@ namespace KeepDB
         csBoolean = esDTypeBoolean,
         /// <summary>A condition that picks records (a notice's filter).</summary>
         EsDT_Collection = 13,
+        // the table designer's names: a yes/no condition, a value of any type (a computed field)
+        ciData_YesNo = esDTypeLogic, edtL = esDTypeVar, edtUnknow = esDTypeNone,
     }
 }

@@ -32,6 +32,8 @@ public class ESRtTable
     public int ErrNumber;
     public string ErrDescription = "";
     public ESRtFields Fields = new ESRtFields();
+    /// <summary>The table's attached (computed and joined) fields, as ESAttchFieldRepo.GetAll reads them.</summary>
+    public System.Collections.Generic.List<ESAttchField> AttchFields = new System.Collections.Generic.List<ESAttchField>();
 
     /// <summary>The fields in the order the workbench lists them: as they stand on the sheet, row by row, left to right; fields without a cell last.</summary>
     public ESRtFields OrdFieldsOnWorkbench
@@ -184,6 +186,8 @@ public class ESRtField
     public ESRtFldStds FldStdList = new ESRtFldStds();
     /// <summary>Its definition in its data table (ES_DtFld): column type, key, not made in the table.</summary>
     public string InnerType = "";
+    /// <summary>Its column type, as the expression editor's caption shows it.</summary>
+    public string DataType { get { return InnerType; } }
     public bool IsPk;
     /// <summary>On the form: not editable, not cleared with the form, special (kept as text), taken by fingerprint.</summary>
     public bool NoEdit, NoClear, Special, InputFinger;
@@ -214,6 +218,12 @@ public class ESRtFields : ESKeyedList<ESRtField>
 
     protected override string KeyOf(ESRtField f) { return f.Name; }
     protected override int IdOf(ESRtField f) { return f.Id; }
+
+    /// <summary>The field named name or shown under the alias name (case-insensitive); Nothing when none.</summary>
+    public ESRtField FindByNameOrAlias(string name)
+    {
+        return m_lItems.Find(f => string.Equals(f.Name, name, System.StringComparison.OrdinalIgnoreCase) || (f.Alias != "" && string.Equals(f.Alias, name, System.StringComparison.OrdinalIgnoreCase)));
+    }
 }
 
 /// <summary>When a field must be filled: the condition Cond, and Distinct whether its value must differ from the other records'.</summary>
