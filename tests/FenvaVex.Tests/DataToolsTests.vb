@@ -1,8 +1,8 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>C29 repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData).</summary>
-Public Class RepairDataTests
+''' <summary>C29 repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData); C25 the export of pictures and attachments (frmRun_ExportLinkPic).</summary>
+Public Class DataToolsTests
     ''' <summary>Runs dlg while a timer does act once on the first visible form of type T, answers Yes to questions, closes other dialogs, after 20 s every form.</summary>
     Private Shared Function Drive(Of T As Form)(ByVal act As Action(Of T), ByVal dlg As Func(Of DialogResult)) As DialogResult
         Dim until As Date = Now.AddSeconds(20), done As Boolean = False
@@ -68,5 +68,40 @@ Public Class RepairDataTests
         Assert.Equal(DialogResult.OK, r)
         Assert.Equal(1, cases)
         Assert.Equal(1, items)
+    End Sub
+
+    <Fact>
+    Public Sub PictureIsExportedNamedByTheChosenField()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("create table if not exists W7Pic (RcId int, Photo varchar(20), StaffName varchar(50))")
+        dba.ExecSql("insert into W7Pic values (99702,'W7P1','张三')")
+        Dim ps As New cESParams
+        ps.SetValue(-1, "Data", New Byte() {1, 2, 3}, ESDataTypes.esLongVarBinary)
+        dba.ExecSql("insert into ES_Pic (PicNo,FileName,Data) values ('W7P1','a.png',?)", ps)
+        Dim t As New ESRtTable With {.Id = 1, .Name = "W7Pic"}
+        t.Fields.Add(New ESRtField With {.Id = 1, .Name = "Photo", .BaseType = CESEnum_BaseType.TinyLinkPic})
+        t.Fields.Add(New ESRtField With {.Id = 2, .Name = "StaffName"})
+        Dim rtts As New ESRtTables
+        rtts.Add(t)
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb7pics")
+        IO.Directory.CreateDirectory(dir)
+        Dim r As DialogResult = Drive(Of frmRun_ExportLinkPic)(
+            Sub(f)
+                f.Controls.Find("txtDir", True)(0).Text = dir
+                Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                g.Text(0, 3) = "StaffName" : g.Text(0, 6) = "2" ' as the field picker (popup) sets them
+                g.CurrentCell = g.Rows(0).Cells(1) ' the check box is not the cell in edit
+                g.Checked(0) = True
+                f.cmdOk.PerformClick()
+            End Sub, Function() New frmRun_ExportLinkPic().ShowAndReturn("1", rtts, "99702"))
+        Dim file As String = IO.Path.Combine(dir, "张三.png")
+        Dim ok As Boolean = IO.File.Exists(file) AndAlso IO.File.ReadAllBytes(file).SequenceEqual(New Byte() {1, 2, 3})
+        IO.Directory.Delete(dir, True)
+        dba.ExecSql("delete from ES_Pic where PicNo='W7P1'")
+        dba.ExecSql("drop table W7Pic")
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(DialogResult.OK, r)
+        Assert.True(ok)
     End Sub
 End Class
