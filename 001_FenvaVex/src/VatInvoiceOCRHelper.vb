@@ -60,6 +60,7 @@ Public Class VatInvoiceOCRHelper
         Try
             Using wc As New Net.WebClient
                 wc.Headers(Net.HttpRequestHeader.ContentType) = "application/json"
+                wc.Encoding = Text.Encoding.UTF8 ' the answer's part names are Chinese
                 Dim body As String = Newtonsoft.Json.JsonConvert.SerializeObject(New With {.SecretId = m_sId, .SecretKey = m_sKey, .IsPdf = isPdf, .PdfPageNumber = page,
                                                                                            .ImageBase64 = Convert.ToBase64String(IO.File.ReadAllBytes(file))})
                 Dim ans = Newtonsoft.Json.Linq.JObject.Parse(wc.UploadString(url, body))

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>C29 repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData); C25 the export of pictures and attachments (frmRun_ExportLinkPic).</summary>
+''' <summary>C29 repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData); C25 the export of pictures and attachments (frmRun_ExportLinkPic); the OCR standard's test (frmRun_PopOcr).</summary>
 Public Class DataToolsTests
     ''' <summary>Runs dlg while a timer does act once on the first visible form of type T, answers Yes to questions, closes other dialogs, after 20 s every form.</summary>
     Private Shared Function Drive(Of T As Form)(ByVal act As Action(Of T), ByVal dlg As Func(Of DialogResult)) As DialogResult
@@ -103,5 +103,41 @@ Public Class DataToolsTests
         ModUIPubDef.LogOut(0, True)
         Assert.Equal(DialogResult.OK, r)
         Assert.True(ok)
+    End Sub
+
+    ''' <summary>OCR: the test of a VAT invoice standard shows what the service read: the head's parts and the item lines.</summary>
+    <Fact>
+    Public Sub InvoiceReadByTheServiceFillsTheGrids()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("update ES_Home set TencentCloudId='wb7',TencentCloudKey='k' where Id=1")
+        Dim http As New Net.HttpListener, port As Integer = 18000 + CInt(Now.Ticks Mod 1000)
+        http.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        http.Start()
+        http.BeginGetContext(Sub(ar)
+                                 Dim c = http.EndGetContext(ar)
+                                 Dim b() As Byte = Text.Encoding.UTF8.GetBytes("{""Infos"":{""发票号码"":""No123""},""Items"":[{""LineNo"":""1"",""Name"":""纸""}]}")
+                                 c.Response.ContentLength64 = b.Length : c.Response.OutputStream.Write(b, 0, b.Length) : c.Response.Close()
+                             End Sub, Nothing)
+        Environment.SetEnvironmentVariable("ES_OCR_URL", "http://127.0.0.1:" & port & "/")
+        Dim img As String = IO.Path.GetTempFileName()
+        Dim ocr As New ESSDKBase10.ESStdOCR With {.Name = "增值税发票", .OCRType = CESEnum_OCRType.VatInvoiceOCR}
+        ocr.ResultParts.Add(New ESSDKBase10.ESOCRPart With {.PartName = "发票号码"})
+        For Each p As String In {"LineNo", "Name", "Spec", "Unit", "Quantity", "UnitPrice", "AmountWithoutTax", "TaxRate", "TaxAmount"}
+            ocr.ResultParts.Add(New ESSDKBase10.ESOCRPart With {.PartName = p, .PartType = ESEnum_OCRRes_PartType.Detail})
+        Next
+        Dim no As String = "", item As String = ""
+        Drive(Of frmRun_PopOcr)(Sub(f)
+                                    GetType(frmRun_PopOcr).GetField("m_sFileName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, img) ' as the file picker (btnFile) sets it
+                                    f.btnTest.PerformClick()
+                                    no = f.grdMain.Text(0, 2) : item = CStr(f.grdDetail.Rows(0).Cells(1).Value)
+                                    f.Close()
+                                End Sub, Function() New frmRun_PopOcr().ShowAndReturn(ocr))
+        Environment.SetEnvironmentVariable("ES_OCR_URL", Nothing)
+        http.Close()
+        dba.ExecSql("update ES_Home set TencentCloudId='',TencentCloudKey='' where Id=1")
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("No123", no)
+        Assert.Equal("纸", item)
     End Sub
 End Class
