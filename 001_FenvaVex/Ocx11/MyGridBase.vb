@@ -387,6 +387,7 @@ Public Class MyGridBase
             Return CStr(c.Value)
         End Get
         Set(value As String)
+            If RowCount = 0 Then Return ' as the getter: an empty grid has no current row to write
             SetCellValue(Cell(row, col), value)
         End Set
     End Property

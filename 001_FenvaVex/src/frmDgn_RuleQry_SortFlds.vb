@@ -269,7 +269,7 @@ Public Class frmDgn_RuleQry_SortFlds
                 oElem.SetAttribute("fld", sTbl & "." & sFld)
                 ' Ascending rows carry no desc attribute, as in <sorts><sort fld="Orders.Amount"
                 ' desc="1"/><sort fld="Orders.Id"/></sorts>.
-                If grd.Text(i, 3) = "1" Then oElem.SetAttribute("desc", "1")
+                If CStr(grd.Value(i, 3)) = "1" Then oElem.SetAttribute("desc", "1")
                 oSortsElem.AppendChild(oElem)
             Next
 

@@ -1,0 +1,158 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area R: the formula dialogs' pickers (sort, fill, table, template) and a query column's hyperlink.</summary>
+Public Class RulePickerTests
+    ''' <summary>Runs show(); every 300 ms act gets the topmost open form; after 20 s every form is closed (the test then fails).</summary>
+    Private Shared Function Drive(ByVal show As Func(Of DialogResult), ByVal act As Action(Of Form)) As DialogResult
+        Dim started = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                     Exit Sub
+                                 End If
+                                 Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                                 If top IsNot Nothing Then act(top)
+                             End Sub
+        tmr.Start()
+        Drive = show()
+        tmr.Dispose()
+    End Function
+
+    ''' <summary>A control or field of form f (or of its base forms) by name.</summary>
+    Private Shared Function M(ByVal f As Object, ByVal name As String) As Object
+        Const bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly
+        Dim t = f.GetType()
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, bf)
+            If p IsNot Nothing Then Return p.GetValue(f)
+            Dim fi = t.GetField(name, bf)
+            If fi IsNot Nothing Then Return fi.GetValue(f)
+            t = t.BaseType
+        Loop
+        Return Nothing
+    End Function
+
+    ''' <summary>Signs in as the administrator, with the access rules the designer tab reads first.</summary>
+    Private Shared Sub Login()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim acl As New ESGlobalSafeRepo
+        acl.Connect(g_newConnState)
+        g_oAclRule = acl.GetAclRule
+    End Sub
+
+    Private Shared Sub Press(ByVal f As Form, ByVal name As String)
+        f.BeginInvoke(New Action(Sub() CType(M(f, name), Button).PerformClick()))
+    End Sub
+
+    ''' <summary>A fetch rule's sort edited in frmDgn_RuleQry_SortFlds and its fill in frmDgn_RuleQuery_Fld_Simple, saved into its spec.</summary>
+    <Fact>
+    Public Sub FetchRuleSortAndFillArePicked()
+        Login()
+        Dim repo As New cRuleQryRepo
+        repo.Connect(g_newConnState)
+        For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_排序"}) : repo.Delete(r.RuleId) : Next
+        Dim state = 0, sortBack = "", saved As cRuleBase = Nothing, saveAs = False
+        Dim res = Drive(Function() New frmDgn_RuleQry().ShowAndReturn("", "1", "员工登记", False, Nothing, "", False, saveAs, saved),
+                        Sub(top)
+                            If TypeOf top Is frmDgn_RuleQry_SortFlds AndAlso state = 1 Then
+                                state = 2 : Press(top, "cmdOk")
+                            ElseIf TypeOf top Is frmDgn_RuleQuery_Fld_Simple AndAlso state = 3 Then
+                                state = 4
+                                CType(M(top, "grdDest"), Ocx11.MyGrid).Text(1, 2) = "Staff.StaffName"
+                                Press(top, "btnOk")
+                            ElseIf TypeOf top Is frmDgn_RuleQry Then
+                                If state = 0 Then
+                                    CType(M(top, "cboTarget"), ComboBox).SelectedItem = "Staff"
+                                    CType(M(top, "txtExtra"), TextBox).Text = "Salary desc"
+                                    state = 1 : Press(top, "cmdExtra")
+                                ElseIf state = 2 Then
+                                    sortBack = CType(M(top, "txtExtra"), TextBox).Text
+                                    state = 3 : Press(top, "cmdTarget2")
+                                ElseIf state = 4 Then
+                                    CType(M(top, "txtName"), TextBox).Text = "t_排序"
+                                    CType(M(top, "chkOp"), CheckedListBox).SetItemChecked(1, True)
+                                    state = 5 : Press(top, "cmdOk")
+                                End If
+                            End If
+                        End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(DialogResult.OK, res)
+        Dim back = repo.GetOne(saved.RuleId)
+        repo.Delete(saved.RuleId)
+        Assert.Equal("Staff.Salary desc", sortBack)
+        Assert.Contains("f=""StaffName""", back.RuleSpec)
+        Assert.Contains("s=""Staff.Salary desc""", back.RuleSpec)
+    End Sub
+
+    ''' <summary>An update rule's table picked in frmDgn_RuleUpd_Table (by a click on its row), a delete-record rule's template in frmDgn_Rule_SelTmp.</summary>
+    <Fact>
+    Public Sub TableAndTemplateArePicked()
+        Login()
+        Dim state = 0, table = "", tmp = "", saveAs = False
+        Drive(Function() New frmDgn_RuleUpd().ShowAndReturn("", "1", False, Nothing, saveAs, Nothing),
+              Sub(top)
+                  If TypeOf top Is frmDgn_RuleUpd_Table AndAlso state = 1 Then
+                      Dim g = CType(M(top, "grdTb"), Ocx11.MyGrid), ok = CType(M(top, "cmdOk"), Button)
+                      Dim wasOff = Not ok.Enabled
+                      top.GetType().GetMethod("grdTb_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(top, {g, New DataGridViewCellEventArgs(0, g.FindRow(1, "Staff", 0))})
+                      If wasOff AndAlso ok.Enabled Then state = 2 : Press(top, "cmdOk")   ' OK opens only with a table
+                  ElseIf TypeOf top Is frmDgn_RuleUpd Then
+                      If state = 0 Then state = 1 : Press(top, "cmdTarget")
+                      If state = 2 Then table = CStr(CType(M(top, "cboTarget"), ComboBox).SelectedItem) : top.Close()
+                  End If
+              End Sub)
+        state = 0
+        Drive(Function() New frmDgn_RuleCase().ShowAndReturn("", "2", "供应商登记", False, KeepDB.Enum_RuleType.RTypeDgn_Label, Nothing, saveAs, Nothing),
+              Sub(top)
+                  If TypeOf top Is frmDgn_Rule_SelTmp AndAlso state = 1 Then
+                      Dim g = CType(M(top, "grd"), Ocx11.MyGrid)
+                      top.GetType().GetMethod("grd_RowEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(top, {g, New DataGridViewCellEventArgs(0, g.FindRow(2, "1", 0))})
+                      state = 2 : Press(top, "cmdOk")
+                  ElseIf TypeOf top Is frmDgn_RuleCase Then
+                      If state = 0 Then state = 1 : Press(top, "cmdTarget")
+                      If state = 2 Then tmp = CStr(CType(M(top, "cboTarget"), ComboBox).SelectedItem) : top.Close()
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Staff", table)
+        Assert.Equal("员工登记", tmp)
+    End Sub
+
+    ''' <summary>A query column's hyperlink (frmDgn_QryFldHpl): refused without a template, then linked to 员工登记 by its field.</summary>
+    <Fact>
+    Public Sub QueryColumnIsLinkedToATemplate()
+        Login()
+        Dim f As New cESQryFld With {.FldId = "7", .FldName = "StaffNo"}
+        Dim flds As New cESQryFlds From {f}
+        Dim rtf = New ESRtFieldRepo()
+        rtf.Connect(g_newConnState)
+        Dim toId = rtf.GetAllFldsInTmp("1").Item("StaffNo").Id
+        Dim state = 0, refused = False
+        Dim res = Drive(Function() New frmDgn_QryFldHpl().ShowAndReturn(f, flds, "Staff"),
+                        Sub(top)
+                            If TypeOf top Is frmDgn_TmpSelect AndAlso state = 21 Then
+                                Dim lv = CType(M(top, "lvTmp"), ListView)
+                                lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "员工登记").Selected = True
+                                state = 3 : Press(top, "btnOK")
+                            ElseIf TypeOf top Is frmDgn_QryFldHpl Then
+                                If state = 0 Then state = 1 : Press(top, "btnOk")           ' no template: refused
+                                If state = 2 Then state = 21 : Press(top, "btnSelectTmp")
+                                If state = 3 Then
+                                    Dim g = CType(M(top, "grdPara"), Ocx11.MyGrid)
+                                    g.Text(0, 3) = "Staff.StaffNo" : g.Text(0, 5) = CStr(toId)
+                                    state = 4 : Press(top, "btnOk")
+                                End If
+                            ElseIf state = 1 Then
+                                refused = True : state = 2 : top.Close()
+                            End If
+                        End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(refused)
+        Assert.Equal(DialogResult.OK, res)
+        Assert.Equal(CInt(Enum_LinkType.LT_fixTemplate), f.LinkType)
+        Assert.Equal("1", f.FldLinks(0).LinkRtId)
+        Assert.Equal(toId & "=7", f.FldLinks(0).LinkPara)
+    End Sub
+End Class
