@@ -62,6 +62,9 @@ Friend Class frmDgn_SelectWebApi
             Call InitGrd()
             Call InitTree()
             SearchStd.Grid = grd
+            grd.ContextMenuStrip = New ContextMenuStrip
+            grd.ContextMenuStrip.Items.Add(ResourceControl.LoadResString("R36327", "新建"), Nothing, Sub() EditWebApi(True))
+            grd.ContextMenuStrip.Items.Add(ResourceControl.LoadResString("R36328", "修改"), Nothing, Sub() EditWebApi(False))
         Catch ex As Exception
             ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
@@ -125,6 +128,19 @@ Friend Class frmDgn_SelectWebApi
 
     End Sub
 
+
+    ''' <summary>The grid's menu: a new WebApi in the class selected in the tree, or the selected one, in its definition
+    ''' (CMControl.EditWebApi); the list is read again after a save.</summary>
+    Private Sub EditWebApi(ByVal isNew As Boolean)
+        Try
+            Dim name As String = If(isNew OrElse grd.CurrentRowIndex < 0, "", CStr(m_oDataView(grd.CurrentRowIndex).Row(1)))
+            Dim id As Integer, cls As String = ""
+            If tv.SelectedNode IsNot Nothing Then TvNodeKey.SplitNodeKey(tv.SelectedNode.Name, id, cls)
+            If CMControl.EditWebApi(name, CInt(Val(cls))) Then InitGrd()
+        Catch ex As Exception
+            ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
+        End Try
+    End Sub
 
     Private Sub grd_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grd.CellDoubleClick
         Try

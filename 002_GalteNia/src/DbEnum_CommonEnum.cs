@@ -78,6 +78,7 @@ public enum CESEnum_CompOp
     comp_Eq = opEqual,
     comp_GtEq = opLE,
     comp_IsNotNull = opNotNull,
+    Eq = opEqual,
     comp_IsNull = opNull,
     comp_Like_Left = 13,
     comp_Like_Right = 14
@@ -296,7 +297,9 @@ public enum CESEnum_BaseType
     // the reminders' date fields
     EBT_DateDetail = esBaseTypeDate,
     // the export of the records' pictures and attachments (frmRun_ExportLinkPic)
-    TinyLinkPic = esBaseTypePic, TinyLinkAttach = esBaseTypeLink
+    TinyLinkPic = esBaseTypePic, TinyLinkAttach = esBaseTypeLink,
+    // the WebApi definitions' names (frmAdm_WebApiNew); a binary value as a fingerprint's
+    String = esBaseTypeString, eInteger = esBaseTypeNum, ePicture = esBaseTypePic, eText = esBaseTypeNText, Blob = esBaseTypeFpTmp
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -710,7 +713,8 @@ public enum CESEnum_JoinType
         ESB_Loc_NA = other,
         address=1,//地址
         location=2,//定位字符
-        esLoctypeNone = other
+        esLoctypeNone = other,
+        eNone = other
     }
 
 // 工作单图片的用途

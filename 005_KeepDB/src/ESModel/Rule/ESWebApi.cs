@@ -1,7 +1,9 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Text.RegularExpressions;
 using CLDBCommon;
+using Newtonsoft.Json.Linq;
 
 /// <summary>When a WebApi writer formula runs (its Op codes, as frmDgn_RuleWebApiWriter stores them).</summary>
 public enum ERuleOp { EROP_CREATE = 0, EROP_SAVE = 1, EROP_DEL = 2, EROP_DEL_UPD = 3, EROP_MANUAL = 4, EROP_EXPORT = 6, EROP_PRINT = 7, EROP_STOP = 9 }
@@ -16,7 +18,8 @@ public class ESWebApiFld
     public string FldName = "";
     public string FldPath = "";
     public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
-    public ESDataTypes DataType = ESDataTypes.DB_STRING;
+    /// <summary>Its data type's name (ES_DataDomain); "" for the first text type.</summary>
+    public string DataType = "";
     public string InnerType = "";
     public int L;
     public string DefaultVal = "";
@@ -24,6 +27,13 @@ public class ESWebApiFld
     public bool IgnoreQuotation;
     public bool IsShow = true;
     public string SuccCode = "";
+    public ESWebApiFld() { }
+    public ESWebApiFld(string fldPath) { FldPath = fldPath; FldName = fldPath; }
+}
+
+public class ESWebApiFlds : List<ESWebApiFld>
+{
+    public ESWebApiFld GetFldByPath(string fldPath) { return Find(f => f.FldPath == fldPath); }
 }
 
 /// <summary>A table of a WebApi (ES_WebApiTab): the request's parameters (urlParam, headers, pathParam, body) or a table of its response.</summary>
@@ -35,10 +45,30 @@ public class ESWebApiTab
     public CESEnum_WebApiTabType TabType;
     public bool IsRequest;
     public int DtId;
-    public List<ESWebApiFld> Flds = new List<ESWebApiFld>();
+    public ESWebApiFlds Flds = new ESWebApiFlds();
+    public ESWebApiTab() { }
+    public ESWebApiTab(string tabPath, CESEnum_WebApiTabType tabType)
+    {
+        TabPath = tabPath;
+        TabName = tabPath == "" ? "root" : tabPath.Substring(tabPath.LastIndexOf('.') + 1);
+        TabType = tabType;
+        IsRequest = tabType == CESEnum_WebApiTabType.Request;
+    }
 }
 
-public class ESWebApiTabs : List<ESWebApiTab> { }
+public class ESWebApiTabs : List<ESWebApiTab>
+{
+    public ESWebApiTab GetTabByPath(string tabPath) { return Find(t => t.TabPath == tabPath); }
+    public ESWebApiTab GetTabByFldPath(string fldPath) { return Find(t => t.Flds.GetFldByPath(fldPath) != null); }
+
+    /// <summary>The table a field of path fldPath belongs to: the one of the longest TabPath it lies under (made when none).</summary>
+    internal ESWebApiTab TabFor(string fldPath, CESEnum_WebApiTabType tabType)
+    {
+        ESWebApiTab t = this.Where(x => x.TabPath == "" || fldPath == x.TabPath || fldPath.StartsWith(x.TabPath + ".")).OrderByDescending(x => x.TabPath.Length).FirstOrDefault();
+        if (t == null) Add(t = new ESWebApiTab("", tabType));
+        return t;
+    }
+}
 
 /// <summary>A WebApi the formulas call (ES_WebApi): its address, method and its request and response tables.</summary>
 public class ESWebApi
@@ -50,8 +80,6 @@ public class ESWebApi
     public string Method = "GET";
     public bool IsDataSource;
     public bool OtherCanDesign;
-    public bool JsonValueTraverse;
-    public bool RefreshJson;
     public string RequestData = "";
     public string ResponseData = "";
     /// <summary>The request's headers, query parameters and path parameters (its tables headers, urlParam, pathParam); Nothing when it has none.</summary>
@@ -59,6 +87,87 @@ public class ESWebApi
     public ESWebApiTabs RequestTabs = new ESWebApiTabs();
     public ESWebApiTabs ResponseTabs = new ESWebApiTabs();
     public string ErrInfo = "";
+
+    /// <summary>
+    /// Reads the request's (isRequest) or the response's JSON example into its tables: the values of an object are fields
+    /// of the table of its nearest array (the root's table ""), an array is a table of its own; a field's FldPath is its
+    /// path in the document without array indexes ("data.items.name"). False with ErrInfo when it is no JSON.
+    /// </summary>
+    public bool JsonValueTraverse(string json, bool isRequest)
+    {
+        JToken root;
+        try { root = JToken.Parse(json ?? ""); }
+        catch (Exception ex) { ErrInfo = ex.Message; return false; }
+        ESWebApiTabs tabs = isRequest ? RequestTabs : ResponseTabs;
+        tabs.Clear();
+        Walk(root, "", tabs, isRequest ? CESEnum_WebApiTabType.Request : CESEnum_WebApiTabType.Response);
+        if (isRequest) RequestData = json; else ResponseData = json;
+        return true;
+    }
+
+    private static void Walk(JToken t, string tabPath, ESWebApiTabs tabs, CESEnum_WebApiTabType tabType)
+    {
+        string path = Regex.Replace(t.Path, @"\[\d+\]|\['|'\]", "").TrimStart('.');
+        if (t is JArray)
+        {
+            if (tabs.GetTabByPath(path) == null) tabs.Add(new ESWebApiTab(path, tabType));
+            foreach (JToken c in t.Children()) Walk(c, path, tabs, tabType);
+        }
+        else if (t is JObject)
+            foreach (JProperty p in ((JObject)t).Properties()) Walk(p.Value, tabPath, tabs, tabType);
+        else
+        {
+            ESWebApiTab tab = tabs.GetTabByPath(tabPath);
+            if (tab == null) tabs.Add(tab = new ESWebApiTab(tabPath, tabType));
+            if (tab.Flds.GetFldByPath(path) != null) return;
+            JTokenType k = t.Type;
+            tab.Flds.Add(new ESWebApiFld(path) { BaseType = k == JTokenType.Integer || k == JTokenType.Float ? CESEnum_BaseType.esBaseTypeNum : k == JTokenType.Date ? CESEnum_BaseType.esBaseTypeDate : CESEnum_BaseType.esBaseTypeString });
+        }
+    }
+
+    /// <summary>
+    /// After fields were added or removed by hand: the request's (isRequest) or response's tables keep the fields of
+    /// fldPaths (a new one goes to the table it lies under) and its JSON example is written again from them.
+    /// </summary>
+    public bool RefreshJson(List<string> fldPaths, bool isRequest)
+    {
+        ESWebApiTabs tabs = isRequest ? RequestTabs : ResponseTabs;
+        CESEnum_WebApiTabType tabType = isRequest ? CESEnum_WebApiTabType.Request : CESEnum_WebApiTabType.Response;
+        foreach (ESWebApiTab t in tabs) t.Flds.RemoveAll(f => !fldPaths.Contains(f.FldPath));
+        foreach (string p in fldPaths.Where(p => p != "" && tabs.GetTabByFldPath(p) == null)) tabs.TabFor(p, tabType).Flds.Add(new ESWebApiFld(p));
+        JObject root = new JObject();
+        foreach (ESWebApiTab t in tabs)
+            foreach (ESWebApiFld f in t.Flds)
+            {
+                JObject o = root;
+                string rest = f.FldPath;
+                if (t.TabPath != "" && rest.StartsWith(t.TabPath + "."))
+                {
+                    o = Node(root, t.TabPath, true);
+                    rest = rest.Substring(t.TabPath.Length + 1);
+                }
+                int i = rest.LastIndexOf('.');
+                if (i > 0) { o = Node(o, rest.Substring(0, i), false); rest = rest.Substring(i + 1); }
+                o[rest] = f.BaseType == CESEnum_BaseType.esBaseTypeNum ? (JToken)0 : "";
+            }
+        string json = root.ToString();
+        if (isRequest) RequestData = json; else ResponseData = json;
+        return true;
+    }
+
+    /// <summary>The object at the dotted path under o (made when missing); inArray: the one object of the array at that path.</summary>
+    private static JObject Node(JObject o, string path, bool inArray)
+    {
+        string[] names = path.Split('.');
+        for (int i = 0; i < names.Length; i++)
+        {
+            bool arr = inArray && i == names.Length - 1;
+            if (o[names[i]] == null) o[names[i]] = arr ? (JToken)new JArray(new JObject()) : new JObject();
+            JToken c = o[names[i]];
+            o = (JObject)(c is JArray ? ((JArray)c)[0] : c);
+        }
+        return o;
+    }
 }
 
 /// <summary>A class of WebApis (ES_WebApiClass) under SuperId (0: the top).</summary>
@@ -103,7 +212,7 @@ public class ESWebApiClassRepo : ESListRepoBase
 
 public class ESWebApiRepo : ESListRepoBase
 {
-    private const string cstCols = "ApiId as Id,Name,ClassId,ApiUrl,Method,IsDataSource,OtherCanDesign,JsonValueTraverse,RefreshJson,RequestData,ResponseData";
+    private const string cstCols = "ApiId as Id,Name,ClassId,ApiUrl,Method,IsDataSource,OtherCanDesign,RequestData,ResponseData";
 
     public string ErrInfo { get { return ErrDescription; } }
 
@@ -137,7 +246,7 @@ public class ESWebApiRepo : ESListRepoBase
         if (tabs == null) return null;
         foreach (ESWebApiTab t in tabs)
         {
-            t.Flds = _List<List<ESWebApiFld>, ESWebApiFld>("select ApiFId,ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode from ES_WebApiFld where ApiTId=? order by ApiFId", ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, t.ApiTId));
+            t.Flds = _List<ESWebApiFlds, ESWebApiFld>("select ApiFId,ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode from ES_WebApiFld where ApiTId=? order by ApiFId", ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, t.ApiTId));
             if (t.Flds == null) return null;
             if (!t.IsRequest) a.ResponseTabs.Add(t);
             else if (t.TabName == "headers") a.RequestHeaders = t;
@@ -148,6 +257,25 @@ public class ESWebApiRepo : ESListRepoBase
         return a;
     }
 
+    /// <summary>The WebApi of that name, as GetOne(id).</summary>
+    public ESWebApi GetOne(string name, bool withTabs = true)
+    {
+        object id = _Scalar("select ApiId from ES_WebApi where Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name));
+        if (id == null) { SetErr("WebApi不存在: " + name, -1, CESEnum_ErrType.Customed); return null; }
+        return GetOne(Convert.ToInt32(id), withTabs);
+    }
+
+    /// <summary>As CheckUnique(a); msg says why not.</summary>
+    public bool CheckUnique(ESWebApi a, ref string msg)
+    {
+        bool ok = CheckUnique(a);
+        if (!ok) msg = "WebApi名称已存在: " + a.Name;
+        return ok;
+    }
+
+    /// <summary>As Add(a); the definition dialog passes whether it runs in a transaction of its own (it never does).</summary>
+    public bool Add(ESWebApi a, bool inTrans) { return Add(a); }
+
     /// <summary>True when no other WebApi has its name.</summary>
     public bool CheckUnique(ESWebApi a)
     {
@@ -157,12 +285,12 @@ public class ESWebApiRepo : ESListRepoBase
     private cESParams Row(ESWebApi a)
     {
         return ESUserRepo.Pars("Name", ESDataTypes.ESDtString, a.Name, "ClassId", ESDataTypes.ESDtInt4, a.ClassId, "ApiUrl", ESDataTypes.ESDtString, a.ApiUrl, "Method", ESDataTypes.ESDtString, a.Method,
-            "IsDataSource", ESDataTypes.ESDtInt4, a.IsDataSource ? 1 : 0, "OtherCanDesign", ESDataTypes.ESDtInt4, a.OtherCanDesign ? 1 : 0, "JsonValueTraverse", ESDataTypes.ESDtInt4, a.JsonValueTraverse ? 1 : 0,
-            "RefreshJson", ESDataTypes.ESDtInt4, a.RefreshJson ? 1 : 0, "RequestData", ESDataTypes.ESDtString, a.RequestData ?? "", "ResponseData", ESDataTypes.ESDtString, a.ResponseData ?? "",
+            "IsDataSource", ESDataTypes.ESDtInt4, a.IsDataSource ? 1 : 0, "OtherCanDesign", ESDataTypes.ESDtInt4, a.OtherCanDesign ? 1 : 0,
+            "RequestData", ESDataTypes.ESDtString, a.RequestData ?? "", "ResponseData", ESDataTypes.ESDtString, a.ResponseData ?? "",
             "ApiId", ESDataTypes.ESDtInt4, a.Id);
     }
 
-    private const string cstSet = "Name=?,ClassId=?,ApiUrl=?,Method=?,IsDataSource=?,OtherCanDesign=?,JsonValueTraverse=?,RefreshJson=?,RequestData=?,ResponseData=?";
+    private const string cstSet = "Name=?,ClassId=?,ApiUrl=?,Method=?,IsDataSource=?,OtherCanDesign=?,RequestData=?,ResponseData=?";
 
     /// <summary>Adds the WebApi (a new id) with its tables; false when its name is taken.</summary>
     public bool Add(ESWebApi a)
@@ -195,7 +323,7 @@ public class ESWebApiRepo : ESListRepoBase
                 f.ApiTId = t.ApiTId;
                 if (!_Exec("insert into ES_WebApiFld (ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode) values (?,?,?,?,?,?,?,?,?,?,?,?)",
                     ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, f.ApiTId, "FldName", ESDataTypes.ESDtString, f.FldName, "FldPath", ESDataTypes.ESDtString, f.FldPath,
-                        "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType, "DataType", ESDataTypes.ESDtInt4, (int)f.DataType, "InnerType", ESDataTypes.ESDtString, f.InnerType,
+                        "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType, "DataType", ESDataTypes.ESDtString, f.DataType ?? "", "InnerType", ESDataTypes.ESDtString, f.InnerType,
                         "L", ESDataTypes.ESDtInt4, f.L, "DefaultVal", ESDataTypes.ESDtString, f.DefaultVal, "ExpV", ESDataTypes.ESDtString, f.ExpV,
                         "IgnoreQuotation", ESDataTypes.ESDtInt4, f.IgnoreQuotation ? 1 : 0, "IsShow", ESDataTypes.ESDtInt4, f.IsShow ? 1 : 0, "SuccCode", ESDataTypes.ESDtString, f.SuccCode))) return false;
             }
