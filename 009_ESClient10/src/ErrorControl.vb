@@ -141,6 +141,10 @@ Public Class ErrorControl
     Public Shared Sub EchoError(ByVal obj As Object, Optional ByVal hWnd As Int32 = 0)
         EchoError(obj.errNumber, obj.errDescription, hWnd:=hWnd)
     End Sub
+    ''' <summary>A repository's error text (its ErrInfo), without number.</summary>
+    Public Shared Sub EchoError(ByVal errInfo As String, Optional ByVal hWnd As Int32 = 0)
+        EchoError(-1, errInfo, hWnd:=hWnd)
+    End Sub
     Public Shared Sub EchoError(ByVal e As Exception, Optional ByVal errNum As Integer = -1, Optional ByVal source As String = "", Optional ByVal hWnd As Int32 = 0)
         EchoError(errNum, e.Message, source, , hWnd)
     End Sub
