@@ -155,4 +155,38 @@ Public Class RulePickerTests
         Assert.Equal("1", f.FldLinks(0).LinkRtId)
         Assert.Equal(toId & "=7", f.FldLinks(0).LinkPara)
     End Sub
+    ''' <summary>B11: a WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved.</summary>
+    <Fact>
+    Public Sub WebApiIsDefined()
+        Login()
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim del As String = "delete from ES_WebApi where Name='t_DeptApi'"
+        dba.ExecSql(del)
+        Dim state = 0, refused = False, name = ""
+        Drive(Function() If(CMControl.EditWebApi(name, 1), DialogResult.OK, DialogResult.Cancel),
+              Sub(top)
+                  If TypeOf top Is frmAdm_WebApiNew Then
+                      Dim ok = CType(CType(M(top, "wizardBar"), Control).Controls.Find("btnOk", True)(0), Button)
+                      If state = 0 Then
+                          CType(M(top, "txtApiUrl"), Control).Text = "http://127.0.0.1:8091/dept"
+                          CType(M(top, "cboMethod"), ComboBox).SelectedItem = "GET"
+                          state = 1 : top.BeginInvoke(New Action(AddressOf ok.PerformClick))      ' no name: refused
+                      ElseIf state = 2 Then
+                          CType(M(top, "txtName"), Control).Text = "t_DeptApi"
+                          state = 3 : top.BeginInvoke(New Action(AddressOf ok.PerformClick))
+                      End If
+                  ElseIf state = 1 Then
+                      refused = True : state = 2 : top.Close()
+                  End If
+              End Sub)
+        Dim r As New ESWebApiRepo
+        r.Connect(g_newConnState)
+        Dim back = r.GetOne("t_DeptApi")
+        dba.ExecSql(del)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(refused)
+        Assert.Equal("t_DeptApi", name)
+        Assert.Equal("http://127.0.0.1:8091/dept", back.ApiUrl)
+        Assert.Equal(1, back.ClassId)
+    End Sub
 End Class

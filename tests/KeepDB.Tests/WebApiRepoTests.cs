@@ -1,0 +1,46 @@
+using System.Collections.Generic;
+using CLDBCommon;
+using Xunit;
+
+// The WebApi definitions (ESWebApi, ESWebApiRepo over 65-ru2.sql/67-ru3.sql): a JSON example read into tables, written again, saved.
+[Collection("db")]
+public class WebApiRepoTests
+{
+    [Fact]
+    public void JsonExampleBecomesTablesAndIsSavedByName()
+    {
+        ESWebApi a = new ESWebApi { Name = "t_部门", ClassId = 1, ApiUrl = "http://127.0.0.1:8091/dept", Method = "POST" };
+        Assert.False(a.JsonValueTraverse("{bad", true));
+        Assert.True(a.JsonValueTraverse("{\"code\":0,\"data\":{\"dept\":\"IT\",\"staff\":[{\"no\":\"S1\",\"age\":30}]}}", false));
+        Assert.Equal(new[] { "code", "data.dept" }, a.ResponseTabs.GetTabByPath("").Flds.ConvertAll(f => f.FldPath).ToArray());
+        ESWebApiTab staff = a.ResponseTabs.GetTabByFldPath("data.staff.age");
+        Assert.Equal("data.staff", staff.TabPath);
+        Assert.Equal(CESEnum_BaseType.esBaseTypeNum, staff.Flds.GetFldByPath("data.staff.age").BaseType);
+
+        // a field added by hand goes to the table it lies under; one left out is dropped; the example is written again
+        Assert.True(a.RefreshJson(new List<string> { "code", "data.dept", "data.staff.no", "data.staff.name" }, false));
+        Assert.Same(staff, a.ResponseTabs.GetTabByFldPath("data.staff.name"));
+        Assert.Null(a.ResponseTabs.GetTabByFldPath("data.staff.age"));
+        Assert.Contains("\"staff\": [", a.ResponseData);
+        a.ResponseTabs[0].Flds[0].DataType = "整数";
+
+        ESWebApiRepo r = new ESWebApiRepo();
+        r.Connect(Db.State());
+        IDBAccessor dba = Db.Dba();
+        const string api = "(select ApiId from ES_WebApi where Name='t_部门')";
+        System.Action del = () =>
+        {
+            Db.Exec(dba, "delete from ES_WebApiFld where ApiTId in (select ApiTId from ES_WebApiTab where ApiId in " + api + ")");
+            Db.Exec(dba, "delete from ES_WebApiTab where ApiId in " + api);
+            Db.Exec(dba, "delete from ES_WebApi where Name='t_部门'");
+        };
+        del();
+        string msg = "";
+        Assert.True(r.Add(a, false), r.ErrInfo);
+        Assert.False(r.CheckUnique(new ESWebApi { Name = "t_部门" }, ref msg));
+        ESWebApi back = r.GetOne("t_部门");
+        del();
+        Assert.Equal("整数", back.ResponseTabs.GetTabByPath("").Flds.GetFldByPath("code").DataType);
+        Assert.Equal(new[] { "data.staff.no", "data.staff.name" }, back.ResponseTabs.GetTabByPath("data.staff").Flds.ConvertAll(f => f.FldPath).ToArray());
+    }
+}
