@@ -254,7 +254,7 @@ Public Class frmAdm_WebApi
         ' Request structure names go into sNames, and response names are later checked against the
         ' same list. So a structure name must be unique across both request and response.
         sNames = ""
-        For Each tab In m_oESWebApi.RequestTabs
+        For Each tab As ESWebApiTab In m_oESWebApi.RequestTabs
             If String.IsNullOrEmpty(tab.TabName) Then
                 EchoError(-1, ResourceControl.LoadResString("85625", "请输入数据结构名称"), "", True, 0)
                 Return False
@@ -297,7 +297,7 @@ Public Class frmAdm_WebApi
         Next
 
         sError = ""
-        For Each tab In m_oESWebApi.ResponseTabs
+        For Each tab As ESWebApiTab In m_oESWebApi.ResponseTabs
             If String.IsNullOrEmpty(tab.TabName) Then
                 EchoError(-1, ResourceControl.LoadResString("85625", "请输入数据结构名称"), "", True, 0)
                 Return False

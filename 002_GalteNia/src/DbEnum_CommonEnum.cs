@@ -299,7 +299,9 @@ public enum CESEnum_BaseType
     // the export of the records' pictures and attachments (frmRun_ExportLinkPic)
     TinyLinkPic = esBaseTypePic, TinyLinkAttach = esBaseTypeLink,
     // the WebApi definitions' names (frmAdm_WebApiNew); a binary value as a fingerprint's
-    String = esBaseTypeString, eInteger = esBaseTypeNum, ePicture = esBaseTypePic, eText = esBaseTypeNText, Blob = esBaseTypeFpTmp
+    String = esBaseTypeString, eInteger = esBaseTypeNum, ePicture = esBaseTypePic, eText = esBaseTypeNText, Blob = esBaseTypeFpTmp,
+    // and the first WebApi dialog's (frmAdm_WebApi): texts, times, numbers
+    Const_TypeString = esBaseTypeString, Const_TypeTimestamp = esBaseTypeDate, const_TypeNumber = esBaseTypeNum
 }
 //. AT文法类中使用的数据库字段类型（数据库字段类型)
 
@@ -714,7 +716,8 @@ public enum CESEnum_JoinType
         address=1,//地址
         location=2,//定位字符
         esLoctypeNone = other,
-        eNone = other
+        eNone = other,
+        Const_StringEnum = other
     }
 
 // 工作单图片的用途

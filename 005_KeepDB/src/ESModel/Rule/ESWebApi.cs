@@ -54,12 +54,15 @@ public class ESWebApiTab
         TabType = tabType;
         IsRequest = tabType == CESEnum_WebApiTabType.Request;
     }
+    public string TabTypeName { get { return TabType == CESEnum_WebApiTabType.Request ? "请求" : "返回"; } }
 }
 
 public class ESWebApiTabs : List<ESWebApiTab>
 {
     public ESWebApiTab GetTabByPath(string tabPath) { return Find(t => t.TabPath == tabPath); }
     public ESWebApiTab GetTabByFldPath(string fldPath) { return Find(t => t.Flds.GetFldByPath(fldPath) != null); }
+    /// <summary>The table a WebApi serves as a data source: its first table of rows (an array), else its first; Nothing when it has none.</summary>
+    public ESWebApiTab SimpleTab { get { return Find(t => t.TabPath != "") ?? this.FirstOrDefault(); } }
 
     /// <summary>The table a field of path fldPath belongs to: the one of the longest TabPath it lies under (made when none).</summary>
     internal ESWebApiTab TabFor(string fldPath, CESEnum_WebApiTabType tabType)
