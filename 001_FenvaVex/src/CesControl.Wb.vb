@@ -35,48 +35,15 @@ Partial Public Class CesControl
 End Class
 
 Partial Public Class CMControl
-    ''' <summary>
-    ''' Asks for a data filter on the fields of the tables (or query) obj: field, operator and value;
-    ''' filter gets it as &lt;filter op="and"&gt;&lt;cond rtTName rtfName op1 v1/&gt;&lt;/filter&gt;. False on cancel.
-    ''' </summary>
+    ''' <summary>Asks for a data filter on the fields of the tables (or query) obj (frmDat_DataFilter); False on cancel.</summary>
     Public Shared Function DataFilter(ByVal rtId As String, ByRef filter As String, ByVal type As CESEnum_DataTvType, ByVal obj As Object) As Boolean
-        Dim f As New Form With {.Text = LoadResString("R27800", "筛选"), .Width = 420, .Height = 150, .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent}
-        Dim cboFld As New ComboBox With {.Name = "cboFld", .DropDownStyle = ComboBoxStyle.DropDownList, .Left = 10, .Top = 15, .Width = 140}
-        Dim cboOp As New ComboBox With {.Name = "cboOp", .DropDownStyle = ComboBoxStyle.DropDownList, .Left = 155, .Top = 15, .Width = 70}
-        Dim txtV As New TextBox With {.Name = "txtV", .Left = 230, .Top = 15, .Width = 160}
-        Dim btnOk As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Left = 230, .Top = 60}
-        Dim btnCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Left = 315, .Top = 60}
-        cboOp.Items.AddRange(New Object() {"=", "<>", ">", ">=", "<", "<=", "like"})
-        cboOp.SelectedIndex = 0
-        If TypeOf obj Is ESRtTables Then
-            Dim tabs As ESRtTables = obj
-            For Each fd As ESRtField In tabs(0).Fields
-                cboFld.Items.Add(fd.Name)
-            Next
-        ElseIf TypeOf obj Is cESQry Then
-            For Each fd As cESQryFld In CType(obj, cESQry).Flds
-                cboFld.Items.Add(fd.FldName)
-            Next
-        End If
-        If cboFld.Items.Count > 0 Then cboFld.SelectedIndex = 0
-        f.Controls.AddRange(New Control() {cboFld, cboOp, txtV, btnOk, btnCancel})
-        f.AcceptButton = btnOk : f.CancelButton = btnCancel
-        If f.ShowDialog() <> DialogResult.OK Then Return False
-        If cboFld.SelectedIndex < 0 OrElse txtV.Text.Trim = "" Then
-            filter = ""
-            Return True
-        End If
-        Dim doc As New Xml.XmlDocument
-        Dim root As Xml.XmlElement = doc.CreateElement("filter")
-        root.SetAttribute("op", "and")
-        Dim cond As Xml.XmlElement = doc.CreateElement("cond")
-        cond.SetAttribute("rtfName", cboFld.Text)
-        cond.SetAttribute("op1", cboOp.Text)
-        cond.SetAttribute("v1", txtV.Text.Trim)
-        root.AppendChild(cond)
-        filter = root.OuterXml
-        Return True
+        Return PubSelectFunc.DataFilter(rtId, filter, type, obj)
     End Function
+
+    ''' <summary>The documents related to record rcId (frmDm_DocRelaRepCase); caller gets the CAD caller of a drawing opened there.</summary>
+    Public Shared Sub CaseRelaDocs(ByVal rcId As String, ByVal name As String, ByRef caller As Object)
+        Call New frmDm_DocRelaRepCase().ShowAndReturn(rcId, name, caller)
+    End Sub
 
     ''' <summary>Announces record rcId (or edits notice id) with a title; true when one is kept.</summary>
     Public Shared Function EditNotice(ByVal id As String) As Boolean

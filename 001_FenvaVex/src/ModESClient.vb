@@ -116,9 +116,7 @@ Public Class FenvaVexOperator
     End Sub
 
     Public Sub CaseRelaDocs(ByVal rcId As String, ByVal name As String, ByRef caller As Object) Implements IFenvaVexOperator.CaseRelaDocs
-#If DMS_FORMS Then ' the case's documents (DmControl) are out of the build until the documents come in; drop this #If then.
         CMControl.CaseRelaDocs(rcId, name, caller)
-#End If
     End Sub
 
     Public Sub WorkBench(ByVal tmpName As String, ByVal nodeType As Integer) Implements IFenvaVexOperator.WorkBench

@@ -84,7 +84,6 @@ Module PubSelectFunc
         frm = Nothing
     End Function
 
-#If PUBSEL_FORMS Then ' frmDat_DataFilter is out of the build until it comes in; drop this #If then.
     Public Function DataFilter(ByVal rtId As String, ByRef filter As String, _
     ByVal tp As CESEnum_DataTvType, ByVal tabs As Object) As Boolean
         Dim frm As New frmDat_DataFilter
@@ -93,7 +92,6 @@ Module PubSelectFunc
         DataFilter = (frm.ShowAndReturn(rtId, tp, tabs, filter) = Windows.Forms.DialogResult.OK)
         frm = Nothing
     End Function
-#End If
     '字段转名称
     Public Function GetColName(ByVal col As String) As String
         Dim rtval As String

@@ -488,6 +488,11 @@ Partial Public Class uo_Data
         If IsRcIdExisted(m_oState.RcId) Then Call New frmRun_RcEditLog().ShowAndReturn(m_oState.RcId)
     End Sub
 
+    ''' <summary>相关文档: the documents related to the record at hand (CMControl.CaseRelaDocs).</summary>
+    Private Sub mPopDoc_Click(sender As Object, e As EventArgs) Handles mPopDoc.Click
+        If IsRcIdExisted(m_oState.RcId) Then CMControl.CaseRelaDocs(m_oState.RcId, tv.CurrentNode.Text, Nothing)
+    End Sub
+
     ''' <summary>打印数据清单: the list as it shows (its visible columns, a row a record) goes into a workbook the add-in prints.</summary>
     Private Sub tPopPrint_Click(sender As Object, e As EventArgs) Handles tPopPrint.Click
         If m_oState.BEmpty Then Exit Sub

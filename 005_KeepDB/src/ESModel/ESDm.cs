@@ -246,6 +246,12 @@ namespace ESDm
             return Read("DocId in (" + string.Join(",", marks) + ") order by DocId", ps);
         }
 
+        /// <summary>The documents related to record rcId (ES_DmDocRela), in id order.</summary>
+        public bool GetDocsOfCase(string rcId)
+        {
+            return Read("DocId in (select DocId from ES_DmDocRela where RcId=?) order by DocId", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId));
+        }
+
         /// <summary>The documents of a folder, ordered by orderBy (a column of ES_DmDoc, with asc/desc).</summary>
         public bool GetDocsOfFolder(int folderId, string orderBy)
         {
@@ -439,6 +445,21 @@ public class ESDmDocRepo : ESRepoBase
             return false;
         doc.CaxDocType = caxDocType;
         return true;
+    }
+
+    /// <summary>Relates the documents of the comma-separated ids to record rcId (related already: kept once).</summary>
+    public bool RelaCase(string rcId, string docIds)
+    {
+        foreach (string id in docIds.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            if (!_Exec("insert ignore into ES_DmDocRela (RcId,DocId) values (?,?)", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "DocId", ESDataTypes.ESDtInt4, Convert.ToInt32(id))))
+                return false;
+        return true;
+    }
+
+    /// <summary>Takes document docId from the documents related to record rcId.</summary>
+    public bool UnRelaCase(string rcId, int docId)
+    {
+        return _Exec("delete from ES_DmDocRela where RcId=? and DocId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "DocId", ESDataTypes.ESDtInt4, docId));
     }
 
     /// <summary>False, with the reason, when another document of the folder has the file name (or it is empty).</summary>
