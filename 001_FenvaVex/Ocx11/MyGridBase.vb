@@ -228,6 +228,8 @@ Public Class MyGridBase
     Public Sub SetDropDown(ByVal col As Integer, ByVal items As ArrayList)
         Dim c As DataGridViewComboBoxColumn = TryCast(Columns(ColumnIndex(col)), DataGridViewComboBoxColumn)
         If c Is Nothing Then c = ToComboColumn(Columns(ColumnIndex(col)))
+        ' Mono: a change of the items syncs the combo being edited, which fails while it has no value
+        If IsCurrentCellInEditMode Then EndEdit()
         c.Items.Clear()
         Dim data As New ArrayList
         For Each o As Object In items
@@ -453,6 +455,8 @@ Public Class MyGridBase
             Return ToBool(Cell(row, col).EditedFormattedValue)
         End Get
         Set(value As Boolean)
+            ' A check box being edited reads its editing value (EditedFormattedValue): the edit ends first.
+            If Cell(row, col).IsInEditMode Then EndEdit()
             Cell(row, col).Value = value
         End Set
     End Property
