@@ -7,3 +7,6 @@ CREATE TABLE IF NOT EXISTS ESSystem.ES_RepairDataTask (
     Steps TEXT NULL,
     Schedule TEXT NULL
 );
+-- A custom query's design object carries its own id as RtId (the designer deletes it by that id, as
+-- the workbench's query node lists it by ObjId).
+UPDATE ESApp.ES_Obj SET RtId = CAST(ObjId AS CHAR) WHERE ObjType = 2;

@@ -250,6 +250,8 @@ public class ESQryRepo : ESListRepoBase
         {
             ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (2,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name, "RtId", ESDataTypes.ESDtString, qry.Ds.DtId, "ClassId", ESDataTypes.ESDtInt4, qry.ClassId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
             if (ok) qry.ObjId = Convert.ToInt32(_Scalar("select ObjId from ES_Obj where ObjType=2 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name)));
+            // its design object's RtId is its own id, as the designer hands it to GetOne (the workbench gives ObjId too)
+            ok = ok && _Exec("update ES_Obj set RtId=ObjId where ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId));
             ok = ok && _Exec("insert into ES_Qry (ObjId) values (?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId));
         }
         else
