@@ -3,7 +3,7 @@ Imports FenvaVex
 
 ''' <summary>Area R: the formula dialogs' pickers (sort, fill, table, template) and a query column's hyperlink.</summary>
 Public Class RulePickerTests
-    ''' <summary>Runs show(); every 300 ms act gets the topmost open form; after 20 s every form is closed (the test then fails).</summary>
+    ''' <summary>Runs show(); every 300 ms act gets the topmost open dialog; after 20 s every form is closed (the test then fails).</summary>
     Private Shared Function Drive(ByVal show As Func(Of DialogResult), ByVal act As Action(Of Form)) As DialogResult
         Dim started = Now
         Dim tmr As New Timer With {.Interval = 300}
@@ -12,7 +12,7 @@ Public Class RulePickerTests
                                      For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
                                      Exit Sub
                                  End If
-                                 Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                                 Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso o.Modal)
                                  If top IsNot Nothing Then act(top)
                              End Sub
         tmr.Start()
