@@ -356,4 +356,114 @@ Public Class TablesDesignTests
         Assert.True(repo.Delete("T17金额"))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>The table Staff of template 1 with its attached fields, as the tables designer's field menu loads it.</summary>
+    Private Shared Function StaffTab() As ESRtTable
+        Dim repo As New ESRtTableRepo, aRepo As New ESAttchFieldRepo
+        repo.Connect(g_newConnState)
+        aRepo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        Assert.True(aRepo.GetAll(t))
+        Return t
+    End Function
+
+    ''' <summary>Removes the attached fields of Staff that a test made.</summary>
+    Private Shared Sub ClearAttch(ByVal t As ESRtTable)
+        Dim aRepo As New ESAttchFieldRepo
+        aRepo.Connect(g_newConnState)
+        Assert.True(aRepo.GetAll(t) AndAlso aRepo.UpdateFlds(t.AttchFields, New List(Of ESAttchField)))
+    End Sub
+
+    ''' <summary>B9: a computed field of Staff; a name one of the table's fields holds is refused first.</summary>
+    <Fact>
+    Public Sub ComputedFieldIsAddedToTheTable()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim t As ESRtTable = StaffTab(), refused As Boolean
+        Dim r As DialogResult = Dialog(Function() New frmDgn_AttchFldCompute().ShowAndReturn(t), Sub(f)
+                                                                                                   f.Controls.Find("txtName", True)(0).Text = "Salary"
+                                                                                                   f.Controls.Find("txtExpr", True)(0).Text = "[Salary]*12"
+                                                                                                   CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                                                                               End Sub,
+                                       Function(f)
+                                           If f.Name <> "frmDgn_AttchFldCompute" Then
+                                               refused = True
+                                               Dismiss(f)
+                                               Return False
+                                           End If
+                                           f.Controls.Find("txtName", True)(0).Text = "T18Year"
+                                           CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                           Return True
+                                       End Function)
+        Assert.True(r = DialogResult.OK And refused)
+        Dim a As ESAttchField = StaffTab().AttchFields.Single()
+        Assert.Equal({"T18Year", "[Salary]*12"}, {a.Name, a.AttchExpr})
+        Assert.Equal(CESEnum_AttchFldType.ComputeFld, a.AttchType)
+        ClearAttch(t)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B16: a form-control standard made with three options is kept with them and read back.</summary>
+    <Fact>
+    Public Sub FormControlStandardIsMade()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESStdFormControlRepo
+        repo.Connect(g_newConnState)
+        repo.Delete("T16选项")
+        Dim name As String = "", isNew As Boolean
+        Dim made As Boolean = Dialog(Function() CMControl.EditFormControl(name, 0, isNew), Sub(f)
+                                                                                            f.Controls.Find("txtName", True)(0).Text = "T16选项"
+                                                                                            Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grdval", True)(0), Ocx11.MyGrid)
+                                                                                            g.RowCount = 3
+                                                                                            For i As Integer = 0 To 2
+                                                                                                g.Text(i, 1) = {"甲", "乙", "丙"}(i)
+                                                                                            Next
+                                                                                            CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                                                                        End Sub, Function(f) True)
+        Assert.True(made And isNew)
+        Dim s As ESStdFormControl = repo.GetOne("T16选项")
+        Assert.Equal({"甲", "乙", "丙"}, s.ValSet.Select(Function(v) v.Val).ToArray())
+        Assert.Equal("Administrator", s.CreUName)
+        Assert.True(repo.Delete("T16选项"))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B17: Staff's backup rows kept before yesterday go by date, the last one ticked and deleted; no error shows.</summary>
+    <Fact>
+    Public Sub TableBackupRowsAreDeleted()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim left As Integer = -1, errShown As Boolean
+        Dialog(Of Boolean)(Function()
+                               CMControl.TableBak(1)
+                               Return True
+                           End Function, Sub(f)
+                                             CType(f.Controls.Find("tsrMain", True)(0), ToolStrip).Items("btnDelBy").PerformClick()
+                                             CType(f.Controls.Find("txtNum", True)(0), NumericUpDown).Value = 1
+                                             CType(f.Controls.Find("btnDelBy2", True)(0), Button).PerformClick()
+                                         End Sub,
+                           Function(f)
+                               If f.Name <> "frmAdm_TableBak" Then
+                                   errShown = errShown OrElse TypeOf f Is frmPub_EchoError
+                                   Dim yes As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes)
+                                   If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                                   Return False
+                               End If
+                               Dim pg As Uo_PageData = CType(f.Controls.Find("uoPageData", True)(0), Uo_PageData)
+                               If left = -1 Then
+                                   left = pg.dataGrid.RowCount
+                                   pg.MultiChecked = True
+                                   pg.dataGrid.Checked(0) = True
+                                   CType(f.Controls.Find("tsrMain", True)(0), ToolStrip).Items("btnDel").PerformClick()
+                                   Return False
+                               End If
+                               f.Close()
+                               Return True
+                           End Function)
+        Using rs = dba.ExecQuery("select count(*) from Staff_bak", New cESParams())
+            Assert.Equal({1, 0}, {left, rs.get_fieldsInt(0)})
+        End Using
+        Assert.False(errShown)
+        dba.ExecSql("insert into Staff_bak (_rn,_rcId,_ct,StaffNo,StaffName,Salary) values (1,901,'2025-01-10','S901','旧员工甲',5000),(2,902,'2025-06-20','S902','旧员工乙',6000),(3,903,now(),'S903','旧员工丙',7000)")
+        ModUIPubDef.LogOut(0, True)
+    End Sub
 End Class
