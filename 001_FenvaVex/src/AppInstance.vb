@@ -5,10 +5,12 @@ Namespace FenvaVex
 Public Class AppInstance
     Public Shared ReadOnly Property ExcelAppHwnd() As Integer
         Get
-            Return m_iExcelHwnd
+            Return If(m_iExcelHwnd <> 0, m_iExcelHwnd, XlHwnd)
         End Get
     End Property
     Private Shared m_iExcelHwnd As Integer
+    ''' <summary>The window of the Excel the client started (its Hwnd), when the add-in reports none.</summary>
+    Friend Shared XlHwnd As Integer
     ''' <summary>The host program (CESEnum_AppType: Excel or Wps) the add-in runs in.</summary>
     Public Shared Host As Integer = CESEnum_AppType.Excel
     ''' <summary>The Excel file format of new books (XlFileFormat.xlOpenXMLWorkbook).</summary>

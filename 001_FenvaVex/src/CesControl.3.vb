@@ -24,6 +24,7 @@ Partial Public Class CesControl
                 System.Windows.Forms.Application.DoEvents()
                 Threading.Thread.Sleep(50)
             End While
+            AppInstance.XlHwnd = m_oXlApp.Hwnd
         Catch ex As Exception
             EchoError(ex.HResult, ex.Message, "Excel")
         End Try

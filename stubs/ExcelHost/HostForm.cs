@@ -41,6 +41,7 @@ namespace ExcelHost
             for (int r = 0; r < 20; r++) m_oGrid.Rows[r].HeaderCell.Value = (r + 1).ToString();
             m_oGrid.CellEndEdit += Grid_CellEndEdit;
             m_oGrid.CellEnter += delegate (object s, DataGridViewCellEventArgs e) { if (!m_bFilling && Sheet() != null) Run(() => Sheet().Cells[e.RowIndex + 1, e.ColumnIndex + 1].Select()); };
+            m_oGrid.MouseUp += delegate { if (!m_bFilling && Sheet() != null && m_oGrid.SelectedCells.Count > 1) Run(SelectBlock); };
             Controls.Add(m_oGrid);
             Controls.Add(m_oBook);
             Controls.Add(m_oTabs);
@@ -50,6 +51,14 @@ namespace ExcelHost
             m_oHost.Invalidated += delegate (string id) { if (id == null) RefreshRibbon(); else RefreshControl(id); };
             m_oHost.App.Hwnd = Handle.ToInt32();
             m_oHost.App.Visible = true;
+        }
+
+        /// <summary>A block of cells selected with the mouse (shift-click or drag) is the sheet's selection.</summary>
+        private void SelectBlock()
+        {
+            int r1 = int.MaxValue, c1 = int.MaxValue, r2 = 0, c2 = 0;
+            foreach (DataGridViewCell c in m_oGrid.SelectedCells) { r1 = Math.Min(r1, c.RowIndex); c1 = Math.Min(c1, c.ColumnIndex); r2 = Math.Max(r2, c.RowIndex); c2 = Math.Max(c2, c.ColumnIndex); }
+            Sheet().Range(Sheet().Cells[r1 + 1, c1 + 1], Sheet().Cells[r2 + 1, c2 + 1]).Select();
         }
 
         private Excel.Worksheet Sheet() { return m_oHost.App.ActiveWorkbook == null ? null : (Excel.Worksheet)m_oHost.App.ActiveSheet; }

@@ -13,32 +13,34 @@ namespace Microsoft.Office.Interop.Excel
         internal IXLRange Xr { get { return m_sh.Xl.Range(Row, Column, LastRow, LastColumn); } }
         private IXLCell First { get { return m_sh.Xl.Cell(Row, Column); } }
         private void Changed() { m_sh.Parent.Saved = false; }
+        /// <summary>The style to set: a whole sheet's, columns' or rows' own style, so no cell is visited.</summary>
+        private IXLStyle St { get { return IsWholeColumns && IsWholeRows ? m_sh.Xl.Style : IsWholeColumns ? m_sh.Xl.Columns(Column, LastColumn).Style : IsWholeRows ? m_sh.Xl.Rows(Row, LastRow).Style : Xr.Style; } }
 
         /// <summary>The range's own value when all its cells agree, else DBNull (Excel's Null).</summary>
         private object Same<T>(Func<IXLCell, T> get)
         {
             T v = get(First);
-            foreach (IXLCell c in Xr.Cells()) if (!Equals(get(c), v)) return DBNull.Value;
+            foreach (IXLCell c in IsWholeColumns || IsWholeRows ? Xr.CellsUsed(XLCellsUsedOptions.All) : Xr.Cells()) if (!Equals(get(c), v)) return DBNull.Value;
             return v;
         }
 
-        public object Locked { get { return Same(c => c.Style.Protection.Locked); } set { Xr.Style.Protection.Locked = Convert.ToBoolean(value); Changed(); } }
-        public object FormulaHidden { get { return Same(c => c.Style.Protection.Hidden); } set { Xr.Style.Protection.Hidden = Convert.ToBoolean(value); Changed(); } }
-        public object WrapText { get { return Same(c => c.Style.Alignment.WrapText); } set { Xr.Style.Alignment.WrapText = Convert.ToBoolean(value); Changed(); } }
-        public object ShrinkToFit { get { return Same(c => c.Style.Alignment.ShrinkToFit); } set { Xr.Style.Alignment.ShrinkToFit = Convert.ToBoolean(value); Changed(); } }
-        public object IndentLevel { get { return Same(c => c.Style.Alignment.Indent); } set { Xr.Style.Alignment.Indent = Convert.ToInt32(value); Changed(); } }
+        public object Locked { get { return Same(c => c.Style.Protection.Locked); } set { St.Protection.Locked = Convert.ToBoolean(value); Changed(); } }
+        public object FormulaHidden { get { return Same(c => c.Style.Protection.Hidden); } set { St.Protection.Hidden = Convert.ToBoolean(value); Changed(); } }
+        public object WrapText { get { return Same(c => c.Style.Alignment.WrapText); } set { St.Alignment.WrapText = Convert.ToBoolean(value); Changed(); } }
+        public object ShrinkToFit { get { return Same(c => c.Style.Alignment.ShrinkToFit); } set { St.Alignment.ShrinkToFit = Convert.ToBoolean(value); Changed(); } }
+        public object IndentLevel { get { return Same(c => c.Style.Alignment.Indent); } set { St.Alignment.Indent = Convert.ToInt32(value); Changed(); } }
         public object AddIndent { get; set; } = false;
-        public object ReadingOrder { get { return Same(c => (int)c.Style.Alignment.ReadingOrder); } set { Xr.Style.Alignment.ReadingOrder = (XLAlignmentReadingOrderValues)Convert.ToInt32(value); Changed(); } }
-        public object Orientation { get { return Same(c => c.Style.Alignment.TextRotation); } set { Xr.Style.Alignment.TextRotation = Convert.ToInt32(value); Changed(); } }
+        public object ReadingOrder { get { return Same(c => (int)c.Style.Alignment.ReadingOrder); } set { St.Alignment.ReadingOrder = (XLAlignmentReadingOrderValues)Convert.ToInt32(value); Changed(); } }
+        public object Orientation { get { return Same(c => c.Style.Alignment.TextRotation); } set { St.Alignment.TextRotation = Convert.ToInt32(value); Changed(); } }
 
         private static readonly Dictionary<int, XLAlignmentHorizontalValues> s_oHoriz = new Dictionary<int, XLAlignmentHorizontalValues> { { 1, XLAlignmentHorizontalValues.General }, { -4131, XLAlignmentHorizontalValues.Left }, { -4108, XLAlignmentHorizontalValues.Center }, { -4152, XLAlignmentHorizontalValues.Right }, { -4130, XLAlignmentHorizontalValues.Justify }, { 5, XLAlignmentHorizontalValues.Fill } };
         private static readonly Dictionary<int, XLAlignmentVerticalValues> s_oVert = new Dictionary<int, XLAlignmentVerticalValues> { { -4160, XLAlignmentVerticalValues.Top }, { -4108, XLAlignmentVerticalValues.Center }, { -4107, XLAlignmentVerticalValues.Bottom }, { -4130, XLAlignmentVerticalValues.Justify } };
         private static int Key<T>(Dictionary<int, T> d, T v) { foreach (var kv in d) if (Equals(kv.Value, v)) return kv.Key; return 1; }
 
-        public object HorizontalAlignment { get { return Same(c => Key(s_oHoriz, c.Style.Alignment.Horizontal)); } set { Xr.Style.Alignment.Horizontal = s_oHoriz[Convert.ToInt32(value)]; Changed(); } }
-        public object VerticalAlignment { get { return Same(c => Key(s_oVert, c.Style.Alignment.Vertical)); } set { Xr.Style.Alignment.Vertical = s_oVert[Convert.ToInt32(value)]; Changed(); } }
+        public object HorizontalAlignment { get { return Same(c => Key(s_oHoriz, c.Style.Alignment.Horizontal)); } set { St.Alignment.Horizontal = s_oHoriz[Convert.ToInt32(value)]; Changed(); } }
+        public object VerticalAlignment { get { return Same(c => Key(s_oVert, c.Style.Alignment.Vertical)); } set { St.Alignment.Vertical = s_oVert[Convert.ToInt32(value)]; Changed(); } }
 
-        public object NumberFormat { get { return Same(c => c.Style.NumberFormat.Format == "" ? "General" : c.Style.NumberFormat.Format); } set { Xr.Style.NumberFormat.Format = Convert.ToString(value); Changed(); } }
+        public object NumberFormat { get { return Same(c => c.Style.NumberFormat.Format == "" ? "General" : c.Style.NumberFormat.Format); } set { St.NumberFormat.Format = Convert.ToString(value); Changed(); } }
         public object NumberFormatLocal { get { return NumberFormat; } set { NumberFormat = value; } }
         public object PrefixCharacter { get { return First.Style.IncludeQuotePrefix ? "'" : ""; } }
 
