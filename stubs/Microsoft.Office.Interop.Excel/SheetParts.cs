@@ -55,7 +55,7 @@ namespace Microsoft.Office.Interop.Excel
         internal Validation(Range r) { m_r = r; }
         private IXLCell First { get { return m_r.Worksheet.Xl.Cell(m_r.Row, m_r.Column); } }
         private IXLDataValidation V { get { return First.HasDataValidation ? First.GetDataValidation() : null; } }
-        private IXLDataValidation W { get { return m_r.Xr.CreateDataValidation(); } }
+        private IXLDataValidation W { get { return V ?? m_r.Xr.CreateDataValidation(); } }
 
         public int Type
         {

@@ -45,4 +45,14 @@ Public Class XlOperatorTests
         Assert.False(other.ProtectContents)
         Assert.True(m_oBook.ProtectStructure)
     End Sub
+
+    <Fact>
+    Public Sub MacroLocksEverySheetAtOnce()
+        Dim other As Excel.Worksheet = m_oBook.Worksheets.Add()
+        other.Range("C3").Locked = False
+        Dim t = Threading.Tasks.Task.Run(Sub() m_oOp.lockAllSheets())
+        Assert.True(t.Wait(20000))
+        Assert.True(other.Range("C3").Locked)
+        Assert.True(m_oBook.Worksheets(2).Range("XFD1048576").Locked)
+    End Sub
 End Class

@@ -301,13 +301,13 @@ public class NFSFolderRepo : ESRepoBase
     {
         string name = (remoteSpec ?? "").Replace('/', '\\').Split('\\')[0];
         cNFSFolder f = GetOne(0, 0, name);
-        if (f == null) { SetErr("没有此文件目录: " + name); return false; }
+        if (f == null) { SetErr("没有此文件目录: " + name, -1, CESEnum_ErrType.Customed); return false; }
         folderName = f.FolderName; path = f.Path;
         if (aclType == CESEnum_AclType.empty) return true;
         cNFSFolderAci a = new cNFSFolderAci(Rights(f.FolderId, userId));
         bool ok = aclType == CESEnum_AclType.CreDir ? a.CreDir : aclType == CESEnum_AclType.UpLoadFile ? a.CreFile || a.UpdFile
             : aclType == CESEnum_AclType.UpLoadFolder ? a.CreDir && a.CreFile : a.DownLoadFile;
-        if (!ok) SetErr("没有此文件目录的权限: " + name);
+        if (!ok) SetErr("没有此文件目录的权限: " + name, -1, CESEnum_ErrType.Customed);
         return ok;
     }
 

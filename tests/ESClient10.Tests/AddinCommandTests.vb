@@ -1,0 +1,87 @@
+Imports ExcelHost
+Imports ESClient10
+Imports Microsoft.Office.Interop
+
+''' <summary>
+''' The add-in's commands as the Excel host stand-in reaches them: the ribbon's about box, the macro
+''' API's worksheet functions, file store (signed in as the seed user admin) and drop-down lists. A dialog is closed from a timer; after 20 s every open form closes.
+''' </summary>
+<Collection("addin")>
+Public Class AddinCommandTests
+    Implements IDisposable
+
+    Private ReadOnly m_oHost As AddinHost
+    Private ReadOnly m_oBook As Excel.Workbook
+
+    Public Sub New()
+        m_oHost = New AddinHost(New Excel.Application(), "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+        m_oHost.Start()
+        m_oBook = m_oHost.App.Workbooks.Add()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_oHost.Stop()
+    End Sub
+
+    ''' <summary>Closes the form named once it shows (seen set); after 20 s closes every form.</summary>
+    Private Shared Function CloseWhenShown(ByVal name As String, ByVal seen As Action) As Timer
+        Dim start As Date = Now
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms(name)
+                               If f IsNot Nothing Then
+                                   seen() : f.Close() : t.Stop()
+                               ElseIf Now > start.AddSeconds(20) Then
+                                   t.Stop()
+                                   For i As Integer = Application.OpenForms.Count - 1 To 0 Step -1
+                                       Application.OpenForms(i).Close()
+                                   Next
+                               End If
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub AboutFromTheRibbonShowsTheAboutBox()
+        Dim shown As Boolean
+        CloseWhenShown("frm_AboutMe", Sub() shown = True)
+        m_oHost.Click(m_oHost.Item("Menu_9"))
+        Assert.True(shown)
+    End Sub
+
+    <Fact>
+    Public Sub WorksheetFunctionsJoinCellsAndMatchPatterns()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        sh.Range("A1").Value = "x1" : sh.Range("A3").Value = "y22"
+        Assert.Equal("x1;y22", m_oHost.Call("ESF_combine", sh.Range("A1:A3"), ";"))
+        Assert.True(m_oHost.Call("RegExpMatch", sh.Range("A3"), "^y\d+$", True)(1, 1))
+        Assert.False(m_oHost.Call("RegExpMatch", sh.Range("A1"), "^y", True)(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub FileStoreMakesAFolderAndTakesAFile()
+        Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xanfs")
+        Environment.SetEnvironmentVariable("ES_NFS_ROOT", root)
+        Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xanfs.txt")
+        IO.File.WriteAllText(f, "doc")
+        Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))
+        Assert.Contains("NoSuch", Assert.ThrowsAny(Of Exception)(Function() m_oHost.Call("NFS_createRemoteFolder", "NoSuch\xa", "")).InnerException.Message)
+        Assert.True(m_oHost.Call("NFS_createRemoteFolder", "Docs\xa", ""))
+        Assert.True(m_oHost.Call("NFS_uploadFile", f, "Docs\xa", ""))
+        Assert.Single(IO.Directory.GetFiles(root, "t_xanfs.txt", IO.SearchOption.AllDirectories))
+    End Sub
+
+    <Fact>
+    Public Sub MacroDropDownListsItsValuesInTheCell()
+        Dim op As Object = m_oHost.Call("GetXlOperator")
+        Dim arr(,) As Object = CType(Array.CreateInstance(GetType(Object), New Integer() {2, 1}, New Integer() {1, 1}), Object(,))
+        arr(1, 1) = "Red" : arr(2, 1) = "Blue"
+        Dim idx, maxCol, col As Integer, nameOnSheet As String = "", err As String = ""
+        Assert.True(op.dd_create(idx, maxCol, New Dictionary(Of String, Integer), "Color", arr, nameOnSheet, col, err), err)
+        op.dd_bind(1, 2, 2, 2, 2, nameOnSheet, False, True)
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        Assert.Equal(CInt(Excel.XlDVType.xlValidateList), sh.Range("B2").Validation.Type)
+        Assert.Equal("Blue", CStr(m_oBook.Names.Item(nameOnSheet).RefersToRange.Cells(2, 1).Value))
+    End Sub
+End Class
