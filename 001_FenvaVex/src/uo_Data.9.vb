@@ -239,9 +239,10 @@ Partial Public Class uo_Data
         OpenCaseOrWi(True)
     End Sub
 
-    ''' <summary>The row clicked becomes the record at hand (its state and the menus that fit it).</summary>
+    ''' <summary>The row clicked becomes the record at hand (its state and the menus that fit it); a right click shows the row's menu.</summary>
     Private Sub grd_MouseClick(sender As Object, e As MouseEventArgs) Handles grd.MouseClick
         RowColChanged(grd.CurrentRowIndex)
+        If e.Button = MouseButtons.Right Then popGrid.Show(grd, e.Location)
     End Sub
 
     Private Sub grd_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grd.CellDoubleClick
