@@ -9,7 +9,6 @@ using CLDBCommon;
 public class ESInitDataTask
 {
     public int Id;
-    public int AppId;
     public string Name = "";
     public string RtId = "";
     public string XmlData = "";
@@ -31,19 +30,19 @@ public class ESInitDataTask
 
 public class ESInitDataTaskRepo : ESRepoBase
 {
-    private const string cstCols = "TaskId as Id,AppId,TaskName as Name,RtId,XmlData";
+    private const string cstCols = "TaskId as Id,TaskName as Name,RtId,XmlData";
 
     /// <summary>The task named name of the signed-in application; null and the error when there is none.</summary>
     public ESInitDataTask GetOne(string name)
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select " + cstCols + ",Schedule from ESSystem.ES_InitDataTask where AppId=? and TaskName=?",
+            using (IESRecordset rs = m_oDba.ExecQuery("select " + cstCols + ",Schedule as ScheduleJson from ESSystem.ES_InitDataTask where AppId=? and TaskName=?",
                 ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.appId, "TaskName", ESDataTypes.ESDtString, name)))
             {
                 if (rs.eof) { SetErr("任务不存在: " + name, -1, CESEnum_ErrType.Customed); return null; }
                 ESInitDataTask x = ESModelRow.Fill(new ESInitDataTask(), rs);
-                x.Schedule = Newtonsoft.Json.JsonConvert.DeserializeObject<ESSchedule>(rs.get_fieldsText("Schedule")) ?? new ESSchedule();
+                x.Schedule = Newtonsoft.Json.JsonConvert.DeserializeObject<ESSchedule>(rs.get_fieldsText("ScheduleJson")) ?? new ESSchedule();
                 return x;
             }
         }
@@ -62,8 +61,7 @@ public class ESInitDataTaskRepo : ESRepoBase
     /// <summary>Adds (Id 0) or updates the task.</summary>
     public bool Save(ESInitDataTask x)
     {
-        x.AppId = m_oConnState.loginInfo.appId;
-        cESParams ps = ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, x.AppId, "TaskName", ESDataTypes.ESDtString, x.Name, "RtId", ESDataTypes.ESDtString, x.RtId,
+        cESParams ps = ESUserRepo.Pars("AppId", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.appId, "TaskName", ESDataTypes.ESDtString, x.Name, "RtId", ESDataTypes.ESDtString, x.RtId,
             "XmlData", ESDataTypes.ESDtString, x.XmlData ?? "", "Schedule", ESDataTypes.ESDtString, Newtonsoft.Json.JsonConvert.SerializeObject(x.Schedule), "TaskId", ESDataTypes.ESDtInt4, x.Id);
         if (x.Id != 0) return _Exec("update ESSystem.ES_InitDataTask set AppId=?,TaskName=?,RtId=?,XmlData=?,Schedule=? where TaskId=?", ps);
         if (!_Exec("insert into ESSystem.ES_InitDataTask (AppId,TaskName,RtId,XmlData,Schedule) values (?,?,?,?,?)", ps)) return false;
