@@ -155,7 +155,7 @@ Public Class RulePickerTests
         Assert.Equal("1", f.FldLinks(0).LinkRtId)
         Assert.Equal(toId & "=7", f.FldLinks(0).LinkPara)
     End Sub
-    ''' <summary>B11: a WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved.</summary>
+    ''' <summary>B11: a WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved with two query parameters, opened again and read back.</summary>
     <Fact>
     Public Sub WebApiIsDefined()
         Login()
@@ -173,16 +173,30 @@ Public Class RulePickerTests
                           state = 1 : top.BeginInvoke(New Action(AddressOf ok.PerformClick))      ' no name: refused
                       ElseIf state = 2 Then
                           CType(M(top, "txtName"), Control).Text = "t_DeptApi"
+                          Dim g = CType(M(top, "grdRequestQuery"), Ocx11.MyGrid)
+                          For i = 0 To 1      ' two query parameters: name, display name, default
+                              top.GetType().GetMethod("btnAddRowQuery_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(top, {Nothing, EventArgs.Empty})
+                              g.Text(i, 2) = {"dept", "top"}(i) : g.Text(i, 3) = {"部门", "条数"}(i) : g.Text(i, 5) = {"IT", "5"}(i)
+                          Next
                           state = 3 : top.BeginInvoke(New Action(AddressOf ok.PerformClick))
                       End If
                   ElseIf state = 1 Then
                       refused = True : state = 2 : top.Close()
                   End If
               End Sub)
+        ' opened again, the parameters stand in their columns; saved again unchanged
+        Dim shown = ""
+        Drive(Function() If(CMControl.EditWebApi(name, 1), DialogResult.OK, DialogResult.Cancel),
+              Sub(top)
+                  Dim g = CType(M(top, "grdRequestQuery"), Ocx11.MyGrid)
+                  If shown = "" Then shown = g.Text(1, 2) & "," & g.Text(1, 3) & "," & g.Text(1, 5) : top.BeginInvoke(New Action(AddressOf CType(CType(M(top, "wizardBar"), Control).Controls.Find("btnOk", True)(0), Button).PerformClick))
+              End Sub)
         Dim r As New ESWebApiRepo
         r.Connect(g_newConnState)
         Dim back = r.GetOne("t_DeptApi")
         dba.ExecSql(del)
+        Assert.Equal("top,条数,5", shown)
+        Assert.Equal({"dept:部门:IT", "top:条数:5"}, back.RequestQueryParams.Flds.Select(Function(f) f.FldPath & ":" & f.FldName & ":" & f.DefaultVal).ToArray())
         ModUIPubDef.LogOut(0, True)
         Assert.True(refused)
         Assert.Equal("t_DeptApi", name)
