@@ -93,6 +93,7 @@ Partial Public Class uo_Data
         m_frmImagePreview = Nothing
         InitializeComponent()
         grd = UoData.MainGrid
+        txtFilter.Control.MinimumSize = New Size(100, 0) ' Mono lays a tool strip's text box out at its preferred width (0), not its Size
         ResourceControl.ShowRes(popGrid)
         ResourceControl.ShowRes(popGridHeader)
         m_sOverDue = ResourceControl.LoadResString(42029)
