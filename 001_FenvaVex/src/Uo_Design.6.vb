@@ -609,6 +609,8 @@ ErrorHandler:
 				sTmp = ResourceControl.LoadResString("R60099", "信息采集设备")
 			Case CESEnum_StdType.emEsignature
 				sTmp = ResourceControl.LoadResString("R25715", "电子签章")
+			Case CESEnum_StdType.stdFormControl
+				sTmp = "选择框控件"
 			Case Else
 				sTmp = ResourceControl.LoadResString("R60092", "未知")
 		End Select

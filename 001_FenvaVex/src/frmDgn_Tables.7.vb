@@ -145,19 +145,39 @@ Partial Friend Class frmDgn_Tables
 
     ''' <summary>The field grid's menu: a new computed or joined (attached) field of the table shown.</summary>
     Private Sub mnuAttch_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAttchCompute.Click, mnuAttchJoin.Click
+        EditAttch(sender Is mnuAttchJoin, Nothing)
+    End Sub
+
+    ''' <summary>The field grid's menu lists the table's attached fields, as saved, after its two items; one picked opens in its dialog.</summary>
+    Private Sub mnuFldMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuFldMenu.Opening
+        While mnuFldMenu.Items.Count > 2
+            mnuFldMenu.Items.RemoveAt(2)
+        End While
+        Dim repo As New ESAttchFieldRepo
+        repo.Connect(g_newConnState, "", "")
+        If m_oTab Is Nothing OrElse Not repo.GetAll(m_oTab) OrElse m_oTab.AttchFields.Count = 0 Then Exit Sub
+        mnuFldMenu.Items.Add(New ToolStripSeparator)
+        For Each a As ESAttchField In m_oTab.AttchFields
+            Dim f As ESAttchField = a
+            mnuFldMenu.Items.Add(If(a.Name = "", "", a.Name & " = ") & a.AttchExpr, Nothing, Sub() EditAttch(f.AttchType = CESEnum_AttchFldType.Join, f))
+        Next
+    End Sub
+
+    ''' <summary>Opens the joined (join) or computed field dialog on the table shown: a new field, or a (a joined one with its join's group).</summary>
+    Private Sub EditAttch(ByVal join As Boolean, ByVal a As ESAttchField)
         If m_oTab Is Nothing Then Exit Sub
         Dim repo As New ESAttchFieldRepo
         repo.Connect(g_newConnState, "", "")
         If Not repo.GetAll(m_oTab) Then
             EchoError(repo.ErrNumber, repo.ErrDescription, Me.Text)
-        ElseIf sender Is mnuAttchCompute Then
-            Dim f As New frmDgn_AttchFldCompute
-            f.ShowAndReturn(m_oTab)
-            f.Dispose()
+        ElseIf join Then
+            Using f As New frmDgn_AttchFldJoin
+                f.ShowAndReturn(m_oTab, a)
+            End Using
         Else
-            Dim f As New frmDgn_AttchFldJoin
-            f.ShowAndReturn(m_oTab)
-            f.Dispose()
+            Using f As New frmDgn_AttchFldCompute
+                f.ShowAndReturn(m_oTab, If(a Is Nothing, Nothing, m_oTab.AttchFields.Find(Function(x) x.Id = a.Id)))
+            End Using
         End If
     End Sub
 

@@ -3,7 +3,7 @@ Imports FenvaVex
 
 ''' <summary>Area F: the designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
 Public Class TablesDesignTests
-    ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True; after 20 s every open form is closed and the test fails.</summary>
+    ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True; after 20 s (or an exception) every open form is closed, on each tick till open returns, and the test fails.</summary>
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
         Dim frm As Form = Nothing
         Dim tmr As New Timer With {.Interval = 200}
@@ -11,7 +11,6 @@ Public Class TablesDesignTests
         AddHandler tmr.Tick, Sub()
                                  If Now > until Then
                                      timedOut = True
-                                     tmr.Stop()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                          f.Close()
                                      Next
@@ -399,6 +398,57 @@ Public Class TablesDesignTests
         Assert.Equal({"T18Year", "[Salary]*12"}, {a.Name, a.AttchExpr})
         Assert.Equal(CESEnum_AttchFldType.ComputeFld, a.AttchType)
         ClearAttch(t)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B9: a joined field of Staff (Salary through StaffNo = StaffNo) made from the tables designer's field menu 引用字段; the menu then lists it.</summary>
+    <Fact>
+    Public Sub JoinedFieldIsAddedFromTheFieldMenu()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        ClearAttch(StaffTab())
+        Dim safe As New ESGlobalSafeRepo ' the designer tab reads the design rules first (Uo_Design.Init)
+        safe.Connect(g_newConnState, "", "")
+        g_oAclRule = safe.GetAclRule
+        Dim stepNo As Integer, listed As String = ""
+        Dialog(Of Boolean)(Function()
+                               CMControl.ShowTables("1")
+                               Return True
+                           End Function, Sub(f)
+                                         End Sub,
+                           Function(f)
+                               If f.Name = "frmDgn_AttchFldJoin" Then
+                                   CType(f.Controls.Find("cboDatatables", True)(0), Ocx11.MyNoEditCbo).ItemData = 1
+                                   Dim j As Ocx11.MyGrid = CType(f.Controls.Find("grdJoin", True)(0), Ocx11.MyGrid)
+                                   j.Text(0, 1) = "StaffNo"
+                                   j.Text(0, 4) = "StaffNo"
+                                   Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                                   g.Checked(3) = True
+                                   g.Text(3, 2) = "T18Ref"
+                                   CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                   Return False
+                               End If
+                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                               stepNo += 1
+                               Select Case stepNo
+                                   Case 1
+                                       Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                       tv.SelectedNode = tv.GetNode("N2_1")
+                                   Case 2
+                                       grd.ContextMenuStrip.Items("mnuAttchJoin").PerformClick()
+                                   Case 3
+                                       grd.ContextMenuStrip.Show(grd, New Drawing.Point(5, 5))
+                                       listed = grd.ContextMenuStrip.Items(grd.ContextMenuStrip.Items.Count - 1).Text
+                                       grd.ContextMenuStrip.Close()
+                                       f.Close()
+                                       Return True
+                               End Select
+                               Return False
+                           End Function)
+        Dim a As ESAttchField = StaffTab().AttchFields.Single()
+        Assert.Equal({"T18Ref", "Staff.Salary", "Staff"}, {a.Name, a.AttchExpr, a.Dt})
+        Assert.Equal("<joins><join left=""Staff.StaffNo"" op=""="" right=""Staff.StaffNo"" /></joins>", a.JoinCond)
+        Assert.Equal("T18Ref = Staff.Salary", listed)
+        ClearAttch(StaffTab())
         ModUIPubDef.LogOut(0, True)
     End Sub
 

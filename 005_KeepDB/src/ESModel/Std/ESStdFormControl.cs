@@ -52,10 +52,10 @@ public class ESStdFormControlDs
     public bool UseIsNull;
 }
 
-/// <summary>One option of a standard's fixed list: its value, and the text and code shown for it.</summary>
+/// <summary>One option of a standard's fixed list: its value.</summary>
 public class ESStdVal
 {
-    public string Val = "", Text = "", Code = "";
+    public string Val = "";
 }
 
 /// <summary>A standard's fixed list of options, read by index (from 0).</summary>
@@ -65,7 +65,7 @@ public class ESStdValSet : IEnumerable<ESStdVal>
     public int Count { get { return m_oItems.Count; } }
     public ESStdVal Item(int index) { return m_oItems[index]; }
     public void Clear() { m_oItems.Clear(); }
-    public void Add(string val, string text, string code) { m_oItems.Add(new ESStdVal { Val = val, Text = text, Code = code }); }
+    public void Add(string val, string text, string code) { m_oItems.Add(new ESStdVal { Val = val }); }
     public IEnumerator<ESStdVal> GetEnumerator() { return m_oItems.GetEnumerator(); }
     System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() { return GetEnumerator(); }
 }
