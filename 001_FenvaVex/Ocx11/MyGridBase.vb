@@ -356,6 +356,8 @@ Public Class MyGridBase
         Dim l As ArrayList = Nothing
         If TypeOf c Is DataGridViewCheckBoxCell Then
             c.Value = ToBool(v)
+            ' Mono writes a check box's editing value back on leaving it, so a cell being edited takes the new value there too.
+            If c.IsInEditMode Then CType(c, DataGridViewCheckBoxCell).EditingCellFormattedValue = c.Value
         ElseIf TypeOf c Is DataGridViewComboBoxCell AndAlso v IsNot Nothing AndAlso m_oItemData.TryGetValue(c.OwningColumn, l) AndAlso FindData(l, v) >= 0 Then
             ' A drop-down cell given an item's data shows that item.
             c.Value = CType(c.OwningColumn, DataGridViewComboBoxColumn).Items(FindData(l, v))

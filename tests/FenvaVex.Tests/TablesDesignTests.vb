@@ -210,6 +210,7 @@ Public Class TablesDesignTests
         Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
         Assert.Equal(5, stepNo)
         Assert.Equal("工号", t.Fields.Item("StaffNo").Alias)
+        Assert.True(t.Fields.Item("StaffNo").IsPk) ' the key's check box, current while the grid was filled, is kept
         t.Fields.Item("StaffNo").Alias = ""
         Assert.True(repo.SaveFlds(t))
         ModUIPubDef.LogOut(0, True)
