@@ -73,10 +73,10 @@ public class cRuleBase
         CONST_RULE_GET_DATA_TYPE_DATABASE_EXEC = 17
     }
 
-    /// <summary>The rule's description from its name, kind, when it runs and its condition, as the designer shows it: &lt;d txt="rtf"/&gt;.</summary>
     /// <summary>What the kind adds to the description (its target, what it sends and fills).</summary>
     protected virtual string Detail() { return ""; }
 
+    /// <summary>The rule's description from its name, kind, when it runs and its condition, as the designer shows it: &lt;d txt="rtf"/&gt;.</summary>
     public virtual void MakeDesc()
     {
         string t = RuleName + " (" + (Enum_RuleType)RuleType + "; " + Op + ")" + Detail() + (string.IsNullOrEmpty(FilterCond) ? "" : " 条件: " + FilterCond);
@@ -91,7 +91,6 @@ public class cRuleBase
 
 public class cRules : List<cRuleBase>
 {
-    public cRuleBase Find(string ruleId) { return Find(r => r.RuleId == ruleId); }
     public void Remove(string ruleId) { RemoveAll(r => r.RuleId == ruleId); }
 }
 
@@ -144,7 +143,6 @@ public class cRuleQry : cRuleBase
 {
     public string RuleSpec = "";
     public string DestTabLocalName = "";
-    public string SortFlds = "";
     public ESRuleQry_FillSet FillManner = new ESRuleQry_FillSet();
     public cRuleQry() { RuleType = (int)Enum_RuleType.RTypeDgn; }
 }
