@@ -134,7 +134,7 @@ Public Class CMControl
                                 ByVal printer As String, ByRef printed As Boolean)
         printed = errMsg = ""
     End Sub
-    Private Shared ReadOnly Property St As CLDBCommon.CESTypeConnState
+    Friend Shared ReadOnly Property St As CLDBCommon.CESTypeConnState
         Get
             Return CType(m_oConnState, CLDBCommon.CESTypeConnState)
         End Get

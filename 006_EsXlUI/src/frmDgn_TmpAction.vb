@@ -79,9 +79,42 @@ Public Class frmRun_PopFiles
     End Function
 End Class
 
-''' <summary>The parameters a Word report of template rtId is made with, for checking before it is made.</summary>
+''' <summary>
+''' The add-in's Word report: the document of Word template rtId, its {table.field}s filled with what its
+''' query formulas fetch (their input variables {?name} from params), written where the user saves it.
+''' </summary>
 Public Class frmDgn_CreateWord
-    Public Function ShowAndReturn(ByVal rtId As String, ByVal params As Object) As DialogResult
-        Return MessageBox.Show(CStr(params), rtId, MessageBoxButtons.OKCancel)
+    Public Function ShowAndReturn(ByVal rtId As String, ByVal params As Dictionary(Of String, Object)) As DialogResult
+        Dim st As CLDBCommon.CESTypeConnState = CMControl.St
+        Dim repo As New ESTmpWordRepo, rules As New cRuleQryRepo, rtts As New ESRtTableWordRepo, agent As New cRuleAgent
+        repo.Connect(st) : rules.Connect(st) : rtts.Connect(st) : agent.Connect(st)
+        Dim t As ESTmpWord = repo.GetOne(rtId)
+        If t Is Nothing Then Throw New Exception(repo.ErrDescription)
+        Dim flds As ESRtTablesWord = rtts.GetRtTablesOnRt(rtId)
+        agent.InputVarSpiltChar1 = vbLf : agent.InputVarSpiltChar2 = vbTab
+        If params IsNot Nothing Then agent.InputVar = String.Join(vbLf, params.Select(Function(p) p.Key & vbTab & CStr(p.Value)))
+        Dim data As New Hashtable
+        For Each r As cRuleQry In rules.GetAll(New CESType_FilterRule With {.rtIds = rtId, .SuperRuleType = CESEnum_SuperRuleType.srtQuery})
+            Dim rs As CLDBCommon.IESRecordset = agent.ApplySimple(r.RuleSpec, 0, 1, "", "", rtId, "", Nothing)
+            If rs Is Nothing Then Throw New Exception(agent.ErrDescription)
+            Dim key As String = r.DestTabLocalName & "|" & r.FillManner.DestTabStyle
+            If Not data.ContainsKey(key) Then data(key) = New Hashtable
+            Do While Not rs.eof
+                For j As Integer = 0 To rs.fieldCount - 1
+                    Dim f As ESDBFieldWord = flds.GetFieldNameByRtfId(CInt(Val(rs.fieldName(j).Substring(1))))
+                    If f Is Nothing Then Continue For
+                    If Not data(key).ContainsKey(f.Name) Then data(key)(f.Name) = New ArrayList
+                    data(key)(f.Name).Add(New WordData With {.BaseType = f.BaseType, .Val = rs.fields(j, "")})
+                Next
+                rs.MoveNext()
+            Loop
+        Next
+        Dim file As String
+        Using d As New SaveFileDialog With {.Filter = "docx|*.docx", .FileName = t.MakeFileName(CESEnum_TmpWordNamingRule.WordValue, data, "", Nothing) & ".docx"}
+            If d.ShowDialog() <> DialogResult.OK Then Return DialogResult.Cancel
+            file = d.FileName
+        End Using
+        If XmlWord.FillDataToWord(t, data, file, st, True) < 0 Then Throw New Exception("不支持该模板文件，请转换成docx再试。")
+        Return DialogResult.OK
     End Function
 End Class

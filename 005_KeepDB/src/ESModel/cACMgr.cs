@@ -29,15 +29,16 @@ public class cACMgr : ESRepoBase
         return acl.canFill;
     }
 
-    /// <summary>Whether user userId may make a Word report of Word template key (fill rights on its main template); rtId gets that template.</summary>
+    /// <summary>Whether user userId may make a Word report of Word template key (fill rights on its main template); rtId gets the Word template.</summary>
     public bool UserCanNewWord(object keyName, string key, int userId, ref string rtId)
     {
+        string main;
         using (IESRecordset rs = m_oDba.ExecQuery("select MainRtId from ES_TmpWord where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, key)))
         {
             if (rs.eof) { SetErr("Word模板不存在: " + key); return false; }
-            rtId = rs.get_fieldsText("MainRtId");
+            main = rs.get_fieldsText("MainRtId");
         }
-        string main = rtId;
+        rtId = key;
         cUserTmpAcl acl = null;
         return UserCanNewCase(keyName, main, userId, ref main, ref acl);
     }
