@@ -55,4 +55,14 @@ Public Class XlOperatorTests
         Assert.True(other.Range("C3").Locked)
         Assert.True(m_oBook.Worksheets(2).Range("XFD1048576").Locked)
     End Sub
+
+    <Fact>
+    Public Sub MacroPrintsTheBookToThePrintFolder()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xaprint")
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        IO.Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", dir)
+        m_oOp.PrintBook()
+        Assert.Single(IO.Directory.GetFiles(dir, "*.print.xlsx"))
+    End Sub
 End Class
