@@ -73,6 +73,14 @@ Public Class AddinCommandTests
     End Sub
 
     <Fact>
+    Public Sub MacroQueryGetsADatabaseFunctionsRows()
+        Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))
+        Dim rs As Object = Nothing, err As String = "", addin As Object = m_oHost.Addin
+        Assert.True(addin.GetByDBFunction("CONCAT", rs, err, "x", "y"), err)
+        Assert.Equal("xy", CStr(rs.Fields(0).Value))
+    End Sub
+
+    <Fact>
     Public Sub MacroDropDownListsItsValuesInTheCell()
         Dim op As Object = m_oHost.Call("GetXlOperator")
         Dim arr(,) As Object = CType(Array.CreateInstance(GetType(Object), New Integer() {2, 1}, New Integer() {1, 1}), Object(,))

@@ -295,7 +295,9 @@ public partial class cESM
         {
             cESParams ps = new cESParams();
             string q = "";
-            for (int i = 0; args != null && i < args.Length; i++)
+            int n = args == null ? 0 : args.Length;
+            while (n > 0 && args[n - 1] == null) n--; // a macro's arguments it left out (Optional ... = Nothing)
+            for (int i = 0; i < n; i++)
             {
                 ps.SetValue(-1, "p" + i, args[i], args[i] is int ? ESDataTypes.ESDtInt4 : ESDataTypes.ESDtString, args[i] == null);
                 q += (i == 0 ? "?" : ",?");
