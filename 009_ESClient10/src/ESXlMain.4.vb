@@ -559,7 +559,7 @@ SaveOver:
         Dim ex As Exception
         Try
             '切换案卷中不发生
-            If g_oOperator Is Nothing OrElse g_oOperator.IsPassEvent Then Exit Sub
+            If g_oOperator Is Nothing OrElse g_oOperator.IsPassEvent OrElse m_bActiveBookEventStop Then Exit Sub
 
             Call ActiveBookWithObj_(wb, False)
 

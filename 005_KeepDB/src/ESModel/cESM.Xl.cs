@@ -60,7 +60,7 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Opens record rcId: its template's workbook in a new session folder; false and the error when there is no such record.</summary>
+    /// <summary>Opens record rcId (with work item wiId: its task) in a copy of its template's workbook in a new session folder; false and the error when there is no such record.</summary>
     public bool CaseOpen(cOpenResult r, string rcId, bool isReadonly, string wiId, bool noCheckAuth, bool noError, bool getFile, string localPath,
                          bool b1, bool b2, ref bool enableShareDoc, bool forExport)
     {
@@ -72,6 +72,9 @@ public partial class cESM
                 r.rtId = rs.get_fieldsText("RtId");
                 r.locked = rs.get_fieldsText("CheckOutBy") != "";
             }
+            if (!string.IsNullOrEmpty(wiId))
+                using (IESRecordset w = m_oDba.ExecQuery("select w.TId,w.IsFirst,t.TName from ES_WorkItem w join ES_wfTask t on t.TId=w.TId where w.WiId=?", P("WiId", wiId)))
+                    if (!w.eof) { r.wftId = w.get_fieldsInt("TId"); r.isFirst = w.get_fieldsInt("IsFirst"); r.wftName = w.get_fieldsText("TName"); }
             r.kk = Guid.NewGuid().ToString("N");
             r.fileName = CopyTmpFile(r.rtId, r.kk);
             r.openTime = DateTime.Now;
