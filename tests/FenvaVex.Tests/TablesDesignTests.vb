@@ -173,6 +173,11 @@ Public Class TablesDesignTests
     <Fact>
     Public Sub TableFieldsAreEditedAndKept()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        t.Fields.Item("StaffNo").IsPk = True ' the seed's key
+        Assert.True(repo.SaveFlds(t))
         Dim stepNo As Integer
         Dialog(Of Boolean)(Function()
                                CMControl.ShowTables("1")
@@ -205,9 +210,7 @@ Public Class TablesDesignTests
                                End Select
                                Return False
                            End Function)
-        Dim repo As New ESRtTableRepo
-        repo.Connect(g_newConnState)
-        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        t = repo.GetAll("1", True).Item("Staff")
         Assert.Equal(5, stepNo)
         Assert.Equal("工号", t.Fields.Item("StaffNo").Alias)
         Assert.True(t.Fields.Item("StaffNo").IsPk) ' the key's check box, current while the grid was filled, is kept
