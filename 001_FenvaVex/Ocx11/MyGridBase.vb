@@ -471,8 +471,10 @@ Public Class MyGridBase
         Return 0
     End Function
 
+    ''' <summary>Whether row is checked; False in a grid without a check column (callers ask it with And, not AndAlso).</summary>
     Public Property Checked(ByVal row As Integer) As Boolean
         Get
+            If ChkOffset = 0 AndAlso Not Columns.OfType(Of DataGridViewCheckBoxColumn)().Any() Then Return False
             Return CheckedCell(row, CheckColumnNumber())
         End Get
         Set(value As Boolean)

@@ -132,22 +132,19 @@ Partial Public Class CesControl
     End Function
 
     ''' <summary>
-    ''' Writes a workbook: sheet i of sheetNames holds the arrays data(2i) and data(2i+1) one under
-    ''' the other (a one-dimensional array is one row).
+    ''' Writes a workbook: sheet i of sheetNames holds the array data(2i) from its lower bounds on (a
+    ''' one-dimensional array is one row); data(2i+1), when there, flags its columns (binary, link).
     ''' </summary>
     Public Shared Sub PopExportExl(ByVal fileName As String, ByVal sheetNames As List(Of String), ByVal data As ArrayList)
         Using wb As New ClosedXML.Excel.XLWorkbook()
             For i As Integer = 0 To sheetNames.Count - 1
                 Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Add(sheetNames(i))
-                Dim row As Integer = 1
-                For k As Integer = i * 2 To Math.Min(i * 2 + 1, data.Count - 1)
-                    Dim a As Array = CType(data(k), Array)
-                    If a Is Nothing Then Continue For
-                    For r As Integer = 0 To If(a.Rank = 1, 0, a.GetLength(0) - 1)
-                        For c As Integer = 0 To a.GetLength(a.Rank - 1) - 1
-                            ws.Cell(row, c + 1).Value = CStr(If(a.Rank = 1, a.GetValue(c), a.GetValue(r, c)))
-                        Next
-                        row += 1
+                Dim a As Array = If(i * 2 < data.Count, CType(data(i * 2), Array), Nothing)
+                If a Is Nothing Then Continue For
+                Dim c0 As Integer = a.GetLowerBound(a.Rank - 1), r0 As Integer = a.GetLowerBound(0)
+                For r As Integer = r0 To If(a.Rank = 1, r0, a.GetUpperBound(0))
+                    For c As Integer = c0 To a.GetUpperBound(a.Rank - 1)
+                        ws.Cell(r - r0 + 1, c - c0 + 1).Value = CStr(If(a.Rank = 1, a.GetValue(c), a.GetValue(r, c)))
                     Next
                 Next
             Next
