@@ -201,6 +201,69 @@ Public Class WorkbenchTests
         Assert.Contains("S002", nos)
     End Sub
 
+    ''' <summary>C25: 导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>
+    <Fact>
+    Public Sub ListExportedToExcelReadsBack()
+        Dim host As Form = Nothing, until As Date = Now.AddSeconds(20)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wc-export.xlsx")
+        IO.File.Delete(file)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Not o.Visible OrElse Not (o.Modal OrElse Now > until) Then Continue For
+                                     Dim name = o.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")
+                                     Dim save = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Save")
+                                     If name IsNot Nothing AndAlso save IsNot Nothing AndAlso Now < until Then name.Text = file : save.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"))
+        Application.DoEvents()
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 30, 0)})
+        Dim opt As ToolStripDropDownItem = CType(CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbOpt"), ToolStripDropDownItem)
+        Dim exl = CType(CType(opt.DropDownItems("mExport"), ToolStripDropDownItem).DropDownItems("mExportExl"), ToolStripDropDownItem)
+        exl.DropDownItems("mExportExlCurrentPage").PerformClick()
+        tmr.Dispose()
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Dim a As Object(,) = CesControl.ReadXlsData(file, 1, 0, True)
+        Assert.Equal("StaffNo", a(0, 0))
+        Assert.Contains("李四", Enumerable.Range(1, a.GetLength(0) - 1).Select(Function(r) CStr(a(r, 1))))
+    End Sub
+
+    ''' <summary>C26: a scheduled import (frmAdm_InitDataTask) saved for 员工登记 opens again by its name with its template, schedule and settings.</summary>
+    <Fact>
+    Public Sub InitDataTaskOpensAgainByName()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESInitDataTaskRepo
+        repo.Connect(g_newConnState, "", "")
+        Dim x As New ESInitDataTask With {.Name = "wc 导入任务", .RtId = "1", .XmlData = "<para rtId='1' file='/tmp/a.xlsx' wf='1'/>"}
+        Dim key As String = ""
+        If repo.CheckUnique(x, key) Then Assert.True(repo.Save(x))
+        Dim seen As String = Nothing, until As Date = Now.AddSeconds(20)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If TypeOf o Is frmAdm_InitDataTask AndAlso seen Is Nothing Then
+                                         seen = String.Join("|", {"txtName", "txtRtName", "txtSch", "txtDesc"}.Select(Function(n) o.Controls.Find(n, True)(0).Text))
+                                     End If
+                                     If o.Visible AndAlso (o.Modal OrElse Now > until) Then o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Call New frmAdm_InitDataTask().ShowAndReturn("wc 导入任务")
+        tmr.Dispose()
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ESSystem.ES_InitDataTask where TaskName='wc 导入任务'")
+        ModUIPubDef.LogOut(0, True)
+        Dim f() As String = seen.Split("|"c)
+        Assert.Equal({"wc 导入任务", "员工登记"}, f.Take(2))
+        Assert.NotEqual("", f(2))
+        Assert.Contains("/tmp/a.xlsx", f(3))
+    End Sub
+
     ''' <summary>Closes the dialogs (modal forms) as they come, and after until every form.</summary>
     Private Shared Function Watchdog(ByVal until As Date) As Timer
         Dim tmr As New Timer With {.Interval = 300}

@@ -75,9 +75,8 @@ public partial class cTmp
 public class cTmps : List<cTmp>
 {
     public cTmp ItemById(string rtId) { return Find(t => t.RtId == rtId); }
-    /// <summary>The template rtId (the repair dialogs look templates up by id); index: by place.</summary>
-    public cTmp Item(string rtId) { return ItemById(rtId); }
-    public cTmp Item(int index) { return this[index]; }
+    /// <summary>The template rtId: callers look templates up by id (tmps(rtId), tmps.Item(rtId)); an Integer: by place.</summary>
+    public cTmp this[string rtId] { get { return ItemById(rtId); } }
 }
 
 /// <summary>The templates (ES_Tmp, ES_Obj type 1, ES_TmpProp, ES_TmpSheet, ES_TmpAcl).</summary>
