@@ -264,6 +264,13 @@ Public Class WorkbenchTests
         Assert.Contains("/tmp/a.xlsx", f(3))
     End Sub
 
+    ''' <summary>C30: the BI page (Uo_QZBI) needs Internet Explorer's version in the registry; this machine has none, so it is refused with the message the main window shows.</summary>
+    <Fact>
+    Public Sub BIPageNeedsInternetExplorer()
+        Dim ex As ApplicationException = Assert.Throws(Of ApplicationException)(Function() New Uo_QZBI)
+        Assert.Equal("Microsoft Internet Explorer is required!", ex.Message)
+    End Sub
+
     ''' <summary>Closes the dialogs (modal forms) as they come, and after until every form.</summary>
     Private Shared Function Watchdog(ByVal until As Date) As Timer
         Dim tmr As New Timer With {.Interval = 300}
