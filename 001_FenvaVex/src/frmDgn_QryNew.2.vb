@@ -200,7 +200,7 @@ Partial Public Class frmDgn_QryNew
         ' 在DEPT中循环
         For i = 0 To UBound(strRole)
             Me.grdAuth.RowCount = grdAuth.RowCount + 1
-            grdAuth.SetRow(grdAuth.RowCount - 1, strRole(i), strDept(i), ResourceControl.LoadResString(52977, "不限"), True, False, 0, "", 0)
+            grdAuth.SetRow(grdAuth.RowCount - 1, Nothing, strRole(i), strDept(i), ResourceControl.LoadResString(52977, "不限"), True, False, 0, "", 0)
         Next
 
 L01:
