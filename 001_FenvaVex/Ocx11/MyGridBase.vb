@@ -377,10 +377,10 @@ Public Class MyGridBase
         Return Boolean.TryParse(s, b) AndAlso b
     End Function
 
-    ''' <summary>The text of a cell ("True"/"False" for a check box, "" for no value or when the grid has no rows).</summary>
+    ''' <summary>The text of a cell ("True"/"False" for a check box, "" for no value, when the grid has no rows or for column 0, the row header).</summary>
     Public Overloads Property Text(ByVal row As Integer, ByVal col As Integer) As String
         Get
-            If RowCount = 0 Then Return ""
+            If RowCount = 0 OrElse ColumnIndex(col) < 0 Then Return ""
             Dim c As DataGridViewCell = Cell(row, col)
             If TypeOf c Is DataGridViewCheckBoxCell Then Return CStr(ToBool(c.Value))
             If c.Value Is Nothing OrElse c.Value Is DBNull.Value Then Return ""

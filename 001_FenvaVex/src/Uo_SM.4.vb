@@ -676,6 +676,8 @@ Namespace FenvaVex
             Dim sName As String = ""
             Dim bIsOuter As Boolean = False
             Dim sKey As String = key
+            ' InitDept below removes the department nodes, which selects another node and changes m_oState.
+            Dim nodType As SMTvType = m_oState.NodType
 
             ' 添加部门时no的值为""，需要取回新部门的key才能找到结点键
             If CMControl.EditDept(no, key, isOuter, sName, bIsOuter, deptId) = True Then
@@ -699,7 +701,7 @@ Namespace FenvaVex
                 End If
 
                 m_iId = deptId
-                RefreshNode_(TvNodeKey.NodeKey(m_oState.NodType, sKey))
+                RefreshNode_(TvNodeKey.NodeKey(nodType, sKey))
             End If
         End Sub
 
