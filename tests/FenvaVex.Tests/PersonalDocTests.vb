@@ -6,12 +6,19 @@ Imports FenvaVex
 ''' batch rename; signed in as the seeded administrator (the reset as the seeded user pstest).
 ''' </summary>
 Public Class PersonalDocTests
-    ''' <summary>Runs act while a UI-thread timer tries each step on every tick until it returns True.</summary>
+    ''' <summary>
+    ''' Runs act while a UI-thread timer tries each step on every tick until it returns True; after 20 s
+    ''' it closes every form and the test fails.
+    ''' </summary>
     Private Shared Sub WithSteps(ByVal act As Action, ByVal ParamArray steps() As Func(Of Boolean))
-        Dim i As Integer = 0
+        Dim i As Integer = 0, sw = Diagnostics.Stopwatch.StartNew()
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
-                                 If i < steps.Length AndAlso steps(i)() Then i += 1
+                                 If sw.Elapsed.TotalSeconds > 20 Then
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray() : f.Close() : Next
+                                 ElseIf i < steps.Length AndAlso steps(i)() Then
+                                     i += 1
+                                 End If
                              End Sub
         tmr.Start()
         act()
@@ -122,5 +129,52 @@ Public Class PersonalDocTests
         Dim doc As ESDmDoc = repo.GetOne(CInt(grd.Text(0, 1)), False)
         Assert.True(repo.Rename(doc, sName, doc.FileNameUser))
         ModUIPubDef.LogOut(0, True)
+    End Sub
+    ''' <summary>
+    ''' E43: 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
+    ''' token kept enciphered in Store.xml opens the list again without the sign-in.
+    ''' </summary>
+    <Fact>
+    Public Sub StoreBuyListIsEmptyAndKeepsTheToken()
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim port As Integer = CType(free.LocalEndpoint, Net.IPEndPoint).Port
+        free.Stop()
+        Dim store As Net.HttpListener = StoreStandIn.Store.Start("http://127.0.0.1:" & port & "/")
+        ' The dialog reads BaseDirectory & "Store.xml" (the test host's BaseDirectory has no closing slash).
+        Dim xml As String = AppDomain.CurrentDomain.BaseDirectory & "Store.xml"
+        Dim given As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store.xml"))
+        IO.File.WriteAllText(xml, Text.RegularExpressions.Regex.Replace(given, ":\d+/", ":" & port & "/"))
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim main As New Frm_CAXMain
+        main.Show()
+        Dim menu = CType(CType(main.Controls.Find("mnuMain", True)(0), MenuStrip).Items("ChangeApp"), ToolStripMenuItem)
+        Dim rows As New List(Of Integer)
+        Dim list As Func(Of Boolean) = Function()
+                                           Dim frm = Open(Of frmPub_StoreBuyList)()
+                                           If frm Is Nothing OrElse Open(Of frmPub_StoreLogin)() IsNot Nothing Then Return False
+                                           rows.Add(Find(Of Ocx11.MyGrid)(frm).RowCount)
+                                           frm.Close()
+                                           Return True
+                                       End Function
+        Try
+            WithSteps(Sub() menu.DropDownItems("StoreBuyList").PerformClick(),
+                      Function()
+                          Dim frm = Open(Of frmPub_StoreLogin)()
+                          If frm Is Nothing Then Return False
+                          Find(Of Control)(frm, "txtUserName").Text = "buyer"
+                          Find(Of Control)(frm, "txtPwd").Text = "pw"
+                          Click(frm, "cmdOk")
+                          Return True
+                      End Function, list)
+            Assert.Matches("token name=""[0-9A-F]{64}""", IO.File.ReadAllText(xml))
+            WithSteps(Sub() menu.DropDownItems("StoreBuyList").PerformClick(), list)
+            Assert.Equal({0, 0}, rows)
+        Finally
+            IO.File.WriteAllText(xml, given)
+            store.Stop()
+            main.Dispose()
+            ModUIPubDef.LogOut(0, True)
+        End Try
     End Sub
 End Class
