@@ -45,4 +45,24 @@ Public Class XlOperatorTests
         Assert.False(other.ProtectContents)
         Assert.True(m_oBook.ProtectStructure)
     End Sub
+
+    <Fact>
+    Public Sub MacroLocksEverySheetAtOnce()
+        Dim other As Excel.Worksheet = m_oBook.Worksheets.Add()
+        other.Range("C3").Locked = False
+        Dim t = Threading.Tasks.Task.Run(Sub() m_oOp.lockAllSheets())
+        Assert.True(t.Wait(20000))
+        Assert.True(other.Range("C3").Locked)
+        Assert.True(m_oBook.Worksheets(2).Range("XFD1048576").Locked)
+    End Sub
+
+    <Fact>
+    Public Sub MacroPrintsTheBookToThePrintFolder()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xaprint")
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        IO.Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", dir)
+        m_oOp.PrintBook()
+        Assert.Single(IO.Directory.GetFiles(dir, "*.print.xlsx"))
+    End Sub
 End Class
