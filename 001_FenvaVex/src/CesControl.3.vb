@@ -39,7 +39,7 @@ Partial Public Class CesControl
     End Sub
 
     Public Shared Sub NewCase(ByVal rtId As String, ByVal isNextOne As Boolean, ByVal keyOfLastbook As String, ByVal caller As ICAXCallerForExcel, ByVal bannerId As Integer, ByVal isCaxForm As Boolean)
-        If StartExcel() Then m_oESClient10Operator.NewCase(rtId, "", isNextOne, keyOfLastbook, isCaxForm, False, "", caller, bannerId)
+        If StartExcel() Then m_oESClient10Operator.NewCase(rtId, "", isNextOne, keyOfLastbook, isCaxForm, True, "", caller, bannerId)
     End Sub
 
     Public Shared Sub OpenCase(ByVal rcId As String, ByVal isReadonly As Boolean, ByVal isCaxForm As Boolean, ByVal caller As ICAXCallerForExcel, ByVal bannerId As Integer,

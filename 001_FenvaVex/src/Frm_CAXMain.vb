@@ -154,10 +154,13 @@ Public Class Frm_CAXMain
     End Sub
 
     ''' <summary>
-    ''' From the add-in: the workbench is refreshed, and brought forward when active.
+    ''' From the add-in: the list of the banner's tab (else the workbench's) is read again with the
+    ''' record selected, and the workbench brought forward when active.
     ''' </summary>
     Public Sub RefreshWorkBench(bookType As Integer, bannerId As Integer, rcId As String, wiId As String, active As Boolean)
-        RefreshWorkBench()
+        Dim page As TabPage = If(tabMain.TabPages(bannerId.ToString), FindBuiltIn(CaxMainTabPageName.BreifLogTabPage))
+        Dim uo As uo_Data = If(page Is Nothing, Nothing, page.Controls.OfType(Of uo_Data).FirstOrDefault())
+        If uo IsNot Nothing Then uo.RefreshGrid(rcId, wiId)
         If active Then WorkBench("", 0)
     End Sub
 

@@ -151,6 +151,11 @@ Public Class FenvaVexOperator
         g_fCaxMain.DoNextWi(bannerId, oldWiId, rcId, wiId)
     End Sub
 
+    ''' <summary>The form ESXlMain calls (late bound) after saving a work item: with the template's id.</summary>
+    Public Sub DoNextWi(ByVal bannerId As Integer, ByVal rtId As String, ByVal oldWiId As String, ByRef rcId As String, ByRef wiId As String)
+        DoNextWi(bannerId, oldWiId, rcId, wiId)
+    End Sub
+
     Public Sub SetNewHwndInExcel2013(ByVal hwnd As Integer) Implements IFenvaVexOperator.SetNewHwndInExcel2013
         AppInstance.SetNewHwndInExcel2013(hwnd)
     End Sub
