@@ -1,10 +1,12 @@
 Namespace FenvaVex
 ''' <summary>
-''' The Excel window the client works with, as the add-in reports it (SetNewHwndInExcel2013).
+''' The Excel window the client works with: the one the add-in reports (SetNewHwndInExcel2013), else
+''' the window of the Excel the client started.
 ''' </summary>
 Public Class AppInstance
     Public Shared ReadOnly Property ExcelAppHwnd() As Integer
         Get
+            If m_iExcelHwnd = 0 AndAlso CesControl.m_oXlApp IsNot Nothing Then Return CesControl.m_oXlApp.Hwnd
             Return m_iExcelHwnd
         End Get
     End Property

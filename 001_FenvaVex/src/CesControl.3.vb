@@ -1,7 +1,7 @@
 Namespace FenvaVex
 Partial Public Class CesControl
     ''' <summary>The Excel program the client started, Nothing until then.</summary>
-    Private Shared m_oXlApp As Object
+    Friend Shared m_oXlApp As Object
 
     ''' <summary>
     ''' Starts Excel by its ProgId with the client's operator (FenvaVexOperator) running, so that the
