@@ -104,13 +104,13 @@ Public Class BridgeTests
         Public ReadOnly Property Tag As String Implements Microsoft.Office.Core.IRibbonControl.Tag
     End Class
 
-    Private Shared m_bStuck As Boolean
+    Friend Shared m_bStuck As Boolean
 
     ''' <summary>
     ''' Answers the dialogs as they come: a new template's name is name, the add-in's messages are closed;
     ''' after 20 s every form is closed and m_bStuck set.
     ''' </summary>
-    Private Shared Function AnswerDialogs(ByVal name As String) As Timer
+    Friend Shared Function AnswerDialogs(ByVal name As String) As Timer
         Dim start As Date = Now, t As New Timer With {.Interval = 300}
         m_bStuck = False
         AddHandler t.Tick, Sub()

@@ -19,6 +19,7 @@ Public Class CadTests
         Dim dwg As String = Path.Combine(dir, "part.dwg")
         File.WriteAllText(dwg, "")
         Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
+        Dim dog As Timer = BridgeTests.AnswerDialogs("")
         Try
             Dim op As New FenvaVexOperator
             ' A case opened without a drawing has nothing to read from.
@@ -36,8 +37,10 @@ Public Class CadTests
             Assert.Contains("OpenFile(" & dwg & ")", calls)
             Assert.Contains("RefreshTable(Structure,MC|local.db)", calls)
         Finally
+            dog.Dispose()
             ESCaxController.CaxControllerFactory.DisconnectAll()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
         End Try
+        Assert.False(BridgeTests.m_bStuck)
     End Sub
 End Class

@@ -26,6 +26,7 @@ Public Class IMTests
         t.Start()
         t.Join()
 
+        Dim dog As Timer = BridgeTests.AnswerDialogs("")
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         ' A second client's session: another user signed in to the same application.
         Dim stA As CESTypeConnState = g_newConnState
@@ -45,6 +46,8 @@ Public Class IMTests
         End While
         clientB.Close()
         Assert.True(ModUIPubDef.LogOut(0, True))
+        dog.Dispose()
+        Assert.False(BridgeTests.m_bStuck)
         Assert.True(seen)
     End Sub
 End Class
