@@ -116,7 +116,7 @@ public partial class ESUserRepo : ESRepoBase
             {
                 if (rs.eof)
                 {
-                    SetErr("用户不存在", CESEnum_ErrType.Customed);
+                    SetErr("用户不存在", -1, CESEnum_ErrType.Customed);
                     return false;
                 }
                 mustChg = rs.get_fieldsInt("MustChgPwd") != 0;
@@ -144,7 +144,7 @@ public partial class ESUserRepo : ESRepoBase
                 {
                     if (rs.eof || rs.get_fieldsText("Pwd") != HashPwd(oldPwd))
                     {
-                        SetErr("原密码错误", CESEnum_ErrType.Customed);
+                        SetErr("原密码错误", -1, CESEnum_ErrType.Customed);
                         return false;
                     }
                 }
