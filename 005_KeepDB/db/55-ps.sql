@@ -68,8 +68,8 @@ INSERT IGNORE INTO ESApp.ES_DmFolder (FolderId, FolderName, PathName, PathId, Re
     (2, '图纸', '技术文档库\图纸', '1\2', 1, 1, '');
 INSERT IGNORE INTO ESApp.ES_DmDoc (DocId, FolderId, DocName, FileNameUser, Ext, CaxDocType, FileSize, CreUid, UpdTime, Content) VALUES
     (1, 1, '产品说明', 'readme.txt', 'txt', 0, 22, 1, NOW(), 'Product description v1'),
-    (2, 1, '安装手册', 'install.txt', 'txt', 0, 17, 1, NOW(), 'Install: run it.'),
-    (3, 2, '底座图', 'base.dwg', 'dwg', 1, 9, 1, NOW(), 'DWG stub');
+    (2, 1, '安装手册', 'install.txt', 'txt', 0, 16, 1, NOW(), 'Install: run it.'),
+    (3, 2, '底座图', 'base.dwg', 'dwg', 1, 8, 1, NOW(), 'DWG stub');
 
 -- A user with an e-mail address and a mobile number for the forgot-password test (password ps123).
 INSERT IGNORE INTO ESApp.ES_User (UserId, UserLogin, UserName, Email, MobilePhone, Pwd, PwdTime) VALUES
