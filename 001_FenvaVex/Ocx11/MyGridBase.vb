@@ -356,6 +356,8 @@ Public Class MyGridBase
         Dim l As ArrayList = Nothing
         If TypeOf c Is DataGridViewCheckBoxCell Then
             c.Value = ToBool(v)
+            ' Mono writes a check box's editing value back on leaving it, so a cell being edited takes the new value there too.
+            If c.IsInEditMode Then CType(c, DataGridViewCheckBoxCell).EditingCellFormattedValue = c.Value
         ElseIf TypeOf c Is DataGridViewComboBoxCell AndAlso v IsNot Nothing AndAlso m_oItemData.TryGetValue(c.OwningColumn, l) AndAlso FindData(l, v) >= 0 Then
             ' A drop-down cell given an item's data shows that item.
             c.Value = CType(c.OwningColumn, DataGridViewComboBoxColumn).Items(FindData(l, v))
@@ -377,10 +379,10 @@ Public Class MyGridBase
         Return Boolean.TryParse(s, b) AndAlso b
     End Function
 
-    ''' <summary>The text of a cell ("True"/"False" for a check box, "" for no value or when the grid has no rows).</summary>
+    ''' <summary>The text of a cell ("True"/"False" for a check box, "" for no value, when the grid has no rows or for column 0, the row header).</summary>
     Public Overloads Property Text(ByVal row As Integer, ByVal col As Integer) As String
         Get
-            If RowCount = 0 Then Return ""
+            If RowCount = 0 OrElse ColumnIndex(col) < 0 Then Return ""
             Dim c As DataGridViewCell = Cell(row, col)
             If TypeOf c Is DataGridViewCheckBoxCell Then Return CStr(ToBool(c.Value))
             If c.Value Is Nothing OrElse c.Value Is DBNull.Value Then Return ""
@@ -471,8 +473,10 @@ Public Class MyGridBase
         Return 0
     End Function
 
+    ''' <summary>Whether row is checked; False in a grid without a check column (callers ask it with And, not AndAlso).</summary>
     Public Property Checked(ByVal row As Integer) As Boolean
         Get
+            If ChkOffset = 0 AndAlso Not Columns.OfType(Of DataGridViewCheckBoxColumn)().Any() Then Return False
             Return CheckedCell(row, CheckColumnNumber())
         End Get
         Set(value As Boolean)
