@@ -158,11 +158,16 @@ Public Class Frm_CAXMain
     ''' record selected, and the workbench brought forward when active.
     ''' </summary>
     Public Sub RefreshWorkBench(bookType As Integer, bannerId As Integer, rcId As String, wiId As String, active As Boolean)
-        Dim page As TabPage = If(tabMain.TabPages(bannerId.ToString), FindBuiltIn(CaxMainTabPageName.BreifLogTabPage))
-        Dim uo As uo_Data = If(page Is Nothing, Nothing, page.Controls.OfType(Of uo_Data).FirstOrDefault())
+        Dim uo As uo_Data = BannerData(bannerId)
         If uo IsNot Nothing Then uo.RefreshGrid(rcId, wiId)
         If active Then WorkBench("", 0)
     End Sub
+
+    ''' <summary>The list of the banner's tab, else the workbench's; Nothing before it is made.</summary>
+    Private Function BannerData(bannerId As Integer) As uo_Data
+        Dim page As TabPage = If(tabMain.TabPages(bannerId.ToString), FindBuiltIn(CaxMainTabPageName.BreifLogTabPage))
+        Return If(page Is Nothing, Nothing, page.Controls.OfType(Of uo_Data).FirstOrDefault())
+    End Function
 
     ''' <summary>From the add-in: the workbench tab comes forward.</summary>
     Public Sub WorkBench(tmpName As String, nodeType As Integer)
@@ -171,21 +176,24 @@ Public Class Frm_CAXMain
         Activate()
     End Sub
 
-    ''' <summary>
-    ''' The records before and after the open one in the banner's list: the workbench's list (uo_Data)
-    ''' is not asked for them yet, so there is none to go to.
-    ''' </summary>
+    ''' <summary>Whether the banner's list has records before and after the open one (its current row).</summary>
     Public Sub CasePurview(bannerId As Integer, ByRef prevCase As Boolean, ByRef nextCase As Boolean)
         prevCase = False
         nextCase = False
+        Dim uo As uo_Data = BannerData(bannerId)
+        If uo IsNot Nothing Then uo.CasePurview(prevCase, nextCase)
     End Sub
 
+    ''' <summary>Opens the record after the open one in the banner's list.</summary>
     Public Sub NextPage(bannerId As Integer, caseReadonly As Boolean)
-        ShowUoData("Banner", bannerId)
+        Dim uo As uo_Data = BannerData(bannerId)
+        If uo IsNot Nothing Then uo.OpenCaseAt(1, caseReadonly)
     End Sub
 
+    ''' <summary>Opens the record before the open one in the banner's list.</summary>
     Public Sub PrevPage(bannerId As Integer, caseReadonly As Boolean)
-        ShowUoData("Banner", bannerId)
+        Dim uo As uo_Data = BannerData(bannerId)
+        If uo IsNot Nothing Then uo.OpenCaseAt(-1, caseReadonly)
     End Sub
 
     ''' <summary>The next work item of the banner's to-do list (the workbench's list is not asked yet): none.</summary>

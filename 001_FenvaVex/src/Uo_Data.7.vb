@@ -215,6 +215,20 @@ ErrHandler:
         RefreshGrid("", "")
     End Sub
 
+    ''' <summary>Whether the list has a record before and after the current row (the add-in's paging).</summary>
+    Friend Sub CasePurview(ByRef prevCase As Boolean, ByRef nextCase As Boolean)
+        prevCase = grd.CurrentRowIndex > 0
+        nextCase = grd.CurrentRowIndex >= 0 AndAlso grd.CurrentRowIndex < grd.RowCount - 1
+    End Sub
+
+    ''' <summary>Opens the record offset rows from the current one (the add-in's next/previous page).</summary>
+    Friend Sub OpenCaseAt(ByVal offset As Integer, ByVal bReadOnly As Boolean)
+        Dim row As Integer = grd.CurrentRowIndex + offset
+        If row < 0 OrElse row >= grd.RowCount Then Exit Sub
+        grd.SelectedRow(row)
+        OpenCase(bReadOnly)
+    End Sub
+
     Private Function OpenCase(ByVal bReadOnly As Boolean, Optional ByVal bErr As Boolean = True, Optional ByVal isAsync As Boolean = True) As Boolean
         Dim bTodo As Boolean
         Dim bOpened As Boolean = False
