@@ -1,16 +1,16 @@
 Namespace FenvaVex
 ''' <summary>
-''' The Excel window the client works with: the one the add-in reports (SetNewHwndInExcel2013), else
-''' the window of the Excel the client started.
+''' The Excel window the client works with, as the add-in reports it (SetNewHwndInExcel2013).
 ''' </summary>
 Public Class AppInstance
     Public Shared ReadOnly Property ExcelAppHwnd() As Integer
         Get
-            If m_iExcelHwnd = 0 AndAlso CesControl.m_oXlApp IsNot Nothing Then Return CesControl.m_oXlApp.Hwnd
-            Return m_iExcelHwnd
+            Return If(m_iExcelHwnd <> 0, m_iExcelHwnd, XlHwnd)
         End Get
     End Property
     Private Shared m_iExcelHwnd As Integer
+    ''' <summary>The window of the Excel the client started (its Hwnd), when the add-in reports none.</summary>
+    Friend Shared XlHwnd As Integer
     ''' <summary>The host program (CESEnum_AppType: Excel or Wps) the add-in runs in.</summary>
     Public Shared Host As Integer = CESEnum_AppType.Excel
     ''' <summary>The Excel file format of new books (XlFileFormat.xlOpenXMLWorkbook).</summary>
