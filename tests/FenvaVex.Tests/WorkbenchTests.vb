@@ -271,6 +271,28 @@ Public Class WorkbenchTests
         Assert.Equal("Microsoft Internet Explorer is required!", ex.Message)
     End Sub
 
+    ''' <summary>A4 paging: the list tells the add-in whether records stand before and after the current row.</summary>
+    <Fact>
+    Public Sub ListTellsTheAddinWhereItCanPage()
+        Dim host As Form = Nothing, until As Date = Now.AddSeconds(20), prev, nxt As Boolean
+        Dim tmr As Timer = Watchdog(until)
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"))
+        Application.DoEvents()
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        g.SelectedRow(0)
+        uo.CasePurview(prev, nxt)
+        Dim atFirst As Boolean = Not prev AndAlso nxt
+        g.SelectedRow(g.RowCount - 1)
+        uo.CasePurview(prev, nxt)
+        tmr.Dispose()
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(atFirst)
+        Assert.True(prev AndAlso Not nxt)
+    End Sub
+
     ''' <summary>Closes the dialogs (modal forms) as they come, and after until every form.</summary>
     Private Shared Function Watchdog(ByVal until As Date) As Timer
         Dim tmr As New Timer With {.Interval = 300}
