@@ -63,12 +63,16 @@ Public Class AddinCommandTests
     Public Sub FileStoreMakesAFolderAndTakesAFile()
         Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xanfs")
         Environment.SetEnvironmentVariable("ES_NFS_ROOT", root)
+        If IO.Directory.Exists(root) Then IO.Directory.Delete(root, True)
         Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xanfs.txt")
         IO.File.WriteAllText(f, "doc")
         Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))
+        AddinJobTests.Exec("delete from ES_NFSFolder where FolderId=9024")
+        AddinJobTests.Exec("insert into ES_NFSFolder (FolderId,FolderName,Path,IP) values (9024,'T24Docs',?,'localhost')", "D:\nfs\t24")
+        AddinJobTests.Exec("replace into ES_NFSFolderAcl (FolderId,UserId,Rights) values (9024,0,31)")
         Assert.Contains("NoSuch", Assert.ThrowsAny(Of Exception)(Function() m_oHost.Call("NFS_createRemoteFolder", "NoSuch\xa", "")).InnerException.Message)
-        Assert.True(m_oHost.Call("NFS_createRemoteFolder", "Docs\xa", ""))
-        Assert.True(m_oHost.Call("NFS_uploadFile", f, "Docs\xa", ""))
+        Assert.True(m_oHost.Call("NFS_createRemoteFolder", "T24Docs\xa", ""))
+        Assert.True(m_oHost.Call("NFS_uploadFile", f, "T24Docs\xa", ""))
         Assert.Single(IO.Directory.GetFiles(root, "t_xanfs.txt", IO.SearchOption.AllDirectories))
     End Sub
 

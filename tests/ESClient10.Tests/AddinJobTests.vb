@@ -28,7 +28,7 @@ Public Class AddinJobTests
         Return New CESTypeConnState() With {.db = "ESApp"}
     End Function
 
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray vals() As Object)
+    Friend Shared Sub Exec(ByVal sql As String, ByVal ParamArray vals() As Object)
         Dim ps As New cESParams()
         For Each v In vals
             ps.SetValue(-1, "p", v, IIf(TypeOf v Is DateTime, ESDataTypes.esDateTime, ESDataTypes.ESDtString))

@@ -137,7 +137,7 @@ public class StdRepoTests
     public void NFSFolder_SaveCheckUniqueAndPathCross()
     {
         NFSFolderRepo r = Repo<NFSFolderRepo>();
-        Db.Exec(Db.Dba(), "delete from ES_NFSFolder");
+        Db.Exec(Db.Dba(), "delete from ES_NFSFolder where FolderName='Docs'");
         cNFSFolder f = new cNFSFolder { FolderName = "Docs", Path = @"D:\nfs\docs", ServerID = 1, IP = "nfs-host", DftAttSpace = true };
         Assert.True(r.Save(f), r.ErrDescription);
         Assert.False(r.CheckUnique("Docs", 1, true));
