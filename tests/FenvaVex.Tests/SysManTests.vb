@@ -267,4 +267,76 @@ Public Class SysManTests
         frm.Dispose()
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>The system tab's uo_SM (Frm_CAXMain makes it for the banner of builtInId 2) with node key selected.</summary>
+    Private Shared Function SystemTab(ByVal frm As Frm_CAXMain, ByVal key As String) As uo_SM
+        frm.Show()
+        Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+        tab.SelectedTab = tab.TabPages("2")
+        Dim uo = CType(tab.TabPages("2").Controls(0), uo_SM)
+        Dim tv = CType(uo.Controls.Find("tv", True)(0), TreeView)
+        tv.SelectedNode = tv.Nodes.Find(key, True)(0)
+        Return uo
+    End Function
+
+    ''' <summary>D35: the security policy saved in frmAdm_SafeAcl (the tab's 安全 rows, 设置) is the application's rule.</summary>
+    <Fact>
+    Public Sub SecurityPolicyIsSaved()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub()
+                                    For Each x As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not TypeOf o Is frmAdm_SafeAcl).ToArray()
+                                        x.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Dim repo As New ESGlobalSafeRepo
+        repo.Connect(g_newConnState)
+        Try
+            OnDialog(Of frmAdm_SafeAcl)(Sub() CMControl.SafeSetting(1), Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                                            f._optDesignType_1.Checked = True
+                                                                                                            f.cmdSave.PerformClick()
+                                                                                                        End Sub)))
+            Assert.Equal(1, repo.GetAclRule().DgnScope)
+        Finally
+            closer.Dispose()
+            Dim r = repo.GetAclRule()
+            r.DgnScope = 0
+            repo.SetAclRule(r)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D36: the tab's 在线会话 node lists the open sessions, this one among them.</summary>
+    <Fact>
+    Public Sub SessionsNodeListsThisSession()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim frm As New Frm_CAXMain
+        Try
+            Dim grd = CType(SystemTab(frm, "N8").Controls.Find("uoGrd", True)(0), Uo_BorderGrid).grd
+            Assert.Contains(Enumerable.Range(0, grd.RowCount), Function(i) grd.Text(i, 1) = g_newConnState.loginInfo.sesId)
+        Finally
+            frm.Dispose()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D37: with IM on, the tab's 发送失败消息 node lists the messages that failed.</summary>
+    <Fact>
+    Public Sub FailedMessagesAreListed()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("update ESSystem.ES_SysSetting set UseIm=1 where Id=1", New cESParams())
+        dba.ExecSql("insert into ESSystem.ES_ImQ (CreTime,UserId,AppId,ImBody,UserName,UserLogin,State,ErrDesc) values (now(),905,1,'t37','PS Test','pstest',2,'offline')", New cESParams())
+        Dim frm As New Frm_CAXMain
+        Try
+            Dim grd = CType(SystemTab(frm, "N51").Controls.Find("UoData", True)(0), Uo_PageData).dataGrid
+            Assert.Contains(Enumerable.Range(0, grd.RowCount), Function(i) Enumerable.Range(1, grd.ColumnCount).Any(Function(c) grd.Text(i, c) = "t37"))
+        Finally
+            frm.Dispose()
+            dba.ExecSql("update ESSystem.ES_SysSetting set UseIm=0 where Id=1", New cESParams())
+            dba.ExecSql("delete from ESSystem.ES_ImQ where ImBody='t37'", New cESParams())
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
 End Class
