@@ -38,6 +38,11 @@ Friend Class frmDgn_selectTmpClass
         Return DialogResult.OK
     End Function
 
+    ''' <summary>The form of the call with the two choices of ModDgnSelect.SelectTmpClass (allowNone, multi), which the tree leaves as they are.</summary>
+    Public Overloads Function ShowAndReturn(ByRef classId As Integer, ByRef classFullName As String, ByRef className As String, ByVal allowNone As Boolean, ByVal multi As Boolean, ByVal title As String) As DialogResult
+        Return ShowAndReturn(classId, classFullName, className, title)
+    End Function
+
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOk.Click
         If tv.SelectedNode Is Nothing Then Exit Sub
         DialogResult = DialogResult.OK

@@ -67,7 +67,7 @@ Exit_Pos:
     End Function
 
     '检查用户输入的对象名是否有效
-    Public Function Valid_TableName(ByVal name As String, ByRef errMsg As String) As Boolean
+    Public Function Valid_TableName(ByVal name As String, ByRef errMsg As String, Optional ByVal other As Boolean = False) As Boolean
 
         Const cstMeth As String = "Valid_TableName"
         Dim initStr As String

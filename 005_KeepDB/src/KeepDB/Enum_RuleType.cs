@@ -142,6 +142,8 @@ namespace KeepDB
         emTmpDel = eRuleDelCase,
         emTmpAdjustWord = eRuleNewWord,
         ERTT_TableOnTmp = eRuleDelDetail,
-        ERTT_TransToTmp = eRuleInsDetail
+        ERTT_TransToTmp = eRuleInsDetail,
+        // the kind that writes into a table (DestTab) of the template, as a template's save-as renames it
+        ManidulateDt = eRuleUpd
     }
 }

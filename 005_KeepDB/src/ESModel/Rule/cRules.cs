@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Xml;
 using System.Xml.Serialization;
 using CLDBCommon;
 using KeepDB;
@@ -137,6 +138,8 @@ public class ESRuleQry_FillSet
 
 /// <summary>The families of rules a rule list may be asked for (CESType_FilterRule.SuperRuleType).</summary>
 public enum CESEnum_SuperRuleType { srtQuery = 1 }
+/// <summary>The families by the name a Word template's save-as gives them (TbInput: a template's formulas on its tables).</summary>
+public enum SuperRuleType { Enum_SuperRuleType_TbInput = 2 }
 
 /// <summary>Fetch rule (RTypeDgn): RuleSpec the query (table, fields, condition, sort), filled into DestTabLocalName.</summary>
 public class cRuleQry : cRuleBase
@@ -266,6 +269,68 @@ public class cRuleBaseRepo : ESListRepoBase
         cRules r = new cRules();
         r.AddRange(l);
         return r;
+    }
+
+    /// <summary>
+    /// The rules as &lt;Rules&gt;&lt;Rule .../&gt;: their columns and Spec as attributes; a rule writing into a
+    /// table (ManidulateDt) also gives its table and values as &lt;Manners DtNameDest=".."&gt;&lt;m expr=".."/&gt; and DTs.
+    /// </summary>
+    public bool ToXml(cRules rules, ref string xml)
+    {
+        try
+        {
+            XmlDocument d = new XmlDocument();
+            XmlElement root = (XmlElement)d.AppendChild(d.CreateElement("Rules"));
+            foreach (cRuleBase r in rules)
+            {
+                XmlElement e = (XmlElement)root.AppendChild(d.CreateElement("Rule"));
+                foreach (string c in cstCols.Split(',')) e.SetAttribute(c, Convert.ToString(typeof(cRuleBase).GetField(c).GetValue(r)));
+                string spec = Convert.ToString(_Scalar("select Spec from ES_Rule where RuleId=?", Id(r.RuleId)));
+                e.SetAttribute("Spec", spec);
+                if (r.RuleType != (int)Enum_RuleType.ManidulateDt || spec == "") continue;
+                XmlDocument s = new XmlDocument();
+                s.LoadXml(spec);
+                string dest = s.DocumentElement["DestTab"]?.InnerText ?? "";
+                XmlElement m = (XmlElement)e.AppendChild(d.CreateElement("Manners"));
+                m.SetAttribute("DtNameDest", dest);
+                ((XmlElement)m.AppendChild(d.CreateElement("m"))).SetAttribute("expr", s.DocumentElement["UpdSpec"]?.InnerText ?? "");
+                e.SetAttribute("DTs", dest);
+            }
+            xml = root.OuterXml;
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>Adds the rules of node (as ToXml writes them) to template rtId, each with a new id.</summary>
+    public bool FromXml(XmlElement node, string rtId, bool other)
+    {
+        try
+        {
+            foreach (XmlElement e in node.SelectNodes("Rule"))
+            {
+                string spec = e.GetAttribute("Spec");
+                XmlElement m = (XmlElement)e.SelectSingleNode("Manners");
+                if (m != null && spec != "")
+                {
+                    XmlDocument s = new XmlDocument();
+                    s.LoadXml(spec);
+                    s.DocumentElement["DestTab"].InnerText = m.GetAttribute("DtNameDest");
+                    s.DocumentElement["UpdSpec"].InnerText = ((XmlElement)m.SelectSingleNode("m")).GetAttribute("expr");
+                    spec = s.OuterXml;
+                }
+                List<object> p = new List<object>();
+                foreach (string c in cstCols.Split(','))
+                {
+                    string v = c == "RuleId" ? DBHelper.GetSysId_s(m_oDba, CESEnum_SysId.SysIdRuleId) : c == "RtId" ? rtId : e.GetAttribute(c);
+                    p.AddRange(new object[] { c, ESDataTypes.ESDtString, v == "True" ? "1" : v == "False" ? "0" : v });
+                }
+                p.AddRange(new object[] { "Spec", ESDataTypes.ESDtString, spec });
+                if (!_Exec("insert into ES_Rule (" + cstCols + ",Spec) values (" + string.Join(",", (cstCols + ",Spec").Split(',').Select(x => "?")) + ")", ESUserRepo.Pars(p.ToArray()))) return false;
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex); return false; }
     }
 
     public bool Delete(cRuleBase rule)

@@ -46,6 +46,9 @@ public class ESRtTable
         }
     }
 
+    /// <summary>ToXml() into xml.</summary>
+    public bool ToXml(ref string xml) { xml = ToXml(); return true; }
+
     /// <summary>The table and its fields as an &lt;rtt&gt; element (read back by ESRtTableRepo.FromXml).</summary>
     public string ToXml()
     {

@@ -7,7 +7,7 @@ using CLDBCommon;
 /// The tables placed on templates (ES_Rtt, ES_Rtf; read through the views ES_v_RTTS and es_v_rtfs)
 /// and the creation of their real tables (ES_Dt.Created).
 /// </summary>
-public partial class ESRtTableRepo : ESRepoBase
+public partial class ESRtTableRepo : ESListRepoBase
 {
     private const string cstRttCols = "RttId as Id,RtId,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
     private const string cstRtfCols = "RtfId as Id,RttId,SheetId,FldId as BaseFldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName,NotNullCond as NNCond,NotNullDistinct";
@@ -19,10 +19,11 @@ public partial class ESRtTableRepo : ESRepoBase
         if (m_oDba == null) throw new ESDBException("Cannot connect to the database " + db);
     }
 
-    /// <summary>The tables on template rtId in their order (Num), with their fields when withFlds.</summary>
+    /// <summary>The tables on template (or Word template) rtId in their order (Num), with their fields when withFlds.</summary>
     public ESRtTables GetAll(string rtId, bool withFlds, bool createdOnly = false, bool excludeHidden = false, bool other = false)
     {
-        return GetAll(new CESType_FilterRtTable { RtId = rtId, CreatedOnly = createdOnly, ExcludeHidden = excludeHidden }, withFlds, false);
+        ESRtTables ts = GetAll(new CESType_FilterRtTable { RtId = rtId, CreatedOnly = createdOnly, ExcludeHidden = excludeHidden }, withFlds, false);
+        return ts != null && ts.Count == 0 && !string.IsNullOrEmpty(rtId) ? WordTables(rtId, withFlds, excludeHidden) : ts;
     }
 
     /// <summary>The tables on the templates of filter.RtId (comma-separated; empty: all templates).</summary>
