@@ -95,6 +95,49 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>B13: a Word template saved as a new number and name: the copy has its file, its table
+    ''' W13Src_Dt as W13Copy_Dt (created as the source's was) and its rule writing into the renamed table.</summary>
+    <Fact>
+    Public Sub WordTemplateIsSavedAs()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESTmpWordRepo, tr As New ESDBTableWordRepo, rr As New cRuleUpdRepo
+        repo.Connect(g_newConnState) : tr.Connect(g_newConnState) : rr.Connect(g_newConnState)
+        Dim clean As Action = Sub()
+                                  For Each old As ESTmpWord In repo.GetAll().FindAll(Function(x) x.RtName = "W13Src" OrElse x.RtName = "W13Copy") : repo.Delete(old.RtId) : Next
+                                  For Each d As ESDBTableWord In tr.GetAll(Nothing, True).Cast(Of ESDBTableWord).Where(Function(x) x.Name = "W13Src_Dt" OrElse x.Name = "W13Copy_Dt").ToList()
+                                      If d.Created Then tr.Create(d, False)
+                                      tr.Delete(d.Id)
+                                  Next
+                                  For Each x As cRuleUpd In rr.GetAll(New CESType_FilterRule With {.Names = "W13Upd"}) : rr.Delete(x.RuleId) : Next
+                              End Sub
+        clean()
+        Dim doc As String = IO.Path.Combine(IO.Path.GetTempPath(), "w13s.docx")
+        IO.File.WriteAllText(doc, "{W13Src_Dt.Title}")
+        Dim t As New ESTmpWord With {.RtName = "W13Src", .WordNo = "W13S", .ClassId = 1}
+        Assert.True(repo.Save(t) AndAlso repo.SaveFile(t.RtId, doc, 0) AndAlso tr.PlaceFields(t.RtId, {"W13Src_Dt.Title"}))
+        Assert.True(tr.Create(tr.GetAll(New CESType_FilterTable With {.rtId = t.RtId}).Item("W13Src_Dt"), True))
+        Assert.True(rr.Add(New cRuleUpd With {.RtId = t.RtId, .RuleName = "W13Upd", .Op = "0", .DestTab = "W13Src_Dt", .UpdSpec = "Title='x'", .FilterCond = "本报表.W13Src_Dt.Title<>''"}))
+        Dim r As DialogResult = Dialog(Function() New frmDgn_TmpWordSaveAs().ShowAndReturn(t.RtId), ResourceControl.GetErrMsg(ResourceControl.LoadResString("R27225"), 1),
+               Sub(f)
+                   CType(Ctl(f, "txtRepNo"), Control).Text = "W13C"
+                   CType(Ctl(f, "txtRepName"), Control).Text = "W13Copy"
+                   Click(f, "cmdNext") : Click(f, "cmdNext") : Click(f, "cmdOK")
+               End Sub)
+        Assert.Equal(DialogResult.OK, r)
+        Dim c As ESTmpWord = repo.GetAll().Find(Function(x) x.RtName = "W13Copy")
+        Assert.Equal("W13C", c.WordNo)
+        Dim file As String = ""
+        Assert.True(repo.GetTmpFile(c.RtId, file, "docx", 0, True))
+        Assert.Equal("{W13Src_Dt.Title}", IO.File.ReadAllText(file))
+        Dim ct As ESDBTableWord = tr.GetAll(New CESType_FilterTable With {.rtId = c.RtId}).Item("W13Copy_Dt")
+        Assert.True(ct.Created)
+        Assert.Equal("Title", ct.Fields.Cast(Of ESDBFieldWord).Single().Name)
+        Dim cr As cRuleUpd = rr.GetAll(New CESType_FilterRule With {.rtIds = c.RtId}).Single()
+        Assert.Equal("W13Copy_Dt|本报表.W13Copy_Dt.Title<>''", cr.DestTab & "|" & cr.FilterCond)
+        clean()
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
     ''' <summary>B15: template 1 filled by SMS: its fields StaffNo and StaffName under the code YG, saved and
     ''' read back; a message in that form is read, one naming another field is not.</summary>
     <Fact>

@@ -99,11 +99,12 @@ public partial class ESTmpWordRepo : ESListRepoBase
         return f;
     }
 
-    /// <summary>Writes the stored file of a Word template to file; false when it has none.</summary>
-    public bool GetTmpFile(string rtId, string file, string ext, int fileFormat, bool overwrite)
+    /// <summary>Writes the stored file of a Word template to file (empty: rtId.ext in the work folder, given back); false when it has none.</summary>
+    public bool GetTmpFile(string rtId, ref string file, string ext, int fileFormat, bool overwrite)
     {
         try
         {
+            if (string.IsNullOrEmpty(file)) file = Path.Combine(string.IsNullOrEmpty(m_oConnState.loginInfo.workDir) ? Path.GetTempPath() : m_oConnState.loginInfo.workDir, rtId + "." + ext.TrimStart('.'));
             byte[] b = _Scalar("select TmpFile from ES_TmpWord where RtId=?", Rt(rtId)) as byte[];
             if (b == null) { SetErr("Word模板没有文件", CESEnum_ErrType.Customed); return false; }
             if (File.Exists(file) && !overwrite) return true;

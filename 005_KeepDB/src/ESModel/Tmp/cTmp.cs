@@ -187,15 +187,13 @@ public partial class cTmpRepo : ESListRepoBase
         return true;
     }
 
-    /// <summary>True when no other template has this number (checkNo) or name (checkName).</summary>
-    public bool IsUnique(string tmpNo, string tmpName, bool checkNo, bool checkName)
+    /// <summary>noUnique/nameUnique: true when no template has this number/name; false when the lookup fails.</summary>
+    public bool IsUnique(string tmpNo, string tmpName, ref bool noUnique, ref bool nameUnique)
     {
         try
         {
-            if (checkNo && Convert.ToInt32(_Scalar("select count(*) from ES_Tmp where TmpNo=?", ESUserRepo.Pars("TmpNo", ESDataTypes.ESDtString, tmpNo))) > 0)
-            { SetErr("模板编号已存在", CESEnum_ErrType.Customed); return false; }
-            if (checkName && Convert.ToInt32(_Scalar("select count(*) from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmpName))) > 0)
-            { SetErr("模板名称已存在", CESEnum_ErrType.Customed); return false; }
+            noUnique = Convert.ToInt32(_Scalar("select count(*) from ES_Tmp where TmpNo=?", ESUserRepo.Pars("TmpNo", ESDataTypes.ESDtString, tmpNo))) == 0;
+            nameUnique = Convert.ToInt32(_Scalar("select count(*) from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmpName))) == 0;
             return true;
         }
         catch (Exception ex) { SetErr(ex); return false; }
@@ -309,7 +307,9 @@ public partial class cTmpRepo : ESListRepoBase
     /// <summary>A new template named name in class classId, made by this session's user; rtId gets its id.</summary>
     public bool Create(string name, int classId, ref string rtId)
     {
-        if (!IsUnique("", name, false, true)) return false;
+        bool noUnique = true, nameUnique = true;
+        if (!IsUnique("", name, ref noUnique, ref nameUnique)) return false;
+        if (!nameUnique) { SetErr("模板名称已存在", CESEnum_ErrType.Customed); return false; }
         bool intran = false;
         try
         {
