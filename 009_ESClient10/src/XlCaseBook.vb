@@ -448,7 +448,8 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
-    ''' record in ES_RepCase when new. False with the error when a write fails.
+    ''' record in ES_RepCase when new; not saved for now, the work item it was opened for is done.
+    ''' False with the error when a write fails.
     ''' </summary>
     Public Function Save(ByVal temporary As Boolean, ByRef nextWftsUsers As String, ByRef localFileName As String, ByVal ParamArray other() As Object) As Boolean
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
@@ -480,6 +481,11 @@ Public Class XlCaseBook
             dba.CommitTrans()
             IsNew = False
             m_bChanged = False
+            ' A CAX form's work item is committed after the engine allows it (CaseSave_).
+            If Not temporary AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside("", KK) Then
+                SetErr(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription)
+                Return False
+            End If
             Return True
         Catch ex As Exception
             dba.RollbackTrans()

@@ -76,6 +76,7 @@ public partial class cESM
                 using (IESRecordset w = m_oDba.ExecQuery("select w.TId,w.IsFirst,t.TName from ES_WorkItem w join ES_wfTask t on t.TId=w.TId where w.WiId=?", P("WiId", wiId)))
                     if (!w.eof) { r.wftId = w.get_fieldsInt("TId"); r.isFirst = w.get_fieldsInt("IsFirst"); r.wftName = w.get_fieldsText("TName"); }
             r.kk = Guid.NewGuid().ToString("N");
+            if (!string.IsNullOrEmpty(wiId)) m_kkWi[r.kk] = new[] { r.rtId, wiId, rcId };
             r.fileName = CopyTmpFile(r.rtId, r.kk);
             r.openTime = DateTime.Now;
             return r.fileName != null;
@@ -133,8 +134,18 @@ public partial class cESM
         return _Exec("update ES_RepCase set CheckOutBy='' where RcId=? and CheckOutBy=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "CheckOutBy", ESDataTypes.ESDtString, m_oConnState.loginInfo.sesId));
     }
 
-    /// <summary>After a save outside a workflow nothing more is due.</summary>
-    public bool CaseSaveCommitOutside(string nextWiUsers, string kk) { return true; }
+    /// <summary>The work item each form (by its session folder kk) was opened for: template, item, record.</summary>
+    private readonly System.Collections.Generic.Dictionary<string, string[]> m_kkWi = new System.Collections.Generic.Dictionary<string, string[]>();
+
+    /// <summary>
+    /// Commits the work item the saved form of session folder kk was opened for, as the workbench
+    /// does it (BatchDealWi: done, and an item waits at the next task); a form opened for none has nothing due.
+    /// </summary>
+    public bool CaseSaveCommitOutside(string nextWiUsers, string kk)
+    {
+        string[] w;
+        return !m_kkWi.TryGetValue(kk ?? "", out w) || BatchDealWi(w[0], new[] { w[1] }, new[] { w[2] }, "");
+    }
 
     /// <summary>
     /// Saves the template workbook fileName as template rtId's (ES_Tmp.TmpFile) with its sheets
