@@ -196,10 +196,12 @@ Public Class Frm_CAXMain
         If uo IsNot Nothing Then uo.OpenCaseAt(-1, caseReadonly)
     End Sub
 
-    ''' <summary>The next work item of the banner's to-do list (the workbench's list is not asked yet): none.</summary>
+    ''' <summary>The next work item of the banner's to-do list after oldWiId ("" when none).</summary>
     Public Sub DoNextWi(bannerId As Integer, oldWiId As String, ByRef rcId As String, ByRef wiId As String)
         rcId = ""
         wiId = ""
+        Dim uo As uo_Data = BannerData(bannerId)
+        If uo IsNot Nothing Then uo.NextWi(oldWiId, rcId, wiId)
     End Sub
 
     Public Sub RefreshDMSData()

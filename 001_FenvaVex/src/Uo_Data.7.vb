@@ -221,6 +221,20 @@ ErrHandler:
         nextCase = grd.CurrentRowIndex >= 0 AndAlso grd.CurrentRowIndex < grd.RowCount - 1
     End Sub
 
+    ''' <summary>The to-do list's work item in the first row after oldWiId's (the add-in's 办理下一条): the row is selected, rcId and wiId get it; "" when none follows.</summary>
+    Friend Sub NextWi(ByVal oldWiId As String, ByRef rcId As String, ByRef wiId As String)
+        If m_oGridHeader.wiId = 0 OrElse Not (m_oState.RealType = CESEnum_DataTvType.Todo OrElse m_oState.RealType = CESEnum_DataTvType.TodoRoot) Then Exit Sub
+        Dim found As Boolean = False
+        For row As Integer = 0 To grd.RowCount - 1
+            If found AndAlso grd.Text(row, m_oGridHeader.wiId) <> "" Then
+                grd.SelectedRow(row)
+                GetRcId_(rcId, wiId)
+                Exit Sub
+            End If
+            found = found OrElse grd.Text(row, m_oGridHeader.wiId) = oldWiId
+        Next
+    End Sub
+
     ''' <summary>Opens the record offset rows from the current one (the add-in's next/previous page).</summary>
     Friend Sub OpenCaseAt(ByVal offset As Integer, ByVal bReadOnly As Boolean)
         Dim row As Integer = grd.CurrentRowIndex + offset
