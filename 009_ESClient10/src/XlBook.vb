@@ -77,9 +77,9 @@ Public Class XlBooks
         m_c.Remove(indexOrName)
     End Sub
 
-    ''' <summary>Keys the book under its new name after a save-as.</summary>
+    ''' <summary>Keys the book under its new name after a save-as (none, as after a save to the database: it keeps its key).</summary>
     Public Sub ChgKey(ByVal oldName As String, ByVal newName As String)
-        If Not m_c.Contains(oldName) Then Exit Sub
+        If newName = "" OrElse Not m_c.Contains(oldName) Then Exit Sub
         Dim bk As XlBook = Item(oldName)
         m_c.Remove(oldName)
         bk.FullName = newName

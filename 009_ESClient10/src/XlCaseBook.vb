@@ -482,7 +482,7 @@ Public Class XlCaseBook
             IsNew = False
             m_bChanged = False
             ' A CAX form's work item is committed after the engine allows it (CaseSave_).
-            If Not temporary AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside("", KK) Then
+            If Not temporary AndAlso WiId <> "" AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside("", KK) Then
                 SetErr(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription)
                 Return False
             End If
