@@ -130,6 +130,36 @@ Public Class PersonalDocTests
         Assert.True(repo.Rename(doc, sName, doc.FileNameUser))
         ModUIPubDef.LogOut(0, True)
     End Sub
+    ''' <summary>设置列: two columns unticked, then ticked again, each kept past OK; the user's own settings are dropped after.</summary>
+    <Fact>
+    Public Sub SetColumnsKeepsTheTicks()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim uo As New uo_DMS
+        uo.InitAll()
+        Dim shown As Func(Of String) = Function()
+                                           Dim s As New ESDm.DmColSettings(g_newConnState)
+                                           Assert.True(s.GetAll(g_newConnState.loginInfo.userId))
+                                           Return String.Concat(s.List.Select(Function(c) c.ShowCol))
+                                       End Function
+        Try
+            For Each v As Boolean In {False, True}
+                WithSteps(Sub() Find(Of ToolStrip)(uo).Items(0).PerformClick(),
+                          Function()
+                              Dim frm = Open(Of frmDm_SetCol)()
+                              If frm Is Nothing Then Return False
+                              Dim g As Ocx11.MyGrid = Find(Of Ocx11.MyGrid)(frm)
+                              g.Checked(2) = v
+                              g.Checked(4) = v
+                              Click(frm, "cmdOk")
+                              Return True
+                          End Function)
+                Assert.Equal(If(v, "111111", "110101"), shown())
+            Next
+        Finally
+            Call New ESDm.DmColSettings(g_newConnState).Save(g_newConnState.loginInfo.userId)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
     ''' <summary>
     ''' E43: 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
     ''' token kept enciphered in Store.xml opens the list again without the sign-in.
