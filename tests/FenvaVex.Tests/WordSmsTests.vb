@@ -191,4 +191,56 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(t.RtId))
         ModUIPubDef.LogOut(0, True)
     End Sub
+    ''' <summary>B14: a custom query made in its designer as the designer tree's 新建 opens it: Staff, its fields StaffNo
+    ''' and StaffName picked, the role 所有人员 (named in the picker's role column) given; saved and read back.</summary>
+    <Fact>
+    Public Sub CustomQueryIsMadeAndReadBack()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim safe As New ESGlobalSafeRepo ' the designer tab reads the design rules first (Uo_Design.Init)
+        safe.Connect(g_newConnState)
+        g_oAclRule = safe.GetAclRule
+        Dim repo As New ESQryRepo
+        repo.Connect(g_newConnState)
+        Dim old As cESQry = repo.GetOne("t_员工查询", False, 0, False)
+        If old IsNot Nothing Then repo.Delete(old)
+        Dim started = Now, state = 0, roles = ""
+        Dim press As Action(Of Form, String) = Sub(f, n) f.BeginInvoke(New Action(Sub() Click(f, n)))
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                 ElseIf TypeOf top Is frmPub_SelectQryFlds OrElse TypeOf top Is frmPub_SelectRole Then
+                                     Dim g As Ocx11.MyGrid = CType(Ctl(top, "grd"), Ocx11.MyGrid), col = If(TypeOf top Is frmPub_SelectRole, 2, 1)
+                                     For i = 0 To g.RowCount - 1
+                                         roles &= g.Text(i, col) & ";"
+                                         g.Checked(i) = {"StaffNo", "StaffName", "所有人员"}.Contains(CStr(g.Text(i, col)))
+                                     Next
+                                     press(top, If(col = 2, "cmdOk", "btnOk"))
+                                 ElseIf TypeOf top Is frmDgn_QryNew Then
+                                     state += 1
+                                     If state = 1 Then
+                                         CType(Ctl(top, "txtQryName"), Control).Text = "t_员工查询"
+                                         CType(Ctl(top, "txtNo"), Control).Text = "T14"
+                                         CType(Ctl(top, "cbotbName"), Ocx11.MyNoEditCbo).ItemData = 1
+                                         CType(Ctl(top, "tv"), Ocx11.MyTree).SelectedNode = CType(Ctl(top, "tv"), Ocx11.MyTree).GetNode("1")
+                                     End If
+                                     ' the rights are on their own page, as the user opens it
+                                     If state = 2 Then CType(Ctl(top, "SSTab1"), TabControl).SelectedTab = CType(Ctl(top, "TabPage1"), TabPage)
+                                     press(top, {"btnSelFlds", "cmdAddRole", "cmdOk"}(Math.Min(state, 3) - 1))
+                                 ElseIf top IsNot Nothing Then
+                                     top.Close()
+                                 End If
+                             End Sub
+        tmr.Start()
+        Dim saved As Boolean = CMControl.EditQry(0)
+        tmr.Dispose()
+        Dim q As cESQry = repo.GetOne("t_员工查询", True, 0, True)
+        If q IsNot Nothing Then repo.Delete(q)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(saved)
+        Assert.Contains(";所有人员;", roles)
+        Assert.Equal("Staff:StaffNo,StaffName", q.Ds.DtName & ":" & String.Join(",", q.Flds.Select(Function(f) f.FldName)))
+        Assert.Equal("所有人员", q.Acl(0).RoleName)
+    End Sub
 End Class

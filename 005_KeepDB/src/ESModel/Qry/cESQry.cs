@@ -352,7 +352,8 @@ public class ESQryRepo : ESListRepoBase
         cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId);
         bool intran = false;
         BeginTrans(ref intran);
-        bool ok = _Exec("delete from ES_QryFld where ObjId=?", p) && _Exec("delete from ES_QrySubTab where ObjId=?", p) && _Exec("delete from ES_Qry where ObjId=?", p) && _Exec("delete from ES_Obj where ObjId=?", p);
+        bool ok = _Exec("delete from ES_QryFld where ObjId=?", p) && _Exec("delete from ES_QrySubTab where ObjId=?", p) && _Exec("delete from ES_Qry where ObjId=?", p) && _Exec("delete from ES_Obj where ObjId=?", p)
+            && _Exec("delete from ES_BOAci where ObjId=?", p) && _Exec("delete from ES_BODesigner where ObjId=?", p);
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
