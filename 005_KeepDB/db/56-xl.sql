@@ -17,7 +17,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAction (
 );
 
 -- Shared editing of forms (ESSysSettingRepo.GetShareDocSetting): off until set; ServerUrl the
--- WebSocket server, e.g. ws://127.0.0.1:2012/.
+-- WebSocket server as host:port (the client adds ws:// and /ws).
 CREATE TABLE IF NOT EXISTS ESSystem.ES_ShareDocSetting (
     Id INT NOT NULL PRIMARY KEY,
     UseShareDoc TINYINT NOT NULL DEFAULT 0,
