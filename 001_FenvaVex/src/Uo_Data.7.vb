@@ -234,7 +234,7 @@ ErrHandler:
         Dim bOpened As Boolean = False
         Dim rcId As String = String.Empty
         Dim wiId As String = String.Empty
-        GetRcId_(rcId, wiId)
+        If grd.CurrentRowIndex >= 0 Then GetRcId_(rcId, wiId)
         If IsRcIdExisted(rcId) Then
             bTodo = False
             ' bTodo is True only for the to-do and done node types, and is passed on to OpenCase.

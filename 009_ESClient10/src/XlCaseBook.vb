@@ -87,7 +87,8 @@ Public Class XlCaseBook
 
     Private ReadOnly Property Book As Excel.Workbook
         Get
-            Return modAddin.m_oXl.Workbooks.Item(FileName)
+            ' By its full name: records of one template open in books of the same name.
+            Return modAddin.m_oXl.Workbooks.Cast(Of Excel.Workbook)().First(Function(b) String.Equals(b.FullName, FullName, StringComparison.OrdinalIgnoreCase))
         End Get
     End Property
 

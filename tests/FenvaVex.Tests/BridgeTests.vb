@@ -70,6 +70,26 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>J5: a second record of a template whose book is open shows its own values too.</summary>
+    <Fact>
+    Public Sub SecondRecordOfAnOpenTemplateShowsItsValues()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.OpenCase("1", False, False, Nothing, 0)
+            CesControl.OpenCase("2", False, False, Nothing, 0)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            Assert.Equal("李四", CStr(xl.ActiveSheet.Range("B3").Value))
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
     ''' <summary>J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined.</summary>
     <Fact>
     Public Sub NewTemplateFromTheClientIsStoredWhenItsTablesAreDefined()
