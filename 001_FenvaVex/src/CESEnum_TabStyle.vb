@@ -20,7 +20,7 @@ Public Enum CESEnum_TabStyle
     TabDetail = byRow
     Eas = cross
     CES_MultipleTbStyle = cross
-    eFreeType = 5
+    eFreeType = simple
     EXTAB_STYLE_LINE = 6
     EXTAB_STYLE_LISTVALUE = 7
     EXTAB_STYLE_LISTCLASS = 8
