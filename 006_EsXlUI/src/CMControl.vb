@@ -345,12 +345,36 @@ Public Class CMControl
         deleteIds = CStr(tabs.Item(i).Id)
         tabRngChanged = True
     End Sub
-    ''' <summary>The value of a tree standard typed in (this machine shows no tree of its nodes): treeId gets it; false when cancelled.</summary>
+    ''' <summary>The nodes of tree standard std (its lines, indented by tabs for the levels): treeId gets the chosen node's path; false when cancelled.</summary>
     Public Shared Function PopTree(ByVal rtId As String, ByVal op As String, ByVal rtnType As Integer, ByVal localConn As String, ByVal std As Object, ByRef treeId As String,
                                    ByVal separateFill As Boolean, ByVal multiSel As Boolean, ByVal kk As String, ByVal checkDescendant As Boolean, ByVal stdMia As Boolean, ByVal sortByNode As Boolean) As Boolean
-        Dim v As String = InputBox(CStr(std.Name), "ESClient10", treeId)
-        If v = "" Then Return False
-        treeId = v
+        Dim tv As New TreeView With {.Name = "tvStd", .Dock = DockStyle.Top, .Height = 250, .HideSelection = False, .PathSeparator = CStr(std.SplitChar)}
+        Dim parents As New List(Of TreeNode)
+        For Each line As String In CStr(std.Def).Replace(vbCr, "").Split(CChar(vbLf))
+            If line.Trim = "" Then Continue For
+            Dim level As Integer = Math.Min(line.Length - line.TrimStart(CChar(vbTab)).Length, parents.Count)
+            Dim n As New TreeNode(line.Trim)
+            If level = 0 Then tv.Nodes.Add(n) Else parents(level - 1).Nodes.Add(n)
+            parents.RemoveRange(level, parents.Count - level)
+            parents.Add(n)
+        Next
+        tv.ExpandAll()
+        ' A node with nodes below is not taken.
+        Using f As New Form With {.Text = CStr(std.Name), .ClientSize = New Size(360, 300), .StartPosition = FormStartPosition.CenterScreen, .MinimizeBox = False, .MaximizeBox = False}
+            Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .Bounds = New Rectangle(196, 264, 76, 26)}
+            Dim cancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(278, 264, 76, 26)}
+            Dim take As EventHandler = Sub()
+                                           If tv.SelectedNode Is Nothing OrElse tv.SelectedNode.Nodes.Count > 0 Then Exit Sub
+                                           f.Tag = tv.SelectedNode.FullPath
+                                           f.DialogResult = DialogResult.OK
+                                       End Sub
+            AddHandler ok.Click, take
+            AddHandler tv.DoubleClick, take
+            f.Controls.AddRange(New Control() {tv, ok, cancel})
+            f.AcceptButton = ok : f.CancelButton = cancel
+            If f.ShowDialog() <> DialogResult.OK Then Return False
+            treeId = CStr(f.Tag)
+        End Using
         Return True
     End Function
 

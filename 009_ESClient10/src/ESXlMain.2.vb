@@ -580,6 +580,8 @@ Partial Public Class ESXlMain
                     NextPage()
                 Case CESEnum_MenuPara.FillPrint
                     CasePrint(False)
+                Case CESEnum_MenuPara.Print                 'Excel's own print
+                    PrintReport(True)
                 Case CESEnum_MenuPara.CaseSave
                     CaseSave_(False, True, False, True, False, False)
                 Case CESEnum_MenuPara.CaseSaveAs

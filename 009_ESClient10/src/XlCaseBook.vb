@@ -128,6 +128,16 @@ Public Class XlCaseBook
                     If f.Rf = 0 Then Continue For
                     Dim xf As New XlField With {.FldId = f.Id, .FldName = f.Name, .LocalName = f.Name, .Parent = xt, .BaseType = f.BaseType,
                                                 .isHidden = f.Hidden, .StdType = f.StdType, .stdName = f.StdName, .MergeDependFld = f.MergeDependFld}
+                    ' The field's standards: a tree or list standard pops up over its cells (the control types' numbers are the kinds').
+                    xf.m_oFldStdList = f.FldStdList
+                    If f.FldStdList.Count > 0 Then
+                        With f.FldStdList(0)
+                            If .StdType = CESEnum_StdType.stdTypeTree OrElse .StdType = CESEnum_StdType.stdTypeListView Then xf.CtlType = CType(.StdType, CESxlEnum_ctlType)
+                            xf.StdFilter = .StdFilter : xf.StdFilterSpec = .StdFilterSpec : xf.StdMia = .StdMia OrElse .BarcodeMia : xf.filterNoMatch = .FilterNoMatch
+                            xf.listGrpSpec = .ListGrpSpec : xf.ListFill = .ListFill : xf.multiSel = .MultiSel : xf.TreeSeparateFill = .TreeSeparateFill
+                            xf.treeRtnType = .TreeRtnType : xf.CheckDescendant = .CheckDescendant : xf.SortByNode = .SortByNode
+                        End With
+                    End If
                     xf.Rng0.SetRng(f.Rf, f.Cf, f.Rt, f.Ct, t.SheetId)
                     xf.Rng.SetRng(f.Rf, f.Cf, f.Rt, f.Ct, t.SheetId)
                     xt.Fields.Add(xf, "F" & f.Id)
@@ -280,7 +290,10 @@ Public Class XlCaseBook
     Public Sub FillFld(ByVal fldList As String, ByVal vals As Object, ByVal deFldList As String, ByVal fldId As Integer,
                        ByVal filePath As String, ByVal info As String, ByVal append As Boolean)
         Dim keys() As String = fldList.Split(","c)
-        Dim vs() As String = If(keys.Length > 1, CStr(vals).Split(","c), New String() {CStr(vals)})
+        ' A picker hands an array: a tree its values (into the one cell), a list the chosen row's columns (one a field).
+        Dim a2 As String(,) = TryCast(vals, String(,)), a1 As String() = TryCast(vals, String())
+        Dim vs() As String = If(a2 IsNot Nothing, Enumerable.Range(0, a2.GetLength(1)).Select(Function(j) a2(0, j)).ToArray(),
+                             If(a1 IsNot Nothing, If(keys.Length > 1, a1, {String.Join(",", a1)}), If(keys.Length > 1, CStr(vals).Split(","c), New String() {CStr(vals)})))
         For i As Integer = 0 To keys.Length - 1
             Dim k As String = keys(i)
             If k.Contains("->") Then k = k.Substring(k.IndexOf("->") + 2)

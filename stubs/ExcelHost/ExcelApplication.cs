@@ -17,6 +17,10 @@ namespace ExcelHost
         {
             // Excel 2010's version: like it, this Excel shows every book in its one window (no window a book, as from 2013 on).
             Version = "14.0";
+            // Excel 2010 prints through the macros printBook/printSheet (Application.Run, the printer's name) of the
+            // product's Excel-side macro add-in, which this tree does not hold: this Excel offers them.
+            Macros["printBook"] = a => { ActiveWorkbook.PrintOut(ActivePrinter: a.Length > 0 ? a[0] : null); return null; };
+            Macros["printSheet"] = a => { ((Microsoft.Office.Interop.Excel.Worksheet)ActiveSheet).PrintOut(ActivePrinter: a.Length > 0 ? a[0] : null); return null; };
             string progId = Registry.GetSubKeyNames(RegistryHive.CurrentUser, RegistryView.Default, cstAddins).FirstOrDefault();
             string codeBase = progId == null ? null : Registry.GetValue(RegistryHive.ClassesRoot, progId, "CodeBase");
             AddinHost host = new AddinHost(this, progId ?? "", codeBase == null ? "." : Path.GetDirectoryName(codeBase));
