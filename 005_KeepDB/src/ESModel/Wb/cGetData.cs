@@ -111,7 +111,7 @@ public class cGetData : ESRepoBase
         {
             List<string> cols = new List<string>();
             foreach (ESRtField f in tab.Fields) cols.Add("t.[" + f.Name + "] as [" + (f.Alias == "" ? f.Name : f.Alias) + "]");
-            string from = " from [" + Real(tab) + "] t left join ES_RepCase c on c.RcId=cast(t.RcId as char) and c.RtId=@rt" + join.Replace("@rt", "?");
+            string from = " from [" + Real(tab) + "] t left join ES_RepCase c on c.RcId=t.RcId and c.RtId=@rt" + join.Replace("@rt", "?");
             cESParams ps = new cESParams();
             ps.SetValue(-1, "rt", rtId, ESDataTypes.ESDtString);
             if (join != "") ps.SetValue(-1, "rt2", rtId, ESDataTypes.ESDtString);
@@ -123,7 +123,7 @@ public class cGetData : ESRepoBase
             recordAffected = Convert.ToInt32(n);
             string order = " order by " + (string.IsNullOrEmpty(sortName) ? "t.RcId" : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
             string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
-            string sql = "select t.RcId as _rcId,coalesce(c.CreUid,0) as _lstFiller,coalesce(c.LockState,0) as _lockState,coalesce(c.LockDeleteState,0) as _lockDeleteState,"
+            string sql = "select coalesce(c.RcId,t.RcId) as _rcId,coalesce(c.CreUid,0) as _lstFiller,coalesce(c.LockState,0) as _lockState,coalesce(c.LockDeleteState,0) as _lockDeleteState,"
                 + "1 as _upd,1 as _del,1 as _exp,1 as _prt,1 as _lock,1 as _unlock" + sysCols + "," + string.Join(",", cols) + from + where + order + page;
             return m_oDba.ExecQuery(sql, ps);
         }
