@@ -90,6 +90,50 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>
+    ''' J6/J10: template 1's name field given the tree standard 地区 pops its nodes when its cell is selected;
+    ''' the leaf taken lands in the cell and is saved; the bar's Print writes the form to the print folder.
+    ''' </summary>
+    <Fact>
+    Public Sub TreeStandardPopsUpOnItsFieldAndTheBarPrintsTheForm()
+        UseExcel()
+        Dim no As String = "P" & (Now.Ticks Mod 100000000), dir As String = Path.Combine(Path.GetTempPath(), "t_bridgeprint")
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", dir)
+        SetNameStd(4, "地区", "[{""StdId"":4,""StdType"":4,""StdName"":""地区"",""AutoPopup"":1}]")
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.NewCase("1", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.ActiveSheet.Range("B2").Value = no
+            xl.ActiveSheet.Range("B3").Select()
+            Assert.Equal("华东/杭州", CStr(xl.ActiveSheet.Range("B3").Value))
+            xl.ActiveWorkbook.Save()
+            Assert.Equal("华东/杭州", StaffName(no))
+            xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = "Menu_77"})
+            Assert.Single(Directory.GetFiles(dir, "员工登记.print.xlsx"))
+            xl.ActiveWorkbook.Close()
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            SetNameStd(0, "", "[]")
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Environment.SetEnvironmentVariable("ES_PRINT_DIR", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
+    ''' <summary>Gives template 1's name field (StaffName, B3) the standard stdId, as the field standard dialog keeps it.</summary>
+    Private Shared Sub SetNameStd(ByVal stdId As Integer, ByVal name As String, ByVal stds As String)
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "i", stdId, ESDataTypes.ESDtInt4) : ps.SetValue(-1, "t", stdId, ESDataTypes.ESDtInt4)
+        ps.SetValue(-1, "n", name, ESDataTypes.ESDtString) : ps.SetValue(-1, "s", stds, ESDataTypes.ESDtString)
+        DBHelper.CreateDba(New CESTypeConnState() With {.db = "ESApp"}, "").ExecSql("update ES_Rtf set StdId=?,StdType=?,StdName=?,Stds=? where RtId='1' and FldId=2", ps)
+    End Sub
+
     ''' <summary>J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined.</summary>
     <Fact>
     Public Sub NewTemplateFromTheClientIsStoredWhenItsTablesAreDefined()
@@ -127,7 +171,7 @@ Public Class BridgeTests
     Friend Shared m_bStuck As Boolean
 
     ''' <summary>
-    ''' Answers the dialogs as they come: a new template's name is name, the add-in's messages are closed;
+    ''' Answers the dialogs as they come: a new template's name is name, a tree standard's pop-up takes 华东/杭州, the add-in's messages are closed;
     ''' after 20 s every form is closed and m_bStuck set.
     ''' </summary>
     Friend Shared Function AnswerDialogs(ByVal name As String) As Timer
@@ -136,7 +180,11 @@ Public Class BridgeTests
         AddHandler t.Tick, Sub()
                                m_bStuck = Now > start.AddSeconds(20)
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse m_bStuck).ToList()
-                                   If f.Text = "新建模板" AndAlso Not m_bStuck Then
+                                   If f.Controls.ContainsKey("tvStd") AndAlso Not m_bStuck Then
+                                       Dim tv As TreeView = CType(f.Controls("tvStd"), TreeView)
+                                       tv.SelectedNode = tv.Nodes(0).Nodes(1)
+                                       CType(f.Controls("btnOk"), Button).PerformClick()
+                                   ElseIf f.Text = "新建模板" AndAlso Not m_bStuck Then
                                        AllControls(f).OfType(Of TextBox).First().Text = name
                                        AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                    Else
