@@ -360,31 +360,56 @@ Public Class CMControl
         Next
         tv.ExpandAll()
         ' A node with nodes below is not taken.
-        Using f As New Form With {.Text = CStr(std.Name), .ClientSize = New Size(360, 300), .StartPosition = FormStartPosition.CenterScreen, .MinimizeBox = False, .MaximizeBox = False}
-            Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .Bounds = New Rectangle(196, 264, 76, 26)}
-            Dim cancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(278, 264, 76, 26)}
-            Dim take As EventHandler = Sub()
-                                           If tv.SelectedNode Is Nothing OrElse tv.SelectedNode.Nodes.Count > 0 Then Exit Sub
-                                           f.Tag = tv.SelectedNode.FullPath
-                                           f.DialogResult = DialogResult.OK
-                                       End Sub
-            AddHandler ok.Click, take
-            AddHandler tv.DoubleClick, take
-            f.Controls.AddRange(New Control() {tv, ok, cancel})
-            f.AcceptButton = ok : f.CancelButton = cancel
-            If f.ShowDialog() <> DialogResult.OK Then Return False
-            treeId = CStr(f.Tag)
-        End Using
-        Return True
+        Return ShowPicker(CStr(std.Name), tv, Function() If(tv.SelectedNode Is Nothing OrElse tv.SelectedNode.Nodes.Count > 0, Nothing, tv.SelectedNode.FullPath), treeId)
     End Function
 
-    ''' <summary>The value of a list standard typed in: value gets it; false when cancelled.</summary>
+    ''' <summary>
+    ''' The rows of list standard std's data table, a column a field of outputAll (its field ids, or "id->target"; field id j is
+    ''' the table's column j, as the client's list pop-up reads them): value gets the chosen row's (1 x n); false when cancelled.
+    ''' </summary>
     Public Shared Function PopList(ByVal rtId As String, ByVal kk As String, ByVal op As String, ByVal expSpec As String, ByVal outputAll As String, ByVal multiSel As Boolean,
                                    ByVal grpSpec As String, ByVal localConn As String, ByVal std As Object, ByRef value As Object, ByVal distinct As Integer, ByVal maxFill As Integer,
                                    ByVal mergeFill As Boolean, ByVal sepChar As String) As Boolean
-        Dim v As String = InputBox(CStr(std.Name), "ESClient10", CStr(value))
-        If v = "" Then Return False
+        Dim ids() As String = outputAll.Split(","c).Select(Function(x) Split(Split(x, "->")(0), ":")(0)).ToArray()
+        Dim grd As New DataGridView With {.Name = "grdStd", .Dock = DockStyle.Top, .Height = 250, .ReadOnly = True, .AllowUserToAddRows = False,
+                                          .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False}
+        For Each id As String In ids
+            grd.Columns.Add("c" & id, CStr(std.ListFld(id).DispName))
+        Next
+        Using rs As CLDBCommon.IESRecordset = CLDBCommon.DBHelper.CreateDba(St).ExecQuery("select * from " & CStr(std.DtName))
+            Do While Not rs.eof
+                grd.Rows.Add(ids.Select(Function(id) CObj(rs.get_fieldsText(CInt(id)))).ToArray())
+                rs.MoveNext()
+            Loop
+        End Using
+        Dim row As String = Nothing
+        If Not ShowPicker(CStr(std.Name), grd, Function() If(grd.CurrentRow Is Nothing, Nothing, String.Join(vbTab, grd.CurrentRow.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))), row) Then Return False
+        Dim vs() As String = row.Split(CChar(vbTab)), v(0, vs.Length - 1) As String
+        For j As Integer = 0 To vs.Length - 1
+            v(0, j) = vs(j)
+        Next
         value = v
+        Return True
+    End Function
+
+    ''' <summary>A picker window with ctl and OK/Cancel: OK takes chosen() (Nothing: nothing to take yet, the window stays); false when cancelled.</summary>
+    Private Shared Function ShowPicker(ByVal title As String, ByVal ctl As Control, ByVal chosen As Func(Of String), ByRef result As String) As Boolean
+        Using f As New Form With {.Text = title, .ClientSize = New Size(360, 300), .StartPosition = FormStartPosition.CenterScreen, .MinimizeBox = False, .MaximizeBox = False}
+            Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .Bounds = New Rectangle(196, 264, 76, 26)}
+            Dim cancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(278, 264, 76, 26)}
+            Dim take As EventHandler = Sub()
+                                           Dim v As String = chosen()
+                                           If v Is Nothing Then Exit Sub
+                                           f.Tag = v
+                                           f.DialogResult = DialogResult.OK
+                                       End Sub
+            AddHandler ok.Click, take
+            AddHandler ctl.DoubleClick, take
+            f.Controls.AddRange(New Control() {ctl, ok, cancel})
+            f.AcceptButton = ok : f.CancelButton = cancel
+            If f.ShowDialog() <> DialogResult.OK Then Return False
+            result = CStr(f.Tag)
+        End Using
         Return True
     End Function
 

@@ -133,7 +133,7 @@ Public Class XlCaseBook
                     If f.FldStdList.Count > 0 Then
                         With f.FldStdList(0)
                             If .StdType = CESEnum_StdType.stdTypeTree OrElse .StdType = CESEnum_StdType.stdTypeListView Then xf.CtlType = CType(.StdType, CESxlEnum_ctlType)
-                            xf.StdFilter = .StdFilter : xf.StdFilterSpec = .StdFilterSpec : xf.StdMia = .StdMia OrElse .BarcodeMia : xf.filterNoMatch = .FilterNoMatch
+                            xf.StdFilter = If(.StdFilter, .StdFilterSpec, "") : xf.StdFilterSpec = .StdFilterSpec : xf.StdMia = .StdMia OrElse .BarcodeMia : xf.filterNoMatch = .FilterNoMatch
                             xf.listGrpSpec = .ListGrpSpec : xf.ListFill = .ListFill : xf.multiSel = .MultiSel : xf.TreeSeparateFill = .TreeSeparateFill
                             xf.treeRtnType = .TreeRtnType : xf.CheckDescendant = .CheckDescendant : xf.SortByNode = .SortByNode
                         End With

@@ -29,7 +29,8 @@ Public Class XlField
     Public m_oFldIdBinds As Object
     ''' <summary>The link targets of the field by query value.</summary>
     Public m_oFldLinks As Object
-    Public StdFilter As Boolean
+    ''' <summary>The standard's filter when it filters (the pickers test its length), else "".</summary>
+    Public StdFilter As String = ""
     Public StdFilterSpec As String = ""
     Public StdMia As Boolean
     Public filterNoMatch As Boolean
