@@ -107,10 +107,10 @@ Public Class CMControl
         Return MessageBox.Show("签名", "ESClient10", MessageBoxButtons.OKCancel) = DialogResult.OK
     End Function
 
-    ''' <summary>Picks rules to run (cRuleBase: RuleId, RuleName); fr gets ",id,id,"; false when cancelled.</summary>
+    ''' <summary>Picks a rule to run among the fetch rules and the update rules (cRuleBase: RuleId, RuleName); fr gets ",id,"; false when cancelled.</summary>
     Public Shared Function SelectRules(ByVal rules As IEnumerable, ByVal rtId As String, ByRef fr As String, ByVal updRules As IEnumerable) As Boolean
         Dim ids As New List(Of String), names As New List(Of String)
-        For Each r As Object In rules
+        For Each r As Object In rules.Cast(Of Object)().Concat(updRules.Cast(Of Object)())
             ids.Add(CStr(r.RuleId)) : names.Add(CStr(r.RuleName))
         Next
         Dim i As Integer = PickOne("规则", names, 0)

@@ -73,6 +73,7 @@ Public Class XlCaseBook
     Private m_oPrtPropRoot As Xml.XmlNode
     Private m_iPrintTimes As Integer
     Private m_bEventsOff As Boolean
+    Private m_bLocalTabs As Boolean
 
     Public Sub New()
         BookType = CESEnum_BookType.BkCase
@@ -157,13 +158,30 @@ Public Class XlCaseBook
         If Tmp IsNot Nothing Then TmpProp = Tmp.Prop
     End Sub
 
-    ''' <summary>The rules run on the form; the template store keeps none for this template yet.</summary>
+    ''' <summary>
+    ''' Loads the template's rules: AllRules all of them in their order, RuleQrys and RuleUpdsManualExec the fetch
+    ''' and update rules run by hand (their Op holds manualApply); RuleAgent runs them on the form's values.
+    ''' </summary>
     Public Sub InitForRule()
         AllRules.Clear() : RuleQrys.Clear() : RuleUpdsManualExec.Clear()
+        Dim f As New CESType_FilterRule With {.rtIds = RtId}
+        Dim manual As String = CStr(CInt(enumRuleOP.enumRule_Change_manualApply))
+        Dim repo As New cRuleBaseRepo, qRepo As New cRuleQryRepo, uRepo As New cRuleUpdRepo
+        repo.Connect(g_newConnState) : qRepo.Connect(g_newConnState) : uRepo.Connect(g_newConnState)
+        AllRules.AddRange(repo.GetAll(f))
+        RuleQrys.AddRange(qRepo.GetAll(f).Where(Function(r) PubFunc.ItemExists(manual, r.Op, ",")))
+        RuleUpdsManualExec.AddRange(uRepo.GetAll(f).Where(Function(r) PubFunc.ItemExists(manual, r.Op, ",")))
+        Dim agent As New cRuleAgent
+        agent.Connect(g_newConnState)
+        agent.InitForApp(RtId, g_newConnState.loginInfo.userId, RcId, KK, WiId, Tables, Nothing)
+        RuleAgent = agent
     End Sub
 
+    ''' <summary>The template's operation groups, each with its rules.</summary>
     Public Sub InitOpGrps()
-        OpGrps.Clear()
+        Dim repo As New cTmpOpGroupRepo
+        repo.Connect(g_newConnState)
+        OpGrps = repo.GetAll(RtId, 0)
     End Sub
 
     ''' <summary>What the user may do with the record: nothing but read it when the form is read-only.</summary>
@@ -185,33 +203,101 @@ Public Class XlCaseBook
         Return False
     End Function
 
-    ''' <summary>Runs the rules with ids in ruleIds (",id,id,"); false with the error when one is not the template's.</summary>
+    ''' <summary>
+    ''' Runs the rules with ids in ruleIds (comma-separated), in that order: a fetch rule fills the first row it gets
+    ''' into the fields of its fills, an update rule writes its table; a rule whose condition (ExecConSpec) does not
+    ''' hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
+    ''' </summary>
     Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
                                Optional ByVal x4 As Object = Nothing, Optional ByVal x5 As Object = Nothing, Optional ByVal x6 As String = "", Optional ByVal x7 As Object = Nothing,
                                Optional ByVal x8 As String = "", Optional ByVal x9 As Boolean = False) As Boolean
+        Dim agent As cRuleAgent = RuleAgent
         For Each id As String In ruleIds.Split(","c)
             If id = "" Then Continue For
-            If Not AllRules.Exists(Function(r) r.RuleId = id) Then
-                SetErr(-1, id)
-                Return False
+            Dim rule As cRuleBase = AllRules.Find(Function(r) r.RuleId = id)
+            If rule Is Nothing Then Err.Raise(-1, , "表间公式不存在: " & id)
+            If rule.ExecConSpec <> "" Then
+                Rule_GetRepVar(agent.getRepVar(rule.ExecConSpec), 0, False, Nothing, False)
+                If Not agent.AnswerIsTrue(rule.ExecConSpec, RtId, RcId, KK, WiId) Then
+                    If agent.ErrNumber = 0 Then Continue For
+                    Err.Raise(agent.ErrNumber, , agent.ErrDescription)
+                End If
             End If
+            Dim ok As Boolean
+            If rule.RuleType = Enum_RuleType.eRuleQry Then
+                Dim repo As New cRuleQryRepo
+                repo.Connect(g_newConnState)
+                ok = Rule_ApplyQry(agent, repo.GetOne(id))
+            ElseIf rule.RuleType = Enum_RuleType.eRuleUpd Then
+                Dim repo As New cRuleUpdRepo
+                repo.Connect(g_newConnState)
+                Dim u As cRuleUpd = repo.GetOne(id)
+                Rule_GetRepVar(agent.getRepVar(u.UpdSpec & " " & u.FilterCond), 0, False, Nothing, False)
+                ok = agent.ApplyUpd(u, KK)
+            Else
+                Err.Raise(-1, , "表单上不运行此类公式: " & rule.RuleName)
+            End If
+            If Not ok Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
         Next
         Return True
     End Function
 
-    ''' <summary>Replaces the form's variables in spec: [F&lt;id&gt;] by that field's value, [KK], [RcId], [RtId] by the book's.</summary>
+    ''' <summary>Runs fetch rule q: the first row it gets goes into the fields its fills name (locked ones are left).</summary>
+    Private Function Rule_ApplyQry(ByVal agent As cRuleAgent, ByVal q As cRuleQry) As Boolean
+        Rule_GetRepVar(agent.getRepVar(q.RuleSpec), 0, False, Nothing, False)
+        Using rs As IESRecordset = agent.ApplySimple(q.RuleSpec, CESRunRuleType.Fill, 1, RcId, WiId, RtId, KK, Tables)
+            If rs Is Nothing Then Return False
+            If rs.eof Then Return True
+            For Each it As ESRuleQry_FillItem In q.FillManner
+                Dim f As XlField = XlTables.GetFld(it.RtfIdDest)
+                If f Is Nothing OrElse f.isLock Then Continue For
+                Dim v As Object = rs.get_fields(it.FldName)
+                If TypeOf v Is DBNull Then v = Nothing
+                If TypeOf v Is Date Then v = CDate(v).ToOADate()
+                CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value2 = v
+            Next
+        End Using
+        m_bChanged = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Puts the form's values where its rules read them: each table spec names (RuleAgent.getRepVar's
+    ''' &lt;vars&gt;&lt;t name=".."&gt;, or &lt;rtts&gt;&lt;t id=".."&gt;) gets this form's row (by KK) in its local table T&lt;id&gt;.
+    ''' </summary>
     Public Sub Rule_GetRepVar(ByRef spec As String, ByVal tabId As Integer, ByVal autoSelect As Boolean, ByVal rng As XlRng, ByVal quote As Boolean)
         If spec = "" Then Exit Sub
-        spec = spec.Replace("[KK]", KK).Replace("[RcId]", RcId).Replace("[RtId]", RtId)
-        For Each t As XlTable In XlTables
-            For Each f As XlField In t
-                If spec.Contains("[F" & f.FldId & "]") Then
-                    Dim v As String = CStr(GetRngVal_(f.Rng, True, False, ""))
-                    spec = spec.Replace("[F" & f.FldId & "]", If(quote, "'" & v.Replace("'", "''") & "'", v))
-                End If
+        If Not m_bLocalTabs AndAlso Not g_oEMnew.RefreshTmp(RtId) Then Err.Raise(g_oEMnew.ErrNumber, , g_oEMnew.ErrDescription)
+        m_bLocalTabs = True
+        Dim doc As New Xml.XmlDocument
+        doc.LoadXml(spec)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Try
+            For Each n As Xml.XmlElement In doc.DocumentElement.SelectNodes("t")
+                Dim t As ESRtTable = If(n.HasAttribute("id"), Tables.ItemById(CInt(n.GetAttribute("id"))), Tables.Item(n.GetAttribute("name")))
+                If t Is Nothing OrElse Not XlTables.Exists("T" & t.Id) Then Continue For
+                Dim cols As String = "kk", qs As String = "?"
+                Dim ps As New cESParams
+                ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
+                Dim sql As String = "delete from T" & t.Id & " where kk=?"
+                dba.ExecSql(sql, ps)
+                For Each f As XlField In XlTables.Item("T" & t.Id)
+                    Dim v As Object = GetRngVal_(f.Rng, True, False, "")
+                    Xl_getV(v, f.BaseType, True, True)
+                    cols &= ",F" & f.FldId : qs &= ",?"
+                    ps.SetValue(-1, "F" & f.FldId, v, ParamType(v), v Is Nothing)
+                Next
+                sql = "insert into T" & t.Id & " (" & cols & ") values (" & qs & ")"
+                dba.ExecSql(sql, ps)
             Next
-        Next
+        Finally
+            dba.Close()
+        End Try
     End Sub
+
+    Private Shared Function ParamType(ByVal v As Object) As ESDataTypes
+        Return If(TypeOf v Is Date, ESDataTypes.esDateTime, If(TypeOf v Is Double, ESDataTypes.ESDtDouble, ESDataTypes.ESDtString))
+    End Function
 #End Region
 
 #Region "cells"
@@ -464,7 +550,7 @@ Public Class XlCaseBook
                     Dim v As Object = GetRngVal_(f.Rng, True, False, "")
                     Xl_getV(v, f.BaseType, True, True)
                     cols &= ",[" & f.LocalName & "]" : qs &= ",?"
-                    ps.SetValue(-1, f.LocalName, v, If(TypeOf v Is Date, ESDataTypes.esDateTime, If(TypeOf v Is Double, ESDataTypes.ESDtDouble, ESDataTypes.ESDtString)), v Is Nothing)
+                    ps.SetValue(-1, f.LocalName, v, ParamType(v), v Is Nothing)
                 Next
                 Dim sql As String = "delete from [" & RealName(t) & "] where RcId=?"
                 dba.ExecSql(sql, RcParams())

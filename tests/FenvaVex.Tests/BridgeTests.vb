@@ -90,6 +90,33 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>J7: 运算规则 on the bar of a new record runs the fetch rule picked: the name of the number typed comes into the form.</summary>
+    <Fact>
+    Public Sub RuleFromTheBarFillsTheForm()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            Dim ps As New cESParams()
+            ps.SetValue(-1, "s", "<cRuleQry><RuleSpec>&lt;q t=""Staff"" f=""StaffName"" s=""RcId"" c=""StaffNo = 本报表.Staff.StaffNo""/&gt;</RuleSpec>" &
+                        "<FillManner><Items><ESRuleQry_FillItem><FldName>StaffName</FldName><RtfIdDest>2</RtfIdDest></ESRuleQry_FillItem></Items></FillManner></cRuleQry>", ESDataTypes.ESDtString)
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("replace into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,Spec) values ('RT7','1','T7',0,'7',99,?)", ps)
+            CesControl.NewCase("1", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.ActiveSheet.Range("B2").Value = "S003"
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            AllControls(host).OfType(Of Button).First(Function(b) b.Text = "ApplyRule").PerformClick()
+            Assert.Equal("王五", CStr(xl.ActiveSheet.Range("B3").Value))
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ES_Rule where RuleId='RT7'")
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
     ''' <summary>J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined.</summary>
     <Fact>
     Public Sub NewTemplateFromTheClientIsStoredWhenItsTablesAreDefined()
@@ -138,6 +165,8 @@ Public Class BridgeTests
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse m_bStuck).ToList()
                                    If f.Text = "新建模板" AndAlso Not m_bStuck Then
                                        AllControls(f).OfType(Of TextBox).First().Text = name
+                                       AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   ElseIf f.Text = "规则" AndAlso Not m_bStuck Then
                                        AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                    Else
                                        f.Close()

@@ -76,6 +76,28 @@ public class RuleRepoTests
         sql = "delete from T1 where kk='t_kk'";
         dba.ExecSql(ref sql);
     }
+
+    [Fact]
+    public void UpdateRule_WritesTheRowsItsConditionPicks()
+    {
+        cESM m = new cESM();
+        m.Connect(Db.State());
+        Assert.True(m.RefreshTmp("1"), m.ErrDescription);
+        IDBAccessor dba = Db.Dba();
+        string sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007; insert into T1 (kk,F1) values ('u_kk','U7'); insert into Staff (RcId,StaffNo,StaffName,Salary) values (990007,'U7','u',10)";
+        dba.ExecSql(ref sql);
+        cRuleAgent a = new cRuleAgent();
+        a.Connect(Db.State());
+        a.InitForApp("1", 1, "", "u_kk", "", Repo<ESRtTableRepo>().GetRtTablesOnRt("1", true), null);
+        cRuleUpd r = new cRuleUpd { DestTab = "Staff", UpdSpec = "<fs><f n=\"Salary\" v=\"Salary+1\"/></fs>", FilterCond = "StaffNo = 本报表.Staff.StaffNo" };
+        Assert.True(a.ApplyUpd(r, "u_kk"), a.ErrDescription);
+        using (IESRecordset rs = dba.ExecQuery("select Salary from Staff where RcId=990007", null))
+            Assert.Equal(11.0, Convert.ToDouble(rs.get_fields(0)));
+        r.FilterCond = "StaffNo = 本报表.Staff.Nope";
+        Assert.False(a.ApplyUpd(r, "u_kk"));   // an unknown field of the form is an error
+        sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007";
+        dba.ExecSql(ref sql);
+    }
 }
 
 // B11: a stored-procedure formula takes its parameters from the database and is saved and read back with them.

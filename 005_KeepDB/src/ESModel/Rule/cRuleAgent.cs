@@ -139,6 +139,29 @@ public class cRuleAgent : BaseDBOperator
         catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
     }
 
+    /// <summary>
+    /// Runs update rule r for form kk: the rows of its DestTab that meet its FilterCond get the values of its UpdSpec
+    /// (&lt;fs&gt;&lt;f n="column" v="expression"/&gt;...); false with the error when it fails.
+    /// </summary>
+    public bool ApplyUpd(cRuleUpd r, string kk)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        try
+        {
+            cESParams ps = new cESParams();
+            XmlDocument d = new XmlDocument();
+            d.LoadXml(r.UpdSpec);
+            List<string> set = new List<string>();
+            foreach (XmlElement f in d.DocumentElement.SelectNodes("f"))
+                set.Add(f.GetAttribute("n") + "=(" + Bind(f.GetAttribute("v"), kk, ps) + ")");
+            string sql = "update " + r.DestTab + " set " + string.Join(",", set);
+            if (!string.IsNullOrEmpty(r.FilterCond)) sql += " where " + Bind(r.FilterCond, kk, ps);
+            m_oDba.ExecSql(ref sql, ps);
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
+    }
+
     /// <summary>The rows the spec fetches for form kk (a fetch spec, or the value of an expression); null with the error when it fails.</summary>
     public IESRecordset ApplySimple(string spec, object runType, int n, string rcId, string wiId, string rtId, string kk, ESRtTables rtts, bool other = false)
     {

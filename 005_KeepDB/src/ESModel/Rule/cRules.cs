@@ -52,6 +52,8 @@ public class cRuleBase
     public string FilterCond = "";
     public string ExecConSpec = "";
     [XmlIgnore] public string ErrDescription = "";
+    /// <summary>The rule's id, as the add-in's lists of rules name it.</summary>
+    public string Id { get { return RuleId; } }
 
     /// <summary>The kinds by the names the operation groups use (the numbers of Enum_RuleType).</summary>
     public enum CONST_RULE_TYPE
