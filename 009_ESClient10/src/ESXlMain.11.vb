@@ -689,7 +689,7 @@ ErrorHandler:
                             With stdItem
                                 fld.StdType = .StdType
                                 fld.stdName = .StdName
-                                fld.StdFilter = .StdFilter
+                                fld.StdFilter = If(.StdFilter, .StdFilterSpec, "")
                                 fld.StdFilterSpec = .StdFilterSpec
                                 fld.StdMia = (.StdMia OrElse .BarcodeMia)
                                 fld.listGrpSpec = .ListGrpSpec
