@@ -215,7 +215,7 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Runs the rules with ids in ruleIds (comma-separated), in that order: a fetch rule fills the first row it gets
-    ''' into the fields of its fills, an update rule writes its table; a rule whose condition (ExecConSpec) does not
+    ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table; a rule whose condition (ExecConSpec) does not
     ''' hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
     ''' </summary>
     Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
@@ -234,22 +234,36 @@ Public Class XlCaseBook
                 End If
             End If
             Dim ok As Boolean
-            If rule.RuleType = Enum_RuleType.eRuleQry Then
-                Dim repo As New cRuleQryRepo
-                repo.Connect(g_newConnState)
-                ok = Rule_ApplyQry(agent, repo.GetOne(id))
-            ElseIf rule.RuleType = Enum_RuleType.eRuleUpd Then
-                Dim repo As New cRuleUpdRepo
-                repo.Connect(g_newConnState)
-                Dim u As cRuleUpd = repo.GetOne(id)
-                Rule_GetRepVar(agent.getRepVar(u.UpdSpec & " " & u.FilterCond), 0, False, Nothing, False)
-                ok = agent.ApplyUpd(u, KK)
-            Else
-                Err.Raise(-1, , "表单上不运行此类公式: " & rule.RuleName)
-            End If
+            Select Case rule.RuleType
+                Case Enum_RuleType.eRuleQry
+                    Dim q As cRuleQry = Rule_Get(New cRuleQryRepo, id)
+                    ok = Rule_ApplyQry(agent, q)
+                Case Enum_RuleType.eRuleUpd
+                    Dim u As cRuleUpd = Rule_Get(New cRuleUpdRepo, id)
+                    Rule_GetRepVar(agent.getRepVar(u.UpdSpec & " " & u.FilterCond), 0, False, Nothing, False)
+                    ok = agent.ApplyUpd(u, KK)
+                Case Enum_RuleType.eRuleInsDetail
+                    Dim d As cRuleInsDetail = Rule_Get(New cRuleInsDetailRepo, id)
+                    Rule_GetRepVar(agent.getRepVar(d.FldSpec), 0, False, Nothing, False)
+                    ok = agent.ApplyInsDetail(d, KK)
+                Case Enum_RuleType.eRuleDelDetail
+                    Dim d As cRuleDelDetail = Rule_Get(New cRuleDelDetailRepo, id)
+                    Rule_GetRepVar(agent.getRepVar(d.FilterCond), 0, False, Nothing, False)
+                    ok = agent.ApplyDelDetail(d, KK)
+                Case Else
+                    Err.Raise(-1, , "表单上不运行此类公式: " & rule.RuleName)
+            End Select
             If Not ok Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
         Next
         Return True
+    End Function
+
+    ''' <summary>Rule ruleId as the repository of its kind reads it; the repository's error is raised when it can't be read.</summary>
+    Private Function Rule_Get(ByVal repo As Object, ByVal ruleId As String) As Object
+        repo.Connect(g_newConnState)
+        Dim r As Object = repo.GetOne(ruleId)
+        If r Is Nothing Then Err.Raise(repo.ErrNumber, , repo.ErrDescription)
+        Return r
     End Function
 
     ''' <summary>Runs fetch rule q: the first row it gets goes into the fields its fills name (locked ones are left).</summary>

@@ -78,24 +78,29 @@ public class RuleRepoTests
     }
 
     [Fact]
-    public void UpdateRule_WritesTheRowsItsConditionPicks()
+    public void WriteRules_AddUpdateAndDeleteTheRowsOfTheForm()
     {
         cESM m = new cESM();
         m.Connect(Db.State());
         Assert.True(m.RefreshTmp("1"), m.ErrDescription);
         IDBAccessor dba = Db.Dba();
-        string sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007; insert into T1 (kk,F1) values ('u_kk','U7'); insert into Staff (RcId,StaffNo,StaffName,Salary) values (990007,'U7','u',10)";
+        string sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007; insert into T1 (kk,F1) values ('u_kk','U7')";
         dba.ExecSql(ref sql);
         cRuleAgent a = new cRuleAgent();
         a.Connect(Db.State());
         a.InitForApp("1", 1, "", "u_kk", "", Repo<ESRtTableRepo>().GetRtTablesOnRt("1", true), null);
-        cRuleUpd r = new cRuleUpd { DestTab = "Staff", UpdSpec = "<fs><f n=\"Salary\" v=\"Salary+1\"/></fs>", FilterCond = "StaffNo = 本报表.Staff.StaffNo" };
+        const string mine = "StaffNo = 本报表.Staff.StaffNo";
+        Assert.True(a.ApplyInsDetail(new cRuleInsDetail { DestTab = "Staff", FldSpec = "<fs><f n=\"RcId\" v=\"990007\"/><f n=\"StaffNo\" v=\"本报表.Staff.StaffNo\"/><f n=\"StaffName\" v=\"'u'\"/><f n=\"Salary\" v=\"10\"/></fs>" }, "u_kk"), a.ErrDescription);
+        cRuleUpd r = new cRuleUpd { DestTab = "Staff", UpdSpec = "<fs><f n=\"Salary\" v=\"Salary+1\"/></fs>", FilterCond = mine };
         Assert.True(a.ApplyUpd(r, "u_kk"), a.ErrDescription);
-        using (IESRecordset rs = dba.ExecQuery("select Salary from Staff where RcId=990007", null))
+        using (IESRecordset rs = dba.ExecQuery("select Salary from Staff where StaffNo='U7'", null))
             Assert.Equal(11.0, Convert.ToDouble(rs.get_fields(0)));
         r.FilterCond = "StaffNo = 本报表.Staff.Nope";
         Assert.False(a.ApplyUpd(r, "u_kk"));   // an unknown field of the form is an error
-        sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007";
+        Assert.True(a.ApplyDelDetail(new cRuleDelDetail { DestTab = "Staff", FilterCond = mine }, "u_kk"), a.ErrDescription);
+        using (IESRecordset rs = dba.ExecQuery("select count(*) from Staff where StaffNo='U7'", null))
+            Assert.Equal(0, Convert.ToInt32(rs.get_fields(0)));
+        sql = "delete from T1 where kk='u_kk'";
         dba.ExecSql(ref sql);
     }
 }

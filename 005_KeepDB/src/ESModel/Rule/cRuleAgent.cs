@@ -143,19 +143,35 @@ public class cRuleAgent : BaseDBOperator
     /// Runs update rule r for form kk: the rows of its DestTab that meet its FilterCond get the values of its UpdSpec
     /// (&lt;fs&gt;&lt;f n="column" v="expression"/&gt;...); false with the error when it fails.
     /// </summary>
-    public bool ApplyUpd(cRuleUpd r, string kk)
+    public bool ApplyUpd(cRuleUpd r, string kk) { return Write("update " + r.DestTab + " set ", r.UpdSpec, "{0}=({1})", "", r.FilterCond, kk); }
+
+    /// <summary>Runs insert-detail rule r for form kk: a row of the values of its FldSpec is added to its DestTab.</summary>
+    public bool ApplyInsDetail(cRuleInsDetail r, string kk) { return Write("insert into " + r.DestTab + " (", r.FldSpec, "{0}", ") values (", "", kk); }
+
+    /// <summary>Runs delete-detail rule r for form kk: the rows of its DestTab that meet its FilterCond are deleted.</summary>
+    public bool ApplyDelDetail(cRuleDelDetail r, string kk) { return Write("delete from " + r.DestTab, "", "", "", r.FilterCond, kk); }
+
+    /// <summary>head, the columns of spec by fmt ({0} name, {1} value), then for an insert mid and the values, then where cond.</summary>
+    private bool Write(string head, string spec, string fmt, string mid, string cond, string kk)
     {
         SetErr("", 0, CESEnum_ErrType.Customed);
         try
         {
             cESParams ps = new cESParams();
-            XmlDocument d = new XmlDocument();
-            d.LoadXml(r.UpdSpec);
-            List<string> set = new List<string>();
-            foreach (XmlElement f in d.DocumentElement.SelectNodes("f"))
-                set.Add(f.GetAttribute("n") + "=(" + Bind(f.GetAttribute("v"), kk, ps) + ")");
-            string sql = "update " + r.DestTab + " set " + string.Join(",", set);
-            if (!string.IsNullOrEmpty(r.FilterCond)) sql += " where " + Bind(r.FilterCond, kk, ps);
+            List<string> cols = new List<string>(), vals = new List<string>();
+            if (spec != "")
+            {
+                XmlDocument d = new XmlDocument();
+                d.LoadXml(spec);
+                foreach (XmlElement f in d.DocumentElement.SelectNodes("f"))
+                {
+                    string v = Bind(f.GetAttribute("v"), kk, ps);
+                    cols.Add(string.Format(fmt, f.GetAttribute("n"), v));
+                    vals.Add("(" + v + ")");
+                }
+            }
+            string sql = head + string.Join(",", cols) + (mid == "" ? "" : mid + string.Join(",", vals) + ")");
+            if (!string.IsNullOrEmpty(cond)) sql += " where " + Bind(cond, kk, ps);
             m_oDba.ExecSql(ref sql, ps);
             return true;
         }
