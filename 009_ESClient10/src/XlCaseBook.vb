@@ -215,7 +215,8 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Runs the rules with ids in ruleIds (comma-separated), in that order: a fetch rule fills the first row it gets
-    ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table; a rule whose condition (ExecConSpec) does not
+    ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table, a new- or
+    ''' delete-record rule makes or deletes records of its template; a rule whose condition (ExecConSpec) does not
     ''' hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
     ''' </summary>
     Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
@@ -250,6 +251,14 @@ Public Class XlCaseBook
                     Dim d As cRuleDelDetail = Rule_Get(New cRuleDelDetailRepo, id)
                     Rule_GetRepVar(agent.getRepVar(d.FilterCond), 0, False, Nothing, False)
                     ok = agent.ApplyDelDetail(d, KK)
+                Case Enum_RuleType.eRuleNewCase
+                    Dim n As cRuleNewCase = Rule_Get(New cRuleNewCaseRepo, id)
+                    Rule_GetRepVar(agent.getRepVar(n.FldSpec), 0, False, Nothing, False)
+                    ok = agent.ApplyNewCase(n, KK)
+                Case Enum_RuleType.eRuleDelCase
+                    Dim c As cRuleDelCase = Rule_Get(New cRuleDelCaseRepo, id)
+                    Rule_GetRepVar(agent.getRepVar(c.FilterCond), 0, False, Nothing, False)
+                    ok = agent.ApplyDelCase(c, KK)
                 Case Else
                     Err.Raise(-1, , "表单上不运行此类公式: " & rule.RuleName)
             End Select

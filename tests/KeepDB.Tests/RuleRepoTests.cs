@@ -78,7 +78,7 @@ public class RuleRepoTests
     }
 
     [Fact]
-    public void WriteRules_AddUpdateAndDeleteTheRowsOfTheForm()
+    public void WriteRules_AddUpdateAndDeleteRowsAndRecordsByTheForm()
     {
         cESM m = new cESM();
         m.Connect(Db.State());
@@ -100,6 +100,14 @@ public class RuleRepoTests
         Assert.True(a.ApplyDelDetail(new cRuleDelDetail { DestTab = "Staff", FilterCond = mine }, "u_kk"), a.ErrDescription);
         using (IESRecordset rs = dba.ExecQuery("select count(*) from Staff where StaffNo='U7'", null))
             Assert.Equal(0, Convert.ToInt32(rs.get_fields(0)));
+        // a record of template 1 made from the form's number, then deleted by it
+        const string made = "StaffNo = concat(本报表.Staff.StaffNo,'-n')";
+        Assert.True(a.ApplyNewCase(new cRuleNewCase { DestRtId = "1", FldSpec = "<fs><f n=\"Staff.StaffNo\" v=\"concat(本报表.Staff.StaffNo,'-n')\"/><f n=\"Staff.StaffName\" v=\"'n'\"/></fs>" }, "u_kk"), a.ErrDescription);
+        Func<string> count = () => { using (IESRecordset rs = dba.ExecQuery("select count(*) from Staff s join ES_RepCase c on c.RcId=s.RcId and c.RtId='1' where StaffNo='U7-n'", null)) return Convert.ToString(rs.get_fields(0)); };
+        Assert.Equal("1", count());
+        Assert.True(a.ApplyDelCase(new cRuleDelCase { DestRtId = "1", FilterCond = made }, "u_kk"), a.ErrDescription);
+        Assert.Equal("0", count());
+        Assert.False(a.ApplyNewCase(new cRuleNewCase { DestRtId = "2" }, "u_kk"));   // template 2 has no tables
         sql = "delete from T1 where kk='u_kk'";
         dba.ExecSql(ref sql);
     }

@@ -151,6 +151,77 @@ public class cRuleAgent : BaseDBOperator
     /// <summary>Runs delete-detail rule r for form kk: the rows of its DestTab that meet its FilterCond are deleted.</summary>
     public bool ApplyDelDetail(cRuleDelDetail r, string kk) { return Write("delete from " + r.DestTab, "", "", "", r.FilterCond, kk); }
 
+    /// <summary>
+    /// Runs new-record rule r for form kk: a record of template DestRtId (a new record id, in ES_RepCase) with a row in
+    /// each of its tables that FldSpec names (&lt;f n="table.field" v="expression"/&gt;).
+    /// </summary>
+    public bool ApplyNewCase(cRuleNewCase r, string kk)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        try
+        {
+            string rcId = DBHelper.GetSysId_s(m_oDba, CESEnum_SysId.SysIdRcId);
+            XmlDocument d = new XmlDocument();
+            d.LoadXml(string.IsNullOrEmpty(r.FldSpec) ? "<fs/>" : r.FldSpec);
+            foreach (ESRtTable t in DestTables(r.DestRtId))
+            {
+                string cols = "RcId", vals = "?";
+                cESParams ps = ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, Convert.ToInt32(rcId));
+                foreach (XmlElement f in d.DocumentElement.SelectNodes("f"))
+                    if (f.GetAttribute("n").StartsWith(t.Name + "."))
+                    {
+                        cols += ",[" + f.GetAttribute("n").Substring(t.Name.Length + 1) + "]";
+                        vals += ",(" + Bind(f.GetAttribute("v"), kk, ps) + ")";
+                    }
+                if (cols == "RcId") continue;
+                string sql = "insert into [" + Real(t) + "] (" + cols + ") values (" + vals + ")";
+                m_oDba.ExecSql(ref sql, ps);
+            }
+            string rc = "insert into ES_RepCase (RcId,RtId,CreTime) values (?,?,?)";
+            m_oDba.ExecSql(ref rc, ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "RtId", ESDataTypes.ESDtString, r.DestRtId, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
+    }
+
+    /// <summary>Runs delete-record rule r for form kk: the records of template DestRtId whose first table's row meets FilterCond go, with their rows and ES_RepCase.</summary>
+    public bool ApplyDelCase(cRuleDelCase r, string kk)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        try
+        {
+            List<ESRtTable> tabs = DestTables(r.DestRtId);
+            cESParams ps = new cESParams();
+            List<int> ids = new List<int>();
+            string w = string.IsNullOrEmpty(r.FilterCond) ? "" : " where " + Bind(r.FilterCond, kk, ps);
+            using (IESRecordset rs = m_oDba.ExecQuery("select RcId from [" + Real(tabs[0]) + "]" + w, ps))
+                for (; !rs.eof; rs.MoveNext()) ids.Add(Convert.ToInt32(rs.get_fields(0)));
+            foreach (int id in ids)
+            {
+                foreach (ESRtTable t in tabs)
+                {
+                    string sql = "delete from [" + Real(t) + "] where RcId=?";
+                    m_oDba.ExecSql(ref sql, ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, id));
+                }
+                string rc = "delete from ES_RepCase where RcId=? and RtId=?";   // the record id as a number: ES_RepCase keeps it with leading zeros
+                m_oDba.ExecSql(ref rc, ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, id, "RtId", ESDataTypes.ESDtString, r.DestRtId));
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
+    }
+
+    private List<ESRtTable> DestTables(string rtId)
+    {
+        ESRtTableRepo repo = new ESRtTableRepo();
+        repo.Connect(m_oConnState);
+        ESRtTables rtts = repo.GetRtTablesOnRt(rtId, true);
+        if (rtts == null || rtts.Count == 0) throw new ESDBException("模板没有数据表: " + rtId + " " + repo.ErrDescription);
+        return rtts.Cast<ESRtTable>().ToList();
+    }
+
+    private static string Real(ESRtTable t) { return t.RealName == "" ? t.Name : t.RealName; }
+
     /// <summary>head, the columns of spec by fmt ({0} name, {1} value), then for an insert mid and the values, then where cond.</summary>
     private bool Write(string head, string spec, string fmt, string mid, string cond, string kk)
     {
