@@ -271,6 +271,15 @@ Public Class MyGridBase
         Return c
     End Function
 
+    ''' <summary>Mono's column refuses a width under MinimumWidth (2 at least), where the callers hide a column
+    ''' with Columns(i).Width = 0 (and Visible = False): a grid's column takes widths down to 0.</summary>
+    Private Shared ReadOnly s_oMinWidth As Reflection.FieldInfo = GetType(DataGridViewColumn).GetField("minimumWidth", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+    Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
+        If s_oMinWidth IsNot Nothing Then s_oMinWidth.SetValue(e.Column, 0)
+        MyBase.OnColumnAdded(e)
+    End Sub
+
     Public Sub SetColumnWidth(ByVal col As Integer, ByVal width As Integer)
         Dim c As DataGridViewColumn = Columns(ColumnIndex(col))
         If width <= 0 Then
