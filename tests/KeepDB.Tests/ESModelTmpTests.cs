@@ -55,7 +55,7 @@ public class ESModelTmpTests
             Assert.False(r.CheckUnique("t_员工查询2", "", ref msg));
             cESQry c = r.GetOne("t_员工查询2", true, 0, false);
             Assert.Equal(new[] { "StaffNo", "StaffName" }, c.Flds.ConvertAll(f => f.FldName).ToArray());
-            Assert.Equal("1", c.Ds.DtId);
+            Assert.Equal(1, c.Ds.DtId);
         }
         finally
         {

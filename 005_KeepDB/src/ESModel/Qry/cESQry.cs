@@ -12,7 +12,7 @@ public enum enumQryErrNumber
 /// <summary>A field of a custom query (ES_QryFld): DtId the table, FldId the field.</summary>
 public class cESQryFld
 {
-    public string DtId = "";
+    public int DtId;
     public string FldId = "";
     public string FldName = "";
     public string Alias = "";
@@ -66,7 +66,7 @@ public class cESQryFlds : List<cESQryFld>
 /// <summary>A sub-table of a custom query (ES_QrySubTab) with its fields.</summary>
 public class cESQrySubTab
 {
-    public string DtId = "";
+    public int DtId;
     public string DtName = "";
     public string JoinCond = "";
     public bool IsDistinct;
@@ -78,7 +78,7 @@ public class cESQrySubTab
 /// <summary>The main table a query reads.</summary>
 public class cESQryDs
 {
-    public string DtId = "";
+    public int DtId;
     public string DtName = "";
     /// <summary>The condition on the main table's rows (an expression).</summary>
     public string DtFilter = "";
@@ -120,7 +120,7 @@ public class cESQry
     public cESQryFld Fld(int i) { return Flds[i]; }
     public cESQrySubTab GetSubTab(int i) { return SubTabs[i]; }
     /// <summary>The main table's fields the sub-table dtId joins on (named in its JoinCond).</summary>
-    public cESQryFlds GetMainTabConfFld(string dtId)
+    public cESQryFlds GetMainTabConfFld(int dtId)
     {
         cESQryFlds l = new cESQryFlds();
         cESQrySubTab t = SubTabs.Find(x => x.DtId == dtId);
@@ -137,7 +137,7 @@ public class ESQryRepo : ESListRepoBase
     private const string cstAci = "select a.Id,case when a.UserId>0 then 1 else 0 end as AuthBy,a.RoleId,coalesce(r.RoleName,'') as RoleName,a.UserId,coalesce(u.UserName,'') as UserName,a.DeptScope,a.DeptIds,a.DeptNames,a.R,a.Prt,a.Export"
         + " from ES_BOAci a left join ES_Role r on r.RoleId=a.RoleId left join ES_User u on u.UserId=a.UserId where a.ObjId=? order by a.Id";
 
-    private class Row : cESQry { public string DtId = ""; public string DtName = ""; public string DtFilter = ""; public bool IsDistinct; public string ScheduleJson = ""; }
+    private class Row : cESQry { public int DtId; public string DtName = ""; public string DtFilter = ""; public bool IsDistinct; public string ScheduleJson = ""; }
 
     private cESQry _Get(string where, cESParams ps, bool getFlds)
     {
@@ -207,7 +207,7 @@ public class ESQryRepo : ESListRepoBase
     {
         try
         {
-            cESQrySubTab sub = string.IsNullOrEmpty(subDtId) || subDtId == "0" ? null : qry.SubTabs.Find(t => t.DtId == subDtId);
+            cESQrySubTab sub = string.IsNullOrEmpty(subDtId) || subDtId == "0" ? null : qry.SubTabs.Find(t => t.DtId.ToString() == subDtId);
             string tab = sub == null ? qry.Ds.DtName : sub.DtName;
             cESQryFlds flds = sub == null ? qry.Flds : sub.Flds;
             cESParams ps = new cESParams();
@@ -248,7 +248,7 @@ public class ESQryRepo : ESListRepoBase
         bool ok;
         if (qry.ObjId == 0)
         {
-            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (2,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name, "RtId", ESDataTypes.ESDtString, qry.Ds.DtId, "ClassId", ESDataTypes.ESDtInt4, qry.ClassId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
+            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (2,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name, "RtId", ESDataTypes.ESDtString, qry.Ds.DtId.ToString(), "ClassId", ESDataTypes.ESDtInt4, qry.ClassId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
             if (ok) qry.ObjId = Convert.ToInt32(_Scalar("select ObjId from ES_Obj where ObjType=2 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name)));
             // its design object's RtId is its own id, as the designer hands it to GetOne (the workbench gives ObjId too)
             ok = ok && _Exec("update ES_Obj set RtId=ObjId where ObjId=?", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId));
@@ -258,7 +258,7 @@ public class ESQryRepo : ESListRepoBase
             ok = _Exec("update ES_Obj set Name=?,ClassId=?,UpdUid=?,UpdTime=? where ObjId=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, qry.Name, "ClassId", ESDataTypes.ESDtInt4, qry.ClassId, "UpdUid", ESDataTypes.ESDtInt4, uid, "UpdTime", ESDataTypes.esDateTime, DateTime.Now, "ObjId", ESDataTypes.ESDtInt4, qry.ObjId));
         cESParams p = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId);
         ok = ok && _Exec("update ES_Qry set QryNo=?,DtId=?,DtName=?,DtFilter=?,IsDistinct=?,HasGrp=?,AutoRmd=?,RmdByIm=?,RmdByMail=?,RmdBySm=?,ImSpec=?,EmailTitle=?,EmailBody=?,SmSpec=?,Schedule=? where ObjId=?",
-            ESUserRepo.Pars("QryNo", ESDataTypes.ESDtString, qry.No, "DtId", ESDataTypes.ESDtString, qry.Ds.DtId, "DtName", ESDataTypes.ESDtString, qry.Ds.DtName, "DtFilter", ESDataTypes.ESDtString, qry.Ds.DtFilter,
+            ESUserRepo.Pars("QryNo", ESDataTypes.ESDtString, qry.No, "DtId", ESDataTypes.ESDtInt4, qry.Ds.DtId, "DtName", ESDataTypes.ESDtString, qry.Ds.DtName, "DtFilter", ESDataTypes.ESDtString, qry.Ds.DtFilter,
                 "IsDistinct", ESDataTypes.ESDtInt4, qry.Ds.IsDistinct ? 1 : 0, "HasGrp", ESDataTypes.ESDtInt4, qry.HasGrp ? 1 : 0, "AutoRmd", ESDataTypes.ESDtInt4, qry.AutoRmd ? 1 : 0,
                 "RmdByIm", ESDataTypes.ESDtInt4, qry.RmdByIm ? 1 : 0, "RmdByMail", ESDataTypes.ESDtInt4, qry.RmdByMail ? 1 : 0, "RmdBySm", ESDataTypes.ESDtInt4, qry.RmdBySm ? 1 : 0,
                 "ImSpec", ESDataTypes.ESDtString, qry.ImSpec, "EmailTitle", ESDataTypes.ESDtString, qry.EmailTitle, "EmailBody", ESDataTypes.ESDtString, qry.EmailBody, "SmSpec", ESDataTypes.ESDtString, qry.SmSpec,
@@ -269,14 +269,14 @@ public class ESQryRepo : ESListRepoBase
         foreach (cESQrySubTab s in qry.SubTabs)
         {
             flds.AddRange(s.Flds);
-            ok = ok && _Exec("insert into ES_QrySubTab (ObjId,DtId,DtName,JoinCond,IsDistinct) values (?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "DtId", ESDataTypes.ESDtString, s.DtId, "DtName", ESDataTypes.ESDtString, s.DtName, "JoinCond", ESDataTypes.ESDtString, s.JoinCond, "IsDistinct", ESDataTypes.ESDtInt4, s.IsDistinct ? 1 : 0));
+            ok = ok && _Exec("insert into ES_QrySubTab (ObjId,DtId,DtName,JoinCond,IsDistinct) values (?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "DtId", ESDataTypes.ESDtInt4, s.DtId, "DtName", ESDataTypes.ESDtString, s.DtName, "JoinCond", ESDataTypes.ESDtString, s.JoinCond, "IsDistinct", ESDataTypes.ESDtInt4, s.IsDistinct ? 1 : 0));
         }
         foreach (string d in qry.DesignerIds.Split(','))
             if (ok && d != "") ok = _Exec("insert ignore into ES_BODesigner (ObjId,UserId) values (?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "UserId", ESDataTypes.ESDtInt4, Convert.ToInt32(d)));
         for (int i = 0; ok && i < flds.Count; i++)
         {
             cESQryFld f = flds[i];
-            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links,LinkType) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtString, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType,
+            ok = _Exec("insert into ES_QryFld (ObjId,FldNo,DtId,FldId,FldName,Alias,Hidden,IsFilter,IsGrp,OrdType,BaseType,DataFormat,StdId,FormatClass,Links,LinkType) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, qry.ObjId, "FldNo", ESDataTypes.ESDtInt4, i + 1, "DtId", ESDataTypes.ESDtInt4, f.DtId, "FldId", ESDataTypes.ESDtString, f.FldId, "FldName", ESDataTypes.ESDtString, f.FldName, "Alias", ESDataTypes.ESDtString, f.Alias, "Hidden", ESDataTypes.ESDtInt4, f.Hidden ? 1 : 0, "IsFilter", ESDataTypes.ESDtInt4, f.IsFilter ? 1 : 0, "IsGrp", ESDataTypes.ESDtInt4, f.IsGrp ? 1 : 0, "OrdType", ESDataTypes.ESDtInt4, f.OrdType, "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType,
                 "DataFormat", ESDataTypes.ESDtString, f.DataFormat, "StdId", ESDataTypes.ESDtInt4, f.StdId, "FormatClass", ESDataTypes.ESDtInt4, f.FormatClass, "Links", ESDataTypes.ESDtString, f.FldLinks.Count == 0 ? "" : Newtonsoft.Json.JsonConvert.SerializeObject(f.FldLinks), "LinkType", ESDataTypes.ESDtInt4, f.LinkType));
         }
         if (ok) ok = CommitTrans(ref intran);
