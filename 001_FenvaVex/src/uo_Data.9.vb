@@ -31,7 +31,7 @@ Partial Public Class uo_Data
     Private Function GetFieldsDataFormat(ByVal tab As ESRtTable) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For Each f As ESRtField In tab.Fields
-            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.Name, f.Alias)) = f.DataFormat
+            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.Name, f.Alias)) = FormatOfXml(f.DataFormat)
         Next
         Return d
     End Function
@@ -39,9 +39,36 @@ Partial Public Class uo_Data
     Private Function GetQryDataFormat(ByVal flds As cESQryFlds) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For Each f As cESQryFld In flds
-            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.FldName, f.Alias)) = f.DataFormat
+            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.FldName, f.Alias)) = FormatOfXml(f.DataFormat)
         Next
         Return d
+    End Function
+
+    ''' <summary>
+    ''' The grid's format of a field's format XML (root/numeral, as frmDgn_FldDataFormat writes it): a number's
+    ''' decimals, thousands and negative style, a date or time as the dialog's samples show it, a custom number
+    ''' format without its [colour] parts; "" for 常规.
+    ''' </summary>
+    Private Shared Function FormatOfXml(ByVal xml As String) As String
+        Dim doc As New XmlDocument
+        doc.LoadXml(xml)
+        Dim n As XmlElement = CType(doc.SelectSingleNode("root/numeral"), XmlElement)
+        Select Case CInt(n.GetAttribute("class"))
+            Case modFldFormat.CESEnum_FontClass.Numerial
+                Dim f As String = If(n.GetAttribute("thousand") = "1", "#,##0", "0") & If(CInt(n.GetAttribute("digits")) > 0, "." & New String("0"c, CInt(n.GetAttribute("digits"))), "")
+                Select Case CInt(n.GetAttribute("negative"))
+                    Case modFldFormat.CESEnum_FontNegative.Format2, modFldFormat.CESEnum_FontNegative.Format3 : Return f & ";(" & f & ")"
+                    Case modFldFormat.CESEnum_FontNegative.Format4 : Return f & ";" & f
+                End Select
+                Return f
+            Case modFldFormat.CESEnum_FontClass.DateTime
+                Return {"yyyy/M/dd", "yy/M/dd", "M/dd", "M/dd/yy", "dd-MMM-yy", "yyyy年M月dd日", "yyyy/M/dd H:mm:ss", "yyyy/M", "yyyy年M月"}(CInt(n.GetAttribute("dataType")) - 1)
+            Case modFldFormat.CESEnum_FontClass.Time
+                Return {"H:mm", "h:mm tt", "H:mm:ss", "h:mm:ss tt", "H时mm分", "H时mm分ss秒", "tt h:mm", "tt h:mm:ss"}(CInt(n.GetAttribute("timeType")) - 1)
+            Case modFldFormat.CESEnum_FontClass.Custom
+                Return System.Text.RegularExpressions.Regex.Replace(n.GetAttribute("customType"), "\[[^\]]*\]", "")
+        End Select
+        Return ""
     End Function
 
     ''' <summary>Collects the picture, file and multi-file columns of the loaded tables (by column name).</summary>
