@@ -27,6 +27,8 @@ public class ESDBIndex
     public bool IsIndex = true;
     public bool IsChange;
     public bool IsDelete;
+    /// <summary>The name it was first listed under: the index designer renames it in place and finds it by that name again.</summary>
+    internal string Key;
     private readonly List<CESType_IdxFld> m_lFlds = new List<CESType_IdxFld>();
 
     public int FldCount { get { return m_lFlds.Count; } }
@@ -38,13 +40,13 @@ public class ESDBIndex
 /// <summary>A table's indexes, by index or by name.</summary>
 public class ESDBIndexs : ESKeyedList<ESDBIndex>
 {
-    protected override string KeyOf(ESDBIndex i) { return i.Name; }
+    protected override string KeyOf(ESDBIndex i) { return i.Key ?? (i.Key = i.Name); }
     protected override int IdOf(ESDBIndex i) { return i.Id; }
 
     /// <summary>False when another index than name, not being dropped, is clustered: a table has one.</summary>
     public bool CheckClustered(string name)
     {
-        return !m_lItems.Any(i => i.IsClustered && !i.IsDelete && !string.Equals(i.Name, name, StringComparison.OrdinalIgnoreCase));
+        return !m_lItems.Any(i => i.IsClustered && !i.IsDelete && !string.Equals(KeyOf(i), name, StringComparison.OrdinalIgnoreCase));
     }
 
     /// <summary>A name for a new index of table dtName that none of these has: IX_dtName_n.</summary>
