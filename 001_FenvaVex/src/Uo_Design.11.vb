@@ -38,7 +38,7 @@ Partial Public Class Uo_Design
             Dim idx As Integer
 
             If grd.ChkMultiSelect Then
-                For i = 0 To grd.RowCount
+                For i = 0 To grd.RowCount - 1
                     If grd.Checked(i) Then
                         toProcs.Add(i)
                     End If
