@@ -5,6 +5,8 @@ Friend Class frmDgn_SelectcBOClass
     Inherits frmAdm_SMForm
 
     Private ReadOnly tv As TreeView = AddField("", New TreeView With {.HideSelection = False}, 260)
+    ' the class chosen, kept on OK: after the dialog has closed the tree has no selected node (Mono)
+    Private m_oSel As cBOClass
 
     Public Overloads Function ShowAndReturn(ByRef superClass As cBOClass, ByVal repo As IcBOClassRepo, ByVal self As cBOClass, ByVal classType As ESClassType, ByVal allowSelf As Boolean) As DialogResult
         Me.Text = "选择上级分类"
@@ -25,13 +27,14 @@ Friend Class frmDgn_SelectcBOClass
         Dim cur() As TreeNode = tv.Nodes.Find("K" & If(superClass Is Nothing, 0, superClass.ClassId), True)
         tv.SelectedNode = If(cur.Length > 0, cur(0), root)
         If Me.ShowDialog() <> DialogResult.OK Then Return DialogResult.Cancel
-        Dim sel As cBOClass = CType(tv.SelectedNode.Tag, cBOClass)
+        Dim sel As cBOClass = m_oSel
         superClass = If(self IsNot Nothing AndAlso sel.ClassId = self.ClassId AndAlso sel.ClassId <> 0, Nothing, sel)
         Return DialogResult.OK
     End Function
 
     Protected Overrides Function Save() As Boolean
         If tv.SelectedNode Is Nothing Then Return False
+        m_oSel = CType(tv.SelectedNode.Tag, cBOClass)
         Return True
     End Function
 End Class

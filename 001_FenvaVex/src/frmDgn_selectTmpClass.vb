@@ -7,6 +7,8 @@ Friend Class frmDgn_selectTmpClass
     Private WithEvents btnOk As New Button With {.Text = "确定", .Dock = DockStyle.Right}
     Private WithEvents btnCancel As New Button With {.Text = "取消", .Dock = DockStyle.Right}
     Private m_oClasses As ESTmpClasss
+    ' the class chosen, kept when OK is pressed: after the dialog has closed the tree has no selected node (Mono)
+    Private m_sSel As String
 
     Public Sub New()
         Dim pnl As New Panel With {.Dock = DockStyle.Bottom, .Height = 32}
@@ -31,7 +33,7 @@ Friend Class frmDgn_selectTmpClass
         Next
         If classId <> 0 AndAlso tv.GetNode(CStr(classId)) IsNot Nothing Then tv.SelectedNode = tv.GetNode(CStr(classId))
         If ShowDialog() <> DialogResult.OK Then Return DialogResult.Cancel
-        Dim sel As ESTmpClass = m_oClasses.ItemById(CInt(tv.SelectedNode.Name))
+        Dim sel As ESTmpClass = m_oClasses.ItemById(CInt(m_sSel))
         classId = sel.ClassId
         classFullName = sel.FullName
         className = sel.ClassName
@@ -45,6 +47,7 @@ Friend Class frmDgn_selectTmpClass
 
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOk.Click
         If tv.SelectedNode Is Nothing Then Exit Sub
+        m_sSel = tv.SelectedNode.Name
         DialogResult = DialogResult.OK
     End Sub
 
