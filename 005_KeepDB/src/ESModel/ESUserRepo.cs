@@ -34,13 +34,13 @@ public partial class ESUserRepo : ESRepoBase
     }
 
     /// <summary>
-    /// The user with this id, with the options when getOption is set; Nothing and the error when
-    /// there is none.
+    /// The user with this id, with the options when getOption is set and the recent templates when getRecent
+    /// is; Nothing and the error when there is none.
     /// </summary>
     public ESUser GetOne(int id, object dba = null, bool getRoles = true, bool getOption = true, bool getAddProp = true, bool getRecent = false, object other = null)
     {
         ESUser u = _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
-        if (u != null && !_GetMore(u, getRoles, getAddProp)) return null;
+        if (u != null && (!_GetMore(u, getRoles, getAddProp) || getRecent && !RefreshUiCustom(u))) return null;
         return u;
     }
 

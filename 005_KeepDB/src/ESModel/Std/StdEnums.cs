@@ -43,10 +43,12 @@ public enum Enum_LinkType
     Lt_Specification_QryRt = 5, LinkToExp = 6, Lt_NFS = 7
 }
 
-/// <summary>The kinds of a user's recent items (templates, queries, the sound bar code setting).</summary>
+/// <summary>The kinds of a user's recent items (templates filled, templates designed, queries, the sound bar
+/// code setting); the designer (Uo_Design, frmDgn_Tables) and the add-in's template opening name the designed ones
+/// Template, tmp1BaseRecentRt and Tmp.</summary>
 public enum Enum_URecType
 {
-    Template = 1, Tmp = 1, URecType_fill_template = 1, tmp1BaseRecentRt = 2, QryRec = 3, urt_Qry = 3, CMSoundBarCode = 4
+    URecType_fill_template = 1, Template = 2, Tmp = 2, tmp1BaseRecentRt = 2, QryRec = 3, urt_Qry = 3, CMSoundBarCode = 4
 }
 
 /// <summary>What an expression is used for (flags; esExpForAll: every use).</summary>
