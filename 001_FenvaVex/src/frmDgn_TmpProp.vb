@@ -382,10 +382,14 @@ Partial Class frmDgn_TmpProp
         If name = "" Then ErrorControl.EchoError(-1, "模板名称不能为空", Me.Text, True, 0) : txtName.Focus() : Exit Sub
         If no = "" Then ErrorControl.EchoError(-1, "模板编号不能为空", Me.Text, True, 0) : txtNum.Focus() : Exit Sub
         If chkProCode.Checked AndAlso Not rboNoPro.Checked AndAlso Trim(txtProCode.Text) = "" Then ErrorControl.EchoError(-1, "请输入保护密码", Me.Text, True, 0) : Exit Sub
-        If Not m_oRepo.IsUnique(no, name, no <> m_oTmp.RtNo, name <> m_oTmp.Name) Then
+        Dim noUnique As Boolean, nameUnique As Boolean
+        If Not m_oRepo.IsUnique(no, name, noUnique, nameUnique) Then
             ErrorControl.EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, Me.Text, True, 0)
             Exit Sub
         End If
+        ' a number or name is taken when another template has it (the template's own is not checked)
+        If no <> m_oTmp.RtNo AndAlso Not noUnique Then ErrorControl.EchoError(-1, ErrorControl.GetErrMsg(ResourceControl.LoadResString("36710", "模板编号 @ 已被使用，请重新输入。"), no), Me.Text, True, 0) : txtNum.Focus() : Exit Sub
+        If name <> m_oTmp.Name AndAlso Not nameUnique Then ErrorControl.EchoError(-1, ErrorControl.GetErrMsg(ResourceControl.LoadResString("36711", "模板名称 @ 已被使用，请重新输入。"), name), Me.Text, True, 0) : txtName.Focus() : Exit Sub
         Dim p As cTmpProp = m_oTmp.Prop
         p.TmpType = If(rboAccount.Checked, 1, If(rboStaticReport.Checked, 2, If(rboDoc.Checked, 3, 0)))
         p.AccountCycle = If(rboNaturlyMonth.Checked, 1, If(rboVer.Checked, 2, 0))
