@@ -20,10 +20,15 @@ public class ESBackUpRepo : ESListRepoBase
     public bool BackupApps(int type, string appId, string dbPath, string filePath, ref string indexList)
     {
         indexList = "";
+        string mode = null;
         try
         {
             string db = Convert.ToString(_Scalar("select database()", null));
             StringBuilder sb = new StringBuilder();
+            // the tables' definitions in full: under the stand-in's MSSQL sql_mode "show create table" leaves out
+            // AUTO_INCREMENT and the table options, so the session reads them without it
+            mode = Convert.ToString(_Scalar("select @@session.sql_mode", null));
+            if (!_Exec("set session sql_mode=''", null)) return false;
             using (IESRecordset t = m_oDba.ExecQuery("select table_name from information_schema.tables where table_schema=database() and table_type='BASE TABLE' order by table_name"))
                 for (; !t.eof; t.MoveNext())
                 {
@@ -43,6 +48,7 @@ public class ESBackUpRepo : ESListRepoBase
             return true;
         }
         catch (Exception ex) { SetErr(ex); return false; }
+        finally { if (mode != null) _Exec("set session sql_mode=?", ESUserRepo.Pars("Mode", ESDataTypes.ESDtString, mode)); }
     }
 
     /// <summary>Runs a backup file's statements on the connection's database.</summary>
