@@ -17,12 +17,15 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return ""; }
     }
 
-    /// <summary>Deletes the records of template rtId: its work items, cases and recent-use entries. inBatch: the batch delete, which names
-    /// the template (rtName) in its error.</summary>
+    /// <summary>Deletes the records of template rtId: their rows in its tables (as the workbench deletes a record), its work items,
+    /// cases and recent-use entries. inBatch: the batch delete, which names the template (rtName) in its error.</summary>
     public bool DelTmpData(string rtId, bool inBatch, string rtName)
     {
         cESParams p = P("RtId", rtId);
-        if (_Exec("delete from ES_WorkItem where RtId=?", p) && _Exec("delete from ES_RepCase where RtId=?", p)
+        string ids = "";
+        try { using (IESRecordset rs = m_oDba.ExecQuery("select RcId from ES_RepCase where RtId=?", p)) for (; !rs.eof; rs.MoveNext()) ids += rs.get_fieldsText(0) + ","; }
+        catch (Exception ex) { SetErr(ex); ids = null; }
+        if (ids != null && CaseDelete(ids, rtId, false, "") && _Exec("delete from ES_WorkItem where RtId=?", p) && _Exec("delete from ES_RepCase where RtId=?", p)
             && _Exec("delete from ES_URecent where ObjId=?", P("ObjId", rtId))) return true;
         if (inBatch) SetErr(rtName + ": " + ErrDescription);
         return false;
