@@ -101,9 +101,15 @@ Partial Public Class frmAdm_SysOption
     End Sub
 
     Private Sub btnWaterMarkingSetting_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnWaterMarkingSetting.Click
-        Dim bOk As Boolean
-        Dim s As String = InputText("水印文字", Me.Text, m_oESWaterMarking.WaterMarking.Word, "", False, False, bOk)
-        If bOk Then m_oESWaterMarking.WaterMarking.Word = s
+        ' the text with the user's properties the add-in fills in (<UserName> ...), which the dialog inserts under its
+        ' system variables' node (<系统变量.UserName>)
+        Dim vars() As String = {"", "UserName", "UserLogin", "DeptId"}
+        Dim shown As String = "<" & ResourceControl.LoadResString(CStr(34954)) & "."
+        Dim s As String = m_oESWaterMarking.WaterMarking.Word
+        For i As Integer = 1 To UBound(vars) : s = Replace(s, "<" & vars(i) & ">", shown & vars(i) & ">") : Next
+        If Not New frmDgn_CustomWaterMarking().ShowAndReturn(False, Nothing, vars, s) Then Exit Sub
+        For i As Integer = 1 To UBound(vars) : s = Replace(s, shown & vars(i) & ">", "<" & vars(i) & ">") : Next
+        m_oESWaterMarking.WaterMarking.Word = s
     End Sub
 
     Private Sub chkCaseEnableditStyle_Click(ByVal sender As Object, ByVal e As EventArgs) Handles chkCaseEnableditStyle.Click
