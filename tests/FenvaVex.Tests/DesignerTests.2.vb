@@ -34,8 +34,8 @@ Partial Public Class DesignerTests
         End Try
     End Function
 
-    ''' <summary>A control or field of a form by name.</summary>
-    Private Shared Function Fld(ByVal f As Form, ByVal name As String) As Object
+    ''' <summary>A control or field of a form (or control) by name.</summary>
+    Private Shared Function Fld(ByVal f As Object, ByVal name As String) As Object
         Const b As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.FlattenHierarchy
         Dim t As Type = f.GetType()
         Do While t IsNot Nothing

@@ -51,12 +51,14 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B8: template 2's options and rights changed in its properties and read back; an empty name stops the save.</summary>
+    ''' <summary>B8: template 2's options and rights changed in its properties and read back; an empty name or another
+    ''' template's number stops the save.</summary>
     <Fact>
     Public Sub TemplatePropertiesAreSavedAndReadBack()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim name As String = ""
         Assert.False(Dialog(Function() CMControl.TmpProp("2", name, 0), "模板属性", "btnOK", Sub(f) CType(Ctl(f, "txtName"), Control).Text = ""))
+        Assert.False(Dialog(Function() CMControl.TmpProp("2", name, 0), "模板属性", "btnOK", Sub(f) CType(Ctl(f, "txtNum"), Control).Text = "T01"))
         Assert.True(Dialog(Function() CMControl.TmpProp("2", name, 2), "模板属性", "btnOK",
                            Sub(f)
                                CType(Ctl(f, "chkAftSvAutoClose"), CheckBox).Checked = True
@@ -77,7 +79,8 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B19: the application backed up from its dialog into a folder, and the file restored into another database.</summary>
+    ''' <summary>B19: the application backed up from its dialog into a folder, and the file restored into another database
+    ''' with its tables as they were.</summary>
     <Fact>
     Public Sub ApplicationIsBackedUpAndRestored()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -90,6 +93,9 @@ Public Class DesignerTests
         Dim repo As New cTmpRepo
         repo.Connect(g_newConnState, "ESAppDgRestore")
         Assert.Equal("员工登记", repo.GetOne("1", CESEnum_KeyName.esByRt, False).Name)
+        ' the tables come back as they were backed up, their AUTO_INCREMENT columns too
+        Dim serial = Function(db As String) Count("select count(*) from information_schema.columns where table_schema='" & db & "' and extra like '%auto_increment%'", New cESParams())
+        Assert.Equal(serial("ESApp"), serial("ESAppDgRestore"))
         IO.Directory.Delete(dir, True)
         ModUIPubDef.LogOut(0, True)
     End Sub

@@ -1,0 +1,143 @@
+Imports System.Reflection
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area T: the designer tab's deletes, class pickers, recent list and the watermark's dialog.</summary>
+Partial Public Class DesignerTests
+    ''' <summary>Answers Yes to the message boxes (and closes the notes) until disposed.</summary>
+    Private Shared Function AnswerYes() As Timer
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                   f.DialogResult = DialogResult.Yes
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Shared Function Count(ByVal sql As String, ByVal ps As cESParams) As Integer
+        Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery(sql, ps)
+            Return rs.get_fieldsInt(0)
+        End Using
+    End Function
+
+    ''' <summary>T31/T34: in the tab's modules node, 删除数据 of a new template takes its record's row from its table
+    ''' (Staff); 删除 of the ticked template, custom query and SMS command deletes them with their rows.</summary>
+    <Fact>
+    Public Sub DesignerDeletesDataAndObjects()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim rtId As String = "", tmps As New cTmpRepo, qrys As New ESQryRepo, sms As New ESSmCmdQryRepo
+        tmps.Connect(g_newConnState) : qrys.Connect(g_newConnState) : sms.Connect(g_newConnState)
+        Assert.True(tmps.Create("T31删", 1, rtId))
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "r", rtId, ESDataTypes.ESDtString)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_Rtt (RtId,DtId) values (?,1)", ps)
+        dba.ExecSql("insert into ES_RepCase (RcId,RtId) values ('93101',?)", ps)
+        dba.ExecSql("insert into Staff (RcId,StaffNo,StaffName) values (93101,'T931','删甲')")
+        Assert.True(qrys.CopyNew(qrys.GetOne("员工查询", True, 0, False), "T31查询") AndAlso sms.Save(New ESSmCmdQry With {.Name = "T31CX"}))
+        Dim frm As New Frm_CAXMain, yes As Timer = AnswerYes()
+        Try
+            frm.Show()
+            Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+            tab.SelectedTab = tab.TabPages("3")
+            Dim uo As Object = tab.TabPages("3").Controls(0), tv As Ocx11.MyNewTree = Fld(uo, "tv"), grd As Ocx11.MyGrid = Fld(uo, "grd")
+            tv.SelectedNode = tv.GetNode("N1")
+            Dim row = Function(name As String) Enumerable.Range(0, grd.RowCount).First(Function(i) grd.Text(i, 3) = name)
+            grd.CurrentCell = grd.Rows(row("T31删")).Cells(2)
+            CType(Fld(uo, "mPopDelData"), ToolStripMenuItem).PerformClick()
+            Assert.Equal(0, Count("select count(*) from Staff where RcId=93101", New cESParams()))
+            CType(Fld(uo, "m_chkMulti"), CheckBox).Checked = True
+            For Each n As String In {"T31删", "T31查询", "T31CX"}
+                grd.Checked(row(n)) = True
+            Next
+            CType(Fld(uo, "tbDelete"), ToolStripItem).PerformClick()
+            Assert.Equal(0, Count("select count(*) from ES_Obj where Name in ('T31删','T31查询','T31CX')", New cESParams()))
+            Assert.Equal(0, Count("select (select count(*) from ES_Tmp where RtId=?)+(select count(*) from ES_SmCmd where Name='T31CX')", ps))
+        Finally
+            yes.Dispose()
+            frm.Dispose()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>B6: the class pickers keep the class chosen when OK is pressed: a new class's parent (frmDgn_cBOClass's
+    ''' "...", frmDgn_SelectcBOClass) and the class 修改分类 moves to (frmDgn_selectTmpClass).</summary>
+    <Fact>
+    Public Sub ClassPickersKeepTheChoice()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim id As Integer = 0, superId As Integer = 1, name As String = ""
+        Assert.True(Modal(Function() CMControl.EditClass(id, superId, name),
+                          Sub(f)
+                              If TypeOf f Is frmDgn_cBOClass Then
+                                  CType(Fld(f, "txtName"), Control).Text = "T31分类"
+                                  f.BeginInvoke(New Action(Sub()
+                                                               Click(f, "btnBrowser")
+                                                               Click(f, "btnOk")
+                                                           End Sub))
+                              ElseIf TypeOf f Is frmDgn_SelectcBOClass Then
+                                  Dim tv As TreeView = Fld(f, "tv")
+                                  tv.SelectedNode = tv.Nodes.Find("K2", True)(0)
+                                  Click(f, "cmdOk")
+                              End If
+                          End Sub))
+        Dim repo As IcBOClassRepo = cBOClassRepoFacotry.Create(ESClassType.TmpClass, g_newConnState)
+        Assert.Equal(2, repo.GetAll(0).ItemById(id).SuperId)
+        Assert.True(repo.Delete(id))
+        Dim cid As Integer = 0, full As String = "", cname As String = ""
+        Assert.True(Modal(Function() SelectTmpClass(cid, full, cname, True, False, ""),
+                          Sub(f)
+                              Dim tv As Ocx11.MyTree = Fld(f, "tv")
+                              tv.SelectedNode = tv.GetNode("2")
+                              Click(f, "btnOk")
+                          End Sub))
+        Assert.Equal({"2", "财务"}, {CStr(cid), cname})
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>T31.3: a template the designer closes is in its recent list as the user's properties read it again
+    ''' (goUser.RecentDgnTmps, which 最近打开 lists).</summary>
+    <Fact>
+    Public Sub ClosedTemplateIsRecent()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        GetType(Uo_Design).GetMethod("SaveInReccent", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(New Uo_Design, {"2", "供应商登记"})
+        Assert.Matches("^2[,|].*供应商登记", goUser.RecentDgnTmps)
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ES_URecent where ObjId='2'")
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>T31.7: the system options' 水印设置 (behind the licence, raised here) opens frmDgn_CustomWaterMarking; the
+    ''' user's name taken from its tree is kept as the add-in fills it in (&lt;UserName&gt;).</summary>
+    <Fact>
+    Public Sub WatermarkIsSetInItsDialog()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        g_newConnState.loginInfo.feature = 1
+        Dim repo As New ESSheetPropRepo
+        repo.Connect(g_newConnState)
+        ' the tab page of the option is not shown: its controls take the click itself
+        Dim raise = Sub(c As Object, ev As String) GetType(Control).GetMethod(ev, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Try
+            Assert.Equal(DialogResult.OK, Modal(Function() New frmAdm_SysOption().ShowDialog(),
+                Sub(f)
+                    If TypeOf f Is frmAdm_SysOption Then
+                        f.BeginInvoke(New Action(Sub()
+                                                     raise(Fld(f, "chkWaterMarking"), "OnClick")
+                                                     raise(Fld(f, "btnWaterMarkingSetting"), "OnClick")
+                                                     Click(f, "cmdOk")
+                                                 End Sub))
+                    ElseIf TypeOf f Is frmDgn_CustomWaterMarking Then
+                        Dim tv As Ocx11.MyTree = Fld(f, "tv")
+                        tv.SelectedNode = tv.GetNode("S1")
+                        raise(tv, "OnDoubleClick")
+                        Click(f, "CmdOk")
+                    End If
+                End Sub))
+            Assert.Equal("<UserName>", repo.GetWaterMarking("", 0).WaterMarking.Word)
+        Finally
+            repo.DeleteWaterMarking("", 0)
+            g_newConnState.loginInfo.feature = 0
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+End Class
