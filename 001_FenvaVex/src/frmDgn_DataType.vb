@@ -47,7 +47,7 @@ Friend Class frmDgn_DataType
                 m_oDd.InnerType = If(m_oDd.DataDec > 0, "decimal(18," & m_oDd.DataDec & ")", "int")
             Case CESEnum_BaseType.esBaseTypeDate
                 m_oDd.InnerType = "datetime"
-                If m_oDd.TimeFmt = "" Then m_oDd.TimeFmt = "yyyy-MM-dd"
+                If m_oDd.TimeFmt = 0 Then m_oDd.TimeFmt = CESEnum_TimeFmt.PureDate
             Case CESEnum_BaseType.esBaseTypeNText
                 m_oDd.InnerType = "ntext"
             Case Else

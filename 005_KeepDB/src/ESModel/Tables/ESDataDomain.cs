@@ -10,7 +10,8 @@ public class ESDataDomain
     public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
     public string InnerType = "";
     public int DataLen;
-    public string TimeFmt = "";
+    /// <summary>A date type's format, as CESEnum_TimeFmt numbers it (1 date, 2 time, 3 date and time, 4 year and month).</summary>
+    public int TimeFmt;
     public bool IsIdentity;
     public bool IsSignature;
     /// <summary>A picture type for 2-D bar codes, a type read by OCR.</summary>
@@ -53,7 +54,7 @@ public class ESDataDomainRepo : ESListRepoBase
             if (!string.IsNullOrEmpty(oldName)) d.Id = Convert.ToInt32(_Scalar("select DdId from ES_DataDomain where DdName=?", ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, oldName)));
             else d.Id = Convert.ToInt32(_Scalar("select coalesce(max(DdId),0)+1 from ES_DataDomain", null));
             object[] a = { "DdName", ESDataTypes.ESDtString, d.Name, "BaseType", ESDataTypes.ESDtInt4, (int)d.BaseType, "InnerType", ESDataTypes.ESDtString, d.InnerType,
-                "DataLen", ESDataTypes.ESDtInt4, d.DataLen, "DataDec", ESDataTypes.ESDtInt4, d.DataDec, "TimeFmt", ESDataTypes.ESDtString, d.TimeFmt, "MatchPattern", ESDataTypes.ESDtString, d.MatchPattern,
+                "DataLen", ESDataTypes.ESDtInt4, d.DataLen, "DataDec", ESDataTypes.ESDtInt4, d.DataDec, "TimeFmt", ESDataTypes.ESDtInt4, d.TimeFmt, "MatchPattern", ESDataTypes.ESDtString, d.MatchPattern,
                 "UpdUName", ESDataTypes.ESDtString, userName, "DdId", ESDataTypes.ESDtInt4, d.Id, "CreUName", ESDataTypes.ESDtString, userName };
             if (!string.IsNullOrEmpty(oldName))
                 return _Exec("update ES_DataDomain set DdName=?,BaseType=?,InnerType=?,DataLen=?,DataDec=?,TimeFmt=?,MatchPattern=?,UpdUName=?,UpdTime=now() where DdId=?", ESUserRepo.Pars(a.Take(a.Length - 3).ToArray()));
