@@ -179,7 +179,7 @@ Partial Public Class CMControl
         Dim selected As String = ""
         Dim frm As New frmDgn_SelectObject
         frm.Text = name
-        frm.ShowAndReturn(CLDBCommon.TransData.TransRs(rs), False, rs.fieldName(0), selected)
+        frm.ShowAndReturn(CLDBCommon.TransData.TransRs(rs), False, "1", selected)
         frm.Dispose()
     End Sub
 

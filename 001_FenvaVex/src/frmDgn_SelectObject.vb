@@ -34,6 +34,8 @@ Public Class frmDgn_SelectObject
     End Function
 
     Private Sub InitGrd()
+        ' A multiple choice is made with the rows' check boxes (cmdOK reads grd.Checked).
+        grd.ChkMultiSelect = m_bMulti
         grd.SetDataSource(m_Ds, m_sHiddenCol)
         grd.MultiSelect = m_bMulti
         If grd.RowCount > 0 Then grd.SelectedRow(0)

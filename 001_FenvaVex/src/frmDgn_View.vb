@@ -43,7 +43,7 @@ Friend Class frmDgn_View
             dt.Rows.Add(t.Name)
         Next
         Dim selected As String = ""
-        If New frmDgn_SelectObject().ShowAndReturn(dt, True, dt.Columns(0).ColumnName, selected) = DialogResult.OK Then txtTables.Text = selected
+        If New frmDgn_SelectObject().ShowAndReturn(dt, True, "1", selected) = DialogResult.OK Then txtTables.Text = selected
     End Sub
 
     Private Sub btnClass_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClass.Click
