@@ -21,7 +21,8 @@ public enum CESEnum_StdType
     User = 10, StdUser = 10, CESEnm_StdType_UserInfo = 10, User_Define = 10,
     EXYValue = 12,
     SubForm = 11, Standard_SubForm = 11, ciSTFormControl = 11, stdFormControl = 11, CESEnum_StdType_FillForm = 11,
-    CES_Ele = 20, CES_Data = 21, CES_Sign = 22, CES_Resource = 23,
+    // the class order dialog's names (frmDgn_StdClassOrder) of the auto-id, drop-down, list and tree kinds
+    CES_Ele = 2, CES_Data = 3, CES_Sign = 5, CES_Resource = 4,
     // Fields the system fills and the add-in's other kinds.
     CreateTime = 30, RegTime = 30, ModTime = 31, SavTime = 31, SysUpdTime = 31, SysUpdOperName = 32, Fstd_EntryCount = 33,
     att_Relation = 34, stdApproval = 35, stdOCRFld = 36,
