@@ -20,8 +20,9 @@ public class ESDBTableRepo : ESRepoBase
         {
             if (filter.createdOnly) w.Append(" and d.Created=1");
             if (filter.noView) w.Append(" and d.IsView=0");
-            if (filter.tableType == 1) w.Append(" and d.DsId=0");
-            if (filter.tableType == 2) w.Append(" and d.DsId<>0");
+            if (filter.tableType == 1) w.Append(" and d.DsId=0 and d.BuiltIn=0");
+            if (filter.tableType == 2) w.Append(" and d.BuiltIn=1");
+            if (filter.tableType == 3) w.Append(" and d.DsId<>0");
             if (!string.IsNullOrEmpty(filter.fdsName))
             {
                 w.Append(" and s.DsName=?");

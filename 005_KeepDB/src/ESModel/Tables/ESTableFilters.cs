@@ -6,7 +6,7 @@ public class CESType_FilterTable
     public string fdsName = "";     // only the tables of this external data source
     public bool createdOnly;
     public bool noView;
-    public int tableType;           // 0 all, 1 the application's own, 2 external
+    public int tableType;           // 0 all, 1 the application's own, 2 the system's (BuiltIn), 3 external
 }
 
 /// <summary>Which template tables ESRtTableRepo.GetAll returns.</summary>
