@@ -45,4 +45,15 @@ public class SqlHelperTests
             dba.Close();
         }
     }
+
+    // A data source's test (frmSys_ds) with a wrong password fails, though this thread holds a
+    // connection of the same server, user and database.
+    [Fact]
+    public void CreateDba_WrongPasswordBesideAnOpenConnectionFails()
+    {
+        Assert.NotNull(Db.Dba());
+        CESTypeConnState st = Db.State();
+        st.dbPwd = "wrong";
+        Assert.Null(DBHelper.CreateDba(st));
+    }
 }

@@ -56,7 +56,7 @@ namespace CLDBCommon
             int port = m_oSt.dbPort > 0 ? m_oSt.dbPort : DBSettings.Port;
             string user = string.IsNullOrEmpty(m_oSt.dbUser) ? DBSettings.User : m_oSt.dbUser;
             string pwd = string.IsNullOrEmpty(m_oSt.dbPwd) ? DBSettings.Password : m_oSt.dbPwd;
-            string key = string.Join("|", server, port, user, m_sDb);
+            string key = string.Join("|", server, port, user, pwd, m_sDb);
             _Session ses;
             if (!s_hSessions.TryGetValue(key, out ses) || ses.Conn.State != System.Data.ConnectionState.Open)
             {
