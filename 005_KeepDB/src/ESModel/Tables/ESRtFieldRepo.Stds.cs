@@ -51,7 +51,7 @@ public partial class ESRtFieldRepo
     /// <summary>
     /// f.FldIdBinds: a part a line of the definition of standard stdId, each with the field it was bound to
     /// when f held that standard; for an auto-id the parts of its pattern: {field} a form variable (bindable),
-    /// {yyyy...} a date, # the number, the rest fixed text.
+    /// {yyyy}, {yy}, {mm}, {dd} a date part (as ESStdAutoIdRepo reads the pattern), # the number, the rest fixed text.
     /// </summary>
     private bool GetParts(ESRtField f, int stdId, bool autoId)
     {
@@ -70,7 +70,7 @@ public partial class ESRtFieldRepo
                 {
                     string v = m.Value;
                     int type = v.StartsWith("#") ? (int)CESEnum_IdPartType.Num : !v.StartsWith("{") ? (int)CESEnum_IdPartType.FixText
-                        : System.Text.RegularExpressions.Regex.IsMatch(v, "^{[yMd]+}$") ? (int)CESEnum_IdPartType.dateVar : (int)CESEnum_IdPartType.thisCaseVar;
+                        : System.Text.RegularExpressions.Regex.IsMatch(v, "^{(yyyy|yy|mm|dd)}$") ? (int)CESEnum_IdPartType.dateVar : (int)CESEnum_IdPartType.thisCaseVar;
                     parts.Add(new ESRtFldStd_BindTo { PartName = v, Content = type == (int)CESEnum_IdPartType.dateVar ? "4" : m.Groups[1].Success ? m.Groups[1].Value : v, PartType = type, PartId = parts.Count + 1 });
                 }
             else
