@@ -368,6 +368,8 @@ errHandle:
     Private Sub StdClass_AddToTree(ByVal id As Integer, ByVal name As String, ByVal superId As Integer, ByVal stdType As CESEnum_StdType)
 
         Dim ndType As CESEnum_DesignTvType = StdTypeToNodeType(stdType)
+        ' A kind whose node the licence leaves out (AddStd) shows none of its classes.
+        If tv.GetNode(TvNodeKey.NodeKey(ndType, 0)) Is Nothing Then Exit Sub
 
         ' The parent key uses the same node type as the child, so a class with SuperId 0 hangs
         ' under the NodeKey(type, 0) category node that AddStd adds with id 0.
