@@ -10,7 +10,7 @@ public class StdRepoTests
     {
         T r = new T();
         r.Connect(Db.State());
-        Db.Exec(Db.Dba(), "delete from ES_Std where StdId>5");
+        Db.Exec(Db.Dba(), "delete from ES_Std where StdId>5 and BuiltIn=0");
         Db.Exec(Db.Dba(), "delete from ES_StdClass where ClassId>2");
         return r;
     }
@@ -23,7 +23,7 @@ public class StdRepoTests
         ESFillStdRepo r = Repo<ESFillStdRepo>();
         ESFillStds all = r.GetAll(new CESType_FilterDropdown());
         Assert.True(all != null, r.ErrDescription);
-        Assert.Equal(5, all.Count);
+        Assert.Equal(8, all.Count); // with the three system variables
         Assert.Equal("男\n女", Assert.IsType<ESStdDropdown>(all.ItemById(2)).Def);
         ESStdList list = Assert.IsType<ESStdList>(all.ItemById(3));
         Assert.Equal("ES_Dept", list.Ds.DtName);
@@ -33,7 +33,7 @@ public class StdRepoTests
         Assert.Equal(".1.", all.ItemById(1).Path);
         Assert.Equal("通用规范", all.ItemById(1).ClassFullName);
 
-        Assert.Equal(4, r.GetAll(new CESType_FilterDropdown { stdType = CESEnum_StdType.BarCode2d, StdTypeIsExcludeFilter = true }).Count);
+        Assert.Equal(7, r.GetAll(new CESType_FilterDropdown { stdType = CESEnum_StdType.BarCode2d, StdTypeIsExcludeFilter = true }).Count);
         Assert.Equal(2, r.GetAll(new CESType_FilterDropdown { StdTypes = "4,5" }).Count);
     }
 
@@ -60,6 +60,22 @@ public class StdRepoTests
         Assert.Null(r.GetOne("性别2"));
     }
 
+    // B16: an auto-id pattern's {yyyy}, {mm} are date parts (as GetMaxNumFromFldValue reads them); only
+    // {field} is a form variable that frmDgn_FldStds asks to bind.
+    [Fact]
+    public void AutoId_DatePartsAreNoFormVariables()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        ESStdAutoId a = new ESStdAutoId { Name = "T32编号", Pattern = "SN{yyyy}{mm}-{StaffNo}-####" };
+        Assert.True(r.Add(a), r.ErrDescription);
+        ESRtFieldRepo f = new ESRtFieldRepo();
+        f.Connect(Db.State());
+        ESRtField fld = new ESRtField();
+        Assert.True(f.GetIdPart(fld, a.Id.ToString()), f.ErrDescription);
+        Assert.Equal(new[] { 1, 3, 3, 1, 5, 1, 4 }, fld.FldIdBinds.Select(p => p.PartType));
+        Assert.True(fld.HasBindFld);
+    }
+
     // An auto-id a template field uses counts as used; the designer's "not referenced" list leaves it out.
     [Fact]
     public void AutoId_UsedByAFieldIsNotUnreferenced()
@@ -72,7 +88,7 @@ public class StdRepoTests
             Assert.False(r.CheckBeenUsed("3"));
             ESFillStdRepo f = Repo<ESFillStdRepo>();
             Assert.Equal(0, f.GetNoRefInfo(CESEnum_StdType.AutoId).Count);
-            Assert.Equal(4, f.GetNoRefInfo(CESEnum_StdType.Unknown).Count);
+            Assert.Equal(7, f.GetNoRefInfo(CESEnum_StdType.Unknown).Count);
         }
         finally
         {

@@ -25,7 +25,7 @@ public class TablesDesignRepoTests
     {
         ESStdDropdownRepo r = new ESStdDropdownRepo();
         r.Connect(Db.State());
-        Db.Exec(Db.Dba(), "delete from ES_Std where StdId>5");
+        Db.Exec(Db.Dba(), "delete from ES_Std where StdId>5 and BuiltIn=0");
         ESStdDropdown d = new ESStdDropdown { Name = "T16尺码", Def = "S\nM", ClassId = 1 };
         Assert.True(r.Add(d), r.ErrDescription);
         d.Def = "S\nM\nL";

@@ -1,0 +1,123 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+Partial Public Class TablesDesignTests
+    ''' <summary>The designer tab's nodes: the seeded data types (日期 a date type), the system variables, the user,
+    ''' system and external tables each apart; the 2-D bar code kind (licence level 2) shows no class at level 0.</summary>
+    <Fact>
+    Public Sub DesignerTabListsDataTypesSystemVariablesAndTables()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        dba.ExecSql("insert into ES_Dt (DtId,DtName,RealName,Created,CreTime,BuiltIn,DsId) values (9321,'T32Sys','T32Sys',1,now(),1,0),(9322,'T32Ext','T32Ext',1,now(),0,9)", New cESParams())
+        Dim errors As String = "", frm As New Frm_CAXMain, closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub()
+                                    For Each e As Form In Application.OpenForms.OfType(Of frmPub_EchoError).ToList()
+                                        errors &= e.Controls.Find("txtDesc", True)(0).Text & ";"
+                                        e.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            frm.Show()
+            Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+            tab.SelectedTab = tab.TabPages("3")
+            Dim uo As Control = tab.TabPages("3").Controls(0)
+            Dim tv = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree), grd = CType(uo.Controls.Find("uoGrd", True)(0), Uo_BorderGrid).grd
+            Dim names = Function(key As String)
+                            tv.SelectedNode = tv.GetNode(key)
+                            Return Enumerable.Range(0, grd.RowCount).Select(Function(i) grd.Text(i, 2)).ToArray()
+                        End Function
+            Assert.Contains("日期", names("N13"))
+            Assert.Equal({"当前用户", "当前用户部门", "当前用户登录名"}, names("N4_0").OrderBy(Function(s) s.Length))
+            For Each k As String In {"N14", "N15", "N16"}
+                Dim l = names(k)
+                Assert.Equal({k = "N14", k = "N15", k = "N16"}, {"Staff", "T32Sys", "T32Ext"}.Select(Function(n) l.Contains(n)))
+            Next
+            Assert.Null(tv.GetNode("N9_2"))
+            Assert.Equal("", errors)
+        Finally
+            closer.Dispose()
+            frm.Dispose()
+            dba.ExecSql("delete from ES_Dt where DtId in (9321,9322)", New cESParams())
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>B17: the view dialog's table picker (frmDgn_SelectObject, a multiple choice) gives the tables ticked.</summary>
+    <Fact>
+    Public Sub ViewTablePickerGivesTheTickedTables()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim name As String = "", deleted As Boolean, picked As String = Nothing
+        Dialog(Function() CMControl.EditView(0, name, True, 1, deleted), Sub(f) CType(f.Controls.Find("btnTables", True)(0), Button).PerformClick(),
+               Function(f)
+                   If f.Name = "frmDgn_SelectObject" Then
+                       Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                       grd.Checked(Enumerable.Range(0, grd.RowCount).First(Function(i) grd.Text(i, 1) = "Staff")) = True
+                       CType(f.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                       Return False
+                   End If
+                   picked = f.Controls.Find("txtTables", True)(0).Text
+                   CType(f.Controls.Find("cmdCancel", True)(0), Button).PerformClick()
+                   Return True
+               End Function)
+        Assert.Equal("Staff", picked)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B16: the auto-id standards' classes are ordered in frmDgn_StdClassOrder, as the designer tree's 分类排序 opens it.</summary>
+    <Fact>
+    Public Sub AutoIdClassesAreOrdered()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESStdClassRepo With {.StdType = CESEnum_StdType.AutoId}, cls As IcBOClassRepo = repo
+        repo.Connect(g_newConnState)
+        Dim a As New cBOClass With {.ClassName = "T32甲"}, b As New cBOClass With {.ClassName = "T32乙"}
+        Assert.True(cls.Save(a) And cls.Save(b))
+        Dim ordered As Boolean = Dialog(Function() CMControl.OrderStdClass(0, CESEnum_StdType.AutoId), Sub(f)
+                                                                                                      End Sub,
+                                        Function(f)
+                                            If f.Name <> "frmDgn_StdClassOrder" Then
+                                                Dismiss(f)
+                                                Return False
+                                            End If
+                                            CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid).SelectedRow(0)
+                                            CType(f.Controls.Find("cmdDown", True)(0), Button).PerformClick()
+                                            CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                            Return True
+                                        End Function)
+        Dim names = repo.GetAll(CESEnum_StdType.AutoId).Cast(Of ESStdClassItem).Select(Function(c) c.Name).ToArray()
+        Assert.True(cls.Delete(a.ClassId) And cls.Delete(b.ClassId))
+        Assert.True(ordered)
+        Assert.Equal({"T32乙", "T32甲"}, names)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B9: a field's web link naming a field of its table ({StaffName}) is kept as the field's id, which the tables
+    ''' designer shows as {Staff.StaffName}; a name that is no field of the table is refused first.</summary>
+    <Fact>
+    Public Sub WebLinkNamingAFieldIsKept()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtFieldRepo, t As ESRtTable = StaffTab(), refused As Boolean
+        repo.Connect(g_newConnState)
+        Dim rf As ESRtField = t.Fields.Item("StaffNo")
+        Dim saved As Boolean = Dialog(Function() ModMain_new.SetLink(t, rf), Sub(f)
+                                                                                CType(f.Controls.Find("cboType", True)(0), ComboBox).SelectedIndex = 1
+                                                                                f.Controls.Find("txtUrl", True)(0).Text = "http://hr/?n={Foo}"
+                                                                                CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                                                            End Sub,
+                                      Function(f)
+                                          If f.GetType().Name <> "frmDgn_FldHpl" Then
+                                              refused = True
+                                              Dismiss(f)
+                                              Return False
+                                          End If
+                                          f.Controls.Find("txtUrl", True)(0).Text = "http://hr/?n={StaffName}"
+                                          CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                          Return True
+                                      End Function)
+        Dim url As String = StaffTab().Fields.Item("StaffNo").FldLinks(0).LinkToUrl
+        Assert.True(repo.RemoveLink(rf))
+        Assert.True(saved And refused)
+        Assert.Equal("http://hr/?n={" & t.Fields.Item("StaffName").Id & "}", url)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+End Class
