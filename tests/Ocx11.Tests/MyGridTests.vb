@@ -133,7 +133,7 @@ Public Class MyGridTests
             Assert.Equal(1, g.FindRow(3, "y"))
             g.SetDropDown(1, New ArrayList From {New CboItem("a"), New CboItem("b", 2)})
             Assert.IsType(Of DataGridViewComboBoxColumn)(g.Columns(0))
-            Assert.Equal("b", g.Text(1, 1))
+            Assert.Equal("2", g.Text(1, 1))   ' a drop-down cell reads as its item's data, as the given callers read it
             Assert.Equal(-1, g.FindRow(3, "z"))
 
             g.Text(1, 2) = True

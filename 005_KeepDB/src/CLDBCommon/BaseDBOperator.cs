@@ -41,13 +41,13 @@ namespace CLDBCommon
 
         public void SetErr(string errInfo)
         {
-            SetErr(errInfo, -1, CESEnum_ErrType.Customed);
+            SetErr(errInfo, 0, CESEnum_ErrType.Customed);
         }
 
         public void SetErr(string errInfo, CESEnum_ErrType errType, string source = "")
         {
             m_sErrInfo = errInfo;
-            m_iErrNumber = -1;
+            m_iErrNumber = string.IsNullOrEmpty(errInfo) ? 0 : -1;
             m_iErrType = errType;
             m_sErrSource = source ?? "";
         }
@@ -55,7 +55,7 @@ namespace CLDBCommon
         public void SetErr(string errInfo, int errNumber, CESEnum_ErrType errType)
         {
             m_sErrInfo = errInfo;
-            m_iErrNumber = errNumber == 0 ? -1 : errNumber;
+            m_iErrNumber = errNumber == 0 && !string.IsNullOrEmpty(errInfo) ? -1 : errNumber;
             m_iErrType = errType;
             m_sErrSource = GetType().Name;
         }
