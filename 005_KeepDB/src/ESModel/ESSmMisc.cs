@@ -426,9 +426,10 @@ public class ESAFPlanRepo : ESTaskRepo
         return id == null ? new ESAFPlan { RtIds = rtIds, Name = "tmp_dgn_fill" + rtIds } : GetOnePlan(Convert.ToInt32(id));
     }
 
-    /// <summary>True when no plan has the name; false with ErrNumber 0 when one has.</summary>
+    /// <summary>True when no plan has the name; false with ErrNumber 0 when one has (an earlier call's error is cleared).</summary>
     public bool CheckUnique(string name)
     {
+        SetErr("", CESEnum_ErrType.Customed);
         try
         {
             using (IESRecordset rs = m_oDba.ExecQuery("select PlanId from ESSystem.ES_AFPlan where PlanName=?", ESUserRepo.Pars("PlanName", ESDataTypes.ESDtString, name)))

@@ -55,9 +55,11 @@ public abstract class ESSmCmdRepoBase : ESListRepoBase
 {
     protected const string cstCols = "CmdId,AppId,CmdType,Name,CmdDesc,QryParams,RtnSyntax,DataSrc,JoinCond,Filter,FillManner,QryDesc,QrySpec,RtId,Spec,SepaSigT,SepaSigR,SepaSigF";
 
-    /// <summary>True when no command but cmdId is named name (an SMS starts with it, whatever its kind).</summary>
+    /// <summary>True when no command but cmdId is named name (an SMS starts with it, whatever its kind); false
+    /// with ErrNumber 0 when one is, as the callers read it (an earlier call's error is cleared).</summary>
     protected bool _Unique(string name, int cmdId)
     {
+        SetErr("", CESEnum_ErrType.Customed);
         try
         {
             return Convert.ToInt32(_Scalar("select count(*) from ES_SmCmd where Name=? and CmdId<>?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name, "CmdId", ESDataTypes.ESDtInt4, cmdId))) == 0;
