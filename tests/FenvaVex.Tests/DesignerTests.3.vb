@@ -140,4 +140,25 @@ Partial Public Class DesignerTests
             ModUIPubDef.LogOut(0, True)
         End Try
     End Sub
+
+    ''' <summary>B14: the seeded query 员工查询 reopened in its designer: its table's node shows its two fields, the
+    ''' class column hidden at width 0 (分类显示 off; the width was refused and the fields stayed out).</summary>
+    <Fact>
+    Public Sub QueryReopensWithItsFields()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim rows As Integer, col As DataGridViewColumn = Nothing, safe As New ESGlobalSafeRepo
+        safe.Connect(g_newConnState)
+        g_oAclRule = safe.GetAclRule ' the designer tab reads the design rules first (Uo_Design.Init)
+        Modal(Function() CMControl.EditQry("员工查询", False, 0),
+              Sub(f) f.BeginInvoke(New Action(Sub()
+                                                  Dim tv As Ocx11.MyTree = Fld(f, "tv"), g As Ocx11.MyGrid = Fld(f, "grdFld")
+                                                  tv.SelectedNode = tv.GetNode("1")
+                                                  rows = g.RowCount
+                                                  col = g.Columns(g.ColumnIndex(1))
+                                                  f.Close()
+                                              End Sub)))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(2, rows)
+        Assert.Equal("0,False", col.Width & "," & col.Visible)
+    End Sub
 End Class

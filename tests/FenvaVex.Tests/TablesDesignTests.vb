@@ -139,7 +139,8 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: an index added to the seeded table Staff from its dialog is made on the real table and read back.</summary>
+    ''' <summary>B17: an index added to the seeded table Staff from its dialog is made on the real table and read back; OK with
+    ''' its name emptied shows the database's refusal, the next OK the same again (it raised (91)), OK with a name saves it.</summary>
     <Fact>
     Public Sub IndexIsMadeOnTheTable()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -150,20 +151,31 @@ Public Class TablesDesignTests
             i.IsDelete = True
         Next
         Assert.True(repo.Save(before))
-        Dim clicked As Boolean
+        Dim clicked As Boolean, errs As New List(Of String)
         Dialog(Of Boolean)(Function()
                                CMControl.ManageIndex(1, "Staff")
                                Return True
-                           End Function, Sub(f) CType(f.Controls.Find("cmdAdd", True)(0), Button).PerformClick(),
+                           End Function, Sub(f)
+                                             CType(f.Controls.Find("cmdAdd", True)(0), Button).PerformClick()
+                                             f.Controls.Find("txtName", True)(0).Text = ""
+                                             CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid).Text(1, 1) = True
+                                         End Sub,
                            Function(f)
+                               If TypeOf f Is frmPub_EchoError Then
+                                   errs.Add(f.Controls.Find("txtDesc", True)(0).Text)
+                                   f.Close()
+                                   Return False
+                               End If
+                               clicked = errs.Count = 2
+                               If clicked Then f.Controls.Find("txtName", True)(0).Text = "IX_Staff_1"
                                CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
-                               clicked = True
-                               Return True
+                               Return clicked
                            End Function)
         Dim idxs As ESDBIndexs = repo.GetAll(1, "")
         Assert.True(clicked)
+        Assert.All(errs, Sub(e) Assert.Contains("Incorrect index name ''", e))
         Assert.Equal("IX_Staff_1", idxs.Item(0).Name)
-        Assert.Equal("StaffNo", idxs.Item(0).FldItem(0).FldName)
+        Assert.Equal("StaffNo,StaffName", idxs.Item(0).FldItem(0).FldName & "," & idxs.Item(0).FldItem(1).FldName)
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Assert.False(dba.ExecQuery("show index from Staff where Key_name='IX_Staff_1'").eof)
         idxs.Item(0).IsDelete = True

@@ -173,7 +173,8 @@ Public Class WordSmsTests
     End Sub
     ''' <summary>B15: the SMS query command CXYG (parameter no, Staff filtered by it, the reply naming the staff's
     ''' name) saved for the role 所有人员 and read back; run on "CXYG#S002" it answers with 李四. A reply
-    ''' without a value for its variable is refused.</summary>
+    ''' without a value for its variable is refused. A test under another name fails with a number the dialog
+    ''' raises; the name check after it says "taken" with number 0, as frmDgn_smQry.CheckInfo reads it.</summary>
     <Fact>
     Public Sub SmsQueryCommandIsSavedAndAnswers()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -201,6 +202,10 @@ Public Class WordSmsTests
         Assert.Equal(1, m.Acl(0).RoleId)
         Assert.True(repo.Execute_Test(m, "CXYG#S002"))
         Assert.Equal("姓名 李四", m.RtnVars)
+        Assert.False(repo.Execute_Test(m, "CY#S002"))
+        Assert.Equal(-1, repo.ErrNumber)
+        Assert.False(repo.CheckUnique("CXYG"))
+        Assert.Equal(0, repo.ErrNumber)
         Assert.True(repo.Delete(id))
         ModUIPubDef.LogOut(0, True)
     End Sub

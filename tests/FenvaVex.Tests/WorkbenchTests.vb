@@ -184,21 +184,29 @@ Public Class WorkbenchTests
         Assert.Equal("李四", name)
     End Sub
 
-    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows.</summary>
+    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows; a field given a data format
+    ''' (frmDgn_FldDataFormat's XML: a number, 2 decimals, thousands) shows its values so.</summary>
     <Fact>
     Public Sub QueryNodeListsItsRows()
         Dim host As Form = Nothing, until As Date = Now.AddSeconds(20)
         Dim tmr As Timer = Watchdog(until)
         Dim uo As uo_Data = Open(host)
+        Dim repo As New ESQryRepo
+        repo.Connect(g_newConnState)
+        Dim q As cESQry = repo.GetOneByObjId(3, True)
+        q.Flds.Add(New cESQryFld With {.DtId = 1, .FldId = "4", .FldName = "Salary", .DataFormat = "<root><numeral class=""2"" digits=""2"" thousand=""1"" negative=""1"" dataType=""1"" timeType=""1"" customType="""" /></root>"})
+        Assert.True(repo.Save(q), repo.ErrDescription)
         Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
         tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.View, "3"))
         Application.DoEvents()
         Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
-        Dim nos As List(Of String) = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
+        Dim nos As List(Of String) = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & " " & CStr(r.Cells("Salary").FormattedValue)).ToList()
+        q.Flds.RemoveAt(2)
+        Assert.True(repo.Save(q), repo.ErrDescription)
         tmr.Dispose()
         host.Close()
         ModUIPubDef.LogOut(0, True)
-        Assert.Contains("S002", nos)
+        Assert.Contains("S002 9,500.00", nos)
     End Sub
 
     ''' <summary>C25: 导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>

@@ -56,6 +56,9 @@ public class ESModelTmpTests
             cESQry c = r.GetOne("t_员工查询2", true, 0, false);
             Assert.Equal(new[] { "StaffNo", "StaffName" }, c.Flds.ConvertAll(f => f.FldName).ToArray());
             Assert.Equal(1, c.Ds.DtId);
+            // saved under a taken name: refused with a number the designer raises (frmDgn_QryNew's Err.Raise)
+            Assert.False(r.CopyNew(c, "员工查询"));
+            Assert.Equal(-1, r.ErrNumber);
         }
         finally
         {
