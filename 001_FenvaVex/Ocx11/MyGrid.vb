@@ -29,7 +29,6 @@ Public Class MyGrid
         EditNone = None
         Esed_ColReadOnly = None
         GC_EDIT_READONLY = None
-        GRID_EDIT_NONE = None
         GridCellLabel = None
         GridEditStyleLabel = None
         GridEdit_ReadOnly = None
@@ -75,6 +74,7 @@ Public Class MyGrid
         CES_GES_Enable = Text
         GET_Text = Text
         EnumText = Text
+        GRID_EDIT_NONE = Text ' no editor of its own: typed text (frmDgn_smQry_Paras' parameter names)
         ' drop-down list
         Combo = 3
         CBO_List = Combo

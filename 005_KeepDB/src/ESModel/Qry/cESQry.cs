@@ -217,7 +217,8 @@ public class ESQryRepo : ESListRepoBase
             string from = " from [" + tab + "] t";
             using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) rowCount = rs.eof ? 0 : Convert.ToInt32(rs.get_fields(0));
             string sql = "select " + sel + from + where + (withGrp ? " group by t.[" + flds[0].FldName + "]" : "")
-                + (string.IsNullOrEmpty(sortName) ? "" : " order by [" + sortName + "]" + (Convert.ToInt32(sortMode) == 2 ? " desc" : ""))
+                + (!string.IsNullOrEmpty(sortName) ? " order by [" + sortName + "]" + (Convert.ToInt32(sortMode) == 2 ? " desc" : "")
+                   : withGrp || !flds.Exists(f => f.OrdType > 0) ? "" : " order by " + string.Join(",", flds.FindAll(f => f.OrdType > 0).ConvertAll(f => "t.[" + f.FldName + "]" + (f.OrdType == 2 ? " desc" : ""))))
                 + (pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "");
             return m_oDba.ExecQuery(sql, ps);
         }
