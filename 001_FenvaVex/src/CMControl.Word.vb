@@ -21,9 +21,13 @@ Partial Public Class CMControl
         Call New frmDgn_TablesWord().ShowAndReturn(rtId)
     End Sub
 
-    ''' <summary>The SMS query command id (0: a new one), or only its rights (onlyAuth); True when saved.</summary>
+    ''' <summary>The SMS query command id (0: a new one, in the class of the designer tab's selected class node, as a
+    ''' new query), or only its rights (onlyAuth); True when saved.</summary>
     Public Shared Function EditSMQry(ByVal id As Integer, ByVal onlyAuth As Boolean) As Boolean
-        Return New frmDgn_smQry().ShowAndReturn(id, onlyAuth) = DialogResult.OK
+        Dim f As New frmDgn_smQry
+        Dim dgn As Uo_Design = TryCast(g_fCaxMain?.Controls.Find("Uo_Design", True).FirstOrDefault(), Uo_Design)
+        If id = 0 AndAlso dgn IsNot Nothing Then f.SetClass(dgn.NodeClassId())
+        Return f.ShowAndReturn(id, onlyAuth) = DialogResult.OK
     End Function
 
     ''' <summary>The query formulas and parameters of Word template rtId (frmDgn_RulesWord).</summary>

@@ -672,6 +672,12 @@ ErrorHandler:
 		End If
 	End Sub
 
+	''' <summary>The class of the selected class node (NewQry's "N2_<id>"), 0 for any other node: where
+	''' CMControl.EditSMQry puts a new SMS query, so that RefreshNode_ lists it.</summary>
+	Friend Function NodeClassId() As Integer
+		Return If(m_oState.NodType = 2, CInt(m_oState.ItemKey), 0)
+	End Function
+
 	Private Sub mWorkFlow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mWorkFlow.Click
 		ShowWorkFlow()
 	End Sub

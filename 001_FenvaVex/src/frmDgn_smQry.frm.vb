@@ -53,6 +53,11 @@ Friend Class frmDgn_smQry
         End Try
     End Function
 
+    ''' <summary>The class a new command lands in (CMControl.EditSMQry: the designer's selected class).</summary>
+    Friend Sub SetClass(ByVal classId As Integer)
+        m_oMsg.ClassId = classId
+    End Sub
+
     ''' <summary>
     ''' Runs the command against txtTest without saving. A separate msgT is filled so m_oMsg is left
     ''' untouched, and the test flag skips permission checks and copying.

@@ -13,8 +13,8 @@ Public Class WordSmsTests
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Text = caption)
-                                 ' a message in the way: its first button answers it
-                                 For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f IsNot frm).ToList()
+                                 ' a message in the way (not the main window): its first button answers it
+                                 For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f IsNot frm AndAlso f IsNot g_fCaxMain).ToList()
                                      Dim b As Button = m.Controls.OfType(Of Button).FirstOrDefault()
                                      If b IsNot Nothing Then b.PerformClick() Else m.Close()
                                  Next
@@ -38,7 +38,7 @@ Public Class WordSmsTests
         Return r
     End Function
 
-    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Object
+    Private Shared Function Ctl(ByVal f As Object, ByVal name As String) As Object
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
         Dim p As PropertyInfo = f.GetType().GetProperty(name, fl)
         Return If(p IsNot Nothing, p.GetValue(f), f.GetType().GetField(name, fl).GetValue(f))
@@ -52,9 +52,21 @@ Public Class WordSmsTests
         Return If(l.Count = 0, 0, CInt(l(0).RtId))
     End Function
 
-    Private Shared Function Click(ByVal f As Form, ByVal name As String) As Boolean
-        CType(Ctl(f, name), Button).PerformClick()
+    Private Shared Function Click(ByVal f As Object, ByVal name As String) As Boolean
+        Dim c As Object = Ctl(f, name)
+        If TypeOf c Is ToolStripItem Then CType(c, ToolStripItem).PerformClick() Else CType(c, Button).PerformClick()
         Return True
+    End Function
+
+    ''' <summary>The main window (the program's g_fCaxMain) on its designer tab with the class 人事 selected; its Uo_Design.</summary>
+    Private Shared Function Designer() As Control
+        ModUIPubDef.g_fCaxMain = New Frm_CAXMain
+        ModUIPubDef.g_fCaxMain.Show()
+        Dim tab = CType(ModUIPubDef.g_fCaxMain.Controls.Find("tabMain", True)(0), TabControl)
+        tab.SelectedTab = tab.TabPages("3")
+        Dim tv As Ocx11.MyNewTree = CType(Ctl(tab.TabPages("3").Controls(0), "tv"), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode("N2_1")
+        Return tab.TabPages("3").Controls(0)
     End Function
 
     ''' <summary>B13: a Word template made from its dialog with a document naming {Contract.Title} and
@@ -171,9 +183,10 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(c.CmdId))
         ModUIPubDef.LogOut(0, True)
     End Sub
-    ''' <summary>B15: the SMS query command CXYG (parameter no, Staff filtered by it, the reply naming the staff's
-    ''' name) saved for the role 所有人员 and read back; run on "CXYG#S002" it answers with 李四. A reply
-    ''' without a value for its variable is refused.</summary>
+    ''' <summary>B15/T34: the SMS query command CXYG (parameter no, Staff filtered by it, the reply naming the staff's
+    ''' name) made with the designer tab's class 人事 selected (新建 → 短信查询) for the role 所有人员: it lands in 人事,
+    ''' whose list shows it, and is read back; run on "CXYG#S002" it answers with 李四. A reply without a value for
+    ''' its variable is refused.</summary>
     <Fact>
     Public Sub SmsQueryCommandIsSavedAndAnswers()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -195,7 +208,13 @@ Public Class WordSmsTests
                 Click(f, "cmdOk")
             End Sub
         Assert.False(Dialog(Function() CMControl.EditSMQry(0, False), "命令设计 21616", Sub(f) fill(f, "")))
-        Assert.True(Dialog(Function() CMControl.EditSMQry(0, False), "命令设计 21616", Sub(f) fill(f, "<vars><var name=""name"">Staff.StaffName</var></vars>")))
+        Dim uo As Control = Designer(), grd As Ocx11.MyGrid = CType(Ctl(uo, "grd"), Ocx11.MyGrid)
+        Dialog(Function() Click(uo, "mPopMsg"), "命令设计 21616", Sub(f) fill(f, "<vars><var name=""name"">Staff.StaffName</var></vars>"))
+        Assert.Contains("CXYG", Enumerable.Range(0, grd.RowCount).Select(Function(i) CStr(grd.Text(i, 3))))
+        ModUIPubDef.g_fCaxMain.Dispose() : ModUIPubDef.g_fCaxMain = Nothing
+        Dim r As New cBORepo
+        r.Connect(g_newConnState)
+        Assert.Equal(1, r.GetAll(New CESType_FilterObj With {.ObjTypes = "3", .ObjNames = "CXYG"})(0).ClassId)
         Dim id As Integer = CmdId("CXYG")
         Dim m As ESSmCmdQry = repo.GetOne(id, True)
         Assert.Equal(1, m.Acl(0).RoleId)

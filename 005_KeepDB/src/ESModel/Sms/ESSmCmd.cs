@@ -26,6 +26,8 @@ public class ESSmCmdQry
     public string FillManner = "";
     public string QryDesc = "";
     public string QrySpec = "";
+    /// <summary>The class (ES_TmpClass) a new command's design object lands in.</summary>
+    public int ClassId;
     /// <summary>The reply a test (Execute_Test) made.</summary>
     public string RtnVars = "";
     public cBOAcl Acl = new cBOAcl();
@@ -122,7 +124,7 @@ public class ESSmCmdQryRepo : ESSmCmdRepoBase
             {
                 ok = _Exec("insert into ES_SmCmd (AppId,CmdType,Name,CmdDesc,QryParams,RtnSyntax,DataSrc,JoinCond,Filter,FillManner,QryDesc,QrySpec) values (?,0,?,?,?,?,?,?,?,?,?,?)", v);
                 if (ok) m.Id = _NewId(m.Name);
-                ok = ok && _Exec("insert into ES_Obj (ObjType,Name,RtId,CreUid,CreTime) values (3,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, m.Name, "RtId", ESDataTypes.ESDtString, m.Id.ToString(), "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
+                ok = ok && _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (3,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, m.Name, "RtId", ESDataTypes.ESDtString, m.Id.ToString(), "ClassId", ESDataTypes.ESDtInt4, m.ClassId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
             }
             else
             {
