@@ -12,7 +12,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpClass (
     OrdNum INT NOT NULL DEFAULT 0
 );
 
--- The design objects (cBO): ObjType is CESEnum_objType (1 template, 2 query, 4 Word template ...).
+-- The design objects (cBO): ObjType is CESEnum_objType (1 template, 2 query, 3 SMS query, 6 Word template ...).
 CREATE TABLE IF NOT EXISTS ESApp.ES_Obj (
     ObjId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     ObjType INT NOT NULL,
@@ -58,7 +58,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpAcl (
     PRIMARY KEY (RtId, UserId)
 );
 
--- Word templates (ObjId of ES_Obj, type 4): RtId their own id, MainRtId the template whose data
+-- Word templates (ObjId of ES_Obj, type 6): RtId their own id, MainRtId the template whose data
 -- they print; the Word file and its sub-template.
 CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWord (
     RtId VARCHAR(50) NOT NULL PRIMARY KEY,

@@ -39,3 +39,6 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_TmpWordParam (
     StdType INT NOT NULL DEFAULT 0,
     MultiLine TINYINT NOT NULL DEFAULT 0
 );
+
+-- A Word template is the design object of type 6 (CESEnum_objType.TmpWord); rows saved earlier as 4 take it.
+UPDATE ESApp.ES_Obj SET ObjType = 6 WHERE ObjType = 4;

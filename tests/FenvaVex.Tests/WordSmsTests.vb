@@ -223,8 +223,9 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(id))
         ModUIPubDef.LogOut(0, True)
     End Sub
-    ''' <summary>B13: a Word template's parameter 合同号 (a number) added in its formulas' dialog, saved and read
-    ''' back; a parameter without a name is refused first.</summary>
+    ''' <summary>B13/T34: a Word template's parameter 合同号 (a number) added in its formulas' dialog, opened by the
+    ''' designer tab's 表间公式 on its row in 人事 (the object type the designer reads), saved and read back; a
+    ''' parameter without a name is refused first.</summary>
     <Fact>
     Public Sub WordTemplateParameterIsSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -233,10 +234,9 @@ Public Class WordSmsTests
         For Each old As ESTmpWord In repo.GetAll().FindAll(Function(x) x.RtName = "W13参数") : repo.Delete(old.RtId) : Next
         Dim t As New ESTmpWord With {.RtName = "W13参数", .ClassId = 1}
         Assert.True(repo.Save(t))
-        Dialog(Function()
-                   CMControl.ShowRulesWord(t.RtId, t.RtName)
-                   Return True
-               End Function, "表间公式",
+        Dim uo As Control = Designer(), grd As Ocx11.MyGrid = CType(Ctl(uo, "grd"), Ocx11.MyGrid)
+        grd.CurrentCell = grd.Rows(Enumerable.Range(0, grd.RowCount).First(Function(i) CStr(grd.Text(i, 3)) = "W13参数")).Cells(2)
+        Dialog(Function() Click(uo, "mPopRule1"), "表间公式",
                Sub(f)
                    Dim tv As Ocx11.MyTree = CType(Ctl(f, "tv"), Ocx11.MyTree)
                    tv.SelectedNode = tv.GetNode("1")
@@ -247,6 +247,7 @@ Public Class WordSmsTests
                    g.Value(0, 2) = 2
                    Click(f, "cmdOk")
                End Sub)
+        ModUIPubDef.g_fCaxMain.Dispose() : ModUIPubDef.g_fCaxMain = Nothing
         Dim p As ESWordParam = repo.GetOne(t.RtId, CESEnum_KeyName.esByRt, False, "", True, False).Param(0)
         Assert.Equal("合同号", p.ParamName)
         Assert.Equal(CInt(ESEnum_WordParamType.Number), p.ParamType)

@@ -4,7 +4,7 @@ using CLDBCommon;
 
 /// <summary>
 /// The kinds of design objects (ES_Obj.ObjType). The callers name each kind in several ways; the
-/// names of one kind share its number.
+/// names of one kind share its number (a Word template is 6: the designer reads it so, also as WebPage).
 /// </summary>
 public enum CESEnum_objType
 {
@@ -12,9 +12,8 @@ public enum CESEnum_objType
     Tmp = 1, TmPlate = Tmp, ETmpl = Tmp, _TmpType = Tmp, emRuleTmp = Tmp, enumMode = Tmp,
     Query = 2, EQry = Query, _QueryType = Query, emFastQry = Query, enumQry = Query,
     SmsQuery = 3, _SMType = SmsQuery, emSMSQry = SmsQuery,
-    TmpWord = 4, EWord = TmpWord, _WordTmpType = TmpWord, emWordTemp = TmpWord,
     Map = 5, emRtMap = Map,
-    WebPage = 6,
+    TmpWord = 6, EWord = TmpWord, _WordTmpType = TmpWord, emWordTemp = TmpWord, WebPage = TmpWord,
     DashBoard = 7,
     emBannerGroup = 8,
     EWorkFlow = 9,

@@ -4,7 +4,7 @@ using System.IO;
 using CLDBCommon;
 
 /// <summary>
-/// A Word template (ES_TmpWord with its ES_Obj row, type 4): RtId its own id, MainRtId the template
+/// A Word template (ES_TmpWord with its ES_Obj row, type 6): RtId its own id, MainRtId the template
 /// whose data it prints. TmpFile and SubTmpFile: the local copies GetOne wrote (empty when none).
 /// </summary>
 public partial class ESTmpWord
@@ -39,10 +39,10 @@ public class ESTmpWords : List<ESTmpWord>
     public ESTmpWord ItemById(string rtId) { return Find(t => t.RtId == rtId); }
 }
 
-/// <summary>The Word templates (ES_TmpWord, ES_Obj type 4).</summary>
+/// <summary>The Word templates (ES_TmpWord, ES_Obj type 6).</summary>
 public partial class ESTmpWordRepo : ESListRepoBase
 {
-    private const string cstSel = "select o.ObjId,w.RtId,o.Name as RtName,w.WordNo,w.MainRtId,o.ClassId,w.Ext,w.FileFormat,w.ExportFileType,w.Ver from ES_TmpWord w join ES_Obj o on o.ObjId=w.ObjId where o.ObjType=4";
+    private const string cstSel = "select o.ObjId,w.RtId,o.Name as RtName,w.WordNo,w.MainRtId,o.ClassId,w.Ext,w.FileFormat,w.ExportFileType,w.Ver from ES_TmpWord w join ES_Obj o on o.ObjId=w.ObjId where o.ObjType=6";
 
     private static cESParams Rt(string rtId) { return ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId); }
 
@@ -149,7 +149,7 @@ public partial class ESTmpWordRepo : ESListRepoBase
         try
         {
             noUnique = Convert.ToInt32(_Scalar("select count(*) from ES_TmpWord where WordNo=? and RtId<>?", ESUserRepo.Pars("WordNo", ESDataTypes.ESDtString, no, "RtId", ESDataTypes.ESDtString, rtId ?? ""))) == 0;
-            nameUnique = Convert.ToInt32(_Scalar("select count(*) from ES_Obj o join ES_TmpWord w on w.ObjId=o.ObjId where o.ObjType=4 and o.Name=? and w.RtId<>?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name, "RtId", ESDataTypes.ESDtString, rtId ?? ""))) == 0;
+            nameUnique = Convert.ToInt32(_Scalar("select count(*) from ES_Obj o join ES_TmpWord w on w.ObjId=o.ObjId where o.ObjType=6 and o.Name=? and w.RtId<>?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name, "RtId", ESDataTypes.ESDtString, rtId ?? ""))) == 0;
         }
         catch (Exception ex) { SetErr(ex); noUnique = nameUnique = false; }
     }
@@ -163,8 +163,8 @@ public partial class ESTmpWordRepo : ESListRepoBase
         if (tmp.ObjId == 0)
         {
             if (string.IsNullOrEmpty(tmp.RtId)) tmp.RtId = DBHelper.GetSysId_s(m_oDba, CESEnum_SysId.SysIdTmpId);
-            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid) values (4,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "RtId", ESDataTypes.ESDtString, tmp.RtId, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "CreUid", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId));
-            if (ok) tmp.ObjId = Convert.ToInt32(_Scalar("select ObjId from ES_Obj where ObjType=4 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName)));
+            ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid) values (6,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName, "RtId", ESDataTypes.ESDtString, tmp.RtId, "ClassId", ESDataTypes.ESDtInt4, tmp.ClassId, "CreUid", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId));
+            if (ok) tmp.ObjId = Convert.ToInt32(_Scalar("select ObjId from ES_Obj where ObjType=6 and Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, tmp.RtName)));
             ok = ok && _Exec("insert into ES_TmpWord (RtId,ObjId,WordNo,MainRtId,Ext,ExportFileType) values (?,?,?,?,?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "WordNo", ESDataTypes.ESDtString, tmp.WordNo, "MainRtId", ESDataTypes.ESDtString, tmp.MainRtId, "Ext", ESDataTypes.ESDtString, tmp.Ext, "ExportFileType", ESDataTypes.ESDtInt4, tmp.ExportFileType));
         }
         else
@@ -204,7 +204,7 @@ public partial class ESTmpWordRepo : ESListRepoBase
     {
         bool intran = false;
         BeginTrans(ref intran);
-        bool ok = _Exec("delete from ES_Obj where ObjType=4 and ObjId in (select ObjId from ES_TmpWord where RtId=?)", Rt(rtId)) && _Exec("delete from ES_TmpWord where RtId=?", Rt(rtId));
+        bool ok = _Exec("delete from ES_Obj where ObjType=6 and ObjId in (select ObjId from ES_TmpWord where RtId=?)", Rt(rtId)) && _Exec("delete from ES_TmpWord where RtId=?", Rt(rtId));
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
