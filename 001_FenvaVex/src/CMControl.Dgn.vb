@@ -23,9 +23,9 @@ Partial Public Class CMControl
         Return New frmDgn_TmpProp().ShowAndReturn(rtId, rtName, tabIndex)
     End Function
 
-    ''' <summary>The rights on template rtId: its properties' page of rights.</summary>
+    ''' <summary>The rights on template rtId: its properties' page of rights (page 2, as the add-in's TmpAuth opens it).</summary>
     Public Shared Function TmpAuth(ByVal rtId As String, ByRef rtName As String) As Boolean
-        Return TmpProp(rtId, rtName, 1)
+        Return TmpProp(rtId, rtName, 2)
     End Function
 
     ''' <summary>The condition that locks a template's records (its LockExp option).</summary>

@@ -228,6 +228,25 @@ Public Class FenvaVexOperator
         CMControl.TmpProp(rtId, rtName, tabIndex)
     End Sub
 
+    ''' <summary>The add-in's tables of template rtId (late bound, as EsXlUI.CMControl calls it): deleteIds and tabRngChanged come back from frmDgn_Tables.</summary>
+    Public Sub ShowTables(ByVal rtId As String, ByRef deleteIds As String, ByRef tabRngChanged As Boolean, ByVal toRtfId As Integer)
+        Using frm As New frmDgn_Tables
+            frm.ShowAndReturn(rtId, deleteIds, tabRngChanged)
+        End Using
+    End Sub
+
+    ''' <summary>The add-in's workflow of template rtId (late bound, as EsXlUI.CMControl calls it).</summary>
+    Public Sub ShowWorkFlow(ByVal rtId As String, ByVal rtName As String)
+        CMControl.ShowWorkFlow(rtId, rtName)
+    End Sub
+
+    ''' <summary>The add-in's operation groups of template rtId (late bound, as EsXlUI.CMControl calls it).</summary>
+    Public Sub ShowOperationGroup(ByVal rtId As String, ByVal rtName As String)
+        Using frm As New frmDgn_OpGrp
+            frm.ShowAndReturn(rtId, rtName)
+        End Using
+    End Sub
+
 End Class
 
 Module ModESClient

@@ -74,7 +74,7 @@ Partial Class frmDgn_TmpProp
     Private Sub InitializeComponent()
         Me.Text = "模板属性"
         Me.ClientSize = New Size(620, 480)
-        Dim p0 As TabPage = Page("属性"), p1 As TabPage = Page("权限"), p2 As TabPage = Page("表单")
+        Dim p0 As TabPage = Page("属性"), p2 As TabPage = Page("表单"), p1 As TabPage = Page("权限")
         Caption(p0, "模板名称", 10, 12) : txtName = Put(p0, New MetroFramework.Controls.MetroTextBox, "", 95, 12, 250)
         Caption(p0, "模板编号", 10, 42) : txtNum = Put(p0, New MetroFramework.Controls.MetroTextBox, "", 95, 42, 250)
         Caption(p0, "分类", 10, 72) : txtSort = Put(p0, New MetroFramework.Controls.MetroTextBox, "", 95, 72, 250)

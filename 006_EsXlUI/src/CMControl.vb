@@ -154,105 +154,15 @@ Public Class CMControl
         tmpName = name : showxml = ""
     End Sub
 
-    ''' <summary>The options of template rtId in a property grid; saved on OK.</summary>
+    ''' <summary>The client's operator (FenvaVexOperator), whose designer dialogs the design commands open; none runs when the add-in works on its own.</summary>
+    Private Shared Function Client() As Object
+        Return WinCom.ComClasses.GetActiveObject("FenvaVex.FenvaVexOperator")
+    End Function
+
+    ''' <summary>The properties of template rtId (tabIndex: the page shown first) in the client's dialog; rtName gets its name.</summary>
     Public Shared Sub TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer)
-        Dim repo As New cTmpRepo
-        repo.Connect(St)
-        Dim t As cTmp = repo.GetOne(rtId, CESEnum_KeyName.esByRt, False)
-        If t Is Nothing Then Exit Sub
-        Using f As New Form With {.Text = t.Name, .ClientSize = New Size(420, 420), .StartPosition = FormStartPosition.CenterScreen}
-            Dim grid As New PropertyGrid With {.Name = "grdProp", .Dock = DockStyle.Top, .Height = 380, .SelectedObject = New FieldsView(t.Prop)}
-            Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(256, 388, 76, 26)}
-            Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(338, 388, 76, 26)}
-            f.Controls.AddRange(New Control() {grid, ok, cancel})
-            If f.ShowDialog() = DialogResult.OK AndAlso Not repo.UpdateProp(t, False, False) Then
-                MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            End If
-        End Using
+        Client().TmpProp(rtId, rtName, tabIndex)
     End Sub
-
-    ''' <summary>The public fields of an object as properties, for a PropertyGrid.</summary>
-    Private Class FieldsView
-        Implements System.ComponentModel.ICustomTypeDescriptor
-        Private ReadOnly m_o As Object
-        Public Sub New(ByVal o As Object)
-            m_o = o
-        End Sub
-        Private Function GetProperties(ByVal a() As Attribute) As System.ComponentModel.PropertyDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetProperties
-            Return New System.ComponentModel.PropertyDescriptorCollection(m_o.GetType().GetFields().Select(Function(fi) CType(New FieldDescriptor(fi), System.ComponentModel.PropertyDescriptor)).ToArray())
-        End Function
-        Private Function GetProperties() As System.ComponentModel.PropertyDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetProperties
-            Return GetProperties(Nothing)
-        End Function
-        Private Function GetPropertyOwner(ByVal pd As System.ComponentModel.PropertyDescriptor) As Object Implements System.ComponentModel.ICustomTypeDescriptor.GetPropertyOwner
-            Return m_o
-        End Function
-        Private Function GetAttributes() As System.ComponentModel.AttributeCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetAttributes
-            Return System.ComponentModel.AttributeCollection.Empty
-        End Function
-        Private Function GetClassName() As String Implements System.ComponentModel.ICustomTypeDescriptor.GetClassName
-            Return Nothing
-        End Function
-        Private Function GetComponentName() As String Implements System.ComponentModel.ICustomTypeDescriptor.GetComponentName
-            Return Nothing
-        End Function
-        Private Function GetConverter() As System.ComponentModel.TypeConverter Implements System.ComponentModel.ICustomTypeDescriptor.GetConverter
-            Return Nothing
-        End Function
-        Private Function GetDefaultEvent() As System.ComponentModel.EventDescriptor Implements System.ComponentModel.ICustomTypeDescriptor.GetDefaultEvent
-            Return Nothing
-        End Function
-        Private Function GetDefaultProperty() As System.ComponentModel.PropertyDescriptor Implements System.ComponentModel.ICustomTypeDescriptor.GetDefaultProperty
-            Return Nothing
-        End Function
-        Private Function GetEditor(ByVal t As Type) As Object Implements System.ComponentModel.ICustomTypeDescriptor.GetEditor
-            Return Nothing
-        End Function
-        Private Function GetEvents() As System.ComponentModel.EventDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetEvents
-            Return System.ComponentModel.EventDescriptorCollection.Empty
-        End Function
-        Private Function GetEvents(ByVal a() As Attribute) As System.ComponentModel.EventDescriptorCollection Implements System.ComponentModel.ICustomTypeDescriptor.GetEvents
-            Return System.ComponentModel.EventDescriptorCollection.Empty
-        End Function
-    End Class
-
-    Private Class FieldDescriptor
-        Inherits System.ComponentModel.PropertyDescriptor
-        Private ReadOnly m_f As Reflection.FieldInfo
-        Public Sub New(ByVal f As Reflection.FieldInfo)
-            MyBase.New(f.Name, Nothing)
-            m_f = f
-        End Sub
-        Public Overrides ReadOnly Property ComponentType As Type
-            Get
-                Return m_f.DeclaringType
-            End Get
-        End Property
-        Public Overrides ReadOnly Property IsReadOnly As Boolean
-            Get
-                Return False
-            End Get
-        End Property
-        Public Overrides ReadOnly Property PropertyType As Type
-            Get
-                Return m_f.FieldType
-            End Get
-        End Property
-        Public Overrides Function CanResetValue(ByVal c As Object) As Boolean
-            Return False
-        End Function
-        Public Overrides Function GetValue(ByVal c As Object) As Object
-            Return m_f.GetValue(c)
-        End Function
-        Public Overrides Sub ResetValue(ByVal c As Object)
-        End Sub
-        Public Overrides Sub SetValue(ByVal c As Object, ByVal v As Object)
-            m_f.SetValue(c, v)
-        End Sub
-        Public Overrides Function ShouldSerializeValue(ByVal c As Object) As Boolean
-            Return False
-        End Function
-    End Class
 
     ''' <summary>
     ''' Places fields on the selected cells (spec: xlOperator.SelectCellSpec's &lt;flds sheetId&gt;
@@ -326,24 +236,9 @@ Public Class CMControl
         r = CInt(a.Substring(i))
     End Sub
 
-    ''' <summary>The tables placed on template rtId; the chosen ones can be taken off (deleteIds "rttId,..."); tabRngChanged then.</summary>
+    ''' <summary>The tables and fields of template rtId in the client's dialog: deleteIds gets the tables taken off, tabRngChanged whether their cells changed.</summary>
     Public Shared Sub ShowTables(ByVal rtId As String, ByRef deleteIds As String, ByRef tabRngChanged As Boolean, ByVal toRtfId As Integer)
-        Dim repo As New ESRtTableRepo
-        repo.Connect(St)
-        Dim tabs As ESRtTables = repo.GetAll(rtId, True)
-        If tabs Is Nothing Then Exit Sub
-        Dim names As New List(Of String)
-        For Each t As ESRtTable In tabs
-            names.Add(t.Name & " (" & t.Fields.Count & ")")
-        Next
-        Dim i As Integer = PickOne("删除表", names, -1)
-        If i < 0 Then Exit Sub
-        If Not repo.Delete(tabs.Item(i)) Then
-            MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Exit Sub
-        End If
-        deleteIds = CStr(tabs.Item(i).Id)
-        tabRngChanged = True
+        Client().ShowTables(rtId, deleteIds, tabRngChanged, toRtfId)
     End Sub
     ''' <summary>The nodes of tree standard std (its lines, indented by tabs for the levels): treeId gets the chosen node's path; false when cancelled.</summary>
     Public Shared Function PopTree(ByVal rtId As String, ByVal op As String, ByVal rtnType As Integer, ByVal localConn As String, ByVal std As Object, ByRef treeId As String,
@@ -421,35 +316,15 @@ Public Class CMControl
         Return PopList(rtId, kk, op, expSpec, outputAll, multiSel, grpSpec, localConn, std, value, distinct, maxFill, mergeFill, sepChar)
     End Function
 
-    ''' <summary>The tasks of template rtId's workflow (cWorkflowRepo), in their order.</summary>
+    ''' <summary>The workflow of template rtId in the client's designer.</summary>
     Public Shared Sub ShowWorkFlow(ByVal rtId As String, ByVal rtName As String)
-        Dim names As New List(Of String)
-        Using rs As CLDBCommon.IESRecordset = CLDBCommon.DBHelper.CreateDba(St).ExecQuery("select TName from ES_wfTask where RtId=? order by TId", Pars(rtId))
-            Do While Not rs.eof
-                names.Add(rs.get_fieldsText("TName"))
-                rs.MoveNext()
-            Loop
-        End Using
-        PickOne(rtName, names, -1)
+        Client().ShowWorkFlow(rtId, rtName)
     End Sub
 
-    ''' <summary>The actions of template rtId (its operation groups are the actions saved with it).</summary>
+    ''' <summary>The operation groups of template rtId in the client's dialog.</summary>
     Public Shared Sub ShowOperationGroup(ByVal rtId As String, ByVal rtName As String)
-        Dim names As New List(Of String)
-        Using rs As CLDBCommon.IESRecordset = CLDBCommon.DBHelper.CreateDba(St).ExecQuery("select ObjName,Target from ES_TmpAction where RtId=?", Pars(rtId))
-            Do While Not rs.eof
-                names.Add(rs.get_fieldsText("ObjName") & " -> " & rs.get_fieldsText("Target"))
-                rs.MoveNext()
-            Loop
-        End Using
-        PickOne(rtName, names, -1)
+        Client().ShowOperationGroup(rtId, rtName)
     End Sub
-
-    Private Shared Function Pars(ByVal rtId As String) As CLDBCommon.cESParams
-        Dim ps As New CLDBCommon.cESParams
-        ps.SetValue(-1, "RtId", rtId, CLDBCommon.ESDataTypes.ESDtString, False)
-        Return ps
-    End Function
 
     ''' <summary>
     ''' The page header (which 0) or footer text of sheet sh in propNode (&lt;RT&gt;&lt;Sheet sh&gt;&lt;Prop
