@@ -96,6 +96,8 @@ Public Class ConnectBase
         End If
         m_sAppDb = appDb
         m_sUid = uid
+        ' The work folder, as the client keeps it: Temp beside the program (a form's book goes to <workDir>\<sesId>\<kk>).
+        st.loginInfo.workDir = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ConnectBase).Assembly.Location), "Temp")
         Return StartSession(st, fromMacro)
     End Function
 
@@ -192,7 +194,8 @@ Public Class ConnectBase
                 Case CESEnum_MenuPara.Login
                     login()
                 Case CESEnum_MenuPara.Logout
-                    logout()
+                    ' With a client the session is the client's: the controller has the client sign out (ending Excel with it).
+                    If m_oClient Is Nothing Then logout() Else g_oXlMain.ButonClick(para, tmpName, nodeType)
                 Case Else
                     g_oXlMain.ButonClick(para, tmpName, nodeType)
             End Select
