@@ -32,6 +32,8 @@ INSERT IGNORE INTO ESApp.ES_Rule (RuleId, RtId, RuleName, RuleType, Op, RuleDesc
     ('R007', '1', '通知', 11, '3', '<d txt="{\rtf1 \u-28646?\u30693? (eRuleMessage; 3)}"/>', 7, '<cRuleInsDT><Receivers>admin</Receivers><Subject>新员工</Subject></cRuleInsDT>'),
     ('R008', '2', '取供应商员工', 0, '0', '<d txt="{\rtf1 \u21462?\u20379?\u24212?\u21830?\u21592?\u24037? (eRuleQry; 0)}"/>', 1, '<cRuleQry><RuleSpec>&lt;q t="Staff" f="StaffName" s=""/&gt;</RuleSpec></cRuleQry>'),
     ('R009', '2', '新建Word', 12, '3', '<d txt="{\rtf1 \u26032?\u24314?Word (eRuleNewWord; 3)}"/>', 2, '<cRuleNewWord/>');
+-- 取员工 fills the form's name, birth date and salary from the staff row of the number on the form.
+UPDATE ESApp.ES_Rule SET Spec = '<cRuleQry><RuleSpec>&lt;q t="Staff" f="StaffName,BirthDate,Salary" s="StaffNo" c="StaffNo = 本报表.Staff.StaffNo"/&gt;</RuleSpec><DestTabLocalName>Staff</DestTabLocalName><FillManner><Items><ESRuleQry_FillItem><FldName>StaffName</FldName><RtfIdDest>2</RtfIdDest></ESRuleQry_FillItem><ESRuleQry_FillItem><FldName>BirthDate</FldName><RtfIdDest>3</RtfIdDest></ESRuleQry_FillItem><ESRuleQry_FillItem><FldName>Salary</FldName><RtfIdDest>4</RtfIdDest></ESRuleQry_FillItem></Items></FillManner></cRuleQry>' WHERE RuleId = 'R001' AND Spec NOT LIKE '%<FillManner>%';
 
 -- Operation groups of a template (cTmpOpGroupRepo): rules applied together, in the order OrdNo.
 CREATE TABLE IF NOT EXISTS ESApp.ES_TmpOpGroup (

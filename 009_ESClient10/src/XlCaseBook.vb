@@ -214,19 +214,20 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>
-    ''' Runs the rules with ids in ruleIds (comma-separated), in that order: a fetch rule fills the first row it gets
+    ''' Runs the rules with ids in ruleIds (comma-separated; their names when byName, as the macro ExecQuery names them), in that order: a fetch rule fills the first row it gets
     ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table, a new- or
     ''' delete-record rule makes or deletes records of its template; a rule whose condition (ExecConSpec) does not
     ''' hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
     ''' </summary>
-    Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
+    Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal byName As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
                                Optional ByVal x4 As Object = Nothing, Optional ByVal x5 As Object = Nothing, Optional ByVal x6 As String = "", Optional ByVal x7 As Object = Nothing,
                                Optional ByVal x8 As String = "", Optional ByVal x9 As Boolean = False) As Boolean
         Dim agent As cRuleAgent = RuleAgent
-        For Each id As String In ruleIds.Split(","c)
-            If id = "" Then Continue For
-            Dim rule As cRuleBase = AllRules.Find(Function(r) r.RuleId = id)
-            If rule Is Nothing Then Err.Raise(-1, , "表间公式不存在: " & id)
+        For Each key As String In ruleIds.Split(","c)
+            If key = "" Then Continue For
+            Dim rule As cRuleBase = AllRules.Find(Function(r) If(byName, r.RuleName, r.RuleId) = key)
+            If rule Is Nothing Then Err.Raise(-1, , "表间公式不存在: " & key)
+            Dim id As String = rule.RuleId
             If rule.ExecConSpec <> "" Then
                 Rule_GetRepVar(agent.getRepVar(rule.ExecConSpec), 0, False, Nothing, False)
                 If Not agent.AnswerIsTrue(rule.ExecConSpec, RtId, RcId, KK, WiId) Then
@@ -286,8 +287,8 @@ Public Class XlCaseBook
                 If f Is Nothing OrElse f.isLock Then Continue For
                 Dim v As Object = rs.get_fields(it.FldName)
                 If TypeOf v Is DBNull Then v = Nothing
-                If TypeOf v Is Date Then v = CDate(v).ToOADate()
-                CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value2 = v
+                ' A date goes in as a date (Value), so that the cell shows it as one.
+                CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
             Next
         End Using
         m_bChanged = True
@@ -520,8 +521,8 @@ Public Class XlCaseBook
                     For Each f As XlField In xt
                         Dim v As Object = rs.get_fields(f.LocalName)
                         If TypeOf v Is DBNull Then v = Nothing
-                        If TypeOf v Is Date Then v = CDate(v).ToOADate()
-                        CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value2 = v
+                        ' A date goes in as a date (Value), so that the cell shows it as one.
+                        CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
                     Next
                 End Using
             Next
@@ -594,10 +595,11 @@ Public Class XlCaseBook
                 dba.ExecSql(sql, ps)
             Next
             If IsNew Then
-                Dim sql As String = "insert into ES_RepCase (RcId,RtId,CreTime) values (?,?,?)"
+                Dim sql As String = "insert into ES_RepCase (RcId,RtId,CreUid,CreTime) values (?,?,?,?)"
                 Dim ps As New cESParams
                 ps.SetValue(-1, "RcId", RcId, ESDataTypes.ESDtString, False)
                 ps.SetValue(-1, "RtId", RtId, ESDataTypes.ESDtString, False)
+                ps.SetValue(-1, "CreUid", g_newConnState.loginInfo.userId, ESDataTypes.ESDtInt4, False)
                 ps.SetValue(-1, "CreTime", Now, ESDataTypes.esDateTime, False)
                 dba.ExecSql(sql, ps)
             End If
