@@ -1,10 +1,12 @@
 // Stands in for SQL Server's T-SQL dialect: rewrites the T-SQL constructs that 005_KeepDB's SQL
 // writes (top n, getdate(), isnull, db..table, #temp tables, select ... into, identity columns,
-// object_id guards, '%'+x+'%', nvarchar(max), "on primary", row_number() ... ,*) into MariaDB SQL.
-// Everything else passes unchanged; string literals are never touched.
+// object_id guards, '%'+x+'%', nvarchar(max), "on primary", row_number() ... ,*) into MariaDB SQL,
+// and a procedure call's output arguments (OutArgs). Everything else passes unchanged; string literals
+// are never touched.
 using System.Collections.Generic;
 using System.Text;
 using System.Text.RegularExpressions;
+using MySqlConnector;
 
 namespace SqlServerStandIn
 {
@@ -48,6 +50,35 @@ namespace SqlServerStandIn
             s = Regex.Replace(s, @"^(\s*create\s+(?:unique\s+)?)(?:clustered\s+|nonclustered\s+)?(index\b.*?\))\s+on\s+\[?primary\]?\s*$", "$1$2", I | RegexOptions.Singleline);
 
             return _UnmaskLiterals(s, lits);
+        }
+
+        /// <summary>
+        /// "call p(a,b)": T-SQL takes any value for a procedure's output parameter, MariaDB only a variable; so
+        /// each OUT or INOUT argument of cmd's call goes in through a session variable that first takes its value.
+        /// </summary>
+        public static void OutArgs(MySqlCommand cmd)
+        {
+            List<string> lits = new List<string>();
+            string s = _MaskLiterals(cmd.CommandText, lits);
+            Match m = Regex.Match(s, @"^\s*call\s+(?:[\w\[\]`]+\.)*[\[`]?(\w+)[\]`]?\s*\((.*)\)\s*$", I | RegexOptions.Singleline);
+            if (!m.Success) return;
+            List<string> modes = new List<string>();
+            using (MySqlCommand q = new MySqlCommand("select PARAMETER_MODE from information_schema.PARAMETERS where SPECIFIC_SCHEMA=database() and SPECIFIC_NAME=@n and ORDINAL_POSITION>0 order by ORDINAL_POSITION", cmd.Connection, cmd.Transaction))
+            {
+                q.Parameters.AddWithValue("@n", m.Groups[1].Value);
+                using (MySqlDataReader r = q.ExecuteReader())
+                    while (r.Read()) modes.Add(r.GetString(0));
+            }
+            string[] args = m.Groups[2].Value.Split(',');
+            string set = "";
+            for (int i = 0; i < args.Length && i < modes.Count; i++)
+            {
+                if (modes[i] == "IN") continue;
+                set += "set @_out" + i + "=" + args[i].Trim() + "; ";
+                args[i] = "@_out" + i;
+            }
+            Group g = m.Groups[2];
+            if (set != "") cmd.CommandText = _UnmaskLiterals(set + s.Substring(0, g.Index) + string.Join(",", args) + s.Substring(g.Index + g.Length), lits);
         }
 
         /// <summary>select [distinct] top n ... becomes select [distinct] ... limit n, at the end of that select.</summary>

@@ -256,6 +256,7 @@ namespace CLDBCommon
             MySqlCommand cmd = m_oSes.Conn.CreateCommand();
             cmd.Transaction = m_oSes.Trans;
             cmd.CommandText = SqlServerStandIn.TSql.ToMariaDb(_Bind(sql, pars, cmd, false));
+            SqlServerStandIn.TSql.OutArgs(cmd);
             return cmd;
         }
 
