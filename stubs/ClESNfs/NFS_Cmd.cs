@@ -57,17 +57,17 @@ namespace ClESNfs
             return Try(() => Copy(localFolder, Path.Combine(Local(remotePath), Path.GetFileName(localFolder.TrimEnd('\\', '/')))));
         }
 
-        public bool Download(string remotePath, object rootId, string nfsPath, string rootPath, string catalog, string localFolder, string newFileName, bool b, int n)
+        public bool Download(string host, object port, string user, string pwd, string remotePath, string localFolder, string newFileName, bool b, int n)
         {
             return Try(() => { Directory.CreateDirectory(localFolder); File.Copy(Local(remotePath), Path.Combine(localFolder, string.IsNullOrEmpty(newFileName) ? Path.GetFileName(remotePath.Replace('\\', '/')) : newFileName), true); });
         }
 
-        public bool DownloadFolder(string remotePath, object rootId, string nfsPath, string rootPath, string catalog, string localFolder, object filter, int a, int b)
+        public bool DownloadFolder(string host, object port, string user, string pwd, string remotePath, string localFolder, object filter, int a, int b)
         {
             return Try(() => Copy(Local(remotePath), Path.Combine(localFolder, Path.GetFileName(Local(remotePath).TrimEnd(Path.DirectorySeparatorChar)))));
         }
 
-        public bool Mk(string remotePath, object rootId, string nfsPath, string rootPath, string catalog, bool b)
+        public bool Mk(string host, object port, string user, string pwd, string remotePath, bool b)
         {
             return Try(() => Directory.CreateDirectory(Local(remotePath)));
         }
