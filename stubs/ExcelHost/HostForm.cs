@@ -103,14 +103,20 @@ namespace ExcelHost
 
         private void Note(string s) { m_oHost.Log.Add(s); Console.WriteLine("[host] " + s); }
 
+        /// <summary>A command or event of the add-in is running (Excel ends only after it, when it quits Excel).</summary>
+        internal bool Running { get { return m_iRunning > 0; } }
+        private int m_iRunning;
+
         private void Run(Action a)
         {
+            m_iRunning++;
             try { a(); }
             catch (Exception ex)
             {
                 Exception inner = ex is System.Reflection.TargetInvocationException && ex.InnerException != null ? ex.InnerException : ex;
                 Note("error: " + inner.GetType().Name + ": " + inner.Message);
             }
+            finally { m_iRunning--; }
             ShowLog();
             ShowBook();
         }

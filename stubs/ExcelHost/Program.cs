@@ -36,6 +36,7 @@ namespace ExcelHost
             }
             Application.EnableVisualStyles();
             Microsoft.Office.Interop.Excel.Application app = new Microsoft.Office.Interop.Excel.Application();
+            ExcelApplication.Excel2010(app);
             if (caption != null) app.Caption = caption;
             AddinHost host = new AddinHost(app, progId, dir);
             Application.Run(new HostForm(host, clicks, quit));

@@ -86,6 +86,8 @@ namespace Microsoft.Office.Interop.Excel
         private readonly Application m_app;
         internal readonly XLWorkbook Xl;
         private Worksheet m_oActive;
+        /// <summary>Closed, maybe by an add-in's handler of one of its own events (Excel then saves or closes it no further).</summary>
+        private bool m_bClosed;
 
         internal Workbook(Application app, XLWorkbook x, string fullName, string name)
         {
@@ -127,14 +129,14 @@ namespace Microsoft.Office.Interop.Excel
         public void Save()
         {
             if (FullName == Name) { SaveAs(System.IO.Path.Combine(Environment.CurrentDirectory, Name + ".xlsx")); return; }
-            if (m_app.RaiseBeforeSave(this, false)) return;
+            if (m_app.RaiseBeforeSave(this, false) || m_bClosed) return;
             Xl.SaveAs(FullName);
             Saved = true;
         }
 
         public void SaveAs(object Filename = null, object FileFormat = null)
         {
-            if (m_app.RaiseBeforeSave(this, Filename == null)) return;
+            if (m_app.RaiseBeforeSave(this, Filename == null) || m_bClosed) return;
             string full = System.IO.Path.IsPathRooted(Filename.ToString()) ? Filename.ToString() : System.IO.Path.GetFullPath(Filename.ToString());
             Xl.SaveAs(full);
             FullName = full;
@@ -144,14 +146,17 @@ namespace Microsoft.Office.Interop.Excel
 
         public void SaveCopyAs(object Filename) { Xl.SaveAs(System.IO.Path.GetFullPath(Filename.ToString())); }
 
-        /// <summary>False when the add-in cancelled the closing.</summary>
+        /// <summary>False when the add-in cancelled the closing (and did not close the book itself).</summary>
         public bool Close(object SaveChanges = null, object Filename = null)
         {
-            if (m_app.RaiseBeforeClose(this)) return false;
+            if (m_bClosed) return true;
+            if (m_app.RaiseBeforeClose(this)) return m_bClosed;
             if (SaveChanges != null && Convert.ToBoolean(SaveChanges))
             {
                 if (Filename != null) SaveAs(Filename); else Save();
             }
+            if (m_bClosed) return true;
+            m_bClosed = true;
             m_app.Workbooks.Remove(this);
             Xl.Dispose();
             return true;
