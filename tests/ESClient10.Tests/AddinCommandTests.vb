@@ -74,14 +74,21 @@ Public Class AddinCommandTests
         Assert.True(m_oHost.Call("NFS_createRemoteFolder", "T24Docs\xa", ""))
         Assert.True(m_oHost.Call("NFS_uploadFile", f, "T24Docs\xa", ""))
         Assert.Single(IO.Directory.GetFiles(root, "t_xanfs.txt", IO.SearchOption.AllDirectories))
+        ' the folder made is the registered folder's (its path), and the file comes back from there
+        Assert.False(IO.Directory.Exists(IO.Path.Combine(root, "localhost")))
+        Dim dl As String = IO.Path.Combine(root, "dl")
+        Assert.True(m_oHost.Call("NFS_downloadFile", "T24Docs\xa\t_xanfs.txt", dl, "", ""))
+        Assert.Equal("doc", IO.File.ReadAllText(IO.Path.Combine(dl, "t_xanfs.txt")))
     End Sub
 
     <Fact>
-    Public Sub MacroQueryGetsADatabaseFunctionsRows()
+    Public Sub MacroCallsDatabaseFunctionsAndProcedures()
         Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))
         Dim rs As Object = Nothing, err As String = "", addin As Object = m_oHost.Addin
         Assert.True(addin.GetByDBFunction("CONCAT", rs, err, "x", "y"), err)
         Assert.Equal("xy", CStr(rs.Fields(0).Value))
+        ' a procedure with an output parameter (p_StaffCount(minSalary, OUT cnt)) takes a value for it, as SQL Server does
+        Assert.True(addin.ExecProc("p_StaffCount", err, 7000, 0), err)
     End Sub
 
     <Fact>

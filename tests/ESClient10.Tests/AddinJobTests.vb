@@ -91,6 +91,8 @@ Public Class AddinJobTests
         m_oHost.Click(m_oHost.Item("Menu_1"))
         Dim sesId As String = modESXlMain.g_newConnState.loginInfo.sesId
         Assert.True(SessionOpen(sesId))
+        ' the forms' books go to <workDir>\<sesId>\<kk>: a work folder of this machine, not one relative to Excel's
+        Assert.True(IO.Path.IsPathRooted(modESXlMain.g_newConnState.loginInfo.workDir))
         Assert.False(Shown("Menu_1"))
         Assert.True(Shown("Menu_2"))
         Assert.True(Shown("TopMenu_3"))

@@ -21,6 +21,7 @@ Public Class XlCaseBookTests
         g_newConnState = New CESTypeConnState() With {.db = "ESApp"}
         g_newConnState.loginInfo.workDir = IO.Path.GetTempPath()
         g_newConnState.loginInfo.sesId = "t_xlcase"
+        g_newConnState.loginInfo.userId = 9937
         m_oBook = m_oHost.App.Workbooks.Add()
         m_oBook.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "t_xlcase.xlsx"))
     End Sub
@@ -40,14 +41,22 @@ Public Class XlCaseBookTests
     Public Sub SavedFormReadsBackFromTheDatabase()
         Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
         Dim bk As XlCaseBook = NewForm(DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), True)
-        sh.Range("B2").Value = "S01" : sh.Range("B3").Value = "Ann" : sh.Range("B5").Value = 1200
+        sh.Range("B2").Value = "S01" : sh.Range("B3").Value = "Ann" : sh.Range("B4").Value = "1990-05-01" : sh.Range("B5").Value = 1200
         Assert.True(bk.PreSave_gen(False))
         Assert.True(bk.Save(False, "", ""), bk.ErrDescription)
+        ' the record's creator is the user who saved it
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "RcId", bk.RcId, ESDataTypes.ESDtString)
+        Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState).ExecQuery("select CreUid from ES_RepCase where RcId=?", ps)
+            Assert.Equal(9937, rs.get_fieldsInt("CreUid"))
+        End Using
 
         sh.Range("B2:B5").ClearContents()
         NewForm(bk.RcId, False).ShowDataOnOpenCase_()
         Assert.Equal("Ann", CStr(sh.Range("B3").Value2))
         Assert.Equal(1200.0, CDbl(sh.Range("B5").Value2))
+        ' a date comes back as a date (the cell shows it as one), not as its serial number 32994
+        Assert.Equal(#5/1/1990#, sh.Range("B4").Value)
     End Sub
 
     <Fact>

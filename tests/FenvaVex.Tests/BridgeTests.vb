@@ -51,6 +51,10 @@ Public Class BridgeTests
             xl.ActiveSheet.Range("B3").Value = "Bob"
             xl.ActiveWorkbook.Save()
             Assert.Equal("Bob", StaffName(no))
+            ' the form's bar offers the record's related documents
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            AllControls(host).OfType(Of Button).First(Function(b) b.Text = "FillRelatedDocs" AndAlso b.Visible).PerformClick()
+            Assert.Contains("frmDm_DocRelaRepCase", m_lSeen)
             ' J5: the record opened again from the client shows what was saved.
             Dim rcId As String
             Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select RcId r from ES_RepCase where RtId='1' order by length(RcId) desc, RcId desc limit 1", New cESParams())
@@ -153,6 +157,52 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>J7: a macro's ExecQuery runs the rule its name names (取员工 fills the name, birth date and salary of the number typed); an id is no name.</summary>
+    <Fact>
+    Public Sub MacroQueryRunsTheRuleItNames()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.NewCase("1", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.ActiveSheet.Range("B2").Value = "S003"
+            Dim addin As Object = xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object
+            addin.ExecQuery("取员工")
+            Assert.Equal("王五", CStr(xl.ActiveSheet.Range("B3").Value))
+            Assert.Equal(#11/20/1995#, xl.ActiveSheet.Range("B4").Value)
+            Assert.Contains("R001", Assert.ThrowsAny(Of Exception)(Sub() addin.ExecQuery("R001")).Message)
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
+    ''' <summary>J3: the ribbon's Logout in the Excel the client started signs the client out, and Excel ends with it.</summary>
+    <Fact>
+    Public Sub RibbonLogoutSignsTheClientOut()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            g_fCaxMain = New Frm_CAXMain()
+            CesControl.GetAppInfo("Excel")
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            AllControls(host).OfType(Of Button).First(Function(b) b.Text = "Logout" AndAlso b.Visible).PerformClick()
+            Application.DoEvents()
+            Assert.False(g_newConnState.loginInfo.loginOk)
+            Assert.True(host.IsDisposed)
+        Finally
+            t.Dispose()
+            g_fCaxMain = Nothing
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
     ''' <summary>Gives template 1's name field (StaffName, B3) the standard stdId, as the field standard dialog keeps it.</summary>
     Private Shared Sub SetNameStd(ByVal stdId As Integer, ByVal name As String, ByVal stds As String)
         Dim ps As New cESParams()
@@ -161,14 +211,18 @@ Public Class BridgeTests
         DBHelper.CreateDba(New CESTypeConnState() With {.db = "ESApp"}, "").ExecSql("update ES_Rtf set StdId=?,StdType=?,StdName=?,Stds=? where RtId='1' and FldId=2", ps)
     End Sub
 
-    ''' <summary>J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined.</summary>
+    ''' <summary>
+    ''' J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined;
+    ''' the design bar's commands open the client's dialogs, and the stored template closes without an error.
+    ''' </summary>
     <Fact>
-    Public Sub NewTemplateFromTheClientIsStoredWhenItsTablesAreDefined()
+    Public Sub NewTemplateFromTheClientIsStoredAndDesignedInTheClientsDialogs()
         UseExcel()
         Dim name As String = "T" & (Now.Ticks Mod 100000000)
         Dim t As Timer = AnswerDialogs(name)
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "dgn", "dgn123"))
+            g_fCaxMain = New Frm_CAXMain()
             CesControl.NewTmp(0)
             Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
             xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = "Menu_24"})
@@ -177,10 +231,15 @@ Public Class BridgeTests
             Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select length(t.TmpFile) n from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.Name=?", ps)
                 Assert.True(rs.get_fieldsInt("n") > 0)
             End Using
+            For Each cmd As String In {"Menu_19", "Menu_27", "Menu_67"}
+                xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = cmd})
+            Next
             xl.ActiveWorkbook.Close()
+            Assert.Equal({"frmDgn_Tables", "frmDgn_TmpProp", "frmDgn_Workflow", "frmDgn_OpGrp"}, m_lSeen.Distinct().Where(Function(n) n.StartsWith("frm")))
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
+            g_fCaxMain = Nothing
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
             ' no window of this test stays up over the next test's dialogs
             For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
@@ -196,6 +255,8 @@ Public Class BridgeTests
     End Class
 
     Friend Shared m_bStuck As Boolean
+    ''' <summary>The kinds of the dialogs AnswerDialogs met.</summary>
+    Friend Shared m_lSeen As New List(Of String)
 
     ''' <summary>
     ''' Answers the dialogs as they come: a new template's name is name, a tree standard's pop-up takes 华东/杭州, the add-in's messages are closed;
@@ -204,9 +265,11 @@ Public Class BridgeTests
     Friend Shared Function AnswerDialogs(ByVal name As String) As Timer
         Dim start As Date = Now, t As New Timer With {.Interval = 300}
         m_bStuck = False
+        m_lSeen.Clear()
         AddHandler t.Tick, Sub()
                                m_bStuck = Now > start.AddSeconds(20)
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse m_bStuck).ToList()
+                                   m_lSeen.Add(f.GetType().Name)
                                    If f.Controls.ContainsKey("tvStd") AndAlso Not m_bStuck Then
                                        Dim tv As TreeView = CType(f.Controls("tvStd"), TreeView)
                                        tv.SelectedNode = tv.Nodes(0).Nodes(1)
