@@ -151,7 +151,7 @@ namespace Microsoft.Office.Interop.Excel
         {
             if (m_bClosed) return true;
             if (m_app.RaiseBeforeClose(this)) return m_bClosed;
-            if (SaveChanges != null && Convert.ToBoolean(SaveChanges))
+            if (SaveChanges != null && Convert.ToBoolean(SaveChanges) && !Saved) // as Excel: a book without changes is not saved
             {
                 if (Filename != null) SaveAs(Filename); else Save();
             }

@@ -172,6 +172,7 @@ Public Class BridgeTests
             Assert.Equal("王五", CStr(xl.ActiveSheet.Range("B3").Value))
             Assert.Equal(#11/20/1995#, xl.ActiveSheet.Range("B4").Value)
             Assert.Contains("R001", Assert.ThrowsAny(Of Exception)(Sub() addin.ExecQuery("R001")).Message)
+            xl.ActiveWorkbook.Saved = True ' closed unsaved: no record of S003 stays
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
