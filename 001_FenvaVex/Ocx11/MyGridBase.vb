@@ -339,16 +339,18 @@ Public Class MyGridBase
     End Sub
 
     ''' <summary>
-    ''' Writes the values into row <paramref name="row"/> from the first grid column on, adding rows
-    ''' as needed; an omitted value leaves its cell as it is. One Object() stands for all values.
+    ''' Writes the values into row <paramref name="row"/> from column 1 on, adding rows as needed; an
+    ''' omitted value leaves its cell as it is. One Object() stands for all values. In a grid with the
+    ''' check column, a first value that is True/False or left out is the check column's (column 0).
     ''' </summary>
     Public Sub SetRow(ByVal row As Integer, Optional ByVal v1 As Object = Nothing, Optional ByVal v2 As Object = Nothing, Optional ByVal v3 As Object = Nothing, Optional ByVal v4 As Object = Nothing, Optional ByVal v5 As Object = Nothing, Optional ByVal v6 As Object = Nothing, Optional ByVal v7 As Object = Nothing, Optional ByVal v8 As Object = Nothing, Optional ByVal v9 As Object = Nothing, Optional ByVal v10 As Object = Nothing, Optional ByVal v11 As Object = Nothing, Optional ByVal v12 As Object = Nothing, Optional ByVal v13 As Object = Nothing, Optional ByVal v14 As Object = Nothing, Optional ByVal v15 As Object = Nothing, Optional ByVal v16 As Object = Nothing, Optional ByVal v17 As Object = Nothing, Optional ByVal v18 As Object = Nothing, Optional ByVal v19 As Object = Nothing, Optional ByVal v20 As Object = Nothing, Optional ByVal v21 As Object = Nothing, Optional ByVal v22 As Object = Nothing, Optional ByVal v23 As Object = Nothing, Optional ByVal v24 As Object = Nothing)
         Dim values() As Object = {v1, v2, v3, v4, v5, v6, v7, v8, v9, v10, v11, v12, v13, v14, v15, v16, v17, v18, v19, v20, v21, v22, v23, v24}
         If TypeOf v1 Is Object() AndAlso v2 Is Nothing Then values = DirectCast(v1, Object())
         If DataSource Is Nothing AndAlso row >= RowCount Then RowCount = row + 1
-        For i As Integer = 0 To Math.Min(values.Length, ColumnCount) - 1
+        Dim first As Integer = If(values.Length > 0 AndAlso (values(0) Is Nothing OrElse TypeOf values(0) Is Boolean), 0, ChkOffset)
+        For i As Integer = 0 To Math.Min(values.Length, ColumnCount - first) - 1
             If values(i) Is Nothing Then Continue For
-            SetCellValue(Rows(row).Cells(i), values(i))
+            SetCellValue(Rows(row).Cells(first + i), values(i))
         Next
     End Sub
 

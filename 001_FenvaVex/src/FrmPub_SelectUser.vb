@@ -93,8 +93,7 @@ Friend Class FrmPub_SelectUser
         grd.RowCount = 0
         For i As Integer = 0 To m_oUsers.Count - 1
             With m_oUsers(i)
-                ' SetRow writes from the grid's first column, which is the check column when several may be chosen.
-                If m_bMulti Then grd.SetRow(i, Nothing, .Id, .Name, .Login, .DeptName) Else grd.SetRow(i, .Id, .Name, .Login, .DeptName)
+                grd.SetRow(i, .Id, .Name, .Login, .DeptName)
                 If m_bMulti Then grd.Checked(i) = m_oSel.ContainsKey(.Id)
             End With
         Next

@@ -61,8 +61,7 @@ Public Class frmAdm_SavePicOrLinkInNFS
         If oTmps.Count > 0 Then
             For i = 0 To oTmps.Count - 1
                 grd.RowCount = grd.RowCount + 1
-                ' Column 0 is the check column (ChkMultiSelect); SetRow writes from it, so it is skipped.
-                grd.SetRow(grd.RowCount - 1, Nothing, oTmps.Item(i).RtNo, oTmps.Item(i).RtName, oTmps.Item(i).ClassName, oTmps.Item(i).RtId)
+                grd.SetRow(grd.RowCount - 1, oTmps.Item(i).RtNo, oTmps.Item(i).RtName, oTmps.Item(i).ClassName, oTmps.Item(i).RtId)
                 'checked
                 grd.Checked(grd.RowCount - 1) = True
             Next

@@ -146,11 +146,11 @@ Partial Public Class frmAdm_WebApiNew
             For Each poFld As ESWebApiFld In poReqTab.Flds
                 With grdRequest
                     .RowCount += 1
-                    ' Arguments follow the column order set in InitGrid (the check box first), hidden columns included,
+                    ' Arguments follow the column order set in InitGrid, hidden columns included,
                     ' and Manual is always 0 for rows loaded from m_oESWebApi. A blank or
                     ' all-space DataType shows the remembered string type, and any other type is
                     ' shown trimmed.
-                    .SetRow(iRow, False, poReqTab.TabName, poFld.FldPath, poFld.FldName,
+                    .SetRow(iRow, poReqTab.TabName, poFld.FldPath, poFld.FldName,
                             IIf(Trim(poFld.DataType) = "", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, Trim(poFld.DataType)), poFld.DefaultVal,
                             poReqTab.ApiTId, poFld.ApiFId, poReqTab.TabType, poReqTab.TabPath, 0, poFld.IgnoreQuotation)
                 End With
@@ -176,7 +176,7 @@ Partial Public Class frmAdm_WebApiNew
             For Each poFld In poReqTab.Flds
                 With grdRequestHeaders
                     .RowCount += 1
-                    .SetRow(iRow, False, poReqTab.TabName, poFld.FldPath, poFld.FldName,
+                    .SetRow(iRow, poReqTab.TabName, poFld.FldPath, poFld.FldName,
                             IIf(Trim(poFld.DataType) = "", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, Trim(poFld.DataType)), poFld.DefaultVal,
                             poReqTab.ApiTId, poFld.ApiFId, poReqTab.TabType, poReqTab.TabPath, 0, poFld.IgnoreQuotation)
                 End With
@@ -198,7 +198,7 @@ Partial Public Class frmAdm_WebApiNew
             For Each poFld In poReqTab.Flds
                 With grdRequestQuery
                     .RowCount += 1
-                    .SetRow(iRow, False, poReqTab.TabName, poFld.FldPath, poFld.FldName,
+                    .SetRow(iRow, poReqTab.TabName, poFld.FldPath, poFld.FldName,
                             IIf(Trim(poFld.DataType) = "", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, Trim(poFld.DataType)), poFld.DefaultVal,
                             poReqTab.ApiTId, poFld.ApiFId, poReqTab.TabType, poReqTab.TabPath, 0, poFld.IgnoreQuotation)
                 End With
@@ -224,7 +224,7 @@ Partial Public Class frmAdm_WebApiNew
                     ' Arguments follow the response column order: the raw SuccCode fills the
                     ' hidden column, and its Filter2Desc text fills the visible button column
                     ' after it.
-                    .SetRow(iRow, False, poRespTab.TabName, poFld.FldPath, poFld.FldName,
+                    .SetRow(iRow, poRespTab.TabName, poFld.FldPath, poFld.FldName,
                         IIf(Trim(poFld.DataType) = "", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, Trim(poFld.DataType)), poFld.SuccCode, Filter2Desc(poFld.SuccCode),
                         poRespTab.ApiTId, poFld.ApiFId, poRespTab.TabType, poRespTab.TabPath, poRespTab.DtId, 0)
                 End With

@@ -357,7 +357,7 @@ Partial Public Class frmAdm_WebApiNew
     Private Sub AddBlankRowIntoGrd()
         grdRequest.Rows.Add()
         ' New rows default to the first string type in m_arrFldType.
-        grdRequest.SetRow(grdRequest.RowCount - 1, False, "urlParam", "param1", "参数名1", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, "", 0, 0, 0, "urlParam")
+        grdRequest.SetRow(grdRequest.RowCount - 1, "urlParam", "param1", "参数名1", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, "", 0, 0, 0, "urlParam")
     End Sub
 
     ''' <summary>
@@ -498,7 +498,7 @@ Partial Public Class frmAdm_WebApiNew
 
     Private Sub btnAddRowHeaders_Click(sender As Object, e As EventArgs) Handles btnAddRowHeaders.Click
         grdRequestHeaders.Rows.Add()
-        grdRequestHeaders.SetRow(grdRequestHeaders.RowCount - 1, False, "headers", "param1", "参数名1", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, "", 0, 0, 0, "headers")
+        grdRequestHeaders.SetRow(grdRequestHeaders.RowCount - 1, "headers", "param1", "参数名1", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, "", 0, 0, 0, "headers")
     End Sub
 
     Private Sub btnDelRowHeaders_Click(sender As Object, e As EventArgs) Handles btnDelRowHeaders.Click
@@ -528,7 +528,7 @@ Partial Public Class frmAdm_WebApiNew
 
     Private Sub btnAddRowQuery_Click(sender As Object, e As EventArgs) Handles btnAddRowQuery.Click
         grdRequestQuery.Rows.Add()
-        grdRequestQuery.SetRow(grdRequestQuery.RowCount - 1, False, "urlParam", "param1", "参数名1", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, "", 0, 0, 0, "urlParam")
+        grdRequestQuery.SetRow(grdRequestQuery.RowCount - 1, "urlParam", "param1", "参数名1", CType(m_arrFldType(m_iFirstStringIdx), Ocx11.CboItem).Item, "", 0, 0, 0, "urlParam")
     End Sub
 
     Private Sub btnDelRowQuery_Click(sender As Object, e As EventArgs) Handles btnDelRowQuery.Click

@@ -54,7 +54,7 @@ Public Class frmDgn_AttchFldJoin
             .AddCol(LoadResString("R87215", "本模板字段名"), 150, Ocx11.MyGrid.CESEnum_GridColEditStyle.ReadOnly)
             .MultiSelect = True
             .RowCount = 1
-            .SetRow(0, False, "", "=", m_oTab.Name, "")
+            .SetRow(0, "", "=", m_oTab.Name, "")
         End With
         With grdFld
             .AddCol(LoadResString("R87216", "字段名"), 150)
@@ -75,7 +75,7 @@ Public Class frmDgn_AttchFldJoin
             For Each ele As Xml.XmlElement In oXml.DocumentElement.ChildNodes
                 ' Each attribute must hold "table.field". A value without a dot makes index 1
                 ' throw, and the Load handler reports it.
-                grdJoin.SetRow(aIndex, False, ele.GetAttribute("left").Split(New Char() {"."c})(1), _
+                grdJoin.SetRow(aIndex, ele.GetAttribute("left").Split(New Char() {"."c})(1), _
                                "=", _
                                ele.GetAttribute("right").Split(New Char() {"."c})(0), _
                                ele.GetAttribute("right").Split(New Char() {"."c})(1))
@@ -156,7 +156,7 @@ Public Class frmDgn_AttchFldJoin
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Try
             grdJoin.Rows.Add()
-            grdJoin.SetRow(grdJoin.RowCount - 1, False, "", "=", m_oTab.Name, "")
+            grdJoin.SetRow(grdJoin.RowCount - 1, "", "=", m_oTab.Name, "")
         Catch ex As Exception
             EchoError(ex, -1, "", 0)
         End Try

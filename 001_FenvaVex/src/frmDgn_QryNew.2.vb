@@ -150,15 +150,15 @@ Partial Public Class frmDgn_QryNew
         Call AddRow()
     End Sub
     ''' <summary>
-    ''' New rows start with Show off, "is field" on, Summary off and a cumulative width of 0.
+    ''' New rows start as no search condition, shown, no class column and unsorted, with no data format.
     ''' </summary>
     Private Sub AddRow()
         Try
             grdFld.RowCount = grdFld.RowCount + 1
-            grdFld.Text(grdFld.RowCount - 1, 3) = False '显示
-            grdFld.Text(grdFld.RowCount - 1, 6) = True '是否字段
-            grdFld.Text(grdFld.RowCount - 1, 7) = False '是否汇总
-            grdFld.Text(grdFld.RowCount - 1, 4) = 0 ''累加宽度为零
+            grdFld.Text(grdFld.RowCount - 1, CESEnum_GrdFld.Filter) = False '查找条件
+            grdFld.Text(grdFld.RowCount - 1, CESEnum_GrdFld.Hidden) = False '隐藏
+            grdFld.Text(grdFld.RowCount - 1, CESEnum_GrdFld.ColClass) = False '分类
+            grdFld.Text(grdFld.RowCount - 1, CESEnum_GrdFld.Ord) = 0 ''排序: 无
             Call CmdStyle()
         Catch ex As Exception
             ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
@@ -200,7 +200,7 @@ Partial Public Class frmDgn_QryNew
         ' 在DEPT中循环
         For i = 0 To UBound(strRole)
             Me.grdAuth.RowCount = grdAuth.RowCount + 1
-            grdAuth.SetRow(grdAuth.RowCount - 1, Nothing, strRole(i), strDept(i), ResourceControl.LoadResString(52977, "不限"), True, False, 0, "", 0)
+            grdAuth.SetRow(grdAuth.RowCount - 1, strRole(i), strDept(i), ResourceControl.LoadResString(52977, "不限"), True, False, 0, "", 0)
         Next
 
 L01:

@@ -62,7 +62,7 @@ Partial Public Class frmDgn_QryNew
 					grdAuth.RowCount = grdAuth.RowCount + 1
 					' In the order cmdOk_Click reads columns 1 to 8: id, name, no departments,
 					' read on, export off, granted by user, no department ids, auth id 0.
-					grdAuth.SetRow(grdAuth.RowCount - 1, Nothing, arrUids(i), arrNames(i), "", True, False, 1, "", 0)
+					grdAuth.SetRow(grdAuth.RowCount - 1, arrUids(i), arrNames(i), "", True, False, 1, "", 0)
 				End If
 			Next i
 

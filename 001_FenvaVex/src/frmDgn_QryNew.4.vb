@@ -371,7 +371,7 @@ L1:
             ' Column 1 holds the role id or the user id depending on AuthBy. The view flag is
             ' always written as True. IIf evaluates both branches, so both properties are read for
             ' every row.
-            Me.grdAuth.SetRow(i, Nothing, IIf(oAuth.AuthBy = cBOAci.enumAuthBy.enumAuthBy_按角色, oAuth.RoleId, oAuth.UserId), IIf(oAuth.AuthBy = cBOAci.enumAuthBy.enumAuthBy_按角色, oAuth.RoleName, oAuth.UserName), IIf(oAuth.DeptNames = "", ResourceControl.LoadResString("21638"), oAuth.DeptNames), _
+            Me.grdAuth.SetRow(i, IIf(oAuth.AuthBy = cBOAci.enumAuthBy.enumAuthBy_按角色, oAuth.RoleId, oAuth.UserId), IIf(oAuth.AuthBy = cBOAci.enumAuthBy.enumAuthBy_按角色, oAuth.RoleName, oAuth.UserName), IIf(oAuth.DeptNames = "", ResourceControl.LoadResString("21638"), oAuth.DeptNames), _
              True, _
                     oAuth.Export, oAuth.AuthBy, oAuth.DeptIds, oAuth.AuthId, oAuth.Prt)
             If oAuth.AuthBy = cBOAci.enumAuthBy.enumAuthBy_按用户 Then

@@ -60,7 +60,7 @@ Partial Public Class frmDgn_QryNew
             f.FldId = grdFld.Text(i, CESEnum_GrdFld.FldName)
             f.FldName = grdFld.get_FormattedValue(i, CESEnum_GrdFld.FldName)
             f.IsGrp = CBool(Val(grdFld.Text(i, CESEnum_GrdFld.ColClass) = "True"))
-            f.OrdType = Val(grdFld.Text(i, CESEnum_GrdFld.Ord))
+            f.OrdType = Val(grdFld.Value(i, CESEnum_GrdFld.Ord)) ' the data of the drop-down item
             f.IsFilter = grdFld.Text(i, CESEnum_GrdFld.Filter) = "True"
             f.Hidden = grdFld.Text(i, CESEnum_GrdFld.Hidden) = "True"
             f.DataFormat = grdFld.Text(i, CESEnum_GrdFld.DataFormat)
@@ -196,7 +196,6 @@ Partial Public Class frmDgn_QryNew
             For Each item As String In picked.Split(","c)
                 AddRow()
                 grdFld.Text(grdFld.RowCount - 1, CESEnum_GrdFld.FldName) = item.Split(":"c)(0)
-                grdFld.Text(grdFld.RowCount - 1, CESEnum_GrdFld.Ord) = 0
             Next
             SaveFlds()
         Catch ex As Exception

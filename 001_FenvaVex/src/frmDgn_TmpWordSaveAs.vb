@@ -332,8 +332,7 @@ Public Class frmDgn_TmpWordSaveAs
                 For lRow = 0 To lCol - 1
                     ' The rule type display text comes from resource "R" plus 36315 + RuleType.
                     ' For example, RuleType 2 reads "R36317".
-                    ' The first value is the check column's (ChkMultiSelect), so the rule id lands in column 4.
-                    .SetRow(lRow, Nothing, m_oRules.Item(lRow).RuleName, ResourceControl.LoadResString("R" & (36315 + m_oRules.Item(lRow).RuleType)), GetOpDisp(m_oRules.Item(lRow).Op), m_oRules.Item(lRow).RuleId)
+                    .SetRow(lRow, m_oRules.Item(lRow).RuleName, ResourceControl.LoadResString("R" & (36315 + m_oRules.Item(lRow).RuleType)), GetOpDisp(m_oRules.Item(lRow).Op), m_oRules.Item(lRow).RuleId)
                     .Checked(lRow) = True
                 Next
             End With

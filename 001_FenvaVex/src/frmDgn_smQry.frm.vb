@@ -869,8 +869,8 @@ L1:
 
         For iNewCountie = 0 To UBound(aNewCountie)
             grdQry.RowCount = grdQry.RowCount + 1
-            ' New role rows, unchecked as SetAuthQry writes them, get unrestricted scope, no department ids, AuthId 0 and AuthType 0.
-            grdQry.SetRow(grdQry.RowCount - 1, False, idNewCountie(iNewCountie), _
+            ' New role rows get unrestricted scope, no department ids, AuthId 0 and AuthType 0.
+            grdQry.SetRow(grdQry.RowCount - 1, idNewCountie(iNewCountie), _
                 ResourceControl.LoadResString("R52977", "不限"), _
                 aNewCountie(iNewCountie), "", 0, 0)
         Next iNewCountie
@@ -1059,7 +1059,7 @@ L1:
 
                 If Not PubFunc.ItemExists(aUserId(i), sUserScoped, ",") Then
                     Me.grdQry.RowCount = Me.grdQry.RowCount + 1
-                    Me.grdQry.SetRow(Me.grdQry.RowCount - 1, False, aUserName(i), _
+                    Me.grdQry.SetRow(Me.grdQry.RowCount - 1, aUserName(i), _
                                                           "", aUserId(i), "", 0, 1)
                     '只读
                     grdQry.CellReadonly(grdQry.RowCount - 1, CESEnum_GrdQry.DeptScope) = True

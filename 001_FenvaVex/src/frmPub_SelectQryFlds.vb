@@ -38,7 +38,7 @@ Public Class frmPub_SelectQryFlds
             ' a row.
             If Not PubFunc.ItemExists(CStr(f.Id), m_sFlds, ",") Then
                 grd.RowCount = grd.RowCount + 1
-                grd.SetRow(grd.RowCount - 1, Nothing, f.Name, f.Id) ' Nothing: the check column stays unticked
+                grd.SetRow(grd.RowCount - 1, f.Name, f.Id)
             End If
             f = Nothing
         Next 'i

@@ -59,7 +59,7 @@ Friend Class frmPub_SelectRole
         End With
         For i As Integer = 0 To m_oRoles.Count - 1
             With m_oRoles(i)
-                grd.SetRow(i, Nothing, .Id, .Name, .ClassFullName, .Description) ' Nothing: the check column is set below
+                grd.SetRow(i, .Id, .Name, .ClassFullName, .Description)
                 grd.Checked(i) = ("," & m_sIds & ",").Contains("," & .Id & ",")
             End With
         Next

@@ -108,7 +108,7 @@ Public Class frmRun_ExportLinkPic
                If dependRtfId = "" Then dependRtfId = "0"
                With grd
                   Me.grd.RowCount += 1
-                  Me.grd.SetRow(Me.grd.RowCount - 1, Nothing, rtt.Name, rtf.Name, dependRtfName, rtt.Id, rtf.Id, dependRtfId, Prefix) ' column 0 is the check column
+                  Me.grd.SetRow(Me.grd.RowCount - 1, rtt.Name, rtf.Name, dependRtfName, rtt.Id, rtf.Id, dependRtfId, Prefix)
                End With
             Else
 

@@ -172,7 +172,7 @@ ErrHandler:
                     oTmp = m_oTmps.Item(oStep.RtId)
                     If Not oTmp Is Nothing Then
                         grd.RowCount = grd.RowCount + 1
-                        grd.SetRow(grd.RowCount - 1, Nothing, oTmp.Name, CInt(oStep.Op), oTmp.RtId) ' column 0 is the check column
+                        grd.SetRow(grd.RowCount - 1, oTmp.Name, CInt(oStep.Op), oTmp.RtId)
                     End If
                 Next i
 
@@ -287,7 +287,7 @@ ErrHandler:
                     grd.RowCount = grd.RowCount + 1
                     ' New steps start as repair (0). The drop-down holds 0 for repair and 1 for
                     ' delete.
-                    grd.SetRow(grd.RowCount - 1, Nothing, arySubNames(i), 0, aryIds(i))
+                    grd.SetRow(grd.RowCount - 1, arySubNames(i), 0, aryIds(i))
                 End If
             Next i
             grd.SelectedRow(grd.RowCount - 1)

@@ -39,7 +39,7 @@ Public Class DataToolsTests
                 f.Controls.Find("txtSche", True)(0).Text = New ESSchedule().Description
                 Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
                 g.RowCount = 1
-                g.SetRow(0, Nothing, "员工登记", 1, "1") ' as the dialog adds a template: column 0 is the check column
+                g.SetRow(0, "员工登记", 1, "1") ' as the dialog adds a template
                 CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
             End Sub, Function() New frmRun_RepairData().ShowAndReturn(""))
         Dim repo As New ESRepairDataTaskRepo

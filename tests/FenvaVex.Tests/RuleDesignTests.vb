@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area R: an update rule made in frmDgn_RuleUpd, saved, and read back into the dialog.</summary>
+''' <summary>Area R: an update rule made in frmDgn_RuleUpd (with the workflow task it runs in), saved, and read back into the dialog.</summary>
 Public Class RuleDesignTests
     Private Shared Function Open(Of T As Form)() As T
         For Each frm As Form In Application.OpenForms
@@ -16,10 +16,11 @@ Public Class RuleDesignTests
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  Dim f = Open(Of frmDgn_RuleUpd)()
-                                 If f Is Nothing OrElse i >= steps.Length Then Exit Sub
+                                 If f Is Nothing Then Exit Sub
                                  For Each o As Form In Application.OpenForms
                                      If o IsNot f AndAlso o.Visible AndAlso o.Modal Then o.Close() : Exit Sub
                                  Next
+                                 If i >= steps.Length Then Exit Sub
                                  i += 1
                                  steps(i - 1)(f)
                              End Sub
@@ -44,7 +45,10 @@ Public Class RuleDesignTests
         repo.Connect(g_newConnState)
         For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_加薪"}) : repo.Delete(r.RuleId) : Next
         Dim saved As cRuleBase = Nothing
-        Dim res = Run(Function() New frmDgn_RuleUpd().ShowAndReturn("", "1", False, Nothing, False, saved),
+        Dim wf As New cWorkflowRepo   ' the template's tasks, as the formulas list hands them on (填写, 审批)
+        wf.Connect(g_newConnState, "", "")
+        Dim tasks = wf.GetWftsUserCanOperator("1")
+        Dim res = Run(Function() New frmDgn_RuleUpd().ShowAndReturn("", "1", True, tasks, False, saved),
                       Sub(f)
                           C(Of ComboBox)(f, "cboTarget").SelectedItem = "Staff"
                           C(Of DataGridView)(f, "grdFld").Rows.Add("Salary", "Salary+1")
@@ -53,20 +57,22 @@ Public Class RuleDesignTests
                       Sub(f)
                           C(Of TextBox)(f, "txtName").Text = "t_加薪"
                           C(Of CheckedListBox)(f, "chkOp").SetItemChecked(1, True)
+                          f.Controls.OfType(Of Ocx11.MyGrid)().First().Checked(1) = True     ' the task 审批
                           Click(f)
                       End Sub)
         Assert.Equal(DialogResult.OK, res)
         Dim back = repo.GetOne(saved.RuleId)
         Assert.Equal("Staff", back.DestTab)
         Assert.Contains("Salary+1", back.UpdSpec)
+        Assert.Equal("2:审批", back.WftIds & ":" & back.WftNames)
         Dim cells As String = ""
-        Run(Function() New frmDgn_RuleUpd().ShowAndReturn(saved.RuleId, "1", False, Nothing, False, Nothing),
+        Run(Function() New frmDgn_RuleUpd().ShowAndReturn(saved.RuleId, "1", True, tasks, False, Nothing),
             Sub(f)
-                Dim g = C(Of DataGridView)(f, "grdFld")
-                cells = CStr(g.Rows(0).Cells(0).Value) & "=" & CStr(g.Rows(0).Cells(1).Value) & ";" & C(Of TextBox)(f, "txtName").Text
+                Dim g = C(Of DataGridView)(f, "grdFld"), t = f.Controls.OfType(Of Ocx11.MyGrid)().First()
+                cells = CStr(g.Rows(0).Cells(0).Value) & "=" & CStr(g.Rows(0).Cells(1).Value) & ";" & C(Of TextBox)(f, "txtName").Text & ";" & t.Text(0, 1) & t.Checked(0)
                 f.Close()
             End Sub)
-        Assert.Equal("Salary=Salary+1;t_加薪", cells)
+        Assert.Equal("Salary=Salary+1;t_加薪;审批True", cells)
         repo.Delete(saved.RuleId)
         ModUIPubDef.LogOut(0, True)
     End Sub

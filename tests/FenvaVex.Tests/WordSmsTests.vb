@@ -235,7 +235,8 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
     ''' <summary>B14: a custom query made in its designer as the designer tree's 新建 opens it: Staff, its fields StaffNo
-    ''' and StaffName picked, the role 所有人员 (named in the picker's role column) given; saved and read back.</summary>
+    ''' and StaffName picked (new rows: unsorted, no data format), the role 所有人员 (named in the picker's role column)
+    ''' given; saved and read back.</summary>
     <Fact>
     Public Sub CustomQueryIsMadeAndReadBack()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -284,6 +285,7 @@ Public Class WordSmsTests
         Assert.True(saved)
         Assert.Contains(";所有人员;", roles)
         Assert.Equal("Staff:StaffNo,StaffName", q.Ds.DtName & ":" & String.Join(",", q.Flds.Select(Function(f) f.FldName)))
+        Assert.All(q.Flds, Sub(f) Assert.Equal("0:", f.OrdType & ":" & f.DataFormat))
         Assert.Equal("所有人员", q.Acl(0).RoleName)
     End Sub
 End Class
