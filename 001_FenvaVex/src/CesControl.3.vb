@@ -70,6 +70,12 @@ Partial Public Class CesControl
         If StartExcel() Then m_oESClient10Operator.PrintBook(fileName)
     End Sub
 
+    ''' <summary>The add-in saves the workbook filePath as a new record of template rtId; "" when done, else why not (a cancel or failure).</summary>
+    Public Shared Function CaseSaveAs(ByVal filePath As String, ByVal rtId As String, ByVal rtName As String, ByRef nextWfts As String) As String
+        If Not StartExcel() Then Return LoadResString("R61304", "导入失败")
+        Return m_oESClient10Operator.CaseSaveAs(filePath, rtId, rtName, nextWfts)
+    End Function
+
     ''' <summary>The add-in prints the form of record rcId (its sheet sheetName, "" all) on printerName.</summary>
     Public Shared Sub PrintRep(ByVal rcId As String, ByVal sheetName As String, ByVal useCustom As Boolean, ByVal printerName As String)
         If StartExcel() Then m_oESClient10Operator.PrintRep(rcId, sheetName, useCustom, printerName)

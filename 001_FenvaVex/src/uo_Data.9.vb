@@ -235,8 +235,13 @@ Partial Public Class uo_Data
         RefreshTree(True, True)
     End Sub
 
-    Private Sub mOpen_Click(sender As Object, e As EventArgs) Handles mOpen.Click, mPopOpen.Click, lvRecOpen.DoubleClick
+    Private Sub mOpen_Click(sender As Object, e As EventArgs) Handles mOpen.Click, mPopOpen.Click
         OpenCaseOrWi(True)
+    End Sub
+
+    ''' <summary>A recently filled template (最近使用; the item's Name is its RtId) opens a new record of it.</summary>
+    Private Sub lvRecOpen_DoubleClick(sender As Object, e As EventArgs) Handles lvRecOpen.DoubleClick
+        If lvRecOpen.SelectedItems.Count > 0 Then NewCaseByRtId(lvRecOpen.SelectedItems(0).Name)
     End Sub
 
     ''' <summary>The row clicked becomes the record at hand (its state and the menus that fit it); a right click shows the row's menu.</summary>
@@ -491,6 +496,22 @@ Partial Public Class uo_Data
         If IsRcIdExisted(m_oState.RcId) Then CMControl.CaseRelaDocs(m_oState.RcId, tv.CurrentNode.Text, Nothing)
     End Sub
 
+    ''' <summary>批量导入Excel文件: each workbook chosen becomes a new record of the template (the add-in's CaseSaveAs); the files that fail are named with their reason.</summary>
+    Private Sub tPopBatchImportExcel_Click(sender As Object, e As EventArgs) Handles tPopBatchImportExcel.Click
+        Dim rtId As String = CurrentRtId_()
+        If rtId = "" Then Exit Sub
+        Dim dlg As New OpenFileDialog With {.Multiselect = True, .Filter = "Excel|*.xlsx;*.xls", .InitialDirectory = SettingXmlHelper.GetDftPath(CESEnum_pathType.BatchImportExcelPath)}
+        If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+        SettingXmlHelper.SetDftPath(CESEnum_pathType.BatchImportExcelPath, IO.Path.GetDirectoryName(dlg.FileNames(0)))
+        Dim nextWfts As String = "", errs As String = ""
+        For Each file As String In dlg.FileNames
+            Dim err As String = CesControl.CaseSaveAs(file, rtId, tv.CurrentNode.Text, nextWfts)
+            If err <> "" Then errs &= vbCrLf & IO.Path.GetFileName(file) & ": " & err
+        Next
+        RefreshGrid("", "")
+        EchoMsg(IIf(errs = "", LoadResString("R61815", "导入完成"), LoadResString("R61304", "导入失败") & errs))
+    End Sub
+
     ''' <summary>打印数据清单: the list as it shows (its visible columns, a row a record) goes into a workbook the add-in prints.</summary>
     Private Sub tPopPrint_Click(sender As Object, e As EventArgs) Handles tPopPrint.Click
         If m_oState.BEmpty Then Exit Sub
@@ -507,14 +528,14 @@ Partial Public Class uo_Data
         CesControl.PrintBook(file)
     End Sub
 
-    ''' <summary>The valid notice at hand (its Id, a draft's RcId, in the last column) expires now.</summary>
+    ''' <summary>The valid notice at hand (its Id, a draft's RcId, in column 5 as DeleteNotice reads it) expires now.</summary>
     Private Sub mExpired_Click(sender As Object, e As EventArgs) Handles mExpired.Click, mPopExpired.Click, tbExpired.Click
         If m_oState.BEmpty OrElse grd.CurrentRowIndex < 0 Then Exit Sub
         Dim isTmp As Boolean = m_oState.RealType = CESEnum_DataTvType.Tmp OrElse m_oState.RealType = CESEnum_DataTvType.TmpNotice OrElse
             m_oState.RealType = CESEnum_DataTvType.TmpValidNotice OrElse m_oState.RealType = CESEnum_DataTvType.TmpExpiredNotice
         Dim repo As New ESNoticeRepo
         repo.Connect(g_newConnState, "", "")
-        If Not repo.Expire(grd.Text(grd.CurrentRowIndex, grd.ColumnCount - 1), IIf(isTmp, 1, 0)) Then
+        If Not repo.Expire(grd.Text(grd.CurrentRowIndex, 5), IIf(isTmp, 1, 0)) Then
             EchoError(repo.ErrNumber, repo.ErrDescription, "uo_Data.Expired", True, 0)
             Exit Sub
         End If

@@ -712,8 +712,11 @@ Public Class XlCaseBook
         End Try
     End Function
 
+    ''' <summary>Counts the print and writes it into the record's log (ES_Log, which the workbench's 打印历史 lists).</summary>
     Public Sub SetPrintTime()
         m_iPrintTimes += 1
+        Dim sTitle As String = ResourceExternal.LoadResString("R27626", "打印表单")
+        LogAction(g_newConnState, sTitle, sTitle & ", " & GetRtName(), RtId, RcId, WiId, CESEnum_LogType.Caseaction)
     End Sub
 
     ''' <summary>Whether the form may be printed again (the template's limit; 0: no limit).</summary>

@@ -50,12 +50,14 @@ namespace Microsoft.Office.Interop.Excel
             string full = Path.IsPathRooted(Filename) ? Filename : Path.GetFullPath(Filename);
             foreach (Workbook w in m_items)
                 if (string.Equals(w.FullName, full, StringComparison.OrdinalIgnoreCase)) { w.Activate(); return w; }
-            Workbook wb = new Workbook(m_app, new XLWorkbook(full), full, Path.GetFileName(full));
+            Workbook wb = new Workbook(m_app, Xls(full) ? new XLWorkbook(new MemoryStream(File.ReadAllBytes(full))) : new XLWorkbook(full), full, Path.GetFileName(full));
             wb.ReadOnly = ReadOnly != null && Convert.ToBoolean(ReadOnly);
             Register(wb);
             m_app.RaiseWorkbookOpen(wb);
             return wb;
         }
+
+        internal static bool Xls(string path) { return string.Equals(Path.GetExtension(path), ".xls", StringComparison.OrdinalIgnoreCase); }
 
         /// <summary>Closes every workbook; stops at one whose closing is cancelled.</summary>
         public void Close()
@@ -128,7 +130,7 @@ namespace Microsoft.Office.Interop.Excel
         {
             if (FullName == Name) { SaveAs(System.IO.Path.Combine(Environment.CurrentDirectory, Name + ".xlsx")); return; }
             if (m_app.RaiseBeforeSave(this, false)) return;
-            Xl.SaveAs(FullName);
+            Write(FullName);
             Saved = true;
         }
 
@@ -136,13 +138,20 @@ namespace Microsoft.Office.Interop.Excel
         {
             if (m_app.RaiseBeforeSave(this, Filename == null)) return;
             string full = System.IO.Path.IsPathRooted(Filename.ToString()) ? Filename.ToString() : System.IO.Path.GetFullPath(Filename.ToString());
-            Xl.SaveAs(full);
+            Write(full);
             FullName = full;
             Name = System.IO.Path.GetFileName(full);
             Saved = true;
         }
 
-        public void SaveCopyAs(object Filename) { Xl.SaveAs(System.IO.Path.GetFullPath(Filename.ToString())); }
+        public void SaveCopyAs(object Filename) { Write(System.IO.Path.GetFullPath(Filename.ToString())); }
+
+        /// <summary>Writes the book to path; a .xls one (Excel 97-2003, FileFormat 56), which ClosedXML cannot write, gets the cells in today's format, as Workbooks.Open reads it back.</summary>
+        private void Write(string path)
+        {
+            if (!Workbooks.Xls(path)) { Xl.SaveAs(path); return; }
+            using (FileStream fs = File.Create(path)) Xl.SaveAs(fs);
+        }
 
         /// <summary>False when the add-in cancelled the closing.</summary>
         public bool Close(object SaveChanges = null, object Filename = null)

@@ -2,9 +2,9 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>Area W: the workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
-Public Class WorkbenchTests
-    Private Shared Function Open(ByRef host As Form) As uo_Data
-        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+Partial Public Class WorkbenchTests
+    Private Shared Function Open(ByRef host As Form, Optional ByVal user As String = "admin", Optional ByVal pwd As String = "admin123") As uo_Data
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", user, pwd))
         Dim uo As New uo_Data With {.Dock = DockStyle.Fill}
         host = New Form With {.Width = 1200, .Height = 800}
         host.Controls.Add(uo)
@@ -137,23 +137,6 @@ Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
         Assert.True(seen)
         Assert.Equal(2, done)
-    End Sub
-    ''' <summary>C28: 到期 makes a valid notice expire: it leaves the valid list for the expired one.</summary>
-    <Fact>
-    Public Sub ExpiredNoticeMovesToTheExpiredList()
-        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim dba = DBHelper.CreateDba(g_newConnState, "")
-        dba.ExecSql("insert into ES_Notice (RtId,RcId,Title,CreTime,ValidDates,IsTmp) values ('1','1','wb3 notice',now(),30,0)")
-        Dim id As String = CStr(dba.ExecQuery("select max(Id) from ES_Notice where Title='wb3 notice'").fields(0))
-        Dim repo As New ESNoticeRepo
-        repo.Connect(g_newConnState, "", "")
-        Dim validBefore As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
-        Assert.True(repo.Expire(id, 0))
-        Dim valid As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
-        Dim expired As Boolean = repo.GetAll(-1, 0, "").Any(Function(n) n.Id = CInt(id) AndAlso n.ValidDates = -1)
-        dba.ExecSql("delete from ES_Notice where Id=" & id)
-        ModUIPubDef.LogOut(0, True)
-        Assert.True(validBefore AndAlso Not valid AndAlso expired)
     End Sub
     ''' <summary>C22: a double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
     <Fact>

@@ -64,7 +64,7 @@ public class ESModelTmpTests
     }
 
     [Fact]
-    public void RepCaseRepo_OpenLockEndsTheCheckOut()
+    public void RepCaseRepo_OpenLockFreesALockedRecordAndLocksAFreeOne()
     {
         IDBAccessor dba = Db.Dba();
         Db.Exec(dba, "delete from ES_RepCase where RcId='t_rc1'");
@@ -75,6 +75,9 @@ public class ESModelTmpTests
         Assert.Equal("admin", who);
         Assert.True(r.OpenLock("t_rc1", -1, -1), r.ErrDescription);
         Assert.False(r.HasCheckoutRC("2", ref who));
+        using (IESRecordset rs = dba.ExecQuery("select LockState from ES_RepCase where RcId='t_rc1'"))
+            Assert.Equal(0, rs.get_fieldsInt(0));
+        Assert.True(r.OpenLock("t_rc1", 0, 0), r.ErrDescription);
         using (IESRecordset rs = dba.ExecQuery("select LockState from ES_RepCase where RcId='t_rc1'"))
             Assert.Equal(1, rs.get_fieldsInt(0));
         Db.Exec(dba, "delete from ES_RepCase where RcId='t_rc1'");

@@ -129,7 +129,7 @@ public class CESType_AclRule
 public class ESUser
 {
     public int Id;
-    /// <summary>May manage every workflow's items (delete, stop, take back) and every notice.</summary>
+    /// <summary>May manage every workflow's items (delete, stop, take back): the administrator's right (ES_User.IsAdmin), read with the user.</summary>
     public bool IsProcAdmin;
     public bool IsNoticeAdmin;
     public string Login = "";

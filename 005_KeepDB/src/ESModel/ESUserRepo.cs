@@ -9,7 +9,7 @@ using CLDBCommon;
 /// </summary>
 public partial class ESUserRepo : ESRepoBase
 {
-    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsDBAdmin,IsAuthAdmin,BuiltIn,OrdNum,DispName,"
+    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsAdmin as IsProcAdmin,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsDBAdmin,IsAuthAdmin,BuiltIn,OrdNum,DispName,"
         + "FirstName,LastName,IpList,CheckGeneral,CheckLoginFp,CheckFpOnly,IsOuter,SynLogin,ExitOnNewLogin,NoAgent,SmsVerify,WxAccount,WxUserId,DingUserId,UseOtpAuth,OtpTokenId,UType,Domain,LdDn,"
         + "(select DeptNo from ES_Dept d where d.DeptId=ES_User.DeptId) as DeptNo,(select DeptName from ES_Dept d where d.DeptId=ES_User.DeptId) as DeptName";
 

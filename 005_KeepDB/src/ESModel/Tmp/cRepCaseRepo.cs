@@ -36,11 +36,26 @@ public class cRepCaseRepo : ESListRepoBase
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Frees a checked-out record; lockState/lockDeleteState -1 leave those locks, else set them.</summary>
+    /// <summary>Turns record rcId's lock over: a locked one (lock or lock-delete state 1 or 2) is freed (states 0, no check-out),
+    /// an unlocked one locked (LockState 1). lockState/lockDeleteState: the record's states as the caller holds them;
+    /// -1 reads them from the record, where a check-out counts as locked.</summary>
     public bool OpenLock(string rcId, int lockState, int lockDeleteState)
     {
-        return _Exec("update ES_RepCase set CheckOutBy='',LockState=case when ?<0 then LockState else ? end,LockDeleteState=case when ?<0 then LockDeleteState else ? end where RcId=?",
-            ESUserRepo.Pars("L1", ESDataTypes.ESDtInt4, lockState, "L2", ESDataTypes.ESDtInt4, lockState, "D1", ESDataTypes.ESDtInt4, lockDeleteState, "D2", ESDataTypes.ESDtInt4, lockDeleteState, "RcId", ESDataTypes.ESDtString, rcId));
+        bool checkedOut = false;
+        if (lockState < 0)
+            try
+            {
+                using (IESRecordset rs = m_oDba.ExecQuery("select CheckOutBy,LockState,LockDeleteState from ES_RepCase where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
+                {
+                    if (rs.eof) { SetErr("表单不存在: " + rcId); return false; }
+                    checkedOut = rs.get_fieldsText("CheckOutBy") != "";
+                    lockState = rs.get_fieldsInt("LockState"); lockDeleteState = rs.get_fieldsInt("LockDeleteState");
+                }
+            }
+            catch (Exception ex) { SetErr(ex); return false; }
+        bool locked = checkedOut || lockState == 1 || lockState == 2 || lockDeleteState == 1 || lockDeleteState == 2;
+        return _Exec(locked ? "update ES_RepCase set CheckOutBy='',LockState=0,LockDeleteState=0 where RcId=?" : "update ES_RepCase set LockState=1 where RcId=?",
+            ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId));
     }
     /// <summary>Record rcId: its template, filler and time, and its open work item; null and the error when there is none.</summary>
     public cRepCase GetOne(string rcId)

@@ -8,7 +8,8 @@ using CLDBCommon;
 /// Reads a page of a template's records for the workbench: the main table's fields (named by their
 /// alias) with the system columns the grid hides (_rcId, _lstFiller, _lockState ... of ES_RepCase),
 /// limited by the node's data filter (a condition on the table's fields), the search text over the
-/// filter fields, and for work items the items of the task.
+/// filter fields, and for work items the items of the task; the fields, their order and the sort as the
+/// user's 自定义数据显示 (CESType_UserOption.DataOption) has them.
 /// </summary>
 public class cGetData : ESRepoBase
 {
@@ -17,27 +18,27 @@ public class cGetData : ESRepoBase
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds, string other)
     {
-        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", ",'' as _wiId", null);
+        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", ",'' as _wiId" + WatchCol(rtId, userId), userOpt);
     }
 
-    /// <summary>The records with a work item of the task tId waiting for the user (rtId the template).</summary>
+    /// <summary>The records with a work item of the task tId (0: any task of the template) waiting for the user (rtId the template).</summary>
     public IESRecordset GetData_todo(string rtId, ESRtTables tabs, string tblName, int tId, ref int pageCount, ref string filterFld, object userOpt,
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds)
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
-            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char) and w.TId=" + tId + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
-            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,1 as _canReturn", null);
+            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char)" + TaskOf(tId) + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
+            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,1 as _canReturn" + WatchCol(rtId, userId), userOpt);
     }
 
-    /// <summary>The records whose work item of the task tId the user has done.</summary>
+    /// <summary>The records whose work item of the task tId (0: any task) the user has done.</summary>
     public IESRecordset GetData_done(string rtId, ESRtTables tabs, string tblName, int tId, ref int pageCount, ref string filterFld, object userOpt,
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds)
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
-            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char) and w.TId=" + tId + " and w.State1=2 and w.DoneBy=" + userId,
-            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate", null);
+            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char)" + TaskOf(tId) + " and w.State1=2 and w.DoneBy=" + userId,
+            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate" + WatchCol(rtId, userId), userOpt);
     }
 
     /// <summary>The values of the table's first field, each with its number of records (the "..." groups of a node).</summary>
@@ -102,15 +103,39 @@ public class cGetData : ESRepoBase
         return " and (" + string.Join(" or ", sf.ConvertAll(f => "t.[" + f + "] like ?")) + ")";
     }
 
-    private static string Real(ESRtTable tab) { return string.IsNullOrEmpty(tab.RealName) ? tab.Name : tab.RealName; }
-
-    private IESRecordset _Page(string rtId, ESRtTable tab, ref int recordAffected, int pageSize, int pageIndex, string dataFilter,
-        string search, string filterFlds, string sortName, SortOrder sortMode, string join, string sysCols, cESParams unused)
+    /// <summary>The column _canWatchWfProc: 1 when the user, a role of his or everyone may watch the template's workflow (ES_BOAci.CanWatchWfProc).</summary>
+    private string WatchCol(string rtId, int userId)
     {
         try
         {
+            using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(a.CanWatchWfProc),0) from ES_BOAci a join ES_Tmp m on m.ObjId=a.ObjId where m.RtId=?"
+                + " and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?))",
+                ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "U1", ESDataTypes.ESDtInt4, userId, "U2", ESDataTypes.ESDtInt4, userId)))
+                return "," + (!rs.eof && Convert.ToInt32(rs.get_fields(0)) != 0 ? 1 : 0) + " as _canWatchWfProc";
+        }
+        catch (Exception ex) { SetErr(ex); return ""; }
+    }
+
+    /// <summary>The work items' task condition: none for tId 0 (a template's node lists the items of all its tasks).</summary>
+    private static string TaskOf(int tId) { return tId == 0 ? "" : " and w.TId=" + tId; }
+
+    private static string Real(ESRtTable tab) { return string.IsNullOrEmpty(tab.RealName) ? tab.Name : tab.RealName; }
+
+    private IESRecordset _Page(string rtId, ESRtTable tab, ref int recordAffected, int pageSize, int pageIndex, string dataFilter,
+        string search, string filterFlds, string sortName, SortOrder sortMode, string join, string sysCols, object userOpt)
+    {
+        try
+        {
+            // The user's 自定义数据显示 of this table (CESType_UserOption.DataOption): hidden fields, their order, the default sort.
+            System.Xml.XmlDocument d = new System.Xml.XmlDocument();
+            CESType_UserOption uo = userOpt as CESType_UserOption;
+            if (uo != null && uo.DataOption != "") d.LoadXml(uo.DataOption);
+            System.Xml.XmlElement opt = d.SelectSingleNode("root/rtt[@id='" + tab.Id + "']") as System.Xml.XmlElement;
+            List<string> ord = opt == null ? new List<string>() : opt.GetAttribute("fldsord").Split(',').ToList();
+            string hidden = opt == null ? "" : "," + opt.GetAttribute("hidden") + ",";
             List<string> cols = new List<string>();
-            foreach (ESRtField f in tab.Fields) cols.Add("t.[" + f.Name + "] as [" + (f.Alias == "" ? f.Name : f.Alias) + "]");
+            foreach (ESRtField f in tab.Fields.Cast<ESRtField>().OrderBy(f => ord.Contains(f.Id.ToString()) ? ord.IndexOf(f.Id.ToString()) : int.MaxValue))
+                if (!hidden.Contains("," + f.Id + ",")) cols.Add("t.[" + f.Name + "] as [" + (f.Alias == "" ? f.Name : f.Alias) + "]");
             string from = " from [" + Real(tab) + "] t left join ES_RepCase c on c.RcId=t.RcId and c.RtId=@rt" + join.Replace("@rt", "?");
             cESParams ps = new cESParams();
             ps.SetValue(-1, "rt", rtId, ESDataTypes.ESDtString);
@@ -121,7 +146,15 @@ public class cGetData : ESRepoBase
             object n = null;
             using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) if (!rs.eof) n = rs.get_fields(0);
             recordAffected = Convert.ToInt32(n);
-            string order = " order by " + (string.IsNullOrEmpty(sortName) ? "t.RcId" : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
+            List<string> sorts = new List<string>();
+            if (opt != null)
+                foreach (System.Xml.XmlElement r in opt.SelectNodes("rtf"))
+                {
+                    ESRtField f = tab.Fields.Cast<ESRtField>().FirstOrDefault(x => x.Id.ToString() == r.GetAttribute("id"));
+                    string col = f != null ? "t.[" + f.Name + "]" : r.GetAttribute("id") == "-1" ? "c.CreTime" : null;
+                    if (col != null) sorts.Add(col + (r.GetAttribute("ordType") == "1" ? "" : " desc"));
+                }
+            string order = " order by " + (!string.IsNullOrEmpty(sortName) ? "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : "") : sorts.Count > 0 ? string.Join(",", sorts) : "t.RcId");
             string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
             string sql = "select coalesce(c.RcId,t.RcId) as _rcId,coalesce(c.CreUid,0) as _lstFiller,coalesce(c.LockState,0) as _lockState,coalesce(c.LockDeleteState,0) as _lockDeleteState,"
                 + "1 as _upd,1 as _del,1 as _exp,1 as _prt,1 as _lock,1 as _unlock" + sysCols + "," + string.Join(",", cols) + from + where + order + page;

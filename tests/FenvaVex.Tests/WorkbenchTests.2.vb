@@ -1,0 +1,220 @@
+Imports CLDBCommon
+Imports FenvaVex
+
+''' <summary>Area W, issue 38: custom display, lock, notices' expiry, progress, process administrators, to-do lists, recent list, print history, batch import.</summary>
+Partial Public Class WorkbenchTests
+    ''' <summary>A menu item or toolbar button of the workbench by its name.</summary>
+    Private Shared Function Item(ByVal uo As uo_Data, ByVal name As String) As ToolStripItem
+        Return CType(GetType(uo_Data).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(uo), ToolStripItem)
+    End Function
+
+    ''' <summary>Selects the node (tp, key) and clicks the list's first row with a cell holding value: the row at hand with its menus.</summary>
+    Private Shared Function ClickRow(ByVal uo As uo_Data, ByVal tp As CESEnum_DataTvType, ByVal key As String, ByVal value As String) As Ocx11.MyGrid
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(tp, key))
+        Application.DoEvents()
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        Dim row As DataGridViewRow = g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.Value) = value))
+        g.CurrentCell = row.Cells(0)
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Return g
+    End Function
+
+    Private Shared Function Scalar(ByVal sql As String) As String
+        Return CStr(DBHelper.CreateDba(g_newConnState, "").ExecQuery(sql).fields(0))
+    End Function
+
+    ''' <summary>自定义数据显示 with its sorts left blank: 确定 saves the field ticked as hidden, and the list leaves it out.</summary>
+    <Fact>
+    Public Sub CustomDisplayWithBlankSortsHidesTheFieldTicked()
+        Dim host As Form = Nothing, saved As Boolean = False, until As Date = Now.AddSeconds(20)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If TypeOf o Is frmRun_selectHiddenField AndAlso o.Visible AndAlso Now < until Then
+                                         Dim f As frmRun_selectHiddenField = CType(o, frmRun_selectHiddenField)
+                                         For r As Integer = 0 To f.grd.RowCount - 1
+                                             If f.grd.Text(r, 1) = "BirthDate" Then f.grd.Text(r, 2) = True
+                                         Next
+                                         f.cmdOk.PerformClick()
+                                         saved = Not f.Visible
+                                     ElseIf o IsNot host AndAlso o.Visible AndAlso (o.Modal OrElse Now > until) Then
+                                         o.Close()
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Dim uo As uo_Data = Open(host)
+        Dim g As Ocx11.MyGrid = ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", "S001")
+        Item(uo, "mSelectHiddenField").PerformClick()
+        tmr.Dispose()
+        Dim cols As List(Of String) = g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name).ToList()
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ES_UserOption where UserId=1 and OptName='DataOption'")
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(saved)
+        Assert.DoesNotContain("BirthDate", cols)
+        Assert.Contains("StaffName", cols)
+    End Sub
+
+    ''' <summary>加锁 locks the record at hand, which is then offered 解锁; 解锁 frees it.</summary>
+    <Fact>
+    Public Sub LockAndUnlockTurnTheRecordsLockOver()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", "S002")
+        Item(uo, "mPopLock").PerformClick()
+        Dim locked As String = Scalar("select LockState from ES_RepCase where RcId='2'")
+        ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", "S002")
+        Dim unlockOffered As Boolean = Item(uo, "mPopUnlock").Available AndAlso Not Item(uo, "mPopLock").Available
+        Item(uo, "mPopUnlock").PerformClick()
+        Dim freed As String = Scalar("select LockState from ES_RepCase where RcId='2'")
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("1", locked)
+        Assert.True(unlockOffered)
+        Assert.Equal("0", freed)
+    End Sub
+
+    ''' <summary>C28: a designer's valid notice is offered 到期, which makes it expire (ValidDates -1).</summary>
+    <Fact>
+    Public Sub ValidNoticeExpiresFromItsList()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host, "dgn", "dgn123")
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_Notice (RtId,RcId,Title,CreTime,ValidDates,IsTmp) values ('','','wb38 notice',now(),30,0)")
+        Dim id As String = Scalar("select max(Id) from ES_Notice where Title='wb38 notice'")
+        ClickRow(uo, CESEnum_DataTvType.ValidNotice, "", "wb38 notice")
+        Dim offered As Boolean = Item(uo, "tbExpired").Available
+        Item(uo, "tbExpired").PerformClick()
+        Dim days As String = Scalar("select ValidDates from ES_Notice where Id=" & id)
+        dba.ExecSql("delete from ES_Notice where Id=" & id)
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(offered)
+        Assert.Equal("-1", days)
+    End Sub
+
+    ''' <summary>The done list of 员工登记 (all its tasks): admin, a process administrator who may watch the flow, is offered 进度 and 全部撤销 on W3.</summary>
+    <Fact>
+    Public Sub DoneItemOffersProgressAndWithdrawalToTheAdministrator()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        ClickRow(uo, CESEnum_DataTvType.Done, "1", "S003")
+        Dim progress As Boolean = Item(uo, "mPopProc").Available, withdraw As Boolean = Item(uo, "mPopDelProc").Available
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(progress)
+        Assert.True(withdraw)
+    End Sub
+
+    ''' <summary>C21: the template node under 待办 lists the records waiting at any of its tasks.</summary>
+    <Fact>
+    Public Sub ToDoTemplateNodeListsItsWaitingRecords()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.Todo, "1"))
+        Application.DoEvents()
+        Dim nos As List(Of String) = Rows(uo)
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Contains("S001", nos)
+        Assert.Contains("S002", nos)
+    End Sub
+
+    ''' <summary>最近使用: a double click on the recently filled template 员工登记 opens a new record of it in the Excel stand-in.</summary>
+    <Fact>
+    Public Sub RecentTemplateOpensANewRecord()
+        BridgeTests.UseExcel()
+        Dim host As Form = Nothing, label As String = Nothing, until As Date = Now.AddSeconds(20)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso (x.Modal OrElse Now > until)).ToList()
+                                     Dim yes As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
+                                     If yes IsNot Nothing Then yes.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("insert ignore into ES_URecent (UserId,RecType,ObjId,ObjName,UseTime) values (1,1,'1','员工登记',now())")
+            Dim uo As uo_Data = Open(host)
+            Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+            tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.RecentUse))
+            Application.DoEvents()
+            Dim lv As ListView = CType(uo.Controls.Find("lvRecOpen", True)(0), ListView)
+            lv.Items("1").Selected = True
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lv, {EventArgs.Empty})
+            Application.DoEvents() ' the new record is opened on the workbench's message loop
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            label = CStr(xl.ActiveSheet.Range("A2").Value)
+            xl.ActiveWorkbook.Close() ' the add-in asks how to close the new record, then whether to close it unsaved: Yes
+        Finally
+            tmr.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ES_URecent where UserId=1 and RecType=1 and ObjId='1'")
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+        End Try
+        Assert.Equal("工号", label)
+    End Sub
+
+    ''' <summary>C25: a record printed through the add-in (打印表单's CesControl.PrintRep) is listed in its print history (ES_Log by RcId).</summary>
+    <Fact>
+    Public Sub PrintedRecordIsInItsPrintHistory()
+        BridgeTests.UseExcel()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb38print"), before As Integer, after As Integer, until As Date = Now.AddSeconds(20)
+        IO.Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", dir)
+        Dim tmr As Timer = Watchdog(until)
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            Dim history As New ESLogRepo
+            history.Connect(g_newConnState)
+            history.GetAll(New CESType_FilterLog With {.rcIds = "1", .Desc = "打印表单"}, before)
+            CesControl.PrintRep("1", "", False, "")
+            history.GetAll(New CESType_FilterLog With {.rcIds = "1", .Desc = "打印表单"}, after)
+        Finally
+            tmr.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Environment.SetEnvironmentVariable("ES_PRINT_DIR", Nothing)
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+        End Try
+        Assert.Equal(before + 1, after)
+    End Sub
+
+    ''' <summary>批量导入Excel文件 on 员工登记's node: the workbook chosen becomes a new record of the template (the add-in's CaseSaveAs).</summary>
+    <Fact>
+    Public Sub BatchImportedWorkbookBecomesARecord()
+        BridgeTests.UseExcel()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb38-batch.xlsx"), until As Date = Now.AddSeconds(30), host As Form = Nothing, n As String = Nothing
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"", ""}, {"工号", "B391"}, {"姓名", "批量丙"}, {"出生日期", "1990-01-01"}, {"工资", "6000"}}})
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Not o.Visible OrElse Not (o.Modal OrElse Now > until) Then Continue For
+                                     Dim name = o.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")
+                                     Dim open = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
+                                     If name IsNot Nothing AndAlso open IsNot Nothing AndAlso Now < until Then name.Text = file : open.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Dim uo As uo_Data = Open(host)
+            ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", "S001")
+            Item(uo, "tPopBatchImportExcel").PerformClick()
+            n = Scalar("select count(*) from Staff t join ES_RepCase c on c.RtId='1' and c.RcId=lpad(t.RcId,12,'0') where t.StaffNo='B391' and t.StaffName='批量丙'")
+            Dim dba = DBHelper.CreateDba(g_newConnState, "")
+            dba.ExecSql("delete from ES_RepCase where RcId in (select lpad(RcId,12,'0') from Staff where StaffNo='B391')")
+            dba.ExecSql("delete from Staff where StaffNo='B391'")
+        Finally
+            tmr.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+        End Try
+        Assert.Equal("1", n)
+    End Sub
+End Class
