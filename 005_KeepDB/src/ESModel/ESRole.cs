@@ -50,11 +50,12 @@ public class ESRoleRepo : ESRepoBase
 
     /// <summary>
     /// Every role; with inDeptIds, those that users of these departments (and, with
-    /// includeSubDept, of the departments under them) hold.
+    /// includeSubDept, of the departments under them) hold. canAssignOnly: the roles a user of
+    /// these departments can be given, which is every role (a role is bound to no department).
     /// </summary>
     public ESRoles GetList(bool canAssignOnly, string inDeptIds, bool includeSubDept, bool sort)
     {
-        if (string.IsNullOrEmpty(inDeptIds)) return _List("", null);
+        if (canAssignOnly || string.IsNullOrEmpty(inDeptIds)) return _List("", null);
         string ids = inDeptIds;
         if (includeSubDept)
         {
