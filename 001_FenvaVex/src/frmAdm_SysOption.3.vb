@@ -87,7 +87,7 @@ Partial Public Class frmAdm_SysOption
 
     Private Sub chkTimingSync_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkTimingSync.CheckedChanged
         chkSyncDept.Enabled = chkTimingSync.Checked
-        cmdSche.Enabled = chkTimingSync.Checked
+        grpSche.Enabled = chkTimingSync.Checked
         If Not chkTimingSync.Checked Then txtSche.Text = ""
     End Sub
 
