@@ -35,11 +35,11 @@ Public Class MyNoEditCbo
         If index >= 0 AndAlso index < Items.Count Then Items.RemoveAt(index)
     End Sub
 
-    ''' <summary>The data of the chosen item (-1 when none is chosen); setting it picks the item holding that data.</summary>
+    ''' <summary>The data of the chosen item (Nothing when none is chosen, as the callers test it); setting it picks the item holding that data.</summary>
     <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
     Public Property ItemData As Object
         Get
-            If SelectedIndex < 0 Then Return -1
+            If SelectedIndex < 0 Then Return Nothing
             Dim ci As CboItem = TryCast(SelectedItem, CboItem)
             Return If(ci IsNot Nothing, ci.Item, SelectedItem)
         End Get

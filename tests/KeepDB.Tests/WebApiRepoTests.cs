@@ -12,7 +12,7 @@ public class WebApiRepoTests
         ESWebApi a = new ESWebApi { Name = "t_部门", ClassId = 1, ApiUrl = "http://127.0.0.1:8091/dept", Method = "POST" };
         Assert.False(a.JsonValueTraverse("{bad", true));
         Assert.True(a.JsonValueTraverse("{\"code\":0,\"data\":{\"dept\":\"IT\",\"staff\":[{\"no\":\"S1\",\"age\":30}]}}", false));
-        Assert.Equal(new[] { "code", "data.dept" }, a.ResponseTabs.GetTabByPath("").Flds.ConvertAll(f => f.FldPath).ToArray());
+        Assert.Equal(new[] { "code", "data.dept" }, a.ResponseTabs.GetTabByPath(ESWebApiTab.RootPath).Flds.ConvertAll(f => f.FldPath).ToArray());
         ESWebApiTab staff = a.ResponseTabs.GetTabByFldPath("data.staff.age");
         Assert.Equal("data.staff", staff.TabPath);
         Assert.Equal(CESEnum_BaseType.esBaseTypeNum, staff.Flds.GetFldByPath("data.staff.age").BaseType);
@@ -40,7 +40,7 @@ public class WebApiRepoTests
         Assert.False(r.CheckUnique(new ESWebApi { Name = "t_部门" }, ref msg));
         ESWebApi back = r.GetOne("t_部门");
         del();
-        Assert.Equal("整数", back.ResponseTabs.GetTabByPath("").Flds.GetFldByPath("code").DataType);
+        Assert.Equal("整数", back.ResponseTabs.GetTabByPath(ESWebApiTab.RootPath).Flds.GetFldByPath("code").DataType);
         Assert.Equal(new[] { "data.staff.no", "data.staff.name" }, back.ResponseTabs.GetTabByPath("data.staff").Flds.ConvertAll(f => f.FldPath).ToArray());
     }
 }

@@ -74,7 +74,7 @@ Public Class ControlTests
         arr(0, 1) = 9 : arr(1, 1) = "nine"
         cbo.AddRange(arr)
 
-        Assert.Equal(-1, cbo.ItemData)
+        Assert.Null(cbo.ItemData)
         cbo.ItemData = 9
         Assert.Equal("nine", cbo.Text)
         cbo.SelectedIndex = 1

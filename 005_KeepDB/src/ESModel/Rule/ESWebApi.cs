@@ -46,11 +46,13 @@ public class ESWebApiTab
     public bool IsRequest;
     public int DtId;
     public ESWebApiFlds Flds = new ESWebApiFlds();
+    /// <summary>The TabPath of the table of the document's root values (a path no JSON field has; "" is a table added by hand).</summary>
+    public const string RootPath = "$";
     public ESWebApiTab() { }
     public ESWebApiTab(string tabPath, CESEnum_WebApiTabType tabType)
     {
         TabPath = tabPath;
-        TabName = tabPath == "" ? "root" : tabPath.Substring(tabPath.LastIndexOf('.') + 1);
+        TabName = tabPath == RootPath ? "root" : tabPath.Substring(tabPath.LastIndexOf('.') + 1);
         TabType = tabType;
         IsRequest = tabType == CESEnum_WebApiTabType.Request;
     }
@@ -62,13 +64,13 @@ public class ESWebApiTabs : List<ESWebApiTab>
     public ESWebApiTab GetTabByPath(string tabPath) { return Find(t => t.TabPath == tabPath); }
     public ESWebApiTab GetTabByFldPath(string fldPath) { return Find(t => t.Flds.GetFldByPath(fldPath) != null); }
     /// <summary>The table a WebApi serves as a data source: its first table of rows (an array), else its first; Nothing when it has none.</summary>
-    public ESWebApiTab SimpleTab { get { return Find(t => t.TabPath != "") ?? this.FirstOrDefault(); } }
+    public ESWebApiTab SimpleTab { get { return Find(t => t.TabPath != ESWebApiTab.RootPath) ?? this.FirstOrDefault(); } }
 
     /// <summary>The table a field of path fldPath belongs to: the one of the longest TabPath it lies under (made when none).</summary>
     internal ESWebApiTab TabFor(string fldPath, CESEnum_WebApiTabType tabType)
     {
-        ESWebApiTab t = this.Where(x => x.TabPath == "" || fldPath == x.TabPath || fldPath.StartsWith(x.TabPath + ".")).OrderByDescending(x => x.TabPath.Length).FirstOrDefault();
-        if (t == null) Add(t = new ESWebApiTab("", tabType));
+        ESWebApiTab t = this.Where(x => x.TabPath == ESWebApiTab.RootPath || fldPath == x.TabPath || fldPath.StartsWith(x.TabPath + ".")).OrderByDescending(x => x.TabPath.Length).FirstOrDefault();
+        if (t == null) Add(t = new ESWebApiTab(ESWebApiTab.RootPath, tabType));
         return t;
     }
 }
@@ -103,7 +105,7 @@ public class ESWebApi
         catch (Exception ex) { ErrInfo = ex.Message; return false; }
         ESWebApiTabs tabs = isRequest ? RequestTabs : ResponseTabs;
         tabs.Clear();
-        Walk(root, "", tabs, isRequest ? CESEnum_WebApiTabType.Request : CESEnum_WebApiTabType.Response);
+        Walk(root, ESWebApiTab.RootPath, tabs, isRequest ? CESEnum_WebApiTabType.Request : CESEnum_WebApiTabType.Response);
         if (isRequest) RequestData = json; else ResponseData = json;
         return true;
     }
@@ -113,6 +115,7 @@ public class ESWebApi
         string path = Regex.Replace(t.Path, @"\[\d+\]|\['|'\]", "").TrimStart('.');
         if (t is JArray)
         {
+            if (path == "") path = ESWebApiTab.RootPath;
             if (tabs.GetTabByPath(path) == null) tabs.Add(new ESWebApiTab(path, tabType));
             foreach (JToken c in t.Children()) Walk(c, path, tabs, tabType);
         }
