@@ -146,32 +146,32 @@ Partial Public Class uo_SM
             If classId = 0 Then
                 Me.RoleClass_AddToTree(newClassId, className, newSuperId)
 
-                ' A new class is refreshed from its parent node. Parent 0 maps to the role-class
-                ' root key.
+                ' A new class is refreshed from its parent node. Parent 0 maps to the roles' node
+                ' key.
                 If newSuperId = 0 Then
-                    nodKey = TvNodeKey.NodeKey(SMTvType.RoleClass)
+                    nodKey = TvNodeKey.NodeKey(SMTvType.Role)
                 Else
-                    nodKey = TvNodeKey.NodeKey(SMTvType.RoleClass, newSuperId)
+                    nodKey = TvNodeKey.NodeKey(SMTvType.Role, newSuperId)
                 End If
                 RefreshNode_(nodKey)
             Else
                 ' An edited class is renamed or moved first, then its own node is refreshed.
                 Me.RoleClass_UpdTree(newClassId, className, newSuperId)
-                nodKey = TvNodeKey.NodeKey(SMTvType.RoleClass, newClassId)
+                nodKey = TvNodeKey.NodeKey(SMTvType.Role, newClassId)
                 RefreshNode_(nodKey)
             End If
         End If
     End Sub
 
     Private Sub RoleClass_UpdTree(ByVal id As String, ByVal newName As String, ByVal newSuperId As Integer)
-        Dim nodKey As String = TvNodeKey.NodeKey(SMTvType.RoleClass, id)
+        Dim nodKey As String = TvNodeKey.NodeKey(SMTvType.Role, id)
         Dim superNodeKey As String
         Dim curNode As TreeNode
 
         If newSuperId = 0 Then
-            superNodeKey = TvNodeKey.NodeKey(SMTvType.RoleClass)
+            superNodeKey = TvNodeKey.NodeKey(SMTvType.Role)
         Else
-            superNodeKey = TvNodeKey.NodeKey(SMTvType.RoleClass, newSuperId)
+            superNodeKey = TvNodeKey.NodeKey(SMTvType.Role, newSuperId)
         End If
 
         ' The class node must already be in the tree and have a parent, or the lines below fail.
@@ -211,8 +211,12 @@ Partial Public Class uo_SM
     End Sub
 
     Private Sub RemoveRoleClass()
-        ' Clears every node under the role-class root, ready for a full rebuild.
-        tv.RemoveChild(TvNodeKey.NodeKey(SMTvType.RoleClass))
+        ' Clears every node under the roles' node and puts the role-group node back first, ready
+        ' for AddRoleClass.
+        tv.RemoveChild(TvNodeKey.NodeKey(SMTvType.Role))
+        If ModUIPubDef.g_oHome.AllowRoleGrp Then
+            tv.AddNode(TvNodeKey.NodeKey(SMTvType.RoleGroup), ResourceControl.LoadResString(50004), TvNodeKey.NodeKey(SMTvType.Role), SMKey.NodeIcon(SMTvType.RoleGroup), "", False, False, False)
+        End If
     End Sub
 #End Region
 
@@ -234,12 +238,6 @@ Partial Public Class uo_SM
         '刷新分类树
         '先去掉再添加。
         RemoveRoleClass()
-
-        ' The role-group node is re-added before the classes so it keeps its place ahead of them.
-        If ModUIPubDef.g_oHome.AllowRoleGrp Then
-            tv.AddNode(TvNodeKey.NodeKey(SMTvType.RoleGroup), ResourceControl.LoadResString(50004), TvNodeKey.NodeKey(SMTvType.RoleClass), SMKey.NodeIcon(SMTvType.RoleGroup), "", False, False, False)
-        End If
-
         AddRoleClass()
     End Sub
     Private Sub tPopSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tPopSort.Click
