@@ -48,7 +48,7 @@ Partial Public Class uo_SM
                 Case SMTvType.RoleGroup
                     .bNew = admin
                 Case SMTvType.User, SMTvType.UserDept
-                    .bNew = True : .bImport = True : .bSort = t = SMTvType.UserDept : .bExportToExcel = True
+                    .bNew = True : .bImport = t = SMTvType.User : .bSort = t = SMTvType.UserDept : .bExportToExcel = True
                     .bUserAddProp = admin : .bDomain = admin AndAlso g_oHome.DomainUser : .bLDAP = admin
                     .bUserAuth = admin
                 Case SMTvType.TaskDel, SMTvType.TaskAuto
@@ -255,8 +255,14 @@ Partial Public Class uo_SM
         DeleteItem()
     End Sub
 
+    ''' <summary>Deletes the short messages of the node (waiting, sent, failed, received) that the filter asked for picks.</summary>
     Private Sub Del_ByFilter()
-        SearchMail()
+        Dim f As cCESType_FilterSmQ = Nothing
+        If New FrmPub_SmsFilter().ShowAndReturn(CShort(m_oState.NodType - SMTvType.SmsWait + CESEnum_SmState.smwait), f) <> DialogResult.OK Then Exit Sub
+        Dim q As New ESSmsQ
+        q.Connect(g_newConnState)
+        If Not q.Delete(f, g_newConnState.loginInfo.appId) Then EchoError(q.ErrNumber, q.ErrDescription, Me.Parent.Text)
+        RefreshGrid()
     End Sub
 
     Private Sub mOpRePwd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mOpRePwd.Click, mPopRePwd.Click

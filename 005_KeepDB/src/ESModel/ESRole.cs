@@ -334,7 +334,7 @@ public class ESRoleGroupRepo : ESRepoBase
         }
     }
 
-    /// <summary>Adds (Id 0; Id is set) or renames a role group, with its roles (RoleIds).</summary>
+    /// <summary>Adds (Id 0; Id is set) or renames a role group, with its roles (RoleIds); its name must be unique.</summary>
     public bool Save(ESRoleGroup g)
     {
         if (string.IsNullOrEmpty(g.Name))
@@ -344,6 +344,15 @@ public class ESRoleGroupRepo : ESRepoBase
         }
         try
         {
+            using (IESRecordset rs = m_oDba.ExecQuery("select GroupId from ES_RoleGroup where GroupName=? and GroupId<>?",
+                ESUserRepo.Pars("GroupName", ESDataTypes.ESDtString, g.Name, "GroupId", ESDataTypes.ESDtInt4, g.Id)))
+            {
+                if (!rs.eof)
+                {
+                    SetErr("角色组已存在: " + g.Name, -1, CESEnum_ErrType.Customed);
+                    return false;
+                }
+            }
             if (g.Id == 0)
             {
                 if (!_Exec("insert into ES_RoleGroup (GroupName) values (?)", ESUserRepo.Pars("GroupName", ESDataTypes.ESDtString, g.Name))) return false;

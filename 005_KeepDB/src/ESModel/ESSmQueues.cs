@@ -297,6 +297,21 @@ public class ESSmsQ : ESQueueRepo
         cESParams ps = ESUserRepo.Pars("Ids", ESDataTypes.ESDtString, ids);
         return _Exec("delete from ESSystem.ES_SmQ where " + string.Format(cstIdsIn, "SmId"), ps) && _Exec("delete from ESSystem.ES_SmRecv where " + string.Format(cstIdsIn, "SmId"), ps);
     }
+
+    /// <summary>
+    /// Deletes the messages of appId in the filter's state (FrmPub_SmsFilter) whose number and text hold the
+    /// filter's and whose time (made while waiting, sent, received) lies in its days; an unset field takes all.
+    /// </summary>
+    public bool Delete(cCESType_FilterSmQ f, int appId)
+    {
+        CESEnum_SmState st = (CESEnum_SmState)f.State;
+        string time = st == CESEnum_SmState.smRecv ? "RecvTime" : st == CESEnum_SmState.smwait ? "CreTime" : "SendTime";
+        string sql = st == CESEnum_SmState.smRecv ? "delete from ESSystem.ES_SmRecv where AppId=?" : "delete from ESSystem.ES_SmQ where AppId=? and State=" + (int)st;
+        return _Exec(sql + " and MobilePhone like ? and SmText like ? and " + time + ">=? and " + time + "<?", ESUserRepo.Pars(
+            "AppId", ESDataTypes.ESDtInt4, appId, "Number", ESDataTypes.ESDtString, "%" + f.ReceiverNumber + "%", "Content", ESDataTypes.ESDtString, "%" + f.Content + "%",
+            "Start", ESDataTypes.esDateTime, f.StartTime == DateTime.MinValue ? new DateTime(1900, 1, 1) : f.StartTime.Date,
+            "End", ESDataTypes.esDateTime, f.EndTime == DateTime.MinValue ? new DateTime(9999, 1, 1) : f.EndTime.Date.AddDays(1)));
+    }
 }
 
 /// <summary>An open session of the application, for the online sessions list.</summary>
