@@ -203,4 +203,37 @@ Public Class RulePickerTests
         Assert.Equal("http://127.0.0.1:8091/dept", back.ApiUrl)
         Assert.Equal(1, back.ClassId)
     End Sub
+
+    ''' <summary>B11: a WebApi whose response is {"code":0,"data":[...]} is saved from frmAdm_WebApiNew (a success condition on code): the root's values keep their own subset.</summary>
+    <Fact>
+    Public Sub WebApiResponseKeepsItsRootValues()
+        Login()
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim del As String = "delete from ES_WebApi where Name='t_RootApi'"
+        dba.ExecSql(del)
+        Dim state = 0, name = ""
+        Drive(Function() If(CMControl.EditWebApi(name, 1), DialogResult.OK, DialogResult.Cancel),
+              Sub(top)
+                  If state = 0 AndAlso TypeOf top Is frmAdm_WebApiNew Then
+                      state = 1
+                      CType(M(top, "txtApiUrl"), Control).Text = "http://127.0.0.1:8136/staff.json"
+                      CType(M(top, "cboMethod"), ComboBox).SelectedItem = "GET"
+                      CType(M(top, "txtName"), Control).Text = "t_RootApi"
+                      CType(M(top, "rtxResponse"), Control).Text = "{""code"":0,""msg"":""ok"",""data"":[{""staffNo"":""S001"",""salary"":8000}]}"
+                      top.GetType().GetMethod("btnParseResponse_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(top, {Nothing, EventArgs.Empty})
+                      Dim g = CType(M(top, "grdResponse"), Ocx11.MyGrid)
+                      g.Text(Enumerable.Range(0, g.RowCount).First(Function(i) g.Text(i, 2) = "code"), 5) = "<cond op=""1"" op1=""="" v=""0"" />"
+                      top.BeginInvoke(New Action(AddressOf CType(CType(M(top, "wizardBar"), Control).Controls.Find("btnOk", True)(0), Button).PerformClick))
+                  ElseIf Not TypeOf top Is frmAdm_WebApiNew Then
+                      For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next      ' a refusal ends the test
+                  End If
+              End Sub)
+        Dim r As New ESWebApiRepo
+        r.Connect(g_newConnState)
+        Dim back = r.GetOne("t_RootApi")
+        dba.ExecSql(del)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"code", "msg"}, back.ResponseTabs.GetTabByPath(ESWebApiTab.RootPath).Flds.Select(Function(f) f.FldPath).ToArray())
+        Assert.Equal("root", back.ResponseTabs.GetTabByPath(ESWebApiTab.RootPath).TabName)
+    End Sub
 End Class

@@ -279,30 +279,41 @@ Public Class SysManTests
         Return uo
     End Function
 
-    ''' <summary>D35: the security policy saved in frmAdm_SafeAcl (the tab's 安全 rows, 设置) is the application's rule.</summary>
+    ''' <summary>D35: the tab's 权限策略 rows (设置) open their own dialogs: row 1's policy saved in frmAdm_SafeAcl is the application's rule, row 2's templates' password is saved from frmAdm_SafeTmp.</summary>
     <Fact>
     Public Sub SecurityPolicyIsSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim closer As New Timer With {.Interval = 300}
         AddHandler closer.Tick, Sub()
-                                    For Each x As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not TypeOf o Is frmAdm_SafeAcl).ToArray()
+                                    For Each x As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not TypeOf o Is frmAdm_SafeAcl AndAlso Not TypeOf o Is frmAdm_SafeTmp).ToArray()
                                         x.Close()
                                     Next
                                 End Sub
         closer.Start()
         Dim repo As New ESGlobalSafeRepo
         repo.Connect(g_newConnState)
+        Dim tmp As New ESTmpSafeRepo, oldPwd As String = "", pwd As String = ""
+        tmp.Connect(g_newConnState)
+        Assert.True(tmp.GetPwd(g_newConnState.loginInfo.sesId, oldPwd))
         Try
             OnDialog(Of frmAdm_SafeAcl)(Sub() CMControl.SafeSetting(1), Sub(f) f.BeginInvoke(New Action(Sub()
                                                                                                             f._optDesignType_1.Checked = True
                                                                                                             f.cmdSave.PerformClick()
                                                                                                         End Sub)))
             Assert.Equal(1, repo.GetAclRule().DgnScope)
+            OnDialog(Of frmAdm_SafeTmp)(Sub() CMControl.SafeSetting(2), Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                                            f.txtNew.Text = "t36pw"
+                                                                                                            f.txtNew2.Text = "t36pw"
+                                                                                                            f.cmdOk.PerformClick()
+                                                                                                        End Sub)))
+            Assert.True(tmp.GetPwd(g_newConnState.loginInfo.sesId, pwd))
+            Assert.Equal("t36pw", pwd)
         Finally
             closer.Dispose()
             Dim r = repo.GetAclRule()
             r.DgnScope = 0
             repo.SetAclRule(r)
+            tmp.Save(oldPwd, False)
             ModUIPubDef.LogOut(0, True)
         End Try
     End Sub
@@ -336,6 +347,132 @@ Public Class SysManTests
             frm.Dispose()
             dba.ExecSql("update ESSystem.ES_SysSetting set UseIm=0 where Id=1", New cESParams())
             dba.ExecSql("delete from ESSystem.ES_ImQ where ImBody='t37'", New cESParams())
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>A WithEvents member (menu item, button) of the system tab.</summary>
+    Private Shared Function Item(ByVal uo As uo_SM, ByVal name As String) As ToolStripItem
+        Return CType(GetType(uo_SM).GetField("_" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(uo), ToolStripItem)
+    End Function
+
+    ''' <summary>D32: the role tab of a user's frmAdm_User (属性) lists the roles the user can be given, though no user holds them yet.</summary>
+    <Fact>
+    Public Sub UserRoleTabListsTheRolesToGive()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRoleRepo
+        repo.Connect(g_newConnState)
+        Dim role As New ESRole With {.Name = "t36角色"}
+        Assert.True(repo.Save(role))
+        Dim listed As Boolean
+        Try
+            OnDialog(Of frmAdm_User)(Sub() CMControl.EditUser(905, "", False),
+                                     Sub(f)
+                                         Dim tabs = CType(f.Controls.Find("tabs", True)(0), TabControl)
+                                         tabs.SelectedTab = tabs.TabPages("role")
+                                         Dim g = CType(f.Controls.Find("grdRole", True)(0), Ocx11.MyGrid)
+                                         listed = Enumerable.Range(0, g.RowCount).Any(Function(i) Enumerable.Range(1, g.ColumnCount - 1).Any(Function(c) g.Text(i, c) = CStr(role.Id)))
+                                         f.Close()
+                                     End Sub)
+            Assert.True(listed)
+        Finally
+            repo.Delete(role.Id)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D40: 定时同步 on the options' directory page opens its schedule group; the schedule set with 设置... is saved as the directory sync task.</summary>
+    <Fact>
+    Public Sub ScheduledSyncIsSaved()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim sched As New Timer With {.Interval = 300}
+        AddHandler sched.Tick, Sub()
+                                   For Each x As Form In Application.OpenForms.OfType(Of frmPub_Schedule)().ToArray()
+                                       x.Controls.OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
+                                   Next
+                               End Sub
+        sched.Start()
+        Dim repo As New ESSyncLdapRepo, home As New ESHomeRepo, opened As Boolean
+        repo.Connect(g_newConnState)
+        home.Connect(g_newConnState)
+        Try
+            Dialog(Function() New frmAdm_SysOption().ShowDialog(), "系统选项",
+                   Sub(f)
+                       Dim tabs = CType(f.Controls.Find("SSTab1", True)(0), TabControl)
+                       tabs.SelectedTab = tabs.TabPages("TabPage2")
+                       CType(f.Controls.Find("chkLD", True)(0), CheckBox).Checked = True
+                       f.Controls.Find("txtLDHost", True)(0).Text = "127.0.0.1"
+                       CType(f.Controls.Find("chkTimingSync", True)(0), CheckBox).Checked = True
+                       opened = f.Controls.Find("grpSche", True)(0).Enabled
+                       CType(f.Controls.Find("cmdSche", True)(0), Button).PerformClick()
+                   End Sub)
+            Assert.True(opened)
+            Assert.NotEqual("", repo.GetOne(g_newConnState.loginInfo.appId).Schedule.Description)
+        Finally
+            sched.Dispose()
+            repo.Delete(repo.GetOne(g_newConnState.loginInfo.appId).Id)
+            Dim h As ESHome = home.GetOne(True)
+            h.LDEnable = False
+            home.Save(h, False)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D34: after a role is edited (属性 of the roles' grid) its tree shows each role class once.</summary>
+    <Fact>
+    Public Sub RoleClassesStandOnceAfterARoleEdit()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim cls As New ESRoleClassRepo
+        cls.Connect(g_newConnState)
+        Dim c As New ESRoleClassItem With {.Name = "t36类"}
+        Assert.True(cls.Save(c))
+        Dim frm As New Frm_CAXMain
+        Try
+            Dim uo = SystemTab(frm, "N3")
+            OnDialog(Of frmAdm_Role)(Sub() Item(uo, "tbProp").PerformClick(), Sub(f) CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick())
+            Assert.Single(CType(uo.Controls.Find("tv", True)(0), TreeView).Nodes.Find("N3_" & c.Id, True))
+        Finally
+            frm.Dispose()
+            cls.DeleteItem(c.Id)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D32: 批量导入 is offered on 人员, whose import reads users, and not on a department under it.</summary>
+    <Fact>
+    Public Sub UserImportIsOfferedOnTheUsersNodeOnly()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim frm As New Frm_CAXMain
+        Try
+            Assert.False(Item(SystemTab(frm, "N6__root"), "tPopImport").Available)
+            Assert.True(Item(SystemTab(frm, "N5"), "tPopImport").Available)
+        Finally
+            frm.Dispose()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D37: 按条件删除... on a short-message node (a licensed node: the test sets the level) deletes the messages FrmPub_SmsFilter picks.</summary>
+    <Fact>
+    Public Sub ShortMessagesAreDeletedByFilter()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        g_newConnState.loginInfo.feature = 1
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ESSystem.ES_SmQ (AppId,CreTime,UserName,MobilePhone,SmText,State) values (1,now(),'PS Test','13800000005','t36 keep',1),(1,now(),'PS Test','13800000005','t36 drop',1)", New cESParams())
+        Dim frm As New Frm_CAXMain
+        Try
+            Dim uo = SystemTab(frm, "N10")
+            OnDialog(Of FrmPub_SmsFilter)(Sub() Item(uo, "mOpDelFilter").PerformClick(),
+                                          Sub(f)
+                                              f.Controls.Find("txtContent0", True)(0).Text = "t36 drop"
+                                              CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                          End Sub)
+            Dim q As New ESSmsQ
+            q.Connect(g_newConnState)
+            Assert.Equal({"t36 keep"}, q.GetAll(CESEnum_SmState.smwait, 1).Cast(Of CESType_SmSend).Select(Function(m) m.SmText).Where(Function(t) t.StartsWith("t36")).ToArray())
+        Finally
+            frm.Dispose()
+            dba.ExecSql("delete from ESSystem.ES_SmQ where SmText like 't36%'", New cESParams())
             ModUIPubDef.LogOut(0, True)
         End Try
     End Sub

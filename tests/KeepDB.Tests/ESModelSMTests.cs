@@ -88,4 +88,18 @@ public class ESLoginLogTests
             Assert.True(rs.eof);
         Db.Exec(Db.Dba(), "delete from ES_Session where SesId='" + sesId + "'");
     }
+
+    [Fact]
+    public void RoleGroupNamesAreUnique()
+    {
+        ESRoleGroupRepo r = new ESRoleGroupRepo();
+        r.Connect(Db.State());
+        Db.Exec(Db.Dba(), "delete from ES_RoleGroup where GroupName='t_grp'");
+        ESRoleGroup g = new ESRoleGroup { Name = "t_grp", RoleIds = "1" };
+        Assert.True(r.Save(g), r.ErrDescription);
+        Assert.True(r.Save(g), r.ErrDescription);
+        Assert.False(r.Save(new ESRoleGroup { Name = "t_grp" }));
+        Assert.Contains("t_grp", r.ErrDescription);
+        Assert.True(r.Delete(g.Id));
+    }
 }
