@@ -356,25 +356,27 @@ Public Class SysManTests
         Return CType(GetType(uo_SM).GetField("_" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(uo), ToolStripItem)
     End Function
 
-    ''' <summary>D32: the role tab of a user's frmAdm_User (属性) lists the roles the user can be given, though no user holds them yet.</summary>
+    ''' <summary>D32: a user is given a role on the role tab of frmAdm_User (属性), which lists the roles the user can be given though no user holds them yet.</summary>
     <Fact>
-    Public Sub UserRoleTabListsTheRolesToGive()
+    Public Sub UserIsGivenARole()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim repo As New ESRoleRepo
+        Dim repo As New ESRoleRepo, users As New ESUserRepo
         repo.Connect(g_newConnState)
+        users.Connect(g_newConnState)
         Dim role As New ESRole With {.Name = "t36角色"}
         Assert.True(repo.Save(role))
-        Dim listed As Boolean
         Try
             OnDialog(Of frmAdm_User)(Sub() CMControl.EditUser(905, "", False),
                                      Sub(f)
                                          Dim tabs = CType(f.Controls.Find("tabs", True)(0), TabControl)
                                          tabs.SelectedTab = tabs.TabPages("role")
                                          Dim g = CType(f.Controls.Find("grdRole", True)(0), Ocx11.MyGrid)
-                                         listed = Enumerable.Range(0, g.RowCount).Any(Function(i) Enumerable.Range(1, g.ColumnCount - 1).Any(Function(c) g.Text(i, c) = CStr(role.Id)))
-                                         f.Close()
+                                         g.Checked(g.FindRow(2, role.Id, 0)) = True
+                                         CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
                                      End Sub)
-            Assert.True(listed)
+            Dim u As ESUser = users.GetOne(905, Nothing, False, False, False)
+            Assert.True(users.GetRoles(u))
+            Assert.Contains(role.Id, u.Roles.Cast(Of ESUserRole).Select(Function(r) r.RoleId))
         Finally
             repo.Delete(role.Id)
             ModUIPubDef.LogOut(0, True)
