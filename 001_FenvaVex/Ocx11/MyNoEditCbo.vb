@@ -35,7 +35,7 @@ Public Class MyNoEditCbo
         If index >= 0 AndAlso index < Items.Count Then Items.RemoveAt(index)
     End Sub
 
-    ''' <summary>The data of the chosen item (Nothing when none is chosen, as the callers test it); setting it picks the item holding that data.</summary>
+    ''' <summary>The data of the chosen item (Nothing when none is chosen); setting it picks the item holding that data.</summary>
     <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
     Public Property ItemData As Object
         Get
