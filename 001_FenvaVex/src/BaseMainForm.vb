@@ -204,8 +204,9 @@ Public Class BaseMainForm
             If TypeOf obj Is ToolStripMenuItem Then
                 Dim menuItem As ToolStripMenuItem = CType(obj, ToolStripMenuItem)
 
-                ' Items with no current parent are neither searched nor removed.
-                If menuItem.GetCurrentParent() Is Nothing Then
+                ' Items on no menu are neither searched nor removed (an item of a drop-down never opened
+                ' has no current parent yet, and is still removed).
+                If menuItem.Owner Is Nothing Then
                     Continue For
                 End If
 
@@ -231,6 +232,8 @@ Public Class BaseMainForm
         Dim i As Integer
         Dim page As TabPage
         Dim uo As Uo_BaseControl
+        ' Removing the selected page selects another; that page is not made for the user signed out.
+        RemoveHandler tabMain.SelectedIndexChanged, AddressOf TabMain_SelectedIndexChanged
         For i = tabMain.TabPages.Count - 1 To 0 Step -1
             page = (tabMain.TabPages(i))
             If page Is Nothing Then
@@ -250,6 +253,7 @@ Public Class BaseMainForm
             page.Dispose()
             tabMain.TabPages.Remove(page)
         Next
+        AddHandler tabMain.SelectedIndexChanged, AddressOf TabMain_SelectedIndexChanged
         page = Nothing
         uo = Nothing
         ' Clearing the flags lets pages added again after re-login get their first-select
