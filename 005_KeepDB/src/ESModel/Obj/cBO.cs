@@ -4,7 +4,7 @@ using CLDBCommon;
 
 /// <summary>
 /// The kinds of design objects (ES_Obj.ObjType). The callers name each kind in several ways; the
-/// names of one kind share its number.
+/// names of one kind share its number (cesTranslate: the navigation map a home page shows).
 /// </summary>
 public enum CESEnum_objType
 {
@@ -13,14 +13,14 @@ public enum CESEnum_objType
     Query = 2, EQry = Query, _QueryType = Query, emFastQry = Query, enumQry = Query,
     SmsQuery = 3, _SMType = SmsQuery, emSMSQry = SmsQuery,
     TmpWord = 4, EWord = TmpWord, _WordTmpType = TmpWord, emWordTemp = TmpWord,
-    Map = 5, emRtMap = Map,
+    Map = 5, emRtMap = Map, cesTranslate = Map,
     WebPage = 6,
     DashBoard = 7,
     emBannerGroup = 8,
     EWorkFlow = 9,
     EAutoFill = 10, EDropList = 11, EListSelect = 12, ETree = 13, EXYValue = 14,
     ciObj_CRform = 15, ciObj_CustomerSearch = 16,
-    cesPackage = 17, cesTranslate = 18,
+    cesPackage = 17,
     TBL_COL = 19, objType_Report = 20
 }
 
