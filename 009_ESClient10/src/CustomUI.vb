@@ -28,8 +28,9 @@ Public Class CustomUI
         For Each node As XmlElement In CustomUIState.getNode("Group_0").ChildNodes
             If node.Name = "TopMenu" Then
                 Dim grp As XmlElement = AddGroup(tab, node.GetAttribute("id"), "getVisible")
+                ' The commands; the recent templates after them (a session started before the ribbon) are the dynamic menu's.
                 For Each child As XmlElement In node.ChildNodes
-                    AddButton(grp, child)
+                    If child.HasAttribute("MenuPara") Then AddButton(grp, child)
                 Next
                 If node.GetAttribute("id") = "TopMenu_" & CInt(CESEnum_TopMenu.Design) Then
                     Add(grp, "dynamicMenu", "id", "TmpRecent", "getLabel", "getLabel", "getContent", "getTmpContent", "getVisible", "getVisible")

@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Security.Cryptography;
 using System.Text;
 using System.Reflection;
@@ -41,6 +42,7 @@ public partial class ESUserRepo : ESRepoBase
     {
         ESUser u = _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
         if (u != null && !_GetMore(u, getRoles, getAddProp)) return null;
+        if (u != null && getRecent && !RefreshUiCustom(u)) return null;
         return u;
     }
 
@@ -331,7 +333,7 @@ public partial class ESUserRepo : ESRepoBase
         return false;
     }
 
-    /// <summary>Reads the user's recent templates again (ES_URecent, newest first).</summary>
+    /// <summary>Reads the user's recent templates again (ES_URecent, newest first) and the shortcuts: the quick fill toolbar's templates (option QuickTmps).</summary>
     public bool RefreshUiCustom(ESUser u)
     {
         try
@@ -340,6 +342,11 @@ public partial class ESUserRepo : ESRepoBase
             using (IESRecordset rs = m_oDba.ExecQuery("select RecType,ObjId,ObjName from ES_URecent where UserId=? order by UseTime", Pars("UserId", ESDataTypes.ESDtInt4, u.Id)))
                 for (; !rs.eof; rs.MoveNext())
                     u.AddRecentTmp((Enum_URecType)rs.get_fieldsInt("RecType"), rs.get_fieldsText("ObjId"), rs.get_fieldsText("ObjName"), u.Options.RecentUseNum);
+            List<string> ids = new List<string>(), names = new List<string>();
+            foreach (string rtId in u.Options.QuickTmps.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+                using (IESRecordset rs = m_oDba.ExecQuery("select o.Name from ES_Tmp m join ES_Obj o on o.ObjId=m.ObjId where m.RtId=?", Pars("RtId", ESDataTypes.ESDtString, rtId)))
+                    if (!rs.eof) { ids.Add(rtId); names.Add(rs.get_fieldsText("Name")); }
+            u.ShortCuts = ids.Count == 0 ? "" : string.Join(",", ids) + "|" + string.Join(",", names);
             return true;
         }
         catch (Exception ex) { SetErr(ex); return false; }

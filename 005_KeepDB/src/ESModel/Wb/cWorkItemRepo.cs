@@ -35,7 +35,11 @@ public class cWorkItemRepo : ESRepoBase
             }
             string from = " from ES_WorkItem w join ES_wfTask t on t.TId=w.TId join ES_Tmp m on m.RtId=w.RtId join ES_Obj o on o.ObjId=m.ObjId";
             using (IESRecordset rs = m_oDba.ExecQuery("select count(*)" + from + where, ps)) pageCount = rs.eof ? 0 : Convert.ToInt32(rs.get_fields(0));
-            string order = " order by " + (string.IsNullOrEmpty(sortName) ? "w.CreTime desc" : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
+            // Unsorted, the to-do list follows the user's default order (TodoOrderBy by arrival or template name, TodoOrd).
+            CESType_UserOption opt = options as CESType_UserOption;
+            string def = opt == null || opt.TodoOrderBy == "" || state == CESEnum_wiState.Done || state == CESEnum_wiState.Completed ? "w.CreTime desc"
+                : (opt.TodoOrderBy == "TmpName" ? "o.Name" : "w.CreTime") + (opt.TodoOrd == "desc" ? " desc" : "");
+            string order = " order by " + (string.IsNullOrEmpty(sortName) ? def : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
             string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
             return m_oDba.ExecQuery("select w.WiId as _wiId,w.RcId as _rcId,w.TId as _tId,w.State1 as _state1,w.IsFirst as _First,w.Sender as _lstFiller,t.CanReturn as _canReturn,"
                 + "o.Name as [表单],t.TName as [任务],w.CreTime as [接收时间],w.DoneTime as [完成时间]" + from + where + order + page, ps);
