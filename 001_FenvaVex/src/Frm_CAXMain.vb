@@ -56,6 +56,9 @@ Public Class Frm_CAXMain
         ' Adding the first page selects it, which makes its control; where that raised no
         ' selection change the page is still empty and gets it here.
         If tabMain.TabCount > 0 AndAlso tabMain.TabPages(0).Controls.Count = 0 Then TabPageFirstSelect(tabMain.TabPages(0).Name, CInt(tabMain.TabPages(0).Tag))
+        ' The personal options: the banner the window opens on, the form a new record opens on.
+        If tabMain.TabPages(g_oUserOpt.FirstBanner.ToString) IsNot Nothing Then tabMain.SelectedTab = tabMain.TabPages(g_oUserOpt.FirstBanner.ToString)
+        If g_oUserOpt.NewTmp <> "" Then CesControl.NewCase(g_oUserOpt.NewTmp, False, "", Nothing, 0, False)
     End Sub
 
     ''' <summary>
@@ -176,6 +179,14 @@ Public Class Frm_CAXMain
         Activate()
     End Sub
 
+    ''' <summary>The workbench comes forward with an object's node (itmType and id as its tree has them) or map shown.</summary>
+    Public Sub ShowInWorkBench(objType As CESEnum_objType, itmType As String, id As String)
+        WorkBench("", 0)
+        Dim uo As uo_Data = BannerData(0)
+        ' Queued: a workbench made just now builds its tree from the queue (uo_Data.Init).
+        If uo IsNot Nothing Then uo.BeginInvoke(Sub() uo.RefreshNode(objType, itmType, id))
+    End Sub
+
     ''' <summary>Whether the banner's list has records before and after the open one (its current row).</summary>
     Public Sub CasePurview(bannerId As Integer, ByRef prevCase As Boolean, ByRef nextCase As Boolean)
         prevCase = False
@@ -229,6 +240,8 @@ Public Class Frm_CAXMain
         frmPub_Login.NextApp = m_sNextApp
         m_sNextApp = ""
         If LoginBase(False, "", 0, "", "", "", False, 0, True) Then
+            ' The add-in (Excel stays up) takes the new session as at its first sign-in.
+            If m_oESClient10Operator IsNot Nothing Then m_oESClient10Operator.UpdateGlobalVariable()
             LoadUserDefine()
         Else
             Close()

@@ -45,11 +45,20 @@ Public Class ConnectBase
         g_oOperator = New xlOperator()
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
+        g_oConnectBase = Me
+        If ClientSession() Then m_oClient.SetExcelOpt(New ESClient10Operator)
+    End Sub
+
+    ''' <summary>
+    ''' The client's session (its InitParams) becomes the add-in's: when Excel starts, and again
+    ''' after the client signs in anew (ESClient10Operator.UpdateGlobalVariable).
+    ''' </summary>
+    Friend Function ClientSession() As Boolean
         Dim p As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(m_oClient.InitParams)
         AppInstance.Host = p("xlhost")
         AppInstance.XlFileFormat = p("xlformat")
-        If StartSession(p("conn").ToObject(Of CESTypeConnState)(), True) Then m_oClient.SetExcelOpt(New ESClient10Operator)
-    End Sub
+        Return StartSession(p("conn").ToObject(Of CESTypeConnState)(), True)
+    End Function
 
     ''' <summary>Excel is closing: the session ends with it.</summary>
     Public Sub closeMe()
@@ -171,11 +180,13 @@ Public Class ConnectBase
     End Function
 
     ''' <summary>
-    ''' The menus of a login state (the design menus for designers), as the Excel operator sets them (no recent lists yet); the
-    ''' ribbon then asks its callbacks again.
+    ''' The menus of a login state (the design menus for designers; signed in, the user's recent
+    ''' templates and quick fill bar), as the Excel operator sets them; the ribbon then asks its
+    ''' callbacks again.
     ''' </summary>
     Private Sub LoginStateChanged(ByVal bLogin As Boolean)
-        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, bLogin AndAlso g_oXlMain.IsDesigner, "", "", "")
+        DirectCast(g_oOperator, xlOperator).LoginMenuStateChanged(CustomUIState.TabVisible, CustomUIState.Security, bLogin, bLogin AndAlso g_oXlMain.IsDesigner,
+                                                                  If(bLogin, g_oXlMain.TmpLists, ""), If(bLogin, g_oXlMain.CaseLists, ""), If(bLogin, g_oXlMain.ShortCutLists, ""))
         CustomMenu.Invalidate()
     End Sub
 #End Region

@@ -39,6 +39,8 @@ Public Class ESClient10Operator
     End Function
 
     Public Sub UpdateGlobalVariable() Implements IESClient10Operator.UpdateGlobalVariable
+        ' The client's session, a new one after its re-login, is taken as at the first sign-in.
+        If Not g_oConnectBase.ClientSession() Then Return
         g_oXlMain.UpdateGlobalVariable()
     End Sub
 

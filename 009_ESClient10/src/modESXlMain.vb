@@ -16,6 +16,8 @@ Public Module modESXlMain
     Public g_oShareDocHelper As New ESShareDocHelper
     ''' <summary>The client (FenvaVex) the add-in reports to; Nothing when it runs on its own.</summary>
     Public g_oFenvaVexOperator As Object
+    ''' <summary>The add-in's ConnectBase when a client started Excel: it takes the client's session again.</summary>
+    Public g_oConnectBase As ConnectBase
 
     ''' <summary>ErrorControl.GetErrMsg, as the files call it unqualified (ResourceControl has one too).</summary>
     Public Function GetErrMsg(ByVal msg As String, ByVal ParamArray params() As Object) As String
