@@ -88,11 +88,21 @@ public class cMsgAgent
                 _DealMsg_Logout(mi);
                 break;
             case CESEnum_IMesop.esopSesTerminate:
-                _Notify(mi.UserInfo, CESEnum_ImQSourceType.imDisconnect);
+                // A client ended the sessions it names (系统管理 → 中断); else a connection ended.
+                if (string.IsNullOrEmpty(mi.MsgInfo.StopSesIds))
+                    _Notify(mi.UserInfo, CESEnum_ImQSourceType.imDisconnect);
+                else
+                    _DealMsg_Terminate(mi);
                 break;
             case CESEnum_IMesop.esopSubmitWi:
             case CESEnum_IMesop.esopDelWi:
             case CESEnum_IMesop.esopUntreadWi:
+                // The application's other clients hear of a submitted, deleted or returned work item.
+                foreach (UserInfo u in Global.g_DBAgent.GetOnline(mi.UserInfo.Db, null))
+                    if (u.Addr() != mi.UserInfo.Addr())
+                        _Send(u, _NewMsg(mi.MsgInfo.ESop, mi.MsgInfo.SourceType, mi.UserInfo, mi.MsgInfo.Body));
+                _DealMsg_ImQ(mi.UserInfo.Db);
+                break;
             case CESEnum_IMesop.esopSchChange:
             case CESEnum_IMesop.esopRuleMessageApply:
                 _DealMsg_ImQ(mi.UserInfo.Db);
@@ -181,8 +191,8 @@ public class cMsgAgent
     }
 
     /// <summary>
-    /// Session timeout: the sessions listed in StopSesIds; terminate IP: every session from the IP
-    /// in Body. Each gets the message, then its connection is closed.
+    /// Session timeout and ended sessions: the sessions listed in StopSesIds; terminate IP: every
+    /// session from the IP in Body. Each gets the message, then its connection is closed.
     /// </summary>
     void _DealMsg_Terminate(cMsgInfoNew mi)
     {

@@ -486,11 +486,15 @@ Public Enum CESEnum_SaveChoice
     frmBKBackup = 4
 End Enum
 
-''' <summary>The messages the add-in sends through the client (after the client's own, from 107).</summary>
+''' <summary>
+''' The messages the add-in sends through the client, with the message server's numbers (002's
+''' CESEnum_IMesop): a new record's and a saved work item's next work esopSubmitWi, a returned work
+''' item esopUntreadWi.
+''' </summary>
 Public Enum CESEnum_IMesop
-    mesopCaseNew = 107
-    IMESOP_RETURNWI = 108
-    SendUdp = 109
+    mesopCaseNew = 3
+    SendUdp = 3
+    IMESOP_RETURNWI = 10
 End Enum
 
 ''' <summary>What the add-in tells its dialogs about the Excel it runs in.</summary>

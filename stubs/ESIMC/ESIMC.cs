@@ -4,7 +4,8 @@
 // back in its window (caption "ESIMC", text box "txtX", as the client's ModIm names them).
 // The server is [IM] IMSERVER (default: the server the client signed in to) and IMPORT (default
 // 5222) of Server.ini beside the program, [IM] USEIM=1 makes the session an IM one, as the
-// client's ReadIni_server reads them.
+// client's ReadIni_server reads them. When the server goes (a restart), it connects again and
+// registers the session anew.
 using System;
 using System.IO;
 using System.Net.Sockets;
@@ -21,6 +22,10 @@ public class ESIMC : IDisposable
     private readonly Form m_fWin = new Form() { Text = "ESIMC", Width = 420, Height = 240, ShowInTaskbar = false };
     private readonly TextBox m_txtX = new TextBox() { Name = "txtX", Multiline = true, ReadOnly = true, ScrollBars = ScrollBars.Vertical, Dock = DockStyle.Fill };
     private TcpClient m_oTcp;
+    private string m_sServer;
+    /// <summary>The session's registration, sent again when the connection is made anew (the server restarted).</summary>
+    private byte[] m_bReg;
+    private volatile bool m_bClosed;
 
     public ESIMC()
     {
@@ -59,15 +64,32 @@ public class ESIMC : IDisposable
         m.InnerText = x.GetAttribute("body");
         root.AppendChild(m);
         byte[] b = Encoding.UTF8.GetBytes(cstPackHead + root.OuterXml + cstPackTail);
+        m_sServer = x.GetAttribute("server");
+        if (esop == 1) m_bReg = b;
         // A server that cannot be reached loses the notice; the next one tries again.
-        try
+        Send(b);
+    }
+
+    /// <summary>Writes a frame; a new connection first registers the session again (its reg frame).</summary>
+    private bool Send(byte[] b)
+    {
+        lock (this)
         {
-            if (m_oTcp == null) Connect(x.GetAttribute("server"));
-            m_oTcp.GetStream().Write(b, 0, b.Length);
-        }
-        catch (Exception ex) when (ex is SocketException || ex is IOException)
-        {
-            Dispose(false);
+            try
+            {
+                if (m_oTcp == null)
+                {
+                    Connect(m_sServer);
+                    if (m_bReg != null && b != m_bReg) m_oTcp.GetStream().Write(m_bReg, 0, m_bReg.Length);
+                }
+                m_oTcp.GetStream().Write(b, 0, b.Length);
+                return true;
+            }
+            catch (Exception ex) when (ex is SocketException || ex is IOException)
+            {
+                Dispose(false);
+                return false;
+            }
         }
     }
 
@@ -92,18 +114,24 @@ public class ESIMC : IDisposable
         m_oTcp = new TcpClient();
         m_oTcp.Connect(Ini("IMSERVER", server), int.Parse(Ini("IMPORT", "5222")));
         Thread t = new Thread(Read) { IsBackground = true };
-        t.Start(m_oTcp.GetStream());
+        t.Start(m_oTcp);
     }
 
-    /// <summary>Cuts the server's frames from the stream and shows each notice.</summary>
-    private void Read(object stream)
+    /// <summary>
+    /// Cuts the server's frames from the stream and shows each notice. When the server goes (it
+    /// restarted) the client connects again every 2 s and registers anew, unless the server ended
+    /// this session (esopSesTerminate, esopSessionTimeout, esopTerminateIP).
+    /// </summary>
+    private void Read(object tcp)
     {
+        NetworkStream stream = ((TcpClient)tcp).GetStream();
         byte[] buf = new byte[65536];
         string data = "";
         int n;
+        bool ended = false;
         try
         {
-            while ((n = ((NetworkStream)stream).Read(buf, 0, buf.Length)) > 0)
+            while ((n = stream.Read(buf, 0, buf.Length)) > 0)
             {
                 data += Encoding.UTF8.GetString(buf, 0, n);
                 int end;
@@ -112,6 +140,9 @@ public class ESIMC : IDisposable
                     int start = data.IndexOf(cstPackHead);
                     string frame = data.Substring(start + cstPackHead.Length, end - start - cstPackHead.Length);
                     data = data.Substring(end + cstPackTail.Length);
+                    XmlDocument d = new XmlDocument();
+                    d.LoadXml(frame);
+                    ended = Array.IndexOf(new[] { "6", "8", "9" }, d.DocumentElement["MsgInfo"].GetAttribute("ESop")) >= 0;
                     m_fWin.BeginInvoke(new Action<string>(Show), frame);
                 }
             }
@@ -119,6 +150,19 @@ public class ESIMC : IDisposable
         catch (Exception)
         {
         }
+        lock (this)
+        {
+            if (m_oTcp != tcp) return;
+            Dispose(false);
+        }
+        while (!ended && !m_bClosed && m_bReg != null && !Reconnect())
+            Thread.Sleep(2000);
+    }
+
+    /// <summary>True once a connection stands: the one another notice made meanwhile, or a new one with the session registered.</summary>
+    private bool Reconnect()
+    {
+        lock (this) return m_oTcp != null || Send(m_bReg);
     }
 
     private void Show(string frame)
@@ -138,6 +182,7 @@ public class ESIMC : IDisposable
 
     private void Dispose(bool closeWin)
     {
+        if (closeWin) m_bClosed = true;
         if (m_oTcp != null) m_oTcp.Close();
         m_oTcp = null;
         if (closeWin) m_fWin.Close();
