@@ -74,8 +74,9 @@ Public Class frmDm_DmDocChgType
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
         Try
-            ' Keeping the current type closes with OK without touching the repository.
-            If cboDocType.ItemData = CType(m_oDoc.CaxDocType, CESEnum_CaxDocType) Then
+            ' Keeping the current type, or choosing none (a type not offered leaves the box empty),
+            ' closes with OK without touching the repository.
+            If cboDocType.SelectedIndex < 0 OrElse cboDocType.ItemData = CType(m_oDoc.CaxDocType, CESEnum_CaxDocType) Then
                 '未更改
                 Me.DialogResult = DialogResult.OK
                 Me.Close()

@@ -68,7 +68,7 @@ Public Class uo_DmsData
             Case "DocName" : Return doc.docName
             Case "FileNameUser" : Return doc.filenameUser
             Case "Ext" : Return doc.ext
-            Case "CaxDocType" : Return DMConst.cstCaxDocType(doc.caxDocType)
+            Case "CaxDocType" : Return If(doc.caxDocType >= 0 AndAlso doc.caxDocType < DMConst.cstCaxDocType.Length, DMConst.cstCaxDocType(doc.caxDocType), "")
             Case "FileSize" : Return doc.fileSize
             Case "UpdTime" : Return doc.updTime
         End Select
