@@ -188,6 +188,84 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>
+    ''' Personal options applied at sign-in: the window opens on the banner chosen, a new record of the
+    ''' form chosen opens, and the add-in's quick fill bar holds the templates chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub PersonalOptionsOpenTheBannerTheNewFormAndTheQuickFillBar()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Dim repo As New ESUserRepo
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            Dim keep As CESType_UserOption = g_oUserOpt
+            repo.Connect(g_newConnState)
+            Dim opt As CESType_UserOption = repo.GetOption(1)
+            opt.FirstBanner = 4 : opt.NewTmp = "2" : opt.QuickTmps = ",1,2,"
+            Assert.True(repo.SetOption(opt, 1))
+            Assert.True(ModUIPubDef.LogOut(0, True))
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            Dim frm As New Frm_CAXMain
+            frm.Show()
+            Assert.Equal("4", CType(frm.Controls.Find("tabMain", True)(0), TabControl).SelectedTab.Name)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            Assert.Equal("供应商登记.xlsx", xl.ActiveWorkbook.Name)
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            Assert.Equal({"员工登记", "供应商登记"}, AllControls(host).OfType(Of Button).Where(Function(b) b.Visible AndAlso b.Parent.Parent.Text = "Bar_2").Select(Function(b) b.Text).ToArray())
+            Assert.True(repo.SetOption(keep, 1))
+            frm.Close()
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
+    ''' <summary>After the client's re-login as the designer the add-in works in the new session: the designer's menus, and FillSelect opens the template picked.</summary>
+    <Fact>
+    Public Sub AddinTakesTheNewSessionAfterTheClientsRelogin()
+        UseExcel()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Enabled).ToList()
+                                   If TypeOf f Is frmPub_Login Then
+                                       Dim vals() As String = {"txtServer", DBSettings.Server, "txtPort", DBSettings.Port.ToString, "txtApp", "ESApp", "txtUser", "dgn", "txtPwd", "dgn123"}
+                                       For i As Integer = 0 To vals.Length - 1 Step 2 : f.Controls.Find(vals(i), True)(0).Text = vals(i + 1) : Next
+                                       Dim ok = CType(f.Controls.Find("cmdOk", True)(0), Button)
+                                       f.BeginInvoke(New Action(AddressOf ok.PerformClick))
+                                   ElseIf f.Text = "选择模板" Then
+                                       AllControls(f).OfType(Of ListBox).First().SelectedItem = "供应商登记"
+                                       AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.GetAppInfo("Excel")
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            Dim frm As New Frm_CAXMain
+            frm.Show()
+            frm.ReLogin_()
+            Assert.Equal("dgn", g_newConnState.loginInfo.userLogin)
+            Assert.Contains(AllControls(host), Function(c) TypeOf c Is Button AndAlso c.Text = "TmpNew" AndAlso c.Visible)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = "Menu_35"})
+            Assert.Equal("供应商登记.xlsx", xl.ActiveWorkbook.Name)
+            frm.Close()
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+    End Sub
+
     Private Class Ctl
         Implements Microsoft.Office.Core.IRibbonControl
         Public Property Id As String Implements Microsoft.Office.Core.IRibbonControl.Id

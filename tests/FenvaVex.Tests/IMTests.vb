@@ -4,7 +4,8 @@ Imports FenvaVex
 
 ''' <summary>
 ''' A5: a client's notices go through its messaging client to the message server (002 GalteNia, in
-''' this process on a database of its own) and what the server sends on shows at the other client.
+''' this process on a database of its own) and what the server sends on shows at the other client:
+''' a sign-in, and the end of its session.
 ''' </summary>
 Public Class IMTests
     <Fact>
@@ -33,21 +34,31 @@ Public Class IMTests
         g_newConnState.loginInfo.userId = "902"
         g_newConnState.loginInfo.userName = "Second User"
         g_newConnState.loginInfo.sesId = Guid.NewGuid().ToString("N")
+        Dim sesB As String = g_newConnState.loginInfo.sesId
         Dim clientB As New FrmPub_SendMsg
         clientB.NotifyLogin()
         g_newConnState = stA
 
-        Dim seen As Boolean = False
-        Dim until As Date = Now.AddSeconds(15)
-        While Not seen AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-            seen = Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = "ESIMC" AndAlso f.Controls("txtX").Text.Contains("[12/5] Second User"))
-        End While
+        Dim seen As Boolean = Shown("[12/5] Second User")
+        ' Ending B's session (系统管理 → 中断) carries the server's number for it, which GalteNia relays to B.
+        CMControl.SendESMsg(CESEnum_IMesop.cesIMsg_ReShowAll, "", "", "", "", "", sesB)
+        Dim ended As Boolean = Shown("[6/")
         clientB.Close()
         Assert.True(ModUIPubDef.LogOut(0, True))
         dog.Dispose()
         Assert.False(BridgeTests.m_bStuck)
         Assert.True(seen)
+        Assert.True(ended)
     End Sub
+
+    ''' <summary>Whether a messaging client's window shows text within 15 s.</summary>
+    Private Shared Function Shown(ByVal text As String) As Boolean
+        Dim until As Date = Now.AddSeconds(15)
+        While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+            If Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = "ESIMC" AndAlso f.Controls("txtX").Text.Contains(text)) Then Return True
+        End While
+        Return False
+    End Function
 End Class

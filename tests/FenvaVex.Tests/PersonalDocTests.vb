@@ -130,6 +130,41 @@ Public Class PersonalDocTests
         Assert.True(repo.Rename(doc, sName, doc.FileNameUser))
         ModUIPubDef.LogOut(0, True)
     End Sub
+    ''' <summary>
+    ''' 更改类型 with the type box left empty (AutoCAD, doc 3's type, is not offered at licence level 0)
+    ''' keeps the type; a document whose type is out of the list (-1) still lists.
+    ''' </summary>
+    <Fact>
+    Public Sub ChangeTypeLeftEmptyKeepsTheType()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim uo As New uo_DMS With {.Dock = DockStyle.Fill}
+        Dim host As New Form
+        host.Controls.Add(uo)
+        host.Show()
+        uo.InitAll()
+        Dim tv As Ocx11.MyTree = Find(Of Ocx11.MyTree)(uo)
+        tv.SelectedNode = tv.GetNode("F2")
+        Dim data As uo_DmsData = Find(Of uo_DmsData)(uo)
+        data.grd.SelectedRow(0)
+        WithSteps(Sub() Find(Of ToolStrip)(uo).Items(1).PerformClick(),
+                  Function()
+                      Dim frm = Open(Of frmDm_DmDocChgType)()
+                      If frm Is Nothing Then Return False
+                      Click(frm, "btnOk")
+                      Return True
+                  End Function)
+        Dim repo As New ESDmDocRepo(g_newConnState)
+        Dim doc As ESDmDoc = repo.GetOne(3, False)
+        Assert.Equal(1, doc.CaxDocType)
+        Assert.True(repo.ChgType(doc, -1))
+        tv.SelectedNode = tv.GetNode("F1")
+        tv.SelectedNode = tv.GetNode("F2")
+        Assert.Equal("", data.grd.Text(0, data.ColOf("CaxDocType")))
+        Assert.True(repo.ChgType(doc, 1))
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
     ''' <summary>设置列: two columns unticked, then ticked again, each kept past OK; the user's own settings are dropped after.</summary>
     <Fact>
     Public Sub SetColumnsKeepsTheTicks()

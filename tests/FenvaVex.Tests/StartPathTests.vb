@@ -106,7 +106,8 @@ Public Class StartPathTests
 
     ''' <summary>
     ''' A3: the main window has a tab per banner (the system tab for the administrator) and the
-    ''' applications under ChangeApp; re-login signs in anew, log-out ends the session and closes it.
+    ''' applications under ChangeApp; re-login (from the system tab) signs in anew, log-out ends the
+    ''' session and closes it.
     ''' </summary>
     <Fact>
     Public Sub MainWindowTabsMenusReloginAndLogout()
@@ -120,15 +121,54 @@ Public Class StartPathTests
         Assert.True(CType(menu.Items("ChangeApp"), ToolStripMenuItem).DropDownItems.ContainsKey("App_ESApp"))
 
         Dim firstSes As String = g_newConnState.loginInfo.sesId
+        ' Re-login from a tab other than the first: the tabs and menus are made anew, once.
+        tab.SelectedTab = tab.TabPages("2")
+        Dim apps As Integer = CType(menu.Items("ChangeApp"), ToolStripMenuItem).DropDownItems.Count
         WithDialogSteps(Sub() CType(menu.Items("Relogin"), ToolStripMenuItem).PerformClick(), LoginWith(cstPwd))
         Assert.True(SessionEnded(firstSes))
         Assert.NotEqual(firstSes, g_newConnState.loginInfo.sesId)
         Assert.Equal(5, tab.TabCount)
+        Assert.Equal(apps, CType(menu.Items("ChangeApp"), ToolStripMenuItem).DropDownItems.Count)
 
         Dim secondSes As String = g_newConnState.loginInfo.sesId
         CType(menu.Items("Logout"), ToolStripMenuItem).PerformClick()
         Assert.True(frm.IsDisposed OrElse Not frm.Visible)
         Assert.False(g_newConnState.loginInfo.loginOk)
         Assert.True(SessionEnded(secondSes))
+    End Sub
+
+    ''' <summary>
+    ''' 导航 shows the home page of the options (here the application's: its title over a navigation
+    ''' map, the assistant beside it); a double-click on the map's template shows it in the workbench.
+    ''' </summary>
+    <Fact>
+    Public Sub NavigationShowsTheHomePageOfTheOptions()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd))
+        Dim repo As New cESMapRepo
+        repo.Connect(g_newConnState)
+        Dim map As New cESMap With {.MapName = "N" & (Now.Ticks Mod 100000000), .Items = New List(Of cESMapItem) From {New cESMapItem With {.ToType = "Tmp", .ObjId = 1, .Text = "员工登记"}}}
+        Assert.True(repo.Save(map))
+        g_oHome.UiOption = New CESType_UiOption With {.PrimaryTitle = "Welcome", .PrimaryContentType = CESEnum_UserContentType.ctObject,
+                                                      .PrimaryContent = map.MapId.ToString, .AdminDisplayAssistant = True, .AssistantTitle = "Notes"}
+        Dim frm As New Frm_CAXMain
+        g_fCaxMain = frm
+        frm.Show()
+        Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+        Dim nav As Control = tab.TabPages("1").Controls(0)
+        Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+        all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+        Assert.Equal({"Notes", "Welcome"}, all(nav).OfType(Of Label).Select(Function(l) l.Text).OrderBy(Function(t) t).ToArray())
+        Dim lv As ListView = all(nav).OfType(Of ListView).Single()
+        Assert.Equal("员工登记", lv.Items(0).Text)
+        lv.Items(0).Selected = True
+        lv.GetType().GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lv, {EventArgs.Empty})
+        For i As Integer = 1 To 20 : Application.DoEvents() : Next
+        Assert.Equal("4", tab.SelectedTab.Name)
+        Dim tv As Ocx11.MyNewTree = CType(tab.SelectedTab.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        Assert.Equal(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"), tv.SelectedNode.Name)
+        frm.Close()
+        g_fCaxMain = Nothing
+        Assert.True(repo.Delete(map.MapId))
+        ModUIPubDef.LogOut(0, True)
     End Sub
 End Class
