@@ -10,7 +10,7 @@ using CLDBCommon;
 /// </summary>
 public partial class ESUserRepo : ESRepoBase
 {
-    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsDBAdmin,IsAuthAdmin,BuiltIn,OrdNum,DispName,"
+    internal const string cstUserCols = "UserId as Id,UserLogin as Login,UserName as Name,Email,MobilePhone,DeptId,IsAdmin as IsAdministrator,IsAdmin as IsProcAdmin,IsDeptAdmin,ChargeDeptIds,AccState,PwdNoChange,IsDesigner,IsDBAdmin,IsAuthAdmin,BuiltIn,OrdNum,DispName,"
         + "FirstName,LastName,IpList,CheckGeneral,CheckLoginFp,CheckFpOnly,IsOuter,SynLogin,ExitOnNewLogin,NoAgent,SmsVerify,WxAccount,WxUserId,DingUserId,UseOtpAuth,OtpTokenId,UType,Domain,LdDn,"
         + "(select DeptNo from ES_Dept d where d.DeptId=ES_User.DeptId) as DeptNo,(select DeptName from ES_Dept d where d.DeptId=ES_User.DeptId) as DeptName";
 
@@ -35,14 +35,13 @@ public partial class ESUserRepo : ESRepoBase
     }
 
     /// <summary>
-    /// The user with this id, with the options when getOption is set; Nothing and the error when
-    /// there is none.
+    /// The user with this id, with the options when getOption is set and the recent templates when getRecent
+    /// is; Nothing and the error when there is none.
     /// </summary>
     public ESUser GetOne(int id, object dba = null, bool getRoles = true, bool getOption = true, bool getAddProp = true, bool getRecent = false, object other = null)
     {
         ESUser u = _GetOne("UserId=?", Pars("UserId", ESDataTypes.ESDtInt4, id), getOption);
-        if (u != null && !_GetMore(u, getRoles, getAddProp)) return null;
-        if (u != null && getRecent && !RefreshUiCustom(u)) return null;
+        if (u != null && (!_GetMore(u, getRoles, getAddProp) || getRecent && !RefreshUiCustom(u))) return null;
         return u;
     }
 
