@@ -4,7 +4,8 @@ using CLDBCommon;
 
 /// <summary>
 /// The kinds of design objects (ES_Obj.ObjType). The callers name each kind in several ways; the
-/// names of one kind share its number (a Word template is 6: the designer reads it so, also as WebPage).
+/// names of one kind share its number (a Word template is 6: the designer reads it so, also as WebPage;
+/// cesTranslate: the navigation map a home page shows).
 /// </summary>
 public enum CESEnum_objType
 {
@@ -12,14 +13,14 @@ public enum CESEnum_objType
     Tmp = 1, TmPlate = Tmp, ETmpl = Tmp, _TmpType = Tmp, emRuleTmp = Tmp, enumMode = Tmp,
     Query = 2, EQry = Query, _QueryType = Query, emFastQry = Query, enumQry = Query,
     SmsQuery = 3, _SMType = SmsQuery, emSMSQry = SmsQuery,
-    Map = 5, emRtMap = Map,
+    Map = 5, emRtMap = Map, cesTranslate = Map,
     TmpWord = 6, EWord = TmpWord, _WordTmpType = TmpWord, emWordTemp = TmpWord, WebPage = TmpWord,
     DashBoard = 7,
     emBannerGroup = 8,
     EWorkFlow = 9,
     EAutoFill = 10, EDropList = 11, EListSelect = 12, ETree = 13, EXYValue = 14,
     ciObj_CRform = 15, ciObj_CustomerSearch = 16,
-    cesPackage = 17, cesTranslate = 18,
+    cesPackage = 17,
     TBL_COL = 19, objType_Report = 20
 }
 
