@@ -75,6 +75,8 @@ Public Class MyGrid
         CES_GES_Enable = Text
         GET_Text = Text
         EnumText = Text
+        ' typed text whose editor a form replaces by a control of its own (frmRun_RuleInput: drop-down, pop, date)
+        esgControl = Text
         ' drop-down list
         Combo = 3
         CBO_List = Combo
@@ -124,7 +126,6 @@ Public Class MyGrid
         btnEllipsis = Pop
         eegPop = Pop
         egeButton = Pop
-        esgControl = Pop
         ' drop-down whose text can also be typed
         CESGridCboText = 5
         eegCbEdit = CESGridCboText

@@ -166,7 +166,7 @@ public class ESRtField
     public int SheetId;         // the sheet of its table (es_v_rtfs)
     public string DataRng = "";
     public string DataFormat = "";
-    public string TimeFmt = "";
+    public int TimeFmt;         // CESEnum_TimeFmt: 0 date or time, 1 date, 2 time, 3 date and time, 4 year and month
     public string HeadMark = "";
     public bool Hidden;
     public bool NotNull;
