@@ -110,7 +110,7 @@ Friend Class frmDgn_RuleEdit
             FillOps(chkOp, m_iRuleType)
             m_oRule = LoadRule(m_sRuleId)
             If m_oRule Is Nothing Then Me.Close() : Exit Sub
-            Me.Text = Me.Text & " - " & m_sRtName
+            If m_sRtName <> "" Then Me.Text = Me.Text & " - " & m_sRtName   ' the update and message editors are given no template name
             txtName.Text = m_oRule.RuleName
             txtCond.Text = m_oRule.FilterCond
             For i As Integer = 0 To chkOp.Items.Count - 1
