@@ -107,6 +107,7 @@ public partial class cWorkflow
 {
     public bool ShowSelf;
     public cWfSelfAcl SelfAcl = new cWfSelfAcl();
+    public List<cWfLink> Links = new List<cWfLink>();
 }
 
 public partial class cWfTask
@@ -161,6 +162,8 @@ public partial class cWorkflowRepo
             t.JointConds = _List<List<CESType_wftJointCond>, CESType_wftJointCond>("select RtfId,RtfName,DtName from ES_wfJointCond where TId=?", p);
             if (t.Flds == null || t.Auth.Scopes == null || t.Auth.Roles == null || t.Rules == null || t.Notices == null || t.DataTrans == null || t.JointConds == null) return null;
         }
+        if ((wf.Links = _List<List<cWfLink>, cWfLink>("select LinkId,TIdFrom,TIdTo,LinkName,Cond from ES_wfLink where PId=? order by LinkId", PId(wf.PId))) == null) return null;
+        foreach (cWfLink k in wf.Links) { k.From = wf.Tasks.ItemById(k.TIdFrom); k.To = wf.Tasks.ItemById(k.TIdTo); }
         return wf;
     }
 
@@ -214,6 +217,14 @@ public partial class cWorkflowRepo
             foreach (CESType_wftJointCond c in t.JointConds)
                 ok = ok && _Exec("insert into ES_wfJointCond (TId,RtfId,RtfName,DtName) values (?,?,?,?)", ESUserRepo.Pars("TId", ESDataTypes.ESDtInt4, t.TId).Also(Fields(c, "RtfId,RtfName,DtName")));
         }
+        // the routes, between the tasks as now saved (those of a task no longer there go)
+        ok = ok && _Exec("delete from ES_wfLink where PId=?", PId(wf.PId));
+        wf.Links.RemoveAll(l => !wf.Tasks.Contains(l.From) || !wf.Tasks.Contains(l.To));
+        foreach (cWfLink l in wf.Links)
+        {
+            l.TIdFrom = l.From.TId; l.TIdTo = l.To.TId;
+            ok = ok && _Exec("insert into ES_wfLink (PId,TIdFrom,TIdTo,LinkName,Cond) values (?,?,?,?,?)", PId(wf.PId).Also(Fields(l, "TIdFrom,TIdTo,LinkName,Cond")));
+        }
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
@@ -264,4 +275,6 @@ public class cWfLink
     public int TIdTo;
     public string LinkName = "";
     public string Cond = "";
+    /// <summary>The tasks it joins; Save takes their TIds (a new task has its TId once saved).</summary>
+    public cWfTask From, To;
 }

@@ -58,7 +58,9 @@ public enum CESEnum_wfTaskType
     wfTaskTypeTransFormData = cesDataTranTask,
     wfTaskTypeMarking = 4,
     Joint = 10,
-    wfTaskType_Distribute = 11
+    wfTaskType_Distribute = 11,
+    /// <summary>An in-point: a task named by a number (ModMain_new.EditTask opens frmDgn_wfIn for it).</summary>
+    wfTaskType_In = 12
 }
 
 /// <summary>A workflow task (ES_wfTask).</summary>
@@ -176,7 +178,8 @@ public partial class cWorkflowRepo : ESListRepoBase
         bool ok = true;
         foreach (string tab in new[] { "ES_wfTaskScope", "ES_wfTaskRole", "ES_wfTaskRule", "ES_wfTaskNotice", "ES_wfTaskDataTran", "ES_wfJointCond" })
             ok = ok && _Exec("delete from " + tab + " where TId in (select TId from ES_wfTask where RtId=?)", Rt(rtId));
-        ok = ok && _Exec("delete from ES_wfSelfAci where PId in (select PId from ES_Workflow where RtId=?)", Rt(rtId)) && _Exec("delete from ES_wfTaskFld where RtId=?", Rt(rtId)) && _Exec("delete from ES_wfTask where RtId=?", Rt(rtId)) && _Exec("delete from ES_Workflow where RtId=?", Rt(rtId));
+        ok = ok && _Exec("delete from ES_wfLink where PId in (select PId from ES_Workflow where RtId=?)", Rt(rtId))
+            && _Exec("delete from ES_wfSelfAci where PId in (select PId from ES_Workflow where RtId=?)", Rt(rtId)) && _Exec("delete from ES_wfTaskFld where RtId=?", Rt(rtId)) && _Exec("delete from ES_wfTask where RtId=?", Rt(rtId)) && _Exec("delete from ES_Workflow where RtId=?", Rt(rtId));
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
         return ok;
