@@ -38,6 +38,24 @@ Public Class BaseForm
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         ResourceControl.LoadResStrings(Me, True)
         MyBase.OnLoad(e)
+        ShowSelectedTabs(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the selected page of each tab control: where a Load handler removed the selected page, Mono
+    ''' selects the next one without showing it (frmDgn_RuleProcedure's 应用实际 page stayed blank); selecting
+    ''' another page and this one again shows it.
+    ''' </summary>
+    Private Shared Sub ShowSelectedTabs(ByVal c As Control)
+        For Each child As Control In c.Controls
+            Dim t As TabControl = TryCast(child, TabControl)
+            If t IsNot Nothing AndAlso t.SelectedTab IsNot Nothing AndAlso Not t.SelectedTab.Visible Then
+                Dim i As Integer = t.SelectedIndex
+                t.SelectedIndex = If(t.TabCount > 1, (i + 1) Mod t.TabCount, -1)
+                t.SelectedIndex = i
+            End If
+            ShowSelectedTabs(child)
+        Next
     End Sub
 End Class
 End Namespace
