@@ -63,10 +63,10 @@ Public Class RuleDesignTests
         Run(Function() New frmDgn_RuleUpd().ShowAndReturn(saved.RuleId, "1", False, Nothing, False, Nothing),
             Sub(f)
                 Dim g = C(Of DataGridView)(f, "grdFld")
-                cells = CStr(g.Rows(0).Cells(0).Value) & "=" & CStr(g.Rows(0).Cells(1).Value) & ";" & C(Of TextBox)(f, "txtName").Text
+                cells = CStr(g.Rows(0).Cells(0).Value) & "=" & CStr(g.Rows(0).Cells(1).Value) & ";" & C(Of TextBox)(f, "txtName").Text & ";" & f.Text
                 f.Close()
             End Sub)
-        Assert.Equal("Salary=Salary+1;t_加薪", cells)
+        Assert.Equal("Salary=Salary+1;t_加薪;回写公式(修改)", cells)   ' its title names no template: none is given
         repo.Delete(saved.RuleId)
         ModUIPubDef.LogOut(0, True)
     End Sub
@@ -75,16 +75,16 @@ Public Class RuleDesignTests
         Return f.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
     End Function
 
-    ''' <summary>B10: a template's formulas listed (CMControl.ShowRules) and a fetch rule test-run: its input asked for, its rows shown.</summary>
+    ''' <summary>B10: a template's formulas listed (CMControl.ShowRules) and a fetch rule test-run: its input and the form's field asked for, its rows shown.</summary>
     <Fact>
     Public Sub RulesAreListedAndAFetchRuleRuns()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim repo As New cRuleQryRepo
         repo.Connect(g_newConnState)
         For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_低薪"}) : repo.Delete(r.RuleId) : Next
-        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1} and StaffNo like 'S00%'""/>"}
+        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1} and StaffNo like 'S00%' and StaffNo &lt;&gt; 本报表.Staff.StaffNo""/>"}
         Assert.True(repo.Add(q), repo.ErrDescription)
-        Dim listed As String = "", shown As String = "", started = Now, state = 0
+        Dim listed As String = "", shown As String = "", started = Now, state = 0, typed = False
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  If (Now - started).TotalSeconds > 20 Then
@@ -98,7 +98,11 @@ Public Class RuleDesignTests
                                      res.Close()
                                  ElseIf inp IsNot Nothing AndAlso state = 1 Then
                                      state = 2
-                                     CType(P(inp, "grd"), Ocx11.MyGrid).Text(0, 2) = "7500"
+                                     Dim g = CType(P(inp, "grd"), Ocx11.MyGrid)
+                                     g.CurrentCell = g.Rows(0).Cells(1)
+                                     typed = g.IsCurrentCellInEditMode OrElse g.BeginEdit(True) : g.EndEdit()   ' a value is typed in (its column was a pop cell)
+                                     g.Text(0, 2) = "S001"   ' the form's field (a text field: its TimeFmt was "")
+                                     CType(P(inp, "grd"), Ocx11.MyGrid).Text(1, 2) = "9000"
                                      inp.BeginInvoke(New Action(Sub() CType(P(inp, "btnOk"), Button).PerformClick()))
                                  ElseIf lst IsNot Nothing AndAlso state = 0 Then
                                      state = 1
@@ -119,7 +123,8 @@ Public Class RuleDesignTests
         ModUIPubDef.LogOut(0, True)
         Assert.Contains("取员工;", listed)
         Assert.Contains("t_低薪;", listed)
-        ' the seeded staff under 7500 (the add-in's tests may save more cases at the same time)
+        ' the seeded staff under 9000 other than S001 (the add-in's tests may save more cases at the same time)
+        Assert.True(typed)
         Assert.Contains("王五;", shown)
         Assert.DoesNotContain("张三", shown)
     End Sub
@@ -176,6 +181,29 @@ Public Class RuleDesignTests
         Assert.Equal("p_StaffCount", back(0).SqlObjectInfo.Name)
         Assert.Equal("8000", back(0).ParamSet(0).InputExpr)
         Assert.True(back(0).ParamSet(1).IsOutput)
+    End Sub
+
+    ''' <summary>B11: the other stored-procedure kind (etQuery) shows its page of when it runs (the page left after Load removed the first one; it stayed hidden under Mono).</summary>
+    <Fact>
+    Public Sub ProcedureRuleOfTheOtherKindShowsWhenItRuns()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim shown As Boolean = False
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim dlg = Open(Of frmDgn_RuleProcedure)()
+                                 Dim other = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso o IsNot dlg)
+                                 If other IsNot Nothing Then
+                                     other.Close()             ' the procedure picker left empty, and its message
+                                 ElseIf dlg IsNot Nothing Then
+                                     shown = CType(P(dlg, "TabPage2"), TabPage).Visible
+                                     dlg.Close()
+                                 End If
+                             End Sub
+        tmr.Start()
+        Call New frmDgn_RuleProcedure().ShowAndReturn("", KeepDB.Enum_RuleType.etQuery, "1", "员工登记", False, Nothing, False, Nothing)
+        tmr.Dispose()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(shown)
     End Sub
 
     ''' <summary>B11: a WebApi reader formula made in its dialogs: the WebApi picked, the value it sends, the field its answer fills.</summary>

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area K: a template's workflow, its tasks made in frmDgn_wfTask, saved and read back.</summary>
+''' <summary>Area K: a template's workflow, its tasks made in frmDgn_wfTask, its in-points and routes, saved and read back.</summary>
 Public Class WorkflowTests
     ''' <summary>B12: a task named in its dialog, with a message, saved with the workflow of template 2 and read back.</summary>
     <Fact>
@@ -33,5 +33,54 @@ Public Class WorkflowTests
         Assert.Equal("请登记", back.Notices.Single().NoticeSpec)
         Assert.True(repo.Delete("2"))
         ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B12: in the workflow designer an in-point (frmDgn_wfIn refuses a name that is no number) and a route to it with its condition (frmDgn_wfLine), saved and read back.</summary>
+    <Fact>
+    Public Sub InPointAndRouteAreMadeSavedAndReadBack()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cWorkflowRepo
+        repo.Connect(g_newConnState)
+        repo.Delete("2")
+        Dim wf As cWorkflow = repo.GetFull("2")
+        wf.Tasks.Add(New cWfTask With {.TName = "登记"})
+        Assert.True(repo.Save(wf), repo.ErrDescription)
+        Dim state As Integer = 0, refused As Boolean = False, started = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                 If top Is Nothing OrElse (Now - started).TotalSeconds > 20 Then Exit Sub
+                                 Dim c = Function(name As String) top.Controls.Find(name, True)(0)
+                                 Dim press = Sub(name As String) top.BeginInvoke(New Action(Sub() CType(c(name), Button).PerformClick()))
+                                 Dim wfForm As Boolean = TypeOf top Is frmDgn_Workflow
+                                 If state = 2 AndAlso Not TypeOf top Is frmDgn_wfIn Then
+                                     refused = True : top.Close()
+                                 ElseIf wfForm AndAlso state = 0 Then
+                                     press("cmdIn")
+                                 ElseIf TypeOf top Is frmDgn_wfIn AndAlso (state = 1 OrElse state = 3) Then
+                                     c("txtTaskName").Text = If(state = 1, "A1", "1") : press("CmdOk")
+                                 ElseIf wfForm AndAlso state = 4 Then
+                                     CType(c("cboFrom"), ComboBox).SelectedIndex = 0 : CType(c("cboTo"), ComboBox).SelectedIndex = 1 : press("cmdRoute")
+                                 ElseIf TypeOf top Is frmDgn_wfLine AndAlso state = 5 Then
+                                     c("txtCond").Text = "Supplier.Phone <> ''" : press("cmdOk")
+                                 ElseIf wfForm AndAlso state = 6 Then
+                                     press("cmdSave")
+                                 ElseIf wfForm AndAlso state = 7 Then
+                                     top.Close()
+                                 Else
+                                     Exit Sub
+                                 End If
+                                 state += 1
+                             End Sub
+        tmr.Start()
+        CMControl.ShowWorkFlow("2", "供应商登记")
+        tmr.Dispose()
+        Dim back As cWorkflow = repo.GetFull("2")
+        repo.Delete("2")
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(refused)
+        Assert.Equal(CESEnum_wfTaskType.wfTaskType_In, back.Tasks.Single(Function(t) t.TName = "1").TType)
+        Dim l As cWfLink = back.Links.Single()
+        Assert.Equal("登记→1:Supplier.Phone <> ''", l.From.TName & "→" & l.To.TName & ":" & l.Cond)
     End Sub
 End Class
