@@ -31,7 +31,7 @@ Partial Public Class uo_Data
     Private Function GetFieldsDataFormat(ByVal tab As ESRtTable) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For Each f As ESRtField In tab.Fields
-            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.Name, f.Alias)) = f.DataFormat
+            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.Name, f.Alias)) = FormatOfXml(f.DataFormat)
         Next
         Return d
     End Function
@@ -39,9 +39,36 @@ Partial Public Class uo_Data
     Private Function GetQryDataFormat(ByVal flds As cESQryFlds) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For Each f As cESQryFld In flds
-            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.FldName, f.Alias)) = f.DataFormat
+            If f.DataFormat <> "" Then d(IIf(f.Alias = "", f.FldName, f.Alias)) = FormatOfXml(f.DataFormat)
         Next
         Return d
+    End Function
+
+    ''' <summary>
+    ''' The grid's format of a field's format XML (root/numeral, as frmDgn_FldDataFormat writes it): a number's
+    ''' decimals, thousands and negative style, a date or time as the dialog's samples show it, a custom number
+    ''' format without its [colour] parts; "" for 常规.
+    ''' </summary>
+    Private Shared Function FormatOfXml(ByVal xml As String) As String
+        Dim doc As New XmlDocument
+        doc.LoadXml(xml)
+        Dim n As XmlElement = CType(doc.SelectSingleNode("root/numeral"), XmlElement)
+        Select Case CInt(n.GetAttribute("class"))
+            Case modFldFormat.CESEnum_FontClass.Numerial
+                Dim f As String = If(n.GetAttribute("thousand") = "1", "#,##0", "0") & If(CInt(n.GetAttribute("digits")) > 0, "." & New String("0"c, CInt(n.GetAttribute("digits"))), "")
+                Select Case CInt(n.GetAttribute("negative"))
+                    Case modFldFormat.CESEnum_FontNegative.Format2, modFldFormat.CESEnum_FontNegative.Format3 : Return f & ";(" & f & ")"
+                    Case modFldFormat.CESEnum_FontNegative.Format4 : Return f & ";" & f
+                End Select
+                Return f
+            Case modFldFormat.CESEnum_FontClass.DateTime
+                Return {"yyyy/M/dd", "yy/M/dd", "M/dd", "M/dd/yy", "dd-MMM-yy", "yyyy年M月dd日", "yyyy/M/dd H:mm:ss", "yyyy/M", "yyyy年M月"}(CInt(n.GetAttribute("dataType")) - 1)
+            Case modFldFormat.CESEnum_FontClass.Time
+                Return {"H:mm", "h:mm tt", "H:mm:ss", "h:mm:ss tt", "H时mm分", "H时mm分ss秒", "tt h:mm", "tt h:mm:ss"}(CInt(n.GetAttribute("timeType")) - 1)
+            Case modFldFormat.CESEnum_FontClass.Custom
+                Return System.Text.RegularExpressions.Regex.Replace(n.GetAttribute("customType"), "\[[^\]]*\]", "")
+        End Select
+        Return ""
     End Function
 
     ''' <summary>Collects the picture, file and multi-file columns of the loaded tables (by column name).</summary>
@@ -235,8 +262,13 @@ Partial Public Class uo_Data
         RefreshTree(True, True)
     End Sub
 
-    Private Sub mOpen_Click(sender As Object, e As EventArgs) Handles mOpen.Click, mPopOpen.Click, lvRecOpen.DoubleClick
+    Private Sub mOpen_Click(sender As Object, e As EventArgs) Handles mOpen.Click, mPopOpen.Click
         OpenCaseOrWi(True)
+    End Sub
+
+    ''' <summary>A recently filled template (最近使用; the item's Name is its RtId) opens a new record of it.</summary>
+    Private Sub lvRecOpen_DoubleClick(sender As Object, e As EventArgs) Handles lvRecOpen.DoubleClick
+        If lvRecOpen.SelectedItems.Count > 0 Then NewCaseByRtId(lvRecOpen.SelectedItems(0).Name)
     End Sub
 
     ''' <summary>The row clicked becomes the record at hand (its state and the menus that fit it); a right click shows the row's menu.</summary>
@@ -491,6 +523,22 @@ Partial Public Class uo_Data
         If IsRcIdExisted(m_oState.RcId) Then CMControl.CaseRelaDocs(m_oState.RcId, tv.CurrentNode.Text, Nothing)
     End Sub
 
+    ''' <summary>批量导入Excel文件: each workbook chosen becomes a new record of the template (the add-in's CaseSaveAs); the files that fail are named with their reason.</summary>
+    Private Sub tPopBatchImportExcel_Click(sender As Object, e As EventArgs) Handles tPopBatchImportExcel.Click
+        Dim rtId As String = CurrentRtId_()
+        If rtId = "" Then Exit Sub
+        Dim dlg As New OpenFileDialog With {.Multiselect = True, .Filter = "Excel|*.xlsx;*.xls", .InitialDirectory = SettingXmlHelper.GetDftPath(CESEnum_pathType.BatchImportExcelPath)}
+        If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+        SettingXmlHelper.SetDftPath(CESEnum_pathType.BatchImportExcelPath, IO.Path.GetDirectoryName(dlg.FileNames(0)))
+        Dim nextWfts As String = "", errs As String = ""
+        For Each file As String In dlg.FileNames
+            Dim err As String = CesControl.CaseSaveAs(file, rtId, tv.CurrentNode.Text, nextWfts)
+            If err <> "" Then errs &= vbCrLf & IO.Path.GetFileName(file) & ": " & err
+        Next
+        RefreshGrid("", "")
+        EchoMsg(IIf(errs = "", LoadResString("R61815", "导入完成"), LoadResString("R61304", "导入失败") & errs))
+    End Sub
+
     ''' <summary>打印数据清单: the list as it shows (its visible columns, a row a record) goes into a workbook the add-in prints.</summary>
     Private Sub tPopPrint_Click(sender As Object, e As EventArgs) Handles tPopPrint.Click
         If m_oState.BEmpty Then Exit Sub
@@ -507,14 +555,14 @@ Partial Public Class uo_Data
         CesControl.PrintBook(file)
     End Sub
 
-    ''' <summary>The valid notice at hand (its Id, a draft's RcId, in the last column) expires now.</summary>
+    ''' <summary>The valid notice at hand (its Id, a draft's RcId, in column 5 as DeleteNotice reads it) expires now.</summary>
     Private Sub mExpired_Click(sender As Object, e As EventArgs) Handles mExpired.Click, mPopExpired.Click, tbExpired.Click
         If m_oState.BEmpty OrElse grd.CurrentRowIndex < 0 Then Exit Sub
         Dim isTmp As Boolean = m_oState.RealType = CESEnum_DataTvType.Tmp OrElse m_oState.RealType = CESEnum_DataTvType.TmpNotice OrElse
             m_oState.RealType = CESEnum_DataTvType.TmpValidNotice OrElse m_oState.RealType = CESEnum_DataTvType.TmpExpiredNotice
         Dim repo As New ESNoticeRepo
         repo.Connect(g_newConnState, "", "")
-        If Not repo.Expire(grd.Text(grd.CurrentRowIndex, grd.ColumnCount - 1), IIf(isTmp, 1, 0)) Then
+        If Not repo.Expire(grd.Text(grd.CurrentRowIndex, 5), IIf(isTmp, 1, 0)) Then
             EchoError(repo.ErrNumber, repo.ErrDescription, "uo_Data.Expired", True, 0)
             Exit Sub
         End If

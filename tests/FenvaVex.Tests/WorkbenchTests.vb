@@ -2,9 +2,9 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>Area W: the workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
-Public Class WorkbenchTests
-    Private Shared Function Open(ByRef host As Form) As uo_Data
-        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+Partial Public Class WorkbenchTests
+    Private Shared Function Open(ByRef host As Form, Optional ByVal user As String = "admin", Optional ByVal pwd As String = "admin123") As uo_Data
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", user, pwd))
         Dim uo As New uo_Data With {.Dock = DockStyle.Fill}
         host = New Form With {.Width = 1200, .Height = 800}
         host.Controls.Add(uo)
@@ -138,23 +138,6 @@ Public Class WorkbenchTests
         Assert.True(seen)
         Assert.Equal(2, done)
     End Sub
-    ''' <summary>C28: 到期 makes a valid notice expire: it leaves the valid list for the expired one.</summary>
-    <Fact>
-    Public Sub ExpiredNoticeMovesToTheExpiredList()
-        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim dba = DBHelper.CreateDba(g_newConnState, "")
-        dba.ExecSql("insert into ES_Notice (RtId,RcId,Title,CreTime,ValidDates,IsTmp) values ('1','1','wb3 notice',now(),30,0)")
-        Dim id As String = CStr(dba.ExecQuery("select max(Id) from ES_Notice where Title='wb3 notice'").fields(0))
-        Dim repo As New ESNoticeRepo
-        repo.Connect(g_newConnState, "", "")
-        Dim validBefore As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
-        Assert.True(repo.Expire(id, 0))
-        Dim valid As Boolean = repo.GetAll(1, 0, "").Any(Function(n) n.Id = CInt(id))
-        Dim expired As Boolean = repo.GetAll(-1, 0, "").Any(Function(n) n.Id = CInt(id) AndAlso n.ValidDates = -1)
-        dba.ExecSql("delete from ES_Notice where Id=" & id)
-        ModUIPubDef.LogOut(0, True)
-        Assert.True(validBefore AndAlso Not valid AndAlso expired)
-    End Sub
     ''' <summary>C22: a double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
     <Fact>
     Public Sub DoubleClickedRecordOpensInExcel()
@@ -184,21 +167,29 @@ Public Class WorkbenchTests
         Assert.Equal("李四", name)
     End Sub
 
-    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows.</summary>
+    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows; a field given a data format
+    ''' (frmDgn_FldDataFormat's XML: a number, 2 decimals, thousands) shows its values so.</summary>
     <Fact>
     Public Sub QueryNodeListsItsRows()
         Dim host As Form = Nothing, until As Date = Now.AddSeconds(20)
         Dim tmr As Timer = Watchdog(until)
         Dim uo As uo_Data = Open(host)
+        Dim repo As New ESQryRepo
+        repo.Connect(g_newConnState)
+        Dim q As cESQry = repo.GetOneByObjId(3, True)
+        q.Flds.Add(New cESQryFld With {.DtId = 1, .FldId = "4", .FldName = "Salary", .DataFormat = "<root><numeral class=""2"" digits=""2"" thousand=""1"" negative=""1"" dataType=""1"" timeType=""1"" customType="""" /></root>"})
+        Assert.True(repo.Save(q), repo.ErrDescription)
         Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
         tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.View, "3"))
         Application.DoEvents()
         Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
-        Dim nos As List(Of String) = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
+        Dim nos As List(Of String) = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & " " & CStr(r.Cells("Salary").FormattedValue)).ToList()
+        q.Flds.RemoveAt(2)
+        Assert.True(repo.Save(q), repo.ErrDescription)
         tmr.Dispose()
         host.Close()
         ModUIPubDef.LogOut(0, True)
-        Assert.Contains("S002", nos)
+        Assert.Contains("S002 9,500.00", nos)
     End Sub
 
     ''' <summary>C25: 导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>

@@ -55,7 +55,10 @@ public class ESModelTmpTests
             Assert.False(r.CheckUnique("t_员工查询2", "", ref msg));
             cESQry c = r.GetOne("t_员工查询2", true, 0, false);
             Assert.Equal(new[] { "StaffNo", "StaffName" }, c.Flds.ConvertAll(f => f.FldName).ToArray());
-            Assert.Equal("1", c.Ds.DtId);
+            Assert.Equal(1, c.Ds.DtId);
+            // saved under a taken name: refused with a number the designer raises (frmDgn_QryNew's Err.Raise)
+            Assert.False(r.CopyNew(c, "员工查询"));
+            Assert.Equal(-1, r.ErrNumber);
         }
         finally
         {
@@ -64,7 +67,7 @@ public class ESModelTmpTests
     }
 
     [Fact]
-    public void RepCaseRepo_OpenLockEndsTheCheckOut()
+    public void RepCaseRepo_OpenLockFreesALockedRecordAndLocksAFreeOne()
     {
         IDBAccessor dba = Db.Dba();
         Db.Exec(dba, "delete from ES_RepCase where RcId='t_rc1'");
@@ -75,6 +78,9 @@ public class ESModelTmpTests
         Assert.Equal("admin", who);
         Assert.True(r.OpenLock("t_rc1", -1, -1), r.ErrDescription);
         Assert.False(r.HasCheckoutRC("2", ref who));
+        using (IESRecordset rs = dba.ExecQuery("select LockState from ES_RepCase where RcId='t_rc1'"))
+            Assert.Equal(0, rs.get_fieldsInt(0));
+        Assert.True(r.OpenLock("t_rc1", 0, 0), r.ErrDescription);
         using (IESRecordset rs = dba.ExecQuery("select LockState from ES_RepCase where RcId='t_rc1'"))
             Assert.Equal(1, rs.get_fieldsInt(0));
         Db.Exec(dba, "delete from ES_RepCase where RcId='t_rc1'");
