@@ -197,7 +197,7 @@ Public Class RuleDesignTests
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  Dim dlg = Open(Of frmDgn_RuleProcedure)()
-                                 Dim other = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso o IsNot dlg)
+                                 Dim other = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso o.Modal AndAlso o IsNot dlg)
                                  If other IsNot Nothing Then
                                      other.Close()             ' the procedure picker left empty, and its message
                                  ElseIf dlg IsNot Nothing Then

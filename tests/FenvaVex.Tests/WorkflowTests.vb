@@ -48,8 +48,9 @@ Public Class WorkflowTests
         Dim state As Integer = 0, refused As Boolean = False, started = Now
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
-                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
-                                 If top Is Nothing OrElse (Now - started).TotalSeconds > 20 Then Exit Sub
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                 If top Is Nothing Then Exit Sub
+                                 If (Now - started).TotalSeconds > 20 Then top.Close() : Exit Sub
                                  Dim c = Function(name As String) top.Controls.Find(name, True)(0)
                                  Dim press = Sub(name As String) top.BeginInvoke(New Action(Sub() CType(c(name), Button).PerformClick()))
                                  Dim wfForm As Boolean = TypeOf top Is frmDgn_Workflow
