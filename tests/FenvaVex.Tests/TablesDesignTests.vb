@@ -6,7 +6,7 @@ Public Class TablesDesignTests
     ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True; after 20 s (or an exception) every open form is closed, on each tick till open returns, and the test fails.</summary>
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
         Dim frm As Form = Nothing
-        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList() ' another test's window left up is not this dialog
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList() ' another test's window left up, or a window that is no dialog (the IM window), is not this dialog
         Dim tmr As New Timer With {.Interval = 200}
         Dim until As Date = Now.AddSeconds(20), timedOut, acted As Boolean, failure As String = Nothing
         AddHandler tmr.Tick, Sub()
@@ -18,7 +18,7 @@ Public Class TablesDesignTests
                                  ElseIf acted Then
                                      ' done: the timer stays only to close what the last step left open
                                  ElseIf frm Is Nothing Then
-                                     frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f))
+                                     frm = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not before.Contains(f))
                                      ' Run after the tick, as a modal dialog fill opens would hold the tick (and so the timer) until it closes.
                                      If frm IsNot Nothing Then frm.BeginInvoke(Sub()
                                                                                    Try
@@ -30,11 +30,11 @@ Public Class TablesDesignTests
                                                                                End Sub)
                                  Else
                                      ' Acted on after the tick, so the timer goes on ticking while a dialog act opens is up.
-                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not before.Contains(f)).OrderBy(Function(f) f Is frm).FirstOrDefault()
+                                     Dim top As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f.Modal AndAlso Not before.Contains(f)).OrderBy(Function(f) f Is frm).FirstOrDefault()
                                      If top Is Nothing Then Exit Sub
                                      top.BeginInvoke(Sub()
                                                          Try
-                                                             If Not acted AndAlso act(top) Then acted = True
+                                                             If Not acted AndAlso top.Visible AndAlso act(top) Then acted = True ' a second tick may queue a form the first closed
                                                          Catch ex As Exception
                                                              failure = ex.Message
                                                              until = Now
