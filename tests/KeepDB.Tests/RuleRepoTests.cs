@@ -103,7 +103,7 @@ public class RuleRepoTests
         // a record of template 1 made from the form's number, then deleted by it
         const string made = "StaffNo = concat(本报表.Staff.StaffNo,'-n')";
         Assert.True(a.ApplyNewCase(new cRuleNewCase { DestRtId = "1", FldSpec = "<fs><f n=\"Staff.StaffNo\" v=\"concat(本报表.Staff.StaffNo,'-n')\"/><f n=\"Staff.StaffName\" v=\"'n'\"/></fs>" }, "u_kk"), a.ErrDescription);
-        Func<string> count = () => { using (IESRecordset rs = dba.ExecQuery("select count(*) from Staff s join ES_RepCase c on c.RcId=s.RcId and c.RtId='1' where StaffNo='U7-n'", null)) return Convert.ToString(rs.get_fields(0)); };
+        Func<string> count = () => { using (IESRecordset rs = dba.ExecQuery("select count(*) from Staff s join ES_RepCase c on c.RcId=s.RcId and c.RtId='1' and c.CreUid=1 where StaffNo='U7-n'", null)) return Convert.ToString(rs.get_fields(0)); };
         Assert.Equal("1", count());
         Assert.True(a.ApplyDelCase(new cRuleDelCase { DestRtId = "1", FilterCond = made }, "u_kk"), a.ErrDescription);
         Assert.Equal("0", count());

@@ -177,8 +177,8 @@ public class cRuleAgent : BaseDBOperator
                 string sql = "insert into [" + Real(t) + "] (" + cols + ") values (" + vals + ")";
                 m_oDba.ExecSql(ref sql, ps);
             }
-            string rc = "insert into ES_RepCase (RcId,RtId,CreTime) values (?,?,?)";
-            m_oDba.ExecSql(ref rc, ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "RtId", ESDataTypes.ESDtString, r.DestRtId, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
+            string rc = "insert into ES_RepCase (RcId,RtId,CreUid,CreTime) values (?,?,?,?)";
+            m_oDba.ExecSql(ref rc, ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "RtId", ESDataTypes.ESDtString, r.DestRtId, "CreUid", ESDataTypes.ESDtInt4, m_oConnState.loginInfo.userId, "CreTime", ESDataTypes.esDateTime, DateTime.Now));
             return true;
         }
         catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }

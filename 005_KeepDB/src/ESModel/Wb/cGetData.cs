@@ -103,14 +103,17 @@ public class cGetData : ESRepoBase
         return " and (" + string.Join(" or ", sf.ConvertAll(f => "t.[" + f + "] like ?")) + ")";
     }
 
-    /// <summary>The column _canWatchWfProc: 1 when the user, a role of his or everyone may watch the template's workflow (ES_BOAci.CanWatchWfProc).</summary>
+    /// <summary>1 when the user (the two parameters), a role of his or everyone may watch the workflow of the template of ES_Tmp m (ES_BOAci.CanWatchWfProc).</summary>
+    internal const string cstCanWatch = "(select coalesce(max(a.CanWatchWfProc),0) from ES_BOAci a where a.ObjId=m.ObjId"
+        + " and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?)))";
+
+    /// <summary>The column _canWatchWfProc of template rtId for the user (cstCanWatch).</summary>
     private string WatchCol(string rtId, int userId)
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(a.CanWatchWfProc),0) from ES_BOAci a join ES_Tmp m on m.ObjId=a.ObjId where m.RtId=?"
-                + " and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?))",
-                ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "U1", ESDataTypes.ESDtInt4, userId, "U2", ESDataTypes.ESDtInt4, userId)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select " + cstCanWatch + " from ES_Tmp m where m.RtId=?",
+                ESUserRepo.Pars("U1", ESDataTypes.ESDtInt4, userId, "U2", ESDataTypes.ESDtInt4, userId, "RtId", ESDataTypes.ESDtString, rtId)))
                 return "," + (!rs.eof && Convert.ToInt32(rs.get_fields(0)) != 0 ? 1 : 0) + " as _canWatchWfProc";
         }
         catch (Exception ex) { SetErr(ex); return ""; }

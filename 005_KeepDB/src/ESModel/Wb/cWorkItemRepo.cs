@@ -42,7 +42,7 @@ public class cWorkItemRepo : ESRepoBase
             string order = " order by " + (string.IsNullOrEmpty(sortName) ? def : "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : ""));
             string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
             return m_oDba.ExecQuery("select w.WiId as _wiId,w.RcId as _rcId,w.TId as _tId,w.State1 as _state1,w.IsFirst as _First,w.Sender as _lstFiller,t.CanReturn as _canReturn,"
-                + "(select coalesce(max(a.CanWatchWfProc),0) from ES_BOAci a where a.ObjId=m.ObjId and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?))) as _canWatchWfProc,"
+                + cGetData.cstCanWatch + " as _canWatchWfProc,"
                 + "o.Name as [表单],t.TName as [任务],w.CreTime as [接收时间],w.DoneTime as [完成时间]" + from + where + order + page,
                 ESUserRepo.Pars("U1", ESDataTypes.ESDtInt4, uid, "U2", ESDataTypes.ESDtInt4, uid).Also(ps));
         }
