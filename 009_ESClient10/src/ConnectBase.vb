@@ -1,4 +1,4 @@
-Imports CLDBCommon
+﻿Imports CLDBCommon
 Imports Microsoft.Office.Core
 
 ''' <summary>
@@ -41,13 +41,21 @@ Public Class ConnectBase
         Catch ex As System.Runtime.InteropServices.COMException
         End Try
         g_oFenvaVexOperator = m_oClient
-        g_oXlMain = New ESXlMain(m_oClient) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
+        ' On its own the controller gets an operator made by the client's ProgId, as Excel makes a
+        ' registered class: the steps of a form tell it of Excel's window.
+        g_oXlMain = New ESXlMain(If(m_oClient, NewOperator())) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
         g_oOperator = New xlOperator()
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
         g_oConnectBase = Me
         If ClientSession() Then m_oClient.SetExcelOpt(New ESClient10Operator)
     End Sub
+
+    ''' <summary>A FenvaVexOperator made by its ProgId; Nothing when the client is not registered.</summary>
+    Private Shared Function NewOperator() As Object
+        Dim t As Type = WinCom.ComClasses.GetTypeFromProgID("FenvaVex.FenvaVexOperator")
+        Return If(t Is Nothing, Nothing, Activator.CreateInstance(t))
+    End Function
 
     ''' <summary>
     ''' The client's session (its InitParams) becomes the add-in's: when Excel starts, and again
