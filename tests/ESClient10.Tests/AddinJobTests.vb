@@ -1,4 +1,4 @@
-Imports CLDBCommon
+﻿Imports CLDBCommon
 Imports ExcelHost
 
 ''' <summary>
@@ -102,6 +102,44 @@ Public Class AddinJobTests
         Assert.True(Shown("Menu_1"))
         Assert.False(Shown("Menu_2"))
         Assert.False(Shown("TopMenu_3"))
+    End Sub
+
+    ''' <summary>On its own (no client runs) FillSelect opens a new form of the template picked: the controller's operator is made by the client's ProgId.</summary>
+    <Fact>
+    Public Sub FillSelectOnItsOwnOpensANewForm()
+        m_oHost.Stop()
+        Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "own.reg")
+        IO.File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00", "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
+            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
+        Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
+        Dim xl As New Microsoft.Office.Interop.Excel.Application() With {.Version = "14.0"}
+        Dim host As New AddinHost(xl, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+        Dim t As New Timer With {.Interval = 100}, errors As New List(Of String)
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.Text = "选择模板" Then
+                                       CType(f.Controls("lstItems"), ListBox).SelectedItem = "员工登记"
+                                       CType(f.Controls("btnOk"), Button).PerformClick()
+                                   Else
+                                       errors.Add(String.Join(";", f.Controls.Cast(Of Control).Select(Function(c) c.Text))) : f.Close()
+                                   End If
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_35"))
+            Assert.True(errors.Count = 0, String.Join("|", errors))
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B2").Value = "S0" & cLogin : sh.Range("B3").Value = "Own"
+            Assert.True(host.Call("SaveCase", False, True, False, False, ""))
+        Finally
+            host.Stop()
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from Staff where StaffNo=?", "S0" & cLogin)
+        End Try
     End Sub
 
     <Fact>
