@@ -56,10 +56,11 @@ Partial Public Class CMControl
         Return New frmAdm_RoleClass().ShowAndReturn(superId, classId, className)
     End Function
 
-    ''' <summary>The dialog of the 权限策略 row level: 1 the rights-assignment policy, 2 the templates' protection password.</summary>
+    ''' <summary>The dialog of the 权限策略 row level: 1 the rights-assignment policy, 2 the templates' protection password, 3 the password policy.</summary>
     Public Shared Sub SafeSetting(ByVal level As Integer)
         If level = 1 Then Call New frmAdm_SafeAcl().ShowDialog()
         If level = 2 Then Call New frmAdm_SafeTmp().ShowDialog()
+        If level = 3 Then Call New frmAdm_SafePwd().ShowDialog()
     End Sub
 
     Public Shared Function SearchLog(ByRef filter As CESType_FilterLog) As Boolean

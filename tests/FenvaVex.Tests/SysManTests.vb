@@ -318,6 +318,27 @@ Public Class SysManTests
         End Try
     End Sub
 
+    ''' <summary>D35: row 3 (设置) opens frmAdm_SafePwd; the password policy confirmed there is in ES_Home.</summary>
+    <Fact>
+    Public Sub PasswordPolicyIsSaved()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESHomeRepo
+        repo.Connect(g_newConnState)
+        Try
+            OnDialog(Of frmAdm_SafePwd)(Sub() CMControl.SafeSetting(3), Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                                            f.nudErrLimit.Value = 3
+                                                                                                            f.nudValidDays.Value = 30
+                                                                                                            f.cmdOk.PerformClick()
+                                                                                                        End Sub)))
+            Dim h As ESHome = repo.GetOne()
+            Assert.Equal(3, h.PwdErrLimit)
+            Assert.Equal(30, h.PwdValidDays)
+        Finally
+            repo.SetPwdPolicy(5, 0, False)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>D36: the tab's 在线会话 node lists the open sessions, this one among them.</summary>
     <Fact>
     Public Sub SessionsNodeListsThisSession()

@@ -39,6 +39,13 @@ public class ESHomeRepo : ESRepoBase
         return _Exec("update ES_Home set AppTitle=? where Id=1", ESUserRepo.Pars("AppTitle", ESDataTypes.ESDtString, title ?? ""));
     }
 
+    /// <summary>Stores the password policy: wrong passwords before locking, days a password is valid, the admin's extra password.</summary>
+    public bool SetPwdPolicy(int errLimit, int validDays, bool multiPwd)
+    {
+        return _Exec("update ES_Home set PwdErrLimit=?,PwdValidDays=?,MultiPwd=? where Id=1", ESUserRepo.Pars("PwdErrLimit", ESDataTypes.ESDtInt4, errLimit,
+            "PwdValidDays", ESDataTypes.ESDtInt4, validDays, "MultiPwd", ESDataTypes.ESDtInt4, multiPwd ? 1 : 0));
+    }
+
     private const string cstSaveCols = "AppTitle,UseBI,BIUrl,AllowOuter,AllowRoleGrp,DomainUser,NFSEnable,SaveFileInNFS,SmsVerify,UseFingerPrint,ResetPwd,HasAppTitle,AppWindowCaption,"
         + "AppBackgroundImage,AttLimit,DirectSql,EnableUserAutoTask,HideEditbox,HideGridline,HideHead,MenuStyle,NFSMenuEnable,Security,SmsValidPeriod,TencentCloudId,TencentCloudKey,"
         + "WfConExec,WorkSectionPromptStyle,LDEnable,LDHost,LDPort,LDBaseDN,LDBindDN,LDPasswd,LDUidFirst,LDLoginNameProp,LDFilter";
