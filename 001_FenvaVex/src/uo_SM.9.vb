@@ -1,4 +1,4 @@
-Namespace FenvaVex
+﻿Namespace FenvaVex
 Partial Public Class uo_SM
     Inherits Uo_BaseControl
 
@@ -265,12 +265,13 @@ Partial Public Class uo_SM
         RefreshGrid()
     End Sub
 
+    ''' <summary>The Admin's additional password, which the sign-in asks for when the password policy's MultiPwd is on.</summary>
     Private Sub mOpRePwd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mOpRePwd.Click, mPopRePwd.Click
         Dim sPwd As String = ""
         If Not CMControl.ChgPwdWhenLogin(sPwd) Then Exit Sub
         Dim repo As New ESUserRepo
         repo.Connect(g_newConnState)
-        If Not repo.ChgPwd("", sPwd, grd.Text(grd.CurrentRowIndex, 3), Nothing, True) Then EchoError(repo.ErrNumber, repo.ErrDescription, Me.Parent.Text)
+        If Not repo.SetAddPwd(grd.Text(grd.CurrentRowIndex, 3), sPwd) Then EchoError(repo.ErrNumber, repo.ErrDescription, Me.Parent.Text)
     End Sub
 
     Private Sub mOpClearPwd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mOpClearPwd.Click

@@ -1,4 +1,4 @@
-using System;
+﻿using System;
 using System.Collections.Generic;
 using System.Security.Cryptography;
 using System.Text;
@@ -82,6 +82,12 @@ public partial class ESUserRepo : ESRepoBase
             SetErr(ex);
             return null;
         }
+    }
+
+    /// <summary>Sets the extra password of the user with this login name (CheckAddPwd).</summary>
+    public bool SetAddPwd(string login, string pwd)
+    {
+        return _Exec("update ES_User set AddPwd=? where UserLogin=?", Pars("AddPwd", ESDataTypes.ESDtString, HashPwd(pwd), "Login", ESDataTypes.ESDtString, login));
     }
 
     /// <summary>True when pwd is the extra password of the user with this login name.</summary>
