@@ -357,12 +357,16 @@ Partial Public Class uo_SM
         Del_ByFilter()
     End Sub
 
-    ''' <summary>Takes a finger of the selected user on the reader.</summary>
+    ''' <summary>Takes a finger of the selected user on the reader and keeps it as the user's template.</summary>
     Private Sub mPopFpGather_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mPopFpGather.Click
-        Dim idx As Long
-        If Not New ESFpCore.EsFpCore().GatherAndMatchFpFeatures(LoadResString("R50292", "请按手指"), grd.Text(grd.CurrentRowIndex, m_oState.Name), New String() {}, idx, 10) Then
+        Dim fp As String = ""
+        If Not New ESFpCore.EsFpCore().GatherFpFeatures(LoadResString("R50292", "请按手指"), grd.Text(grd.CurrentRowIndex, m_oState.Name), fp, 10) Then
             EchoMsg(LoadResString("R50293", "未采集到指纹"))
+            Exit Sub
         End If
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        If Not repo.SaveFpTemplate(CInt(grd.Text(grd.CurrentRowIndex, m_oState.Id)), fp) Then EchoError(repo.ErrNumber, repo.ErrDescription, Me.Parent.Text)
     End Sub
 
     Private Sub tbSendAgain_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbSendAgain.Click

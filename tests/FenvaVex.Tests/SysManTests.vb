@@ -454,6 +454,30 @@ Public Class SysManTests
         End Try
     End Sub
 
+    ''' <summary>36.6: 指纹采集 on a user row keeps the finger on the reader (the file ES_FP_READER names) as the user's template.</summary>
+    <Fact>
+    Public Sub GatheredFingerIsKeptAsTheUsersTemplate()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim finger As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(finger, "t366fp")
+        Environment.SetEnvironmentVariable("ES_FP_READER", finger)
+        Dim frm As New Frm_CAXMain, repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        Try
+            Dim uo = SystemTab(frm, "N5")
+            Dim grd = CType(uo.Controls.Find("uoGrd", True)(0), Uo_BorderGrid).grd
+            grd.SelectedRow(grd.FindRow(1, 905))
+            Item(uo, "mPopFpGather").PerformClick()
+            Assert.Equal("t366fp", DBHelper.CreateDba(g_newConnState, "").ExecQuery("select FpTemplate from ES_User where UserId=905").get_fieldsText("FpTemplate"))
+        Finally
+            Environment.SetEnvironmentVariable("ES_FP_READER", Nothing)
+            IO.File.Delete(finger)
+            repo.SaveFpTemplate(905, "")
+            frm.Dispose()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>D37: 按条件删除... on a short-message node (a licensed node: the test sets the level) deletes the messages FrmPub_SmsFilter picks.</summary>
     <Fact>
     Public Sub ShortMessagesAreDeletedByFilter()

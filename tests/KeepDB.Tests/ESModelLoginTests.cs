@@ -17,7 +17,7 @@ public class ESModelLoginTests : IDisposable
     {
         Exec("delete from ES_User where UserLogin=?", Login);
         Exec("delete from ES_AgentSet where UserId=9901");
-        Exec("update ES_Home set PwdValidDays=0 where Id=1");
+        Exec("update ES_Home set PwdValidDays=0,UseFingerPrint=0 where Id=1");
     }
 
     private static CESTypeConnState App()
@@ -32,9 +32,9 @@ public class ESModelLoginTests : IDisposable
         DBHelper.CreateDba(App(), "").ExecSql(ref sql, ps);
     }
 
-    private static bool SignIn(string pwd, CESTypeConnRet ret, ref CESTypeConnState st, string newPwd = "")
+    private static bool SignIn(string pwd, CESTypeConnRet ret, ref CESTypeConnState st, string newPwd = "", int fpUid = 0)
     {
-        CESTypeConnApplyInfo a = new CESTypeConnApplyInfo() { server = DBSettings.Server, port = DBSettings.Port, db = "ESApp", loginName = Login, pwd = pwd, AppNo = 1 };
+        CESTypeConnApplyInfo a = new CESTypeConnApplyInfo() { server = DBSettings.Server, port = DBSettings.Port, db = "ESApp", loginName = Login, pwd = pwd, AppNo = 1, uidMatchedByFp = fpUid };
         a.changePwd = newPwd != "";
         a.newPwd = newPwd;
         return new ESUserConnRepo().GetInitConn(a, ret, ref st);
@@ -83,6 +83,21 @@ public class ESModelLoginTests : IDisposable
         Assert.True(ret.pwdExpired);
         Assert.True(SignIn("pw1", ret, ref st, "pw2"));
         Assert.True(SignIn("pw2", new CESTypeConnRet(), ref st));
+    }
+
+    [Fact]
+    public void FingerprintUserIsAskedForTheFingerAndSignsInByIt()
+    {
+        Exec("update ES_Home set UseFingerPrint=1 where Id=1");
+        Exec("update ES_User set CheckGeneral=0,CheckLoginFp=1,FpTemplate='fp1' where UserLogin=?", Login);
+        CESTypeConnState st = default(CESTypeConnState);
+        CESTypeConnRet ret = new CESTypeConnRet();
+        Assert.False(SignIn("pw1", ret, ref st));
+        Assert.Equal(CESEnum_LoginErrResult.FpMatchFailed, ret.loginErrResult);
+        Assert.Equal("fp1", ret.fpTemplates);
+        Assert.Equal("9901", ret.fpUserIds);
+        Assert.True(SignIn("", ret, ref st, "", 9901));
+        Assert.Equal(9901, st.loginInfo.userId);
     }
 
     [Fact]

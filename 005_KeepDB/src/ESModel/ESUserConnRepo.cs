@@ -14,13 +14,15 @@ public class ESUserConnRepo : ESRepoBase
     /// On success st describes the new session (loginInfo.loginOk set) and true is returned. On
     /// failure ret.loginErrResult tells why, ret.pwdErrTimes counts the wrong passwords in a row
     /// (the user is locked when it reaches ES_Home.PwdErrLimit), ret.pwdExpired asks for a new
-    /// password: sent again with apply.changePwd and apply.newPwd, it replaces the old one.
+    /// password: sent again with apply.changePwd and apply.newPwd, it replaces the old one;
+    /// FpMatchFailed asks for a finger matching ret.fpTemplates, sent again as apply.uidMatchedByFp.
     /// </summary>
     public bool GetInitConn(CESTypeConnApplyInfo apply, CESTypeConnRet ret, ref CESTypeConnState st)
     {
         ret.loginErrResult = CESEnum_LoginErrResult.kLoginNoError;
         ret.pwdExpired = false;
         ret.pwdErrTimes = apply.errTimes;
+        ret.fpTemplates = ret.fpUserIds = "";
         st.loginInfo.loginOk = false;
         st.server = apply.server;
         st.port = apply.port;
@@ -34,9 +36,6 @@ public class ESUserConnRepo : ESRepoBase
         st.loginInfo.loginType = (int)apply.loginType;
         try
         {
-            if (string.IsNullOrEmpty(apply.loginName))
-                return _Fail(ret, CESEnum_LoginErrResult.UidEmpty, "请输入用户名");
-
             ESSysSettingRepo sys = new ESSysSettingRepo();
             sys.Connect(st);
             string dbName = "";
@@ -65,8 +64,22 @@ public class ESUserConnRepo : ESRepoBase
             if (home == null)
                 return _Fail(ret, CESEnum_LoginErrResult.kLoginError, homeRepo.ErrDescription);
 
-            IESRecordset rs = m_oDba.ExecQuery("select UserId,UserName,Pwd,AccState,ExpireDate,PwdErrTimes,PwdNoChange,PwdTime from ES_User where UserLogin=?",
-                ESUserRepo.Pars("Login", ESDataTypes.ESDtString, apply.loginName));
+            // Without a name the finger names the user: the client matches it against the templates of
+            // the users who sign in by fingerprint only, and sends the matched user's id.
+            bool byFp = string.IsNullOrEmpty(apply.loginName);
+            if (byFp && apply.uidMatchedByFp == 0)
+            {
+                if (home.UseFingerPrint)
+                    using (IESRecordset fps = m_oDba.ExecQuery("select UserId,FpTemplate from ES_User where CheckFpOnly=1 and FpTemplate<>''"))
+                        for (; !fps.eof; fps.MoveNext())
+                        {
+                            ret.fpUserIds += (ret.fpUserIds == "" ? "" : ",") + fps.get_fieldsText("UserId");
+                            ret.fpTemplates += (ret.fpTemplates == "" ? "" : ",") + fps.get_fieldsText("FpTemplate");
+                        }
+                return ret.fpUserIds == "" ? _Fail(ret, CESEnum_LoginErrResult.UidEmpty, "请输入用户名") : _Fail(ret, CESEnum_LoginErrResult.FpMatchFailed, "指纹不匹配");
+            }
+            IESRecordset rs = m_oDba.ExecQuery("select UserId,UserLogin,UserName,Pwd,AccState,ExpireDate,PwdErrTimes,PwdNoChange,PwdTime,CheckGeneral,CheckLoginFp,CheckFpOnly,FpTemplate from ES_User where "
+                + (byFp ? "CheckFpOnly=1 and UserId=?" : "UserLogin=?"), byFp ? ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, apply.uidMatchedByFp) : ESUserRepo.Pars("Login", ESDataTypes.ESDtString, apply.loginName));
             if (rs.eof)
                 return _Fail(ret, CESEnum_LoginErrResult.kLoginUserNotExists, "用户名或密码错误");
             int userId = rs.get_fieldsInt("UserId");
@@ -76,7 +89,9 @@ public class ESUserConnRepo : ESRepoBase
             object pwdTime = rs.get_fields("PwdTime");
             bool pwdNoChange = rs.get_fieldsInt("PwdNoChange") != 0;
             int accState = rs.get_fieldsInt("AccState");
-            string pwd = rs.get_fieldsText("Pwd");
+            string pwd = rs.get_fieldsText("Pwd"), login = rs.get_fieldsText("UserLogin"), fpTemplate = rs.get_fieldsText("FpTemplate");
+            bool fpOn = home.UseFingerPrint && (rs.get_fieldsInt("CheckLoginFp") != 0 || rs.get_fieldsInt("CheckFpOnly") != 0);
+            bool general = rs.get_fieldsInt("CheckGeneral") != 0;
             rs.Close();
 
             if (accState == 1)
@@ -86,7 +101,16 @@ public class ESUserConnRepo : ESRepoBase
             if (expire is DateTime && (DateTime)expire < DateTime.Now)
                 return _Fail(ret, CESEnum_LoginErrResult.kLoginAcctCanNotUse, "用户已过期");
 
-            if (pwd != ESUserRepo.HashPwd(apply.pwd))
+            // A user who signs in by fingerprint: a finger the client matched to the user stands for the
+            // password; without it the client is asked for one, unless the password is allowed and right.
+            bool fpOk = fpOn && apply.uidMatchedByFp == userId;
+            if (fpOn && !fpOk && !(general && pwd == ESUserRepo.HashPwd(apply.pwd)))
+            {
+                ret.fpTemplates = fpTemplate;
+                ret.fpUserIds = userId.ToString();
+                return _Fail(ret, CESEnum_LoginErrResult.FpMatchFailed, "指纹不匹配");
+            }
+            if (!fpOk && pwd != ESUserRepo.HashPwd(apply.pwd))
             {
                 errTimes++;
                 bool lockNow = home.PwdErrLimit > 0 && errTimes >= home.PwdErrLimit;
@@ -124,7 +148,7 @@ public class ESUserConnRepo : ESRepoBase
 
             st.loginInfo.sesId = sesId;
             st.loginInfo.userId = userId;
-            st.loginInfo.userLogin = apply.loginName;
+            st.loginInfo.userLogin = login;
             st.loginInfo.userName = userName;
             st.loginInfo.workAsAgent = false;
             st.loginInfo.agentId = 0;

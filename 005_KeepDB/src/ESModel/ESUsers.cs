@@ -359,6 +359,12 @@ public partial class ESUserRepo
         return _Exec("update ES_User set DeptId=? where UserId=?", Pars("DeptId", ESDataTypes.ESDtInt4, deptId, "UserId", ESDataTypes.ESDtInt4, userId));
     }
 
+    /// <summary>Keeps the user's fingerprint template (matched at sign-in).</summary>
+    public bool SaveFpTemplate(int userId, string template)
+    {
+        return _Exec("update ES_User set FpTemplate=? where UserId=?", Pars("Tpl", ESDataTypes.ESDtString, template, "UserId", ESDataTypes.ESDtInt4, userId));
+    }
+
     /// <summary>The administrators of the department (ids).</summary>
     public string GetDeptAdmins(int deptId)
     {
