@@ -1,4 +1,4 @@
-Imports CLDBCommon
+﻿Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>Area S: system management's dialogs, signed in as the seeded administrator.</summary>
@@ -494,6 +494,35 @@ Public Class SysManTests
             Environment.SetEnvironmentVariable("ES_FP_READER", Nothing)
             IO.File.Delete(finger)
             repo.SaveFpTemplate(905, "")
+            frm.Dispose()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>设置附加密码 on the Admin row (the password policy's MultiPwd on) keeps the additional password the admin's sign-in asks for.</summary>
+    <Fact>
+    Public Sub AdditionalPasswordIsKeptForTheAdmin()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim frm As New Frm_CAXMain, repo As New ESUserRepo, t As New Timer With {.Interval = 200}
+        repo.Connect(g_newConnState)
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.OfType(Of FrmPubInput).Where(Function(x) x.Visible).ToList()
+                                   f.Controls.Find("txtContent", True)(0).Text = "t36add"
+                                   CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                               Next
+                           End Sub
+        g_oHome.MultiPwd = True
+        Try
+            Dim uo = SystemTab(frm, "N5")
+            Dim grd = CType(uo.Controls.Find("uoGrd", True)(0), Uo_BorderGrid).grd
+            grd.SelectedRow(grd.FindRow(1, 1))
+            t.Start()
+            Item(uo, "mPopRePwd").PerformClick()
+            Assert.True(repo.CheckAddPwd("admin", "t36add"))
+        Finally
+            t.Dispose()
+            g_oHome.MultiPwd = False
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("update ES_User set AddPwd='' where UserId=1", Nothing)
             frm.Dispose()
             ModUIPubDef.LogOut(0, True)
         End Try
