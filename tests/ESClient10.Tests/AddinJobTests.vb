@@ -139,6 +139,7 @@ Public Class AddinJobTests
             t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
             Exec("delete from Staff where StaffNo=?", "S0" & cLogin)
+            Exec("delete from ES_RepCase where CreUid=9911")
         End Try
     End Sub
 

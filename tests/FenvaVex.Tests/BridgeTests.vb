@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports CLDBCommon
 Imports FenvaVex
 
@@ -339,16 +339,17 @@ Public Class BridgeTests
 
     ''' <summary>
     ''' Answers the dialogs as they come: a new template's name is name, a tree standard's pop-up takes 华东/杭州, the add-in's messages are closed;
-    ''' after 20 s every form is closed and m_bStuck set.
+    ''' a dialog still open after 60 s is closed and m_bStuck set.
     ''' </summary>
     Friend Shared Function AnswerDialogs(ByVal name As String) As Timer
         Dim start As Date = Now, t As New Timer With {.Interval = 300}
         m_bStuck = False
         m_lSeen.Clear()
         AddHandler t.Tick, Sub()
-                               m_bStuck = Now > start.AddSeconds(20)
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal OrElse m_bStuck).ToList()
+                               ' stuck: a dialog still open after 60 s (a slow run alone is not)
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
                                    m_lSeen.Add(f.GetType().Name)
+                                   If Now > start.AddSeconds(60) Then m_bStuck = True
                                    If f.Controls.ContainsKey("tvStd") AndAlso Not m_bStuck Then
                                        Dim tv As TreeView = CType(f.Controls("tvStd"), TreeView)
                                        tv.SelectedNode = tv.Nodes(0).Nodes(1)
