@@ -59,7 +59,7 @@ create table if not exists ES_User (
   Pwd nvarchar(200) null,
   IsAdmin int not null default 0
 );
-insert ignore into ES_User (UserId, UserLogin, UserName, Pwd, IsAdmin) values (1, 'admin', 'Administrator', '', 1);
+insert ignore into ES_User (UserId, UserLogin, UserName, Pwd, IsAdmin) values (1, 'admin', 'Admin', '', 1);
 
 -- operation log (ESLogRepo)
 create table if not exists ES_Log (

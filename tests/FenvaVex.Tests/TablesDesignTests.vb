@@ -489,7 +489,7 @@ Public Class TablesDesignTests
         Assert.True(made And isNew)
         Dim s As ESStdFormControl = repo.GetOne("T16选项")
         Assert.Equal({"甲", "乙", "丙"}, s.ValSet.Select(Function(v) v.Val).ToArray())
-        Assert.Equal("Administrator", s.CreUName)
+        Assert.Equal("Admin", s.CreUName)
         Assert.True(repo.Delete("T16选项"))
         ModUIPubDef.LogOut(0, True)
     End Sub
