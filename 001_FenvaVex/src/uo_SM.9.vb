@@ -1,4 +1,4 @@
-﻿Namespace FenvaVex
+Namespace FenvaVex
 Partial Public Class uo_SM
     Inherits Uo_BaseControl
 

@@ -1,4 +1,4 @@
-﻿Imports CLDBCommon
+Imports CLDBCommon
 Imports ExcelHost
 
 ''' <summary>

@@ -1,4 +1,4 @@
-﻿Imports CLDBCommon
+Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>Area S: system management's dialogs, signed in as the seeded administrator.</summary>
