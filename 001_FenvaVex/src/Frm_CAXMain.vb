@@ -225,9 +225,14 @@ Public Class Frm_CAXMain
         If page IsNot Nothing Then Me.Invoke(Sub() tabMain.SelectedTab = page)
     End Sub
 
+    ''' <summary>From the add-in (NFS_OpenDisk): the file store's tab comes forward at the folder of remotePath.</summary>
     Public Sub ShowNFS(remotePath As String)
         Dim page As TabPage = FindBuiltIn(CaxMainTabPageName.NFSTabPage)
-        If page IsNot Nothing Then tabMain.SelectedTab = page
+        If page Is Nothing Then Exit Sub
+        tabMain.SelectedTab = page
+        Dim uo As Uo_NFS = page.Controls.OfType(Of Uo_NFS).FirstOrDefault()
+        If uo IsNot Nothing Then uo.ShowPath(remotePath)
+        Activate()
     End Sub
 
     ''' <summary>
