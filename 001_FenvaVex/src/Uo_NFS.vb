@@ -102,7 +102,7 @@ Public Class Uo_NFS
     ''' Downloads the current file into the work folder as the add-in's NFS_downloadFile does (with the
     ''' user's right to download) and opens it there with the system's program for its kind.
     ''' </summary>
-    Public Sub OpenFile()
+    Private Sub OpenFile()
         If tv.SelectedNode Is Nothing OrElse grd.CurrentRowIndex < 0 Then Exit Sub
         Dim name As String = grd.Text(grd.CurrentRowIndex, 1), path As String = ""
         Try
