@@ -45,29 +45,43 @@ Partial Public Class CMControl
         Call New frmDm_DocRelaRepCase().ShowAndReturn(rcId, name, caller)
     End Sub
 
-    ''' <summary>Announces record rcId (or edits notice id) with a title; true when one is kept.</summary>
-    Public Shared Function EditNotice(ByVal id As String) As Boolean
-        Dim title As String = InputBox(LoadResString("R27801", "通知标题"), LoadResString("R27802", "通知"))
-        If title.Trim = "" Then Return False
+    ''' <summary>Changes the title of notice id (its title shown), or with id "" announces a new one (of record rcId); true when one is kept.</summary>
+    Public Shared Function EditNotice(ByVal id As String, Optional ByVal rcId As String = "") As Boolean
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState, "")
-        Dim sql As String = "insert into ES_Notice (RcId,Title,CreTime) values (?,?,?)"
-        Dim ps As New cESParams
-        ps.SetValue(-1, "RcId", id, ESDataTypes.ESDtString)
+        Dim ps As New cESParams, title As String = ""
+        ps.SetValue(-1, "Id", id, ESDataTypes.ESDtString)
+        If id <> "" Then
+            Using rs As IESRecordset = dba.ExecQuery("select Title from ES_Notice where Id=?", ps)
+                If Not rs.eof Then title = CStr(rs.fields(0))
+            End Using
+        End If
+        title = InputBox(LoadResString("R27801", "通知标题"), LoadResString("R27802", "通知"), title)
+        If title.Trim = "" Then Return False
+        Dim sql As String = If(id <> "", "update ES_Notice set Title=? where Id=?", "insert into ES_Notice (Title,RcId,CreTime) values (?,?,?)")
+        ps = New cESParams
         ps.SetValue(-1, "Title", title.Trim, ESDataTypes.ESDtString)
-        ps.SetValue(-1, "CreTime", Now, ESDataTypes.DB_DATETIME)
+        ps.SetValue(-1, "Id", If(id <> "", id, rcId), ESDataTypes.ESDtString)
+        If id = "" Then ps.SetValue(-1, "CreTime", Now, ESDataTypes.DB_DATETIME)
         dba.ExecSql(sql, ps)
         Return True
     End Function
 
-    ''' <summary>Shows the work items of the record of work item wiId (who, which task, state, when).</summary>
+    ''' <summary>Shows the work items of the record of work item wiId: task, user, state and times by name, read-only (the record locked, isLocked, or not), so nothing is changed.</summary>
     Public Shared Sub ShowwfSchedule(ByVal wiId As String, ByVal n As Integer, ByRef changed As Boolean, ByVal isLocked As Boolean)
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState, "")
         Dim ps As New cESParams
+        ps.SetValue(-1, "All", LoadResString("R27804", "所有人"), ESDataTypes.ESDtString)
+        ps.SetValue(-1, "S0", LoadResString("R27805", "待办"), ESDataTypes.ESDtString)
+        ps.SetValue(-1, "S1", LoadResString("R27806", "已接收"), ESDataTypes.ESDtString)
+        ps.SetValue(-1, "S2", LoadResString("R27807", "已办"), ESDataTypes.ESDtString)
         ps.SetValue(-1, "WiId", wiId, ESDataTypes.ESDtString)
-        Dim rs As IESRecordset = dba.ExecQuery("select t.TName,w.State1,w.UserId,w.CreTime,w.DoneBy,w.DoneTime from ES_WorkItem w join ES_WorkItem x on x.RtId=w.RtId and x.RcId=w.RcId join ES_wfTask t on t.TId=w.TId where x.WiId=? order by w.CreTime", ps)
-        Dim f As New Form With {.Text = LoadResString("R27803", "流程进度"), .Width = 600, .Height = 300, .StartPosition = FormStartPosition.CenterParent}
-        Dim g As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .DataSource = TransData.TransRs(rs)}
-        f.Controls.Add(g)
+        Dim rs As IESRecordset = dba.ExecQuery("select t.TName as [任务],coalesce(d.UserName,u.UserName,?) as [用户],case w.State1 when 0 then ? when 1 then ? else ? end as [状态],w.CreTime as [接收时间],w.DoneTime as [完成时间]" _
+            & " from ES_WorkItem w join ES_WorkItem x on x.RtId=w.RtId and x.RcId=w.RcId join ES_wfTask t on t.TId=w.TId" _
+            & " left join ES_User u on u.UserId=w.UserId left join ES_User d on d.UserId=w.DoneBy where x.WiId=? order by w.CreTime,w.WiId", ps)
+        Dim f As New frmPub_DataGrid
+        f.SetHeader(LoadResString("R27803", "流程进度"))
+        f.SetDataSource(TransData.TransRs(rs))
+        f.Grid.ReadOnly = True
         f.ShowDialog()
         changed = False
     End Sub

@@ -191,7 +191,7 @@ Partial Public Class uo_Data
     ''' <summary>Opens or closes the notice of the row's record.</summary>
     Private Sub ChgNoticeState()
         If m_oState.BEmpty Then Exit Sub
-        EditNotice(m_oState.RcId)
+        If CMControl.EditNotice("", m_oState.RcId) Then RefreshGrid("", "")
     End Sub
 
     ''' <summary>Rebuilds the tree, keeping the node at hand selected, and its list.</summary>

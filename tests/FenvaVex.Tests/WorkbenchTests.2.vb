@@ -217,4 +217,79 @@ Partial Public Class WorkbenchTests
         End Try
         Assert.Equal("1", n)
     End Sub
+
+    ''' <summary>C28: 修改 on a notice shows its title and changes that notice; no new notice is made.</summary>
+    <Fact>
+    Public Sub NoticeChangedKeepsItsRow()
+        Dim host As Form = Nothing, shown As String = Nothing
+        Dim uo As uo_Data = Open(host, "dgn", "dgn123")
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_Notice (RtId,RcId,Title,CreTime,ValidDates,IsTmp) values ('','','wb44 notice',now(),30,0)")
+        Dim id As String = Scalar("select max(Id) from ES_Notice where Title='wb44 notice'")
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                     Dim t As TextBox = o.Controls.OfType(Of TextBox).FirstOrDefault(), ok As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")
+                                     If shown Is Nothing AndAlso t IsNot Nothing AndAlso ok IsNot Nothing Then shown = t.Text : t.Text = "wb44 changed" : ok.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        ClickRow(uo, CESEnum_DataTvType.ValidNotice, "", "wb44 notice")
+        Item(uo, "tbUpd").PerformClick()
+        tmr.Dispose()
+        Dim n As String = Scalar("select count(*) from ES_Notice where Title like 'wb44%'"), title As String = Scalar("select Title from ES_Notice where Id=" & id)
+        dba.ExecSql("delete from ES_Notice where Title like 'wb44%'")
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("wb44 notice", shown)
+        Assert.Equal("1", n)
+        Assert.Equal("wb44 changed", title)
+    End Sub
+
+    ''' <summary>进度 on the done record S003 lists its work items by name in the project's grid dialog, read-only and without a blank row.</summary>
+    <Fact>
+    Public Sub ProgressListsWorkItemsByName()
+        Dim host As Form = Nothing, cols As String = Nothing, row As String = Nothing, editable As Boolean = True
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                     If TypeOf o Is frmPub_DataGrid AndAlso cols Is Nothing Then
+                                         Dim g As Ocx11.MyGrid = CType(o, frmPub_DataGrid).Grid
+                                         cols = String.Join(",", g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+                                         row = String.Join(",", Enumerable.Range(0, 3).Select(Function(c) CStr(g.Rows(0).Cells(c).Value)))
+                                         editable = Not g.ReadOnly OrElse g.AllowUserToAddRows
+                                     End If
+                                     o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Dim uo As uo_Data = Open(host)
+        ClickRow(uo, CESEnum_DataTvType.Done, "1", "S003")
+        Item(uo, "mPopProc").PerformClick()
+        tmr.Dispose()
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("任务,用户,状态,接收时间,完成时间", cols)
+        Assert.Equal("填写,Admin,已办", row)
+        Assert.False(editable)
+    End Sub
+
+    ''' <summary>The to-do list under 员工登记 offers 退回 where the item's task may send back (审批, S001), not at 填写 (S003).</summary>
+    <Fact>
+    Public Sub ToDoTemplateListOffersSendBackByTask()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_WorkItem (WiId,RtId,PId,TId,RcId,UserId,Sender,State1,IsFirst,CreTime,DoneBy) values ('W44','1',1,1,'3',0,1,0,0,now(),0)")
+        Try
+            ClickRow(uo, CESEnum_DataTvType.Todo, "1", "S003")
+            Assert.False(Item(uo, "mPopBack").Available)
+            ClickRow(uo, CESEnum_DataTvType.Todo, "1", "S001")
+            Assert.True(Item(uo, "mPopBack").Available)
+        Finally
+            dba.ExecSql("delete from ES_WorkItem where WiId='W44'")
+            host.Close()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
 End Class

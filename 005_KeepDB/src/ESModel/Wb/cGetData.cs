@@ -28,7 +28,7 @@ public class cGetData : ESRepoBase
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
             " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char)" + TaskOf(tId) + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
-            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,1 as _canReturn" + WatchCol(rtId, userId), userOpt);
+            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,(select k.CanReturn from ES_wfTask k where k.TId=w.TId) as _canReturn" + WatchCol(rtId, userId), userOpt);
     }
 
     /// <summary>The records whose work item of the task tId (0: any task) the user has done.</summary>
