@@ -91,6 +91,8 @@ Public Class Frm_CAXMain
                     ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
                 End Try
         End Select
+        ' A map shown in the workbench (uo_Data re-raises its double-click) opens its items as 导航's maps do.
+        If TypeOf uo Is uo_Data Then AddHandler CType(uo, uo_Data).eventDoubleClick, AddressOf Uo_Navigation.Map_EventDoubleClick
         If uo IsNot Nothing Then
             SetTabPageUO(name, uo)
             uo.InitAll()

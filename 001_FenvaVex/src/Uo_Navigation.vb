@@ -39,7 +39,7 @@ Public Class Uo_Navigation
     End Sub
 
     ''' <summary>A map's item opens in the workbench: a template (by its RtId), a query or another map.</summary>
-    Private Sub Map_EventDoubleClick(ByVal toType As String, ByVal objId As Integer, ByVal itemId As Integer)
+    Friend Shared Sub Map_EventDoubleClick(ByVal toType As String, ByVal objId As Integer, ByVal itemId As Integer)
         Select Case toType
             Case "Tmp"
                 g_fCaxMain.ShowInWorkBench(CESEnum_objType.Tmp, "TRWC", SimpleQry.GetAllBOs(0, 0, 0, CESEnum_objType.Tmp).ItemById(objId).RtId)

@@ -171,4 +171,42 @@ Public Class StartPathTests
         Assert.True(repo.Delete(map.MapId))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>A map shown in the workbench whose item is another map: a double-click shows that map there, and its template's double-click opens the template's node, as 导航's maps do.</summary>
+    <Fact>
+    Public Sub MapInTheWorkbenchOpensItsItems()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd))
+        Dim repo As New cESMapRepo
+        repo.Connect(g_newConnState)
+        Dim inner As New cESMap With {.MapName = "I" & (Now.Ticks Mod 100000000), .Items = New List(Of cESMapItem) From {New cESMapItem With {.ToType = "Tmp", .ObjId = 1, .Text = "员工登记"}}}
+        Assert.True(repo.Save(inner))
+        Dim outer As New cESMap With {.MapName = "O" & (Now.Ticks Mod 100000000), .Items = New List(Of cESMapItem) From {New cESMapItem With {.ToType = "Map", .ObjId = inner.MapId, .Text = "内层"}}}
+        Assert.True(repo.Save(outer))
+        Dim frm As New Frm_CAXMain
+        g_fCaxMain = frm
+        frm.Show()
+        Dim dblClick = Sub(lv As ListView)
+                           lv.Items(0).Selected = True
+                           lv.GetType().GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lv, {EventArgs.Empty})
+                           For i As Integer = 1 To 20 : Application.DoEvents() : Next
+                       End Sub
+        Try
+            frm.ShowInWorkBench(CESEnum_objType.Map, "", outer.MapId.ToString)
+            For i As Integer = 1 To 20 : Application.DoEvents() : Next
+            Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+            Dim lv As ListView = frm.Controls.Find("UoMap", True)(0).Controls.OfType(Of ListView).Single()
+            Assert.Equal("内层", lv.Items(0).Text)
+            dblClick(lv)
+            Assert.Equal("员工登记", lv.Items(0).Text)
+            dblClick(lv)
+            Dim tv As Ocx11.MyNewTree = CType(tab.SelectedTab.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+            Assert.Equal(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"), tv.SelectedNode.Name)
+        Finally
+            frm.Close()
+            g_fCaxMain = Nothing
+            repo.Delete(outer.MapId)
+            repo.Delete(inner.MapId)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
 End Class
