@@ -475,6 +475,35 @@ Public Class SysManTests
         End Try
     End Sub
 
+    ''' <summary>D32: a user from 批量导入's workbook (login, name, department number, e-mail, mobile) signs in as a new user does: by password, the empty one.</summary>
+    <Fact>
+    Public Sub ImportedUserSignsIn()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "sm44-users.xlsx"), until As Date = Now.AddSeconds(20)
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"login", "name", "dept", "email", "mobile"}, {"t44imp", "导入乙", "_root", "", ""}}})
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso (x.Modal OrElse Now > until)).ToList()
+                                     Dim name = o.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")
+                                     Dim open = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
+                                     If name IsNot Nothing AndAlso open IsNot Nothing AndAlso Now < until Then name.Text = file : open.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Dim frm As New Frm_CAXMain, signedIn As Boolean
+        Try
+            Item(SystemTab(frm, "N5"), "tPopImport").PerformClick()
+            frm.Dispose()
+            ModUIPubDef.LogOut(0, True)
+            signedIn = ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "t44imp", "")
+            If signedIn Then ModUIPubDef.LogOut(0, True)
+        Finally
+            tmr.Dispose()
+        End Try
+        DBHelper.CreateDba(New CESTypeConnState With {.db = "ESApp"}, "").ExecSql("delete from ES_User where UserLogin='t44imp'")
+        Assert.True(signedIn)
+    End Sub
+
     ''' <summary>36.6: 指纹采集 on a user row keeps the finger on the reader (the file ES_FP_READER names) as the user's template.</summary>
     <Fact>
     Public Sub GatheredFingerIsKeptAsTheUsersTemplate()

@@ -159,7 +159,7 @@ public class ESUser
     public string Pwd;
     /// <summary>The addresses the user may sign in from; "" any.</summary>
     public string IpList = "";
-    public bool CheckGeneral;
+    public bool CheckGeneral = true;
     public bool CheckLoginFp;
     public bool CheckFpOnly;
     public bool IsOuter;

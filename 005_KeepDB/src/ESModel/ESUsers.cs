@@ -134,7 +134,7 @@ public partial class ESUserRepo
     /// <summary>
     /// Adds (Id 0; Id is set) or updates a user; with saveMgr its manager, with saveRoles its
     /// roles, with saveUType its kind, domain and directory name; its outer unit's details and its additional properties. Pwd, when set, becomes
-    /// the password.
+    /// the password (a new user without one has the empty password).
     /// </summary>
     public bool Save(ESUser u, bool saveMgr = false, bool saveOption = false, bool saveRoles = false, object dba = null, object settings = null, bool saveUType = false)
     {
@@ -153,7 +153,7 @@ public partial class ESUserRepo
             {
                 using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(UserId),0)+1 as Id from ES_User"))
                     u.Id = rs.get_fieldsInt("Id");
-                if (!_Exec("insert into ES_User (UserId,UserLogin,Pwd) values (?,?,'')", Pars("UserId", ESDataTypes.ESDtInt4, u.Id, "Login", ESDataTypes.ESDtString, u.Login))) throw new ESDBException(ErrDescription);
+                if (!_Exec("insert into ES_User (UserId,UserLogin,Pwd) values (?,?,?)", Pars("UserId", ESDataTypes.ESDtInt4, u.Id, "Login", ESDataTypes.ESDtString, u.Login, "Pwd", ESDataTypes.ESDtString, HashPwd("")))) throw new ESDBException(ErrDescription);
             }
             cESParams ps = Pars("UserLogin", ESDataTypes.ESDtString, u.Login, "UserName", ESDataTypes.ESDtString, u.Name, "DispName", ESDataTypes.ESDtString, u.DispName ?? "",
                 "FirstName", ESDataTypes.ESDtString, u.FirstName ?? "", "LastName", ESDataTypes.ESDtString, u.LastName ?? "", "Email", ESDataTypes.ESDtString, u.Email ?? "",
