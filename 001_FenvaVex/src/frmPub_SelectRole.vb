@@ -67,6 +67,8 @@ Friend Class frmPub_SelectRole
 
     Private Sub cmdOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOk.Click
         grd.EndEdit()
+        ' With no role ticked there is nothing to return: the dialog stays (取消 leaves it).
+        If Not Enumerable.Range(0, m_oRoles.Count).Any(Function(i) grd.Checked(i)) Then Exit Sub
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub

@@ -228,6 +228,39 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(id))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>B15: 添加角色 of an SMS command: the role picker's OK with no role ticked keeps the picker open, and 取消 then
+    ''' adds no row (an empty row made 保存 fail converting "" to Integer).</summary>
+    <Fact>
+    Public Sub RolePickerWithNothingTickedAddsNoRow()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim stayed As Boolean = False, asked As Boolean = False, opened As Boolean = False, rows As Integer = -1, started As DateTime = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                 If top Is Nothing Then Exit Sub
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     top.Close()
+                                 ElseIf top.GetType().Name = "frmPub_SelectRole" Then
+                                     stayed = asked
+                                     asked = True
+                                     Click(top, If(stayed, "cmdCancel", "cmdOk"))
+                                 ElseIf TypeOf top Is frmDgn_smQry AndAlso Not opened Then
+                                     opened = True
+                                     CType(Ctl(top, "SSTab1"), TabControl).SelectedIndex = 1 ' 查阅权限, where 添加角色 is
+                                     top.BeginInvoke(New Action(Sub() Click(top, "cmdAddRole")))
+                                 ElseIf TypeOf top Is frmDgn_smQry AndAlso asked Then
+                                     rows = CType(Ctl(top, "grdQry"), Ocx11.MyGrid).RowCount
+                                     Click(top, "cmdCancel")
+                                 End If
+                             End Sub
+        tmr.Start()
+        CMControl.EditSMQry(0, False)
+        tmr.Dispose()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(stayed)
+        Assert.Equal(0, rows)
+    End Sub
     ''' <summary>B13/T34: a Word template's parameter 合同号 (a number) added in its formulas' dialog, opened by the
     ''' designer tab's 表间公式 on its row in 人事 (the object type the designer reads), saved and read back; a
     ''' parameter without a name is refused first.</summary>
