@@ -161,4 +161,30 @@ Partial Public Class DesignerTests
         Assert.Equal(2, rows)
         Assert.Equal("0,False", col.Width & "," & col.Visible)
     End Sub
+
+    ''' <summary>B14: a query field's data format of class 数值 (FormatClass 2) shows in its 数据格式 cell when the query is
+    ''' reopened, and 确定 keeps it.</summary>
+    <Fact>
+    Public Sub QueryFieldFormatShowsAndIsKept()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, ""), ps As New cESParams, cell As String = Nothing, safe As New ESGlobalSafeRepo
+        Dim recent As Integer = Count("select count(*) from ES_URecent where UserId=1 and ObjId='3'", ps)
+        ps.SetValue(-1, "DataFormat", "<root><numeral class=""2"" digits=""2"" thousand=""0"" negative=""1"" dataType=""1"" timeType=""1"" customType="""" /></root>", ESDataTypes.ESDtString)
+        dba.ExecSql("update ES_QryFld set DataFormat=?,FormatClass=2 where ObjId=3 and FldName='StaffNo'", ps)
+        safe.Connect(g_newConnState)
+        g_oAclRule = safe.GetAclRule
+        Modal(Function() CMControl.EditQry("员工查询", False, 0),
+              Sub(f) f.BeginInvoke(New Action(Sub()
+                                                  Dim tv As Ocx11.MyTree = Fld(f, "tv"), g As Ocx11.MyGrid = Fld(f, "grdFld")
+                                                  tv.SelectedNode = tv.GetNode("1")
+                                                  cell = g.Text(0, 6)
+                                                  CType(Fld(f, "cmdOk"), Button).PerformClick()
+                                              End Sub)))
+        Dim kept As Integer = Count("select FormatClass from ES_QryFld where ObjId=3 and FldName='StaffNo'", New cESParams)
+        dba.ExecSql("update ES_QryFld set DataFormat='',FormatClass=0 where ObjId=3 and FldName='StaffNo'")
+        If recent = 0 Then dba.ExecSql("delete from ES_URecent where UserId=1 and ObjId='3'")
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("数值", cell)
+        Assert.Equal(2, kept)
+    End Sub
 End Class

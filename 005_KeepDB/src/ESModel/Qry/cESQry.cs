@@ -26,8 +26,24 @@ public class cESQryFld
     /// <summary>What a link column links to (Enum_LinkType); its picture/file kind by BaseType.</summary>
     public int LinkType;
     public CESEnum_SpecialBaseType SpecialBaseType;
-    /// <summary>The font class of its data format (modFldFormat.CESEnum_FontClass).</summary>
-    public int FormatClass;
+    private int m_iFormatClass;
+    /// <summary>The font class of its data format (modFldFormat.CESEnum_FontClass): the class its DataFormat's XML names (root/numeral), else as set.</summary>
+    public int FormatClass
+    {
+        get
+        {
+            int c = 0;
+            if ((DataFormat ?? "").StartsWith("<"))
+            {
+                System.Xml.XmlDocument x = new System.Xml.XmlDocument();
+                x.LoadXml(DataFormat);
+                System.Xml.XmlElement n = x.SelectSingleNode("root/numeral") as System.Xml.XmlElement;
+                if (n != null) int.TryParse(n.GetAttribute("class"), out c);
+            }
+            return c != 0 ? c : m_iFormatClass;
+        }
+        set { m_iFormatClass = value; }
+    }
     /// <summary>FldLinks as stored (ES_QryFld.Links, JSON).</summary>
     public string Links = "";
     /// <summary>The templates the column's hyperlink opens.</summary>
