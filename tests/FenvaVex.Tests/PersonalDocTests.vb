@@ -94,8 +94,22 @@ Public Class PersonalDocTests
                       Return False
                   End Function,
                   Function()
+                      ' The right code with two different passwords: their message; the code stays usable.
                       Dim frm = Open(Of frmPub_ResetPwd)()
                       Find(Of Control)(frm, "tbVerCode").Text = code()
+                      Find(Of Control)(frm, "tbRepPwd").Text = "ps457"
+                      Click(frm, "btnChangePwd")
+                      Return True
+                  End Function,
+                  Function()
+                      For Each f As Form In Application.OpenForms
+                          If Not before.Contains(f) Then f.Close() : Return True
+                      Next
+                      Return False
+                  End Function,
+                  Function()
+                      Dim frm = Open(Of frmPub_ResetPwd)()
+                      Find(Of Control)(frm, "tbRepPwd").Text = "ps456"
                       Click(frm, "btnChangePwd")
                       Return True
                   End Function)

@@ -5,9 +5,9 @@ using Xunit;
 [Collection("db")]
 public class PsRepoTests
 {
-    // A code past its minutes is refused as expired, a different one as wrong; the right one works once.
+    // A code past its minutes is refused as expired, a different one as wrong; the right one works until the password is set.
     [Fact]
-    public void VerCode_WrongExpiredAndUsedOnce()
+    public void VerCode_WrongExpiredAndSpentBySettingThePassword()
     {
         ESUserRepo r = new ESUserRepo();
         r.Connect(Db.State());
@@ -21,6 +21,8 @@ public class PsRepoTests
         Assert.False(r.VerifyCode("pstest", code == "000000" ? "111111" : "000000", ref rtn));
         Assert.Equal(CESEnum_LoginErrResult.ERR_VERCODEWRONG, rtn);
         Assert.True(r.VerifyCode("pstest", " " + code + " ", ref rtn));
+        Assert.True(r.VerifyCode("pstest", code, ref rtn));
+        Assert.True(r.ChgPwd("", "ps123", "pstest", null, true));
         Assert.False(r.VerifyCode("pstest", code, ref rtn));
     }
 

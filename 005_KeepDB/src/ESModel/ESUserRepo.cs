@@ -139,7 +139,7 @@ public partial class ESUserRepo : ESRepoBase
 
     /// <summary>
     /// Sets the password of the user with this login name; the old one must match unless
-    /// noCheckOld. The new password counts from now and clears the must-change mark.
+    /// noCheckOld. The new password counts from now and clears the must-change mark and the reset code.
     /// </summary>
     public bool ChgPwd(string oldPwd, string newPwd, string login, IDBAccessor dba, bool noCheckOld)
     {
@@ -156,7 +156,7 @@ public partial class ESUserRepo : ESRepoBase
                     }
                 }
             }
-            return _Exec("update ES_User set Pwd=?,PwdTime=?,MustChgPwd=0,PwdErrTimes=0 where UserLogin=?",
+            return _Exec("update ES_User set Pwd=?,PwdTime=?,MustChgPwd=0,PwdErrTimes=0,VerCode='' where UserLogin=?",
                 Pars("Pwd", ESDataTypes.ESDtString, HashPwd(newPwd), "PwdTime", ESDataTypes.esDateTime, DateTime.Now, "Login", ESDataTypes.ESDtString, login));
         }
         catch (Exception ex)
@@ -294,7 +294,7 @@ public partial class ESUserRepo : ESRepoBase
     }
 
     /// <summary>
-    /// True when code is the user's code and still valid (it is used up then); otherwise rtn tells
+    /// True when code is the user's code and still valid (setting the password uses it up); otherwise rtn tells
     /// a wrong or an expired code, 0 another error.
     /// </summary>
     public bool VerifyCode(string login, string code, ref CESEnum_LoginErrResult rtn)
@@ -319,7 +319,7 @@ public partial class ESUserRepo : ESRepoBase
                     return false;
                 }
             }
-            return _Exec("update ES_User set VerCode='' where UserLogin=?", Pars("Login", ESDataTypes.ESDtString, login));
+            return true;
         }
         catch (Exception ex)
         {
