@@ -572,7 +572,8 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
-    ''' record in ES_RepCase when new; not saved for now, the work item it was opened for is done.
+    ''' record in ES_RepCase when new; not saved for now, the work item it was opened or made for is done and
+    ''' the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
     ''' False with the error when a write fails.
     ''' </summary>
     Public Function Save(ByVal temporary As Boolean, ByRef nextWftsUsers As String, ByRef localFileName As String, ByVal ParamArray other() As Object) As Boolean
@@ -607,7 +608,7 @@ Public Class XlCaseBook
             IsNew = False
             m_bChanged = False
             ' A CAX form's work item is committed after the engine allows it (CaseSave_).
-            If Not temporary AndAlso WiId <> "" AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside("", KK) Then
+            If Not temporary AndAlso WiId <> "" AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside(nextWftsUsers, KK) Then
                 SetErr(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription)
                 Return False
             End If
@@ -861,8 +862,9 @@ Public Class XlCaseBook
         HasExecTimingSave = False
     End Sub
 
-    ''' <summary>The workflow's next actors go with the record; a form without an actor field has none to write.</summary>
+    ''' <summary>The form's values go to its local tables (by KK), where the conditions of the routes from task wftId are read (cESM.CheckNextWfts).</summary>
     Public Function FldNextWftActorToLocalDB(ByVal wftId As Integer, ByVal rcId As String, ByVal kk As String) As Boolean
+        Rule_GetRepVar("<rtts>" & String.Concat(Tables.Cast(Of ESRtTable).Select(Function(t) "<t id=""" & t.Id & """/>")) & "</rtts>", 0, False, Nothing, False)
         Return True
     End Function
 

@@ -1,5 +1,8 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
+using System.Linq;
+using System.Text.RegularExpressions;
 using System.Xml;
 using CLDBCommon;
 
@@ -44,7 +47,9 @@ public partial class cESM
 
     /// <summary>
     /// A new record of template rtId: a copy of its workbook in a new session folder kk (fileName)
-    /// and a new record id; false and the error when the template has no workbook.
+    /// and a new record id; of a template with a workflow it starts at the first task (wftId, wftName
+    /// of workflow piId), its work item wiId waiting for the user, as an imported record's does
+    /// (InitDataCases), and saving the form commits it. False and the error when the template has no workbook.
     /// </summary>
     public bool CaseNew(string rtId, ref string fileName, ref string rcId, ref string wiId, ref string piId, ref int wftId, ref string wftName,
                         ref string kk, ref string lockFlds, ref string hideFlds, ref string linkKkName, ref bool needAdjust, int mode, string fromRcId, bool other)
@@ -55,6 +60,15 @@ public partial class cESM
             fileName = CopyTmpFile(rtId, kk);
             if (fileName == null) return false;
             rcId = DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdRcId);
+            using (IESRecordset rs = m_oDba.ExecQuery("select PId,TId,TName from ES_wfTask where RtId=? and TType<>12 order by TId", P("RtId", rtId)))
+            {
+                if (rs.eof) return true;
+                piId = rs.get_fieldsText("PId"); wftId = rs.get_fieldsInt("TId"); wftName = rs.get_fieldsText("TName");
+            }
+            int me = m_oConnState.loginInfo.userId;
+            wiId = DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdWiId);
+            if (!NewWorkItem(rtId, int.Parse(piId), wftId, rcId, me, me, 0, DateTime.Now, wiId)) return false;
+            m_kkWi[kk] = new[] { rtId, wiId, rcId };
             return true;
         }
         catch (Exception ex) { SetErr(ex); return false; }
@@ -128,23 +142,26 @@ public partial class cESM
         return MarkOpen(rcId, wiId, false, false);
     }
 
-    /// <summary>Frees record rcId when its form closes.</summary>
+    /// <summary>Frees record rcId when its form closes; a new record's work item (CaseNew) goes when the record was never saved.</summary>
     public bool CheckIn(string rcId, string wiId, bool b1, bool b2)
     {
-        return _Exec("update ES_RepCase set CheckOutBy='' where RcId=? and CheckOutBy=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "CheckOutBy", ESDataTypes.ESDtString, m_oConnState.loginInfo.sesId));
+        return _Exec("update ES_RepCase set CheckOutBy='' where RcId=? and CheckOutBy=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId, "CheckOutBy", ESDataTypes.ESDtString, m_oConnState.loginInfo.sesId))
+            && _Exec("delete from ES_WorkItem where WiId=? and RcId=? and not exists (select 1 from ES_RepCase where RcId=?)",
+                ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId ?? "", "RcId", ESDataTypes.ESDtString, rcId, "RcId2", ESDataTypes.ESDtString, rcId));
     }
 
     /// <summary>The work item each form (by its session folder kk) was opened for: template, item, record.</summary>
     private readonly System.Collections.Generic.Dictionary<string, string[]> m_kkWi = new System.Collections.Generic.Dictionary<string, string[]>();
 
     /// <summary>
-    /// Commits the work item the saved form of session folder kk was opened for, as the workbench
-    /// does it (BatchDealWi: done, and an item waits at the next task); a form opened for none has nothing due.
+    /// Commits the work item the saved form of session folder kk was opened (or made, CaseNew) for, as the workbench
+    /// does it (BatchDealWi: done, and an item waits at the next task: that of nextWiUsers, the "TId,TName" CheckNextWfts
+    /// gave and the save kept, else the one its routes lead to); a form opened for none has nothing due.
     /// </summary>
     public bool CaseSaveCommitOutside(string nextWiUsers, string kk)
     {
         string[] w;
-        return !m_kkWi.TryGetValue(kk ?? "", out w) || BatchDealWi(w[0], new[] { w[1] }, new[] { w[2] }, "");
+        return !m_kkWi.TryGetValue(kk ?? "", out w) || BatchDealWi(w[0], new[] { w[1] }, new[] { w[2] }, "", nextWiUsers);
     }
 
     /// <summary>
@@ -218,18 +235,94 @@ public partial class cESM
         using (IESRecordset rs = m_oDba.ExecQuery(sql, ps)) return rs.eof ? null : rs.get_fields(0);
     }
 
-    /// <summary>The tasks that follow task wftId of template rtId ("TId,TName|..."; "" at the last).</summary>
+    /// <summary>The task that follows task wftId of template rtId for the form kk (NextTask): "TId,TName"; "" at the last.</summary>
     public bool CheckNextWfts(string kk, string rtId, string rcId, object piId, int wftId, ref string nextWfts)
     {
         try
         {
             nextWfts = "";
-            using (IESRecordset rs = m_oDba.ExecQuery("select TId,TName from ES_wfTask where RtId=? and TId>? order by TId",
-                ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "TId", ESDataTypes.ESDtInt4, wftId)))
-                if (!rs.eof) nextWfts = rs.get_fieldsInt("TId") + "," + rs.get_fieldsText("TName");
+            int next = NextTask(rtId, wftId, rcId, kk);
+            if (next > 0) nextWfts = next + "," + Convert.ToString(Scalar("select TName from ES_wfTask where TId=?", P("TId", next)));
             return true;
         }
         catch (Exception ex) { SetErr(ex); return false; }
+    }
+
+    /// <summary>
+    /// The task record rcId of template rtId goes to after task tId (0: none): where the first route from tId (ES_wfLink,
+    /// in the order made) whose condition holds leads, by task order only where tId has no route; an in-point
+    /// (TType 12) is no task to land on, the flow goes on from it. A condition names the form's fields as the
+    /// expression editor writes them, table.field, and holds as a rule's condition does (cRuleAgent: 本报表.table.field)
+    /// on the form's values in its local tables by kk (XlCaseBook.FldNextWftActorToLocalDB), or without kk on the
+    /// record's stored values. Throws when a condition can't be evaluated.
+    /// </summary>
+    private int NextTask(string rtId, int tId, string rcId, string kk)
+    {
+        cRuleAgent agent = null;
+        ESRtTables rtts = null;
+        for (int hops = 0; hops < 100; hops++)
+        {
+            List<KeyValuePair<int, string>> routes = new List<KeyValuePair<int, string>>();
+            using (IESRecordset rs = m_oDba.ExecQuery("select TIdTo,Cond from ES_wfLink where TIdFrom=? order by LinkId", P("TId", tId)))
+                for (; !rs.eof; rs.MoveNext()) routes.Add(new KeyValuePair<int, string>(rs.get_fieldsInt("TIdTo"), rs.get_fieldsText("Cond")));
+            int next = 0;
+            if (routes.Count == 0)
+                next = Convert.ToInt32(Scalar("select coalesce(min(TId),0) from ES_wfTask where RtId=? and TId>? and TType<>12",
+                    ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "TId", ESDataTypes.ESDtInt4, tId)));
+            foreach (KeyValuePair<int, string> r in routes)
+            {
+                if (r.Value.Trim() != "")
+                {
+                    if (agent == null)
+                    {
+                        ESRtTableRepo repo = new ESRtTableRepo();
+                        repo.Connect(m_oConnState);
+                        if ((rtts = repo.GetRtTablesOnRt(rtId, true)) == null) throw new ESDBException(repo.ErrDescription);
+                        if (string.IsNullOrEmpty(kk) && !RecordToLocal(rtId, rtts, rcId, kk = "rc" + rcId)) throw new ESDBException(ErrDescription);
+                        agent = new cRuleAgent();
+                        agent.Connect(m_oConnState);
+                        agent.InitForApp(rtId, m_oConnState.loginInfo.userId, rcId, kk, "", rtts, null);
+                    }
+                    string cond = Regex.Replace(r.Value, @"(?<![\w.])(\w+)\.(\w+)", m =>
+                        rtts[m.Groups[1].Value] != null || rtts.Cast<ESRtTable>().Any(t => t.Alias == m.Groups[1].Value) ? "本报表." + m.Value : m.Value);
+                    if (!agent.AnswerIsTrue(cond, rtId, rcId, kk, ""))
+                    {
+                        if (agent.ErrNumber != 0) throw new ESDBException(agent.ErrDescription);
+                        continue;
+                    }
+                }
+                next = r.Key;
+                break;
+            }
+            if (next == 0 || Convert.ToInt32(Scalar("select TType from ES_wfTask where TId=?", P("TId", next))) != (int)CESEnum_wfTaskType.wfTaskType_In) return next;
+            tId = next;
+        }
+        return 0;
+    }
+
+    /// <summary>Record rcId's stored values in template rtId's local tables (RefreshTmp) under key kk, as a form's values wait there for its formulas.</summary>
+    private bool RecordToLocal(string rtId, ESRtTables rtts, string rcId, string kk)
+    {
+        if (!RefreshTmp(rtId)) return false;
+        foreach (ESRtTable t in rtts)
+        {
+            if (t.Style == 4) continue;
+            if (!_Exec("delete from T" + t.Id + " where kk=?", P("kk", kk))) return false;
+            using (IESRecordset rs = m_oDba.ExecQuery("select * from [" + (t.RealName == "" ? t.Name : t.RealName) + "] where RcId=?", P("RcId", rcId)))
+            {
+                if (rs.eof) continue;
+                string cols = "kk", qs = "?";
+                cESParams ps = P("kk", kk);
+                foreach (ESRtField f in t.Fields)
+                {
+                    object v = rs.get_fields(f.Name);
+                    cols += ",F" + f.Id; qs += ",?";
+                    ps.SetValue(-1, "F" + f.Id, v, v is DateTime ? ESDataTypes.esDateTime : v is string || v == null ? ESDataTypes.ESDtString : ESDataTypes.ESDtDouble, v == null);
+                }
+                if (!_Exec("insert into T" + t.Id + " (" + cols + ") values (" + qs + ")", ps)) return false;
+            }
+        }
+        return true;
     }
 
     /// <summary>

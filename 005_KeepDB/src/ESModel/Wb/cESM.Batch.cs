@@ -16,7 +16,7 @@ public partial class cESM
         {
             int pId = 0, first = 0;
             if (mode != 0)
-                using (IESRecordset rs = m_oDba.ExecQuery("select PId,TId from ES_wfTask where RtId=? order by TId", P("RtId", rtId)))
+                using (IESRecordset rs = m_oDba.ExecQuery("select PId,TId from ES_wfTask where RtId=? and TType<>12 order by TId", P("RtId", rtId)))
                     if (!rs.eof) { pId = rs.get_fieldsInt("PId"); first = rs.get_fieldsInt("TId"); }
             for (int i = 0; i < rcIds.Length; i++)
             {
@@ -32,10 +32,10 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    private bool NewWorkItem(string rtId, int pId, int tId, string rcId, int userId, int sender, int state1, DateTime now)
+    private bool NewWorkItem(string rtId, int pId, int tId, string rcId, int userId, int sender, int state1, DateTime now, string wiId = null)
     {
         return _Exec("insert into ES_WorkItem (WiId,RtId,PId,TId,RcId,UserId,Sender,State1,IsFirst,CreTime,DoneBy,DoneTime) values (?,?,?,?,?,?,?,?,?,?,?,?)",
-            ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdWiId), "RtId", ESDataTypes.ESDtString, rtId,
+            ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId ?? DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdWiId), "RtId", ESDataTypes.ESDtString, rtId,
             "PId", ESDataTypes.ESDtInt4, pId, "TId", ESDataTypes.ESDtInt4, tId, "RcId", ESDataTypes.ESDtString, rcId, "UserId", ESDataTypes.ESDtInt4, userId,
             "Sender", ESDataTypes.ESDtInt4, sender, "State1", ESDataTypes.ESDtInt4, state1, "IsFirst", ESDataTypes.ESDtInt4, state1 == 2 ? 2 : 0,
             "CreTime", ESDataTypes.esDateTime, now, "DoneBy", ESDataTypes.ESDtInt4, state1 == 2 ? sender : 0, "DoneTime", ESDataTypes.esDateTime, state1 == 2 ? (object)now : null));
@@ -44,9 +44,10 @@ public partial class cESM
     /// <summary>
     /// Does the work items wiIds (of records rcIds, template rtId) at once: the values of datas
     /// (&lt;... &gt;&lt;Data Id="rtfId" v="value"/&gt;...) go into each record's fields, each item is done
-    /// by the user, and one waits at the next task of its workflow (ES_wfTask order) for anyone.
+    /// by the user, and one waits for anyone at the next task: nextWfts' ("TId,TName", as CheckNextWfts gives it),
+    /// else where the routes lead for the record's values (NextTask).
     /// </summary>
-    public bool BatchDealWi(string rtId, string[] wiIds, string[] rcIds, string datas)
+    public bool BatchDealWi(string rtId, string[] wiIds, string[] rcIds, string datas, string nextWfts = "")
     {
         try
         {
@@ -75,9 +76,9 @@ public partial class cESM
                     if (rs.eof) continue;
                     tId = rs.get_fieldsInt("TId"); pId = rs.get_fieldsInt("PId");
                 }
+                int next = string.IsNullOrEmpty(nextWfts) ? NextTask(rtId, tId, rcIds[i], "") : int.Parse(nextWfts.Split(',')[0]);
                 if (!_Exec("update ES_WorkItem set State1=2,DoneBy=?,DoneTime=? where WiId=?", ESUserRepo.Pars("DoneBy", ESDataTypes.ESDtInt4, me, "DoneTime", ESDataTypes.esDateTime, now, "WiId", ESDataTypes.ESDtString, wiIds[i]))) return false;
-                object next = Scalar("select min(TId) from ES_wfTask where RtId=? and TId>?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "TId", ESDataTypes.ESDtInt4, tId));
-                if (next != null && !(next is DBNull) && !NewWorkItem(rtId, pId, Convert.ToInt32(next), rcIds[i], 0, me, 0, now)) return false;
+                if (next > 0 && !NewWorkItem(rtId, pId, next, rcIds[i], 0, me, 0, now)) return false;
             }
             return true;
         }

@@ -27,7 +27,7 @@ public class cGetData : ESRepoBase
         SortOrder sortMode, string filterFlds)
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
-            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char)" + TaskOf(tId) + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
+            " join ES_WorkItem w on w.RtId=@rt and w.RcId=t.RcId" + TaskOf(tId) + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
             ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,1 as _canReturn" + WatchCol(rtId, userId), userOpt);
     }
 
@@ -37,7 +37,7 @@ public class cGetData : ESRepoBase
         SortOrder sortMode, string filterFlds)
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
-            " join ES_WorkItem w on w.RtId=@rt and w.RcId=cast(t.RcId as char)" + TaskOf(tId) + " and w.State1=2 and w.DoneBy=" + userId,
+            " join ES_WorkItem w on w.RtId=@rt and w.RcId=t.RcId" + TaskOf(tId) + " and w.State1=2 and w.DoneBy=" + userId,
             ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate" + WatchCol(rtId, userId), userOpt);
     }
 
