@@ -76,13 +76,25 @@ Public Class CMControl
         Return text
     End Function
 
-    ''' <summary>Asks how to end saving the form: save and close, save only, keep it temporarily, or cancel.</summary>
+    ''' <summary>保存并关闭 hands the save on to the add-in: once its caller is done, the form asked about, if the caller left it open, is saved (temporary: for now) as 保存 saves it, committed to the next task's users nextWftsUsers where it is a work item, and closed.</summary>
+    Public Shared Event CloseAfterSave(ByVal nextWftsUsers As String, ByVal temporary As Boolean)
+
+    ''' <summary>While the add-in does the save 保存并关闭 handed on, the next task's users chosen: CaseSaveChoice answers 保存 with them without asking.</summary>
+    Public Shared Property ChosenWftsUsers As String
+
+    ''' <summary>Asks how to end saving the form: save and close (handed on, CloseAfterSave), save only, keep it temporarily, or cancel.</summary>
     Public Shared Sub CaseSaveChoice(ByVal rtId As String, ByVal rtName As String, ByVal wftId As Integer, ByRef nextWftsUsers As String, ByVal quickNext As Boolean,
                                      ByRef localFileName As String, ByVal fileFormat As Integer, ByVal wiReadOnly As Boolean, ByRef choice As CESEnum_SaveChoice,
                                      ByVal temporary As Boolean, ByRef nextUsers As String)
+        If ChosenWftsUsers IsNot Nothing Then
+            nextWftsUsers = ChosenWftsUsers
+            choice = CESEnum_SaveChoice.ESSaveOnly
+            Exit Sub
+        End If
         Dim opts() As CESEnum_SaveChoice = {CESEnum_SaveChoice.ESCloseAfterSave, CESEnum_SaveChoice.ESSaveOnly, CESEnum_SaveChoice.ESCloseWithoutSave}
         Dim i As Integer = PickOne(rtName, New String() {"保存并关闭", "保存", "暂存"}, If(temporary, 2, 0))
         choice = If(i < 0, CESEnum_SaveChoice.frmBKCancel, opts(i))
+        If choice = CESEnum_SaveChoice.ESCloseAfterSave Then RaiseEvent CloseAfterSave(nextWftsUsers, temporary)
     End Sub
 
     ''' <summary>Picks a date for a date cell; false when cancelled.</summary>

@@ -45,6 +45,7 @@ Public Class ConnectBase
         ' registered class: the steps of a form tell it of Excel's window.
         g_oXlMain = New ESXlMain(If(m_oClient, NewOperator())) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
         g_oOperator = New xlOperator()
+        AddHandler EsXlUI.CMControl.CloseAfterSave, AddressOf g_oXlMain.CaseCloseAfterSave
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
         g_oConnectBase = Me
@@ -79,6 +80,7 @@ Public Class ConnectBase
         g_oEMnew = Nothing
         goUser = Nothing
         RibbonXControl.setRibbonX(Nothing)
+        If g_oXlMain IsNot Nothing Then RemoveHandler EsXlUI.CMControl.CloseAfterSave, AddressOf g_oXlMain.CaseCloseAfterSave
         g_oXlMain = Nothing
         g_oOperator = Nothing
     End Sub

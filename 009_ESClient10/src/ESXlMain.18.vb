@@ -80,6 +80,27 @@ Partial Public Class ESXlMain
         OpenCase(aryId(0), False, If(aryId.Length > 1, aryId(1), ""))
     End Sub
 
+    ''' <summary>
+    ''' 保存并关闭 chosen (CMControl.CloseAfterSave): once the save that asked is done, the active form, if
+    ''' that left it open, is saved as 保存 saves it (CaseSave_, the choice answered with nextWftsUsers),
+    ''' committed to the next task where it is a work item, and closed.
+    ''' </summary>
+    Friend Sub CaseCloseAfterSave(ByVal nextWftsUsers As String, ByVal temporary As Boolean)
+        If m_oActBook Is Nothing Then Exit Sub
+        Dim book As String = m_oActBook.FullName, file As String = m_oActBook.FileName
+        Invoke(New SendOrPostCallback(Sub(s)
+                                          If Not FileInBooks(book) Then Exit Sub
+                                          ActiveBook_(book, "", False)
+                                          g_oOperator.setActivateWorkBook(file)
+                                          EsXlUI.CMControl.ChosenWftsUsers = nextWftsUsers
+                                          Try
+                                              CaseSave_(True, False, temporary)
+                                          Finally
+                                              EsXlUI.CMControl.ChosenWftsUsers = Nothing
+                                          End Try
+                                      End Sub), Nothing, True)
+    End Sub
+
     ''' <summary>Opens record rcId, saves it again and closes it; timeout is left as it is.</summary>
     Private Sub ReSave_Asyn(ByVal rcId As String, ByRef timeout As Boolean)
         Dim ok As Boolean
