@@ -104,16 +104,28 @@ Public Class AddinJobTests
         Assert.False(Shown("TopMenu_3"))
     End Sub
 
-    ''' <summary>On its own (no client runs) FillSelect opens a new form of the template picked: the controller's operator is made by the client's ProgId.</summary>
-    <Fact>
-    Public Sub FillSelectOnItsOwnOpensANewForm()
+    ''' <summary>A host of the add-in on its own (no client runs): the controller's operator is made by the client's ProgId.</summary>
+    Private Function OwnHost() As AddinHost
         m_oHost.Stop()
         Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "own.reg")
         IO.File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00", "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
             """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
         Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
         Dim xl As New Microsoft.Office.Interop.Excel.Application() With {.Version = "14.0"}
-        Dim host As New AddinHost(xl, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+        Return New AddinHost(xl, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+    End Function
+
+    ''' <summary>The records user 9911 made go, with their rows and work items.</summary>
+    Private Shared Sub DropOwnRecords(ByVal staffNo As String)
+        Exec("delete from Staff where StaffNo=?", staffNo)
+        Exec("delete from ES_WorkItem where Sender=9911")
+        Exec("delete from ES_RepCase where CreUid=9911")
+    End Sub
+
+    ''' <summary>On its own (no client runs) FillSelect opens a new form of the template picked: the controller's operator is made by the client's ProgId.</summary>
+    <Fact>
+    Public Sub FillSelectOnItsOwnOpensANewForm()
+        Dim host As AddinHost = OwnHost()
         Dim t As New Timer With {.Interval = 100}, errors As New List(Of String)
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
@@ -138,8 +150,46 @@ Public Class AddinJobTests
             host.Stop()
             t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
-            Exec("delete from Staff where StaffNo=?", "S0" & cLogin)
-            Exec("delete from ES_RepCase where CreUid=9911")
+            DropOwnRecords("S0" & cLogin)
+        End Try
+    End Sub
+
+    ''' <summary>保存并关闭 on a new form of 员工登记 (at 填写) saves it, commits it to the next task 审批 and closes its book.</summary>
+    <Fact>
+    Public Sub SaveAndCloseCommitsTheFormAndClosesIt()
+        Dim host As AddinHost = OwnHost()
+        Dim ctx As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.Text = "选择模板" OrElse f.Text = "员工登记" Then
+                                       CType(f.Controls("lstItems"), ListBox).SelectedIndex = 0   ' 员工登记; 保存并关闭
+                                       CType(f.Controls("btnOk"), Button).PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_35"))
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B2").Value = "S1" & cLogin : sh.Range("B3").Value = "Close"
+            Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+            Application.DoEvents()
+            Assert.False(host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook).Any(Function(w) w.Name = "员工登记.xlsx"))
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select group_concat(concat(w.TId,':',w.State1) order by w.TId) from ES_WorkItem w join ES_RepCase c on c.RcId=w.RcId join Staff s on s.RcId=c.RcId where s.StaffNo='S1" & cLogin & "'")
+                Assert.Equal("1:2,2:0", rs.get_fieldsText(0))
+            End Using
+        Finally
+            host.Stop()
+            t.Dispose()
+            Threading.SynchronizationContext.SetSynchronizationContext(ctx)
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S1" & cLogin)
         End Try
     End Sub
 

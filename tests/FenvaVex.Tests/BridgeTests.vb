@@ -48,25 +48,25 @@ Public Class BridgeTests
             xl.ActiveSheet.Range("B2").Value = no
             xl.ActiveWorkbook.Save()
             Assert.Null(StaffName(no))
-            xl.ActiveSheet.Range("B3").Value = "Bob"
-            xl.ActiveWorkbook.Save()
-            Assert.Equal("Bob", StaffName(no))
             ' the form's bar offers the record's related documents
             Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
             AllControls(host).OfType(Of Button).First(Function(b) b.Text = "FillRelatedDocs" AndAlso b.Visible).PerformClick()
             Assert.Contains("frmDm_DocRelaRepCase", m_lSeen)
-            ' J5: the record opened again from the client shows what was saved.
+            xl.ActiveSheet.Range("B3").Value = "Bob"
+            xl.ActiveWorkbook.Save()
+            Assert.Equal("Bob", StaffName(no))
+            ' J5: the record opened again from the client shows what was saved (its form closed with its work item's commit).
             Dim rcId As String
             Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select RcId r from ES_RepCase where RtId='1' order by length(RcId) desc, RcId desc limit 1", New cESParams())
                 rcId = rs.get_fieldsText("r")
             End Using
-            xl.ActiveWorkbook.Close()
             CesControl.OpenCase(rcId, False, False, Nothing, 0)
             Assert.Equal("Bob", CStr(xl.ActiveSheet.Range("B3").Value))
             xl.ActiveWorkbook.Close()
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
+            DropRecord(no)
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
             ' no window of this test stays up over the next test's dialogs
             For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
@@ -114,14 +114,14 @@ Public Class BridgeTests
             xl.ActiveSheet.Range("B2").Value = no
             xl.ActiveSheet.Range("B3").Select()
             Assert.Equal("华东/杭州", CStr(xl.ActiveSheet.Range("B3").Value))
-            xl.ActiveWorkbook.Save()
-            Assert.Equal("华东/杭州", StaffName(no))
             xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New Ctl With {.Id = "Menu_77"})
             Assert.Single(Directory.GetFiles(dir, "员工登记.print.xlsx"))
-            xl.ActiveWorkbook.Close()
+            xl.ActiveWorkbook.Save()
+            Assert.Equal("华东/杭州", StaffName(no))
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
+            DropRecord(no)
             SetNameStd(0, "", "[]")
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
             Environment.SetEnvironmentVariable("ES_PRINT_DIR", Nothing)
@@ -147,6 +147,7 @@ Public Class BridgeTests
             Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
             AllControls(host).OfType(Of Button).First(Function(b) b.Text = "ApplyRule").PerformClick()
             Assert.Equal("王五", CStr(xl.ActiveSheet.Range("B3").Value))
+            xl.ActiveWorkbook.Saved = True ' closed unsaved: no record of S003 stays
             Assert.True(ModUIPubDef.LogOut(0, True))
         Finally
             t.Dispose()
@@ -367,6 +368,17 @@ Public Class BridgeTests
         t.Start()
         Return t
     End Function
+
+    ''' <summary>The record of number no a test saved goes, with its work items.</summary>
+    Private Shared Sub DropRecord(ByVal no As String)
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+        Dim dba = DBHelper.CreateDba(New CESTypeConnState With {.db = "ESApp"}, "")
+        For Each sql As String In {"delete from ES_WorkItem where RcId in (select c.RcId from ES_RepCase c join Staff s on s.RcId=c.RcId where s.StaffNo=?)",
+                                   "delete from ES_RepCase where RcId in (select RcId from Staff where StaffNo=?)", "delete from Staff where StaffNo=?"}
+            dba.ExecSql(sql, ps)
+        Next
+    End Sub
 
     Private Shared Function StaffName(ByVal no As String) As String
         Dim ps As New cESParams()

@@ -195,6 +195,8 @@ Partial Public Class WorkbenchTests
         AddHandler tmr.Tick, Sub()
                                  For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
                                      If Not o.Visible OrElse Not (o.Modal OrElse Now > until) Then Continue For
+                                     ' the record starts at 填写: its save asks how, and goes on (保存并关闭)
+                                     If o.Controls.ContainsKey("lstItems") AndAlso CType(o.Controls("lstItems"), ListBox).Items.Contains("保存并关闭") Then CType(o.Controls("btnOk"), Button).PerformClick() : Continue For
                                      Dim name = o.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")
                                      Dim open = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
                                      If name IsNot Nothing AndAlso open IsNot Nothing AndAlso Now < until Then name.Text = file : open.PerformClick() Else o.Close()
@@ -207,6 +209,7 @@ Partial Public Class WorkbenchTests
             Item(uo, "tPopBatchImportExcel").PerformClick()
             n = Scalar("select count(*) from Staff t join ES_RepCase c on c.RtId='1' and c.RcId=lpad(t.RcId,12,'0') where t.StaffNo='B391' and t.StaffName='批量丙'")
             Dim dba = DBHelper.CreateDba(g_newConnState, "")
+            dba.ExecSql("delete from ES_WorkItem where RcId in (select lpad(RcId,12,'0') from Staff where StaffNo='B391')")
             dba.ExecSql("delete from ES_RepCase where RcId in (select lpad(RcId,12,'0') from Staff where StaffNo='B391')")
             dba.ExecSql("delete from Staff where StaffNo='B391'")
         Finally
