@@ -96,6 +96,25 @@ Partial Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>43.1: 修改分类 moves a template made in the client (RtId "0000…n", no ObjId) to the class chosen, and
+    ''' no other template.</summary>
+    <Fact>
+    Public Sub ClassChangeMovesTheTemplateByItsRtId()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim rtId As String = "", tmps As New cTmpRepo
+        tmps.Connect(g_newConnState)
+        Assert.True(tmps.Create("T43类", 1, rtId))
+        Try
+            Dim upd As MethodInfo = GetType(Uo_Design).GetMethod("UpdateClass", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(String), GetType(String), GetType(Integer), GetType(CESEnum_objType)}, Nothing)
+            Modal(Function() upd.Invoke(New Uo_Design, {rtId, "T43类", 2, CESEnum_objType.ETmpl}), Sub(f) f.Close())
+            Assert.Equal(2, tmps.GetOne(rtId, CESEnum_KeyName.esByRt, False).ClassId)
+            Assert.Equal(1, tmps.GetOne("1", CESEnum_KeyName.esByRt, False).ClassId)
+        Finally
+            tmps.Delete(rtId)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>T31.3: a template the designer closes is in its recent list as the user's properties read it again
     ''' (goUser.RecentDgnTmps, which 最近打开 lists).</summary>
     <Fact>

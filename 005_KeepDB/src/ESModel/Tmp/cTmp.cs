@@ -151,11 +151,10 @@ public partial class cTmpRepo : ESListRepoBase
         return l;
     }
 
-    /// <summary>The template by RtId, or by ObjId when keyName is an id and the key a number.</summary>
+    /// <summary>The template by RtId (by ObjId with esByObjId).</summary>
     public cTmp GetOne(object key, CESEnum_KeyName keyName, bool getFile, bool getAcl = false)
     {
-        int id;
-        bool byObj = keyName != CESEnum_KeyName.esByRt && int.TryParse(Convert.ToString(key), out id);
+        bool byObj = keyName == CESEnum_KeyName.esByObjId;
         cTmps l = _Tmps(byObj ? " and o.ObjId=?" : " and t.RtId=?", byObj ? ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, Convert.ToInt32(key)) : ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, Convert.ToString(key)));
         if (l == null) return null;
         if (l.Count == 0) { SetErr("模板不存在", CESEnum_ErrType.Customed); return null; }
