@@ -105,6 +105,14 @@ Friend Class frmDgn_TRule_Table
         End If
     End Function
 	
+	''' <summary>
+	''' The rule dialogs' form (WebApi reader/writer, stored procedure): the tables and their joins,
+	''' then the attribute tables (their lists, whether offered, their CAD type: 0 none).
+	''' </summary>
+	Public Overloads Function ShowAndReturn(ByRef selectedDS As String, ByRef join As String, ByRef selectedCAXDS As String, ByRef selectedCAXDts As String, ByVal withCax As Boolean, ByVal caxType As Integer) As System.Windows.Forms.DialogResult
+		Return ShowAndReturn(selectedDS, join, caxType, selectedCAXDS, selectedCAXDts)
+	End Function
+	
 	Public Overloads Function ShowAndReturn(ByRef sSelectedDS As String, ByRef sJoin As String, Optional ByVal exceptRtId As String = "") As System.Windows.Forms.DialogResult
 
         m_sSelectedDS = sSelectedDS

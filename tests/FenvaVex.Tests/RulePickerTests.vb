@@ -120,6 +120,30 @@ Public Class RulePickerTests
         Assert.Equal("员工登记", tmp)
     End Sub
 
+    ''' <summary>43.2: a stored-procedure formula's source table (来源数据) picked in frmDgn_TRule_Table, opened in the form
+    ''' the procedure and WebApi formulas call.</summary>
+    <Fact>
+    Public Sub ProcedureRuleSourceTableIsPicked()
+        Login()
+        Dim state = 0, dts = ""
+        Drive(Function() New frmDgn_RuleProcedure().ShowAndReturn("", KeepDB.Enum_RuleType.esDBProxy, "1", "员工登记", False, Nothing, False, Nothing),
+              Sub(top)
+                  If TypeOf top Is frmDgn_TRule_Table AndAlso state = 1 Then
+                      Dim g = CType(M(top, "grdNtables"), Ocx11.MyGrid)
+                      g.CurrentCell = g.Rows(g.FindRow(1, "Staff", 0)).Cells(0)
+                      state = 2 : Press(top, "cmdAdd") : Press(top, "cmdOk")
+                  ElseIf TypeOf top Is frmDgn_RuleProcedure Then
+                      If state = 0 Then state = 1 : Press(top, "cmdSelTab")
+                      If state = 2 Then dts = CType(M(top, "m_oRule"), cRuleProcedure).Dts : top.Close()
+                  ElseIf Not TypeOf top Is frmDgn_TRule_Table Then
+                      If state = 1 Then state = 2    ' an error instead of the picker
+                      top.Close()                      ' (and the procedure picker a new formula opens first)
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Staff", dts)
+    End Sub
+
     ''' <summary>A query column's hyperlink (frmDgn_QryFldHpl): refused without a template, then linked to 员工登记 by its field.</summary>
     <Fact>
     Public Sub QueryColumnIsLinkedToATemplate()
