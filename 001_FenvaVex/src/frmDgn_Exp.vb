@@ -81,6 +81,15 @@ Public Class frmDgn_Exp
                     m_oFlds(key) = f
                 Next
             Next
+        ElseIf sourceTables <> "" Then
+            ' no template: the named database tables' fields (an SMS command's data source)
+            For Each t As ESDBTable In SimpleQry.GetDBTables(New CESType_FilterTable With {.dtNames = sourceTables})
+                Dim tn As TreeNode = tvFld.Nodes.Add(t.Name)
+                For Each f As ESDBField In t.Fields
+                    tn.Nodes.Add(t.Name & "." & f.Name, f.Name).Tag = t.Name & "." & f.Name
+                    m_oFlds(t.Name & "." & f.Name) = New ESRtField With {.Name = f.Name, .BaseType = f.BaseType}
+                Next
+            Next
         End If
         If Params <> "" Then
             Dim doc As New Xml.XmlDocument

@@ -144,6 +144,30 @@ Public Class RulePickerTests
         Assert.Equal("Staff", dts)
     End Sub
 
+    ''' <summary>43.3: an SMS query command's filter editor (frmDgn_Exp, naming its data source's tables, no template)
+    ''' lists the fields of its data source.</summary>
+    <Fact>
+    Public Sub SmsCommandFilterListsItsSourceFields()
+        Login()
+        Dim state = 0, flds = ""
+        Drive(Function() If(CMControl.EditSMQry(0, False), DialogResult.OK, DialogResult.Cancel),
+              Sub(top)
+                  If TypeOf top Is frmDgn_Exp AndAlso state = 1 Then
+                      state = 2
+                      flds = String.Join(",", CType(M(top, "tvFld"), TreeView).Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).Select(Function(n) CStr(n.Tag)))
+                      top.Close()
+                  ElseIf TypeOf top Is frmDgn_smQry AndAlso state = 0 Then
+                      state = 1
+                      top.GetType().GetField("m_sDS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(top, "Staff")
+                      Press(top, "cmdFilter")
+                  ElseIf TypeOf top Is frmDgn_smQry AndAlso state = 2 Then
+                      top.Close()
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Staff.StaffNo,Staff.StaffName,Staff.BirthDate,Staff.Salary", flds)
+    End Sub
+
     ''' <summary>A query column's hyperlink (frmDgn_QryFldHpl): refused without a template, then linked to 员工登记 by its field.</summary>
     <Fact>
     Public Sub QueryColumnIsLinkedToATemplate()
