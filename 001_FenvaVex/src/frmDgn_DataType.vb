@@ -9,6 +9,8 @@ Friend Class frmDgn_DataType
     Private ReadOnly txtLen As NumericUpDown = AddField(ResourceControl.LoadResString("R60044", "长度"), New NumericUpDown With {.Name = "txtLen", .Maximum = 4000})
     Private ReadOnly txtDec As NumericUpDown = AddField(ResourceControl.LoadResString("R60045", "小数位数"), New NumericUpDown With {.Name = "txtDec", .Maximum = 10})
     Private ReadOnly txtPattern As TextBox = AddField(ResourceControl.LoadResString("R60046", "名称匹配"), New TextBox With {.Name = "txtPattern"})
+    ''' <summary>A date type's format: item n is CESEnum_TimeFmt n + 1.</summary>
+    Private ReadOnly cboTimeFmt As ComboBox = AddField("时间格式", New ComboBox With {.Name = "cboTimeFmt", .DropDownStyle = ComboBoxStyle.DropDownList})
     Private ReadOnly m_oRepo As New ESDataDomainRepo
     Private m_oDd As ESDataDomain
     Private m_sOldName As String
@@ -26,6 +28,8 @@ Friend Class frmDgn_DataType
         txtLen.Value = m_oDd.DataLen
         txtDec.Value = m_oDd.DataDec
         txtPattern.Text = m_oDd.MatchPattern
+        cboTimeFmt.Items.AddRange(New Object() {ResourceControl.LoadResString("R50251", "日期"), ResourceControl.LoadResString("R50252", "时间"), ResourceControl.LoadResString("R50259", "日期时间"), ResourceControl.LoadResString("R50250", "年月")})
+        cboTimeFmt.SelectedIndex = Math.Max(0, m_oDd.TimeFmt - 1)
         Return Me.ShowDialog()
     End Function
 
@@ -47,7 +51,7 @@ Friend Class frmDgn_DataType
                 m_oDd.InnerType = If(m_oDd.DataDec > 0, "decimal(18," & m_oDd.DataDec & ")", "int")
             Case CESEnum_BaseType.esBaseTypeDate
                 m_oDd.InnerType = "datetime"
-                If m_oDd.TimeFmt = 0 Then m_oDd.TimeFmt = CESEnum_TimeFmt.PureDate
+                m_oDd.TimeFmt = cboTimeFmt.SelectedIndex + 1
             Case CESEnum_BaseType.esBaseTypeNText
                 m_oDd.InnerType = "ntext"
             Case Else

@@ -373,6 +373,48 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>43.5: a date type's time format is chosen in its dialog (时间) and kept as its CESEnum_TimeFmt number.</summary>
+    <Fact>
+    Public Sub DataTypeKeepsItsTimeFormat()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim made As Boolean = Dialog(Function() CMControl.EditDataType(""), Sub(f)
+                                                                              End Sub,
+                                     Function(f)
+                                         f.Controls.Find("txtName", True)(0).Text = "T43时刻"
+                                         CType(f.Controls.Find("cboBaseType", True)(0), ComboBox).SelectedIndex = 2
+                                         CType(f.Controls.Find("cboTimeFmt", True)(0), ComboBox).SelectedIndex = 1
+                                         CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                         Return True
+                                     End Function)
+        Dim repo As New ESDataDomainRepo
+        repo.Connect(g_newConnState)
+        Assert.True(made)
+        Assert.Equal(CInt(CESEnum_TimeFmt.PureTime), repo.GetAll("T43时刻").Item("T43时刻").TimeFmt)
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "DdName", "T43时刻", ESDataTypes.ESDtString)
+        DBHelper.CreateDba(g_newConnState).ExecSql("delete from ES_DataDomain where DdName=?", ps) ' Delete refuses it: Staff's datetime column counts as a use
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>43.4: 查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
+    ''' and fields using it; a table no template places shows no template.</summary>
+    <Fact>
+    Public Sub DataTypeUsesAreListed()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim rows As New List(Of String)
+        Dialog(Function() New frmDgn_UdtRef().ShowAndReturn("字符"), Sub(f)
+                                                                     End Sub,
+               Function(f)
+                   Dim g = TryCast(f.Controls.Find("GridRef", True).FirstOrDefault(), Ocx11.MyGrid)
+                   If g IsNot Nothing Then rows.AddRange(Enumerable.Range(0, g.RowCount).Select(Function(i) g.Text(i, 1) & "|" & g.Text(i, 2) & "|" & g.Text(i, 3)))
+                   f.Close()
+                   Return g IsNot Nothing
+               End Function)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Contains("员工登记|Staff|StaffNo", rows)
+        Assert.Contains("|Supplier|Phone", rows)
+    End Sub
+
     ''' <summary>The table Staff of template 1 with its attached fields, as the tables designer's field menu loads it.</summary>
     Private Shared Function StaffTab() As ESRtTable
         Dim repo As New ESRtTableRepo, aRepo As New ESAttchFieldRepo
