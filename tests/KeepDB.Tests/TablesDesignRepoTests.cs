@@ -36,4 +36,29 @@ public class TablesDesignRepoTests
         Assert.Equal("T16尺码", r.GetOne(d.Id).Name);
         Assert.True(r.Delete(d.Id));
     }
+
+    // 43.6: a view over a table of an external source (ES_Dt.DsId) names the table under the source's database.
+    [Fact]
+    public void View_OverAnExternalTableNamesItsDatabase()
+    {
+        IDBAccessor dba = Db.Dba();
+        Db.Exec(dba, "insert into ES_DataSource (DsName,Db) values ('T43src','ESSystem')");
+        Db.Exec(dba, "insert into ES_Dt (DtName,RealName,DsId,Created) select 'T43src_App','ES_Application',DsId,1 from ES_DataSource where DsName='T43src'");
+        ESDBViewRepo r = new ESDBViewRepo();
+        r.Connect(Db.State());
+        ESDBView v = new ESDBView { Name = "v_T43src", BaseTables = "T43src_App" };
+        v.Fields.Add(new ESDBField { No = 1, Name = "AppName", RealName = "AppName", Expr = "T43src_App.AppName" });
+        try
+        {
+            Assert.True(r.Save(v, "admin"), r.ErrDescription);
+            using (IESRecordset rs = dba.ExecQuery("select AppName from v_T43src"))
+                Assert.Equal("ESApp", rs.get_fieldsText(0));
+        }
+        finally
+        {
+            if (v.Id != 0) r.Delete(v.Id);
+            Db.Exec(dba, "delete from ES_Dt where DtName='T43src_App'");
+            Db.Exec(dba, "delete from ES_DataSource where DsName='T43src'");
+        }
+    }
 }

@@ -62,7 +62,9 @@ public class ESDBViewRepo : ESListRepoBase
             List<string> cols = new List<string>(), from = new List<string>();
             foreach (ESDBField f in v.Fields) cols.Add(f.Expr + " as " + f.RealName);
             foreach (string t in v.BaseTables.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
-                from.Add("[" + (_Scalar("select RealName from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, t.Trim())) ?? t.Trim()) + "] [" + t.Trim() + "]");
+                using (IESRecordset r = m_oDba.ExecQuery("select d.RealName,coalesce(s.Db,'') as Db from ES_Dt d left join ES_DataSource s on s.DsId=d.DsId where d.DtName=?", ESUserRepo.Pars("DtName", ESDataTypes.ESDtString, t.Trim())))
+                    // an external source's table under its database
+                    from.Add((r.eof || r.get_fieldsText("Db") == "" ? "" : "[" + r.get_fieldsText("Db") + "].") + "[" + (r.eof ? t.Trim() : r.get_fieldsText("RealName")) + "] [" + t.Trim() + "]");
             if (cols.Count == 0 || from.Count == 0) { SetErr("视图没有字段或数据表", CESEnum_ErrType.Customed); return false; }
             object old = v.Id == 0 ? null : _Scalar("select Name from ES_View where Id=?", ESUserRepo.Pars("Id", ESDataTypes.ESDtInt4, v.Id));
             if (!_Exec("create or replace view [" + v.Name + "] as select " + string.Join(",", cols) + " from " + string.Join(",", from), null)) return false;
