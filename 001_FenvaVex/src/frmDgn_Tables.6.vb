@@ -444,7 +444,7 @@ Partial Friend Class frmDgn_Tables
         If Not s.Contains("{") Then Return s
         i = s.IndexOf("{")
         ' The loop stops once IndexOf returns -1, after the last brace.
-        Do While i > 0
+        Do While i >= 0
             j = s.IndexOf("}", i)
             sub1 = s.Substring(i, j - i + 1)
             sub1 = sub1.Substring(1, sub1.Length - 2)

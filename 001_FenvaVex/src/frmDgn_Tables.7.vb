@@ -49,7 +49,7 @@ Partial Friend Class frmDgn_Tables
         Dim dd As ESDataDomain = m_oDDs.GetByInnerType(f.InnerType)
         Dim link As String = ""
         For Each l As ESRtFldLink In f.FldLinks
-            AppItemToList(If(l.LinkRtName <> "", l.LinkRtName, l.LinkToUrl), link)
+            AppItemToList(If(l.LinkRtName <> "", l.LinkRtName, If(f.LinkType = Enum_LinkType.linkToUrl, MakeLink2UrlDesc(l.LinkToUrl), l.LinkToUrl)), link)
         Next
         Dim v() As Object = {f.IsPk, f.Name, f.DataRng, If(dd Is Nothing, Nothing, dd.Name), f.InnerType, f.NotNull, f.NoEdit, f.Hidden, f.IsFindFld, f.StdName,
             f.NoClear, f.IsMerge, If(f.MergeDependFld = 0, "", CStr(f.MergeDependFld)), f.Special, f.IsVirtual, link, f.Id, CInt(f.BaseType), f.Name, f.StdId,

@@ -120,4 +120,35 @@ Partial Public Class TablesDesignTests
         Assert.Equal("http://hr/?n={" & t.Fields.Item("StaffName").Id & "}", url)
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>43.7: a web link kept as field ids ({2}/{1}) shows its fields' names when the tables designer opens again.</summary>
+    <Fact>
+    Public Sub WebLinkShowsItsFieldNamesWhenReopened()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtFieldRepo, t As ESRtTable = StaffTab(), shown As String = ""
+        repo.Connect(g_newConnState)
+        Dim rf As ESRtField = t.Fields.Item("StaffNo")
+        rf.LinkType = Enum_LinkType.linkToUrl
+        rf.FldLinks.Add(New ESRtFldLink With {.LinkToUrl = "{" & t.Fields.Item("StaffName").Id & "}/{" & rf.Id & "}"})
+        Assert.True(repo.SaveLink(rf))
+        Try
+            Dialog(Of Boolean)(Function()
+                                   CMControl.ShowTables("1")
+                                   Return True
+                               End Function, Sub(f)
+                                                 Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                                 tv.SelectedNode = tv.GetNode("N2_1")
+                                             End Sub,
+                               Function(f)
+                                   Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                                   shown = grd.Text(grd.FindRow(2, "StaffNo"), 16)
+                                   f.Close()
+                                   Return True
+                               End Function)
+        Finally
+            repo.RemoveLink(rf)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+        Assert.Equal("{Staff.StaffName}/{Staff.StaffNo}", shown)
+    End Sub
 End Class
