@@ -419,7 +419,7 @@ Public Class XlCaseBook
     ''' <summary>Notes a change of the cells by the user: the form needs saving.</summary>
     Public Sub SheetChange(ByVal sheetId As Integer, ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer, ByVal singleCell As Boolean)
         Dim f As XlField = Nothing, t As XlTable = Nothing
-        If CheckCellInFld(sheetId, r1, c1, r2, c2, f, Nothing, t) Then m_bChanged = True
+        If CheckCellInFld(sheetId, r1, c1, r2, c2, f, Nothing, t) Then m_bChanged = True : OrderAutoIds(CesEnum_AutoIdGen.IdGenExp, f.FldId)
     End Sub
 
     Public Sub FldsChanged(ByVal flds As Object)
@@ -501,12 +501,43 @@ Public Class XlCaseBook
                 Next
             Next
             If Not IsNew Then ShowDataOnOpenCase_()
+            If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenMercury) Then Return False
             m_bChanged = False
             Return True
         Catch ex As Exception
             SetErr(-1, ex.Message)
             Return False
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Fills the auto-id fields whose number is taken now ([when]: filling a new form, saving it, a change of the
+    ''' field changedId they bind) with the next number of their standard (ESStdAutoIdRepo.Order), its {field}
+    ''' parts from the fields bound to them; the record holds the number until it is kept or closed (FreeOrdered).
+    ''' </summary>
+    Private Function OrderAutoIds(ByVal [when] As CesEnum_AutoIdGen, Optional ByVal changedId As Integer = 0) As Boolean
+        Dim repo As ESStdAutoIdRepo = Nothing
+        For Each t As ESRtTable In Tables
+            For Each f As ESRtField In t.Fields
+                Dim xf As XlField = XlTables.GetFld(f.Id)
+                If xf Is Nothing OrElse f.FldStdList.Count = 0 OrElse f.FldStdList(0).StdType <> CESEnum_StdType.AutoId OrElse f.FldStdList(0).AutoIdGen <> [when] Then Continue For
+                If changedId <> 0 AndAlso (Not f.FldIdBinds.Exists(Function(b) b.BindRtfId = changedId) OrElse f.FldStdList(0).NewIdBindChg AndAlso Not IsNew) Then Continue For
+                Dim vars As New Dictionary(Of String, String)
+                For Each b As ESRtFldStd_BindTo In f.FldIdBinds.FindAll(Function(x) x.PartType = CESEnum_IdPartType.thisCaseVar)
+                    Dim bf As XlField = XlTables.GetFld(b.BindRtfId)
+                    vars(b.Content) = If(bf Is Nothing, "", CStr(GetRngVal_(bf.Rng, True, True, "")))
+                Next
+                If f.FldStdList(0).NoBindNoId AndAlso vars.ContainsValue("") Then Continue For
+                If repo Is Nothing Then repo = New ESStdAutoIdRepo : repo.Connect(g_newConnState)
+                Dim v As String = repo.Order(f.FldStdList(0).StdId, RcId, g_newConnState.loginInfo.sesId, vars)
+                If v Is Nothing Then
+                    SetErr(repo.ErrNumber, repo.ErrDescription)
+                    Return False
+                End If
+                CType(Sheet(xf.Rng.sheetIdx).Cells(xf.Rng.r1, xf.Rng.c1), Excel.Range).Value2 = v
+            Next
+        Next
+        Return True
     End Function
 
     ''' <summary>Shows the stored record RcId: each table's row goes into its fields' cells.</summary>
@@ -576,6 +607,7 @@ Public Class XlCaseBook
     ''' False with the error when a write fails.
     ''' </summary>
     Public Function Save(ByVal temporary As Boolean, ByRef nextWftsUsers As String, ByRef localFileName As String, ByVal ParamArray other() As Object) As Boolean
+        If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenCalcMax) Then Return False
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
             dba.BeginTrans()

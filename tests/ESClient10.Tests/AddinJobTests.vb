@@ -143,6 +143,51 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>43.8: a new form's field bound to an auto-id (员工登记's StaffNo, pattern {yyyy}{mm}{dd}-###) gets the next
+    ''' number of its pattern; the form closed without being kept (暂存) gives it back, and the next new form takes it again.</summary>
+    <Fact>
+    Public Sub NewFormTakesTheNextAutoIdAndGivesItBackWhenNotKept()
+        m_oHost.Stop()
+        Dim std As New ESStdAutoId With {.Name = "T43编号", .Pattern = "{yyyy}{mm}{dd}-###"}, repo As New ESStdAutoIdRepo
+        repo.Connect(App())
+        Assert.True(repo.Add(std), repo.ErrDescription)
+        Exec("update ES_Rtf set StdId=?,StdType=2,StdName=?,Stds=? where RtfId=1", CStr(std.Id), std.Name, "[{""StdId"":" & std.Id & ",""StdType"":2,""StdName"":""T43编号""}]")
+        Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "own.reg")
+        IO.File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00", "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
+            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
+        Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
+        Dim host As New AddinHost(New Microsoft.Office.Interop.Excel.Application() With {.Version = "14.0"}, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
+        Dim t As New Timer With {.Interval = 100}, numbers As New List(Of String)
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   Dim lst As ListBox = TryCast(f.Controls("lstItems"), ListBox)
+                                   If lst Is Nothing Then f.Close() : Continue For
+                                   If f.Text = "选择模板" Then lst.SelectedItem = "员工登记" Else lst.SelectedIndex = 2 ' 暂存: closed, not kept
+                                   CType(f.Controls("btnOk"), Button).PerformClick()
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            For i As Integer = 1 To 2
+                host.Click(host.Item("Menu_35"))
+                numbers.Add(CStr(CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("B2").Value2))
+                host.App.ActiveWorkbook.Close(False)
+            Next
+        Finally
+            host.Stop()
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("update ES_Rtf set StdId=0,StdType=0,StdName='',Stds=NULL where RtfId=1")
+            Exec("delete from ES_StdAutoIdOrder where StdId=?", CStr(std.Id))
+            Exec("delete from ES_StdAutoIdMax where StdId=?", CStr(std.Id))
+            repo.Delete(std.Id)
+        End Try
+        Dim first As String = Date.Today.ToString("yyyyMMdd") & "-001"
+        Assert.Equal({first, first}, numbers.ToArray())
+    End Sub
+
     <Fact>
     Public Sub WrongPasswordLeavesTheRibbonLoggedOut()
         Assert.False(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "bad"))

@@ -117,6 +117,35 @@ public class StdRepoTests
         }
     }
 
+    // 43.8: a new record takes the next number of its auto-id's prefix; one not kept gives it back (taken
+    // again first), one kept keeps it.
+    [Fact]
+    public void AutoId_OrderedNumberIsGivenBackUnlessKept()
+    {
+        ESStdAutoIdRepo r = Repo<ESStdAutoIdRepo>();
+        ESStdAutoId a = new ESStdAutoId { Name = "T43号", Pattern = "T{yy}{Dept}-##" };
+        Assert.True(r.Add(a), r.ErrDescription);
+        System.Collections.Generic.Dictionary<string, string> v = new System.Collections.Generic.Dictionary<string, string> { { "Dept", "HR" } };
+        string p = "T" + System.DateTime.Now.ToString("yy") + "HR-";
+        try
+        {
+            Assert.Equal(p + "01", r.Order(a.Id, "94301", "S1", v));
+            Assert.Equal(p + "02", r.Order(a.Id, "94302", "S1", v));
+            Db.Exec(Db.Dba(), "insert into ES_RepCase (RcId,RtId) values ('94302','1')");
+            Assert.True(r.FreeOrdered("94301", "", "S1", null), r.ErrDescription);
+            Assert.True(r.FreeOrdered("94302", "", "S1", null), r.ErrDescription);
+            Assert.Equal(p + "01", r.Order(a.Id, "94303", "S1", v));
+            Assert.Equal(p + "03", r.Order(a.Id, "94304", "S1", v));
+        }
+        finally
+        {
+            Db.Exec(Db.Dba(), "delete from ES_RepCase where RcId='94302'");
+            Db.Exec(Db.Dba(), "delete from ES_StdAutoIdOrder where StdId=" + a.Id);
+            Db.Exec(Db.Dba(), "delete from ES_StdAutoIdMax where StdId=" + a.Id);
+            r.Delete(a.Id);
+        }
+    }
+
     // The class order dialog (frmDgn_StdClassOrder) numbers the sub-classes; a class that holds
     // standards can't be deleted.
     [Fact]

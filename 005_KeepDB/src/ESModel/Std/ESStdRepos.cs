@@ -254,8 +254,55 @@ public class ESStd2dBarCodeRepo : ESStdRepoBase<ESStd2dBarCode, ESStd2dBarCodes>
 
 public class ESStdAutoIdRepo : ESStdRepoBase<ESStdAutoId, ESStdAutoIds>
 {
-    /// <summary>Gives back the numbers record rcId took but did not keep; none are held back here, so there is nothing to free.</summary>
-    public bool FreeOrdered(string rcId, string wiId, string sesId, object other) { return true; }
+    /// <summary>Gives back the numbers record rcId took in session sesId when it was not kept (not saved); a kept record keeps them.</summary>
+    public bool FreeOrdered(string rcId, string wiId, string sesId, object other)
+    {
+        const ESDataTypes S = ESDataTypes.ESDtString;
+        return _Exec("delete from ES_StdAutoIdOrder where RcId=? and SesId=? and exists (select 1 from ES_RepCase where RcId=?)", ESUserRepo.Pars("RcId", S, rcId, "SesId", S, sesId, "RcId2", S, rcId))
+            && _Exec("update ES_StdAutoIdOrder set RcId='',SesId='' where RcId=? and SesId=?", ESUserRepo.Pars("RcId", S, rcId, "SesId", S, sesId));
+    }
+
+    /// <summary>
+    /// The next number of auto-id stdId for record rcId (session sesId): its Pattern with today's {yyyy}, {yy},
+    /// {mm}, {dd}, each {field} from vars, and the # run the lowest number given back for that prefix, else
+    /// the one after the prefix's MaxNum (ES_StdAutoIdMax). The record holds it (its earlier number of this
+    /// standard given back) until FreeOrdered; Nothing and the error on failure.
+    /// </summary>
+    public string Order(int stdId, string rcId, string sesId, IDictionary<string, string> vars)
+    {
+        const ESDataTypes S = ESDataTypes.ESDtString, I = ESDataTypes.ESDtInt4;
+        try
+        {
+            ESStdAutoId id = GetOne(stdId);
+            if (id == null) return null;
+            Match num = Regex.Match(id.Pattern ?? "", "#+");
+            if (!num.Success) { SetErr("编号格式没有数字部分(#)", -1, CESEnum_ErrType.Customed); return null; }
+            Dictionary<string, string> v = new Dictionary<string, string>(vars ?? new Dictionary<string, string>());
+            foreach (string d in new[] { "yyyy", "yy", "mm", "dd" }) v[d] = DateTime.Now.ToString(d.Replace('m', 'M'));
+            MatchEvaluator part = m => v.ContainsKey(m.Groups[1].Value) ? v[m.Groups[1].Value] : "";
+            string prefix = Regex.Replace(id.Pattern.Substring(0, num.Index), @"\{([^}]*)\}", part);
+            string postfix = Regex.Replace(id.Pattern.Substring(num.Index + num.Length), @"\{([^}]*)\}", part);
+            cESParams key = ESUserRepo.Pars("StdId", I, stdId, "Prefix", S, prefix);
+            if (!_Exec("update ES_StdAutoIdOrder set RcId='',SesId='' where StdId=? and RcId=?", ESUserRepo.Pars("StdId", I, stdId, "RcId", S, rcId))) return null;
+            int n = 0;
+            bool given = false, hasMax = false;
+            using (IESRecordset rs = m_oDba.ExecQuery("select min(Num) from ES_StdAutoIdOrder where StdId=? and Prefix=? and RcId=''", key))
+                if (given = !rs.eof && !rs.get_fieldIsNull(0)) n = rs.get_fieldsInt(0);
+            if (!given)
+                using (IESRecordset rs = m_oDba.ExecQuery("select MaxNum from ES_StdAutoIdMax where StdId=? and Prefix=?", key))
+                    n = ((hasMax = !rs.eof) ? rs.get_fieldsInt(0) : 0) + 1;
+            cESParams held = ESUserRepo.Pars("RcId", S, rcId, "SesId", S, sesId, "StdId", I, stdId, "Prefix", S, prefix, "Num", I, n);
+            bool ok = given ? _Exec("update ES_StdAutoIdOrder set RcId=?,SesId=? where StdId=? and Prefix=? and Num=?", held)
+                : _Exec(hasMax ? "update ES_StdAutoIdMax set MaxNum=? where StdId=? and Prefix=?" : "insert into ES_StdAutoIdMax (MaxNum,StdId,Prefix) values (?,?,?)", ESUserRepo.Pars("MaxNum", I, n, "StdId", I, stdId, "Prefix", S, prefix))
+                  && _Exec("insert into ES_StdAutoIdOrder (RcId,SesId,StdId,Prefix,Num) values (?,?,?,?,?)", held);
+            return ok ? prefix + n.ToString().PadLeft(num.Length, '0') + postfix : null;
+        }
+        catch (Exception ex)
+        {
+            SetErr(ex);
+            return null;
+        }
+    }
 
     /// <summary>The auto-id standards of a class (0: every class) that the user may design.</summary>
     public ESStdAutoIds GetList(int userId, int classId)
