@@ -120,6 +120,54 @@ Public Class RulePickerTests
         Assert.Equal("员工登记", tmp)
     End Sub
 
+    ''' <summary>43.2: a stored-procedure formula's source table (来源数据) picked in frmDgn_TRule_Table, opened in the form
+    ''' the procedure and WebApi formulas call.</summary>
+    <Fact>
+    Public Sub ProcedureRuleSourceTableIsPicked()
+        Login()
+        Dim state = 0, dts = ""
+        Drive(Function() New frmDgn_RuleProcedure().ShowAndReturn("", KeepDB.Enum_RuleType.esDBProxy, "1", "员工登记", False, Nothing, False, Nothing),
+              Sub(top)
+                  If TypeOf top Is frmDgn_TRule_Table AndAlso state = 1 Then
+                      Dim g = CType(M(top, "grdNtables"), Ocx11.MyGrid)
+                      g.CurrentCell = g.Rows(g.FindRow(1, "Staff", 0)).Cells(0)
+                      state = 2 : Press(top, "cmdAdd") : Press(top, "cmdOk")
+                  ElseIf TypeOf top Is frmDgn_RuleProcedure Then
+                      If state = 0 Then state = 1 : Press(top, "cmdSelTab")
+                      If state = 2 Then dts = CType(M(top, "m_oRule"), cRuleProcedure).Dts : top.Close()
+                  ElseIf Not TypeOf top Is frmDgn_TRule_Table Then
+                      If state = 1 Then state = 2    ' an error instead of the picker
+                      top.Close()                      ' (and the procedure picker a new formula opens first)
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Staff", dts)
+    End Sub
+
+    ''' <summary>43.3: an SMS query command's filter editor (frmDgn_Exp, naming its data source's tables, no template)
+    ''' lists the fields of its data source.</summary>
+    <Fact>
+    Public Sub SmsCommandFilterListsItsSourceFields()
+        Login()
+        Dim state = 0, flds = ""
+        Drive(Function() If(CMControl.EditSMQry(0, False), DialogResult.OK, DialogResult.Cancel),
+              Sub(top)
+                  If TypeOf top Is frmDgn_Exp AndAlso state = 1 Then
+                      state = 2
+                      flds = String.Join(",", CType(M(top, "tvFld"), TreeView).Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).Select(Function(n) CStr(n.Tag)))
+                      top.Close()
+                  ElseIf TypeOf top Is frmDgn_smQry AndAlso state = 0 Then
+                      state = 1
+                      top.GetType().GetField("m_sDS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(top, "Staff")
+                      Press(top, "cmdFilter")
+                  ElseIf TypeOf top Is frmDgn_smQry AndAlso state = 2 Then
+                      top.Close()
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Staff.StaffNo,Staff.StaffName,Staff.BirthDate,Staff.Salary", flds)
+    End Sub
+
     ''' <summary>A query column's hyperlink (frmDgn_QryFldHpl): refused without a template, then linked to 员工登记 by its field.</summary>
     <Fact>
     Public Sub QueryColumnIsLinkedToATemplate()
