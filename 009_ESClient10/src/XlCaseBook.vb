@@ -583,13 +583,15 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Checks the form before saving: each field its template marks required must hold a value
-    ''' (unless saved temporarily); false with the error naming the first empty one.
+    ''' (unless saved temporarily; a new form's auto-id numbered at its save aside); false with the error naming the first empty one.
     ''' </summary>
     Public Function PreSave_gen(ByVal temporary As Boolean, Optional ByVal em As Object = Nothing, Optional ByVal resave As Boolean = False, Optional ByVal other As Boolean = False) As Boolean
         If temporary Then Return True
         For Each t As ESRtTable In Tables
             For Each f As ESRtField In t.Fields
                 If Not f.NotNull OrElse f.Rf = 0 Then Continue For
+                ' A new form's auto-id taken when it is saved (保存时) gets its number in Save, after this check.
+                If IsNew AndAlso f.FldStdList.Count > 0 AndAlso f.FldStdList(0).StdType = CESEnum_StdType.AutoId AndAlso f.FldStdList(0).AutoIdGen = CesEnum_AutoIdGen.IdGenCalcMax Then Continue For
                 Dim xf As XlField = XlTables.GetFld(f.Id)
                 If xf Is Nothing Then Continue For
                 If CStr(GetRngVal_(xf.Rng, True, False, "")) = "" Then

@@ -67,4 +67,39 @@ Public Class XlCaseBookTests
         Assert.False(bk.PreSave_gen(False))
         Assert.Equal(24557, bk.ErrNumber)
     End Sub
+
+    ''' <summary>43.8: a required field bound to an auto-id numbered when the form is saved (保存时) is left empty by
+    ''' the check before the save and gets its number in the save.</summary>
+    <Fact>
+    Public Sub AutoIdNumberedAtSaveFillsTheRequiredField()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        Dim std As New ESStdAutoId With {.Name = "T43保存时", .Pattern = "SV-###"}, repo As New ESStdAutoIdRepo
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Add(std), repo.ErrDescription)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "Stds", "[{""StdId"":" & std.Id & ",""StdType"":2,""AutoIdGen"":1}]", ESDataTypes.ESDtString)
+        dba.ExecSql("update ES_Rtf set Stds=? where RtfId=1", ps)
+        Dim bk As XlCaseBook = Nothing
+        Try
+            bk = NewForm(DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), True)
+            sh.Range("B3").Value = "Bea"
+            Assert.True(bk.PreSave_gen(False), bk.ErrDescription)
+            Assert.True(bk.Save(False, "", ""), bk.ErrDescription)
+            Assert.Equal("SV-001", CStr(sh.Range("B2").Value2))
+        Finally
+            dba.ExecSql("update ES_Rtf set Stds=NULL where RtfId=1")
+            Dim k As New cESParams()
+            k.SetValue(-1, "StdId", std.Id, ESDataTypes.ESDtInt4)
+            dba.ExecSql("delete from ES_StdAutoIdOrder where StdId=?", k)
+            dba.ExecSql("delete from ES_StdAutoIdMax where StdId=?", k)
+            repo.Delete(std.Id)
+            If bk IsNot Nothing Then
+                Dim r As New cESParams()
+                r.SetValue(-1, "RcId", bk.RcId, ESDataTypes.ESDtString)
+                dba.ExecSql("delete from Staff where RcId=?", r)
+                dba.ExecSql("delete from ES_RepCase where RcId=?", r)
+            End If
+        End Try
+    End Sub
 End Class
