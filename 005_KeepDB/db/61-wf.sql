@@ -33,6 +33,8 @@ ALTER TABLE ESApp.ES_wfTask
     ADD COLUMN IF NOT EXISTS Remind1Unit INT NOT NULL DEFAULT 0,
     ADD COLUMN IF NOT EXISTS AuthType INT NOT NULL DEFAULT 0,
     ADD COLUMN IF NOT EXISTS ExceptCom INT NOT NULL DEFAULT 0;
+-- The seed's task 2 (57-wb.sql: CanReturn) sends back to the sender (ReturnType 1), as CanReturn says.
+UPDATE ESApp.ES_wfTask SET ReturnType=1 WHERE TId=2 AND RtId='1';
 CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskScope (
     TId INT NOT NULL,
     ScopeType INT NOT NULL,

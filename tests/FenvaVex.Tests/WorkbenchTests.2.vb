@@ -277,19 +277,46 @@ Partial Public Class WorkbenchTests
         Assert.False(editable)
     End Sub
 
-    ''' <summary>The to-do list under 员工登记 offers 退回 where the item's task may send back (审批, S001), not at 填写 (S003).</summary>
+    ''' <summary>The to-do list under 员工登记 offers 退回 where the item's task may send back (审批, S001), not at 填写 (S003);
+    ''' with 可退给 unticked at 审批 in the workflow designer (编辑 → frmDgn_wfTask, 确定, 保存) not at S001 either.</summary>
     <Fact>
     Public Sub ToDoTemplateListOffersSendBackByTask()
         Dim host As Form = Nothing
         Dim uo As uo_Data = Open(host)
         Dim dba = DBHelper.CreateDba(g_newConnState, "")
         dba.ExecSql("insert into ES_WorkItem (WiId,RtId,PId,TId,RcId,UserId,Sender,State1,IsFirst,CreTime,DoneBy) values ('W44','1',1,1,'3',0,1,0,0,now(),0)")
+        Dim state As Integer = 0, tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                 If top Is Nothing Then Exit Sub
+                                 Dim press = Sub(name As String) top.BeginInvoke(New Action(Sub() CType(top.Controls.Find(name, True)(0), Button).PerformClick()))
+                                 If TypeOf top Is frmDgn_Workflow AndAlso state = 0 Then
+                                     CType(top.Controls.Find("lst", True)(0), ListBox).SelectedIndex = 1 : press("cmdEdit")
+                                 ElseIf TypeOf top Is frmDgn_wfTask AndAlso state = 1 Then
+                                     CType(top.Controls.Find("chkSendBack", True)(0), CheckBox).Checked = False : press("CmdOk")
+                                 ElseIf TypeOf top Is frmDgn_Workflow AndAlso state = 2 Then
+                                     press("cmdSave")
+                                 ElseIf state >= 3 Then
+                                     top.Close()
+                                 Else
+                                     Exit Sub
+                                 End If
+                                 state += 1
+                             End Sub
         Try
             ClickRow(uo, CESEnum_DataTvType.Todo, "1", "S003")
             Assert.False(Item(uo, "mPopBack").Available)
             ClickRow(uo, CESEnum_DataTvType.Todo, "1", "S001")
             Assert.True(Item(uo, "mPopBack").Available)
+            tmr.Start()
+            CMControl.ShowWorkFlow("1", "员工登记")
+            Item(uo, "tbRefresh").PerformClick()
+            ClickRow(uo, CESEnum_DataTvType.Todo, "1", "S001")
+            Assert.Equal(4, state)
+            Assert.False(Item(uo, "mPopBack").Available)
         Finally
+            tmr.Dispose()
+            dba.ExecSql("update ES_wfTask set ReturnType=1,CanReturn=1 where TId=2")
             dba.ExecSql("delete from ES_WorkItem where WiId='W44'")
             host.Close()
             ModUIPubDef.LogOut(0, True)

@@ -242,13 +242,13 @@ public partial class cWorkflowRepo
         return _Exec("insert into " + table + " (" + string.Join(",", cols) + ") values (" + Marks(ps.count) + ")", ps);
     }
 
-    /// <summary>The parameters of an entity's fields named in cols, in that order.</summary>
+    /// <summary>The parameters of an entity's fields (or read-only properties) named in cols, in that order.</summary>
     private static cESParams Fields(object o, string cols)
     {
         cESParams ps = new cESParams();
         foreach (string c in cols.Split(','))
         {
-            object v = o.GetType().GetField(c).GetValue(o);
+            object v = o.GetType().GetField(c) is FieldInfo fi ? fi.GetValue(o) : o.GetType().GetProperty(c).GetValue(o, null);
             if (v is bool) v = (bool)v ? 1 : 0;
             else if (v is Enum) v = Convert.ToInt32(v);
             ps.SetValue(-1, c, v, v is int ? ESDataTypes.ESDtInt4 : v is DateTime ? ESDataTypes.DB_DATETIME : ESDataTypes.ESDtString);

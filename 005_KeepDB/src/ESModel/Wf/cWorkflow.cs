@@ -77,7 +77,8 @@ public partial class cWfTask
     /// <summary>A joint waits for the data conditions JointConds.</summary>
     public bool IfJointData;
     public List<CESType_wftJointCond> JointConds = new List<CESType_wftJointCond>();
-    public bool CanReturn;
+    /// <summary>The task may send back: what ReturnType says (the save writes it to ES_wfTask.CanReturn too).</summary>
+    public bool CanReturn { get { return ReturnType != CESEnum_wfTaskReturnType.wfReturnNone; } }
     public bool NoTempSave;
     public bool PrtEnabled;
     public bool PrtReadEnabled;
@@ -99,7 +100,7 @@ public class cWfTasks : List<cWfTask>
 /// <summary>The workflows of templates (ES_Workflow, ES_wfTask, ES_wfTaskFld).</summary>
 public partial class cWorkflowRepo : ESListRepoBase
 {
-    private const string cstTask = "select TId,PId,RtId,TName,TType,TDesc,Flag,IfReadOnly,IfJointData,CanReturn,NoTempSave,PrtEnabled,PrtReadEnabled,SaveCaption,UserIds from ES_wfTask";
+    private const string cstTask = "select TId,PId,RtId,TName,TType,TDesc,Flag,IfReadOnly,IfJointData,ReturnType,NoTempSave,PrtEnabled,PrtReadEnabled,SaveCaption,UserIds from ES_wfTask";
 
     private static cESParams Rt(string rtId) { return ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId); }
 
