@@ -390,29 +390,38 @@ Public Class TablesDesignTests
         repo.Connect(g_newConnState)
         Assert.True(made)
         Assert.Equal(CInt(CESEnum_TimeFmt.PureTime), repo.GetAll("T43时刻").Item("T43时刻").TimeFmt)
-        Dim ps As New cESParams()
-        ps.SetValue(-1, "DdName", "T43时刻", ESDataTypes.ESDtString)
-        DBHelper.CreateDba(g_newConnState).ExecSql("delete from ES_DataDomain where DdName=?", ps) ' Delete refuses it: Staff's datetime column counts as a use
+        repo.Delete("T43时刻")
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>43.4: 查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
-    ''' and fields using it; a table no template places shows no template.</summary>
+    ''' <summary>43.4, 49.2: 查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
+    ''' and fields of that type (a table no template places shows no template); a new date type lists none of 日期's, and 删除 removes it.</summary>
     <Fact>
     Public Sub DataTypeUsesAreListed()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim rows As New List(Of String)
-        Dialog(Function() New frmDgn_UdtRef().ShowAndReturn("字符"), Sub(f)
-                                                                     End Sub,
-               Function(f)
-                   Dim g = TryCast(f.Controls.Find("GridRef", True).FirstOrDefault(), Ocx11.MyGrid)
-                   If g IsNot Nothing Then rows.AddRange(Enumerable.Range(0, g.RowCount).Select(Function(i) g.Text(i, 1) & "|" & g.Text(i, 2) & "|" & g.Text(i, 3)))
-                   f.Close()
-                   Return g IsNot Nothing
-               End Function)
+        Dim repo As New ESDataDomainRepo
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Save(New ESDataDomain With {.Name = "T49日期", .BaseType = CESEnum_BaseType.esBaseTypeDate, .InnerType = "datetime", .TimeFmt = 1}, "", "admin"))
+        Dim uses = Function(type As String)
+                       Dim rows As New List(Of String)
+                       Dialog(Function() New frmDgn_UdtRef().ShowAndReturn(type), Sub(f)
+                                                                                  End Sub,
+                              Function(f)
+                                  Dim g = TryCast(f.Controls.Find("GridRef", True).FirstOrDefault(), Ocx11.MyGrid)
+                                  If g IsNot Nothing Then rows.AddRange(Enumerable.Range(0, g.RowCount).Select(Function(i) g.Text(i, 1) & "|" & g.Text(i, 2) & "|" & g.Text(i, 3)))
+                                  f.Close()
+                                  Return g IsNot Nothing
+                              End Function)
+                       Return rows
+                   End Function
+        Dim chars = uses("字符"), dates = uses("日期"), newType = uses("T49日期")
+        Dim deleted As Boolean = repo.Delete("T49日期")
         ModUIPubDef.LogOut(0, True)
-        Assert.Contains("员工登记|Staff|StaffNo", rows)
-        Assert.Contains("|Supplier|Phone", rows)
+        Assert.Contains("员工登记|Staff|StaffNo", chars)
+        Assert.Contains("|Supplier|Phone", chars)
+        Assert.Equal({"员工登记|Staff|BirthDate"}, dates)
+        Assert.Empty(newType)
+        Assert.True(deleted, repo.ErrDescription)
     End Sub
 
     ''' <summary>The table Staff of template 1 with its attached fields, as the tables designer's field menu loads it.</summary>
