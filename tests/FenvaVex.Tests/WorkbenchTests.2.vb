@@ -160,6 +160,39 @@ Partial Public Class WorkbenchTests
         Assert.Equal("工号", label)
     End Sub
 
+    ''' <summary>最近使用 after the query 员工查询 is saved in its designer (确定 keeps it as recent, ES_URecent type 3): the list
+    ''' holds the templates filled only, no blank item for the query.</summary>
+    <Fact>
+    Public Sub SavedQueryLeavesNoRecentItem()
+        Dim host As Form = Nothing, items As List(Of String) = Nothing, saved As String = Nothing, safe As New ESGlobalSafeRepo
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                 If TypeOf f Is frmDgn_QryNew Then f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick())) Else If f IsNot Nothing Then f.Close()
+                             End Sub
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("insert ignore into ES_URecent (UserId,RecType,ObjId,ObjName,UseTime) values (1,1,'1','员工登记',now())")
+            safe.Connect(g_newConnState)
+            g_oAclRule = safe.GetAclRule ' the designer tab reads the design rules first (Uo_Design.Init)
+            tmr.Start()
+            CMControl.EditQry("员工查询", False, 0)
+            tmr.Dispose()
+            saved = Scalar("select count(*) from ES_URecent where UserId=1 and RecType=3 and ObjId='3'")
+            Dim uo As uo_Data = Open(host)
+            Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+            tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.RecentUse))
+            Application.DoEvents()
+            items = CType(uo.Controls.Find("lvRecOpen", True)(0), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.Name & ":" & i.Text).ToList()
+        Finally
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("delete from ES_URecent where UserId=1 and (RecType=1 and ObjId='1' or RecType=3 and ObjId='3')")
+            If host IsNot Nothing Then host.Close()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+        Assert.Equal("1", saved)
+        Assert.Equal({"1:员工登记"}, items)
+    End Sub
+
     ''' <summary>C25: a record printed through the add-in (打印表单's CesControl.PrintRep) is listed in its print history (ES_Log by RcId).</summary>
     <Fact>
     Public Sub PrintedRecordIsInItsPrintHistory()

@@ -189,11 +189,11 @@ public class ESUser
     /// <summary>The templates the user filled or designed last and the shortcuts, as "ids|names" ("1,2|A,B", ES_URecent), as the workbench and the add-in read them.</summary>
     public string RecentFillTmps = "", RecentDgnTmps = "", ShortCuts = "";
 
-    /// <summary>Puts template rtId first in the recent list of type (fill, design), keeping max entries.</summary>
+    /// <summary>Puts template rtId first in the recent list of type (fill, design), keeping max entries; other types (a query's) go in neither.</summary>
     public void AddRecentTmp(Enum_URecType type, string rtId, string rtName, int max = 10)
     {
         if (type == Enum_URecType.tmp1BaseRecentRt) RecentDgnTmps = EditRecent(RecentDgnTmps, rtId, rtName, max);
-        else RecentFillTmps = EditRecent(RecentFillTmps, rtId, rtName, max);
+        else if (type == Enum_URecType.URecType_fill_template) RecentFillTmps = EditRecent(RecentFillTmps, rtId, rtName, max);
     }
 
     /// <summary>Takes the deleted template rtId off the recent lists.</summary>
