@@ -583,7 +583,7 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Checks the form before saving: each field its template marks required must hold a value
-    ''' (unless saved temporarily; a new form's auto-id numbered at its save aside); false with the error naming the first empty one.
+    ''' (unless saved temporarily; a new form's auto-id numbered at its save aside); false with error 24557 for the first empty one (its name goes to the message's resource text).
     ''' </summary>
     Public Function PreSave_gen(ByVal temporary As Boolean, Optional ByVal em As Object = Nothing, Optional ByVal resave As Boolean = False, Optional ByVal other As Boolean = False) As Boolean
         If temporary Then Return True
