@@ -419,7 +419,8 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
         Assert.Contains("员工登记|Staff|StaffNo", chars)
         Assert.Contains("|Supplier|Phone", chars)
-        Assert.Equal({"员工登记|Staff|BirthDate"}, dates)
+        Assert.Contains("员工登记|Staff|BirthDate", dates)
+        Assert.All(dates, Sub(r) Assert.EndsWith("|Staff|BirthDate", r)) ' a placing another test's template left behind shows no template
         Assert.Empty(newType)
         Assert.True(deleted, repo.ErrDescription)
     End Sub
