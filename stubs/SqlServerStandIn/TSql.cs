@@ -55,13 +55,15 @@ namespace SqlServerStandIn
         /// <summary>
         /// "call p(a,b)": T-SQL takes any value for a procedure's output parameter, MariaDB only a variable; so
         /// each OUT or INOUT argument of cmd's call goes in through a session variable that first takes its value.
+        /// The arguments so taken come back, each as its text and its variable (for OutValues after the call).
         /// </summary>
-        public static void OutArgs(MySqlCommand cmd)
+        public static List<KeyValuePair<string, string>> OutArgs(MySqlCommand cmd)
         {
+            List<KeyValuePair<string, string>> outs = new List<KeyValuePair<string, string>>();
             List<string> lits = new List<string>();
             string s = _MaskLiterals(cmd.CommandText, lits);
             Match m = Regex.Match(s, @"^\s*call\s+(?:[\w\[\]`]+\.)*[\[`]?(\w+)[\]`]?\s*\((.*)\)\s*$", I | RegexOptions.Singleline);
-            if (!m.Success) return;
+            if (!m.Success) return outs;
             List<string> modes = new List<string>();
             using (MySqlCommand q = new MySqlCommand("select PARAMETER_MODE from information_schema.PARAMETERS where SPECIFIC_SCHEMA=database() and SPECIFIC_NAME=@n and ORDINAL_POSITION>0 order by ORDINAL_POSITION", cmd.Connection, cmd.Transaction))
             {
@@ -75,10 +77,33 @@ namespace SqlServerStandIn
             {
                 if (modes[i] == "IN") continue;
                 set += "set @_out" + i + "=" + args[i].Trim() + "; ";
+                outs.Add(new KeyValuePair<string, string>(args[i].Trim(), "@_out" + i));
                 args[i] = "@_out" + i;
             }
             Group g = m.Groups[2];
             if (set != "") cmd.CommandText = _UnmaskLiterals(set + s.Substring(0, g.Index) + string.Join(",", args) + s.Substring(g.Index + g.Length), lits);
+            return outs;
+        }
+
+        /// <summary>
+        /// After the call: T-SQL gives an output parameter's value back in the parameter; so each parameter of cmd
+        /// that went in as an OUT or INOUT argument (outs, as OutArgs gave them) takes its variable's value and
+        /// is marked InputOutput.
+        /// </summary>
+        public static void OutValues(MySqlCommand cmd, List<KeyValuePair<string, string>> outs)
+        {
+            if (outs == null || outs.Count == 0) return;
+            List<string> vars = new List<string>();
+            foreach (KeyValuePair<string, string> o in outs) vars.Add(o.Value);
+            using (MySqlCommand q = new MySqlCommand("select " + string.Join(",", vars), cmd.Connection, cmd.Transaction))
+            using (MySqlDataReader r = q.ExecuteReader())
+                if (r.Read())
+                    for (int i = 0; i < outs.Count; i++)
+                        if (cmd.Parameters.Contains(outs[i].Key))
+                        {
+                            cmd.Parameters[outs[i].Key].Direction = System.Data.ParameterDirection.InputOutput;
+                            cmd.Parameters[outs[i].Key].Value = r.GetValue(i);
+                        }
         }
 
         /// <summary>select [distinct] top n ... becomes select [distinct] ... limit n, at the end of that select.</summary>

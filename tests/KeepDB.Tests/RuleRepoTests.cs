@@ -138,6 +138,18 @@ public class RuleProcedureTests
         Assert.Equal(4, back.ParamSet[1].FillItem.RtfIdDest);
         Assert.True(r.Delete(p.RuleId));
     }
+
+    /// <summary>48.3: a procedure called as the macros and procedure formulas call it gives its output parameter's value back (p_StaffCount: staff earning 9000 or more, 李四).</summary>
+    [Fact]
+    public void ProcedureCall_GivesItsOutputParameterBack()
+    {
+        cESM m = new cESM();
+        m.Connect(Db.State());
+        object[] args = { 9000.0, 0 };
+        IESRecordset rs = null;
+        Assert.True(m.ExecProcedure("p_StaffCount", 2, ref rs, args), m.ErrDescription);
+        Assert.Equal(1, Convert.ToInt32(args[1]));
+    }
 }
 
 // B11: a WebApi reader formula over the seeded WebApi 员工信息 keeps what it sends and how it fills the form.

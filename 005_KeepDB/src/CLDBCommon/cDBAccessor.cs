@@ -94,7 +94,8 @@ namespace CLDBCommon
 
         public IESRecordset ExecQuery(string sql, cESParams pars = null, object option = null)
         {
-            MySqlCommand cmd = _Command(sql, pars);
+            List<KeyValuePair<string, string>> outs;
+            MySqlCommand cmd = _Command(sql, pars, out outs);
             List<IESRecordset> results = new List<IESRecordset>();
             try
             {
@@ -115,6 +116,7 @@ namespace CLDBCommon
                         results.Add(rs);
                     } while (r.NextResult());
                 }
+                _OutValues(cmd, outs, pars);
             }
             catch (MySqlException e)
             {
@@ -140,11 +142,13 @@ namespace CLDBCommon
 
         public void ExecSql(ref string sql, cESParams pars = null, object option = null, bool parsed = true, int useTrans = -1)
         {
-            using (MySqlCommand cmd = _Command(sql, pars))
+            List<KeyValuePair<string, string>> outs;
+            using (MySqlCommand cmd = _Command(sql, pars, out outs))
             {
                 try
                 {
                     cmd.ExecuteNonQuery();
+                    _OutValues(cmd, outs, pars);
                 }
                 catch (MySqlException e)
                 {
@@ -250,14 +254,23 @@ namespace CLDBCommon
             return (string.IsNullOrEmpty(db) ? "" : _Bracket(db) + "..") + _Bracket(table);
         }
 
-        private MySqlCommand _Command(string sql, cESParams pars)
+        private MySqlCommand _Command(string sql, cESParams pars, out List<KeyValuePair<string, string>> outs)
         {
             Open();
             MySqlCommand cmd = m_oSes.Conn.CreateCommand();
             cmd.Transaction = m_oSes.Trans;
             cmd.CommandText = SqlServerStandIn.TSql.ToMariaDb(_Bind(sql, pars, cmd, false));
-            SqlServerStandIn.TSql.OutArgs(cmd);
+            outs = SqlServerStandIn.TSql.OutArgs(cmd);
             return cmd;
+        }
+
+        /// <summary>A procedure's output parameter gives its value back into its item of pars, as SQL Server does.</summary>
+        private static void _OutValues(MySqlCommand cmd, List<KeyValuePair<string, string>> outs, cESParams pars)
+        {
+            SqlServerStandIn.TSql.OutValues(cmd, outs);
+            foreach (MySqlParameter p in cmd.Parameters)
+                if (p.Direction == System.Data.ParameterDirection.InputOutput)
+                    pars.set_Value(0, int.Parse(p.SourceColumn), p.Value is DBNull ? null : p.Value);
         }
 
         private Exception _Fail(MySqlException e, string sql)
@@ -347,7 +360,8 @@ namespace CLDBCommon
                 return "N'" + pars.get_ValText(0, k).Replace("'", "''") + "'";
             }
             string name = "@p" + cmd.Parameters.Count;
-            cmd.Parameters.AddWithValue(name, v ?? DBNull.Value);
+            // SourceColumn: the item of pars it came from, where an output value goes back (_OutValues)
+            cmd.Parameters.AddWithValue(name, v ?? DBNull.Value).SourceColumn = k.ToString();
             return name;
         }
 

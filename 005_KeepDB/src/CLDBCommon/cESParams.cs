@@ -88,6 +88,14 @@ namespace CLDBCommon
             return row < it.Values.Count ? it.Values[row] : null;
         }
 
+        /// <summary>Sets the value of item i at row (an output parameter's value given back).</summary>
+        public void set_Value(int row, int i, object v)
+        {
+            Item it = m_lItems[i];
+            it.Values[row] = v;
+            it.Nulls[row] = v == null;
+        }
+
         public string get_ValText(int row, int i)
         {
             object v = get_Value(row, i);

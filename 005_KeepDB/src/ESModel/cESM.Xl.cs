@@ -384,7 +384,7 @@ public partial class cESM
         return true;
     }
 
-    /// <summary>Runs stored procedure name with args; execType 1 returns its rows in rs.</summary>
+    /// <summary>Runs stored procedure name with args; execType 1 returns its rows in rs. An output parameter's value comes back in its item of args.</summary>
     public bool ExecProcedure(string name, int execType, ref IESRecordset rs, object[] args)
     {
         return Call("call " + name, execType == 1, ref rs, args);
@@ -411,6 +411,7 @@ public partial class cESM
             }
             string sql = head + "(" + q + ")";
             if (rows) rs = m_oDba.ExecQuery(sql, ps); else m_oDba.ExecSql(ref sql, ps);
+            for (int i = 0; i < n; i++) args[i] = ps.get_Value(0, i);
             return true;
         }
         catch (Exception ex) { SetErr(ex); return false; }
