@@ -291,7 +291,7 @@ err_Renamed:
                 Return New frmDgn_RuleWebApiReader().ShowAndReturn(ruleId, Me.m_sRtId, m_sRtName, Me.m_bHasWf, Me.m_oWfTasks, isSaveAs, oRuleDotNet) = System.Windows.Forms.DialogResult.OK
             Case Enum_RuleType.eRuleWebApiWriter
                 Return New frmDgn_RuleWebApiWriter().ShowAndReturn(ruleId, Me.m_sRtId, Me.m_bHasWf, Me.m_oWfTasks, isSaveAs, oRuleDotNet) = System.Windows.Forms.DialogResult.OK
-            Case Enum_RuleType.etQuery, Enum_RuleType.esDBProxy
+            Case Enum_RuleType.eRuleProcedureQry, Enum_RuleType.eRuleProcedureExec
                 Return New frmDgn_RuleProcedure().ShowAndReturn(ruleId, ruleType, Me.m_sRtId, m_sRtName, Me.m_bHasWf, Me.m_oWfTasks, isSaveAs, oRuleDotNet) = System.Windows.Forms.DialogResult.OK
             ' WriteFSO opens no editor and returns False, so no save is recorded.
             Case Enum_RuleType.RTypeDgn_WriteFSO
@@ -458,7 +458,7 @@ err_Renamed:
                 .AddNode(nodeId, ResourceControl.LoadResString("R36362", "新建word") & "(" & CShort(GetRuleNum(CStr(12))) & ")", nodeRoot, "", "", False, False, False, Nothing)
             End If
             ' WebApi formulas (read into the form, send the form) and stored-procedure ones (a query fills the form, a call only runs it)
-            For Each t As Integer In New Integer() {Enum_RuleType.eRuleWebApiReader, Enum_RuleType.eRuleWebApiWriter, Enum_RuleType.etQuery, Enum_RuleType.esDBProxy}
+            For Each t As Integer In New Integer() {Enum_RuleType.eRuleWebApiReader, Enum_RuleType.eRuleWebApiWriter, Enum_RuleType.eRuleProcedureQry, Enum_RuleType.eRuleProcedureExec}
                 .AddNode(sRootPrefix & CStr(t), GetRuleTypeName(t) & "(" & CShort(GetRuleNum(CStr(t))) & ")", sRootPrefix & CStr(CESEnum_TN.NodAll), "", "", False, False, False, Nothing)
             Next
             .Nodes.Item(0).Expand()
@@ -569,9 +569,9 @@ err_Renamed:
                 tmp = ResourceControl.LoadResString("36376", "OpenApi 查询")
             Case Enum_RuleType.eRuleWebApiWriter
                 tmp = ResourceControl.LoadResString("36377", "OpenApi 调用")
-            Case Enum_RuleType.etQuery
+            Case Enum_RuleType.eRuleProcedureQry
                 tmp = ResourceControl.LoadResString("R86900", "存储过程/函数查询")
-            Case Enum_RuleType.esDBProxy
+            Case Enum_RuleType.eRuleProcedureExec
                 tmp = ResourceControl.LoadResString("R86901", "执行存储过程/函数")
             Case Else
                 Throw New Exception("Unknown type")
@@ -885,9 +885,9 @@ err_Renamed:
                     If New frmDgn_RuleWebApiReaderBatch().ShowAndReturn(sIds, m_bHasWf, m_oWfTasks, m_sRtId) Then Me.m_bSaveOccured = True : Me.frmDgn_Rules_Load(Me, New System.EventArgs())
                 Case Enum_RuleType.eRuleWebApiWriter
                     If New frmDgn_RuleWebApiWriterBatch().ShowAndReturn(sIds, m_bHasWf, m_oWfTasks) = System.Windows.Forms.DialogResult.OK Then Me.m_bSaveOccured = True : Me.frmDgn_Rules_Load(Me, New System.EventArgs())
-                Case Enum_RuleType.etQuery
+                Case Enum_RuleType.eRuleProcedureQry
                     If New frmDgn_RuleProcedureQryBatch().ShowAndReturn(sIds, m_bHasWf, m_oWfTasks, m_sRtId) Then Me.m_bSaveOccured = True : Me.frmDgn_Rules_Load(Me, New System.EventArgs())
-                Case Enum_RuleType.esDBProxy
+                Case Enum_RuleType.eRuleProcedureExec
                     If New frmDgn_RuleProcedureUpdBatch().ShowAndReturn(sIds, m_bHasWf, m_oWfTasks) = System.Windows.Forms.DialogResult.OK Then Me.m_bSaveOccured = True : Me.frmDgn_Rules_Load(Me, New System.EventArgs())
                 ' Summary and WriteFSO rules have no batch editor, so nothing happens for them.
                 Case Enum_RuleType.RTypeDgn_Summary

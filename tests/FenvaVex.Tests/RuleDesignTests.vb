@@ -139,7 +139,8 @@ Public Class RuleDesignTests
         f.BeginInvoke(New Action(Sub() CType(P(f, name), Button).PerformClick()))
     End Sub
 
-    ''' <summary>B11: a stored-procedure formula made in its dialogs: the procedure's parameters read from the database, one given a value; an empty name refused.</summary>
+    ''' <summary>B11: a stored-procedure formula made in its dialogs: the procedure's parameters read from the database, one given a value, the output one
+    ''' a field to fill (the fetch kind, esDBProxy = etQuery, maps them); an empty name refused.</summary>
     <Fact>
     Public Sub ProcedureRuleIsMadeFromTheDatabasesParameters()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -164,6 +165,7 @@ Public Class RuleDesignTests
                                  ElseIf fld IsNot Nothing AndAlso state = 1 AndAlso CType(P(fld, "grdParam"), Ocx11.MyGrid).RowCount = 2 Then
                                      state = 2
                                      CType(P(fld, "grdParam"), Ocx11.MyGrid).Text(0, 6) = "8000"
+                                     CType(P(fld, "grdParam"), Ocx11.MyGrid).SetRow(1, "cnt", "int", 0, 0, "1", "", "Salary", 4, 1)
                                      Press(fld, "cmdOk")
                                  ElseIf fld Is Nothing AndAlso dlg IsNot Nothing AndAlso state = 2 Then
                                      state = 3
@@ -187,9 +189,10 @@ Public Class RuleDesignTests
         Assert.Equal("p_StaffCount", back(0).SqlObjectInfo.Name)
         Assert.Equal("8000", back(0).ParamSet(0).InputExpr)
         Assert.True(back(0).ParamSet(1).IsOutput)
+        Assert.Equal(4, back(0).ParamSet(1).FillItem.RtfIdDest)
     End Sub
 
-    ''' <summary>B11: the other stored-procedure kind (etQuery) shows its page of when it runs (the page left after Load removed the first one; it stayed hidden under Mono).</summary>
+    ''' <summary>B11: the other stored-procedure kind (eRuleProcedureExec, 执行存储过程/函数) shows its page of when it runs (the page left after Load removed the first one; it stayed hidden under Mono).</summary>
     <Fact>
     Public Sub ProcedureRuleOfTheOtherKindShowsWhenItRuns()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -206,7 +209,7 @@ Public Class RuleDesignTests
                                  End If
                              End Sub
         tmr.Start()
-        Call New frmDgn_RuleProcedure().ShowAndReturn("", KeepDB.Enum_RuleType.etQuery, "1", "员工登记", False, Nothing, False, Nothing)
+        Call New frmDgn_RuleProcedure().ShowAndReturn("", KeepDB.Enum_RuleType.eRuleProcedureExec, "1", "员工登记", False, Nothing, False, Nothing)
         tmr.Dispose()
         ModUIPubDef.LogOut(0, True)
         Assert.True(shown)

@@ -113,9 +113,10 @@ namespace KeepDB
 
         // The names the client's formula designer uses for the same kinds.
         RTypeDgn = eRuleQry,
-        // the stored-procedure formulas' names: a query fills the form, a proxy only runs it
+        // the stored-procedure fetch formula's names: frmDgn_RuleProcedure gives esDBProxy its fetch page,
+        // frmDgn_RuleProcedure_Fld etQuery its fills; the other kind (eRuleProcedureExec) only runs its procedure
         etQuery = eRuleProcedureQry,
-        esDBProxy = eRuleProcedureExec,
+        esDBProxy = eRuleProcedureQry,
         RTypeDgn_Put = eRuleUpd,
         RTypeDgn_Switch = eRuleNewCase,
         RTypeDgn_PutDT = eRuleInsDetail,

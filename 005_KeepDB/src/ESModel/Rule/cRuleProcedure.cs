@@ -52,7 +52,7 @@ public class ESRuleProcedure_ParamSet : List<ESRuleProcedure_Param>
 
 /// <summary>
 /// Stored-procedure formula (etQuery: its rows or output parameters fill the form's table RttIdDest;
-/// esDBProxy: it is only run): the procedure SqlObjectInfo called with ParamSet over the tables Dts.
+/// eRuleProcedureExec: it is only run): the procedure SqlObjectInfo called with ParamSet over the tables Dts.
 /// </summary>
 public class cRuleProcedure : cRuleBase
 {
