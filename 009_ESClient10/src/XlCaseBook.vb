@@ -216,8 +216,8 @@ Public Class XlCaseBook
     ''' <summary>
     ''' Runs the rules with ids in ruleIds (comma-separated; their names when byName, as the macro ExecQuery names them), in that order: a fetch rule fills the first row it gets
     ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table, a new- or
-    ''' delete-record rule makes or deletes records of its template; a rule whose condition (ExecConSpec) does not
-    ''' hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
+    ''' delete-record rule makes or deletes records of its template, a stored-procedure rule calls its procedure
+    ''' (Rule_ApplyProc); a rule whose condition (ExecConSpec) does not hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
     ''' </summary>
     Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal byName As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
                                Optional ByVal x4 As Object = Nothing, Optional ByVal x5 As Object = Nothing, Optional ByVal x6 As String = "", Optional ByVal x7 As Object = Nothing,
@@ -260,6 +260,8 @@ Public Class XlCaseBook
                     Dim c As cRuleDelCase = Rule_Get(New cRuleDelCaseRepo, id)
                     Rule_GetRepVar(agent.getRepVar(c.FilterCond), 0, False, Nothing, False)
                     ok = agent.ApplyDelCase(c, KK)
+                Case Enum_RuleType.eRuleProcedureQry, Enum_RuleType.eRuleProcedureExec
+                    ok = Rule_ApplyProc(agent, Rule_Get(New cRuleProceduresRepo, id))
                 Case Else
                     Err.Raise(-1, , "表单上不运行此类公式: " & rule.RuleName)
             End Select
@@ -291,6 +293,53 @@ Public Class XlCaseBook
                 CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
             Next
         End Using
+        m_bChanged = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Runs stored-procedure formula p as a macro's procedure call does (cESM.ExecProcedure, or getByDBFunction for a
+    ''' function): each parameter takes the value of its expression on the form (none: null). A fetch formula
+    ''' (eRuleProcedureQry) then fills the form: an output parameter's value the field of its fill, the first row the
+    ''' procedure gives (a function's value) the fields of its fills; locked fields are left. One whose condition
+    ''' (ExecCond) does not hold is passed over; the database's error is raised.
+    ''' </summary>
+    Private Function Rule_ApplyProc(ByVal agent As cRuleAgent, ByVal p As cRuleProcedure) As Boolean
+        If p.ExecCond <> "" Then
+            Rule_GetRepVar(agent.getRepVar(p.ExecCond), 0, False, Nothing, False)
+            If Not agent.AnswerIsTrue(p.ExecCond, RtId, RcId, KK, WiId) Then Return agent.ErrNumber = 0
+        End If
+        Dim args(p.ParamSet.Count - 1) As Object
+        For i As Integer = 0 To p.ParamSet.Count - 1
+            args(i) = DBNull.Value
+            If p.ParamSet(i).InputExpr = "" Then Continue For
+            Rule_GetRepVar(agent.getRepVar(p.ParamSet(i).InputExpr), 0, False, Nothing, False)
+            Using v As IESRecordset = agent.ApplySimple(p.ParamSet(i).InputExpr, CESRunRuleType.Fill, 1, RcId, WiId, RtId, KK, Tables)
+                If v Is Nothing Then Return False
+                If Not v.eof Then args(i) = v.get_fields(0)
+            End Using
+        Next
+        Dim isQry As Boolean = p.RuleType = Enum_RuleType.eRuleProcedureQry, isFunc As Boolean = p.SqlObjectInfo.Type = "FUNCTION"
+        Dim rs As IESRecordset = Nothing
+        If Not If(isFunc, g_oEMnew.getByDBFunction(p.SqlObjectInfo.Name, rs, args),
+                  g_oEMnew.ExecProcedure(p.SqlObjectInfo.Name, If(isQry, 1, 2), rs, args)) Then Err.Raise(g_oEMnew.ErrNumber, , g_oEMnew.ErrDescription)
+        If Not isQry Then Return True
+        Dim fills As New List(Of KeyValuePair(Of Integer, Object))
+        For i As Integer = 0 To p.ParamSet.Count - 1
+            If p.ParamSet(i).IsOutput AndAlso p.ParamSet(i).FillItem.RtfIdDest > 0 Then fills.Add(New KeyValuePair(Of Integer, Object)(p.ParamSet(i).FillItem.RtfIdDest, args(i)))
+        Next
+        Using rs
+            If rs IsNot Nothing AndAlso Not rs.eof Then
+                For Each it As ESRuleQry_FillItem In p.FillManner
+                    fills.Add(New KeyValuePair(Of Integer, Object)(it.RtfIdDest, If(isFunc, rs.get_fields(0), rs.get_fields(it.Expr))))
+                Next
+            End If
+        End Using
+        For Each fv As KeyValuePair(Of Integer, Object) In fills
+            Dim f As XlField = XlTables.GetFld(fv.Key)
+            If f Is Nothing OrElse f.isLock Then Continue For
+            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = If(TypeOf fv.Value Is DBNull, Nothing, fv.Value)
+        Next
         m_bChanged = True
         Return True
     End Function

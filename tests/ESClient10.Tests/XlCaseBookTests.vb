@@ -102,4 +102,72 @@ Public Class XlCaseBookTests
             End If
         End Try
     End Sub
+
+    ''' <summary>A stored-procedure formula of template 1 as frmDgn_RuleProcedure and its _Fld store it: procedure proc, its first
+    ''' parameter the form's StaffNo, its output parameters filling the fields fills names (RtfIds, in their order).</summary>
+    Private Shared Function ProcRule(ByVal repo As cRuleProceduresRepo, ByVal name As String, ByVal kind As KeepDB.Enum_RuleType, ByVal proc As String,
+                                     ByVal ParamArray fills() As Integer) As cRuleProcedure
+        Dim p As New cRuleProcedure With {.RtId = "1", .RuleName = name, .RuleType = kind, .Op = "0"}
+        Assert.True(repo.GetSqlObjectInfo(proc, p), repo.ErrDescription)
+        p.ParamSet(0).InputExpr = "本报表.Staff.StaffNo"
+        For i As Integer = 0 To fills.Length - 1
+            p.ParamSet(i + 1).FillItem.RtfIdDest = fills(i)
+        Next
+        For Each o As cRuleProcedure In repo.GetList(New CESType_FilterRule With {.rtIds = "1", .Names = name}) : repo.Delete(o.RuleId) : Next
+        Assert.True(repo.Add(p), repo.ErrDescription)
+        Return p
+    End Function
+
+    ''' <summary>48.3: a stored-procedure fetch formula fills the form (its procedure takes the form's StaffNo, its output
+    ''' parameters fill StaffName and Salary); one whose procedure fails stops with the database's message.</summary>
+    <Fact>
+    Public Sub ProcedureRuleFillsTheFormAndAFailingOneGivesTheDatabasesMessage()
+        Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState), repo As New cRuleProceduresRepo
+        repo.Connect(g_newConnState)
+        dba.ExecSql("create or replace procedure t_p48get(IN no VARCHAR(20), OUT nm VARCHAR(50), OUT sal DOUBLE) select StaffName, Salary into nm, sal from Staff where StaffNo=no")
+        dba.ExecSql("create or replace procedure t_p48bad(IN no VARCHAR(20)) signal sqlstate '45000' set message_text='t48 工号不存在'")
+        Dim rules As New List(Of cRuleProcedure)
+        Try
+            rules.Add(ProcRule(repo, "t_p48取", KeepDB.Enum_RuleType.eRuleProcedureQry, "t_p48get", 2, 4))
+            rules.Add(ProcRule(repo, "t_p48错", KeepDB.Enum_RuleType.eRuleProcedureQry, "t_p48bad"))
+            Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+            Dim bk As XlCaseBook = NewForm("0", True)
+            bk.InitForRule()
+            sh.Range("B2").Value = "S003"
+            Assert.True(bk.Rule_Apply("t_p48取", True))
+            Assert.Equal("王五", CStr(sh.Range("B3").Value2))
+            Assert.Equal(7200.0, CDbl(sh.Range("B5").Value2))
+            Assert.Contains("t48 工号不存在", Assert.ThrowsAny(Of Exception)(Sub() bk.Rule_Apply("t_p48错", True)).Message)
+        Finally
+            For Each r As cRuleProcedure In rules : repo.Delete(r.RuleId) : Next
+            dba.ExecSql("drop procedure if exists t_p48get")
+            dba.ExecSql("drop procedure if exists t_p48bad")
+        End Try
+    End Sub
+
+    ''' <summary>48.3: a stored-procedure run formula (执行存储过程) calls its procedure with the form's values: the row it writes is there.</summary>
+    <Fact>
+    Public Sub ProcedureRunRuleWritesWithTheFormsValues()
+        Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState), repo As New cRuleProceduresRepo
+        repo.Connect(g_newConnState)
+        dba.ExecSql("create table if not exists t_p48log (no varchar(20))")
+        dba.ExecSql("create or replace procedure t_p48put(IN no VARCHAR(20)) insert into t_p48log values (no)")
+        Dim rule As cRuleProcedure = Nothing
+        Try
+            rule = ProcRule(repo, "t_p48写", KeepDB.Enum_RuleType.eRuleProcedureExec, "t_p48put")
+            Dim bk As XlCaseBook = NewForm("0", True)
+            bk.InitForRule()
+            CType(m_oBook.Worksheets(1), Excel.Worksheet).Range("B2").Value = "S048"
+            Assert.True(bk.Rule_Apply("t_p48写", True))
+            Using rs As IESRecordset = dba.ExecQuery("select group_concat(no) from t_p48log")
+                Assert.Equal("S048", rs.get_fieldsText(0))
+            End Using
+        Finally
+            If rule IsNot Nothing Then repo.Delete(rule.RuleId)
+            dba.ExecSql("drop procedure if exists t_p48put")
+            dba.ExecSql("drop table if exists t_p48log")
+        End Try
+    End Sub
 End Class
