@@ -260,6 +260,10 @@ Public Class XlCaseBook
                     Dim c As cRuleDelCase = Rule_Get(New cRuleDelCaseRepo, id)
                     Rule_GetRepVar(agent.getRepVar(c.FilterCond), 0, False, Nothing, False)
                     ok = agent.ApplyDelCase(c, KK)
+                Case Enum_RuleType.eRuleWebApiReader
+                    ok = Rule_ApplyWebApiReader(agent, Rule_Get(New cRuleWebApiReaderRepo, id))
+                Case Enum_RuleType.eRuleWebApiWriter
+                    ok = Rule_ApplyWebApiWriter(agent, Rule_Get(New cRuleWebApiWriterRepo, id))
                 Case Else
                     Err.Raise(-1, , "表单上不运行此类公式: " & rule.RuleName)
             End Select
@@ -293,6 +297,64 @@ Public Class XlCaseBook
         End Using
         m_bChanged = True
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Runs WebApi reader r when its condition (ExecCondition) holds: its WebApi gets the form's values that FillMannerReq maps,
+    ''' and the fields of its FillManner take the values of the response's fields their sources name (the first row; locked ones are left).
+    ''' </summary>
+    Private Function Rule_ApplyWebApiReader(ByVal agent As cRuleAgent, ByVal r As cRuleWebApiReader) As Boolean
+        Dim api As ESWebApi = Nothing
+        Dim resp As Object = Rule_WebApiSend(agent, r.WebApiIdDest, r.FillMannerReq, r.ExecCondition, api)
+        If resp Is Nothing Then Return True
+        For Each it As ESRuleQry_FillItem In r.FillManner
+            Dim f As XlField = XlTables.GetFld(it.RtfIdDest)
+            If f Is Nothing OrElse f.isLock Then Continue For
+            Dim af As ESWebApiFld = api.ResponseFld(it.Expr)
+            If af Is Nothing Then Err.Raise(-1, , "WebApi的返回中没有: " & it.Expr)
+            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = ESWebApi.FirstValue(resp, af.FldPath)
+        Next
+        m_bChanged = True
+        Return True
+    End Function
+
+    ''' <summary>Runs WebApi writer r when its condition (ExecCond) holds: its WebApi gets the form's values that its FillManner maps.</summary>
+    Private Function Rule_ApplyWebApiWriter(ByVal agent As cRuleAgent, ByVal r As cRuleWebApiWriter) As Boolean
+        Rule_WebApiSend(agent, r.WebApiIdDest, r.FillManner, r.ExecCond, Nothing)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' When cond holds ("": always), sends the request of WebApi apiId (api) with the values of fill's expressions over the form
+    ''' (ESWebApi.Call) and gives back its response; Nothing when cond does not hold. The WebApi's or an expression's error is raised.
+    ''' </summary>
+    Private Function Rule_WebApiSend(ByVal agent As cRuleAgent, ByVal apiId As Integer, ByVal fill As ESRuleApi_FillManner, ByVal cond As String, ByRef api As ESWebApi) As Object
+        If cond <> "" Then
+            Rule_GetRepVar(agent.getRepVar(cond), 0, False, Nothing, False)
+            If Not agent.AnswerIsTrue(cond, RtId, RcId, KK, WiId) Then
+                If agent.ErrNumber = 0 Then Return Nothing
+                Err.Raise(agent.ErrNumber, , agent.ErrDescription)
+            End If
+        End If
+        Dim repo As New ESWebApiRepo
+        repo.Connect(g_newConnState)
+        api = repo.GetOne(apiId, True)
+        If api Is Nothing Then Err.Raise(repo.ErrNumber, , repo.ErrDescription)
+        Dim vals As New Dictionary(Of Integer, Object)
+        If fill.Count > 0 Then
+            Dim spec As String = String.Join(",", fill.Select(Function(it) "(" & it.Expr & ")"))
+            Rule_GetRepVar(agent.getRepVar(spec), 0, False, Nothing, False)
+            Using rs As IESRecordset = agent.ApplySimple(spec, CESRunRuleType.Fill, 1, RcId, WiId, RtId, KK, Tables)
+                If rs Is Nothing Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
+                For i As Integer = 0 To fill.Count - 1
+                    Dim v As Object = rs.get_fields(i)
+                    vals(fill(i).ApiFId) = If(TypeOf v Is DBNull, Nothing, v)
+                Next
+            End Using
+        End If
+        Dim resp As Object = api.Call(vals)
+        If resp Is Nothing Then Err.Raise(-1, , api.ErrInfo)
+        Return resp
     End Function
 
     ''' <summary>

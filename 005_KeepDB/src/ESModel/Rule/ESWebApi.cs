@@ -1,8 +1,12 @@
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.Linq;
+using System.Net;
+using System.Text;
 using System.Text.RegularExpressions;
 using CLDBCommon;
+using Newtonsoft.Json;
 using Newtonsoft.Json.Linq;
 
 /// <summary>When a WebApi writer formula runs (its Op codes, as frmDgn_RuleWebApiWriter stores them).</summary>
@@ -141,10 +145,20 @@ public class ESWebApi
         CESEnum_WebApiTabType tabType = isRequest ? CESEnum_WebApiTabType.Request : CESEnum_WebApiTabType.Response;
         foreach (ESWebApiTab t in tabs) t.Flds.RemoveAll(f => !fldPaths.Contains(f.FldPath));
         foreach (string p in fldPaths.Where(p => p != "" && tabs.GetTabByFldPath(p) == null)) tabs.TabFor(p, tabType).Flds.Add(new ESWebApiFld(p));
+        string json = Json(tabs, f => f.BaseType == CESEnum_BaseType.esBaseTypeNum ? (JToken)0 : "").ToString();
+        if (isRequest) RequestData = json; else ResponseData = json;
+        return true;
+    }
+
+    /// <summary>The JSON document of the fields of tabs, each at its FldPath with its value (a field whose value is null is left out).</summary>
+    private static JObject Json(ESWebApiTabs tabs, Func<ESWebApiFld, JToken> value)
+    {
         JObject root = new JObject();
         foreach (ESWebApiTab t in tabs)
             foreach (ESWebApiFld f in t.Flds)
             {
+                JToken v = value(f);
+                if (v == null) continue;
                 JObject o = root;
                 string rest = f.FldPath;
                 if (t.TabPath != "" && rest.StartsWith(t.TabPath + "."))
@@ -154,11 +168,84 @@ public class ESWebApi
                 }
                 int i = rest.LastIndexOf('.');
                 if (i > 0) { o = Node(o, rest.Substring(0, i), false); rest = rest.Substring(i + 1); }
-                o[rest] = f.BaseType == CESEnum_BaseType.esBaseTypeNum ? (JToken)0 : "";
+                o[rest] = v;
             }
-        string json = root.ToString();
-        if (isRequest) RequestData = json; else ResponseData = json;
-        return true;
+        return root;
+    }
+
+    /// <summary>
+    /// Sends the request the definition describes and gives back the response's JSON: values (a request field's value by its
+    /// ApiFId; a field without one takes its DefaultVal, else is left out) go into the address's {name} path parameters, its
+    /// query (urlParam), the headers and, unless the method is GET, the JSON body (the request tables, each value at its FldPath).
+    /// Null with ErrInfo when the WebApi does not answer, answers with an error or its success code (a response field's SuccCode) is not met.
+    /// </summary>
+    public JToken Call(IDictionary<int, object> values)
+    {
+        ErrInfo = "";
+        Func<ESWebApiFld, object> val = f => values != null && values.ContainsKey(f.ApiFId) ? values[f.ApiFId] : f.DefaultVal == "" ? null : f.DefaultVal;
+        string url = ApiUrl;
+        if (PathParams != null)
+            foreach (ESWebApiFld f in PathParams.Flds) url = url.Replace("{" + f.FldName + "}", Uri.EscapeDataString(Text(val(f))));
+        string q = RequestQueryParams == null ? "" : string.Join("&", RequestQueryParams.Flds.Where(f => val(f) != null).Select(f => Uri.EscapeDataString(f.FldName) + "=" + Uri.EscapeDataString(Text(val(f)))));
+        if (q != "") url += (url.Contains("?") ? "&" : "?") + q;
+        try
+        {
+            using (WebClient wc = new WebClient { Encoding = Encoding.UTF8, Proxy = null })
+            {
+                if (RequestHeaders != null)
+                    foreach (ESWebApiFld f in RequestHeaders.Flds.Where(f => val(f) != null)) wc.Headers[f.FldName] = Text(val(f));
+                string method = (Method ?? "").ToUpper(), text;
+                if (method == "" || method == "GET") text = wc.DownloadString(url);
+                else
+                {
+                    wc.Headers[HttpRequestHeader.ContentType] = "application/json; charset=utf-8";
+                    text = wc.UploadString(url, method, Json(RequestTabs, f => JsonValue(f, val(f))).ToString(Formatting.None));
+                }
+                JToken resp = JToken.Parse(text == "" ? "{}" : text);
+                ESWebApiFld succ = ResponseTabs.SelectMany(t => t.Flds).FirstOrDefault(f => !string.IsNullOrEmpty(f.SuccCode));
+                if (succ != null && Text(FirstValue(resp, succ.FldPath)) != succ.SuccCode) { ErrInfo = Name + ": " + text; return null; }
+                return resp;
+            }
+        }
+        catch (Exception ex) { ErrInfo = Name + " (" + url + "): " + ex.Message; return null; }
+    }
+
+    /// <summary>Value v of request field f in a JSON body: as it is written when the field's value goes without quotes (IgnoreQuotation), a number for a number field; null for none.</summary>
+    private static JToken JsonValue(ESWebApiFld f, object v)
+    {
+        if (v == null) return null;
+        if (f.IgnoreQuotation) return JToken.Parse(Text(v));
+        double d;
+        return f.BaseType == CESEnum_BaseType.esBaseTypeNum && double.TryParse(Text(v), NumberStyles.Float, CultureInfo.InvariantCulture, out d) ? new JValue(d) : new JValue(Text(v));
+    }
+
+    /// <summary>A value as a request sends it: a date as yyyy-MM-dd (with its time when it has one), a number as written in invariant culture.</summary>
+    private static string Text(object v)
+    {
+        if (v is DateTime) return ((DateTime)v).ToString(((DateTime)v).TimeOfDay == TimeSpan.Zero ? "yyyy-MM-dd" : "yyyy-MM-dd HH:mm:ss");
+        return Convert.ToString(v, CultureInfo.InvariantCulture) ?? "";
+    }
+
+    /// <summary>The response field a fill's source names (its name, table.name or path); null when the response has none.</summary>
+    public ESWebApiFld ResponseFld(string name)
+    {
+        return ResponseTabs.SelectMany(t => t.Flds.Where(f => f.FldName == name || t.TabName + "." + f.FldName == name || f.FldPath == name)).FirstOrDefault();
+    }
+
+    /// <summary>The value at path fldPath ("data.items.name") of a response: of an array on the way its first item; null when there is none.</summary>
+    public static object FirstValue(JToken resp, string fldPath)
+    {
+        JToken t = resp;
+        foreach (string n in fldPath.Split('.'))
+        {
+            while (t is JArray) t = t.First;
+            t = t is JObject ? t[n] : null;
+            if (t == null) return null;
+        }
+        while (t is JArray) t = t.First;
+        JValue v = t as JValue;
+        if (v == null) return t == null ? null : t.ToString(Formatting.None);
+        return v.Type == JTokenType.Integer ? Convert.ToDouble(v.Value) : v.Value;
     }
 
     /// <summary>The object at the dotted path under o (made when missing); inArray: the one object of the array at that path.</summary>
