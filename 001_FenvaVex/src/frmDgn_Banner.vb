@@ -1,7 +1,8 @@
 Namespace FenvaVex
 ''' <summary>
 ''' A banner (栏目) of the main window: a new one of the user's own, its properties (name; for a banner of
-''' the user's own the templates and queries it shows and its dynamic options, frmDgn_BannerDynamic) or
+''' the user's own the templates, queries and navigation maps it shows, the one it starts on, and its dynamic
+''' options, frmDgn_BannerDynamic) or
 ''' who may use it. Read only where the user does not design it (dgn False).
 ''' </summary>
 Friend Class frmDgn_Banner
@@ -15,6 +16,7 @@ Friend Class frmDgn_Banner
 
     Private ReadOnly txtName As TextBox = AddField(ResourceControl.LoadResString("R60083", "栏目名称"), New TextBox With {.Name = "txtName"})
     Private ReadOnly lstItems As CheckedListBox = AddField("", New CheckedListBox With {.Name = "lstItems", .CheckOnClick = True}, 200)
+    Private WithEvents cboStart As ComboBox = AddField("起始项", New ComboBox With {.Name = "cboStart", .DropDownStyle = ComboBoxStyle.DropDownList})
     Private WithEvents btnDynamic As Button = AddField("", New Button With {.Name = "btnDynamic", .Text = "动态栏目..."}, 26)
     Private ReadOnly m_oRepo As New cESBannerRepo
     Private m_eOp As CESEnum_BannerOpType
@@ -34,12 +36,19 @@ Friend Class frmDgn_Banner
         txtName.ReadOnly = opType = CESEnum_BannerOpType.Auth
         btnDynamic.Visible = opType = CESEnum_BannerOpType.Prop AndAlso Not builtIn
         lstItems.Visible = Not builtIn OrElse opType = CESEnum_BannerOpType.Auth
+        cboStart.Visible = Not builtIn AndAlso opType <> CESEnum_BannerOpType.Auth
+        Controls.OfType(Of Label)().First(Function(l) l.Top = cboStart.Top + 3).Visible = cboStart.Visible
         If opType = CESEnum_BannerOpType.Auth Then
             FillReaders(lstItems, m_aIds, bannerId, m_oRepo.dba)
         Else
-            For Each o As cBO In SimpleQry.GetAllBOs(0, 0, 0, CESEnum_objType.Tmp, CESEnum_objType.Query)
+            Dim kinds() As String = {"", "模板", "查询", "", "", "导航图"}
+            cboStart.Items.Add("")
+            For Each o As cBO In SimpleQry.GetAllBOs(0, 0, 0, CESEnum_objType.Tmp, CESEnum_objType.Query, CESEnum_objType.Map)
                 m_aIds.Add(o.ObjId)
-                lstItems.Items.Add(o.Name, m_oBanner.Items.ContainsId(o.ObjId))
+                Dim had As cESBannerItem = m_oBanner.Items.ItemById(o.ObjId)
+                lstItems.Items.Add(kinds(o.ObjType) & ": " & o.Name, had IsNot Nothing)
+                cboStart.Items.Add(kinds(o.ObjType) & ": " & o.Name)
+                If had IsNot Nothing AndAlso had.IsStart Then cboStart.SelectedIndex = cboStart.Items.Count - 1
             Next
         End If
         cmdOk.Enabled = dgn
@@ -57,8 +66,9 @@ Friend Class frmDgn_Banner
         If lstItems.Visible Then
             Dim items As New cESBannerItems
             For Each i As Integer In lstItems.CheckedIndices
-                Dim old As cESBannerItem = m_oBanner.Items.ItemById(m_aIds(i))
-                items.Add(If(old, New cESBannerItem With {.ObjId = m_aIds(i)}))
+                Dim item As cESBannerItem = If(m_oBanner.Items.ItemById(m_aIds(i)), New cESBannerItem With {.ObjId = m_aIds(i)})
+                item.IsStart = cboStart.SelectedIndex = i + 1
+                items.Add(item)
             Next
             m_oBanner.Items = items
         End If
@@ -89,6 +99,11 @@ Friend Class frmDgn_Banner
         ErrorControl.EchoError(bo.ErrNumber, bo.ErrDescription, title)
         Return False
     End Function
+
+    ''' <summary>The item the banner starts on is one of its items.</summary>
+    Private Sub cboStart_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboStart.SelectedIndexChanged
+        If cboStart.SelectedIndex > 0 Then lstItems.SetItemChecked(cboStart.SelectedIndex - 1, True)
+    End Sub
 
     Private Sub btnDynamic_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDynamic.Click
         If Not Save() Then Exit Sub

@@ -122,4 +122,42 @@ Partial Public Class DesignerTests
         Assert.True(banners.Delete(b.BannerId) AndAlso maps.Delete(mapId))
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>49.3: a banner made with two navigation maps, the second the one it starts on, lists both in its workbench's
+    ''' navigation and opens on the second.</summary>
+    <Fact>
+    Public Sub BannerOpensOnItsStartMap()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim maps As New cESMapRepo, banners As New cESBannerRepo, b As cESBanner = Nothing, frm As New Frm_CAXMain
+        maps.Connect(g_newConnState)
+        banners.Connect(g_newConnState)
+        Dim m1 As New cESMap With {.MapName = "T49导航一", .Items = New List(Of cESMapItem) From {New cESMapItem With {.ToType = "Tmp", .ObjId = 1, .Text = "员工登记"}}}
+        Dim m2 As New cESMap With {.MapName = "T49导航二", .Items = New List(Of cESMapItem) From {New cESMapItem With {.ToType = "Tmp", .ObjId = 2, .Text = "供应商登记"}}}
+        Assert.True(maps.Save(m1) AndAlso maps.Save(m2))
+        Try
+            Assert.Equal(DialogResult.OK, Modal(Function() New frmDgn_Banner().ShowAndReturn(frmDgn_Banner.CESEnum_BannerOpType.NewBanner, 0, False, True),
+                                                Sub(f)
+                                                    Dim lst As CheckedListBox = Fld(f, "lstItems")
+                                                    lst.SetItemChecked(lst.Items.IndexOf("导航图: T49导航一"), True)
+                                                    CType(Fld(f, "cboStart"), ComboBox).SelectedItem = "导航图: T49导航二"
+                                                    CType(Fld(f, "txtName"), Control).Text = "T49栏目"
+                                                    Click(f, "cmdOk")
+                                                End Sub))
+            b = banners.GetAll(0, 1).Find(Function(x) x.BannerName = "T49栏目")
+            frm.Show()
+            Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+            tab.SelectedTab = tab.TabPages(b.BannerId.ToString)
+            For i As Integer = 1 To 20 : Application.DoEvents() : Next
+            Dim uo As uo_Data = Assert.IsType(Of uo_Data)(tab.SelectedTab.Controls(0))
+            Assert.Equal(m2.MapId, CType(Fld(uo, "UoMap"), Uo_Map).MapId)
+            Dim navi As ToolStripDropDownButton = Fld(uo, "tbNavi")
+            Assert.True(New HashSet(Of String)({"T49导航一", "T49导航二"}).SetEquals(navi.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text)))
+        Finally
+            frm.Dispose()
+            If b IsNot Nothing Then banners.Delete(b.BannerId)
+            maps.Delete(m1.MapId)
+            maps.Delete(m2.MapId)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
 End Class

@@ -236,5 +236,7 @@ public class cESBannerItem
     public string ObjName = "";
     public string FilterFldId = "";
     public string FilterFldName = "";
+    /// <summary>The item the banner starts on (its map shown, its node selected).</summary>
+    public bool IsStart;
 }
 

@@ -1,7 +1,7 @@
 using System;
 using CLDBCommon;
 
-/// <summary>The templates and queries a banner shows (ES_BannerItem), keyed "O_" + ObjId.</summary>
+/// <summary>The templates, queries and maps a banner shows (ES_BannerItem), keyed "O_" + ObjId.</summary>
 public class cESBannerItems : ESKeyedList<cESBannerItem>
 {
     protected override string KeyOf(cESBannerItem i) { return "O_" + i.ObjId; }
@@ -18,7 +18,7 @@ public partial class cESBanner
 
 /// <summary>
 /// A banner of the user's own is a design object (ES_Obj type 8, its ObjId the BannerId), made by a designer;
-/// its templates and queries are its items.
+/// its templates, queries and navigation maps are its items, one of them perhaps the one it starts on (IsStart).
 /// </summary>
 public partial class cESBannerRepo
 {
@@ -34,7 +34,7 @@ public partial class cESBannerRepo
                 if (rs.eof) { SetErr("栏目不存在", CESEnum_ErrType.Customed); return null; }
                 b = ESModelRow.Fill(new cESBanner(), rs);
             }
-            using (IESRecordset rs = m_oDba.ExecQuery("select i.ObjId,coalesce(o.Name,'') as ObjName,i.FilterFldId,i.FilterFldName from ES_BannerItem i left join ES_Obj o on o.ObjId=i.ObjId where i.BannerId=? order by i.OrdNum", p))
+            using (IESRecordset rs = m_oDba.ExecQuery("select i.ObjId,coalesce(o.Name,'') as ObjName,i.FilterFldId,i.FilterFldName,i.IsStart from ES_BannerItem i left join ES_Obj o on o.ObjId=i.ObjId where i.BannerId=? order by i.OrdNum", p))
                 for (; !rs.eof; rs.MoveNext()) b.Items.Add(ESModelRow.Fill(new cESBannerItem(), rs));
             return b;
         }
@@ -78,8 +78,9 @@ public partial class cESBannerRepo
         if (!_Exec("delete from ES_BannerItem where BannerId=?", ESUserRepo.Pars("BannerId", ESDataTypes.ESDtInt4, b.BannerId))) return false;
         int n = 0;
         foreach (cESBannerItem i in b.Items)
-            if (!_Exec("insert into ES_BannerItem (BannerId,ObjId,FilterFldId,FilterFldName,OrdNum) values (?,?,?,?,?)", ESUserRepo.Pars("BannerId", ESDataTypes.ESDtInt4, b.BannerId,
-                "ObjId", ESDataTypes.ESDtInt4, i.ObjId, "FilterFldId", ESDataTypes.ESDtString, i.FilterFldId, "FilterFldName", ESDataTypes.ESDtString, i.FilterFldName, "OrdNum", ESDataTypes.ESDtInt4, ++n))) return false;
+            if (!_Exec("insert into ES_BannerItem (BannerId,ObjId,FilterFldId,FilterFldName,OrdNum,IsStart) values (?,?,?,?,?,?)", ESUserRepo.Pars("BannerId", ESDataTypes.ESDtInt4, b.BannerId,
+                "ObjId", ESDataTypes.ESDtInt4, i.ObjId, "FilterFldId", ESDataTypes.ESDtString, i.FilterFldId, "FilterFldName", ESDataTypes.ESDtString, i.FilterFldName, "OrdNum", ESDataTypes.ESDtInt4, ++n,
+                "IsStart", ESDataTypes.ESDtInt4, i.IsStart ? 1 : 0))) return false;
         return true;
     }
 }

@@ -35,20 +35,24 @@ public class cMenuRepo : ESListRepoBase
     /// <summary>
     /// The templates the user (or the agent's principal) may fill (ES_TmpAcl, 0 for everyone) and
     /// the custom queries, in the order of their design objects, with withMap the navigation maps the
-    /// user made or may use (ES_BOAci); a banner of the user's own (bannerId) shows only its items.
+    /// user made or may use (ES_BOAci); a banner of the user's own (bannerId) shows only its items
+    /// (ES_BannerItem), IsStart the one it starts on.
     /// </summary>
     public cMenus GetAll(int userId, int agentId, bool withMap = true, int bannerId = 0)
     {
         int uid = agentId != 0 ? agentId : userId;
-        string inBanner = bannerId > 0 ? " and o.ObjId in (select ObjId from ES_BannerItem where BannerId=?)" : "";
-        string sql = "select cast(t.RtId as char) as Id,o.Name," + cstClassPath + " as MenuPath,'TRWC' as ItmType,o.ObjType from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId"
-            + " where o.ObjType=1 and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.CanFill=1 and (a.UserId=0 or a.UserId=?))" + inBanner
-            + " union all select cast(o.ObjId as char),o.Name," + cstClassPath + ",'V',o.ObjType from ES_Obj o where o.ObjType=2" + inBanner
-            + (withMap ? " union all select cast(o.ObjId as char),o.Name,'','M',o.ObjType from ES_Obj o where o.ObjType=5 and (o.CreUid=? or exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and a.UserId in (0,?)))" : "")
+        string inBanner = bannerId > 0 ? " join ES_BannerItem b on b.ObjId=o.ObjId and b.BannerId=?" : "", isStart = bannerId > 0 ? ",b.IsStart" : ",0";
+        string sql = "select cast(t.RtId as char) as Id,o.Name," + cstClassPath + " as MenuPath,'TRWC' as ItmType,o.ObjType" + isStart + " as IsStart from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId" + inBanner
+            + " where o.ObjType=1 and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.CanFill=1 and (a.UserId=0 or a.UserId=?))"
+            + " union all select cast(o.ObjId as char),o.Name," + cstClassPath + ",'V',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=2"
+            + (withMap ? " union all select cast(o.ObjId as char),o.Name,'','M',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=5 and (o.CreUid=? or exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and a.UserId in (0,?)))" : "")
             + " order by 1";
-        cESParams ps = ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, uid);
-        for (int i = 0; i < (bannerId > 0 ? 2 : 0); i++) ps.SetValue(-1, "B" + i, bannerId, ESDataTypes.ESDtInt4, false);
-        for (int i = 0; i < (withMap ? 2 : 0); i++) ps.SetValue(-1, "U" + i, uid, ESDataTypes.ESDtInt4, false);
+        // The parameters in the order their marks stand: each part's banner, then its users.
+        cESParams ps = new cESParams();
+        string order = "BUB" + (withMap ? "BUU" : "");
+        for (int i = 0; i < order.Length; i++)
+            if (order[i] == 'U') ps.SetValue(-1, "U" + i, uid, ESDataTypes.ESDtInt4, false);
+            else if (bannerId > 0) ps.SetValue(-1, "B" + i, bannerId, ESDataTypes.ESDtInt4, false);
         return _List<cMenus, CESType_ESMenuItem>(sql, ps);
     }
 
