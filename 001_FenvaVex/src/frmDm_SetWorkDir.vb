@@ -17,9 +17,14 @@ Public Class frmDm_SetWorkDir
         Return ShowDialog()
     End Function
 
+    ''' <summary>Opens the folder as Uo_NFS opens a file: under Mono on Linux through the freedesktop opener.</summary>
     Private Sub btnOpen_Click(sender As Object, e As EventArgs) Handles btnOpen.Click
-        IO.Directory.CreateDirectory(txtDir.Text)
-        Process.Start(txtDir.Text)
+        Try
+            IO.Directory.CreateDirectory(txtDir.Text)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & txtDir.Text & """") Else Process.Start(txtDir.Text)
+        Catch ex As Exception
+            ErrorControl.EchoError(ex)
+        End Try
     End Sub
 End Class
 End Namespace

@@ -209,6 +209,39 @@ Public Class PersonalDocTests
             ModUIPubDef.LogOut(0, True)
         End Try
     End Sub
+    ''' <summary>工作目录 → 打开 hands the work folder to the system's opener, as Uo_NFS opens a file (xdg-open; here one on PATH that notes what it was given).</summary>
+    <Fact>
+    Public Sub WorkFolderOpensWithTheSystemOpener()
+        Dim bin As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "t_wd49")).FullName, opened As String = IO.Path.Combine(bin, "opened")
+        Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim uo As New uo_DMS
+        uo.InitAll()
+        Try
+            WithSteps(Sub() uo.tbWorkDir.PerformClick(),
+                      Function()
+                          Dim frm = Open(Of frmDm_SetWorkDir)()
+                          If frm Is Nothing Then Return False
+                          frm.Controls.OfType(Of Button)().First(Function(b) b.Text = "打开").PerformClick()
+                          frm.Close()
+                          Return True
+                      End Function)
+            Dim sw = Stopwatch.StartNew()
+            While Not IO.File.Exists(opened) AndAlso sw.Elapsed.TotalSeconds < 10
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.Equal(g_oDmsetting.GetWorkDir(), IO.File.ReadAllText(opened).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+            IO.Directory.Delete(bin, True)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' E43: 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
     ''' token kept enciphered in Store.xml opens the list again without the sign-in.
