@@ -193,6 +193,59 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>The close question of a changed new form of 员工登记: cancelled, the form stays open and unsaved; 保存 then saves it and closes it.</summary>
+    <Fact>
+    Public Sub CancelInTheCloseQuestionKeepsTheFormOpenAndUnsaved()
+        Dim host As AddinHost = OwnHost()
+        Dim answer As Integer = -1, asked As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   Dim lst As ListBox = TryCast(f.Controls("lstItems"), ListBox)
+                                   If f.Text = "选择模板" Then
+                                       lst.SelectedItem = "员工登记"
+                                   ElseIf lst Is Nothing OrElse answer < 0 Then
+                                       asked += If(lst Is Nothing, 0, 1)
+                                       f.Close() : Continue For
+                                   Else
+                                       lst.SelectedIndex = answer
+                                   End If
+                                   CType(f.Controls("btnOk"), Button).PerformClick()
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_35"))
+            Dim book As Microsoft.Office.Interop.Excel.Workbook = host.App.ActiveWorkbook
+            CType(book.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("B2").Value = "S2" & cLogin
+            CType(book.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("B3").Value = "Cancel"
+            book.Close(False)
+            Assert.Equal(1, asked)
+            Assert.Contains(book, host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook))
+            Assert.False(Saved("S2" & cLogin))
+            answer = 1 ' 保存
+            book.Close(False)
+            Assert.DoesNotContain(book, host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook))
+            Assert.True(Saved("S2" & cLogin))
+        Finally
+            host.Stop()
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S2" & cLogin)
+        End Try
+    End Sub
+
+    ''' <summary>Whether a record of Staff with staffNo stands.</summary>
+    Private Shared Function Saved(ByVal staffNo As String) As Boolean
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", staffNo, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select 1 from Staff where StaffNo=?", ps)
+            Return Not rs.eof
+        End Using
+    End Function
+
     ''' <summary>43.8: a new form's field bound to an auto-id (员工登记's StaffNo, pattern {yyyy}{mm}{dd}-###) gets the next
     ''' number of its pattern; the form closed without being kept (暂存) gives it back, and the next new form takes it again.</summary>
     <Fact>
