@@ -33,10 +33,11 @@ Public Class Frm_CAXMain
             ErrorControl.EchoError(repo.ErrNumber, repo.ErrDescription, Me.Text, True, 0)
         Else
             For Each banner As cESBanner In banners
-                ' The system-management tab is for administrators only; BI only when the home
-                ' settings use it.
+                ' The system-management tab is for administrators only; BI and the file store only when
+                ' the home settings use them.
                 If banner.BuiltInId = CaxMainTabPageName.SystemTabPage AndAlso Not g_newConnState.loginInfo.isAdmin Then Continue For
                 If banner.BuiltInId = CaxMainTabPageName.BITabPage AndAlso Not g_oHome.UseBI Then Continue For
+                If banner.BuiltInId = CaxMainTabPageName.NFSTabPage AndAlso Not g_oHome.NFSEnable Then Continue For
                 AddTabPage(banner.BannerId.ToString, banner.BannerName, "", banner.BuiltInId)
             Next
         End If

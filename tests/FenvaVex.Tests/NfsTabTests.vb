@@ -3,15 +3,16 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>
-''' The file store's tab (Uo_NFS), a licensed feature: the seed has no banner of builtInId 5, so each test makes
-''' one (9045) with two folders in the store (ES_NFS_ROOT), T45A (/t45/a with a1.txt and the folder sub) and
+''' The file store's tab (Uo_NFS), a licensed feature: the seed has no banner of builtInId 5 and the store off
+''' (ES_Home.NFSEnable, offered only above licence level 0), so each test makes one (9045) and turns the store on,
+''' with two folders in the store (ES_NFS_ROOT), T45A (/t45/a with a1.txt and the folder sub) and
 ''' T45B (/t45/b with b1.txt), which the administrator may use and PS Test may not; all is removed after.
 ''' </summary>
 Public Class NfsTabTests
     Implements IDisposable
 
     Private ReadOnly m_sRoot As String = Path.Combine(Path.GetTempPath(), "t_nfs45")
-    Private Shared ReadOnly m_aClean() As String = {"delete from ES_Banner where BannerId=9045", "delete from ES_NFSFolderAcl where FolderId in (9451,9452)",
+    Private Shared ReadOnly m_aClean() As String = {"delete from ES_Banner where BannerId=9045", "update ES_Home set NFSEnable=0", "delete from ES_NFSFolderAcl where FolderId in (9451,9452)",
                                                      "delete from ES_NFSFolder where FolderId in (9451,9452)"}
 
     Public Sub New()
@@ -21,7 +22,7 @@ Public Class NfsTabTests
         File.WriteAllText(Path.Combine(m_sRoot, "t45/a/a1.txt"), "alpha")
         File.WriteAllText(Path.Combine(m_sRoot, "t45/b/b1.txt"), "beta")
         Exec(m_aClean)
-        Exec({"insert into ES_Banner (BannerId,BannerName,BuiltIn,BuiltInId,OrdNum) values (9045,'网络硬盘',1,5,9)",
+        Exec({"insert into ES_Banner (BannerId,BannerName,BuiltIn,BuiltInId,OrdNum) values (9045,'网络硬盘',1,5,9)", "update ES_Home set NFSEnable=1",
               "insert into ES_NFSFolder (FolderId,FolderName,Path,IP) values (9451,'T45A','/t45/a','127.0.0.1'),(9452,'T45B','/t45/b','127.0.0.1')",
               "insert into ES_NFSFolderAcl (FolderId,UserId,Rights) values (9451,1,31),(9452,1,31)"})
     End Sub
@@ -58,6 +59,20 @@ Public Class NfsTabTests
             ModUIPubDef.LogOut(0, True)
         End Try
         Assert.Empty(BridgeTests.m_lSeen)
+    End Sub
+
+    ''' <summary>The tab stands only while the file store is on (使用网盘功能, ES_Home.NFSEnable), as the BI tab waits for UseBI.</summary>
+    <Fact>
+    Public Sub TabShowsOnlyWithTheFileStoreOn()
+        For Each enabled As Integer In {0, 1}
+            Exec({"update ES_Home set NFSEnable=" & enabled})
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            Using frm As New Frm_CAXMain
+                frm.Show()
+                Assert.Equal(enabled = 1, CType(frm.Controls.Find("tabMain", True)(0), TabControl).TabPages.ContainsKey("9045"))
+            End Using
+            ModUIPubDef.LogOut(0, True)
+        Next
     End Sub
 
     ''' <summary>The tab lists both folders (with T45A's sub-folder) and a folder's files to the administrator; none of them to PS Test, who has no rights on them.</summary>
