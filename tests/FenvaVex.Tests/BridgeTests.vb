@@ -360,13 +360,22 @@ Public Class BridgeTests
                                        AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                    ElseIf f.Text = "规则" AndAlso Not m_bStuck Then
                                        AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
-                                   Else
+                                   ElseIf m_bStuck OrElse Not SaveIfAsked(f) Then
                                        f.Close()
                                    End If
                                Next
                            End Sub
         t.Start()
         Return t
+    End Function
+
+    ''' <summary>The add-in's save question (保存并关闭 / 保存 / 暂存) answered 保存; closed, it would cancel the save and keep the form open.</summary>
+    Friend Shared Function SaveIfAsked(ByVal f As Form) As Boolean
+        Dim lst As ListBox = TryCast(f.Controls("lstItems"), ListBox)
+        If lst Is Nothing OrElse Not lst.Items.Contains("保存并关闭") Then Return False
+        lst.SelectedItem = "保存"
+        CType(f.Controls("btnOk"), Button).PerformClick()
+        Return True
     End Function
 
     ''' <summary>The record of number no a test saved goes, with its work items.</summary>

@@ -132,7 +132,7 @@ Partial Public Class WorkbenchTests
         AddHandler tmr.Tick, Sub()
                                  For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso (x.Modal OrElse Now > until)).ToList()
                                      Dim yes As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
-                                     If yes IsNot Nothing Then yes.PerformClick() Else o.Close()
+                                     If yes IsNot Nothing Then yes.PerformClick() Else If Not BridgeTests.SaveIfAsked(o) Then o.Close()
                                  Next
                              End Sub
         tmr.Start()
@@ -149,7 +149,7 @@ Partial Public Class WorkbenchTests
             Application.DoEvents() ' the new record is opened on the workbench's message loop
             Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
             label = CStr(xl.ActiveSheet.Range("A2").Value)
-            xl.ActiveWorkbook.Close() ' the add-in asks how to close the new record, then whether to close it unsaved: Yes
+            xl.ActiveWorkbook.Close() ' the add-in asks how to close the new record (保存), then, refused, whether to close it unsaved: Yes
         Finally
             tmr.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)

@@ -289,7 +289,7 @@ Partial Public Class WorkbenchTests
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If o.Visible AndAlso (o.Modal OrElse Now > until) Then o.Close()
+                                     If o.Visible AndAlso (o.Modal OrElse Now > until) AndAlso Not BridgeTests.SaveIfAsked(o) Then o.Close()
                                  Next
                              End Sub
         tmr.Start()
