@@ -37,7 +37,7 @@ Friend Class frmDgn_Banner
         btnDynamic.Visible = opType = CESEnum_BannerOpType.Prop AndAlso Not builtIn
         lstItems.Visible = Not builtIn OrElse opType = CESEnum_BannerOpType.Auth
         cboStart.Visible = Not builtIn AndAlso opType <> CESEnum_BannerOpType.Auth
-        Controls.OfType(Of Label)().First(Function(l) l.Top = cboStart.Top + 3).Visible = cboStart.Visible
+        Controls.OfType(Of Label)().First(Function(l) l.Top = cboStart.Top + 3).Visible = Not builtIn AndAlso opType <> CESEnum_BannerOpType.Auth
         If opType = CESEnum_BannerOpType.Auth Then
             FillReaders(lstItems, m_aIds, bannerId, m_oRepo.dba)
         Else
