@@ -82,11 +82,7 @@ Public Class CMControl
     ''' <summary>While the add-in does the save 保存并关闭 handed on, the next task's users chosen: CaseSaveChoice answers 保存 with them without asking.</summary>
     Public Shared Property ChosenWftsUsers As String
 
-    ''' <summary>
-    ''' Asks how to end saving the form: save and close (handed on, CloseAfterSave), save only, keep it temporarily, or cancel.
-    ''' Cancel answers ESCloseAfterSave without handing the save on: the add-in's save (ESXlMain.CaseSave_) stops there and
-    ''' keeps the form open, unsaved; it has no branch for frmBKCancel and would go on to save.
-    ''' </summary>
+    ''' <summary>Asks how to end saving the form: save and close (handed on, CloseAfterSave), save only, keep it temporarily, or cancel.</summary>
     Public Shared Sub CaseSaveChoice(ByVal rtId As String, ByVal rtName As String, ByVal wftId As Integer, ByRef nextWftsUsers As String, ByVal quickNext As Boolean,
                                      ByRef localFileName As String, ByVal fileFormat As Integer, ByVal wiReadOnly As Boolean, ByRef choice As CESEnum_SaveChoice,
                                      ByVal temporary As Boolean, ByRef nextUsers As String)
@@ -97,8 +93,8 @@ Public Class CMControl
         End If
         Dim opts() As CESEnum_SaveChoice = {CESEnum_SaveChoice.ESCloseAfterSave, CESEnum_SaveChoice.ESSaveOnly, CESEnum_SaveChoice.ESCloseWithoutSave}
         Dim i As Integer = PickOne(rtName, New String() {"保存并关闭", "保存", "暂存"}, If(temporary, 2, 0))
-        choice = If(i < 0, CESEnum_SaveChoice.ESCloseAfterSave, opts(i))
-        If i = 0 Then RaiseEvent CloseAfterSave(nextWftsUsers, temporary)
+        choice = If(i < 0, CESEnum_SaveChoice.frmBKCancel, opts(i))
+        If choice = CESEnum_SaveChoice.ESCloseAfterSave Then RaiseEvent CloseAfterSave(nextWftsUsers, temporary)
     End Sub
 
     ''' <summary>Picks a date for a date cell; false when cancelled.</summary>

@@ -189,7 +189,7 @@ Partial Public Class ESXlMain
             oCaseBook.LocalFileName = sLocalFileName
             Me.m_bShowDialog = False
 
-            If saveChoice_ = ESCloseAfterSave Then
+            If saveChoice_ = ESCloseAfterSave OrElse saveChoice_ = frmBKCancel Then
                 bCommited = True
             ElseIf saveChoice_ = ESSaveOnly Then
                 allowEdit = True
