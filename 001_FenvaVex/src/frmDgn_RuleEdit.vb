@@ -73,19 +73,33 @@ Friend Class frmDgn_RuleEdit
         txtName.Name = "txtName" : chkOp.Name = "chkOp" : cboTarget.Name = "cboTarget" : grdFld.Name = "grdFld" : txtCond.Name = "txtCond" : cmdOk.Name = "cmdOk"
     End Sub
 
-    ''' <summary>The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule (item i is code i).</summary>
+    ''' <summary>
+    ''' The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule, each
+    ''' shown as GetOpDisp shows its code (l.Tag holds the items' codes).
+    ''' </summary>
     Friend Shared Sub FillOps(ByVal l As CheckedListBox, ByVal ruleType As Integer)
         l.Items.Clear()
+        Dim codes As New List(Of Integer)
         If ruleType = Enum_RuleType.RTypeDgn OrElse ruleType = Enum_RuleType.RTypeDgn_CadReader Then
             For Each op As enumRuleOP In [Enum].GetValues(GetType(enumRuleOP))
-                l.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", "")))
+                l.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", ""))) : codes.Add(op)
             Next
         Else
             For Each op As Enum_RuleOp In [Enum].GetValues(GetType(Enum_RuleOp))
-                l.Items.Add(LoadResString("R" & (36311 + CInt(op)), op.ToString()))
+                l.Items.Add(LoadResString("R" & (36311 + CInt(op)), op.ToString())) : codes.Add(op)
             Next
         End If
+        l.Tag = codes
     End Sub
+
+    ''' <summary>The codes of the items checked in l (filled by FillOps), comma-separated.</summary>
+    Friend Shared Function GetOps(ByVal l As CheckedListBox) As String
+        Dim op As String = ""
+        For Each i As Integer In l.CheckedIndices
+            op = PubFunc.AppItemToList(CStr(CType(l.Tag, List(Of Integer))(i)), op, ",", False)
+        Next
+        Return op
+    End Function
 
     Private Sub AddRow(ByVal caption As String, ByVal c As Control, ByRef y As Integer, ByVal h As Integer)
         Dim l As New Label With {.Text = caption, .AutoSize = False}
@@ -114,7 +128,7 @@ Friend Class frmDgn_RuleEdit
             txtName.Text = m_oRule.RuleName
             txtCond.Text = m_oRule.FilterCond
             For i As Integer = 0 To chkOp.Items.Count - 1
-                chkOp.SetItemChecked(i, ItemExists(CStr(i), m_oRule.Op, ","))
+                chkOp.SetItemChecked(i, ItemExists(CStr(CType(chkOp.Tag, List(Of Integer))(i)), m_oRule.Op, ","))
             Next
             grdTask.Enabled = m_bHasWf
             If m_bHasWf Then ModUiExpFunc.SetForm_RuleTasks(m_oRule.WftNames, m_oWfTasks, grdTask)
@@ -207,10 +221,7 @@ Friend Class frmDgn_RuleEdit
             r.RtId = m_sRtId
             r.RuleType = m_iRuleType
             r.FilterCond = txtCond.Text
-            Dim op As String = ""
-            For Each i As Integer In chkOp.CheckedIndices
-                op = PubFunc.AppItemToList(CStr(i), op, ",", False)
-            Next
+            Dim op As String = GetOps(chkOp)
             If op = "" Then
                 ErrorControl.EchoMsg(LoadResString("R36356", "请选择公式的执行时机"))
                 Exit Sub

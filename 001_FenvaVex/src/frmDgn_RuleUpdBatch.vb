@@ -65,8 +65,7 @@ Friend Class frmDgn_RuleUpdBatch
     End Function
 
     Private Sub cmdOk_Click(sender As Object, e As EventArgs) Handles cmdOk.Click
-        Dim op As String = ""
-        For Each i As Integer In chkOp.CheckedIndices : op = PubFunc.AppItemToList(CStr(i), op, ",", False) : Next
+        Dim op As String = frmDgn_RuleEdit.GetOps(chkOp)
         Dim tIds As String = "", tNames As String = "", msg As String = ""
         If m_bHasWf Then tIds = ModUiExpFunc.GetRuleProp_Tids(grdTask, tNames, msg)
         If Apply(Sub(r)

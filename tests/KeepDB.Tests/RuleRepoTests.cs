@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using CLDBCommon;
 using Xunit;
 
@@ -110,6 +111,37 @@ public class RuleRepoTests
         Assert.False(a.ApplyNewCase(new cRuleNewCase { DestRtId = "2" }, "u_kk"));   // template 2 has no tables
         sql = "delete from T1 where kk='u_kk'";
         dba.ExecSql(ref sql);
+    }
+
+    // 48: the codes of when a rule runs agree across the dialogs' enums: a fetch rule's are the check boxes'
+    // indices (CESEnum_RuleQryOp), a write-back rule's those its dialogs write (ERuleOp); a quick button's rule is one
+    // run by hand.
+    [Fact]
+    public void RuleOpCodes_AreTheDialogsCodes()
+    {
+        Assert.Equal(new[] { 0, 1, 2, 3, 4, 5, 6, 7, 8, 9 }, new[] { enumRuleOP.enumRule_Change_manualApply, enumRuleOP.enumRule_Change_tjOK,
+            enumRuleOP.enumRule_Change_openNew, enumRuleOP.enumRule_Change_openEdit, enumRuleOP.enumRule_Change_openReadOnly,
+            enumRuleOP.enumRule_Change_beforeSaveFirst, enumRuleOP.enumRule_Change_openReadOnlyAfterSave, enumRuleOP.enumRule_Change_beforeSaveEdit,
+            enumRuleOP.enumRule_Change_beTimeJudgeStart, enumRuleOP.enumRule_Change_TurnOFF }.Select(o => (int)o));
+        Assert.Equal(new[] { ERuleOp.EROP_CREATE, ERuleOp.EROP_SAVE, ERuleOp.EROP_DEL, ERuleOp.EROP_MANUAL }.Select(o => (int)o),
+            new[] { Enum_RuleOp.RuleOpNew, Enum_RuleOp.RuleOpEdit, Enum_RuleOp.RuleOpDel, Enum_RuleOp.RuleOpApp }.Select(o => (int)o));
+        Assert.Equal(((int)enumRuleOP.enumRule_Change_manualApply).ToString(), CesRuleOp.ChgValue);
+        Assert.Equal(((int)Enum_RuleOp.RuleOpApp).ToString(), CesRuleOp.ChgDtRow);
+    }
+
+    // 48: a rule runs at a time its Op holds in its kind's codes, never when 停用; on a template with a workflow only at
+    // the tasks it names (none named: never).
+    [Fact]
+    public void Rule_RunsAtItsTimesAndTasks()
+    {
+        cRuleQry q = new cRuleQry { Op = "0,2", WftIds = "2" };
+        Assert.True(q.IsFetch() && q.RunsAt((int)enumRuleOP.enumRule_Change_openNew, 2, true));
+        Assert.False(q.RunsAt((int)enumRuleOP.enumRule_Change_openNew, 1, true));
+        Assert.True(q.RunsAt((int)enumRuleOP.enumRule_Change_openNew, 0, false));
+        Assert.False(new cRuleQry { Op = "2" }.RunsAt((int)enumRuleOP.enumRule_Change_openNew, 1, true));
+        Assert.False(new cRuleUpd { Op = "7,9" }.RunsAt((int)ERuleOp.EROP_PRINT, 0, false));
+        Assert.False(new cRuleUpd().IsFetch());
+        Assert.True(new cRuleProcedure { RuleType = (int)KeepDB.Enum_RuleType.esDBProxy }.IsFetch());   // frmDgn_RuleProcedure's fetch page
     }
 }
 

@@ -7,23 +7,31 @@ using System.Xml.Serialization;
 using CLDBCommon;
 using KeepDB;
 
-/// <summary>When a rule runs (cRuleBase.Op holds a comma-separated list of these).</summary>
+/// <summary>
+/// When a fetch rule runs (cRuleBase.Op holds a comma-separated list of these): the index of the designer's
+/// check box (frmDgn_RuleWebApiReader's _chkop_0.._chkop_9, CESEnum_RuleQryOp): 0 手动应用, 1 筛选条件改变后,
+/// 2 新建打开时, 3 修改（或办理）打开时, 4 查看打开时, 5 保存前（首次保存）, 6 暂存后打开时, 7 保存前（修改保存）,
+/// 8 定时执行, 9 停用.
+/// </summary>
 public enum enumRuleOP
 {
-    enumRule_Change_openNew = 0,
-    enumRule_Change_openEdit = 1,
-    enumRule_Change_beforeSaveFirst = 2,
-    enumRule_Change_beforeSaveEdit = 3,
+    enumRule_Change_manualApply = 0,
+    enumRule_Change_tjOK = 1,
+    enumRule_Change_openNew = 2,
+    enumRule_Change_openEdit = 3,
     enumRule_Change_openReadOnly = 4,
-    enumRule_Change_openReadOnlyAfterSave = 5,
-    enumRule_Change_tjOK = 6,
-    enumRule_Change_manualApply = 7,
+    enumRule_Change_beforeSaveFirst = 5,
+    enumRule_Change_openReadOnlyAfterSave = 6,
+    enumRule_Change_beforeSaveEdit = 7,
     enumRule_Change_beTimeJudgeStart = 8,
     enumRule_Change_TurnOFF = 9
 }
 
-/// <summary>When a write-back rule runs (its Op codes).</summary>
-public enum Enum_RuleOp { RuleOpNew = 0, RuleOpEdit = 1, RuleOpDel = 2, RuleOpApp = 3 }
+/// <summary>
+/// When a write-back rule runs (its Op codes, as the write-back dialogs write them): 0 新建保存时, 1 每次保存时,
+/// 2 删除时, 4 手动应用; the others (3 含修改保存前 with 2, 5 筛选条件改变后, 6 导出时, 7 打印时, 9 停用) are ERuleOp's.
+/// </summary>
+public enum Enum_RuleOp { RuleOpNew = 0, RuleOpEdit = 1, RuleOpDel = 2, RuleOpApp = 4 }
 
 /// <summary>How a query rule fills a column of its result: NoHead marks an item that names no result column.</summary>
 public enum Enum_RuleFillOp { Fill = 0, NoHead = 1, Append = 2 }
@@ -78,6 +86,36 @@ public class cRuleBase
 
     /// <summary>What the kind adds to the description (its target, what it sends and fills).</summary>
     protected virtual string Detail() { return ""; }
+
+    /// <summary>
+    /// Whether the rule fetches into the form, its Op of enumRuleOP codes; else it writes back, its Op of
+    /// Enum_RuleOp/ERuleOp codes. A stored-procedure rule's codes are those frmDgn_RuleProcedure writes and reads
+    /// back: the fetch page for esDBProxy, the write-back page for etQuery.
+    /// </summary>
+    public bool IsFetch()
+    {
+        switch ((Enum_RuleType)RuleType)
+        {
+            case Enum_RuleType.eRuleQry: case Enum_RuleType.eRuleQrySimple: case Enum_RuleType.eRuleCaxQry:
+            case Enum_RuleType.eRuleWebApiReader: case Enum_RuleType.esDBProxy: return true;
+        }
+        return false;
+    }
+
+    /// <summary>Whether the rule is set to 停用 (9, in both sets of codes): it never runs.</summary>
+    public bool IsStopped() { return Ops().Contains("9"); }
+
+    /// <summary>
+    /// Whether the rule runs at time op (a code of its kind's set) on a form at task wftId: its Op holds op and it
+    /// is not 停用; on a template with a workflow (hasWf) only at the tasks WftIds lists (none: never).
+    /// </summary>
+    public bool RunsAt(int op, int wftId, bool hasWf)
+    {
+        if (IsStopped() || !Ops().Contains(op.ToString())) return false;
+        return !hasWf || (WftIds ?? "").Split(',').Select(t => t.Trim()).Contains(wftId.ToString());
+    }
+
+    private List<string> Ops() { return (Op ?? "").Split(',').Select(o => o.Trim()).ToList(); }
 
     /// <summary>The rule's description from its name, kind, when it runs and its condition, as the designer shows it: &lt;d txt="rtf"/&gt;.</summary>
     public virtual void MakeDesc()
