@@ -314,6 +314,7 @@ L1:
         Dim NextWiId As String = ""
         Dim oSaveResult As New cSaveResult
         Dim b As Boolean
+        oActBook.ExecRuleOnDelete()
         b = g_oEMnew.Undo(oActBook.WiId, NextWiId, NextWiId, oSaveResult, False, Nothing)
         If b = False Then
             If g_oEMnew.ErrNumber <> 0 Then

@@ -74,6 +74,10 @@ Public Class XlCaseBook
     Private m_iPrintTimes As Integer
     Private m_bEventsOff As Boolean
     Private m_bLocalTabs As Boolean
+    ''' <summary>Whether the template has a workflow: its rules then run only at the tasks they name.</summary>
+    Private m_bHasWf As Boolean
+    ''' <summary>Whether the rules read the record as stored rather than the form's cells (Rule_GetRepVar).</summary>
+    Private m_bStoredVals As Boolean
 
     Public Sub New()
         BookType = CESEnum_BookType.BkCase
@@ -170,17 +174,17 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Loads the template's rules: AllRules all of them in their order, RuleQrys and RuleUpdsManualExec the fetch
-    ''' and update rules run by hand (their Op holds manualApply); RuleAgent runs them on the form's values.
+    ''' and write-back rules the bar's 运算规则 offers (run by hand at the form's task, RuleAt; not those run only by
+    ''' VBA or an operation group); RuleAgent runs them on the form's values.
     ''' </summary>
     Public Sub InitForRule()
         AllRules.Clear() : RuleQrys.Clear() : RuleUpdsManualExec.Clear()
-        Dim f As New CESType_FilterRule With {.rtIds = RtId}
-        Dim manual As String = CStr(CInt(enumRuleOP.enumRule_Change_manualApply))
-        Dim repo As New cRuleBaseRepo, qRepo As New cRuleQryRepo, uRepo As New cRuleUpdRepo
-        repo.Connect(g_newConnState) : qRepo.Connect(g_newConnState) : uRepo.Connect(g_newConnState)
-        AllRules.AddRange(repo.GetAll(f))
-        RuleQrys.AddRange(qRepo.GetAll(f).Where(Function(r) PubFunc.ItemExists(manual, r.Op, ",")))
-        RuleUpdsManualExec.AddRange(uRepo.GetAll(f).Where(Function(r) PubFunc.ItemExists(manual, r.Op, ",")))
+        Dim repo As New cRuleBaseRepo, wf As New cWorkflowRepo
+        repo.Connect(g_newConnState) : wf.Connect(g_newConnState)
+        AllRules.AddRange(repo.GetAll(New CESType_FilterRule With {.rtIds = RtId}))
+        m_bHasWf = wf.HasWorkflow(RtId)
+        RuleQrys.AddRange(AllRules.Where(Function(r) RuleAt(r, True, enumRuleOP.enumRule_Change_manualApply) AndAlso Not r.AppVBA))
+        RuleUpdsManualExec.AddRange(AllRules.Where(Function(r) RuleAt(r, False, Enum_RuleOp.RuleOpApp) AndAlso Not r.AppVBA))
         Dim agent As New cRuleAgent
         agent.Connect(g_newConnState)
         agent.InitForApp(RtId, g_newConnState.loginInfo.userId, RcId, KK, WiId, Tables, Nothing)
@@ -216,8 +220,8 @@ Public Class XlCaseBook
     ''' <summary>
     ''' Runs the rules with ids in ruleIds (comma-separated; their names when byName, as the macro ExecQuery names them), in that order: a fetch rule fills the first row it gets
     ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table, a new- or
-    ''' delete-record rule makes or deletes records of its template; a rule whose condition (ExecConSpec) does not
-    ''' hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
+    ''' delete-record rule makes or deletes records of its template; a rule set to 停用 or whose condition (ExecConSpec)
+    ''' does not hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
     ''' </summary>
     Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal byName As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
                                Optional ByVal x4 As Object = Nothing, Optional ByVal x5 As Object = Nothing, Optional ByVal x6 As String = "", Optional ByVal x7 As Object = Nothing,
@@ -227,6 +231,7 @@ Public Class XlCaseBook
             If key = "" Then Continue For
             Dim rule As cRuleBase = AllRules.Find(Function(r) If(byName, r.RuleName, r.RuleId) = key)
             If rule Is Nothing Then Err.Raise(-1, , "表间公式不存在: " & key)
+            If rule.IsStopped() Then Continue For   ' 停用: it never runs
             Dim id As String = rule.RuleId
             If rule.ExecConSpec <> "" Then
                 Rule_GetRepVar(agent.getRepVar(rule.ExecConSpec), 0, False, Nothing, False)
@@ -266,6 +271,26 @@ Public Class XlCaseBook
             If Not ok Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
         Next
         Return True
+    End Function
+
+    ''' <summary>Whether rule r is of the kind (fetch, else write-back) and runs at time op (a code of that kind's) at the form's task.</summary>
+    Private Function RuleAt(ByVal r As cRuleBase, ByVal fetch As Boolean, ByVal op As Integer) As Boolean
+        Return r.IsFetch() = fetch AndAlso r.RunsAt(op, WftId, m_bHasWf)
+    End Function
+
+    ''' <summary>The ids of the rules pick chooses, in the template's order, as Rule_Apply takes them.</summary>
+    Private Function RuleIdsWhere(ByVal pick As Func(Of cRuleBase, Boolean)) As String
+        Return String.Join(",", AllRules.Where(pick).Select(Function(r) r.RuleId))
+    End Function
+
+    ''' <summary>Runs the rules pick chooses (Rule_Apply, in their order); False with the error of the first that fails.</summary>
+    Private Function Rule_ApplyWhere(ByVal pick As Func(Of cRuleBase, Boolean)) As Boolean
+        Try
+            Return Rule_Apply(RuleIdsWhere(pick))
+        Catch ex As Exception
+            SetErr(Err.Number, ex.Message)
+            Return False
+        End Try
     End Function
 
     ''' <summary>Rule ruleId as the repository of its kind reads it; the repository's error is raised when it can't be read.</summary>
@@ -315,12 +340,14 @@ Public Class XlCaseBook
                 ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
                 Dim sql As String = "delete from T" & t.Id & " where kk=?"
                 dba.ExecSql(sql, ps)
+                Dim stored As IESRecordset = If(m_bStoredVals, dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?", RcParams()), Nothing)
                 For Each f As XlField In XlTables.Item("T" & t.Id)
-                    Dim v As Object = GetRngVal_(f.Rng, True, False, "")
+                    Dim v As Object = If(stored Is Nothing, GetRngVal_(f.Rng, True, False, ""), If(stored.eof, Nothing, stored.get_fields(f.LocalName)))
                     Xl_getV(v, f.BaseType, True, True)
                     cols &= ",F" & f.FldId : qs &= ",?"
                     ps.SetValue(-1, "F" & f.FldId, v, ParamType(v), v Is Nothing)
                 Next
+                If stored IsNot Nothing Then stored.Dispose()
                 sql = "insert into T" & t.Id & " (" & cols & ") values (" & qs & ")"
                 dba.ExecSql(sql, ps)
             Next
@@ -488,7 +515,8 @@ Public Class XlCaseBook
 #Region "show and save"
     ''' <summary>
     ''' Shows the form: the record's data when it is stored, the fields in lockFlds locked and those
-    ''' in hideFlds hidden (comma-separated field ids), then protects the sheets.
+    ''' in hideFlds hidden (comma-separated field ids); then the fetch rules of its opening run. False with
+    ''' the error when one fails.
     ''' </summary>
     Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
         Try
@@ -503,7 +531,10 @@ Public Class XlCaseBook
             If Not IsNew Then ShowDataOnOpenCase_()
             If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenMercury) Then Return False
             m_bChanged = False
-            Return True
+            ' The fetch rules of the opening: of a new form, a read-only one, one saved temporarily, else one edited or dealt with.
+            Dim op As enumRuleOP = If(IsNew, enumRuleOP.enumRule_Change_openNew, If(IsReadonly, enumRuleOP.enumRule_Change_openReadOnly,
+                                   If(WiIsTempSaved, enumRuleOP.enumRule_Change_openReadOnlyAfterSave, enumRuleOP.enumRule_Change_openEdit)))
+            Return Rule_ApplyWhere(Function(r) RuleAt(r, True, op))
         Catch ex As Exception
             SetErr(-1, ex.Message)
             Return False
@@ -582,11 +613,15 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>
-    ''' Checks the form before saving: each field its template marks required must hold a value
-    ''' (unless saved temporarily; a new form's auto-id numbered at its save aside); false with the error naming the first empty one.
+    ''' Checks the form before saving (unless saved temporarily): the fetch rules of the save run first (保存前), then
+    ''' each field its template marks required must hold a value (a new form's auto-id numbered at its save aside);
+    ''' false with the error of the rule or naming the first empty field.
     ''' </summary>
     Public Function PreSave_gen(ByVal temporary As Boolean, Optional ByVal em As Object = Nothing, Optional ByVal resave As Boolean = False, Optional ByVal other As Boolean = False) As Boolean
         If temporary Then Return True
+        ' The fetch rules that run before the save: its first (a new form, or one at its first task), else an edit's.
+        Dim op As enumRuleOP = If(IsNew OrElse IsFirst, enumRuleOP.enumRule_Change_beforeSaveFirst, enumRuleOP.enumRule_Change_beforeSaveEdit)
+        If Not Rule_ApplyWhere(Function(r) RuleAt(r, True, op)) Then Return False
         For Each t As ESRtTable In Tables
             For Each f As ESRtField In t.Fields
                 If Not f.NotNull OrElse f.Rf = 0 Then Continue For
@@ -605,12 +640,21 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
-    ''' record in ES_RepCase when new; not saved for now, the work item it was opened or made for is done and
-    ''' the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
-    ''' False with the error when a write fails.
+    ''' record in ES_RepCase when new; not saved for now, the write-back rules of the save run (a delete rule set
+    ''' also before an edit's save first, on the record as stored), the work item it was opened or made for is done
+    ''' and the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
+    ''' False with the error when a write or a rule fails.
     ''' </summary>
     Public Function Save(ByVal temporary As Boolean, ByRef nextWftsUsers As String, ByRef localFileName As String, ByVal ParamArray other() As Object) As Boolean
         If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenCalcMax) Then Return False
+        Dim first As Boolean = IsNew OrElse IsFirst
+        If Not temporary AndAlso Not first Then
+            ' A delete rule that also runs before an edit's save (含修改保存前) reads the record as it is stored.
+            m_bStoredVals = True
+            Dim undone As Boolean = Rule_ApplyWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_DEL) AndAlso RuleAt(r, False, ERuleOp.EROP_DEL_UPD))
+            m_bStoredVals = False
+            If Not undone Then Return False
+        End If
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
             dba.BeginTrans()
@@ -641,6 +685,8 @@ Public Class XlCaseBook
             dba.CommitTrans()
             IsNew = False
             m_bChanged = False
+            ' The write-back rules of the save: those of every save, and at the first those of a new record's.
+            If Not temporary AndAlso Not Rule_ApplyWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_SAVE) OrElse first AndAlso RuleAt(r, False, ERuleOp.EROP_CREATE)) Then Return False
             ' A CAX form's work item is committed after the engine allows it (CaseSave_).
             If Not temporary AndAlso WiId <> "" AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside(nextWftsUsers, KK) Then
                 SetErr(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription)
@@ -761,12 +807,19 @@ Public Class XlCaseBook
         Return CanPrint
     End Function
 
+    ''' <summary>Runs the write-back rules of the form's print (打印时); the first that fails raises its error.</summary>
     Public Sub ExecRuleAfterPrint()
-        Rule_Apply("", False, True)
+        Rule_Apply(RuleIdsWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_PRINT)))
     End Sub
 
+    ''' <summary>Runs the write-back rules of the form's export (导出时); the first that fails raises its error.</summary>
     Public Sub ExecRuleAfterExport()
-        Rule_Apply("", False, True)
+        Rule_Apply(RuleIdsWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_EXPORT)))
+    End Sub
+
+    ''' <summary>Runs the write-back rules of the record's undoing (删除时, 撤销重做时) on its values; the first that fails raises its error.</summary>
+    Public Sub ExecRuleOnDelete()
+        Rule_Apply(RuleIdsWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_DEL)))
     End Sub
 #End Region
 

@@ -130,7 +130,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>J7: 运算规则 on the bar of a new record runs the fetch rule picked: the name of the number typed comes into the form.</summary>
+    ''' <summary>J7: 运算规则 on the bar of a new record (at 填写) runs the fetch rule picked (手动应用 at 填写): the name of the number typed comes into the form.</summary>
     <Fact>
     Public Sub RuleFromTheBarFillsTheForm()
         UseExcel()
@@ -140,7 +140,7 @@ Public Class BridgeTests
             Dim ps As New cESParams()
             ps.SetValue(-1, "s", "<cRuleQry><RuleSpec>&lt;q t=""Staff"" f=""StaffName"" s=""RcId"" c=""StaffNo = 本报表.Staff.StaffNo""/&gt;</RuleSpec>" &
                         "<FillManner><Items><ESRuleQry_FillItem><FldName>StaffName</FldName><RtfIdDest>2</RtfIdDest></ESRuleQry_FillItem></Items></FillManner></cRuleQry>", ESDataTypes.ESDtString)
-            DBHelper.CreateDba(g_newConnState, "").ExecSql("replace into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,Spec) values ('RT7','1','T7',0,'7',99,?)", ps)
+            DBHelper.CreateDba(g_newConnState, "").ExecSql("replace into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,WftIds,Spec) values ('RT7','1','T7',0,'0',99,'1',?)", ps)
             CesControl.NewCase("1", False, "", Nothing, 0, False)
             Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
             xl.ActiveSheet.Range("B2").Value = "S003"

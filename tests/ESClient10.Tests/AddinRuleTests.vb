@@ -1,0 +1,160 @@
+Imports CLDBCommon
+Imports ExcelHost
+Imports Microsoft.Office.Interop
+
+''' <summary>48: the formulas of 员工登记 run at the times their Op holds (the codes the designer's dialogs write), at the tasks they name.</summary>
+Partial Public Class AddinJobTests
+    ''' <summary>A rule of 员工登记 as the designer saves it: kind, Op, tasks (1 填写, 2 审批), condition, Spec, quick button.</summary>
+    Private Shared Sub AddRule(ByVal id As String, ByVal type As Integer, ByVal op As String, ByVal wftIds As String, ByVal spec As String, Optional ByVal cond As String = "", Optional ByVal appMenu As String = "0")
+        Exec("replace into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,WftIds,AppMenu,FilterCond,Spec) values (?,'1',?,?,?,90,?,?,?,?)", id, id, CStr(type), op, wftIds, appMenu, cond, spec)
+    End Sub
+
+    ''' <summary>A fetch rule's Spec: query q, its column col into the name (B3).</summary>
+    Private Shared Function Fetch(ByVal q As String, ByVal col As String) As String
+        Return "<cRuleQry><RuleSpec>" & Security.SecurityElement.Escape(q) & "</RuleSpec><FillManner><Items><ESRuleQry_FillItem><FldName>" & col &
+               "</FldName><RtfIdDest>2</RtfIdDest></ESRuleQry_FillItem></Items></FillManner></cRuleQry>"
+    End Function
+
+    ''' <summary>An update rule's Spec: Staff's field set to expression v (in the row of the form's number).</summary>
+    Private Shared Function Upd(ByVal field As String, ByVal v As String) As String
+        Return "<cRuleUpd><DestTab>Staff</DestTab><UpdSpec>" & Security.SecurityElement.Escape("<fs><f n=""" & field & """ v=""" & v & """/></fs>") & "</UpdSpec></cRuleUpd>"
+    End Function
+
+    ''' <summary>The dialogs of the add-in on its own answered: the template 员工登记 picked, the save choice item i taken.</summary>
+    Private Shared Function Answer(ByVal choice As Integer) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   Dim lst As ListBox = TryCast(f.Controls("lstItems"), ListBox)
+                                   If lst Is Nothing Then f.Close() : Continue For
+                                   If f.Text = "选择模板" Then lst.SelectedItem = "员工登记" Else lst.SelectedIndex = choice
+                                   CType(f.Controls("btnOk"), Button).PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Shared Function Name(ByVal host As AddinHost) As String
+        Return CStr(CType(host.App.ActiveWorkbook.Worksheets(1), Excel.Worksheet).Range("B3").Value2)
+    End Function
+
+    ''' <summary>A fetch rule at 新建打开时 (填写) fills a new form; one at 修改（或办理）打开时 (审批) each record dealt with there.</summary>
+    <Fact>
+    Public Sub FetchRulesFillTheFormWhenItOpens()
+        AddRule("RT48a", 0, "2", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S003'""/>", "StaffName"))
+        AddRule("RT48b", 0, "3", "2", Fetch("<q t=""Staff"" f=""concat(StaffName,'*') as N"" s=""StaffNo"" c=""StaffNo = 本报表.Staff.StaffNo""/>", "N"))
+        Dim host As AddinHost = OwnHost(), names As New List(Of String), t As Timer = Nothing
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)  ' closed: 暂存, not kept
+            host.Click(host.Item("Menu_35"))
+            names.Add(Name(host))
+            host.App.ActiveWorkbook.Close(False)
+            For Each wi In {"1:W1", "2:W2"}
+                modESXlMain.g_oXlMain.DealWi(wi.Split(":"c)(0), wi.Split(":"c)(1), -1)
+                names.Add(Name(host))
+                host.App.ActiveWorkbook.Close(False)
+            Next
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+        End Try
+        Assert.Equal({"王五", "张三*", "李四*"}, names.ToArray())
+    End Sub
+
+    ''' <summary>The record of number no in Staff: "name|salary" (rcId and wiId: its work item waiting at 审批).</summary>
+    Private Shared Function Staff(ByVal no As String, Optional ByRef rcId As String = "", Optional ByRef wiId As String = "") As String
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select s.StaffName,s.Salary,w.RcId,w.WiId from Staff s left join ES_WorkItem w on w.RcId=s.RcId and w.TId=2 and w.State1=0 where s.StaffNo='" & no & "'")
+            If rs.eof Then Return ""
+            rcId = rs.get_fieldsText("RcId") : wiId = rs.get_fieldsText("WiId")
+            Return rs.get_fieldsText("StaffName") & "|" & CInt(rs.get_fields("Salary"))
+        End Using
+    End Function
+
+    ''' <summary>An update rule at 新建保存时 writes on the save of a new form, one at 每次保存时 on that save and on the save of the record dealt with at 审批.</summary>
+    <Fact>
+    Public Sub UpdateRulesWriteWhenTheFormIsSaved()
+        Dim no As String = "S4" & cLogin, cond As String = "StaffNo = 本报表.Staff.StaffNo"
+        AddRule("RT48c", 1, "0", "1", Upd("StaffName", "concat(StaffName,'+')"), cond)
+        AddRule("RT48d", 1, "1", "1,2", Upd("Salary", "Salary+1"), cond)
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, saved As New List(Of String), rcId As String = "", wiId As String = ""
+        Dim ctx As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())   ' 保存并关闭 posts the save
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(0)  ' 保存并关闭
+            host.Click(host.Item("Menu_35"))
+            Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B2").Value = no : sh.Range("B3").Value = "甲" : sh.Range("B5").Value = 100
+            Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+            Application.DoEvents()
+            saved.Add(Staff(no, rcId, wiId))
+            modESXlMain.g_oXlMain.DealWi(rcId, wiId, -1)
+            Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+            Application.DoEvents()
+            saved.Add(Staff(no))
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Threading.SynchronizationContext.SetSynchronizationContext(ctx)
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+            DropOwnRecords(no)
+        End Try
+        Assert.Equal({"甲+|101", "甲+|102"}, saved.ToArray())
+    End Sub
+
+    ''' <summary>A fetch rule run by hand (手动应用) and shown as a quick button (显示为快捷按钮) is a button of the form's bar that runs it.</summary>
+    <Fact>
+    Public Sub QuickButtonShowsOnTheBarAndRunsItsRule()
+        AddRule("RT48g", 0, "0", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"), "", "1")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, button As String = "", filled As String = ""
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            host.Click(host.Item("Menu_35"))
+            Dim it As RibbonItem = host.Item("Bar_3_0")
+            If host.Visible(it) Then button = host.Label(it)
+            host.Click(it)
+            filled = Name(host)
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+        End Try
+        Assert.Equal("RT48g:李四", button & ":" & filled)
+    End Sub
+
+    ''' <summary>Printing a record (the workbench's 打印表单, at its last task 填写) runs the update rule at 打印时, not the one also set to 停用.</summary>
+    <Fact>
+    Public Sub PrintRunsItsRulesButNotOneStopped()
+        Dim cond As String = "StaffNo = 本报表.Staff.StaffNo"
+        AddRule("RT48e", 1, "7", "1", Upd("Salary", "Salary+1"), cond)
+        AddRule("RT48f", 1, "7,9", "1", Upd("StaffName", "'停'"), cond)
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_48print")
+        IO.Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", dir)
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            modESXlMain.g_oXlMain.PrintRep("3", "", False, "")
+            Assert.Equal("王五|7201", Staff("S003"))
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Environment.SetEnvironmentVariable("ES_PRINT_DIR", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+            Exec("update Staff set Salary=7200 where StaffNo='S003'")
+        End Try
+    End Sub
+End Class
