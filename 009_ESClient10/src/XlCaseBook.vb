@@ -63,6 +63,10 @@ Public Class XlCaseBook
     Public ExecTimeTimingSave As Date
     Public HasExecTime As Boolean
     Public HasExecTimingSave As Boolean
+    ''' <summary>The rules set to 定时执行: the Spec of each (by its id), its next run, and those whose start condition held.</summary>
+    Private ReadOnly m_oTimeSpec As New Dictionary(Of String, Xml.XmlElement)
+    Private ReadOnly m_oTimeNext As New Dictionary(Of String, Date)
+    Private ReadOnly m_oTimeStarted As New HashSet(Of String)
 
     ' Changes other sessions made to a shared record, kept until applied.
     ''' <summary>The data packages other sessions saved, one a line.</summary>
@@ -534,7 +538,9 @@ Public Class XlCaseBook
             ' The fetch rules of the opening: of a new form, a read-only one, one saved temporarily, else one edited or dealt with.
             Dim op As enumRuleOP = If(IsNew, enumRuleOP.enumRule_Change_openNew, If(IsReadonly, enumRuleOP.enumRule_Change_openReadOnly,
                                    If(WiIsTempSaved, enumRuleOP.enumRule_Change_openReadOnlyAfterSave, enumRuleOP.enumRule_Change_openEdit)))
-            Return Rule_ApplyWhere(Function(r) RuleAt(r, True, op))
+            If Not Rule_ApplyWhere(Function(r) RuleAt(r, True, op)) Then Return False
+            InitTimeQry()
+            Return True
         Catch ex As Exception
             SetErr(-1, ex.Message)
             Return False
@@ -931,10 +937,84 @@ Public Class XlCaseBook
         ShowDataOnFlds(node.OuterXml)
     End Sub
 
-    ''' <summary>Runs the timed queries when their time has come.</summary>
+    ''' <summary>
+    ''' Schedules the fetch rules set to 定时执行 at the form's task, each every TimeInterval of its Spec from now (none:
+    ''' not scheduled); the add-in's timer (ESXlMain.RaiseOnTime) calls ExecTimeQry at the first.
+    ''' </summary>
+    Private Sub InitTimeQry()
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Try
+            For Each r As cRuleBase In AllRules.Where(Function(x) RuleAt(x, True, enumRuleOP.enumRule_Change_beTimeJudgeStart))
+                Dim ps As New cESParams
+                ps.SetValue(-1, "RuleId", r.RuleId, ESDataTypes.ESDtString, False)
+                Using rs As IESRecordset = dba.ExecQuery("select Spec from ES_Rule where RuleId=?", ps)
+                    If rs.eof OrElse rs.get_fieldsText("Spec") = "" Then Continue For
+                    Dim doc As New Xml.XmlDocument
+                    doc.LoadXml(rs.get_fieldsText("Spec"))
+                    If TimeInterval(doc.DocumentElement) <= 0 Then Continue For
+                    m_oTimeSpec(r.RuleId) = doc.DocumentElement
+                    m_oTimeNext(r.RuleId) = Now.AddSeconds(TimeInterval(doc.DocumentElement))
+                End Using
+            Next
+        Finally
+            dba.Close()
+        End Try
+        ScheduleTimeQry()
+    End Sub
+
+    ''' <summary>The seconds between the runs of a rule set to 定时执行: its Spec's HInterval in IntervalUnit (seconds, else minutes).</summary>
+    Private Shared Function TimeInterval(ByVal spec As Xml.XmlElement) As Double
+        Dim unit As String = If(spec("IntervalUnit")?.InnerText, "")
+        Return Val(If(spec("HInterval")?.InnerText, "0")) * If(unit <> "" AndAlso [Enum].Parse(GetType(CESEnum_TimeUnit), unit) = CESEnum_TimeUnit.esTimeUnit_Second, 1, 60)
+    End Function
+
+    ''' <summary>Whether the condition element name of a rule's Spec holds on the form's values (ifNone when it has none).</summary>
+    Private Function TimeCond(ByVal spec As Xml.XmlElement, ByVal name As String, ByVal ifNone As Boolean) As Boolean
+        Dim cond As String = If(spec(name)?.InnerText, "")
+        If cond = "" Then Return ifNone
+        Dim agent As cRuleAgent = RuleAgent
+        Rule_GetRepVar(agent.getRepVar(cond), 0, False, Nothing, False)
+        If agent.AnswerIsTrue(cond, RtId, RcId, KK, WiId) Then Return True
+        If agent.ErrNumber <> 0 Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
+        Return False
+    End Function
+
+    ''' <summary>Has the add-in call ExecTimeQry at the first next run of the rules set to 定时执行 (HasExecTime, ExecTime).</summary>
+    Private Sub ScheduleTimeQry()
+        HasExecTime = m_oTimeNext.Count > 0
+        If Not HasExecTime Then Exit Sub
+        ExecTime = m_oTimeNext.Values.Min()
+        g_oXlMain.RaiseOnTime(ExecTime, FullName)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the rules set to 定时执行 whose time has come, in their order, then schedules the next: one runs once its
+    ''' start condition (StartCondText) has held, and no more once its stop condition (StopCondText) holds, judged
+    ''' before or after its run as StopCondJudgeAt says, or once it fails (its error is raised).
+    ''' </summary>
     Public Sub ExecTimeQry(ByVal now As Date)
-        If Not HasExecTime OrElse now < ExecTime Then Exit Sub
-        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.RuleId))), False, True)
+        If Not HasExecTime Then Exit Sub
+        Try
+            ' Due by whole seconds, as the add-in's timer takes them.
+            For Each id As String In RuleIdsWhere(Function(r) m_oTimeNext.ContainsKey(r.RuleId) AndAlso DateDiff(DateInterval.Second, m_oTimeNext(r.RuleId), now) >= 0).Split(","c)
+                If id = "" Then Continue For
+                Dim spec As Xml.XmlElement = m_oTimeSpec(id), at As String = If(spec("StopCondJudgeAt")?.InnerText, "")
+                Dim stopBefore As Boolean = at <> "" AndAlso [Enum].Parse(GetType(CESEnum_RuleQryStopCondJudgeAt), at) = CESEnum_RuleQryStopCondJudgeAt.BeforeExec
+                m_oTimeNext(id) = now.AddSeconds(TimeInterval(spec))
+                If Not m_oTimeStarted.Contains(id) AndAlso Not TimeCond(spec, "StartCondText", True) Then Continue For
+                m_oTimeStarted.Add(id)
+                If stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id) : Continue For
+                Try
+                    Rule_Apply(id)
+                Catch
+                    m_oTimeNext.Remove(id)
+                    Throw
+                End Try
+                If Not stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id)
+            Next
+        Finally
+            ScheduleTimeQry()
+        End Try
     End Sub
 
     ''' <summary>Saves the form temporarily when the timed save is due, then schedules the next.</summary>

@@ -133,6 +133,34 @@ Partial Public Class AddinJobTests
         Assert.Equal("RT48g:李四", button & ":" & filled)
     End Sub
 
+    ''' <summary>A fetch rule set to 定时执行 (its interval as the stored-procedure and WebApi readers keep it: a second) fills the open form when its time comes.</summary>
+    <Fact>
+    Public Sub TimedRuleFillsTheFormWhenItsTimeComes()
+        AddRule("RT48h", 0, "8", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S001'""/>", "StaffName").Replace("</cRuleQry>", "<HInterval>1</HInterval><IntervalUnit>10</IntervalUnit></cRuleQry>"))
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, filled As String = ""
+        Dim ctx As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())   ' the timer posts its run to Excel's thread
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            host.Click(host.Item("Menu_35"))
+            Dim until As Date = Now.AddSeconds(5)
+            Do While Name(host) <> "张三" AndAlso Now < until
+                Application.DoEvents() : Threading.Thread.Sleep(50)
+            Loop
+            filled = Name(host)
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Threading.SynchronizationContext.SetSynchronizationContext(ctx)
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+        End Try
+        Assert.Equal("张三", filled)
+    End Sub
+
     ''' <summary>Printing a record (the workbench's 打印表单, at its last task 填写) runs the update rule at 打印时, not the one also set to 停用.</summary>
     <Fact>
     Public Sub PrintRunsItsRulesButNotOneStopped()
