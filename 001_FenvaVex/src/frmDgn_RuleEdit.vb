@@ -75,18 +75,18 @@ Friend Class frmDgn_RuleEdit
 
     ''' <summary>
     ''' The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule, each
-    ''' shown as GetOpDisp shows its code (l.Tag holds the items' codes).
+    ''' under the text frmDgn_Rules shows for its code (l.Tag holds the items' codes).
     ''' </summary>
     Friend Shared Sub FillOps(ByVal l As CheckedListBox, ByVal ruleType As Integer)
         l.Items.Clear()
         Dim codes As New List(Of Integer)
         If ruleType = Enum_RuleType.RTypeDgn OrElse ruleType = Enum_RuleType.RTypeDgn_CadReader Then
             For Each op As enumRuleOP In [Enum].GetValues(GetType(enumRuleOP))
-                l.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", ""))) : codes.Add(op)
+                l.Items.Add(LoadResString(If(op = enumRuleOP.enumRule_Change_beTimeJudgeStart, "R39994", "R" & (36303 + CInt(op))), op.ToString().Replace("enumRule_Change_", ""))) : codes.Add(op)
             Next
         Else
             For Each op As Enum_RuleOp In [Enum].GetValues(GetType(Enum_RuleOp))
-                l.Items.Add(LoadResString("R" & (36311 + CInt(op)), op.ToString())) : codes.Add(op)
+                l.Items.Add(LoadResString(If(op = Enum_RuleOp.RuleOpApp, "R36303", "R" & (36311 + CInt(op))), op.ToString())) : codes.Add(op)
             Next
         End If
         l.Tag = codes
