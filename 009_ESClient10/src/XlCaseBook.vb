@@ -942,9 +942,11 @@ Public Class XlCaseBook
     ''' not scheduled); the add-in's timer (ESXlMain.RaiseOnTime) calls ExecTimeQry at the first.
     ''' </summary>
     Private Sub InitTimeQry()
+        Dim timed As List(Of cRuleBase) = AllRules.Where(Function(x) RuleAt(x, True, enumRuleOP.enumRule_Change_beTimeJudgeStart)).ToList()
+        If timed.Count = 0 Then Exit Sub
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
-            For Each r As cRuleBase In AllRules.Where(Function(x) RuleAt(x, True, enumRuleOP.enumRule_Change_beTimeJudgeStart))
+            For Each r As cRuleBase In timed
                 Dim ps As New cESParams
                 ps.SetValue(-1, "RuleId", r.RuleId, ESDataTypes.ESDtString, False)
                 Using rs As IESRecordset = dba.ExecQuery("select Spec from ES_Rule where RuleId=?", ps)
@@ -990,7 +992,7 @@ Public Class XlCaseBook
     ''' <summary>
     ''' Runs the rules set to 定时执行 whose time has come, in their order, then schedules the next: one runs once its
     ''' start condition (StartCondText) has held, and no more once its stop condition (StopCondText) holds, judged
-    ''' before or after its run as StopCondJudgeAt says, or once it fails (its error is raised).
+    ''' before or after its run as StopCondJudgeAt says, or once it or a condition fails (its error is raised).
     ''' </summary>
     Public Sub ExecTimeQry(ByVal now As Date)
         If Not HasExecTime Then Exit Sub
@@ -1001,16 +1003,16 @@ Public Class XlCaseBook
                 Dim spec As Xml.XmlElement = m_oTimeSpec(id), at As String = If(spec("StopCondJudgeAt")?.InnerText, "")
                 Dim stopBefore As Boolean = at <> "" AndAlso [Enum].Parse(GetType(CESEnum_RuleQryStopCondJudgeAt), at) = CESEnum_RuleQryStopCondJudgeAt.BeforeExec
                 m_oTimeNext(id) = now.AddSeconds(TimeInterval(spec))
-                If Not m_oTimeStarted.Contains(id) AndAlso Not TimeCond(spec, "StartCondText", True) Then Continue For
-                m_oTimeStarted.Add(id)
-                If stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id) : Continue For
                 Try
+                    If Not m_oTimeStarted.Contains(id) AndAlso Not TimeCond(spec, "StartCondText", True) Then Continue For
+                    m_oTimeStarted.Add(id)
+                    If stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id) : Continue For
                     Rule_Apply(id)
+                    If Not stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id)
                 Catch
                     m_oTimeNext.Remove(id)
                     Throw
                 End Try
-                If Not stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id)
             Next
         Finally
             ScheduleTimeQry()

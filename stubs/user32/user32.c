@@ -1,6 +1,7 @@
 /* Stands in for user32's SetTimer/KillTimer, which the add-in (009's ModESClient) declares for its timed formulas and
-   saves; Mono has no user32. A timer is a thread that calls its procedure every uElapse milliseconds (at least 10, as
-   Windows' USER_TIMER_MINIMUM) until KillTimer ends it; with no window (hWnd 0) SetTimer gives the timer a new id. */
+   saves; Mono's own user32 (libMonoSupportW) has neither. A timer is a thread that calls its procedure every uElapse
+   milliseconds (at least 10, as Windows' USER_TIMER_MINIMUM) until KillTimer ends it; with no window (hWnd 0)
+   SetTimer gives the timer a new id. */
 #include <pthread.h>
 #include <stdint.h>
 #include <stdlib.h>
