@@ -282,9 +282,13 @@ Public Class XlCaseBook
         Return r.IsFetch() = fetch AndAlso r.RunsAt(op, WftId, m_bHasWf)
     End Function
 
-    ''' <summary>The ids of the rules pick chooses, in the template's order, as Rule_Apply takes them.</summary>
+    ''' <summary>
+    ''' The ids of the rules pick chooses, in the template's order, as Rule_Apply takes them; message, mail, SMS and Word
+    ''' rules, which the form does not run (Rule_Apply stops on them), are passed over at their times.
+    ''' </summary>
     Private Function RuleIdsWhere(ByVal pick As Func(Of cRuleBase, Boolean)) As String
-        Return String.Join(",", AllRules.Where(pick).Select(Function(r) r.RuleId))
+        Dim notOnForm() As Integer = {Enum_RuleType.eRuleSms, Enum_RuleType.eRuleMail, Enum_RuleType.eRuleMessage, Enum_RuleType.eRuleNewWord}
+        Return String.Join(",", AllRules.Where(pick).Where(Function(r) Not notOnForm.Contains(r.RuleType)).Select(Function(r) r.RuleId))
     End Function
 
     ''' <summary>Runs the rules pick chooses (Rule_Apply, in their order); False with the error of the first that fails.</summary>

@@ -81,6 +81,7 @@ Partial Public Class AddinJobTests
         Dim no As String = "S4" & cLogin, cond As String = "StaffNo = 本报表.Staff.StaffNo"
         AddRule("RT48c", 1, "0", "1", Upd("StaffName", "concat(StaffName,'+')"), cond)
         AddRule("RT48d", 1, "1", "1,2", Upd("Salary", "Salary+1"), cond)
+        AddRule("RT48n", 11, "1", "1,2", "<cRuleInsDT/>")   ' a message rule, not run on the form: passed over, the save goes on
         Dim host As AddinHost = OwnHost(), t As Timer = Nothing, saved As New List(Of String), rcId As String = "", wiId As String = ""
         Dim ctx As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())   ' 保存并关闭 posts the save
