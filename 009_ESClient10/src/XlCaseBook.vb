@@ -63,6 +63,10 @@ Public Class XlCaseBook
     Public ExecTimeTimingSave As Date
     Public HasExecTime As Boolean
     Public HasExecTimingSave As Boolean
+    ''' <summary>The rules set to 定时执行: the Spec of each (by its id), its next run, and those whose start condition held.</summary>
+    Private ReadOnly m_oTimeSpec As New Dictionary(Of String, Xml.XmlElement)
+    Private ReadOnly m_oTimeNext As New Dictionary(Of String, Date)
+    Private ReadOnly m_oTimeStarted As New HashSet(Of String)
 
     ' Changes other sessions made to a shared record, kept until applied.
     ''' <summary>The data packages other sessions saved, one a line.</summary>
@@ -74,6 +78,10 @@ Public Class XlCaseBook
     Private m_iPrintTimes As Integer
     Private m_bEventsOff As Boolean
     Private m_bLocalTabs As Boolean
+    ''' <summary>Whether the template has a workflow: its rules then run only at the tasks they name.</summary>
+    Private m_bHasWf As Boolean
+    ''' <summary>Whether the rules read the record as stored rather than the form's cells (Rule_GetRepVar).</summary>
+    Private m_bStoredVals As Boolean
 
     Public Sub New()
         BookType = CESEnum_BookType.BkCase
@@ -170,17 +178,17 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Loads the template's rules: AllRules all of them in their order, RuleQrys and RuleUpdsManualExec the fetch
-    ''' and update rules run by hand (their Op holds manualApply); RuleAgent runs them on the form's values.
+    ''' and write-back rules the bar's 运算规则 offers (run by hand at the form's task, RuleAt; not those run only by
+    ''' VBA or an operation group); RuleAgent runs them on the form's values.
     ''' </summary>
     Public Sub InitForRule()
         AllRules.Clear() : RuleQrys.Clear() : RuleUpdsManualExec.Clear()
-        Dim f As New CESType_FilterRule With {.rtIds = RtId}
-        Dim manual As String = CStr(CInt(enumRuleOP.enumRule_Change_manualApply))
-        Dim repo As New cRuleBaseRepo, qRepo As New cRuleQryRepo, uRepo As New cRuleUpdRepo
-        repo.Connect(g_newConnState) : qRepo.Connect(g_newConnState) : uRepo.Connect(g_newConnState)
-        AllRules.AddRange(repo.GetAll(f))
-        RuleQrys.AddRange(qRepo.GetAll(f).Where(Function(r) PubFunc.ItemExists(manual, r.Op, ",")))
-        RuleUpdsManualExec.AddRange(uRepo.GetAll(f).Where(Function(r) PubFunc.ItemExists(manual, r.Op, ",")))
+        Dim repo As New cRuleBaseRepo, wf As New cWorkflowRepo
+        repo.Connect(g_newConnState) : wf.Connect(g_newConnState)
+        AllRules.AddRange(repo.GetAll(New CESType_FilterRule With {.rtIds = RtId}))
+        m_bHasWf = wf.HasWorkflow(RtId)
+        RuleQrys.AddRange(AllRules.Where(Function(r) RuleAt(r, True, enumRuleOP.enumRule_Change_manualApply) AndAlso Not r.AppVBA))
+        RuleUpdsManualExec.AddRange(AllRules.Where(Function(r) RuleAt(r, False, Enum_RuleOp.RuleOpApp) AndAlso Not r.AppVBA))
         Dim agent As New cRuleAgent
         agent.Connect(g_newConnState)
         agent.InitForApp(RtId, g_newConnState.loginInfo.userId, RcId, KK, WiId, Tables, Nothing)
@@ -217,7 +225,8 @@ Public Class XlCaseBook
     ''' Runs the rules with ids in ruleIds (comma-separated; their names when byName, as the macro ExecQuery names them), in that order: a fetch rule fills the first row it gets
     ''' into the fields of its fills, an update, insert-detail or delete-detail rule writes its table, a new- or
     ''' delete-record rule makes or deletes records of its template, a stored-procedure rule calls its procedure
-    ''' (Rule_ApplyProc); a rule whose condition (ExecConSpec) does not hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
+    ''' (Rule_ApplyProc), a WebApi rule sends its request; a rule set to 停用 or whose condition (ExecConSpec)
+    ''' does not hold is passed over. A rule that is not the template's, is of another kind or fails raises its error.
     ''' </summary>
     Public Function Rule_Apply(ByVal ruleIds As String, Optional ByVal byName As Boolean = False, Optional ByVal x2 As Boolean = False, Optional ByVal x3 As Boolean = False,
                                Optional ByVal x4 As Object = Nothing, Optional ByVal x5 As Object = Nothing, Optional ByVal x6 As String = "", Optional ByVal x7 As Object = Nothing,
@@ -227,6 +236,7 @@ Public Class XlCaseBook
             If key = "" Then Continue For
             Dim rule As cRuleBase = AllRules.Find(Function(r) If(byName, r.RuleName, r.RuleId) = key)
             If rule Is Nothing Then Err.Raise(-1, , "表间公式不存在: " & key)
+            If rule.IsStopped() Then Continue For   ' 停用: it never runs
             Dim id As String = rule.RuleId
             If rule.ExecConSpec <> "" Then
                 Rule_GetRepVar(agent.getRepVar(rule.ExecConSpec), 0, False, Nothing, False)
@@ -272,6 +282,30 @@ Public Class XlCaseBook
             If Not ok Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
         Next
         Return True
+    End Function
+
+    ''' <summary>Whether rule r is of the kind (fetch, else write-back) and runs at time op (a code of that kind's) at the form's task.</summary>
+    Private Function RuleAt(ByVal r As cRuleBase, ByVal fetch As Boolean, ByVal op As Integer) As Boolean
+        Return r.IsFetch() = fetch AndAlso r.RunsAt(op, WftId, m_bHasWf)
+    End Function
+
+    ''' <summary>
+    ''' The ids of the rules pick chooses, in the template's order, as Rule_Apply takes them; message, mail, SMS and Word
+    ''' rules, which the form does not run (Rule_Apply stops on them), are passed over at their times.
+    ''' </summary>
+    Private Function RuleIdsWhere(ByVal pick As Func(Of cRuleBase, Boolean)) As String
+        Dim notOnForm() As Integer = {Enum_RuleType.eRuleSms, Enum_RuleType.eRuleMail, Enum_RuleType.eRuleMessage, Enum_RuleType.eRuleNewWord}
+        Return String.Join(",", AllRules.Where(pick).Where(Function(r) Not notOnForm.Contains(r.RuleType)).Select(Function(r) r.RuleId))
+    End Function
+
+    ''' <summary>Runs the rules pick chooses (Rule_Apply, in their order); False with the error of the first that fails.</summary>
+    Private Function Rule_ApplyWhere(ByVal pick As Func(Of cRuleBase, Boolean)) As Boolean
+        Try
+            Return Rule_Apply(RuleIdsWhere(pick))
+        Catch ex As Exception
+            SetErr(Err.Number, ex.Message)
+            Return False
+        End Try
     End Function
 
     ''' <summary>Rule ruleId as the repository of its kind reads it; the repository's error is raised when it can't be read.</summary>
@@ -426,12 +460,14 @@ Public Class XlCaseBook
                 ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
                 Dim sql As String = "delete from T" & t.Id & " where kk=?"
                 dba.ExecSql(sql, ps)
+                Dim stored As IESRecordset = If(m_bStoredVals, dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?", RcParams()), Nothing)
                 For Each f As XlField In XlTables.Item("T" & t.Id)
-                    Dim v As Object = GetRngVal_(f.Rng, True, False, "")
+                    Dim v As Object = If(stored Is Nothing, GetRngVal_(f.Rng, True, False, ""), If(stored.eof, Nothing, stored.get_fields(f.LocalName)))
                     Xl_getV(v, f.BaseType, True, True)
                     cols &= ",F" & f.FldId : qs &= ",?"
                     ps.SetValue(-1, "F" & f.FldId, v, ParamType(v), v Is Nothing)
                 Next
+                If stored IsNot Nothing Then stored.Dispose()
                 sql = "insert into T" & t.Id & " (" & cols & ") values (" & qs & ")"
                 dba.ExecSql(sql, ps)
             Next
@@ -599,7 +635,8 @@ Public Class XlCaseBook
 #Region "show and save"
     ''' <summary>
     ''' Shows the form: the record's data when it is stored, the fields in lockFlds locked and those
-    ''' in hideFlds hidden (comma-separated field ids), then protects the sheets.
+    ''' in hideFlds hidden (comma-separated field ids); then the fetch rules of its opening run. False with
+    ''' the error when one fails.
     ''' </summary>
     Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
         Try
@@ -614,6 +651,11 @@ Public Class XlCaseBook
             If Not IsNew Then ShowDataOnOpenCase_()
             If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenMercury) Then Return False
             m_bChanged = False
+            ' The fetch rules of the opening: of a new form, a read-only one, one saved temporarily, else one edited or dealt with.
+            Dim op As enumRuleOP = If(IsNew, enumRuleOP.enumRule_Change_openNew, If(IsReadonly, enumRuleOP.enumRule_Change_openReadOnly,
+                                   If(WiIsTempSaved, enumRuleOP.enumRule_Change_openReadOnlyAfterSave, enumRuleOP.enumRule_Change_openEdit)))
+            If Not Rule_ApplyWhere(Function(r) RuleAt(r, True, op)) Then Return False
+            InitTimeQry()
             Return True
         Catch ex As Exception
             SetErr(-1, ex.Message)
@@ -693,11 +735,15 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>
-    ''' Checks the form before saving: each field its template marks required must hold a value
-    ''' (unless saved temporarily; a new form's auto-id numbered at its save aside); false with error 24557 for the first empty one (its name goes to the message's resource text).
+    ''' Checks the form before saving (unless saved temporarily): the fetch rules of the save run first (保存前), then
+    ''' each field its template marks required must hold a value (a new form's auto-id numbered at its save aside);
+    ''' false with the error of the rule or error 24557 for the first empty field (its name goes to the message's resource text).
     ''' </summary>
     Public Function PreSave_gen(ByVal temporary As Boolean, Optional ByVal em As Object = Nothing, Optional ByVal resave As Boolean = False, Optional ByVal other As Boolean = False) As Boolean
         If temporary Then Return True
+        ' The fetch rules that run before the save: its first (a new form, or one at its first task), else an edit's.
+        Dim op As enumRuleOP = If(IsNew OrElse IsFirst, enumRuleOP.enumRule_Change_beforeSaveFirst, enumRuleOP.enumRule_Change_beforeSaveEdit)
+        If Not Rule_ApplyWhere(Function(r) RuleAt(r, True, op)) Then Return False
         For Each t As ESRtTable In Tables
             For Each f As ESRtField In t.Fields
                 If Not f.NotNull OrElse f.Rf = 0 Then Continue For
@@ -716,12 +762,21 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
-    ''' record in ES_RepCase when new; not saved for now, the work item it was opened or made for is done and
-    ''' the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
-    ''' False with the error when a write fails.
+    ''' record in ES_RepCase when new; not saved for now, the write-back rules of the save run (a delete rule set
+    ''' also before an edit's save first, on the record as stored), the work item it was opened or made for is done
+    ''' and the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
+    ''' False with the error when a write or a rule fails.
     ''' </summary>
     Public Function Save(ByVal temporary As Boolean, ByRef nextWftsUsers As String, ByRef localFileName As String, ByVal ParamArray other() As Object) As Boolean
         If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenCalcMax) Then Return False
+        Dim first As Boolean = IsNew OrElse IsFirst
+        If Not temporary AndAlso Not first Then
+            ' A delete rule that also runs before an edit's save (含修改保存前) reads the record as it is stored.
+            m_bStoredVals = True
+            Dim undone As Boolean = Rule_ApplyWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_DEL) AndAlso RuleAt(r, False, ERuleOp.EROP_DEL_UPD))
+            m_bStoredVals = False
+            If Not undone Then Return False
+        End If
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
             dba.BeginTrans()
@@ -752,6 +807,8 @@ Public Class XlCaseBook
             dba.CommitTrans()
             IsNew = False
             m_bChanged = False
+            ' The write-back rules of the save: those of every save, and at the first those of a new record's.
+            If Not temporary AndAlso Not Rule_ApplyWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_SAVE) OrElse first AndAlso RuleAt(r, False, ERuleOp.EROP_CREATE)) Then Return False
             ' A CAX form's work item is committed after the engine allows it (CaseSave_).
             If Not temporary AndAlso WiId <> "" AndAlso Not IsCaxForm AndAlso Not g_oEMnew.CaseSaveCommitOutside(nextWftsUsers, KK) Then
                 SetErr(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription)
@@ -872,12 +929,19 @@ Public Class XlCaseBook
         Return CanPrint
     End Function
 
+    ''' <summary>Runs the write-back rules of the form's print (打印时); the first that fails raises its error.</summary>
     Public Sub ExecRuleAfterPrint()
-        Rule_Apply("", False, True)
+        Rule_Apply(RuleIdsWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_PRINT)))
     End Sub
 
+    ''' <summary>Runs the write-back rules of the form's export (导出时); the first that fails raises its error.</summary>
     Public Sub ExecRuleAfterExport()
-        Rule_Apply("", False, True)
+        Rule_Apply(RuleIdsWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_EXPORT)))
+    End Sub
+
+    ''' <summary>Runs the write-back rules of the record's undoing (删除时, 撤销重做时) on its values; the first that fails raises its error.</summary>
+    Public Sub ExecRuleOnDelete()
+        Rule_Apply(RuleIdsWhere(Function(r) RuleAt(r, False, ERuleOp.EROP_DEL)))
     End Sub
 #End Region
 
@@ -989,10 +1053,86 @@ Public Class XlCaseBook
         ShowDataOnFlds(node.OuterXml)
     End Sub
 
-    ''' <summary>Runs the timed queries when their time has come.</summary>
+    ''' <summary>
+    ''' Schedules the fetch rules set to 定时执行 at the form's task, each every TimeInterval of its Spec from now (none:
+    ''' not scheduled); the add-in's timer (ESXlMain.RaiseOnTime) calls ExecTimeQry at the first.
+    ''' </summary>
+    Private Sub InitTimeQry()
+        Dim timed As List(Of cRuleBase) = AllRules.Where(Function(x) RuleAt(x, True, enumRuleOP.enumRule_Change_beTimeJudgeStart)).ToList()
+        If timed.Count = 0 Then Exit Sub
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Try
+            For Each r As cRuleBase In timed
+                Dim ps As New cESParams
+                ps.SetValue(-1, "RuleId", r.RuleId, ESDataTypes.ESDtString, False)
+                Using rs As IESRecordset = dba.ExecQuery("select Spec from ES_Rule where RuleId=?", ps)
+                    If rs.eof OrElse rs.get_fieldsText("Spec") = "" Then Continue For
+                    Dim doc As New Xml.XmlDocument
+                    doc.LoadXml(rs.get_fieldsText("Spec"))
+                    If TimeInterval(doc.DocumentElement) <= 0 Then Continue For
+                    m_oTimeSpec(r.RuleId) = doc.DocumentElement
+                    m_oTimeNext(r.RuleId) = Now.AddSeconds(TimeInterval(doc.DocumentElement))
+                End Using
+            Next
+        Finally
+            dba.Close()
+        End Try
+        ScheduleTimeQry()
+    End Sub
+
+    ''' <summary>The seconds between the runs of a rule set to 定时执行: its Spec's HInterval in IntervalUnit (seconds, else minutes).</summary>
+    Private Shared Function TimeInterval(ByVal spec As Xml.XmlElement) As Double
+        Dim unit As String = If(spec("IntervalUnit")?.InnerText, "")
+        Return Val(If(spec("HInterval")?.InnerText, "0")) * If(unit <> "" AndAlso [Enum].Parse(GetType(CESEnum_TimeUnit), unit) = CESEnum_TimeUnit.esTimeUnit_Second, 1, 60)
+    End Function
+
+    ''' <summary>Whether the condition element name of a rule's Spec holds on the form's values (ifNone when it has none).</summary>
+    Private Function TimeCond(ByVal spec As Xml.XmlElement, ByVal name As String, ByVal ifNone As Boolean) As Boolean
+        Dim cond As String = If(spec(name)?.InnerText, "")
+        If cond = "" Then Return ifNone
+        Dim agent As cRuleAgent = RuleAgent
+        Rule_GetRepVar(agent.getRepVar(cond), 0, False, Nothing, False)
+        If agent.AnswerIsTrue(cond, RtId, RcId, KK, WiId) Then Return True
+        If agent.ErrNumber <> 0 Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
+        Return False
+    End Function
+
+    ''' <summary>Has the add-in call ExecTimeQry at the first next run of the rules set to 定时执行 (HasExecTime, ExecTime).</summary>
+    Private Sub ScheduleTimeQry()
+        HasExecTime = m_oTimeNext.Count > 0
+        If Not HasExecTime Then Exit Sub
+        ExecTime = m_oTimeNext.Values.Min()
+        g_oXlMain.RaiseOnTime(ExecTime, FullName)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the rules set to 定时执行 whose time has come, in their order, then schedules the next: one runs once its
+    ''' start condition (StartCondText) has held, and no more once its stop condition (StopCondText) holds, judged
+    ''' before or after its run as StopCondJudgeAt says, or once it or a condition fails (its error is raised).
+    ''' </summary>
     Public Sub ExecTimeQry(ByVal now As Date)
-        If Not HasExecTime OrElse now < ExecTime Then Exit Sub
-        Rule_Apply(String.Join(",", RuleQrys.Select(Function(r) CStr(r.RuleId))), False, True)
+        If Not HasExecTime Then Exit Sub
+        Try
+            ' Due by whole seconds, as the add-in's timer takes them.
+            For Each id As String In RuleIdsWhere(Function(r) m_oTimeNext.ContainsKey(r.RuleId) AndAlso DateDiff(DateInterval.Second, m_oTimeNext(r.RuleId), now) >= 0).Split(","c)
+                If id = "" Then Continue For
+                Dim spec As Xml.XmlElement = m_oTimeSpec(id), at As String = If(spec("StopCondJudgeAt")?.InnerText, "")
+                Dim stopBefore As Boolean = at <> "" AndAlso [Enum].Parse(GetType(CESEnum_RuleQryStopCondJudgeAt), at) = CESEnum_RuleQryStopCondJudgeAt.BeforeExec
+                m_oTimeNext(id) = now.AddSeconds(TimeInterval(spec))
+                Try
+                    If Not m_oTimeStarted.Contains(id) AndAlso Not TimeCond(spec, "StartCondText", True) Then Continue For
+                    m_oTimeStarted.Add(id)
+                    If stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id) : Continue For
+                    Rule_Apply(id)
+                    If Not stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id)
+                Catch
+                    m_oTimeNext.Remove(id)
+                    Throw
+                End Try
+            Next
+        Finally
+            ScheduleTimeQry()
+        End Try
     End Sub
 
     ''' <summary>Saves the form temporarily when the timed save is due, then schedules the next.</summary>
