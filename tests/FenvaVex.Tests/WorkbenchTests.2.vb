@@ -190,7 +190,8 @@ Partial Public Class WorkbenchTests
             ModUIPubDef.LogOut(0, True)
         End Try
         Assert.Equal("1", saved)
-        Assert.Equal({"1:员工登记"}, items)
+        Assert.Contains("1:员工登记", items)
+        Assert.DoesNotContain(items, Function(i) i.EndsWith(":")) ' other tests may leave templates they filled
     End Sub
 
     ''' <summary>C25: a record printed through the add-in (打印表单's CesControl.PrintRep) is listed in its print history (ES_Log by RcId).</summary>
