@@ -121,7 +121,8 @@ Partial Public Class ESXlMain
 
                 ' Builds "ids|names|types" for rules offered on the menu, e.g. rules 3 and 7 named
                 ' A and B of types 1 and 2 give "3,7|A,B|1,2". Only rules whose Op list holds
-                ' ChgDtRow or ChgValue and that have AppMenu set are included.
+                ' ChgDtRow or ChgValue and that have AppMenu set are included, of those 运算规则 offers
+                ' (run by hand at the form's task, not 停用).
                 Dim rCutId As New StringBuilder
                 Dim rCutName As New StringBuilder
                 Dim rCutType As New StringBuilder
@@ -129,7 +130,7 @@ Partial Public Class ESXlMain
                 For i = 0 To wBook.AllRules.Count - 1
                     Dim xRule As cRuleBase = wBook.AllRules(i)
                     If (PubFunc.ItemExists(CesRuleOp.ChgDtRow, xRule.Op, ",") OrElse PubFunc.ItemExists(CesRuleOp.ChgValue, xRule.Op, ",")) Then
-                        If xRule.AppMenu Then
+                        If xRule.AppMenu AndAlso (wBook.RuleQrys.Contains(xRule) OrElse wBook.RuleUpdsManualExec.Contains(xRule)) Then
                             rCutId.Append("," & xRule.RuleId)
                             rCutName.Append("," & xRule.RuleName)
                             rCutType.Append("," & xRule.RuleType)

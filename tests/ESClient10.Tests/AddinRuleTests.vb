@@ -134,6 +134,28 @@ Partial Public Class AddinJobTests
         Assert.Equal("RT48g:李四", button & ":" & filled)
     End Sub
 
+    ''' <summary>A quick button's formula set to 停用, or run by hand only at another task (审批), is no button of a new form's bar (at 填写).</summary>
+    <Fact>
+    Public Sub QuickButtonIsNotShownStoppedOrAtAnotherTask()
+        AddRule("RT48k", 0, "0,9", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"), "", "1")
+        AddRule("RT48l", 0, "0", "2", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"), "", "1")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, shown As Boolean = True
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            host.Click(host.Item("Menu_35"))
+            shown = host.Visible(host.Item("Bar_3_0"))
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+        End Try
+        Assert.False(shown)
+    End Sub
+
     ''' <summary>A fetch rule set to 定时执行 (its interval as the stored-procedure and WebApi readers keep it: a second) fills the open form when its time comes.</summary>
     <Fact>
     Public Sub TimedRuleFillsTheFormWhenItsTimeComes()
