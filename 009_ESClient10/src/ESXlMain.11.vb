@@ -181,6 +181,8 @@ Partial Public Class ESXlMain
                 errMsg = ResourceControl.LoadResString("R61304", "导入失败")
                 GoTo ExitPoint
             End If
+            ' The case is kept under the name it was saved as (caseId was its key), so that closing it finds it.
+            m_oBooks.ChgKey(caseId, xlBk.FullName)
 
             xlBk.RefreshFieldWithFile(False, True)
             xlBk.ProtectBook(0)

@@ -254,6 +254,38 @@ Partial Public Class WorkbenchTests
         Assert.Equal("1", n)
     End Sub
 
+    ''' <summary>批量导入Excel文件 whose save question is cancelled: no record, and the work item its new record was given goes with it (no to-do is left).</summary>
+    <Fact>
+    Public Sub CancelledBatchImportLeavesNoToDo()
+        BridgeTests.UseExcel()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb49-cancel.xlsx"), until As Date = Now.AddSeconds(30), host As Form = Nothing
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"", ""}, {"工号", "B492"}, {"姓名", "批量丁"}}})
+        Dim orphans As String = "select count(*) from ES_WorkItem w where not exists (select 1 from ES_RepCase c where c.RcId=w.RcId)", before As String = Nothing, after As String = Nothing
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Not o.Visible OrElse Not (o.Modal OrElse Now > until) Then Continue For
+                                     Dim name = o.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")
+                                     Dim open = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
+                                     If name IsNot Nothing AndAlso open IsNot Nothing AndAlso Now < until Then name.Text = file : open.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Dim uo As uo_Data = Open(host)
+            before = Scalar(orphans)
+            ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", "S001")
+            Item(uo, "tPopBatchImportExcel").PerformClick()
+            after = Scalar(orphans) & "," & Scalar("select count(*) from Staff where StaffNo='B492'")
+        Finally
+            tmr.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+        End Try
+        Assert.Equal(before & ",0", after)
+    End Sub
+
     ''' <summary>C28: 修改 on a notice shows its title and changes that notice; no new notice is made.</summary>
     <Fact>
     Public Sub NoticeChangedKeepsItsRow()
