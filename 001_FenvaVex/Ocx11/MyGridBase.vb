@@ -390,10 +390,10 @@ Public Class MyGridBase
         Return Boolean.TryParse(s, b) AndAlso b
     End Function
 
-    ''' <summary>The text of a cell ("True"/"False" for a check box, a drop-down's item data (FormattedValue is the text shown), "" for no value, when the grid has no rows or for column 0, the row header).</summary>
+    ''' <summary>The text of a cell ("True"/"False" for a check box, a drop-down's item data (FormattedValue is the text shown), "" for no value, when the grid has no rows, for row -1 (no current row: the callers' "CurrentRowIndex < 0 Or Text(CurrentRowIndex, 1) = """ reads it) or for column 0, the row header).</summary>
     Public Overloads Property Text(ByVal row As Integer, ByVal col As Integer) As String
         Get
-            If RowCount = 0 OrElse ColumnIndex(col) < 0 Then Return ""
+            If RowCount = 0 OrElse row < 0 OrElse ColumnIndex(col) < 0 Then Return ""
             Dim c As DataGridViewCell = Cell(row, col)
             If TypeOf c Is DataGridViewCheckBoxCell Then Return CStr(ToBool(c.Value))
             If c.Value Is Nothing OrElse c.Value Is DBNull.Value Then Return ""

@@ -135,6 +135,32 @@ Public Class RuleDesignTests
         Assert.DoesNotContain("张三", shown)
     End Sub
 
+    ''' <summary>The formulas listed from the add-in's template book (FenvaVexOperator.ShowRules: not modal, over the Excel window) close without an error.</summary>
+    <Fact>
+    Public Sub RulesShownFromTheAddinCloseWithoutAnError()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim excel As New Form With {.Text = "Excel"}
+        excel.Show()
+        AppInstance.SetNewHwndInExcel2013(CInt(excel.Handle))
+        Dim errors As Integer = 0, closedAt As Date = Date.MaxValue, started = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each e In Application.OpenForms.OfType(Of frmPub_EchoError).ToList() : errors += 1 : e.Close() : Next
+                                 Dim lst = Open(Of frmDgn_Rules)()
+                                 If lst IsNot Nothing AndAlso closedAt = Date.MaxValue Then closedAt = Now : lst.BeginInvoke(New Action(AddressOf lst.Close))
+                                 If (Now - closedAt).TotalSeconds > 2 OrElse (Now - started).TotalSeconds > 20 Then Application.ExitThread()
+                             End Sub
+        tmr.Start()
+        CMControl.ShowRules("1", "员工登记", False)
+        Application.Run()
+        tmr.Dispose()
+        AppInstance.SetNewHwndInExcel2013(0)
+        excel.Close()
+        ModUIPubDef.LogOut(0, True)
+        Assert.NotEqual(Date.MaxValue, closedAt)
+        Assert.Equal(0, errors)
+    End Sub
+
     Private Shared Sub Press(ByVal f As Form, ByVal name As String)
         f.BeginInvoke(New Action(Sub() CType(P(f, name), Button).PerformClick()))
     End Sub
