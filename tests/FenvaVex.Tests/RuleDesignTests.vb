@@ -142,22 +142,21 @@ Public Class RuleDesignTests
         Dim excel As New Form With {.Text = "Excel"}
         excel.Show()
         AppInstance.SetNewHwndInExcel2013(CInt(excel.Handle))
-        Dim errors As Integer = 0, closedAt As Date = Date.MaxValue, started = Now
+        Dim errors As Integer = 0
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  For Each e In Application.OpenForms.OfType(Of frmPub_EchoError).ToList() : errors += 1 : e.Close() : Next
-                                 Dim lst = Open(Of frmDgn_Rules)()
-                                 If lst IsNot Nothing AndAlso closedAt = Date.MaxValue Then closedAt = Now : lst.BeginInvoke(New Action(AddressOf lst.Close))
-                                 If (Now - closedAt).TotalSeconds > 2 OrElse (Now - started).TotalSeconds > 20 Then Application.ExitThread()
                              End Sub
         tmr.Start()
         CMControl.ShowRules("1", "员工登记", False)
-        Application.Run()
+        Dim lst = Open(Of frmDgn_Rules)()
+        If lst IsNot Nothing Then lst.Close()
+        For i = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(100) : Next
         tmr.Dispose()
         AppInstance.SetNewHwndInExcel2013(0)
         excel.Close()
         ModUIPubDef.LogOut(0, True)
-        Assert.NotEqual(Date.MaxValue, closedAt)
+        Assert.NotNull(lst)
         Assert.Equal(0, errors)
     End Sub
 
