@@ -238,13 +238,7 @@ Public Class XlCaseBook
             If rule Is Nothing Then Err.Raise(-1, , "表间公式不存在: " & key)
             If rule.IsStopped() Then Continue For   ' 停用: it never runs
             Dim id As String = rule.RuleId
-            If rule.ExecConSpec <> "" Then
-                Rule_GetRepVar(agent.getRepVar(rule.ExecConSpec), 0, False, Nothing, False)
-                If Not agent.AnswerIsTrue(rule.ExecConSpec, RtId, RcId, KK, WiId) Then
-                    If agent.ErrNumber = 0 Then Continue For
-                    Err.Raise(agent.ErrNumber, , agent.ErrDescription)
-                End If
-            End If
+            If Not CondHolds(agent, rule.ExecConSpec) Then Continue For
             Dim ok As Boolean
             Select Case rule.RuleType
                 Case Enum_RuleType.eRuleQry
@@ -316,22 +310,36 @@ Public Class XlCaseBook
         Return r
     End Function
 
+    ''' <summary>Whether condition cond ("": none, it holds) holds on the form's values; its error is raised.</summary>
+    Private Function CondHolds(ByVal agent As cRuleAgent, ByVal cond As String) As Boolean
+        If cond = "" Then Return True
+        Rule_GetRepVar(agent.getRepVar(cond), 0, False, Nothing, False)
+        If agent.AnswerIsTrue(cond, RtId, RcId, KK, WiId) Then Return True
+        If agent.ErrNumber <> 0 Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
+        Return False
+    End Function
+
+    ''' <summary>Each field a fill of items names (locked ones are left) takes the value value gives for that fill (null: empty).</summary>
+    Private Sub FillFlds(ByVal items As IEnumerable(Of ESRuleQry_FillItem), ByVal value As Func(Of ESRuleQry_FillItem, Object))
+        For Each it As ESRuleQry_FillItem In items
+            Dim f As XlField = XlTables.GetFld(it.RtfIdDest)
+            If f Is Nothing OrElse f.isLock Then Continue For
+            Dim v As Object = value(it)
+            If TypeOf v Is DBNull Then v = Nothing
+            ' A date goes in as a date (Value), so that the cell shows it as one.
+            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
+        Next
+        m_bChanged = True
+    End Sub
+
     ''' <summary>Runs fetch rule q: the first row it gets goes into the fields its fills name (locked ones are left).</summary>
     Private Function Rule_ApplyQry(ByVal agent As cRuleAgent, ByVal q As cRuleQry) As Boolean
         Rule_GetRepVar(agent.getRepVar(q.RuleSpec), 0, False, Nothing, False)
         Using rs As IESRecordset = agent.ApplySimple(q.RuleSpec, CESRunRuleType.Fill, 1, RcId, WiId, RtId, KK, Tables)
             If rs Is Nothing Then Return False
             If rs.eof Then Return True
-            For Each it As ESRuleQry_FillItem In q.FillManner
-                Dim f As XlField = XlTables.GetFld(it.RtfIdDest)
-                If f Is Nothing OrElse f.isLock Then Continue For
-                Dim v As Object = rs.get_fields(it.FldName)
-                If TypeOf v Is DBNull Then v = Nothing
-                ' A date goes in as a date (Value), so that the cell shows it as one.
-                CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
-            Next
+            FillFlds(q.FillManner.Items, Function(it) rs.get_fields(it.FldName))
         End Using
-        m_bChanged = True
         Return True
     End Function
 
@@ -343,10 +351,7 @@ Public Class XlCaseBook
     ''' (ExecCond) does not hold is passed over; the database's error is raised.
     ''' </summary>
     Private Function Rule_ApplyProc(ByVal agent As cRuleAgent, ByVal p As cRuleProcedure) As Boolean
-        If p.ExecCond <> "" Then
-            Rule_GetRepVar(agent.getRepVar(p.ExecCond), 0, False, Nothing, False)
-            If Not agent.AnswerIsTrue(p.ExecCond, RtId, RcId, KK, WiId) Then Return agent.ErrNumber = 0
-        End If
+        If Not CondHolds(agent, p.ExecCond) Then Return True
         Dim args(p.ParamSet.Count - 1) As Object
         For i As Integer = 0 To p.ParamSet.Count - 1
             args(i) = DBNull.Value
@@ -362,23 +367,11 @@ Public Class XlCaseBook
         If Not If(isFunc, g_oEMnew.getByDBFunction(p.SqlObjectInfo.Name, rs, args),
                   g_oEMnew.ExecProcedure(p.SqlObjectInfo.Name, If(isQry, 1, 2), rs, args)) Then Err.Raise(g_oEMnew.ErrNumber, , g_oEMnew.ErrDescription)
         If Not isQry Then Return True
-        Dim fills As New List(Of KeyValuePair(Of Integer, Object))
-        For i As Integer = 0 To p.ParamSet.Count - 1
-            If p.ParamSet(i).IsOutput AndAlso p.ParamSet(i).FillItem.RtfIdDest > 0 Then fills.Add(New KeyValuePair(Of Integer, Object)(p.ParamSet(i).FillItem.RtfIdDest, args(i)))
-        Next
         Using rs
-            If rs IsNot Nothing AndAlso Not rs.eof Then
-                For Each it As ESRuleQry_FillItem In p.FillManner
-                    fills.Add(New KeyValuePair(Of Integer, Object)(it.RtfIdDest, If(isFunc, rs.get_fields(0), rs.get_fields(it.Expr))))
-                Next
-            End If
+            FillFlds(p.ParamSet.Where(Function(x) x.IsOutput AndAlso x.FillItem.RtfIdDest > 0).Select(Function(x) x.FillItem),
+                     Function(it) args(p.ParamSet.FindIndex(Function(x) x.FillItem Is it)))
+            If rs IsNot Nothing AndAlso Not rs.eof Then FillFlds(p.FillManner.Items, Function(it) If(isFunc, rs.get_fields(0), rs.get_fields(it.Expr)))
         End Using
-        For Each fv As KeyValuePair(Of Integer, Object) In fills
-            Dim f As XlField = XlTables.GetFld(fv.Key)
-            If f Is Nothing OrElse f.isLock Then Continue For
-            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = If(TypeOf fv.Value Is DBNull, Nothing, fv.Value)
-        Next
-        m_bChanged = True
         Return True
     End Function
 
@@ -390,14 +383,11 @@ Public Class XlCaseBook
         Dim api As ESWebApi = Nothing
         Dim resp As Object = Rule_WebApiSend(agent, r.WebApiIdDest, r.FillMannerReq, r.ExecCondition, api)
         If resp Is Nothing Then Return True
-        For Each it As ESRuleQry_FillItem In r.FillManner
-            Dim f As XlField = XlTables.GetFld(it.RtfIdDest)
-            If f Is Nothing OrElse f.isLock Then Continue For
-            Dim af As ESWebApiFld = api.ResponseFld(it.Expr)
-            If af Is Nothing Then Err.Raise(-1, , "WebApi的返回中没有: " & it.Expr)
-            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = ESWebApi.FirstValue(resp, af.FldPath)
-        Next
-        m_bChanged = True
+        FillFlds(r.FillManner.Items, Function(it)
+                                         Dim af As ESWebApiFld = api.ResponseFld(it.Expr)
+                                         If af Is Nothing Then Err.Raise(-1, , "WebApi的返回中没有: " & it.Expr)
+                                         Return ESWebApi.FirstValue(resp, af.FldPath)
+                                     End Function)
         Return True
     End Function
 
@@ -412,13 +402,7 @@ Public Class XlCaseBook
     ''' (ESWebApi.Call) and gives back its response; Nothing when cond does not hold. The WebApi's or an expression's error is raised.
     ''' </summary>
     Private Function Rule_WebApiSend(ByVal agent As cRuleAgent, ByVal apiId As Integer, ByVal fill As ESRuleApi_FillManner, ByVal cond As String, ByRef api As ESWebApi) As Object
-        If cond <> "" Then
-            Rule_GetRepVar(agent.getRepVar(cond), 0, False, Nothing, False)
-            If Not agent.AnswerIsTrue(cond, RtId, RcId, KK, WiId) Then
-                If agent.ErrNumber = 0 Then Return Nothing
-                Err.Raise(agent.ErrNumber, , agent.ErrDescription)
-            End If
-        End If
+        If Not CondHolds(agent, cond) Then Return Nothing
         Dim repo As New ESWebApiRepo
         repo.Connect(g_newConnState)
         api = repo.GetOne(apiId, True)
@@ -1090,11 +1074,7 @@ Public Class XlCaseBook
     Private Function TimeCond(ByVal spec As Xml.XmlElement, ByVal name As String, ByVal ifNone As Boolean) As Boolean
         Dim cond As String = If(spec(name)?.InnerText, "")
         If cond = "" Then Return ifNone
-        Dim agent As cRuleAgent = RuleAgent
-        Rule_GetRepVar(agent.getRepVar(cond), 0, False, Nothing, False)
-        If agent.AnswerIsTrue(cond, RtId, RcId, KK, WiId) Then Return True
-        If agent.ErrNumber <> 0 Then Err.Raise(agent.ErrNumber, , agent.ErrDescription)
-        Return False
+        Return CondHolds(RuleAgent, cond)
     End Function
 
     ''' <summary>Has the add-in call ExecTimeQry at the first next run of the rules set to 定时执行 (HasExecTime, ExecTime).</summary>
