@@ -190,22 +190,21 @@ public class ESWebApi
         if (q != "") url += (url.Contains("?") ? "&" : "?") + q;
         try
         {
-            using (WebClient wc = new WebClient { Encoding = Encoding.UTF8, Proxy = null })
+            Dictionary<string, string> headers = new Dictionary<string, string>();
+            if (RequestHeaders != null)
+                foreach (ESWebApiFld f in RequestHeaders.Flds.Where(f => val(f) != null)) headers[f.FldName] = Text(val(f));
+            string method = (Method ?? "").ToUpper(), body = null;
+            if (method == "") method = "GET";
+            if (method != "GET")
             {
-                if (RequestHeaders != null)
-                    foreach (ESWebApiFld f in RequestHeaders.Flds.Where(f => val(f) != null)) wc.Headers[f.FldName] = Text(val(f));
-                string method = (Method ?? "").ToUpper(), text;
-                if (method == "" || method == "GET") text = wc.DownloadString(url);
-                else
-                {
-                    wc.Headers[HttpRequestHeader.ContentType] = "application/json; charset=utf-8";
-                    text = wc.UploadString(url, method, Json(RequestTabs, f => JsonValue(f, val(f))).ToString(Formatting.None));
-                }
-                JToken resp = JToken.Parse(text == "" ? "{}" : text);
-                ESWebApiFld succ = ResponseTabs.SelectMany(t => t.Flds).FirstOrDefault(f => !string.IsNullOrEmpty(f.SuccCode));
-                if (succ != null && Text(FirstValue(resp, succ.FldPath)) != succ.SuccCode) { ErrInfo = Name + ": " + text; return null; }
-                return resp;
+                headers["Content-Type"] = "application/json; charset=utf-8";
+                body = Json(RequestTabs, f => JsonValue(f, val(f))).ToString(Formatting.None);
             }
+            string text = ESHttpHelper.Call(url, null, body, headers, method);
+            JToken resp = JToken.Parse(text == "" ? "{}" : text);
+            ESWebApiFld succ = ResponseTabs.SelectMany(t => t.Flds).FirstOrDefault(f => !string.IsNullOrEmpty(f.SuccCode));
+            if (succ != null && Text(FirstValue(resp, succ.FldPath)) != succ.SuccCode) { ErrInfo = Name + ": " + text; return null; }
+            return resp;
         }
         catch (Exception ex) { ErrInfo = Name + " (" + url + "): " + ex.Message; return null; }
     }
