@@ -43,7 +43,7 @@ Partial Public Class AddinJobTests
     <Fact>
     Public Sub FetchRulesFillTheFormWhenItOpens()
         AddRule("RT48a", 0, "2", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S003'""/>", "StaffName"))
-        AddRule("RT48b", 0, "3", "2", Fetch("<q t=""Staff"" f=""concat(StaffName,'*') as N"" s=""StaffNo"" c=""StaffNo = 本报表.Staff.StaffNo""/>", "N"))
+        AddRule("RT48b", 0, "3", "2", Fetch("<q t=""Staff"" f=""concat(StaffName,'*') as N"" s=""StaffNo"" c=""StaffNo = 员工.StaffNo""/>", "N"))
         Dim host As AddinHost = OwnHost(), names As New List(Of String), t As Timer = Nothing
         Try
             host.Start()
@@ -78,7 +78,7 @@ Partial Public Class AddinJobTests
     ''' <summary>An update rule at 新建保存时 writes on the save of a new form, one at 每次保存时 on that save and on the save of the record dealt with at 审批.</summary>
     <Fact>
     Public Sub UpdateRulesWriteWhenTheFormIsSaved()
-        Dim no As String = "S4" & cLogin, cond As String = "StaffNo = 本报表.Staff.StaffNo"
+        Dim no As String = "S4" & cLogin, cond As String = "StaffNo = 员工.StaffNo"
         AddRule("RT48c", 1, "0", "1", Upd("StaffName", "concat(StaffName,'+')"), cond)
         AddRule("RT48d", 1, "1", "1,2", Upd("Salary", "Salary+1"), cond)
         AddRule("RT48n", 11, "1", "1,2", "<cRuleInsDT/>")   ' a message rule, not run on the form: passed over, the save goes on
@@ -187,7 +187,7 @@ Partial Public Class AddinJobTests
     ''' <summary>Printing a record (the workbench's 打印表单, at its last task 填写) runs the update rule at 打印时, not the one also set to 停用.</summary>
     <Fact>
     Public Sub PrintRunsItsRulesButNotOneStopped()
-        Dim cond As String = "StaffNo = 本报表.Staff.StaffNo"
+        Dim cond As String = "StaffNo = 员工.StaffNo"
         AddRule("RT48e", 1, "7", "1", Upd("Salary", "Salary+1"), cond)
         AddRule("RT48f", 1, "7,9", "1", Upd("StaffName", "'停'"), cond)
         Dim host As AddinHost = OwnHost(), t As Timer = Nothing, dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_48print")

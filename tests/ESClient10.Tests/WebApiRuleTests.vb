@@ -77,12 +77,12 @@ Public Class WebApiRuleTests
             Assert.True(repo.Add(reader) AndAlso repo.Add(writer), repo.ErrDescription)
             reader = repo.GetOne(reader.Id) : writer = repo.GetOne(writer.Id)
             r.WebApiIdDest = reader.Id : r.WebApiNameDest = reader.Name
-            r.FillMannerReq.Add(reader.RequestQueryParams.Flds(0).ApiFId, "staffNo", "本报表.Staff.StaffNo", CESEnum_BaseType.esBaseTypeString)
+            r.FillMannerReq.Add(reader.RequestQueryParams.Flds(0).ApiFId, "staffNo", "员工.StaffNo", CESEnum_BaseType.esBaseTypeString)
             r.FillManner.Add(New ESRuleQry_FillItem With {.RtfIdDest = 2, .FldName = "StaffName", .Expr = "data.name"})
             r.FillManner.Add(New ESRuleQry_FillItem With {.RtfIdDest = 4, .FldName = "Salary", .Expr = "data.salary"})
             w.WebApiIdDest = writer.Id : w.WebApiNameDest = writer.Name
-            w.FillManner.Add(writer.RequestTabs(0).Flds.GetFldByPath("staffNo").ApiFId, "staffNo", "本报表.Staff.StaffNo", CESEnum_BaseType.esBaseTypeString)
-            w.FillManner.Add(writer.RequestTabs(0).Flds.GetFldByPath("name").ApiFId, "name", "本报表.Staff.StaffName", CESEnum_BaseType.esBaseTypeString)
+            w.FillManner.Add(writer.RequestTabs(0).Flds.GetFldByPath("staffNo").ApiFId, "staffNo", "员工.StaffNo", CESEnum_BaseType.esBaseTypeString)
+            w.FillManner.Add(writer.RequestTabs(0).Flds.GetFldByPath("name").ApiFId, "name", "员工.StaffName", CESEnum_BaseType.esBaseTypeString)
             Assert.True(rRepo.Add(r) AndAlso wRepo.Add(w), rRepo.ErrDescription & wRepo.ErrDescription)
             host.Start()
             Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))

@@ -109,7 +109,7 @@ Public Class XlCaseBookTests
                                      ByVal ParamArray fills() As Integer) As cRuleProcedure
         Dim p As New cRuleProcedure With {.RtId = "1", .RuleName = name, .RuleType = kind, .Op = "0"}
         Assert.True(repo.GetSqlObjectInfo(proc, p), repo.ErrDescription)
-        p.ParamSet(0).InputExpr = "本报表.Staff.StaffNo"
+        p.ParamSet(0).InputExpr = "员工.StaffNo"
         For i As Integer = 0 To fills.Length - 1
             p.ParamSet(i + 1).FillItem.RtfIdDest = fills(i)
         Next

@@ -138,7 +138,7 @@ Public Class BridgeTests
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
             Dim ps As New cESParams()
-            ps.SetValue(-1, "s", "<cRuleQry><RuleSpec>&lt;q t=""Staff"" f=""StaffName"" s=""RcId"" c=""StaffNo = 本报表.Staff.StaffNo""/&gt;</RuleSpec>" &
+            ps.SetValue(-1, "s", "<cRuleQry><RuleSpec>&lt;q t=""Staff"" f=""StaffName"" s=""RcId"" c=""StaffNo = 员工.StaffNo""/&gt;</RuleSpec>" &
                         "<FillManner><Items><ESRuleQry_FillItem><FldName>StaffName</FldName><RtfIdDest>2</RtfIdDest></ESRuleQry_FillItem></Items></FillManner></cRuleQry>", ESDataTypes.ESDtString)
             DBHelper.CreateDba(g_newConnState, "").ExecSql("replace into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,WftIds,Spec) values ('RT7','1','T7',0,'0',99,'1',?)", ps)
             CesControl.NewCase("1", False, "", Nothing, 0, False)

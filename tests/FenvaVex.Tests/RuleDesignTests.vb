@@ -88,7 +88,7 @@ Public Class RuleDesignTests
         Dim repo As New cRuleQryRepo
         repo.Connect(g_newConnState)
         For Each r In repo.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_低薪"}) : repo.Delete(r.RuleId) : Next
-        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1} and StaffNo like 'S00%' and StaffNo &lt;&gt; 本报表.Staff.StaffNo""/>"}
+        Dim q As New cRuleQry With {.RtId = "1", .RuleName = "t_低薪", .Op = "7", .RuleSpec = "<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""Salary &lt; {?max:1} and StaffNo like 'S00%' and StaffNo &lt;&gt; 员工.StaffNo""/>"}
         Assert.True(repo.Add(q), repo.ErrDescription)
         Dim listed As String = "", shown As String = "", started = Now, state = 0, typed = False
         Dim tmr As New Timer With {.Interval = 300}
@@ -260,7 +260,7 @@ Public Class RuleDesignTests
                                  ElseIf fill IsNot Nothing Then
                                      state += 1
                                      Dim g = CType(fill.GetType().GetField("m_arrGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fill), Ocx11.MyGrid())(0)
-                                     g.Text(0, 1) = "本报表.Staff.StaffNo"
+                                     g.Text(0, 1) = "员工.StaffNo"
                                      Press(fill, "cmdOk")
                                  ElseIf fld IsNot Nothing Then
                                      state += 1
@@ -286,7 +286,7 @@ Public Class RuleDesignTests
         ModUIPubDef.LogOut(0, True)
         Assert.Equal(DialogResult.OK, res)
         Assert.Equal(1, back(0).WebApiIdDest)
-        Assert.Equal("本报表.Staff.StaffNo", back(0).FillMannerReq(0).Expr)
+        Assert.Equal("员工.StaffNo", back(0).FillMannerReq(0).Expr)
         Assert.Equal("StaffName=data.name", back(0).FillManner(0).FldName & "=" & back(0).FillManner(0).Expr)
     End Sub
 End Class

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Text.RegularExpressions;
 using System.Xml;
 using CLDBCommon;
 
@@ -252,7 +251,7 @@ public partial class cESM
     /// The task record rcId of template rtId goes to after task tId (0: none): where the first route from tId (ES_wfLink,
     /// in the order made) whose condition holds leads, by task order only where tId has no route; an in-point
     /// (TType 12) is no task to land on, the flow goes on from it. A condition names the form's fields as the
-    /// expression editor writes them, table.field, and holds as a rule's condition does (cRuleAgent: 本报表.table.field)
+    /// expression editor writes them, table.field, and holds as a rule's condition does (cRuleAgent)
     /// on the form's values in its local tables by kk (XlCaseBook.FldNextWftActorToLocalDB), or without kk on the
     /// record's stored values. Throws when a condition can't be evaluated.
     /// </summary>
@@ -283,9 +282,7 @@ public partial class cESM
                         agent.Connect(m_oConnState);
                         agent.InitForApp(rtId, m_oConnState.loginInfo.userId, rcId, kk, "", rtts, null);
                     }
-                    string cond = Regex.Replace(r.Value, @"(?<![\w.])(\w+)\.(\w+)", m =>
-                        rtts[m.Groups[1].Value] != null || rtts.Cast<ESRtTable>().Any(t => t.Alias == m.Groups[1].Value) ? "本报表." + m.Value : m.Value);
-                    if (!agent.AnswerIsTrue(cond, rtId, rcId, kk, ""))
+                    if (!agent.AnswerIsTrue(r.Value, rtId, rcId, kk, ""))
                     {
                         if (agent.ErrNumber != 0) throw new ESDBException(agent.ErrDescription);
                         continue;

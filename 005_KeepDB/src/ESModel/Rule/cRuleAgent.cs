@@ -6,8 +6,8 @@ using System.Xml;
 using CLDBCommon;
 
 /// <summary>
-/// Runs formulas for a form (kk) of template rtId. In a rule's spec and conditions, 本报表.table.field
-/// names a field of the form (its value is read from the form's local table T&lt;RttId&gt; by kk, as
+/// Runs formulas for a form (kk) of template rtId. In a rule's spec and conditions, 本报表.table.field, or
+/// table.field as the expression editor writes it (Local), names a field of the form (its value is read from the form's local table T&lt;RttId&gt; by kk, as
 /// cESM.RefreshTmp makes it) and {?name} or {?name:baseType} an input variable (InputVar gives its
 /// value); both go into the statement as parameters. A fetch spec is &lt;q t="table" f="fields"
 /// s="sort" c="condition"/&gt;; any other spec is an expression whose value is fetched.
@@ -56,12 +56,21 @@ public class cRuleAgent : BaseDBOperator
         return t.Fields.Cast<ESRtField>().FirstOrDefault(f => f.Name == name || f.Alias == name);
     }
 
+    /// <summary>
+    /// exp with each table.field whose table is one of the form's (by its name or local name, as the expression editor writes
+    /// a form's field) as 本报表.table.field.
+    /// </summary>
+    private string Local(string exp)
+    {
+        return Regex.Replace(exp ?? "", @"(?<![\w.])(\w+)\.(\w+)", m => Table(m.Groups[1].Value) != null ? cstLocal + "." + m.Value : m.Value);
+    }
+
     /// <summary>The form's fields the spec names: &lt;vars&gt;&lt;t name&gt;&lt;f id name/&gt;...; "" when none.</summary>
     public string getRepVar(string spec)
     {
         XmlDocument d = new XmlDocument();
         d.LoadXml("<vars/>");
-        foreach (Match m in s_Ref.Matches(spec ?? ""))
+        foreach (Match m in s_Ref.Matches(Local(spec)))
         {
             if (!m.Groups[1].Success) continue;
             ESRtTable t = Table(m.Groups[1].Value);
@@ -109,7 +118,7 @@ public class cRuleAgent : BaseDBOperator
     /// <summary>exp with each field of the form and each input variable as a parameter (in ps).</summary>
     private string Bind(string exp, string kk, cESParams ps)
     {
-        return s_Ref.Replace(exp ?? "", m =>
+        return s_Ref.Replace(Local(exp), m =>
         {
             object v;
             if (m.Groups[3].Success) v = InputValue(m.Groups[3].Value);
