@@ -74,15 +74,16 @@ Friend Class frmDgn_RuleEdit
     End Sub
 
     ''' <summary>
-    ''' The choices of when a rule runs: enumRuleOP for a fetch rule, Enum_RuleOp for a write-back rule, each
-    ''' under the text frmDgn_Rules shows for its code (l.Tag holds the items' codes).
+    ''' The choices of when a rule runs: enumRuleOP for a fetch rule but 定时执行 (a fetch, cRuleQry, keeps no interval),
+    ''' Enum_RuleOp for a write-back rule, each under the text frmDgn_Rules shows for its code (l.Tag holds the items' codes).
     ''' </summary>
     Friend Shared Sub FillOps(ByVal l As CheckedListBox, ByVal ruleType As Integer)
         l.Items.Clear()
         Dim codes As New List(Of Integer)
         If ruleType = Enum_RuleType.RTypeDgn OrElse ruleType = Enum_RuleType.RTypeDgn_CadReader Then
             For Each op As enumRuleOP In [Enum].GetValues(GetType(enumRuleOP))
-                l.Items.Add(LoadResString(If(op = enumRuleOP.enumRule_Change_beTimeJudgeStart, "R39994", "R" & (36303 + CInt(op))), op.ToString().Replace("enumRule_Change_", ""))) : codes.Add(op)
+                If op = enumRuleOP.enumRule_Change_beTimeJudgeStart Then Continue For
+                l.Items.Add(LoadResString("R" & (36303 + CInt(op)), op.ToString().Replace("enumRule_Change_", ""))) : codes.Add(op)
             Next
         Else
             For Each op As Enum_RuleOp In [Enum].GetValues(GetType(Enum_RuleOp))

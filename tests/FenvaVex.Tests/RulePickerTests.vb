@@ -86,6 +86,20 @@ Public Class RulePickerTests
         Assert.Contains("s=""Staff.Salary desc""", back.RuleSpec)
     End Sub
 
+    ''' <summary>55.5: a fetch rule's dialog does not offer 定时执行: its rule (cRuleQry) keeps no interval to run by.</summary>
+    <Fact>
+    Public Sub FetchRuleDialogOffersNoTimedRun()
+        Login()
+        Dim codes As List(Of Integer) = Nothing, saveAs = False
+        Drive(Function() New frmDgn_RuleQry().ShowAndReturn("", "1", "员工登记", False, Nothing, "", False, saveAs, Nothing),
+              Sub(top)
+                  codes = CType(CType(M(top, "chkOp"), CheckedListBox).Tag, List(Of Integer))
+                  top.Close()
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.DoesNotContain(CInt(enumRuleOP.enumRule_Change_beTimeJudgeStart), codes)
+    End Sub
+
     ''' <summary>An update rule's table picked in frmDgn_RuleUpd_Table (by a click on its row), a delete-record rule's template in frmDgn_Rule_SelTmp.</summary>
     <Fact>
     Public Sub TableAndTemplateArePicked()
