@@ -63,8 +63,8 @@ Public Class XlCaseBook
     Public ExecTimeTimingSave As Date
     Public HasExecTime As Boolean
     Public HasExecTimingSave As Boolean
-    ''' <summary>The rules set to 定时执行: the Spec of each (by its id), its next run, and those whose start condition held.</summary>
-    Private ReadOnly m_oTimeSpec As New Dictionary(Of String, Xml.XmlElement)
+    ''' <summary>The rules set to 定时执行: each as Rule_Get reads it (by its id), its next run, and those whose start condition held.</summary>
+    Private ReadOnly m_oTimeRule As New Dictionary(Of String, Object)
     Private ReadOnly m_oTimeNext As New Dictionary(Of String, Date)
     Private ReadOnly m_oTimeStarted As New HashSet(Of String)
 
@@ -1038,43 +1038,28 @@ Public Class XlCaseBook
     End Sub
 
     ''' <summary>
-    ''' Schedules the fetch rules set to 定时执行 at the form's task, each every TimeInterval of its Spec from now (none:
-    ''' not scheduled); the add-in's timer (ESXlMain.RaiseOnTime) calls ExecTimeQry at the first.
+    ''' Schedules the fetch rules set to 定时执行 at the form's task that keep an interval (stored-procedure and WebApi
+    ''' reader formulas, read by Rule_Get), each every TimeInterval from now (none: not scheduled); the add-in's timer
+    ''' (ESXlMain.RaiseOnTime) calls ExecTimeQry at the first.
     ''' </summary>
     Private Sub InitTimeQry()
-        Dim timed As List(Of cRuleBase) = AllRules.Where(Function(x) RuleAt(x, True, enumRuleOP.enumRule_Change_beTimeJudgeStart)).ToList()
-        If timed.Count = 0 Then Exit Sub
-        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
-        Try
-            For Each r As cRuleBase In timed
-                Dim ps As New cESParams
-                ps.SetValue(-1, "RuleId", r.RuleId, ESDataTypes.ESDtString, False)
-                Using rs As IESRecordset = dba.ExecQuery("select Spec from ES_Rule where RuleId=?", ps)
-                    If rs.eof OrElse rs.get_fieldsText("Spec") = "" Then Continue For
-                    Dim doc As New Xml.XmlDocument
-                    doc.LoadXml(rs.get_fieldsText("Spec"))
-                    If TimeInterval(doc.DocumentElement) <= 0 Then Continue For
-                    m_oTimeSpec(r.RuleId) = doc.DocumentElement
-                    m_oTimeNext(r.RuleId) = Now.AddSeconds(TimeInterval(doc.DocumentElement))
-                End Using
-            Next
-        Finally
-            dba.Close()
-        End Try
+        For Each r As cRuleBase In AllRules.Where(Function(x) RuleAt(x, True, enumRuleOP.enumRule_Change_beTimeJudgeStart))
+            Dim t As Object
+            Select Case r.RuleType
+                Case Enum_RuleType.eRuleProcedureQry : t = Rule_Get(New cRuleProceduresRepo, r.RuleId)
+                Case Enum_RuleType.eRuleWebApiReader : t = Rule_Get(New cRuleWebApiReaderRepo, r.RuleId)
+                Case Else : Continue For
+            End Select
+            If TimeInterval(t) <= 0 Then Continue For
+            m_oTimeRule(r.RuleId) = t
+            m_oTimeNext(r.RuleId) = Now.AddSeconds(TimeInterval(t))
+        Next
         ScheduleTimeQry()
     End Sub
 
-    ''' <summary>The seconds between the runs of a rule set to 定时执行: its Spec's HInterval in IntervalUnit (seconds, else minutes).</summary>
-    Private Shared Function TimeInterval(ByVal spec As Xml.XmlElement) As Double
-        Dim unit As String = If(spec("IntervalUnit")?.InnerText, "")
-        Return Val(If(spec("HInterval")?.InnerText, "0")) * If(unit <> "" AndAlso [Enum].Parse(GetType(CESEnum_TimeUnit), unit) = CESEnum_TimeUnit.esTimeUnit_Second, 1, 60)
-    End Function
-
-    ''' <summary>Whether the condition element name of a rule's Spec holds on the form's values (ifNone when it has none).</summary>
-    Private Function TimeCond(ByVal spec As Xml.XmlElement, ByVal name As String, ByVal ifNone As Boolean) As Boolean
-        Dim cond As String = If(spec(name)?.InnerText, "")
-        If cond = "" Then Return ifNone
-        Return CondHolds(RuleAgent, cond)
+    ''' <summary>The seconds between the runs of a rule set to 定时执行: its HInterval in IntervalUnit (seconds, else minutes).</summary>
+    Private Shared Function TimeInterval(ByVal rule As Object) As Double
+        Return rule.HInterval * If(CInt(rule.IntervalUnit) = CESEnum_TimeUnit.esTimeUnit_Second, 1, 60)
     End Function
 
     ''' <summary>Has the add-in call ExecTimeQry at the first next run of the rules set to 定时执行 (HasExecTime, ExecTime).</summary>
@@ -1096,15 +1081,15 @@ Public Class XlCaseBook
             ' Due by whole seconds, as the add-in's timer takes them.
             For Each id As String In RuleIdsWhere(Function(r) m_oTimeNext.ContainsKey(r.RuleId) AndAlso DateDiff(DateInterval.Second, m_oTimeNext(r.RuleId), now) >= 0).Split(","c)
                 If id = "" Then Continue For
-                Dim spec As Xml.XmlElement = m_oTimeSpec(id), at As String = If(spec("StopCondJudgeAt")?.InnerText, "")
-                Dim stopBefore As Boolean = at <> "" AndAlso [Enum].Parse(GetType(CESEnum_RuleQryStopCondJudgeAt), at) = CESEnum_RuleQryStopCondJudgeAt.BeforeExec
-                m_oTimeNext(id) = now.AddSeconds(TimeInterval(spec))
+                Dim t As Object = m_oTimeRule(id), stopCond As String = t.StopCondText
+                Dim stopBefore As Boolean = CInt(t.StopCondJudgeAt) = CESEnum_RuleQryStopCondJudgeAt.BeforeExec
+                m_oTimeNext(id) = now.AddSeconds(TimeInterval(t))
                 Try
-                    If Not m_oTimeStarted.Contains(id) AndAlso Not TimeCond(spec, "StartCondText", True) Then Continue For
+                    If Not m_oTimeStarted.Contains(id) AndAlso Not CondHolds(RuleAgent, t.StartCondText) Then Continue For
                     m_oTimeStarted.Add(id)
-                    If stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id) : Continue For
+                    If stopBefore AndAlso stopCond <> "" AndAlso CondHolds(RuleAgent, stopCond) Then m_oTimeNext.Remove(id) : Continue For
                     Rule_Apply(id)
-                    If Not stopBefore AndAlso TimeCond(spec, "StopCondText", False) Then m_oTimeNext.Remove(id)
+                    If Not stopBefore AndAlso stopCond <> "" AndAlso CondHolds(RuleAgent, stopCond) Then m_oTimeNext.Remove(id)
                 Catch
                     m_oTimeNext.Remove(id)
                     Throw

@@ -156,10 +156,16 @@ Partial Public Class AddinJobTests
         Assert.False(shown)
     End Sub
 
-    ''' <summary>A fetch rule set to 定时执行 (its interval as the stored-procedure and WebApi readers keep it: a second) fills the open form when its time comes.</summary>
+    ''' <summary>A stored-procedure formula set to 定时执行 at 填写, every second, as frmDgn_RuleProcedure saves it, fills the open form when its time comes.</summary>
     <Fact>
     Public Sub TimedRuleFillsTheFormWhenItsTimeComes()
-        AddRule("RT48h", 0, "8", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S001'""/>", "StaffName").Replace("</cRuleQry>", "<HInterval>1</HInterval><IntervalUnit>10</IntervalUnit></cRuleQry>"))
+        Exec("create or replace procedure t_p55name(IN no VARCHAR(20), OUT nm VARCHAR(50)) select StaffName into nm from Staff where StaffNo=no")
+        Dim repo As New cRuleProceduresRepo, p As New cRuleProcedure With {.RtId = "1", .RuleName = "t_p55定时", .Op = "8", .WftIds = "1", .HInterval = 1, .IntervalUnit = CESEnum_TimeUnit.esTimeUnit_Second}
+        repo.Connect(App())
+        Assert.True(repo.GetSqlObjectInfo("t_p55name", p), repo.ErrDescription)
+        p.ParamSet(0).InputExpr = "'S001'"
+        p.ParamSet(1).FillItem.RtfIdDest = 2   ' its output into StaffName (B3)
+        Assert.True(repo.Add(p), repo.ErrDescription)
         Dim host As AddinHost = OwnHost(), t As Timer = Nothing, filled As String = ""
         Dim ctx As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())   ' the timer posts its run to Excel's thread
@@ -179,7 +185,8 @@ Partial Public Class AddinJobTests
             t?.Dispose()
             Threading.SynchronizationContext.SetSynchronizationContext(ctx)
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
-            Exec("delete from ES_Rule where RuleId like 'RT48%'")
+            repo.Delete(p.RuleId)
+            Exec("drop procedure if exists t_p55name")
         End Try
         Assert.Equal("张三", filled)
     End Sub
