@@ -759,9 +759,7 @@ err_:
                 bShowMap = True
         End Select
 
-        If bShowMap Then
-            RowColChanged(grd.CurrentRowIndex)
-        End If
+        RowColChanged(grd.CurrentRowIndex)
 
         ' Cleared after loading, so later refreshes of the same item keep their page and sort.
         If m_oState.BChange Then
