@@ -95,6 +95,8 @@ Public Class Frm_CAXMain
         ' A map shown in the workbench (uo_Data re-raises its double-click) opens its items as 导航's maps do.
         If TypeOf uo Is uo_Data Then AddHandler CType(uo, uo_Data).eventDoubleClick, AddressOf Uo_Navigation.Map_EventDoubleClick
         If uo IsNot Nothing Then
+            ' A page made again (RemoveTabPageFirstSelect: the workbench after 新建模板) gives up its control, as RemovePage does.
+            If tabMain.TabPages(name).Controls.Count > 0 Then UOOnTabPage(name).RemoveUserDefine() : UOOnTabPage(name).Dispose()
             SetTabPageUO(name, uo)
             uo.InitAll()
         End If

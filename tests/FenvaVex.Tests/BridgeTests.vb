@@ -327,7 +327,7 @@ Public Class BridgeTests
         End Try
     End Sub
 
-    Private Class Ctl
+    Friend Class Ctl
         Implements Microsoft.Office.Core.IRibbonControl
         Public Property Id As String Implements Microsoft.Office.Core.IRibbonControl.Id
         Public ReadOnly Property Context As Object Implements Microsoft.Office.Core.IRibbonControl.Context

@@ -407,4 +407,57 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
         Assert.Equal({"tbNew,tbUpd", "tbNew", "tbDo", "tbNew,tbUpd"}, seen)
     End Sub
+
+    ''' <summary>新建 ▾ 模板 in the designer twice (its name asked in the Excel stand-in), the workbench selected before each: it is
+    ''' built again in its tab; closing the new template's workbook brings it forward, built again, with both and without an error.</summary>
+    <Fact>
+    Public Sub WorkbenchIsBuiltAgainAfterNewTemplates()
+        BridgeTests.UseExcel()
+        Dim names() As String = {"T" & (Now.Ticks Mod 100000000), "U" & (Now.Ticks Mod 100000000)}, listed As New List(Of String), t As Timer = Nothing
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "dgn", "dgn123"))
+        Dim frm As New Frm_CAXMain
+        g_fCaxMain = frm
+        Try
+            frm.Show()
+            Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+            For Each name As String In names
+                tab.SelectedTab = tab.TabPages("4")
+                tab.SelectedTab = tab.TabPages("3")
+                Dim dgn As Control = tab.TabPages("3").Controls(0), tv As Ocx11.MyNewTree = CType(dgn.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                tv.SelectedNode = tv.GetNode("N2_1")
+                t = BridgeTests.AnswerDialogs(name)
+                CType(dgn.GetType().GetProperty("tbTmp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dgn), ToolStripItem).PerformClick()
+                t.Dispose()
+            Next
+            t = BridgeTests.AnswerDialogs("")
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.COMAddIns.Item("ESClient10.EsExcelAddIn").Object.Button_Click(New BridgeTests.Ctl With {.Id = "Menu_24"}) ' 表 stores the workbook
+            BridgeTests.m_lSeen.Clear()
+            xl.ActiveWorkbook.Close()
+            For i As Integer = 1 To 20 : Application.DoEvents() : Next
+            Dim all As Func(Of TreeNodeCollection, IEnumerable(Of TreeNode)) = Nothing
+            all = Function(ns) ns.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(all(n.Nodes)))
+            listed.AddRange(all(CType(tab.TabPages("4").Controls.Find("tv", True)(0), TreeView).Nodes).Select(Function(n) n.Text))
+            Assert.Equal("4", tab.SelectedTab.Name)
+            Assert.Empty(BridgeTests.m_lSeen)
+        Finally
+            frm.Dispose()
+            g_fCaxMain = Nothing
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Dim tmps As New cTmpRepo
+            tmps.Connect(g_newConnState)
+            For Each name As String In names
+                Dim ps As New cESParams()
+                ps.SetValue(-1, "n", name, ESDataTypes.ESDtString)
+                Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select RtId from ES_Obj where Name=?", ps)
+                    If Not rs.eof Then tmps.Delete(rs.get_fieldsText("RtId"))
+                End Using
+            Next
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+            If t IsNot Nothing Then t.Dispose()
+        End Try
+        Assert.Contains(names(0), listed)
+        Assert.Contains(names(1), listed)
+    End Sub
 End Class
