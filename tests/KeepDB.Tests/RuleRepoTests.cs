@@ -143,6 +143,19 @@ public class RuleRepoTests
         Assert.False(new cRuleUpd().IsFetch());
         Assert.True(new cRuleProcedure { RuleType = (int)KeepDB.Enum_RuleType.esDBProxy }.IsFetch());   // frmDgn_RuleProcedure's fetch page
     }
+
+    // 55.2: the seed's formulas hold the codes of their times as their dialogs write them: 取员工 at 修改（或办理）打开时,
+    // 删除供应商 at 删除时, 取供应商员工 at 新建打开时, the others by hand; on 员工登记 at its tasks 填写 and 审批. 取员工's
+    // condition (the dialog's 条件) is the one its query holds.
+    [Fact]
+    public void SeedRules_RunAtTheirTimesAtTheTemplatesTasks()
+    {
+        cRules all = Repo<cRuleBaseRepo>().GetAll(new CESType_FilterRule { Ids = "R001,R002,R003,R004,R005,R006,R007,R008,R009" });
+        Func<string, int, bool> at = (id, op) => all.Find(r => r.RuleId == id).RunsAt(op, 2, id != "R008" && id != "R009");
+        Assert.True(at("R001", (int)enumRuleOP.enumRule_Change_openEdit) && at("R006", (int)ERuleOp.EROP_DEL) && at("R008", (int)enumRuleOP.enumRule_Change_openNew));
+        Assert.Equal(new[] { "R002", "R003", "R004", "R005", "R007", "R009" }, all.Where(r => at(r.RuleId, (int)Enum_RuleOp.RuleOpApp)).Select(r => r.RuleId).OrderBy(id => id));
+        Assert.Contains("c=\"" + all.Find(r => r.RuleId == "R001").FilterCond + "\"", Repo<cRuleQryRepo>().GetOne("R001").RuleSpec);
+    }
 }
 
 // B11: a stored-procedure formula takes its parameters from the database and is saved and read back with them.
