@@ -618,12 +618,19 @@ Public Class XlCaseBook
 
 #Region "show and save"
     ''' <summary>
-    ''' Shows the form: the record's data when it is stored, the fields in lockFlds locked and those
-    ''' in hideFlds hidden (comma-separated field ids); then the fetch rules of its opening run. False with
-    ''' the error when one fails.
+    ''' Shows the form: the record's data when it is stored; then the fetch rules of its opening run, before the
+    ''' fields in lockFlds are locked (every field of a read-only form, which they fill too) and those in hideFlds
+    ''' hidden (comma-separated field ids). False with the error when one fails.
     ''' </summary>
     Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
         Try
+            If Not IsNew Then ShowDataOnOpenCase_()
+            If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenMercury) Then Return False
+            m_bChanged = False
+            ' The fetch rules of the opening: of a new form, a read-only one, one saved temporarily, else one edited or dealt with.
+            Dim op As enumRuleOP = If(IsNew, enumRuleOP.enumRule_Change_openNew, If(IsReadonly, enumRuleOP.enumRule_Change_openReadOnly,
+                                   If(WiIsTempSaved, enumRuleOP.enumRule_Change_openReadOnlyAfterSave, enumRuleOP.enumRule_Change_openEdit)))
+            Dim filled As Boolean = Rule_ApplyWhere(Function(r) RuleAt(r, True, op))
             For Each t As XlTable In XlTables
                 For Each f As XlField In t
                     f.isLock = PubFunc.ItemExists(CStr(f.FldId), lockFlds) OrElse IsReadonly
@@ -632,13 +639,7 @@ Public Class XlCaseBook
                     CType(sh.Range(sh.Cells(f.Rng.r1, f.Rng.c1), sh.Cells(f.Rng.r2, f.Rng.c2)), Excel.Range).Locked = f.isLock
                 Next
             Next
-            If Not IsNew Then ShowDataOnOpenCase_()
-            If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenMercury) Then Return False
-            m_bChanged = False
-            ' The fetch rules of the opening: of a new form, a read-only one, one saved temporarily, else one edited or dealt with.
-            Dim op As enumRuleOP = If(IsNew, enumRuleOP.enumRule_Change_openNew, If(IsReadonly, enumRuleOP.enumRule_Change_openReadOnly,
-                                   If(WiIsTempSaved, enumRuleOP.enumRule_Change_openReadOnlyAfterSave, enumRuleOP.enumRule_Change_openEdit)))
-            If Not Rule_ApplyWhere(Function(r) RuleAt(r, True, op)) Then Return False
+            If Not filled Then Return False
             InitTimeQry()
             Return True
         Catch ex As Exception

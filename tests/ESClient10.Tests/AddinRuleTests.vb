@@ -184,6 +184,57 @@ Partial Public Class AddinJobTests
         Assert.Equal("张三", filled)
     End Sub
 
+    ''' <summary>55.3: a fetch formula at 暂存后打开时 (填写) fills the new form saved for now (暂存) when its work item is opened again.</summary>
+    <Fact>
+    Public Sub TempSavedWorkItemRunsItsFormulasWhenOpenedAgain()
+        Dim no As String = "S5" & cLogin, filled As String = ""
+        AddRule("RT55a", 0, "6", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S003'""/>", "StaffName"))
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            host.Click(host.Item("Menu_35"))
+            Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B2").Value = no : sh.Range("B3").Value = "甲"
+            host.Click(host.Item("Menu_51"))   ' 暂存
+            host.App.ActiveWorkbook.Close(False)
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select w.RcId,w.WiId from Staff s join ES_WorkItem w on w.RcId=s.RcId where s.StaffNo='" & no & "'")
+                modESXlMain.g_oXlMain.DealWi(rs.get_fieldsText("RcId"), rs.get_fieldsText("WiId"), -1)
+            End Using
+            filled = Name(host)
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT55%'")
+            DropOwnRecords(no)
+        End Try
+        Assert.Equal("王五", filled)
+    End Sub
+
+    ''' <summary>55.3: a fetch formula at 查看打开时 fills a record opened to be looked at (查看: record 3, at its last task 填写), whose fields it then locks.</summary>
+    <Fact>
+    Public Sub ReadOnlyOpeningFillsTheForm()
+        AddRule("RT55b", 0, "4", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"))
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, filled As String = ""
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            modESXlMain.g_oXlMain.OpenCase("3", True)
+            filled = Name(host) & ":" & CType(host.App.ActiveWorkbook.Worksheets(1), Excel.Worksheet).Range("B3").Locked
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT55%'")
+        End Try
+        Assert.Equal("李四:True", filled)
+    End Sub
+
     ''' <summary>Printing a record (the workbench's 打印表单, at its last task 填写) runs the update rule at 打印时, not the one also set to 停用.</summary>
     <Fact>
     Public Sub PrintRunsItsRulesButNotOneStopped()

@@ -74,7 +74,7 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Opens record rcId (with work item wiId: its task) in a copy of its template's workbook in a new session folder; false and the error when there is no such record.</summary>
+    /// <summary>Opens record rcId (with work item wiId: its task, and whether it was saved for now) in a copy of its template's workbook in a new session folder; false and the error when there is no such record.</summary>
     public bool CaseOpen(cOpenResult r, string rcId, bool isReadonly, string wiId, bool noCheckAuth, bool noError, bool getFile, string localPath,
                          bool b1, bool b2, ref bool enableShareDoc, bool forExport)
     {
@@ -87,8 +87,8 @@ public partial class cESM
                 r.locked = rs.get_fieldsText("CheckOutBy") != "";
             }
             if (!string.IsNullOrEmpty(wiId))
-                using (IESRecordset w = m_oDba.ExecQuery("select w.TId,w.IsFirst,t.TName from ES_WorkItem w join ES_wfTask t on t.TId=w.TId where w.WiId=?", P("WiId", wiId)))
-                    if (!w.eof) { r.wftId = w.get_fieldsInt("TId"); r.isFirst = w.get_fieldsInt("IsFirst"); r.wftName = w.get_fieldsText("TName"); }
+                using (IESRecordset w = m_oDba.ExecQuery("select w.TId,w.IsFirst,w.State1,t.TName from ES_WorkItem w join ES_wfTask t on t.TId=w.TId where w.WiId=?", P("WiId", wiId)))
+                    if (!w.eof) { r.wftId = w.get_fieldsInt("TId"); r.isFirst = w.get_fieldsInt("IsFirst"); r.wftName = w.get_fieldsText("TName"); r.wiIsTempSaved = w.get_fieldsInt("State1") == 1; }
             r.kk = Guid.NewGuid().ToString("N");
             if (!string.IsNullOrEmpty(wiId)) m_kkWi[r.kk] = new[] { r.rtId, wiId, rcId };
             r.fileName = CopyTmpFile(r.rtId, r.kk);
@@ -136,10 +136,13 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Takes record rcId for this session after a save (the time it was opened is kept by the caller).</summary>
+    /// <summary>
+    /// Takes record rcId for this session after a save (the time it was opened is kept by the caller), and its work item
+    /// wiId, still waiting after a save for now (暂存), as in progress (在办, State1 1): CaseOpen says it was saved for now.
+    /// </summary>
     public bool CheckOut(DateTime openTime, bool enableShareDoc, string rcId, string wiId, ref bool useShareDoc)
     {
-        return MarkOpen(rcId, wiId, false, false);
+        return MarkOpen(rcId, wiId, false, false) && _Exec("update ES_WorkItem set State1=1 where WiId=? and State1=0", P("WiId", wiId ?? ""));
     }
 
     /// <summary>Frees record rcId when its form closes; a new record's work item (CaseNew) goes when the record was never saved.</summary>

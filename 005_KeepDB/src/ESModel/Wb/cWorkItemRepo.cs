@@ -5,7 +5,7 @@ using CLDBCommon;
 /// <summary>
 /// The work items of the workflows (ES_WorkItem): one a record (RcId of template RtId) and task
 /// (TId); UserId the user it waits for (0 anyone of the task), State1 0 waiting, 1 taken, 2 done
-/// (by DoneBy at DoneTime), IsFirst 2 for the item that started the flow.
+/// (by DoneBy at DoneTime), IsFirst 2 for the item that started the flow; one saved for now (暂存) is taken (cESM.CheckOut).
 /// </summary>
 public class cWorkItemRepo : ESRepoBase
 {
