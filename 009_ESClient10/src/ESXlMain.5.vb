@@ -101,6 +101,8 @@ Partial Public Class ESXlMain
                         wfRepo.Connect(g_newConnState, "", "")
                         wfTask = wfRepo.GetLastCompleteTask(wBook.RcId)
                         If wfTask IsNot Nothing Then wBook.WftId = wfTask.TId
+                        ' The formulas 运算规则 and the quick buttons offer are those of the task now known.
+                        If wfTask IsNot Nothing Then wBook.InitForRule()
                     End If
                     ' Checked after either lookup. A missing task with no error leaves PrtEnabled
                     ' unchanged.

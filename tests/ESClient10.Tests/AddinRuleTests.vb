@@ -235,6 +235,27 @@ Partial Public Class AddinJobTests
         Assert.Equal("李四:True", filled)
     End Sub
 
+    ''' <summary>55.4: 修改 of a record with no work item (record 3, at its last task 填写) offers 运算规则 and the quick buttons of that task.</summary>
+    <Fact>
+    Public Sub EditedRecordOffersTheRulesOfItsLastTask()
+        AddRule("RT55c", 0, "0", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"), "", "1")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, offered As String = ""
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            modESXlMain.g_oXlMain.OpenCase("3", False)
+            offered = host.Visible(host.Item("Menu_39")) & ":" & If(host.Visible(host.Item("Bar_3_0")), host.Label(host.Item("Bar_3_0")), "")
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT55%'")
+        End Try
+        Assert.Equal("True:RT55c", offered)
+    End Sub
+
     ''' <summary>Printing a record (the workbench's 打印表单, at its last task 填写) runs the update rule at 打印时, not the one also set to 停用.</summary>
     <Fact>
     Public Sub PrintRunsItsRulesButNotOneStopped()
