@@ -66,6 +66,35 @@ public class ESModelTmpTests
         }
     }
 
+    /// <summary>54.2: a query shows in the workbench to those its rights (查阅) name: a user (dgn), a role he holds, everyone.</summary>
+    [Fact]
+    public void MenuRepo_ListsAQueryToThoseItsRightsName()
+    {
+        IDBAccessor dba = Db.Dba();
+        Db.Exec(dba, "replace into ES_Role (RoleId,RoleName) values (9054,'t_54角色')");
+        Db.Exec(dba, "replace into ES_UserRole (UserId,RoleId) values (931,9054)");
+        ESQryRepo r = Repo<ESQryRepo>();
+        cESQry q = r.GetOne("员工查询", true, 0, false);
+        Assert.True(r.CopyNew(q, "t_54用户") && r.CopyNew(q, "t_54角色"), r.ErrDescription);
+        cESQry byUser = r.GetOne("t_54用户", false, 0, false), byRole = r.GetOne("t_54角色", false, 0, false);
+        try
+        {
+            byUser.Acl = new cBOAcl { new cBOAci { UserId = 931, R = true } };
+            byRole.Acl = new cBOAcl { new cBOAci { RoleId = 9054, R = true } };
+            Assert.True(r.UpdateAcl(byUser) && r.UpdateAcl(byRole), r.ErrDescription);
+            Func<int, string> qrys = u => string.Join(",", Repo<cMenuRepo>().GetAll(u, 0).FindAll(m => m.ItmType == "V").ConvertAll(m => m.Name)) + ",";
+            string dgn = qrys(931), admin = qrys(1);
+            Assert.True(dgn.Contains("员工查询,") && dgn.Contains("t_54用户,") && dgn.Contains("t_54角色,"), dgn);
+            Assert.True(admin.Contains("员工查询,") && !admin.Contains("t_54"), admin);
+        }
+        finally
+        {
+            Assert.True(r.Delete(byUser) && r.Delete(byRole), r.ErrDescription);
+            Db.Exec(dba, "delete from ES_UserRole where RoleId=9054");
+            Db.Exec(dba, "delete from ES_Role where RoleId=9054");
+        }
+    }
+
     [Fact]
     public void RepCaseRepo_OpenLockFreesALockedRecordAndLocksAFreeOne()
     {

@@ -34,9 +34,9 @@ public class cMenuRepo : ESListRepoBase
 
     /// <summary>
     /// The templates the user (or the agent's principal) may fill (ES_TmpAcl, 0 for everyone) and
-    /// the custom queries, in the order of their design objects, with withMap the navigation maps the
-    /// user made or may use (ES_BOAci); a banner of the user's own (bannerId) shows only its items
-    /// (ES_BannerItem), IsStart the one it starts on.
+    /// the custom queries the user, a role of his or everyone may read (ES_BOAci R), in the order of
+    /// their design objects, with withMap the navigation maps the user made or may use (ES_BOAci);
+    /// a banner of the user's own (bannerId) shows only its items (ES_BannerItem), IsStart the one it starts on.
     /// </summary>
     public cMenus GetAll(int userId, int agentId, bool withMap = true, int bannerId = 0)
     {
@@ -45,11 +45,12 @@ public class cMenuRepo : ESListRepoBase
         string sql = "select cast(t.RtId as char) as Id,o.Name," + cstClassPath + " as MenuPath,'TRWC' as ItmType,o.ObjType" + isStart + " as IsStart from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId" + inBanner
             + " where o.ObjType=1 and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.CanFill=1 and (a.UserId=0 or a.UserId=?))"
             + " union all select cast(o.ObjId as char),o.Name," + cstClassPath + ",'V',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=2"
+            + " and exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?)))"
             + (withMap ? " union all select cast(o.ObjId as char),o.Name,'','M',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=5 and (o.CreUid=? or exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and a.UserId in (0,?)))" : "")
             + " order by 1";
         // The parameters in the order their marks stand: each part's banner, then its users.
         cESParams ps = new cESParams();
-        string order = "BUB" + (withMap ? "BUU" : "");
+        string order = "BUBUU" + (withMap ? "BUU" : "");
         for (int i = 0; i < order.Length; i++)
             if (order[i] == 'U') ps.SetValue(-1, "U" + i, uid, ESDataTypes.ESDtInt4, false);
             else if (bannerId > 0) ps.SetValue(-1, "B" + i, bannerId, ESDataTypes.ESDtInt4, false);
