@@ -46,7 +46,7 @@ Partial Friend Class frmDgn_Tables
 
     ''' <summary>Row r of the field grid from field f, a value a column of CESEnum_Fld.</summary>
     Private Sub SetForm_TabFld1Row(ByVal r As Integer, ByVal f As ESRtField)
-        Dim dd As ESDataDomain = m_oDDs.GetByInnerType(f.InnerType)
+        Dim dd As ESDataDomain = If(m_oDDs.ItemById(f.DdId), m_oDDs.GetByInnerType(f.InnerType))
         Dim link As String = ""
         For Each l As ESRtFldLink In f.FldLinks
             AppItemToList(If(l.LinkRtName <> "", l.LinkRtName, If(f.LinkType = Enum_LinkType.linkToUrl, MakeLink2UrlDesc(l.LinkToUrl), l.LinkToUrl)), link)
@@ -105,6 +105,7 @@ Partial Friend Class frmDgn_Tables
             f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
             f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)
             Dim dd As ESDataDomain = m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType))
+            If dd IsNot Nothing Then f.DdId = dd.Id
             If dd IsNot Nothing AndAlso dd.InnerType <> f.InnerType Then
                 f.InnerType = dd.InnerType
                 f.BaseType = dd.BaseType

@@ -425,6 +425,58 @@ Public Class TablesDesignTests
         Assert.True(deleted, repo.ErrDescription)
     End Sub
 
+    ''' <summary>54.5: a field set in the tables designer to a type of the inner type of 字符 (T54名称) keeps it: the reopened grid shows it
+    ''' beside 字符, its uses list the field, and its 删除 is refused.</summary>
+    <Fact>
+    Public Sub FieldKeepsItsDataType()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim types As New ESDataDomainRepo, repo As New ESRtTableRepo
+        types.Connect(g_newConnState)
+        repo.Connect(g_newConnState)
+        Assert.True(types.Save(New ESDataDomain With {.Name = "T54名称", .InnerType = "nvarchar(100)", .DataLen = 100}, "", "admin"))
+        Dim shown As String = ""
+        For Each name As String In {"T54名称", Nothing}
+            Dim stepNo As Integer = 0
+            Dialog(Of Boolean)(Function()
+                                   CMControl.ShowTables("1")
+                                   Return True
+                               End Function, Sub(f)
+                                             End Sub,
+                               Function(f)
+                                   Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                                   stepNo += 1
+                                   If stepNo = 1 Then
+                                       Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                       tv.SelectedNode = tv.GetNode("N2_1")
+                                       Return False
+                                   End If
+                                   If name IsNot Nothing Then
+                                       grd.Text(1, 4) = name ' StaffName
+                                       CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
+                                   Else
+                                       shown = grd.Text(0, 4) & "," & grd.Text(1, 4)
+                                   End If
+                                   f.Close()
+                                   Return True
+                               End Function)
+        Next
+        Dim uses As New List(Of String)
+        Using rs As IESRecordset = types.GetRefInfo("T54名称")
+            While Not rs.eof
+                uses.Add(rs.get_fieldsText("DtName") & "." & rs.get_fieldsText("FldName"))
+                rs.MoveNext()
+            End While
+        End Using
+        Dim deleted As Boolean = types.Delete("T54名称")
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        t.Fields.Item("StaffName").DdId = 1
+        Assert.True(repo.SaveFlds(t) AndAlso types.Delete("T54名称"))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("字符,T54名称", shown)
+        Assert.Equal({"Staff.StaffName"}, uses)
+        Assert.False(deleted)
+    End Sub
+
     ''' <summary>The table Staff of template 1 with its attached fields, as the tables designer's field menu loads it.</summary>
     Private Shared Function StaffTab() As ESRtTable
         Dim repo As New ESRtTableRepo, aRepo As New ESAttchFieldRepo

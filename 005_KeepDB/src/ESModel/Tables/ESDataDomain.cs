@@ -84,12 +84,12 @@ public class ESDataDomainRepo : ESListRepoBase
     }
 
     /// <summary>The tables and fields of the data type name, with the templates placing them: RtName ('' for none), DtName, FldName.
-    /// A field is of the first data type (lowest id) of its inner type, as the tables designer shows it (ESDataDomains.GetByInnerType).</summary>
+    /// A field is of the data type chosen for it (DdId), else of the first data type (lowest id) of its inner type, as the tables designer shows it.</summary>
     public IESRecordset GetRefInfo(string name)
     {
         try
         {
-            return m_oDba.ExecQuery("select distinct coalesce(o.Name,'') as RtName,d.DtName,f.FldName from ES_DtFld f join ES_Dt d on d.DtId=f.DtId join ES_DataDomain t on t.DdId=(select min(k.DdId) from ES_DataDomain k where k.InnerType=f.InnerType)"
+            return m_oDba.ExecQuery("select distinct coalesce(o.Name,'') as RtName,d.DtName,f.FldName from ES_DtFld f join ES_Dt d on d.DtId=f.DtId join ES_DataDomain t on t.DdId=case when f.DdId>0 then f.DdId else (select min(k.DdId) from ES_DataDomain k where k.InnerType=f.InnerType) end"
                 + " left join ES_Rtf r on r.FldId=f.FldId left join ES_Tmp m on m.RtId=r.RtId left join ES_Obj o on o.ObjId=m.ObjId where t.DdName=? order by d.DtName,f.FldName,RtName",
                 ESUserRepo.Pars("DdName", ESDataTypes.ESDtString, name));
         }

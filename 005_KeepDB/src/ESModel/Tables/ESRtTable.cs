@@ -189,6 +189,8 @@ public class ESRtField
     public ESRtFldStds FldStdList = new ESRtFldStds();
     /// <summary>Its definition in its data table (ES_DtFld): column type, key, not made in the table.</summary>
     public string InnerType = "";
+    /// <summary>Its data type (ES_DtFld.DdId, an ES_DataDomain id); 0: the first data type of its inner type.</summary>
+    public int DdId;
     /// <summary>Its column type, as the expression editor's caption shows it.</summary>
     public string DataType { get { return InnerType; } }
     public bool IsPk;

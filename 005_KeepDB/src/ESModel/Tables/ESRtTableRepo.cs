@@ -90,7 +90,7 @@ public partial class ESRtTableRepo : ESListRepoBase
                 f.NotNullCond.Distinct = rs.get_fieldsText("NotNullDistinct") == "1";
                 fs.Add(f);
             }
-        using (IESRecordset rs = m_oDba.ExecQuery("select f.RtfId,f.Stds,f.Binds,f.LinkType,f.Links,f.NoEdit,f.NoClear,f.Special,f.InputFinger,d.InnerType,d.IsPk,d.IsVirtual"
+        using (IESRecordset rs = m_oDba.ExecQuery("select f.RtfId,f.Stds,f.Binds,f.LinkType,f.Links,f.NoEdit,f.NoClear,f.Special,f.InputFinger,d.InnerType,d.DdId,d.IsPk,d.IsVirtual"
             + " from ES_Rtf f join ES_DtFld d on d.FldId=f.FldId where f.RttId=?", ESUserRepo.Pars("RttId", ESDataTypes.ESDtInt4, rttId)))
             for (; !rs.eof; rs.MoveNext())
             {
@@ -107,7 +107,7 @@ public partial class ESRtTableRepo : ESListRepoBase
 
     /// <summary>
     /// Keeps what the table designer edits of t's fields, in their order: the definition in the data
-    /// table (ES_DtFld: name, data type, key, not null, not made) and the place on the template
+    /// table (ES_DtFld: name, data type, key, not null, not made; the column type follows a changed base type) and the place on the template
     /// (ES_Rtf: alias, cells, hidden, search, merge, prompt and the form's flags).
     /// </summary>
     public bool SaveFlds(ESRtTable t)
@@ -120,8 +120,8 @@ public partial class ESRtTableRepo : ESListRepoBase
             int no = 0;
             foreach (ESRtField f in t.Fields)
             {
-                if (!_Exec("update ES_DtFld set No=?,FldName=?,InnerType=?,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
-                    "FldName", S, f.Name, "InnerType", S, f.InnerType, "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
+                if (!_Exec("update ES_DtFld set No=?,FldName=?,InnerType=?,DdId=?,DataType=case when BaseType=? then DataType else ? end,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
+                    "FldName", S, f.Name, "InnerType", S, f.InnerType, "DdId", I, f.DdId, "OldBase", I, (int)f.BaseType, "DataType", I, (int)DBHelper.BaseType2DataType(f.BaseType), "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
                     "NotNull", I, f.NotNull ? 1 : 0, "IsVirtual", I, f.IsVirtual ? 1 : 0, "FldId", I, f.BaseFldId))) return false;
                 if (!_Exec("update ES_Rtf set Alias=?,DataRng=?,Hidden=?,NotNull=?,IsFindFld=?,IsMerge=?,MergeDependFld=?,Prompt=?,NoEdit=?,NoClear=?,Special=?,InputFinger=? where RtfId=?",
                     ESUserRepo.Pars("Alias", S, f.Alias, "DataRng", S, f.DataRng, "Hidden", I, f.Hidden ? 1 : 0, "NotNull", I, f.NotNull ? 1 : 0, "IsFindFld", I, f.IsFindFld ? 1 : 0,
