@@ -206,4 +206,36 @@ Partial Public Class DesignerTests
         Assert.Equal("数值", cell)
         Assert.Equal(2, kept)
     End Sub
+
+    ''' <summary>54.2: a query whose 查阅 is given to a user (dgn) reopens in its designer with that right on its rights page
+    ''' (the user's row, AuthBy 1, stopped it: The value '1' is not a valid value for the enum 'CESEnum_DgnScope').</summary>
+    <Fact>
+    Public Sub QueryGivenToAUserReopensWithItsRights()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESQryRepo, safe As New ESGlobalSafeRepo, shown As String = Nothing
+        repo.Connect(g_newConnState)
+        safe.Connect(g_newConnState)
+        g_oAclRule = safe.GetAclRule
+        Dim q As cESQry = repo.GetOne("员工查询", False, 0, False), seed As cBOAcl = q.Acl
+        q.Acl = New cBOAcl From {New cBOAci With {.UserId = 931, .R = True}}
+        Assert.True(repo.UpdateAcl(q))
+        Try
+            Modal(Function() CMControl.EditQry("员工查询", False, 0),
+                  Sub(f) f.BeginInvoke(New Action(Sub()
+                                                      Dim g As Ocx11.MyGrid = Fld(f, "grdAuth")
+                                                      Try
+                                                          Dim authBy As Object = g.Rows(0).Cells(g.ColumnIndex(6)).FormattedValue ' as AutoResizeColumns formats it
+                                                          shown = g.RowCount & ":" & g.Text(0, 2)
+                                                      Catch ex As Exception
+                                                          shown = ex.Message
+                                                      End Try
+                                                      f.Close()
+                                                  End Sub)))
+        Finally
+            q.Acl = seed
+            Assert.True(repo.UpdateAcl(q))
+            ModUIPubDef.LogOut(0, True)
+        End Try
+        Assert.Equal("1:Designer", shown)
+    End Sub
 End Class

@@ -18,8 +18,8 @@ public enum CESEnum_IdReuse { emNoReuse = 0, emReuseAtAny, emReuseAtDay, emReuse
 public enum CESEnum_wftNoticeType { wfNoticeBegin = 1, wfNoticeFinished, wfNoticeReturned, wfNoticeOverDue, wfNoticeDelay, wfNoticeHurry }
 
 public enum CESEnum_BOAciDeptScope { All = 0, SpecifiedDept = 1 }
-/// <summary>Whom a right names: the object itself (a role, a user or everyone).</summary>
-public enum CESEnum_DgnScope { Obj = 0 }
+/// <summary>Whom a right names (cBOAci.AuthBy, as cBOAci.enumAuthBy numbers it): a role or everyone (Obj), or a user.</summary>
+public enum CESEnum_DgnScope { Obj = 0, User = 1 }
 public enum CESEnum_TmpReadScope { All = 0 }
 public enum CESEnum_DynamicLayout { BannerDynamicFlat = 0, BannerDynamicCompact = 1 }
 public enum CESEnum_DataStdType { CESEnum_DataStdWork = 1, CESEnum_DataStdPerson = 2, CESEnum_DataStdPeople = 3 }
