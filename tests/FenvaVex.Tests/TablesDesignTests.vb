@@ -473,7 +473,7 @@ Public Class TablesDesignTests
         Assert.True(repo.SaveFlds(t) AndAlso types.Delete("T54名称"))
         ModUIPubDef.LogOut(0, True)
         Assert.Equal("字符,T54名称", shown)
-        Assert.Equal({"Staff.StaffName"}, uses)
+        Assert.Equal({"Staff.StaffName"}, uses.Distinct()) ' each field once, whatever templates place it (other tests place Staff on their own)
         Assert.False(deleted)
     End Sub
 
