@@ -144,6 +144,10 @@ Public Class MyGridBase
 
     ''' <summary>Removes every column and row (and the data source); the check column stays.</summary>
     Public Function ClearCols() As Boolean
+        ' Scrolled back to the first column while the columns stand (OnResize takes the scroll bar's
+        ' value): Mono's grid keeps its first shown column when they go, and paints from it.
+        HorizontalScrollBar.Value = 0
+        OnResize(EventArgs.Empty)
         Dim dv As DataView = TryCast(Me.DataSource, DataView)
         If dv IsNot Nothing Then RemoveHandler dv.ListChanged, AddressOf View_ListChanged
         Me.DataSource = Nothing

@@ -162,6 +162,27 @@ Public Class MyGridTests
         End Using
     End Sub
 
+    ''' <summary>A list scrolled to its last column and read again (cleared, then filled narrower) still paints.</summary>
+    <Fact>
+    Public Sub ScrolledListReadAgainStillPaints()
+        Dim g As New MyGrid
+        Using Placed(g)
+            Dim wide As New DataTable
+            For c As Integer = 1 To 8
+                wide.Columns.Add("column " & c)
+            Next
+            wide.Rows.Add("Bob", "Oslo", "Ann", "Rome", "Cid", "Lima", "Dan", "Kyiv")
+            g.SetDataSource(wide)
+            g.CurrentCell = g.Rows(0).Cells(7)
+            Using bmp As New Drawing.Bitmap(g.Width, g.Height)
+                g.ClearCols()
+                g.DrawToBitmap(bmp, g.ClientRectangle)
+                g.SetDataSource(Table())
+                g.DrawToBitmap(bmp, g.ClientRectangle)
+            End Using
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RowsMoveUpAndDown()
         Dim g As New MyGrid
