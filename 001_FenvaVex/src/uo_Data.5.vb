@@ -51,6 +51,7 @@ Partial Public Class uo_Data
             .BExpired = False
             .State1 = 0
             .IsFirst = False
+            .CanReturn = False
 
             If .BEmpty Then
                 'do nothing

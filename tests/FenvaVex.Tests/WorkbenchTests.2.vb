@@ -396,22 +396,29 @@ Partial Public Class WorkbenchTests
     End Sub
 
     ''' <summary>A node's menus fit it as soon as its list shows, before a row is clicked: 员工登记 offers 新建 and 修改, 供应商登记
-    ''' (no records) 新建 alone, 待办's 审批 办理; back on 员工登记 after the to-do list, 办理 is gone.</summary>
+    ''' (no records) 新建 alone, 待办's 审批 办理 and 退回, none once its list is filtered to no rows; back on 员工登记 after the
+    ''' to-do list, 办理 is gone.</summary>
     <Fact>
     Public Sub NodeListShowsTheMenusThatFitIt()
         Dim host As Form = Nothing
         Dim uo As uo_Data = Open(host)
         Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        Dim shown = Function() String.Join(",", {"tbNew", "tbUpd", "tbDo", "tbBack"}.Where(Function(n) Item(uo, n).Available))
         Dim menus = Function(tp As CESEnum_DataTvType, key As String) As String
                         tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(tp, key))
                         Application.DoEvents()
-                        Return String.Join(",", {"tbNew", "tbUpd", "tbDo"}.Where(Function(n) Item(uo, n).Available))
+                        Return shown()
                     End Function
+        Dim filtered = Function() As String
+                           CType(Item(uo, "txtFilter"), ToolStripTextBox).Text = "zzzz"
+                           Item(uo, "btnFilter").PerformClick()
+                           Return shown()
+                       End Function
         Dim seen() As String = {menus(CESEnum_DataTvType.TmpRWC, "1"), menus(CESEnum_DataTvType.TmpRWC, "2"),
-                                menus(CESEnum_DataTvType.Todo, "1/2"), menus(CESEnum_DataTvType.TmpRWC, "1")}
+                                menus(CESEnum_DataTvType.Todo, "1/2"), filtered(), menus(CESEnum_DataTvType.TmpRWC, "1")}
         host.Close()
         ModUIPubDef.LogOut(0, True)
-        Assert.Equal({"tbNew,tbUpd", "tbNew", "tbDo", "tbNew,tbUpd"}, seen)
+        Assert.Equal({"tbNew,tbUpd", "tbNew", "tbDo,tbBack", "", "tbNew,tbUpd"}, seen)
     End Sub
 
     ''' <summary>新建 ▾ 模板 in the designer twice (its name asked in the Excel stand-in), the workbench selected before each: it is
