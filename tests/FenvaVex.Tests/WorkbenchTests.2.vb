@@ -139,6 +139,7 @@ Partial Public Class WorkbenchTests
         Try
             Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
             DBHelper.CreateDba(g_newConnState, "").ExecSql("insert ignore into ES_URecent (UserId,RecType,ObjId,ObjName,UseTime) values (1,1,'1','员工登记',now())")
+            ModUIPubDef.LogOut(0, False) ' Open signs in anew; as the client's 重新登录 does, the first session ends first
             Dim uo As uo_Data = Open(host)
             Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
             tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.RecentUse))
@@ -179,6 +180,7 @@ Partial Public Class WorkbenchTests
             CMControl.EditQry("员工查询", False, 0)
             tmr.Dispose()
             saved = Scalar("select count(*) from ES_URecent where UserId=1 and RecType=3 and ObjId='3'")
+            ModUIPubDef.LogOut(0, False)
             Dim uo As uo_Data = Open(host)
             Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
             tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.RecentUse))
