@@ -1,7 +1,8 @@
 // Stand-in for ESIMC, the messaging client program: the desktop client hands it its notices as
 // XML (<x type="reg|unreg|resend" uid=.. sid=.. esop=.. .../>); it passes each on to the message
 // server (002 GalteNia) as a #PACK$<MsgInfoNew>...$PACK# frame and shows what the server sends
-// back in its window (caption "ESIMC", text box "txtX", as the client's ModIm names them).
+// back in its window (caption "ESIMC", text box "txtX", as the client's ModIm names them) while
+// it is open.
 // The server is [IM] IMSERVER (default: the server the client signed in to) and IMPORT (default
 // 5222) of Server.ini beside the program, [IM] USEIM=1 makes the session an IM one, as the
 // client's ReadIni_server reads them. When the server goes (a restart), it connects again and
@@ -143,7 +144,7 @@ public class ESIMC : IDisposable
                     XmlDocument d = new XmlDocument();
                     d.LoadXml(frame);
                     ended = Array.IndexOf(new[] { "6", "8", "9" }, d.DocumentElement["MsgInfo"].GetAttribute("ESop")) >= 0;
-                    m_fWin.BeginInvoke(new Action<string>(Show), frame);
+                    if (!m_fWin.IsDisposed) m_fWin.BeginInvoke(new Action<string>(Show), frame);
                 }
             }
         }
