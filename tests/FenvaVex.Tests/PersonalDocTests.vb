@@ -231,7 +231,7 @@ Public Class PersonalDocTests
                           Return True
                       End Function)
             Dim sw = Stopwatch.StartNew()
-            While Not IO.File.Exists(opened) AndAlso sw.Elapsed.TotalSeconds < 10
+            While (Not IO.File.Exists(opened) OrElse New IO.FileInfo(opened).Length = 0) AndAlso sw.Elapsed.TotalSeconds < 10 ' the shell makes the file before it writes
                 Threading.Thread.Sleep(100)
             End While
             Assert.Equal(g_oDmsetting.GetWorkDir(), IO.File.ReadAllText(opened).Trim())
