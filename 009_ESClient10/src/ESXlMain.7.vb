@@ -393,7 +393,7 @@ L0:
         Try
             ' The Finally block switches McafeeEnable back on even if closing throws.
             g_oOperator.McafeeEnable(False)
-            g_oOperator.CloseBook(noSave, closed, fileName)
+            g_oOperator.CloseBook(noSave, closed, If(fileName = "", "", fullName))
             If Not noRaiseAfterClose Then AfterClose(fullName)
             ' onCloseExcel is raised only when g_sCmdLoginActionXml is set.
             If Not String.IsNullOrEmpty(g_sCmdLoginActionXml) Then

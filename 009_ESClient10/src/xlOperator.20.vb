@@ -121,9 +121,12 @@ Partial Public Class xlOperator
         End Try
     End Function
 
-    ''' <summary>Closes book fileName (the active one when ""), saving it unless noSave; closed tells it was.</summary>
+    ''' <summary>
+    ''' Closes book fileName (by its full name: records of one template open in books of the same name; the active one
+    ''' when ""), saving it unless noSave; closed tells it was.
+    ''' </summary>
     Public Sub CloseBook(ByVal noSave As Boolean, ByRef closed As Boolean, ByVal fileName As String)
-        Dim b As Excel.Workbook = If(fileName = "", m_oXl.ActiveWorkbook, m_oXl.Workbooks(IO.Path.GetFileName(fileName)))
+        Dim b As Excel.Workbook = If(fileName = "", m_oXl.ActiveWorkbook, m_oXl.Workbooks.Cast(Of Excel.Workbook)().FirstOrDefault(Function(w) String.Equals(w.FullName, fileName, StringComparison.OrdinalIgnoreCase)))
         ' The add-in's own close passes Excel's BeforeClose by (PassClose).
         g_bPassClose = True
         Try

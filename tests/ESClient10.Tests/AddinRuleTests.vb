@@ -242,6 +242,32 @@ Partial Public Class AddinJobTests
         Assert.Equal("李四:True", filled)
     End Sub
 
+    ''' <summary>
+    ''' Of two records of one template opened with 查看 and filled at 查看打开时 (records 3 and 1, in books of the same name),
+    ''' closing the one shown closes its own book, not the other one.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingOneOfTwoViewedRecordsClosesItsOwnBook()
+        AddRule("RT55e", 0, "4", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"))
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, left As String = ""
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = Answer(2)
+            modESXlMain.g_oXlMain.OpenCase("3", True)
+            modESXlMain.g_oXlMain.OpenCase("1", True)
+            host.App.ActiveWorkbook.Close(False)
+            left = String.Join(",", host.App.Workbooks.Cast(Of Excel.Workbook)().Where(Function(w) w.Name = "员工登记.xlsx").Select(Function(w) CStr(CType(w.Worksheets(1), Excel.Worksheet).Range("B2").Value2)))
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rule where RuleId like 'RT55%'")
+        End Try
+        Assert.Equal("S003", left)
+    End Sub
+
     ''' <summary>55.4: 修改 of a record with no work item (record 3, at its last task 填写) offers 运算规则 and the quick buttons of that task.</summary>
     <Fact>
     Public Sub EditedRecordOffersTheRulesOfItsLastTask()
