@@ -2,8 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.Linq;
-using System.Net;
-using System.Text;
 using System.Text.RegularExpressions;
 using CLDBCommon;
 using Newtonsoft.Json;
@@ -187,7 +185,6 @@ public class ESWebApi
         if (PathParams != null)
             foreach (ESWebApiFld f in PathParams.Flds) url = url.Replace("{" + f.FldName + "}", Uri.EscapeDataString(Text(val(f))));
         string q = RequestQueryParams == null ? "" : string.Join("&", RequestQueryParams.Flds.Where(f => val(f) != null).Select(f => Uri.EscapeDataString(f.FldName) + "=" + Uri.EscapeDataString(Text(val(f)))));
-        if (q != "") url += (url.Contains("?") ? "&" : "?") + q;
         try
         {
             Dictionary<string, string> headers = new Dictionary<string, string>();
@@ -200,7 +197,7 @@ public class ESWebApi
                 headers["Content-Type"] = "application/json; charset=utf-8";
                 body = Json(RequestTabs, f => JsonValue(f, val(f))).ToString(Formatting.None);
             }
-            string text = ESHttpHelper.Call(url, null, body, headers, method);
+            string text = ESHttpHelper.Call(url, q, body, headers, method);
             JToken resp = JToken.Parse(text == "" ? "{}" : text);
             ESWebApiFld succ = ResponseTabs.SelectMany(t => t.Flds).FirstOrDefault(f => !string.IsNullOrEmpty(f.SuccCode));
             if (succ != null && Text(FirstValue(resp, succ.FldPath)) != succ.SuccCode) { ErrInfo = Name + ": " + text; return null; }
