@@ -13,7 +13,7 @@ Imports Microsoft.Office.Interop
 Public Class WebApiRuleTests
     Private ReadOnly m_lSeen As New List(Of String)
 
-    ''' <summary>The requests' "method path?query body", one a request; a GET is answered with a staff member, the rest with {}.</summary>
+    ''' <summary>The requests' "method path?query body", one a request; a GET is answered with a staff member (code "1" for S48x), the rest with code 0.</summary>
     Private Sub Serve(ByVal http As HttpListener)
         Try
             Do
@@ -22,7 +22,7 @@ Public Class WebApiRuleTests
                 SyncLock m_lSeen
                     m_lSeen.Add(c.Request.HttpMethod & " " & c.Request.Url.PathAndQuery & " " & body)
                 End SyncLock
-                Dim answer As Byte() = Text.Encoding.UTF8.GetBytes(If(c.Request.HttpMethod = "GET", "{""code"":""0"",""data"":{""name"":""张三丰"",""salary"":6500}}", "{}"))
+                Dim answer As Byte() = Text.Encoding.UTF8.GetBytes(If(c.Request.HttpMethod = "GET", "{""code"":""" & If(c.Request.Url.Query.Contains("S48x"), "1", "0") & """,""data"":{""name"":""张三丰"",""salary"":6500}}", "{""code"":0,""msg"":""received""}"))
                 c.Response.ContentType = "application/json; charset=utf-8"
                 c.Response.OutputStream.Write(answer, 0, answer.Length)
                 c.Response.Close()
@@ -34,7 +34,8 @@ Public Class WebApiRuleTests
 
     ''' <summary>
     ''' The reader sends the form's staff number in its query and fills the name and salary from the answer; the writer posts the
-    ''' form's number and name; a WebApi that no longer answers stops the writer with an error naming it.
+    ''' form's number and name; each succeeds on its condition as the condition editor writes it (code = 0), an answer that fails
+    ''' it is the reader's error; a WebApi that no longer answers stops the writer with an error naming it.
     ''' </summary>
     <Fact>
     Public Sub ReaderFillsTheFormAndWriterSendsItsValues()
@@ -50,14 +51,15 @@ Public Class WebApiRuleTests
         Dim st As New CESTypeConnState With {.db = "ESApp"}
         Dim repo As New ESWebApiRepo, rRepo As New cRuleWebApiReaderRepo, wRepo As New cRuleWebApiWriterRepo
         repo.Connect(st) : rRepo.Connect(st) : wRepo.Connect(st)
-        ' as frmAdm_WebApiNew defines them: the reader GETs staff?staffNo=..., "code" 0 its success; the writer POSTs {staffNo, name}
+        ' as frmAdm_WebApiNew defines them: the reader GETs staff?staffNo=..., the writer POSTs {staffNo, name}; "code" = 0 their success
         Dim reader As New ESWebApi With {.Name = "T48读员工", .ApiUrl = url & "staff", .Method = "GET", .IsDataSource = True}
         reader.RequestQueryParams = New ESWebApiTab("urlParam", CESEnum_WebApiTabType.Request)
         reader.RequestQueryParams.Flds.Add(New ESWebApiFld("staffNo"))
         Assert.True(reader.JsonValueTraverse("{""code"":""0"",""data"":{""name"":"""",""salary"":0}}", False))
-        reader.ResponseTabs(0).Flds.GetFldByPath("code").SuccCode = "0"
+        reader.ResponseTabs(0).Flds.GetFldByPath("code").SuccCode = "<cond op=""1"" op1=""="" v=""0"" />"
         Dim writer As New ESWebApi With {.Name = "T48写员工", .ApiUrl = url & "staff", .Method = "POST"}
-        Assert.True(writer.JsonValueTraverse("{""staffNo"":"""",""name"":""""}", True))
+        Assert.True(writer.JsonValueTraverse("{""staffNo"":"""",""name"":""""}", True) AndAlso writer.JsonValueTraverse("{""code"":0,""msg"":""""}", False))
+        writer.ResponseTabs(0).Flds.GetFldByPath("code").SuccCode = "<cond op=""1"" op1=""="" v=""0"" />"
         Dim r As New cRuleWebApiReader With {.RtId = "1", .RuleName = "T48读", .Op = "0"}
         Dim w As New cRuleWebApiWriter With {.RtId = "1", .RuleName = "T48写", .Op = "4"}
         Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "webapi.reg")
@@ -96,6 +98,8 @@ Public Class WebApiRuleTests
             sh.Range("B3").Value = "李雷"
             Assert.True(host.Call("ExecUpdate", "T48写"))
             Assert.Equal({"GET /staff?staffNo=S48c ", "POST /staff {""staffNo"":""S48c"",""name"":""李雷""}"}, m_lSeen.ToArray())
+            sh.Range("B2").Value = "S48x"
+            Assert.Contains("T48读员工: {""code"":""1""", Assert.ThrowsAny(Of Exception)(Sub() host.Call("ExecQuery", "T48读")).GetBaseException().Message)
             http.Stop()
             Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() host.Call("ExecUpdate", "T48写"))
             Assert.Contains("T48写员工 (" & url & "staff)", ex.GetBaseException().Message)

@@ -175,7 +175,7 @@ public class ESWebApi
     /// Sends the request the definition describes and gives back the response's JSON: values (a request field's value by its
     /// ApiFId; a field without one takes its DefaultVal, else is left out) go into the address's {name} path parameters, its
     /// query (urlParam), the headers and, unless the method is GET, the JSON body (the request tables, each value at its FldPath).
-    /// Null with ErrInfo when the WebApi does not answer, answers with an error or its success code (a response field's SuccCode) is not met.
+    /// Null with ErrInfo when the WebApi does not answer, answers with an error or its success condition (a response field's SuccCode) is not met.
     /// </summary>
     public JToken Call(IDictionary<int, object> values)
     {
@@ -200,10 +200,36 @@ public class ESWebApi
             string text = ESHttpHelper.Call(url, q, body, headers, method);
             JToken resp = JToken.Parse(text == "" ? "{}" : text);
             ESWebApiFld succ = ResponseTabs.SelectMany(t => t.Flds).FirstOrDefault(f => !string.IsNullOrEmpty(f.SuccCode));
-            if (succ != null && Text(FirstValue(resp, succ.FldPath)) != succ.SuccCode) { ErrInfo = Name + ": " + text; return null; }
+            if (succ != null && !Meets(FirstValue(resp, succ.FldPath), succ.SuccCode)) { ErrInfo = Name + ": " + text; return null; }
             return resp;
         }
         catch (Exception ex) { ErrInfo = Name + " (" + url + "): " + ex.Message; return null; }
+    }
+
+    /// <summary>
+    /// Whether response value v meets success condition cond as the condition editor (frmPub_Filter) writes it,
+    /// &lt;cond op="CESEnum_CompOp" op1=".." v=".."/&gt;, read as frmAdm_WebApiNew reads it (op, = when left out, and v):
+    /// compared as numbers when both are, else as text; a value is null when it is empty; like: v lies in it.
+    /// </summary>
+    private static bool Meets(object v, string cond)
+    {
+        CESEnum_CompOp op = (CESEnum_CompOp)Convert.ToInt32(Pubfunc.getNodeAttr(cond, "op", ((int)CESEnum_CompOp.Eq).ToString()));
+        string want = Pubfunc.getNodeAttr(cond, "v", ""), have = Text(v);
+        double a, b;
+        int c = double.TryParse(have, NumberStyles.Float, CultureInfo.InvariantCulture, out a) && double.TryParse(want, NumberStyles.Float, CultureInfo.InvariantCulture, out b) ? a.CompareTo(b) : string.CompareOrdinal(have, want);
+        switch (op)
+        {
+            case CESEnum_CompOp.opEqual: return c == 0;
+            case CESEnum_CompOp.opNotEqual: return c != 0;
+            case CESEnum_CompOp.opGT: return c > 0;
+            case CESEnum_CompOp.opGE: return c >= 0;
+            case CESEnum_CompOp.opLT: return c < 0;
+            case CESEnum_CompOp.opLE: return c <= 0;
+            case CESEnum_CompOp.opLike: return have.Contains(want);
+            case CESEnum_CompOp.opNotNull: return have != "";
+            case CESEnum_CompOp.opNull: return have == "";
+            default: return false;
+        }
     }
 
     /// <summary>Value v of request field f in a JSON body: as it is written when the field's value goes without quotes (IgnoreQuotation), a number for a number field; null for none.</summary>
