@@ -129,13 +129,15 @@ Friend Class frmDgn_SelectWebApi
     End Sub
 
 
-    ''' <summary>The grid's menu: a new WebApi in the class selected in the tree, or the selected one, in its definition
-    ''' (CMControl.EditWebApi); the list is read again after a save.</summary>
+    ''' <summary>The grid's menu: a new WebApi in the class selected in the tree, or the selected one in its own class (the first
+    ''' of its Path, ".classId.superId..."), in its definition (CMControl.EditWebApi); the list is read again after a save.</summary>
     Private Sub EditWebApi(ByVal isNew As Boolean)
         Try
-            Dim name As String = If(isNew OrElse grd.CurrentRowIndex < 0, "", CStr(m_oDataView(grd.CurrentRowIndex).Row(1)))
+            Dim row As DataRow = If(isNew OrElse grd.CurrentRowIndex < 0, Nothing, m_oDataView(grd.CurrentRowIndex).Row)
+            Dim name As String = If(row Is Nothing, "", CStr(row(1)))
             Dim id As Integer, cls As String = ""
             If tv.SelectedNode IsNot Nothing Then TvNodeKey.SplitNodeKey(tv.SelectedNode.Name, id, cls)
+            If row IsNot Nothing Then cls = (CStr(row(2)) & ".").Split("."c)(1)
             If CMControl.EditWebApi(name, CInt(Val(cls))) Then InitGrd()
         Catch ex As Exception
             ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)

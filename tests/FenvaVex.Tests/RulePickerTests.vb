@@ -217,7 +217,7 @@ Public Class RulePickerTests
         Assert.Equal("1", f.FldLinks(0).LinkRtId)
         Assert.Equal(toId & "=7", f.FldLinks(0).LinkPara)
     End Sub
-    ''' <summary>B11: a WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved with two query parameters, opened again and read back.</summary>
+    ''' <summary>B11: a WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved with two query parameters, opened again by the picker's 修改, changed and read back.</summary>
     <Fact>
     Public Sub WebApiIsDefined()
         Login()
@@ -246,19 +246,32 @@ Public Class RulePickerTests
                       refused = True : state = 2 : top.Close()
                   End If
               End Sub)
-        ' opened again, the parameters stand in their columns; saved again unchanged
-        Dim shown = ""
-        Drive(Function() If(CMControl.EditWebApi(name, 1), DialogResult.OK, DialogResult.Cancel),
-              Sub(top)
-                  Dim g = CType(M(top, "grdRequestQuery"), Ocx11.MyGrid)
-                  If shown = "" Then shown = g.Text(1, 2) & "," & g.Text(1, 3) & "," & g.Text(1, 5) : top.BeginInvoke(New Action(AddressOf CType(CType(M(top, "wizardBar"), Control).Controls.Find("btnOk", True)(0), Button).PerformClick))
-              End Sub)
+        ' opened again by the picker's 修改 (with 全部 selected in its tree), the parameters stand in their columns and its class
+        ' in 分类; saved with one parameter renamed: the parameters keep their ids and it keeps its class
         Dim r As New ESWebApiRepo
         r.Connect(g_newConnState)
+        Dim ids = r.GetOne("t_DeptApi").RequestQueryParams.Flds.Select(Function(f) f.ApiFId).ToArray()
+        Dim shown = "", picked = 0, pickedName = ""
+        Drive(Function() New frmDgn_SelectWebApi().ShowAndReturn(picked, pickedName),
+              Sub(top)
+                  If TypeOf top Is frmDgn_SelectWebApi Then
+                      If shown <> "" Then top.Close() : Exit Sub
+                      Dim tv = CType(M(top, "tv"), TreeView), g = CType(M(top, "grd"), Ocx11.MyGrid)
+                      tv.SelectedNode = tv.Nodes(0)
+                      g.SelectedRow(Enumerable.Range(0, g.RowCount).First(Function(i) g.Text(i, 2) = "t_DeptApi"))
+                      top.BeginInvoke(New Action(AddressOf g.ContextMenuStrip.Items(1).PerformClick))
+                  ElseIf TypeOf top Is frmAdm_WebApiNew AndAlso shown = "" Then
+                      Dim g = CType(M(top, "grdRequestQuery"), Ocx11.MyGrid)
+                      shown = g.Text(1, 2) & "," & g.Text(1, 3) & "," & g.Text(1, 5) & "," & CType(M(top, "txtStdClass"), Control).Text
+                      g.Text(1, 3) = "条目"
+                      top.BeginInvoke(New Action(AddressOf CType(CType(M(top, "wizardBar"), Control).Controls.Find("btnOk", True)(0), Button).PerformClick))
+                  End If
+              End Sub)
         Dim back = r.GetOne("t_DeptApi")
         dba.ExecSql(del)
-        Assert.Equal("top,条数,5", shown)
-        Assert.Equal({"dept:部门:IT", "top:条数:5"}, back.RequestQueryParams.Flds.Select(Function(f) f.FldPath & ":" & f.FldName & ":" & f.DefaultVal).ToArray())
+        Assert.Equal("top,条数,5,人事接口", shown)
+        Assert.Equal({"dept:部门:IT", "top:条目:5"}, back.RequestQueryParams.Flds.Select(Function(f) f.FldPath & ":" & f.FldName & ":" & f.DefaultVal).ToArray())
+        Assert.Equal(ids, back.RequestQueryParams.Flds.Select(Function(f) f.ApiFId).ToArray())
         ModUIPubDef.LogOut(0, True)
         Assert.True(refused)
         Assert.Equal("t_DeptApi", name)

@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Linq;
 using CLDBCommon;
 using Xunit;
 
@@ -39,8 +40,21 @@ public class WebApiRepoTests
         Assert.True(r.Add(a, false), r.ErrInfo);
         Assert.False(r.CheckUnique(new ESWebApi { Name = "t_部门" }, ref msg));
         ESWebApi back = r.GetOne("t_部门");
-        del();
         Assert.Equal("整数", back.ResponseTabs.GetTabByPath(ESWebApiTab.RootPath).Flds.GetFldByPath("code").DataType);
         Assert.Equal(new[] { "data.staff.no", "data.staff.name" }, back.ResponseTabs.GetTabByPath("data.staff").Flds.ConvertAll(f => f.FldPath).ToArray());
+
+        // changed and saved again: a field kept (renamed) keeps its id, those dropped are gone, a new one is added
+        ESWebApiFld code = back.ResponseTabs.GetTabByPath(ESWebApiTab.RootPath).Flds.GetFldByPath("code");
+        code.FldName = "状态";
+        Assert.True(back.RefreshJson(new List<string> { "code", "data.dept", "msg" }, false));
+        Assert.True(r.Update(back), r.ErrInfo);
+        ESWebApi again = r.GetOne("t_部门");
+        cESParams ps = new cESParams();
+        ps.SetValue(-1, "ApiId", back.Id, ESDataTypes.ESDtInt4);
+        int left = System.Convert.ToInt32(dba.ExecQuery("select count(*) from ES_WebApiFld where ApiTId in (select ApiTId from ES_WebApiTab where ApiId=?)", ps).get_fields(0));
+        del();
+        Assert.Equal(code.ApiFId + ":状态", again.ResponseTabs[0].Flds.GetFldByPath("code").ApiFId + ":" + again.ResponseTabs[0].Flds.GetFldByPath("code").FldName);
+        Assert.Equal(new[] { "code", "data.dept", "msg" }, again.ResponseTabs.SelectMany(t => t.Flds).Select(f => f.FldPath).ToArray());
+        Assert.Equal(3, left);
     }
 }

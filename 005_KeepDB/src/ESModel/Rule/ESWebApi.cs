@@ -421,26 +421,40 @@ public class ESWebApiRepo : ESListRepoBase
         return _Exec("update ES_WebApi set " + cstSet + " where ApiId=?", Row(a)) && SaveTabs(a);
     }
 
+    /// <summary>
+    /// Stores the WebApi's tables and fields: those it keeps (read with their ids) keep their ids, as a formula's values name a
+    /// request field by its ApiFId; new ones are added, those it no longer has are dropped.
+    /// </summary>
     private bool SaveTabs(ESWebApi a)
     {
         cESParams id = ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, a.Id);
-        if (!_Exec("delete from ES_WebApiFld where ApiTId in (select ApiTId from ES_WebApiTab where ApiId=?)", id) || !_Exec("delete from ES_WebApiTab where ApiId=?", id)) return false;
         ESWebApiTab[] req = a.RequestTabs.Concat(new[] { a.RequestHeaders, a.RequestQueryParams, a.PathParams }).Where(t => t != null).ToArray();
-        foreach (ESWebApiTab t in req.Concat(a.ResponseTabs))
+        ESWebApiTab[] tabs = req.Concat(a.ResponseTabs).ToArray();
+        List<ESWebApiTab> oldT = _List<List<ESWebApiTab>, ESWebApiTab>("select ApiTId from ES_WebApiTab where ApiId=?", id);
+        ESWebApiFlds oldF = _List<ESWebApiFlds, ESWebApiFld>("select ApiFId from ES_WebApiFld where ApiTId in (select ApiTId from ES_WebApiTab where ApiId=?)", id);
+        if (oldT == null || oldF == null) return false;
+        foreach (ESWebApiFld f in oldF.Where(o => !tabs.Any(t => t.Flds.Any(x => x.ApiFId == o.ApiFId))))
+            if (!_Exec("delete from ES_WebApiFld where ApiFId=?", ESUserRepo.Pars("ApiFId", ESDataTypes.ESDtInt4, f.ApiFId))) return false;
+        foreach (ESWebApiTab t in oldT.Where(o => !tabs.Any(x => x.ApiTId == o.ApiTId)))
+            if (!_Exec("delete from ES_WebApiTab where ApiTId=?", ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, t.ApiTId))) return false;
+        foreach (ESWebApiTab t in tabs)
         {
             t.IsRequest = req.Contains(t);
-            if (!_Exec("insert into ES_WebApiTab (ApiId,TabName,TabPath,TabType,IsRequest,DtId) values (?,?,?,?,?,?)", ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, a.Id,
+            bool kept = oldT.Exists(o => o.ApiTId == t.ApiTId);
+            if (!_Exec(kept ? "update ES_WebApiTab set ApiId=?,TabName=?,TabPath=?,TabType=?,IsRequest=?,DtId=? where ApiTId=?" : "insert into ES_WebApiTab (ApiId,TabName,TabPath,TabType,IsRequest,DtId) values (?,?,?,?,?,?)", ESUserRepo.Pars("ApiId", ESDataTypes.ESDtInt4, a.Id,
                 "TabName", ESDataTypes.ESDtString, t.TabName, "TabPath", ESDataTypes.ESDtString, t.TabPath, "TabType", ESDataTypes.ESDtInt4, (int)t.TabType,
-                "IsRequest", ESDataTypes.ESDtInt4, t.IsRequest ? 1 : 0, "DtId", ESDataTypes.ESDtInt4, t.DtId))) return false;
-            t.ApiTId = Convert.ToInt32(_Scalar("select max(ApiTId) from ES_WebApiTab where ApiId=?", id));
+                "IsRequest", ESDataTypes.ESDtInt4, t.IsRequest ? 1 : 0, "DtId", ESDataTypes.ESDtInt4, t.DtId, "ApiTId", ESDataTypes.ESDtInt4, t.ApiTId))) return false;
+            if (!kept) t.ApiTId = Convert.ToInt32(_Scalar("select max(ApiTId) from ES_WebApiTab where ApiId=?", id));
             foreach (ESWebApiFld f in t.Flds)
             {
                 f.ApiTId = t.ApiTId;
-                if (!_Exec("insert into ES_WebApiFld (ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode) values (?,?,?,?,?,?,?,?,?,?,?,?)",
+                if (!_Exec(oldF.Exists(o => o.ApiFId == f.ApiFId) ? "update ES_WebApiFld set ApiTId=?,FldName=?,FldPath=?,BaseType=?,DataType=?,InnerType=?,L=?,DefaultVal=?,ExpV=?,IgnoreQuotation=?,IsShow=?,SuccCode=? where ApiFId=?"
+                    : "insert into ES_WebApiFld (ApiTId,FldName,FldPath,BaseType,DataType,InnerType,L,DefaultVal,ExpV,IgnoreQuotation,IsShow,SuccCode) values (?,?,?,?,?,?,?,?,?,?,?,?)",
                     ESUserRepo.Pars("ApiTId", ESDataTypes.ESDtInt4, f.ApiTId, "FldName", ESDataTypes.ESDtString, f.FldName, "FldPath", ESDataTypes.ESDtString, f.FldPath,
                         "BaseType", ESDataTypes.ESDtInt4, (int)f.BaseType, "DataType", ESDataTypes.ESDtString, f.DataType ?? "", "InnerType", ESDataTypes.ESDtString, f.InnerType,
                         "L", ESDataTypes.ESDtInt4, f.L, "DefaultVal", ESDataTypes.ESDtString, f.DefaultVal, "ExpV", ESDataTypes.ESDtString, f.ExpV,
-                        "IgnoreQuotation", ESDataTypes.ESDtInt4, f.IgnoreQuotation ? 1 : 0, "IsShow", ESDataTypes.ESDtInt4, f.IsShow ? 1 : 0, "SuccCode", ESDataTypes.ESDtString, f.SuccCode))) return false;
+                        "IgnoreQuotation", ESDataTypes.ESDtInt4, f.IgnoreQuotation ? 1 : 0, "IsShow", ESDataTypes.ESDtInt4, f.IsShow ? 1 : 0, "SuccCode", ESDataTypes.ESDtString, f.SuccCode,
+                        "ApiFId", ESDataTypes.ESDtInt4, f.ApiFId))) return false;
             }
         }
         return true;
