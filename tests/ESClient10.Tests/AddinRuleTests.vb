@@ -68,7 +68,9 @@ Partial Public Class AddinJobTests
 
     ''' <summary>The record of number no in Staff: "name|salary" (rcId and wiId: its work item waiting at 审批).</summary>
     Private Shared Function Staff(ByVal no As String, Optional ByRef rcId As String = "", Optional ByRef wiId As String = "") As String
-        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select s.StaffName,s.Salary,w.RcId,w.WiId from Staff s left join ES_WorkItem w on w.RcId=s.RcId and w.TId=2 and w.State1=0 where s.StaffNo='" & no & "'")
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select s.StaffName,s.Salary,w.RcId,w.WiId from Staff s left join ES_WorkItem w on w.RcId=s.RcId and w.TId=2 and w.State1=0 where s.StaffNo=?", ps)
             If rs.eof Then Return ""
             rcId = rs.get_fieldsText("RcId") : wiId = rs.get_fieldsText("WiId")
             Return rs.get_fieldsText("StaffName") & "|" & CInt(rs.get_fields("Salary"))
@@ -206,7 +208,9 @@ Partial Public Class AddinJobTests
             sh.Range("B2").Value = no : sh.Range("B3").Value = "甲"
             host.Click(host.Item("Menu_51"))   ' 暂存
             host.App.ActiveWorkbook.Close(False)
-            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select w.RcId,w.WiId from Staff s join ES_WorkItem w on w.RcId=s.RcId where s.StaffNo='" & no & "'")
+            Dim ps As New cESParams()
+            ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select w.RcId,w.WiId from Staff s join ES_WorkItem w on w.RcId=s.RcId where s.StaffNo=?", ps)
                 modESXlMain.g_oXlMain.DealWi(rs.get_fieldsText("RcId"), rs.get_fieldsText("WiId"), -1)
             End Using
             filled = Name(host)
