@@ -54,7 +54,7 @@ Public Class WebApiRuleTests
         ' as frmAdm_WebApiNew defines them: the reader GETs staff?staffNo=..., the writer POSTs {staffNo, name}; "code" = 0 their success
         Dim reader As New ESWebApi With {.Name = "T48读员工", .ApiUrl = url & "staff", .Method = "GET", .IsDataSource = True}
         reader.RequestQueryParams = New ESWebApiTab("urlParam", CESEnum_WebApiTabType.Request)
-        reader.RequestQueryParams.Flds.Add(New ESWebApiFld("staffNo"))
+        reader.RequestQueryParams.Flds.Add(New ESWebApiFld("staffNo") With {.FldName = "员工号"})
         Assert.True(reader.JsonValueTraverse("{""code"":""0"",""data"":{""name"":"""",""salary"":0}}", False))
         reader.ResponseTabs(0).Flds.GetFldByPath("code").SuccCode = "<cond op=""1"" op1=""="" v=""0"" />"
         Dim writer As New ESWebApi With {.Name = "T48写员工", .ApiUrl = url & "staff", .Method = "POST"}

@@ -174,7 +174,8 @@ public class ESWebApi
     /// <summary>
     /// Sends the request the definition describes and gives back the response's JSON: values (a request field's value by its
     /// ApiFId; a field without one takes its DefaultVal, else is left out) go into the address's {name} path parameters, its
-    /// query (urlParam), the headers and, unless the method is GET, the JSON body (the request tables, each value at its FldPath).
+    /// query (urlParam), the headers and, unless the method is GET, the JSON body (the request tables), each at its FldPath
+    /// (FldName is the name the dialog shows).
     /// Null with ErrInfo when the WebApi does not answer, answers with an error or its success condition (a response field's SuccCode) is not met.
     /// </summary>
     public JToken Call(IDictionary<int, object> values)
@@ -183,13 +184,13 @@ public class ESWebApi
         Func<ESWebApiFld, object> val = f => values != null && values.ContainsKey(f.ApiFId) ? values[f.ApiFId] : f.DefaultVal == "" ? null : f.DefaultVal;
         string url = ApiUrl;
         if (PathParams != null)
-            foreach (ESWebApiFld f in PathParams.Flds) url = url.Replace("{" + f.FldName + "}", Uri.EscapeDataString(Text(val(f))));
-        string q = RequestQueryParams == null ? "" : string.Join("&", RequestQueryParams.Flds.Where(f => val(f) != null).Select(f => Uri.EscapeDataString(f.FldName) + "=" + Uri.EscapeDataString(Text(val(f)))));
+            foreach (ESWebApiFld f in PathParams.Flds) url = url.Replace(f.FldPath, Uri.EscapeDataString(Text(val(f))));
+        string q = RequestQueryParams == null ? "" : string.Join("&", RequestQueryParams.Flds.Where(f => val(f) != null).Select(f => Uri.EscapeDataString(f.FldPath) + "=" + Uri.EscapeDataString(Text(val(f)))));
         try
         {
             Dictionary<string, string> headers = new Dictionary<string, string>();
             if (RequestHeaders != null)
-                foreach (ESWebApiFld f in RequestHeaders.Flds.Where(f => val(f) != null)) headers[f.FldName] = Text(val(f));
+                foreach (ESWebApiFld f in RequestHeaders.Flds.Where(f => val(f) != null)) headers[f.FldPath] = Text(val(f));
             string method = (Method ?? "").ToUpper(), body = null;
             if (method == "") method = "GET";
             if (method != "GET")
