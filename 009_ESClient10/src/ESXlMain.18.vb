@@ -61,11 +61,15 @@ Partial Public Class ESXlMain
         If bk IsNot Nothing Then bk.AddPictureOrLink(file, CESEnum_PicOrLink.PL_LINK, 0)
     End Sub
 
-    ''' <summary>Asks whether to save the changed template before closing it: saved, not saved or cancelled.</summary>
+    ''' <summary>
+    ''' Asks whether to save the template, on its close or its save: saved, not saved or cancelled. A template with nothing
+    ''' new (no tables or fields defined since its last save, its workbook stored and unchanged: xlOperator.changed) is
+    ''' saved without asking; only a plain save comes here with it, as closing an unchanged workbook closes it at once.
+    ''' </summary>
     Private Sub TmpSaveChoice(ByVal rtName As String, ByVal needSave As Boolean, ByVal xlVersion As Integer, ByVal shXml As String, ByRef advance As Boolean,
                               ByVal rtId As String, ByVal newCase As Boolean, ByRef fileFormat As CESEnum_fileFormat, ByRef choice As EsXlUI.CESEnum_SaveChoice)
-        If Not needSave Then
-            choice = EsXlUI.CESEnum_SaveChoice.NotSave
+        If Not (needSave OrElse m_oActBook.IsNewFile OrElse g_oOperator.changed) Then
+            choice = EsXlUI.CESEnum_SaveChoice.IsSaved
             Exit Sub
         End If
         Select Case MessageBox.Show(GetErrMsg(LoadResString("R24553", "模板 @ 已修改，是否保存？"), rtName), "ESClient10", MessageBoxButtons.YesNoCancel)

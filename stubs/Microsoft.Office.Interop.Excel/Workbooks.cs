@@ -148,11 +148,16 @@ namespace Microsoft.Office.Interop.Excel
 
         public void SaveCopyAs(object Filename) { Write(System.IO.Path.GetFullPath(Filename.ToString())); }
 
-        /// <summary>Writes the book to path; a .xls one (Excel 97-2003, FileFormat 56), which ClosedXML cannot write, gets the cells in today's format, as Workbooks.Open reads it back.</summary>
+        /// <summary>
+        /// Writes the book to path; a .xls one (Excel 97-2003, FileFormat 56), which ClosedXML cannot write, gets the cells in today's format, as Workbooks.Open reads it back;
+        /// through a stream kept open, which ClosedXML reads again at the book's next save.
+        /// </summary>
         private void Write(string path)
         {
             if (!Workbooks.Xls(path)) { Xl.SaveAs(path); return; }
-            using (FileStream fs = File.Create(path)) Xl.SaveAs(fs);
+            MemoryStream ms = new MemoryStream();
+            Xl.SaveAs(ms);
+            File.WriteAllBytes(path, ms.ToArray());
         }
 
         /// <summary>False when the add-in cancelled the closing (and did not close the book itself).</summary>

@@ -237,6 +237,77 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 59.4 保存 on a template stores it and leaves it open: a new one, nothing defined, and then with a title typed, each asked
+    ''' 模板已修改，是否保存 and answered 是; closed unchanged it asks nothing, and it opens again (as the client's designer opens it) as saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveStoresTheTemplateAndLeavesItOpen()
+        Dim host As AddinHost = OwnHost()
+        Dim name As String = "T59" & cLogin, asked As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.Text = "新建模板" Then
+                                       f.Controls.OfType(Of TextBox).First().Text = name
+                                       f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   ElseIf f.GetType().Name = "MessageBoxForm" Then
+                                       asked.Add(f) : f.DialogResult = DialogResult.Yes
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_10"))
+            Dim book As Microsoft.Office.Interop.Excel.Workbook = host.App.ActiveWorkbook
+            book.Save()
+            Assert.Equal(1, asked.Count)
+            Assert.Contains(book, host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook))
+            Assert.True(TmpFileSize(name) > 0)
+            CType(book.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("A1").Value = "员工登记表"
+            book.Save()
+            Assert.Equal(2, asked.Count)
+            Assert.Contains(book, host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook))
+            book.Close()
+            Assert.Equal(2, asked.Count)
+            Assert.DoesNotContain(book, host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook))
+            Call New ESClient10Operator().OpenTmp(TmpIds(name)(0), name)   ' as the client's designer opens it (修改模板)
+            Assert.Equal("员工登记表", CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("A1").Value2)
+        Finally
+            host.Stop()
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Dim repo As New cTmpRepo
+            repo.Connect(App())
+            For Each rtId As String In TmpIds(name) : repo.Delete(rtId) : Next
+        End Try
+    End Sub
+
+    ''' <summary>The size of the workbook stored for template name (0: none).</summary>
+    Private Shared Function TmpFileSize(ByVal name As String) As Integer
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select coalesce(length(t.TmpFile),0) n from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId where o.Name=?", ps)
+            Return If(rs.eof, 0, rs.get_fieldsInt("n"))
+        End Using
+    End Function
+
+    ''' <summary>The ids of the templates named name.</summary>
+    Private Shared Function TmpIds(ByVal name As String) As List(Of String)
+        Dim ps As New cESParams(), ids As New List(Of String)
+        ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select RtId from ES_Obj where ObjType=1 and Name=?", ps)
+            Do While Not rs.eof
+                ids.Add(rs.get_fieldsText("RtId")) : rs.MoveNext()
+            Loop
+        End Using
+        Return ids
+    End Function
+
     ''' <summary>Whether a record of Staff with staffNo stands.</summary>
     Private Shared Function Saved(ByVal staffNo As String) As Boolean
         Dim ps As New cESParams()
