@@ -191,11 +191,15 @@ Partial Public Class AddinJobTests
         Assert.Equal("张三", filled)
     End Sub
 
-    ''' <summary>55.3: a fetch formula at 暂存后打开时 (填写) fills the new form saved for now (暂存) when its work item is opened again.</summary>
+    ''' <summary>
+    ''' 55.3: a fetch formula at 暂存后打开时 (填写) fills the new form saved for now (暂存) when its work item is opened again;
+    ''' 59.3: that item is still the record's first, so its first real save (保存) runs the update formula at 新建保存时.
+    ''' </summary>
     <Fact>
     Public Sub TempSavedWorkItemRunsItsFormulasWhenOpenedAgain()
         Dim no As String = "S5" & cLogin, filled As String = ""
         AddRule("RT55a", 0, "6", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S003'""/>", "StaffName"))
+        AddRule("RT55f", 1, "0", "1", Upd("StaffName", "concat(StaffName,'+')"), "StaffNo = 员工.StaffNo")
         Dim host As AddinHost = OwnHost(), t As Timer = Nothing
         Try
             host.Start()
@@ -203,14 +207,18 @@ Partial Public Class AddinJobTests
             t = Answer(2)
             host.Click(host.Item("Menu_35"))
             Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
-            sh.Range("B2").Value = no : sh.Range("B3").Value = "甲"
+            sh.Range("B2").Value = no : sh.Range("B3").Value = "甲" : sh.Range("B5").Value = 100
             host.Click(host.Item("Menu_51"))   ' 暂存
             host.App.ActiveWorkbook.Close(False)
             Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select w.RcId,w.WiId from Staff s join ES_WorkItem w on w.RcId=s.RcId where s.StaffNo='" & no & "'")
                 modESXlMain.g_oXlMain.DealWi(rs.get_fieldsText("RcId"), rs.get_fieldsText("WiId"), -1)
             End Using
             filled = Name(host)
-            host.App.ActiveWorkbook.Close(False)
+            t.Dispose()
+            t = Answer(1)   ' 保存
+            Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+            Application.DoEvents()
+            filled &= ":" & Staff(no)
         Finally
             host.Stop()
             t?.Dispose()
@@ -218,7 +226,7 @@ Partial Public Class AddinJobTests
             Exec("delete from ES_Rule where RuleId like 'RT55%'")
             DropOwnRecords(no)
         End Try
-        Assert.Equal("王五", filled)
+        Assert.Equal("王五:王五+|100", filled)
     End Sub
 
     ''' <summary>55.3: a fetch formula at 查看打开时 fills a record opened to be looked at (查看: record 3, at its last task 填写), whose fields it then locks.</summary>

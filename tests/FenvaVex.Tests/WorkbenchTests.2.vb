@@ -397,6 +397,47 @@ Partial Public Class WorkbenchTests
         End Try
     End Sub
 
+    ''' <summary>59.3: a new record (cESM.CaseNew) saved for now (暂存: its rows, cESM.CheckOut, then closed, CheckIn) waits at 填写 as its
+    ''' flow's first item: its row under 待办 offers 撤销 (mPopRepear), not 释放 or 退回, and 撤销, answered Yes, deletes the record with its item.</summary>
+    <Fact>
+    Public Sub NewRecordSavedForNowOffersRepealInToDo()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim file As String = "", rcId As String = "", wiId As String = "", piId As String = "", wftName As String = "", kk As String = "", lockFlds As String = "", hideFlds As String = "", link As String = ""
+        Dim wftId As Integer, adjust As Boolean, useShareDoc As Boolean, offered As String = "", left As Integer = -1
+        Assert.True(g_oEMnew.CaseNew("1", file, rcId, wiId, piId, wftId, wftName, kk, lockFlds, hideFlds, link, adjust, 0, "", False))
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "RcId", rcId, ESDataTypes.ESDtString)
+        dba.ExecSql("insert into Staff (RcId,StaffNo,StaffName) values (?,'B59R','撤')", ps)
+        dba.ExecSql("insert into ES_RepCase (RcId,RtId,CreUid,CreTime) values (?,'1',1,now())", ps)
+        Assert.True(g_oEMnew.CheckOut(Now, False, rcId, wiId, useShareDoc) AndAlso g_oEMnew.CheckIn(rcId, wiId, False, False))
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                     Dim yes As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
+                                     If yes IsNot Nothing Then yes.PerformClick() Else o.Close()
+                                 Next
+                             End Sub
+        Try
+            ClickRow(uo, CESEnum_DataTvType.Todo, "1/1", "B59R")
+            offered = String.Join(",", {"mPopRepear", "mPopRelease", "mPopBack"}.Where(Function(n) Item(uo, n).Available))
+            tmr.Start()
+            Item(uo, "mPopRepear").PerformClick()
+            Using rs = dba.ExecQuery("select (select count(*) from Staff where StaffNo='B59R')+(select count(*) from ES_WorkItem where RcId=?)", ps)
+                left = CInt(rs.get_fields(0))
+            End Using
+        Finally
+            tmr.Dispose()
+            dba.ExecSql("delete from Staff where StaffNo='B59R'")
+            dba.ExecSql("delete from ES_WorkItem where RcId=?", ps)
+            dba.ExecSql("delete from ES_RepCase where RcId=?", ps)
+            host.Close()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+        Assert.Equal("mPopRepear:0", offered & ":" & left)
+    End Sub
+
     ''' <summary>A node's menus fit it as soon as its list shows, before a row is clicked: 员工登记 offers 新建 and 修改, 供应商登记
     ''' (no records) 新建 alone, 待办's 审批 办理 and 退回, none once its list is filtered to no rows; back on 员工登记 after the
     ''' to-do list, 办理 is gone.</summary>

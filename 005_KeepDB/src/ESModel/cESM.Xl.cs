@@ -48,7 +48,8 @@ public partial class cESM
     /// A new record of template rtId: a copy of its workbook in a new session folder kk (fileName)
     /// and a new record id; of a template with a workflow it starts at the first task (wftId, wftName
     /// of workflow piId), its work item wiId waiting for the user, as an imported record's does
-    /// (InitDataCases), and saving the form commits it. False and the error when the template has no workbook.
+    /// (InitDataCases), and saving the form commits it; the item is its flow's first (IsFirst 2, as the add-in and
+    /// the workbench read it), which a save for now keeps. False and the error when the template has no workbook.
     /// </summary>
     public bool CaseNew(string rtId, ref string fileName, ref string rcId, ref string wiId, ref string piId, ref int wftId, ref string wftName,
                         ref string kk, ref string lockFlds, ref string hideFlds, ref string linkKkName, ref bool needAdjust, int mode, string fromRcId, bool other)
@@ -66,7 +67,7 @@ public partial class cESM
             }
             int me = m_oConnState.loginInfo.userId;
             wiId = DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdWiId);
-            if (!NewWorkItem(rtId, int.Parse(piId), wftId, rcId, me, me, 0, DateTime.Now, wiId)) return false;
+            if (!NewWorkItem(rtId, int.Parse(piId), wftId, rcId, me, me, 0, DateTime.Now, wiId, true)) return false;
             m_kkWi[kk] = new[] { rtId, wiId, rcId };
             return true;
         }

@@ -32,12 +32,12 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    private bool NewWorkItem(string rtId, int pId, int tId, string rcId, int userId, int sender, int state1, DateTime now, string wiId = null)
+    private bool NewWorkItem(string rtId, int pId, int tId, string rcId, int userId, int sender, int state1, DateTime now, string wiId = null, bool first = false)
     {
         return _Exec("insert into ES_WorkItem (WiId,RtId,PId,TId,RcId,UserId,Sender,State1,IsFirst,CreTime,DoneBy,DoneTime) values (?,?,?,?,?,?,?,?,?,?,?,?)",
             ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId ?? DBHelper.GetSysId_s(m_oConnState, CESEnum_SysId.SysIdWiId), "RtId", ESDataTypes.ESDtString, rtId,
             "PId", ESDataTypes.ESDtInt4, pId, "TId", ESDataTypes.ESDtInt4, tId, "RcId", ESDataTypes.ESDtString, rcId, "UserId", ESDataTypes.ESDtInt4, userId,
-            "Sender", ESDataTypes.ESDtInt4, sender, "State1", ESDataTypes.ESDtInt4, state1, "IsFirst", ESDataTypes.ESDtInt4, state1 == 2 ? 2 : 0,
+            "Sender", ESDataTypes.ESDtInt4, sender, "State1", ESDataTypes.ESDtInt4, state1, "IsFirst", ESDataTypes.ESDtInt4, state1 == 2 || first ? 2 : 0,
             "CreTime", ESDataTypes.esDateTime, now, "DoneBy", ESDataTypes.ESDtInt4, state1 == 2 ? sender : 0, "DoneTime", ESDataTypes.esDateTime, state1 == 2 ? (object)now : null));
     }
 

@@ -17,11 +17,15 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Deletes the records ids (a comma list) of template rtId from its tables, with their work items and check-outs.</summary>
+    /// <summary>
+    /// Deletes the records ids (a comma list) of template rtId from its tables, with their work items and check-outs; rtId
+    /// as the workbench's node holds it (of a to-do or done list "rtId/tId", the workbench's 撤销).
+    /// </summary>
     public bool CaseDelete(string ids, string rtId, bool b, string other)
     {
         try
         {
+            rtId = rtId.Split('/')[0];
             List<string> tabs = new List<string>();
             using (IESRecordset rs = m_oDba.ExecQuery("select distinct d.RealName from ES_Rtt r join ES_Dt d on d.DtId=r.DtId where r.RtId=? and d.Created=1", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId)))
                 for (; !rs.eof; rs.MoveNext()) tabs.Add(rs.get_fieldsText(0));
