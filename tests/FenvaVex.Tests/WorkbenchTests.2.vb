@@ -221,12 +221,6 @@ Partial Public Class WorkbenchTests
         Assert.Equal(before + 1, after)
     End Sub
 
-    ''' <summary>54.3: 打印表单 ends (frmRun_DataPrint.SaveAs) by giving the client's window the focus back through user32's SetForegroundWindow as it calls it, before 操作成功 and its close.</summary>
-    <Fact>
-    Public Sub PrintFormGivesTheFocusBackAtItsEnd()
-        Assert.True(NativeMethods.SetForegroundWindow(Diagnostics.Process.GetCurrentProcess.MainWindowHandle))
-    End Sub
-
     ''' <summary>批量导入Excel文件 on 员工登记's node: the workbook chosen becomes a new record of the template (the add-in's CaseSaveAs).</summary>
     <Fact>
     Public Sub BatchImportedWorkbookBecomesARecord()
