@@ -404,6 +404,60 @@ Public Class SysManTests
         End Try
     End Sub
 
+    ''' <summary>58.1: a user moved to another department with the department's "..." of frmAdm_User shows it, keeps his roles on the role tab and is stored with it.</summary>
+    <Fact>
+    Public Sub UserMovedToAnotherDepartmentKeepsHisRoles()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim depts As New ESDeptRepo, roles As New ESRoleRepo, users As New ESUserRepo
+        depts.Connect(g_newConnState)
+        roles.Connect(g_newConnState)
+        users.Connect(g_newConnState)
+        Dim d As New ESDept With {.No = "T58", .Name = "t58部", .SuperNo = "_root"}
+        Dim role As New ESRole With {.Name = "t58角色"}
+        Assert.True(depts.Save(d) AndAlso roles.Save(role))
+        Dim u As New ESUser With {.Login = "t58", .Name = "调动测试", .DeptId = 1, .CheckGeneral = True}
+        u.Roles.Add(New ESUserRole With {.RoleId = role.Id})
+        Assert.True(users.Save(u, False, False, True))
+        ' the department picker (FrmPub_SelectDept) takes t58部; an error box is counted and closed
+        Dim pick As New Timer With {.Interval = 300}, errors As Integer
+        AddHandler pick.Tick, Sub()
+                                  For Each e As Form In Application.OpenForms.OfType(Of frmPub_EchoError).ToList()
+                                      errors += 1
+                                      e.Close()
+                                  Next
+                                  For Each x As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "FrmPub_SelectDept").ToArray()
+                                      Dim tv = x.Controls.OfType(Of Ocx11.MyTree)().First()
+                                      tv.SelectedNode = tv.GetNode("T58")
+                                      x.Controls.OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
+                                  Next
+                              End Sub
+        pick.Start()
+        Dim shown As String = "", held As Boolean
+        Try
+            OnDialog(Of frmAdm_User)(Sub() CMControl.EditUser(u.Id, "", False),
+                                     Sub(f)
+                                         CType(f.Controls.Find("btnSelDept", True)(0), Button).PerformClick()
+                                         shown = f.Controls.Find("txtDept", True)(0).Text
+                                         Dim g = CType(f.Controls.Find("grdRole", True)(0), Ocx11.MyGrid)
+                                         held = g.Checked(g.FindRow(2, role.Id, 0))
+                                         CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                     End Sub)
+            Assert.Equal(0, errors)
+            Assert.Equal("t58部", shown)
+            Assert.True(held)
+            Dim s As ESUser = users.GetOne(u.Id, Nothing, False, False, False)
+            Assert.Equal(d.Id, s.DeptId)
+            Assert.True(users.GetRoles(s))
+            Assert.Contains(role.Id, s.Roles.Cast(Of ESUserRole).Select(Function(r) r.RoleId))
+        Finally
+            pick.Dispose()
+            users.Delete(u.Id)
+            roles.Delete(role.Id)
+            depts.Delete("T58")
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>D40: 定时同步 on the options' directory page opens its schedule group; the schedule set with 设置... is saved as the directory sync task.</summary>
     <Fact>
     Public Sub ScheduledSyncIsSaved()

@@ -24,8 +24,11 @@ public class ESRole
     public DateTime UpdTime;
 }
 
+/// <summary>Roles, by position or by name.</summary>
 public class ESRoles : List<ESRole>
 {
+    /// <summary>The role with this name, Nothing when none.</summary>
+    public ESRole this[string name] { get { return Find(r => r.Name == name); } }
 }
 
 /// <summary>
