@@ -107,6 +107,11 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_UserRole (
     DeptNames VARCHAR(1000) NOT NULL DEFAULT '',
     PRIMARY KEY (UserId, RoleId)
 );
+-- The roles users hold, as they are read: every user holds role 1 (所有人员) besides the roles of his rows.
+CREATE OR REPLACE VIEW ESApp.ES_v_UserRole AS
+    SELECT UserId, RoleId, DeptScope, DeptIds, DeptNames FROM ESApp.ES_UserRole
+    UNION ALL SELECT u.UserId, 1, 0, '', '' FROM ESApp.ES_User u
+    WHERE NOT EXISTS (SELECT 1 FROM ESApp.ES_UserRole r WHERE r.UserId = u.UserId AND r.RoleId = 1);
 
 -- The users' additional properties (RealName "[APFn]") and signatures.
 CREATE TABLE IF NOT EXISTS ESApp.ES_UserAddPropSetting (

@@ -95,6 +95,32 @@ public class ESModelTmpTests
         }
     }
 
+    /// <summary>58.2: a query and a template given to 所有人员 (role 1) reach a user who was given no role (dgn): every user holds it.</summary>
+    [Fact]
+    public void MenuRepo_ListsToEveryUserWhatIsGivenToAllStaff()
+    {
+        ESQryRepo r = Repo<ESQryRepo>();
+        Assert.True(r.CopyNew(r.GetOne("员工查询", true, 0, false), "t_58所有人员"), r.ErrDescription);
+        cESQry q = r.GetOne("t_58所有人员", false, 0, false);
+        cTmpRepo t = Repo<cTmpRepo>();
+        cTmp tmp = new cTmp();
+        Assert.True(t.GetAcl(tmp, "供应商登记"), t.ErrDescription);
+        cBOAcl acl = tmp.Acl;
+        try
+        {
+            q.Acl = new cBOAcl { new cBOAci { RoleId = 1, R = true } };
+            tmp.Acl = new cBOAcl { new cBOAci { RoleId = 1, C = true, R = true } };
+            Assert.True(r.UpdateAcl(q) && t.SaveAcl(tmp, 1), r.ErrDescription + t.ErrDescription);
+            string dgn = string.Join(",", Repo<cMenuRepo>().GetAll(931, 0).ConvertAll(m => m.Name)) + ",";
+            Assert.True(dgn.Contains("t_58所有人员,") && dgn.Contains("供应商登记,"), dgn);
+        }
+        finally
+        {
+            tmp.Acl = acl;
+            Assert.True(t.SaveAcl(tmp, 1) && r.Delete(q), t.ErrDescription + r.ErrDescription);
+        }
+    }
+
     [Fact]
     public void RepCaseRepo_OpenLockFreesALockedRecordAndLocksAFreeOne()
     {

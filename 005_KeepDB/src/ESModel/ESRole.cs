@@ -76,7 +76,7 @@ public class ESRoleRepo : ESRepoBase
         List<int> held = new List<int>();
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select distinct ur.RoleId from ES_UserRole ur, ES_User u where u.UserId=ur.UserId and concat(',',?,',') like concat('%,',u.DeptId,',%')",
+            using (IESRecordset rs = m_oDba.ExecQuery("select distinct ur.RoleId from ES_v_UserRole ur, ES_User u where u.UserId=ur.UserId and concat(',',?,',') like concat('%,',u.DeptId,',%')",
                 ESUserRepo.Pars("DeptIds", ESDataTypes.ESDtString, ids)))
             {
                 for (; !rs.eof; rs.MoveNext()) held.Add(rs.get_fieldsInt("RoleId"));

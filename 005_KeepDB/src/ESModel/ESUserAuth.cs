@@ -50,7 +50,7 @@ public partial class ESUserRepo
             u.AuthList = new List<UserAuth>();
             using (IESRecordset rs = m_oDba.ExecQuery("select o.ObjId,o.ObjType,o.Name,max(a.C),max(a.U),max(a.D),max(a.R),max(a.Export),max(a.Prt),max(a.CanLock),max(a.CanUnlock),"
                 + "max(a.SaveLocal),max(a.CanWatchWfProc) from ES_BOAci a join ES_Obj o on o.ObjId=a.ObjId where a.UserId=? or (a.RoleId=0 and a.UserId=0)"
-                + " or a.RoleId in (select RoleId from ES_UserRole where UserId=?) group by o.ObjId,o.ObjType,o.Name order by o.ObjType,o.Name",
+                + " or a.RoleId in (select RoleId from ES_v_UserRole where UserId=?) group by o.ObjId,o.ObjType,o.Name order by o.ObjType,o.Name",
                 Pars("UserId", ESDataTypes.ESDtInt4, userId, "UserId2", ESDataTypes.ESDtInt4, userId)))
                 for (; !rs.eof; rs.MoveNext())
                 {

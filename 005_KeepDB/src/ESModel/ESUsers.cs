@@ -34,7 +34,7 @@ public partial class ESUserRepo
                 if (ds != null) deptIds = string.Join(",", ds.ConvertAll(d => d.Id.ToString()).ToArray());
             }
             string sql = "select " + cstListCols + " from ES_User u left join ES_Dept d on d.DeptId=u.DeptId where (?='' or concat(',',?,',') like concat('%,',u.DeptId,',%'))"
-                + " and (?=0 and ?='' or exists(select 1 from ES_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=u.UserId and (r.RoleId=? or r.RoleName=?)))"
+                + " and (?=0 and ?='' or exists(select 1 from ES_v_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=u.UserId and (r.RoleId=? or r.RoleName=?)))"
                 + " and (?<0 or u.UType=?) and (?=0 or u.AccState=0) and (?=0 or u.MgrId=?) and (?='' or concat(',',?,',') like concat('%,',u.UserId,',%')) order by u.OrdNum,u.UserName";
             ESUsers l = new ESUsers();
             using (IESRecordset rs = m_oDba.ExecQuery(sql, Pars("a", ESDataTypes.ESDtString, deptIds ?? "", "b", ESDataTypes.ESDtString, deptIds ?? "",
@@ -69,7 +69,7 @@ public partial class ESUserRepo
         try
         {
             return m_oDba.ExecQuery("select u.UserId,u.UserName,u.UserLogin,d.DeptName,"
-                + "(select group_concat(r.RoleName) from ES_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=u.UserId) as Roles,"
+                + "(select group_concat(r.RoleName) from ES_v_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=u.UserId) as Roles,"
                 + "case when u.BuiltIn=1 then '内置' else '' end as BuiltIn,case u.AccState when 1 then '锁定' when 2 then '停用' else '' end as AccState,"
                 + "u.Email,u.MobilePhone,u.WxUserId,u.DeptId,u.OrdNum,u.CheckLoginFp,u.CheckFpOnly"
                 + " from ES_User u left join ES_Dept d on d.DeptId=u.DeptId where " + where + " order by u.OrdNum,u.UserName", ps);
@@ -233,7 +233,7 @@ public partial class ESUserRepo
         {
             u.Roles = new ESUserRoles();
             u.RoleNames = "";
-            using (IESRecordset rs = m_oDba.ExecQuery("select ur.UserId,ur.RoleId,ur.DeptScope,ur.DeptIds,ur.DeptNames,r.BuiltIn as RoleBuiltIn,r.RoleName from ES_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=? order by r.RoleName",
+            using (IESRecordset rs = m_oDba.ExecQuery("select ur.UserId,ur.RoleId,ur.DeptScope,ur.DeptIds,ur.DeptNames,r.BuiltIn as RoleBuiltIn,r.RoleName from ES_v_UserRole ur, ES_Role r where r.RoleId=ur.RoleId and ur.UserId=? order by r.RoleName",
                 Pars("UserId", ESDataTypes.ESDtInt4, u.Id)))
             {
                 for (; !rs.eof; rs.MoveNext())

@@ -130,7 +130,7 @@ public class NFSFolderRepo : ESRepoBase
                 List<int> users = new List<int>();
                 if (a.AuthType != 0) users.Add(a.UserId);
                 else
-                    using (IESRecordset rs = m_oDba.ExecQuery("select ur.UserId from ES_UserRole ur join ES_User u on u.UserId=ur.UserId where ur.RoleId=? and (?=0 or concat(',',?,',') like concat('%,',u.DeptId,',%'))",
+                    using (IESRecordset rs = m_oDba.ExecQuery("select ur.UserId from ES_v_UserRole ur join ES_User u on u.UserId=ur.UserId where ur.RoleId=? and (?=0 or concat(',',?,',') like concat('%,',u.DeptId,',%'))",
                         ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId, "DeptScope", ESDataTypes.ESDtInt4, a.DeptScope, "DeptIds", ESDataTypes.ESDtString, a.DeptIds ?? "")))
                         for (; !rs.eof; rs.MoveNext()) users.Add(rs.get_fieldsInt(0));
                 foreach (int u in users) rights[u] = (rights.ContainsKey(u) ? rights[u] : 0) | a.Rights;

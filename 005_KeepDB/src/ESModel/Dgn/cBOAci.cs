@@ -115,7 +115,7 @@ public partial class cTmpRepo
             if (a.RoleId > 0)
                 try
                 {
-                    using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_UserRole where RoleId=?", ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId)))
+                    using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_v_UserRole where RoleId=?", ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId)))
                         for (; !rs.eof; rs.MoveNext()) fill.Add(Convert.ToInt32(rs.get_fields(0)));
                 }
                 catch (Exception ex) { SetErr(ex); ok = false; }

@@ -105,7 +105,7 @@ public class cGetData : ESRepoBase
 
     /// <summary>1 when the user (the two parameters), a role of his or everyone may watch the workflow of the template of ES_Tmp m (ES_BOAci.CanWatchWfProc).</summary>
     internal const string cstCanWatch = "(select coalesce(max(a.CanWatchWfProc),0) from ES_BOAci a where a.ObjId=m.ObjId"
-        + " and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?)))";
+        + " and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_v_UserRole where UserId=?)))";
 
     /// <summary>The column _canWatchWfProc of template rtId for the user (cstCanWatch).</summary>
     private string WatchCol(string rtId, int userId)

@@ -45,7 +45,7 @@ public class cMenuRepo : ESListRepoBase
         string sql = "select cast(t.RtId as char) as Id,o.Name," + cstClassPath + " as MenuPath,'TRWC' as ItmType,o.ObjType" + isStart + " as IsStart from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId" + inBanner
             + " where o.ObjType=1 and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.CanFill=1 and (a.UserId=0 or a.UserId=?))"
             + " union all select cast(o.ObjId as char),o.Name," + cstClassPath + ",'V',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=2"
-            + " and exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_UserRole where UserId=?)))"
+            + " and exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_v_UserRole where UserId=?)))"
             + (withMap ? " union all select cast(o.ObjId as char),o.Name,'','M',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=5 and (o.CreUid=? or exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and a.UserId in (0,?)))" : "")
             + " order by 1";
         // The parameters in the order their marks stand: each part's banner, then its users.
