@@ -113,9 +113,14 @@ public class ESModelTmpTests
             Assert.True(r.UpdateAcl(q) && t.SaveAcl(tmp, 1), r.ErrDescription + t.ErrDescription);
             string dgn = string.Join(",", Repo<cMenuRepo>().GetAll(931, 0).ConvertAll(m => m.Name)) + ",";
             Assert.True(dgn.Contains("t_58所有人员,") && dgn.Contains("供应商登记,"), dgn);
+            // a user made afterwards holds it too
+            Db.Exec(Db.Dba(), "insert into ES_User (UserId,UserLogin,UserName) values (9958,'t58new','t58')");
+            string later = string.Join(",", Repo<cMenuRepo>().GetAll(9958, 0).ConvertAll(m => m.Name)) + ",";
+            Assert.True(later.Contains("t_58所有人员,") && later.Contains("供应商登记,"), later);
         }
         finally
         {
+            Db.Exec(Db.Dba(), "delete from ES_User where UserId=9958");
             tmp.Acl = acl;
             Assert.True(t.SaveAcl(tmp, 1) && r.Delete(q), t.ErrDescription + r.ErrDescription);
         }

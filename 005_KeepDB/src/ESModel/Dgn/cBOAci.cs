@@ -93,7 +93,7 @@ public partial class cTmpRepo
     }
 
     /// <summary>Writes the template's rights and designers; who may fill it (ES_TmpAcl) follows the rights
-    /// that may create: everyone (0), the users named and the users of the roles named. The updater is updUid.</summary>
+    /// that may create: everyone (0, also for 所有人员, role 1, which every user holds), the users named and the users of the roles named. The updater is updUid.</summary>
     public bool SaveAcl(cTmp tmp, int updUid)
     {
         cESParams o = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId);
@@ -112,14 +112,14 @@ public partial class cTmpRepo
                 p.SetValue(-1, "b" + p.count, b ? 1 : 0, ESDataTypes.ESDtInt4, false);
             ok = _Exec("insert into ES_BOAci (ObjId,RoleId,UserId,DeptScope,DeptIds,DeptNames,C,U,D,R,Prt,CanLock,CanUnlock,SaveLocal,Export,InitData,DeleteDetails,CanWatchWfProc) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", p);
             if (!ok || !a.C) continue;
-            if (a.RoleId > 0)
+            if (a.RoleId > 1)
                 try
                 {
                     using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_v_UserRole where RoleId=?", ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId)))
                         for (; !rs.eof; rs.MoveNext()) fill.Add(Convert.ToInt32(rs.get_fields(0)));
                 }
                 catch (Exception ex) { SetErr(ex); ok = false; }
-            else fill.Add(a.UserId);
+            else fill.Add(a.RoleId == 1 ? 0 : a.UserId);
         }
         foreach (int u in fill)
             ok = ok && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "UserId", ESDataTypes.ESDtInt4, u));
