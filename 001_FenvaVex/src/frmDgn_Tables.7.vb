@@ -105,12 +105,12 @@ Partial Friend Class frmDgn_Tables
             f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
             f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)
             Dim dd As ESDataDomain = m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType))
-            If dd IsNot Nothing Then f.DdId = dd.Id
-            If dd IsNot Nothing AndAlso dd.InnerType <> f.InnerType Then
+            If dd IsNot Nothing AndAlso (dd.InnerType <> f.InnerType OrElse dd IsNot If(m_oDDs.ItemById(f.DdId), m_oDDs.GetByInnerType(f.InnerType))) Then
                 f.InnerType = dd.InnerType
                 f.BaseType = dd.BaseType
                 f.L = dd.DataLen
             End If
+            If dd IsNot Nothing Then f.DdId = dd.Id
             f.NotNull = grdFld.CheckedCell(i, CESEnum_Fld.NotNull) OrElse f.IsPk
             f.NoEdit = grdFld.CheckedCell(i, CESEnum_Fld.NoEdit)
             f.Hidden = grdFld.CheckedCell(i, CESEnum_Fld.Hidden)

@@ -426,7 +426,7 @@ Public Class TablesDesignTests
     End Sub
 
     ''' <summary>54.5: a field set in the tables designer to a type of the inner type of 字符 (T54名称) keeps it: the reopened grid shows it
-    ''' beside 字符, its uses list the field, and its 删除 is refused.</summary>
+    ''' beside 字符, its uses list the field, and its 删除 is refused. 58.3: it takes the type's length (100; it kept its own, 50).</summary>
     <Fact>
     Public Sub FieldKeepsItsDataType()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -469,10 +469,13 @@ Public Class TablesDesignTests
         End Using
         Dim deleted As Boolean = types.Delete("T54名称")
         Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        Dim len As Integer = t.Fields.Item("StaffName").L
         t.Fields.Item("StaffName").DdId = 1
+        t.Fields.Item("StaffName").L = 50
         Assert.True(repo.SaveFlds(t) AndAlso types.Delete("T54名称"))
         ModUIPubDef.LogOut(0, True)
         Assert.Equal("字符,T54名称", shown)
+        Assert.Equal(100, len)
         Assert.Equal({"Staff.StaffName"}, uses.Distinct()) ' each field once, whatever templates place it (other tests place Staff on their own)
         Assert.False(deleted)
     End Sub

@@ -61,24 +61,31 @@ public class ESTableRepoTests
     }
 
     // 54.5: a field changed in the designer from 字符 to 日期 (Supplier.Phone, placed on template 2) keeps the type, and
-    // Create makes a date column of it.
+    // Create makes a date column of it. 58.3: Create makes the column of the field's type (SupplierName 整数: int, not float).
     [Fact]
     public void SaveFlds_KeepsTheTypeCreateMakes()
     {
         ESRtTableRepo r = new ESRtTableRepo();
         r.Connect(Db.State());
-        Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", new[] { new object[] { 6, 3, 2, 3, 2, "B3" } }) > 0, r.ErrDescription);
+        Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", new[] { new object[] { 6, 3, 2, 3, 2, "B3" }, new object[] { 5, 2, 2, 2, 2, "B2" } }) > 0, r.ErrDescription);
         ESRtTable t = r.GetAll("2", true)["Supplier"];
         ESRtField phone = t.Fields["Phone"];
         phone.DdId = 4;
         phone.InnerType = "datetime";
         phone.BaseType = CESEnum_BaseType.esBaseTypeDate;
         phone.L = 0;
+        ESRtField name = t.Fields["SupplierName"];
+        name.DdId = 2;
+        name.InnerType = "int";
+        name.BaseType = CESEnum_BaseType.esBaseTypeNum;
+        name.L = 0;
         Assert.True(r.SaveFlds(t) && r.Create(t), r.ErrDescription);
         try
         {
             using (IESRecordset rs = Db.Dba().ExecQuery("select DATA_TYPE from information_schema.COLUMNS where TABLE_SCHEMA='ESApp' and TABLE_NAME='Supplier' and COLUMN_NAME='Phone'"))
                 Assert.Equal("datetime", rs.get_fieldsText(0));
+            using (IESRecordset rs = Db.Dba().ExecQuery("select DATA_TYPE from information_schema.COLUMNS where TABLE_SCHEMA='ESApp' and TABLE_NAME='Supplier' and COLUMN_NAME='SupplierName'"))
+                Assert.Equal("int", rs.get_fieldsText(0));
             Assert.Equal(4, r.GetAll("2", true)["Supplier"].Fields["Phone"].DdId);
         }
         finally
@@ -87,6 +94,10 @@ public class ESTableRepoTests
             phone.InnerType = "nvarchar(100)";
             phone.BaseType = CESEnum_BaseType.esBaseTypeString;
             phone.L = 30;
+            name.DdId = 1;
+            name.InnerType = "nvarchar(100)";
+            name.BaseType = CESEnum_BaseType.esBaseTypeString;
+            name.L = 100;
             Assert.True(r.UnCreateTable(t) && r.SaveFlds(t) && r.Delete(t), r.ErrDescription);
         }
     }

@@ -144,12 +144,13 @@ public partial class ESRtTableRepo : ESListRepoBase
         {
             string real = string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName;
             StringBuilder sb = new StringBuilder("create table [" + real + "] (RcId int identity(1,1) primary key");
-            using (IESRecordset rs = m_oDba.ExecQuery("select FldName,RealName,DataType,L,NotNull from ES_DtFld where DtId=? and IsVirtual=0 order by No,FldId", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select FldName,RealName,DataType,InnerType,L,NotNull from ES_DtFld where DtId=? and IsVirtual=0 order by No,FldId", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId)))
                 for (; !rs.eof; rs.MoveNext())
                 {
                     string col = rs.get_fieldsText("RealName");
                     if (col == "") col = rs.get_fieldsText("FldName");
-                    sb.Append(",[" + col + "] " + DBHelper.InnerType(m_oConnState.dbmsType, (ESDataTypes)Convert.ToInt32(rs.get_fields("DataType")), Convert.ToInt32(rs.get_fields("L")))
+                    string inner = rs.get_fieldsText("InnerType");
+                    sb.Append(",[" + col + "] " + (string.IsNullOrEmpty(inner) ? DBHelper.InnerType(m_oConnState.dbmsType, (ESDataTypes)Convert.ToInt32(rs.get_fields("DataType")), Convert.ToInt32(rs.get_fields("L"))) : inner)
                         + (Convert.ToInt32(rs.get_fields("NotNull")) == 1 ? " not null" : " null"));
                 }
             sb.Append(")");
