@@ -23,9 +23,8 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Rule (
 
 -- Seed: one rule of each kind on the templates 员工登记 (1, table Staff) and 供应商登记 (2), in the codes of the
 -- times their dialogs write: 取员工 runs at 修改（或办理）打开时 (3), 删除供应商 at 删除时 (2), 取供应商员工 at 新建打开时 (2),
--- the others by hand (手动应用, 4); those of 员工登记, which has a workflow, at its tasks 填写 and 审批. Rows loaded
--- in the codes before (no tasks on 员工登记, 0 or 3 on 供应商登记) are loaded again.
-DELETE FROM ESApp.ES_Rule WHERE RuleId IN ('R001', 'R002', 'R003', 'R004', 'R005', 'R006', 'R007', 'R008', 'R009') AND (RtId = '1' AND WftIds = '' OR RtId = '2' AND Op IN ('0', '3'));
+-- the others by hand (手动应用, 4); those of 员工登记, which has a workflow, at its tasks 填写 and 审批. Only missing
+-- rows are loaded: a formula already there keeps what its designer made of it.
 INSERT IGNORE INTO ESApp.ES_Rule (RuleId, RtId, RuleName, RuleType, Op, RuleDesc, AppOrder, WftIds, WftNames, FilterCond, Spec) VALUES
     ('R001', '1', '取员工', 0, '3', '<d txt="{\rtf1 \u21462?\u21592?\u24037? (eRuleQry; 3) \u26465?\u20214?: StaffNo = \u26412?\u25253?\u-30616?.Staff.StaffNo}"/>', 1, '1,2', '填写,审批', 'StaffNo = 本报表.Staff.StaffNo', '<cRuleQry><RuleSpec>&lt;q t="Staff" f="StaffNo,StaffName" s="StaffNo"/&gt;</RuleSpec><DestTabLocalName>Staff</DestTabLocalName></cRuleQry>'),
     ('R002', '1', '调工资', 1, '4', '<d txt="{\rtf1 \u-29693?\u24037?\u-29372? (eRuleUpd; 4)}"/>', 2, '1,2', '填写,审批', '', '<cRuleUpd><DestTab>Staff</DestTab><UpdSpec>&lt;fs&gt;&lt;f n="Salary" v="Salary*1.1"/&gt;&lt;/fs&gt;</UpdSpec></cRuleUpd>'),

@@ -156,6 +156,32 @@ public class RuleRepoTests
         Assert.Equal(new[] { "R002", "R003", "R004", "R005", "R007", "R009" }, all.Where(r => at(r.RuleId, (int)Enum_RuleOp.RuleOpApp)).Select(r => r.RuleId).OrderBy(id => id));
         Assert.Contains("c=\"" + all.Find(r => r.RuleId == "R001").FilterCond + "\"", Repo<cRuleQryRepo>().GetOne("R001").RuleSpec);
     }
+
+    // 58.4: the seed changes no formula already there: 取供应商员工 saved at 手动应用 (0), as its dialog saves it, stays so when
+    // start-db.sh loads the scripts again (60-ru.sql loaded it again at each start).
+    [Fact]
+    public void SeedRules_KeepTheDesignersTimeAtTheNextStart()
+    {
+        cRuleQryRepo q = Repo<cRuleQryRepo>();
+        cRuleQry r = q.GetOne("R008");
+        r.Op = "0";
+        Assert.True(q.Update(r), q.ErrDescription);
+        try
+        {
+            using (System.Diagnostics.Process p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("bash",
+                System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../005_KeepDB/db/start-db.sh")) { UseShellExecute = false }))
+            {
+                p.WaitForExit();
+                Assert.Equal(0, p.ExitCode);
+            }
+            Assert.Equal("0", q.GetOne("R008").Op);
+        }
+        finally
+        {
+            r.Op = "2";
+            Assert.True(q.Update(r), q.ErrDescription);
+        }
+    }
 }
 
 // B11: a stored-procedure formula takes its parameters from the database and is saved and read back with them.
