@@ -152,13 +152,15 @@ Public Class CMControl
         End Get
     End Property
 
-    ''' <summary>A new template: its name asked for; rtId and tmpName come back ("" when cancelled), showxml the workbook to open ("": a new one).</summary>
+    ''' <summary>A new template: its name and number asked for; rtId and tmpName come back ("" when cancelled), showxml the workbook to open ("": a new one).</summary>
     Public Shared Sub TmpNew(ByVal sheetName As String, ByRef rtId As String, ByRef tmpName As String, ByRef showxml As String, ByVal fileFormat As Integer, ByVal classId As Integer)
         Dim name As String = InputBox("模板名称", "新建模板", "")
         If name = "" Then Exit Sub
+        Dim no As String = InputBox("模板编号", "新建模板", "")
+        If no = "" Then Exit Sub
         Dim repo As New cTmpRepo
         repo.Connect(St)
-        If Not repo.Create(name, classId, rtId) Then
+        If Not repo.Create(name, classId, rtId, no) Then
             MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             rtId = ""
             Exit Sub

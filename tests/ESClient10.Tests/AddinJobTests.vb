@@ -240,6 +240,7 @@ Public Class AddinJobTests
     ''' <summary>
     ''' 59.4 保存 on a template stores it and leaves it open: a new one, nothing defined, and then with a title typed, each asked
     ''' 模板已修改，是否保存 and answered 是; closed unchanged it asks nothing, and it opens again (as the client's designer opens it) as saved.
+    ''' It keeps the number its name dialog asked, which the properties (权限) the first save opens require.
     ''' </summary>
     <Fact>
     Public Sub SaveStoresTheTemplateAndLeavesItOpen()
@@ -249,7 +250,7 @@ Public Class AddinJobTests
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
                                    If f.Text = "新建模板" Then
-                                       f.Controls.OfType(Of TextBox).First().Text = name
+                                       f.Controls.OfType(Of TextBox).First().Text = If(f.Controls.OfType(Of Label).First().Text = "模板编号", "N59", name)
                                        f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                    ElseIf f.GetType().Name = "MessageBoxForm" Then
                                        asked.Add(f) : f.DialogResult = DialogResult.Yes
@@ -268,6 +269,9 @@ Public Class AddinJobTests
             Assert.Equal(1, asked.Count)
             Assert.Contains(book, host.App.Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook))
             Assert.True(TmpFileSize(name) > 0)
+            Dim tmps As New cTmpRepo
+            tmps.Connect(App())
+            Assert.Equal("N59", tmps.GetOne(TmpIds(name)(0)).RtNo)
             CType(book.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("A1").Value = "员工登记表"
             book.Save()
             Assert.Equal(2, asked.Count)

@@ -303,12 +303,13 @@ public partial class cTmpRepo : ESListRepoBase
             && _Exec("insert into ES_TmpCss (RtId,Css) values (?,?)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "Css", ESDataTypes.ESDtString, css ?? ""));
     }
 
-    /// <summary>A new template named name in class classId, made by this session's user; rtId gets its id.</summary>
-    public bool Create(string name, int classId, ref string rtId)
+    /// <summary>A new template named name, numbered no, in class classId, made by this session's user; rtId gets its id.</summary>
+    public bool Create(string name, int classId, ref string rtId, string no = "")
     {
         bool noUnique = true, nameUnique = true;
-        if (!IsUnique("", name, ref noUnique, ref nameUnique)) return false;
+        if (!IsUnique(no, name, ref noUnique, ref nameUnique)) return false;
         if (!nameUnique) { SetErr("模板名称已存在", CESEnum_ErrType.Customed); return false; }
+        if (no != "" && !noUnique) { SetErr("模板编号已存在", CESEnum_ErrType.Customed); return false; }
         bool intran = false;
         try
         {
@@ -317,7 +318,7 @@ public partial class cTmpRepo : ESListRepoBase
             int uid = m_oConnState.loginInfo.userId;
             bool ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (1,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name,
                 "RtId", ESDataTypes.ESDtString, id, "ClassId", ESDataTypes.ESDtInt4, classId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now))
-                && _Exec("insert into ES_Tmp (RtId,ObjId) select ?,ObjId from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "Name", ESDataTypes.ESDtString, name))
+                && _Exec("insert into ES_Tmp (RtId,ObjId,TmpNo) select ?,ObjId,? from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "TmpNo", ESDataTypes.ESDtString, no, "Name", ESDataTypes.ESDtString, name))
                 && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "UserId", ESDataTypes.ESDtInt4, uid));
             if (ok) ok = CommitTrans(ref intran);
             if (ok) rtId = id;
