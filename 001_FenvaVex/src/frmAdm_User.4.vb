@@ -270,6 +270,8 @@ Partial Public Class frmAdm_User
                 grdRole.RowCount += 1
                 grdRole.SetRow(grdRole.RowCount - 1, oRoles.Item(i).Name, oRoles.Item(i).Id, "", "", 2, oRoles.Item(i).BuiltIn)
                 lPos = grdRole.RowCount - 1
+                ' 所有人员 (role 1) is held by every user (ES_v_UserRole): shown ticked, and it cannot be unticked.
+                If oRoles.Item(i).Id = 1 Then grdRole.Checked(lPos) = True : grdRole.CellReadonly(lPos, 0) = True
             End If
         Next i
 

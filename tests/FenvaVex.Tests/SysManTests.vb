@@ -153,23 +153,29 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D32: a user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department).</summary>
+    ''' <summary>D32: a user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department); 58.2: its role tab shows 所有人员 held.</summary>
     <Fact>
     Public Sub UserIsMadeInTheDepartment()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim repo As New ESUserRepo
         repo.Connect(g_newConnState)
-        Dim ok As Boolean
+        Dim ok, allStaff, fixedRole As Boolean
         OnDialog(Of frmAdm_User)(Sub() ok = CMControl.EditUser(0, "_root", False),
                                  Sub(f)
                                      f.Controls.Find("txtUserLogin", True)(0).Text = "t32"
                                      f.Controls.Find("txtUserName", True)(0).Text = "用户32"
+                                     ' the role tab shows 所有人员 (role 1), which every user holds, ticked and not to be unticked
+                                     Dim g = CType(f.Controls.Find("grdRole", True)(0), Ocx11.MyGrid)
+                                     allStaff = g.Checked(g.FindRow(2, 1, 0))
+                                     fixedRole = g.CellReadonly(g.FindRow(2, 1, 0), 0)
                                      CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
                                  End Sub)
         Assert.True(ok)
         Dim u As ESUser = repo.GetOne("t32", ESCore.CSEnumeratedType.CESEnum_UserFilterType.User_Login)
         Assert.Equal("用户32", u.Name)
         Assert.True(repo.Delete(u.Id))
+        Assert.True(allStaff)
+        Assert.True(fixedRole)
         ModUIPubDef.LogOut(0, True)
     End Sub
 
