@@ -414,6 +414,7 @@ Partial Public Class WorkbenchTests
                                  Next
                              End Sub
         Try
+            Item(uo, "tbRefresh").PerformClick()   ' the tree opened before the record was made
             ClickRow(uo, CESEnum_DataTvType.Todo, "1/1", "B59R")
             offered = String.Join(",", {"mPopRepear", "mPopRelease", "mPopBack"}.Where(Function(n) Item(uo, n).Available))
             tmr.Start()
