@@ -492,6 +492,16 @@ Partial Public Class WorkbenchTests
             Assert.Equal("4", tab.SelectedTab.Name)
             Assert.Empty(BridgeTests.m_lSeen)
         Finally
+            ' the first new template, never stored, is asked about as Excel ends with the session: 否
+            If t IsNot Nothing Then t.Dispose()
+            t = New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       Dim no As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "No")
+                                       If no IsNot Nothing Then no.PerformClick() Else o.Close()
+                                   Next
+                               End Sub
+            t.Start()
             frm.Dispose()
             g_fCaxMain = Nothing
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
