@@ -19,7 +19,7 @@ static class Program
         try
         {
             Assembly asm = Assembly.LoadFile(Path.GetFullPath(file));
-            var classes = asm.GetExportedTypes().Where(t => t.IsClass && !t.IsAbstract && Marshal.IsTypeVisibleFromCom(t)).Select(t => t.FullName);
+            var classes = asm.GetExportedTypes().Where(t => t.IsClass && !t.IsAbstract && IsVisibleFromCom(t)).Select(t => t.FullName);
             line += ": " + string.Join(", ", classes);
         }
         catch (Exception e)
@@ -29,6 +29,14 @@ static class Program
         }
         File.AppendAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RegAsm.log"), line + Environment.NewLine);
         return rc;
+    }
+
+    // Marshal.IsTypeVisibleFromCom, which Mono does not implement: a public type is visible unless
+    // ComVisible(false) hides it, on the type, else on its assembly
+    static bool IsVisibleFromCom(Type t)
+    {
+        var a = (ComVisibleAttribute)(Attribute.GetCustomAttribute(t, typeof(ComVisibleAttribute), false) ?? Attribute.GetCustomAttribute(t.Assembly, typeof(ComVisibleAttribute)));
+        return t.IsVisible && (a == null || a.Value);
     }
 
     // "-s", "/u", "/codebase"; an absolute Unix path also begins with '/'
