@@ -2,7 +2,7 @@ Namespace FenvaVex
 ''' <summary>
 ''' The operations the client sends to the message service (FrmPub_SendMsg.SendESMsg, the "esop"
 ''' attribute). A notice that is one of the message server's operations carries its number (002's
-''' CESEnum_IMesop): registration esopLogin, logout esopLogout, a deleted work item esopDelWi, ended
+''' CESEnum_IMesop): registration esopLogin, logout esopLogout, a deleted work item esopDelWi, a returned one esopUntreadWi, ended
 ''' sessions esopSesTerminate, a changed schedule (plans, import tasks, the LDAP timing) esopSchChange,
 ''' rules esopRuleMessageApply; the client's own notices follow from 101.
 ''' </summary>
@@ -14,6 +14,7 @@ Public Enum CESEnum_IMesop
     cstMesopSyncLdap = 5
     Op_ReLoadAuTasks = 5
     cesIMsg_ReShowAll = 6
+    IMESOP_RETURNWI = 10
     IMESOP_UPDATEAUTORULE = 11
     opRefreshQry = 101
     OpRefreshPropBox = 102

@@ -384,7 +384,7 @@ Partial Public Class uo_Data
 #End Region
 
 #Region "Work items"
-    ''' <summary>Sends the work item at hand back to the task before its own.</summary>
+    ''' <summary>Sends the work item at hand back to the task before its own, and tells the application's other clients (as the add-in's 退回 does).</summary>
     Private Sub BackWi()
         Dim rcId As String = String.Empty, wiId As String = String.Empty, reSave As String = String.Empty
         GetRcId_(rcId, wiId)
@@ -393,6 +393,8 @@ Partial Public Class uo_Data
             EchoError(g_oEMnew.ErrNumber, g_oEMnew.ErrDescription, "uo_Data.BackWi", True, 0)
             Exit Sub
         End If
+        AppItemToList(wiId, reSave)
+        CMControl.SendESMsg(CESEnum_IMesop.IMESOP_RETURNWI, "", "", "", reSave, "", "")
         RefreshTree(True, True)
     End Sub
 

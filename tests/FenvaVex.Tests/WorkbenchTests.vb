@@ -54,9 +54,25 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C23: 退回 (tbBack) on a to-do item at 审批 sends it back: it is done, and a new item waits at 填写 for its sender.</summary>
+    ''' <summary>C23: 退回 (tbBack) on a to-do item at 审批 sends it back: it is done, a new item waits at 填写 for its sender, and the message server
+    ''' (here a listener at the port of the client's Server.ini, as IMTests') hears of it (esopUntreadWi, 10) to tell the other clients.</summary>
     <Fact>
     Public Sub ToDoItemSentBackWaitsAtTaskBefore()
+        Dim ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Server.ini"), given As String = IO.File.ReadAllText(ini), heard As String = ""
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        IO.File.WriteAllText(ini, "[IM]" & vbLf & "IMPORT=" & CType(l.LocalEndpoint, Net.IPEndPoint).Port)
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              Dim st As Net.Sockets.NetworkStream = l.AcceptTcpClient().GetStream(), b(65535) As Byte, n As Integer = 1
+                                              While n > 0
+                                                  n = st.Read(b, 0, b.Length)
+                                                  heard &= Text.Encoding.UTF8.GetString(b, 0, n)
+                                              End While
+                                          Catch ex As Exception
+                                          End Try
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
         Dim host As Form = Nothing
         Dim uo As uo_Data = Open(host)
         Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
@@ -65,7 +81,11 @@ Partial Public Class WorkbenchTests
         Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
         Dim rcId As String = CStr(g.Rows(0).Cells("_rcId").Value), wiId As String = CStr(g.Rows(0).Cells("_wiId").Value)
         CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbBack").PerformClick()
-        Application.DoEvents()
+        Dim until As Date = Now.AddSeconds(15)
+        While Not heard.Contains("ESop=""10""") AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
         Dim dba = DBHelper.CreateDba(g_newConnState, "")
         Assert.Equal(2, CInt(dba.ExecQuery("select State1 from ES_WorkItem where WiId='" & wiId & "'").fields(0)))
         Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_WorkItem where RcId='" & rcId & "' and TId=1 and UserId=1 and State1=0").fields(0)))
@@ -73,6 +93,9 @@ Partial Public Class WorkbenchTests
         dba.ExecSql("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId='" & wiId & "'")
         host.Close()
         ModUIPubDef.LogOut(0, True)
+        IO.File.WriteAllText(ini, given)
+        l.Stop()
+        Assert.Contains("ESop=""10""", heard)
     End Sub
     ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记.</summary>
     <Fact>
