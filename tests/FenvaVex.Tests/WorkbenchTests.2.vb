@@ -433,6 +433,32 @@ Partial Public Class WorkbenchTests
         Assert.Equal("mPopRepear:0", offered & ":" & left)
     End Sub
 
+    ''' <summary>63.2: a record imported saved for now (导入数据's 暂存: cESM.InitDataCases mode 1, as frmAdm_InitData's 完成 calls it)
+    ''' waits at 填写 as its flow's first item, as a new record saved for now does: its row under 待办 offers 撤销, not 释放 or 退回.</summary>
+    <Fact>
+    Public Sub ImportedRecordSavedForNowOffersRepealInToDo()
+        Dim host As Form = Nothing
+        Dim uo As uo_Data = Open(host)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim rcId As String = DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), offered As String = ""
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "RcId", rcId, ESDataTypes.ESDtString)
+        Try
+            dba.ExecSql("insert into Staff (RcId,StaffNo,StaffName) values (?,'I63R','导入')", ps)
+            Assert.True(g_oEMnew.InitDataCases("1", {rcId}, {1}, 1, 0))
+            Item(uo, "tbRefresh").PerformClick()
+            ClickRow(uo, CESEnum_DataTvType.Todo, "1/1", "I63R")
+            offered = String.Join(",", {"mPopRepear", "mPopRelease", "mPopBack"}.Where(Function(n) Item(uo, n).Available))
+        Finally
+            dba.ExecSql("delete from Staff where RcId=?", ps)
+            dba.ExecSql("delete from ES_WorkItem where RcId=?", ps)
+            dba.ExecSql("delete from ES_RepCase where RcId=?", ps)
+            host.Close()
+            ModUIPubDef.LogOut(0, True)
+        End Try
+        Assert.Equal("mPopRepear", offered)
+    End Sub
+
     ''' <summary>A node's menus fit it as soon as its list shows, before a row is clicked: 员工登记 offers 新建 and 修改, 供应商登记
     ''' (no records) 新建 alone, 待办's 审批 办理 and 退回, none once its list is filtered to no rows; back on 员工登记 after the
     ''' to-do list, 办理 is gone.</summary>

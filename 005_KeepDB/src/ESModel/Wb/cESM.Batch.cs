@@ -8,7 +8,7 @@ public partial class cESM
     /// <summary>
     /// Makes the rows imported into template rtId's main table records (ES_RepCase), rcIds[i]
     /// filled by userIds[i]. mode 0: no work items; 1: each waits, saved for now, at the first task
-    /// for its filler; 2: the first task is done by its filler and the item waits at task tId.
+    /// for its filler, its flow's first item (IsFirst 2, as CaseNew's); 2: the first task is done by its filler and the item waits at task tId.
     /// </summary>
     public bool InitDataCases(string rtId, string[] rcIds, int[] userIds, int mode, int tId)
     {
@@ -24,7 +24,7 @@ public partial class cESM
                 if (!_Exec("insert into ES_RepCase (RcId,RtId,CreUid,CreTime) values (?,?,?,?)", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcIds[i],
                     "RtId", ESDataTypes.ESDtString, rtId, "CreUid", ESDataTypes.ESDtInt4, userIds[i], "CreTime", ESDataTypes.esDateTime, now))) return false;
                 if (mode == 0 || first == 0) continue;
-                if (!NewWorkItem(rtId, pId, first, rcIds[i], userIds[i], userIds[i], mode == 1 ? 0 : 2, now)) return false;
+                if (!NewWorkItem(rtId, pId, first, rcIds[i], userIds[i], userIds[i], mode == 1 ? 0 : 2, now, null, true)) return false;
                 if (mode == 2 && !NewWorkItem(rtId, pId, tId, rcIds[i], 0, userIds[i], 0, now)) return false;
             }
             return true;
