@@ -176,9 +176,10 @@ INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('1', 1, 'T01'), ('2
 INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('1', 1, 'Sheet1'), ('2', 1, 'Sheet1');
 INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('1', 0, 1), ('2', 0, 1);
 INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, '1', '员工登记审批');
-INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc) VALUES
-    (1, 1, '1', '填写', 1, '填写员工信息'),
-    (2, 1, '1', '审批', 1, '审批员工信息');
+-- The task 审批 may send its items back (退回) to 填写 (CanReturn), set as the row is made.
+INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc, CanReturn) VALUES
+    (1, 1, '1', '填写', 1, '填写员工信息', 0),
+    (2, 1, '1', '审批', 1, '审批员工信息', 1);
 INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo, DtId, DtName) VALUES (3, 'Q01', '1', 'Staff');
 INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES
     (3, 1, '1', '1', 'StaffNo', '工号'),

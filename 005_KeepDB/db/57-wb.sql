@@ -58,6 +58,3 @@ CREATE TABLE IF NOT EXISTS ES_Notice (
     ValidDates INT NOT NULL DEFAULT 0,
     IsTmp TINYINT NOT NULL DEFAULT 0
 );
-
--- The task 审批 may send its items back (退回) to 填写.
-UPDATE ESApp.ES_wfTask SET CanReturn=1 WHERE TId=2 AND RtId='1';

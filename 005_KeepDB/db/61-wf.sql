@@ -33,8 +33,9 @@ ALTER TABLE ESApp.ES_wfTask
     ADD COLUMN IF NOT EXISTS Remind1Unit INT NOT NULL DEFAULT 0,
     ADD COLUMN IF NOT EXISTS AuthType INT NOT NULL DEFAULT 0,
     ADD COLUMN IF NOT EXISTS ExceptCom INT NOT NULL DEFAULT 0;
--- The seed's task 2 (57-wb.sql: CanReturn) sends back to the sender (ReturnType 1), as CanReturn says.
-UPDATE ESApp.ES_wfTask SET ReturnType=1 WHERE TId=2 AND RtId='1';
+-- The seed's task 2 (52-m2.sql: CanReturn) sends back to the sender (ReturnType 1), as CanReturn says, where no ReturnType
+-- is set yet (the designer's 保存 writes both, 0 and 0 for 可退给 off).
+UPDATE ESApp.ES_wfTask SET ReturnType=1 WHERE TId=2 AND RtId='1' AND CanReturn=1 AND ReturnType=0;
 CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskScope (
     TId INT NOT NULL,
     ScopeType INT NOT NULL,

@@ -168,18 +168,44 @@ public class RuleRepoTests
         Assert.True(q.Update(r), q.ErrDescription);
         try
         {
-            using (System.Diagnostics.Process p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("bash",
-                System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../005_KeepDB/db/start-db.sh")) { UseShellExecute = false }))
-            {
-                p.WaitForExit();
-                Assert.Equal(0, p.ExitCode);
-            }
+            StartDb();
             Assert.Equal("0", q.GetOne("R008").Op);
         }
         finally
         {
             r.Op = "2";
             Assert.True(q.Update(r), q.ErrDescription);
+        }
+    }
+
+    // 63.3: the seed changes no task already there: 员工登记's 审批 saved with 可退给 off (ReturnType and CanReturn 0, as the
+    // workflow designer's 保存 writes them) stays off when start-db.sh loads the scripts again (57-wb/61-wf set them at each start).
+    [Fact]
+    public void SeedTask_KeepsSendBackTurnedOffAtTheNextStart()
+    {
+        cWorkflowRepo r = Repo<cWorkflowRepo>();
+        cWorkflow wf = r.GetFull("1");
+        wf.Tasks.ItemById(2).ReturnType = CESEnum_wfTaskReturnType.wfReturnNone;
+        Assert.True(r.Save(wf), r.ErrDescription);
+        try
+        {
+            StartDb();
+            Assert.Equal("0:0", Db.Dba().ExecQuery("select concat(CanReturn,':',ReturnType) from ES_wfTask where TId=2").get_fieldsText(0));
+        }
+        finally
+        {
+            wf.Tasks.ItemById(2).ReturnType = CESEnum_wfTaskReturnType.wfReturnToSender;
+            Assert.True(r.Save(wf), r.ErrDescription);
+        }
+    }
+
+    private static void StartDb()
+    {
+        using (System.Diagnostics.Process p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("bash",
+            System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../005_KeepDB/db/start-db.sh")) { UseShellExecute = false }))
+        {
+            p.WaitForExit();
+            Assert.Equal(0, p.ExitCode);
         }
     }
 }
