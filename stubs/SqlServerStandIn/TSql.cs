@@ -39,7 +39,8 @@ namespace SqlServerStandIn
             s = Regex.Replace(s, @"\bgetdate\s*\(\s*\)", "now()", I);
             s = Regex.Replace(s, @"\bisnull\s*\(", "ifnull(", I);
             s = Regex.Replace(s, @"(\]|\w)\.\.(\[|\w)", "$1.$2");
-            s = Regex.Replace(s, @"\bcreate\s+table\s+(\[?)#", "create temporary table $1#", I);
+            // a #table is gone with the connection the given code used for it; here the connection is kept, so it is made anew
+            s = Regex.Replace(s, @"\bcreate\s+table\s+(\[?)#", "create or replace temporary table $1#", I);
             s = Regex.Replace(s, @"#(\w+)", "tmp_$1");
             s = Regex.Replace(s, "(" + Lit + @")\s*\+\s*(\[[^\]]+\](?:\.\[[^\]]+\])*|\w+(?:\.\w+)*)\s*\+\s*(" + Lit + ")", "concat($1,$2,$3)");
 

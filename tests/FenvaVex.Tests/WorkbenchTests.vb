@@ -97,23 +97,25 @@ Partial Public Class WorkbenchTests
         l.Stop()
         Assert.Contains("ESop=""10""", heard)
     End Sub
-    ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记.</summary>
+    ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记;
+    ''' a second import in the same session does the same (its temporary table is made anew).</summary>
     <Fact>
     Public Sub ImportWizardMakesRecordsOfWorkbookRows()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb3-import.xlsx")
-        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"StaffNo", "StaffName"}, {"T901", "导入甲"}}})
-        Dim steps() As Action(Of frmAdm_InitData) = {
-            Sub(f) GetType(frmAdm_InitData).GetMethod("LoadMainFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {file}), ' what the file picker (cmd_SelMainFile) hands on
-            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
-            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
-            Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()))}
-        Dim i As Integer = 0, until As Date = Now.AddSeconds(20)
-        Dim tmr As New Timer With {.Interval = 300}
-        AddHandler tmr.Tick, Sub()
-                                 Dim f = Application.OpenForms.OfType(Of frmAdm_InitData).FirstOrDefault(Function(x) x.Visible)
-                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then o.Close() : Exit Sub
+        For Each no As String In {"T901", "T902"}
+            Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb3-import.xlsx")
+            CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"StaffNo", "StaffName"}, {no, "导入甲"}}})
+            Dim steps() As Action(Of frmAdm_InitData) = {
+                Sub(f) GetType(frmAdm_InitData).GetMethod("LoadMainFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {file}), ' what the file picker (cmd_SelMainFile) hands on
+                Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+                Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+                Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()))}
+            Dim i As Integer = 0, until As Date = Now.AddSeconds(20)
+            Dim tmr As New Timer With {.Interval = 300}
+            AddHandler tmr.Tick, Sub()
+                                     Dim f = Application.OpenForms.OfType(Of frmAdm_InitData).FirstOrDefault(Function(x) x.Visible)
+                                     For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                         If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then o.Close() : Exit Sub
                                  Next
                                  If f IsNot Nothing AndAlso i < steps.Length Then i += 1 : steps(i - 1)(f)
                              End Sub
@@ -122,10 +124,11 @@ Partial Public Class WorkbenchTests
         tmr.Dispose()
         Assert.Equal(steps.Length, i)
         Dim dba = DBHelper.CreateDba(g_newConnState, "")
-        Dim rcId As String = CStr(dba.ExecQuery("select RcId from Staff where StaffNo='T901' and StaffName='导入甲'").fields(0))
+        Dim rcId As String = CStr(dba.ExecQuery("select RcId from Staff where StaffNo='" & no & "' and StaffName='导入甲'").fields(0))
         Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_RepCase where RtId='1' and RcId='" & rcId & "'").fields(0)))
         dba.ExecSql("delete from ES_RepCase where RcId='" & rcId & "'")
         dba.ExecSql("delete from Staff where RcId=" & rcId)
+        Next
         ModUIPubDef.LogOut(0, True)
     End Sub
     ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
