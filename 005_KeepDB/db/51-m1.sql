@@ -162,13 +162,13 @@ insert ignore into ES_DataDomain (DdId, DdName, BaseType, InnerType, DataLen, Ti
 insert ignore into ES_Dt (DtId, DtName, RealName, Created, CreTime) values
   (1, 'Staff', 'Staff', 1, now()),
   (2, 'Supplier', 'Supplier', 0, null);
-insert ignore into ES_DtFld (FldId, DtId, No, FldName, RealName, BaseType, DataType, InnerType, L, NotNull) values
-  (1, 1, 1, 'StaffNo', 'StaffNo', 2, 1, 'nvarchar(100)', 20, 1),
-  (2, 1, 2, 'StaffName', 'StaffName', 2, 1, 'nvarchar(100)', 50, 1),
-  (3, 1, 3, 'BirthDate', 'BirthDate', 3, 4, 'datetime', 0, 0),
-  (4, 1, 4, 'Salary', 'Salary', 1, 3, 'float', 0, 0),
-  (5, 2, 1, 'SupplierName', 'SupplierName', 2, 1, 'nvarchar(100)', 100, 1),
-  (6, 2, 2, 'Phone', 'Phone', 2, 1, 'nvarchar(100)', 30, 0);
+insert ignore into ES_DtFld (FldId, DtId, No, FldName, RealName, BaseType, DataType, InnerType, L, NotNull, IsPk) values
+  (1, 1, 1, 'StaffNo', 'StaffNo', 2, 1, 'nvarchar(100)', 20, 1, 1),
+  (2, 1, 2, 'StaffName', 'StaffName', 2, 1, 'nvarchar(100)', 50, 1, 0),
+  (3, 1, 3, 'BirthDate', 'BirthDate', 3, 4, 'datetime', 0, 0, 0),
+  (4, 1, 4, 'Salary', 'Salary', 1, 3, 'float', 0, 0, 0),
+  (5, 2, 1, 'SupplierName', 'SupplierName', 2, 1, 'nvarchar(100)', 100, 1, 0),
+  (6, 2, 2, 'Phone', 'Phone', 2, 1, 'nvarchar(100)', 30, 0, 0);
 create table if not exists Staff (
   RcId int not null auto_increment primary key,
   StaffNo nvarchar(20) not null,

@@ -95,7 +95,8 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_wfTask (
     PrtEnabled TINYINT NOT NULL DEFAULT 1,
     PrtReadEnabled TINYINT NOT NULL DEFAULT 1,
     SaveCaption VARCHAR(50) NOT NULL DEFAULT '',
-    UserIds VARCHAR(500) NOT NULL DEFAULT ''
+    UserIds VARCHAR(500) NOT NULL DEFAULT '',
+    CanBatchDealWi TINYINT NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskFld (
     TId INT NOT NULL,
@@ -176,10 +177,11 @@ INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('1', 1, 'T01'), ('2
 INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('1', 1, 'Sheet1'), ('2', 1, 'Sheet1');
 INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('1', 0, 1), ('2', 0, 1);
 INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, '1', '员工登记审批');
--- The task 审批 may send its items back (退回) to 填写 (CanReturn), set as the row is made.
-INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc, CanReturn) VALUES
-    (1, 1, '1', '填写', 1, '填写员工信息', 0),
-    (2, 1, '1', '审批', 1, '审批员工信息', 1);
+-- The task 审批 may send its items back (退回) to 填写 (CanReturn) and do them together (批量办理, CanBatchDealWi),
+-- set as the row is made.
+INSERT IGNORE INTO ESApp.ES_wfTask (TId, PId, RtId, TName, TType, TDesc, CanReturn, CanBatchDealWi) VALUES
+    (1, 1, '1', '填写', 1, '填写员工信息', 0, 0),
+    (2, 1, '1', '审批', 1, '审批员工信息', 1, 1);
 INSERT IGNORE INTO ESApp.ES_Qry (ObjId, QryNo, DtId, DtName) VALUES (3, 'Q01', '1', 'Staff');
 INSERT IGNORE INTO ESApp.ES_QryFld (ObjId, FldNo, DtId, FldId, FldName, Alias) VALUES
     (3, 1, '1', '1', 'StaffNo', '工号'),

@@ -1,15 +1,12 @@
 -- The import wizard (frmAdm_InitData, C26): the local database it stages the imported files in
 -- (the application's name + Init), the row number an imported row keeps in its table, and the key
--- of Staff (rows whose StaffNo stands already are not imported again).
+-- of Staff (51-m1.sql: rows whose StaffNo stands already are not imported again).
 CREATE DATABASE IF NOT EXISTS ESAppInit CHARACTER SET utf8mb4;
 ALTER TABLE ESApp.Staff ADD COLUMN IF NOT EXISTS ExcelServerRn INT NULL;
-UPDATE ESApp.ES_DtFld SET IsPk = 1 WHERE DtId = 1 AND FldName = 'StaffNo';
 -- Record ids handed out from now on stay clear of the seeded records'.
 INSERT INTO ESSystem.ES_SysId (IdName, CurVal) SELECT 'SysIdRcId', 100 FROM DUAL
     WHERE NOT EXISTS (SELECT 1 FROM ESSystem.ES_SysId WHERE IdName = 'SysIdRcId');
 UPDATE ESSystem.ES_SysId SET CurVal = 100 WHERE IdName = 'SysIdRcId' AND CurVal < 100;
--- The task 审批 of 员工登记 may do its work items together (批量办理).
-UPDATE ESApp.ES_wfTask SET CanBatchDealWi = 1 WHERE TId = 2 AND RtId = '1';
 -- A template's own auto-fill plan (frmRun_AutoFillTmp): whom it fills for, and reminders (1) or filling (2).
 ALTER TABLE ESSystem.ES_AFPlan ADD COLUMN IF NOT EXISTS UserIds VARCHAR(4000) NOT NULL DEFAULT '',
     ADD COLUMN IF NOT EXISTS FillType INT NOT NULL DEFAULT 2;

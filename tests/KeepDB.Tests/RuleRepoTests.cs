@@ -178,24 +178,30 @@ public class RuleRepoTests
         }
     }
 
-    // 63.3: the seed changes no task already there: 员工登记's 审批 saved with 可退给 off (ReturnType and CanReturn 0, as the
-    // workflow designer's 保存 writes them) stays off when start-db.sh loads the scripts again (57-wb/61-wf set them at each start).
+    // 63.3: the seed changes no row already there: 员工登记's 审批 saved with 可退给 and 允许批量办理 off (ReturnType and CanReturn 0,
+    // as the workflow designer's 保存 writes them) stays so when start-db.sh loads the scripts again (57-wb/61-wf/66-wb3 set them
+    // at each start), and so does StaffNo no longer a key (66-wb3).
     [Fact]
     public void SeedTask_KeepsSendBackTurnedOffAtTheNextStart()
     {
         cWorkflowRepo r = Repo<cWorkflowRepo>();
         cWorkflow wf = r.GetFull("1");
         wf.Tasks.ItemById(2).ReturnType = CESEnum_wfTaskReturnType.wfReturnNone;
+        wf.Tasks.ItemById(2).CanBatchDealWi = false;
         Assert.True(r.Save(wf), r.ErrDescription);
+        Db.Exec(Db.Dba(), "update ES_DtFld set IsPk=0 where FldId=1");
         try
         {
             StartDb();
-            Assert.Equal("0:0", Db.Dba().ExecQuery("select concat(CanReturn,':',ReturnType) from ES_wfTask where TId=2").get_fieldsText(0));
+            Assert.Equal("0:0:0", Db.Dba().ExecQuery("select concat(CanReturn,':',ReturnType,':',CanBatchDealWi) from ES_wfTask where TId=2").get_fieldsText(0));
+            Assert.Equal("0", Db.Dba().ExecQuery("select IsPk from ES_DtFld where FldId=1").get_fieldsText(0));
         }
         finally
         {
             wf.Tasks.ItemById(2).ReturnType = CESEnum_wfTaskReturnType.wfReturnToSender;
+            wf.Tasks.ItemById(2).CanBatchDealWi = true;
             Assert.True(r.Save(wf), r.ErrDescription);
+            Db.Exec(Db.Dba(), "update ES_DtFld set IsPk=1 where FldId=1");
         }
     }
 
