@@ -28,7 +28,7 @@ Friend Class frmDgn_FldProp
         For Each d As ESDataDomain In m_oDDs
             If Not d.IsIdentity Then cboType.Items.Add(d.Name)
         Next
-        Dim dd As ESDataDomain = m_oDDs.GetByInnerType(rf.InnerType)
+        Dim dd As ESDataDomain = frmDgn_Tables.FldDataType(m_oDDs, rf)
         If dd IsNot Nothing Then cboType.SelectedItem = dd.Name
         txtName.Text = rf.Name : txtAlias.Text = rf.Alias : txtRng.Text = rf.DataRng : txtPrompt.Text = rf.Prompt
         chkNotNull.Checked = rf.NotNull : chkHidden.Checked = rf.Hidden : chkFind.Checked = rf.IsFindFld
@@ -51,12 +51,7 @@ Friend Class frmDgn_FldProp
         m_oRf.NotNull = chkNotNull.Checked OrElse m_oRf.IsPk
         m_oRf.Hidden = chkHidden.Checked
         m_oRf.IsFindFld = chkFind.Checked
-        Dim dd As ESDataDomain = m_oDDs.Item(CStr(cboType.SelectedItem))
-        If dd IsNot Nothing AndAlso dd.InnerType <> m_oRf.InnerType Then
-            m_oRf.InnerType = dd.InnerType
-            m_oRf.BaseType = dd.BaseType
-            m_oRf.L = dd.DataLen
-        End If
+        frmDgn_Tables.SetFldDataType(m_oDDs, m_oRf, m_oDDs.Item(CStr(cboType.SelectedItem)))
         If m_oRepo.SaveFlds(m_oRt) Then Return True
         ErrorControl.EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, Me.Text)
         Return False

@@ -46,7 +46,7 @@ Partial Friend Class frmDgn_Tables
 
     ''' <summary>Row r of the field grid from field f, a value a column of CESEnum_Fld.</summary>
     Private Sub SetForm_TabFld1Row(ByVal r As Integer, ByVal f As ESRtField)
-        Dim dd As ESDataDomain = If(m_oDDs.ItemById(f.DdId), m_oDDs.GetByInnerType(f.InnerType))
+        Dim dd As ESDataDomain = FldDataType(m_oDDs, f)
         Dim link As String = ""
         For Each l As ESRtFldLink In f.FldLinks
             AppItemToList(If(l.LinkRtName <> "", l.LinkRtName, If(f.LinkType = Enum_LinkType.linkToUrl, MakeLink2UrlDesc(l.LinkToUrl), l.LinkToUrl)), link)
@@ -59,6 +59,22 @@ Partial Friend Class frmDgn_Tables
         Next
         grdFld.CellReadonly(r, CESEnum_Fld.NotNull) = f.IsPk
         grdFld.CellReadonly(r, CESEnum_Fld.MergeDependFld) = Not f.IsMerge
+    End Sub
+
+    ''' <summary>The data type field f shows (of dds): its own (DdId), else the first of its inner type.</summary>
+    Friend Shared Function FldDataType(ByVal dds As ESDataDomains, ByVal f As ESRtField) As ESDataDomain
+        Return If(dds.ItemById(f.DdId), dds.GetByInnerType(f.InnerType))
+    End Function
+
+    ''' <summary>Gives field f the data type dd chosen (Nothing: f stays); a type other than the one f shows gives it its inner type, base type and length.</summary>
+    Friend Shared Sub SetFldDataType(ByVal dds As ESDataDomains, ByVal f As ESRtField, ByVal dd As ESDataDomain)
+        If dd Is Nothing Then Exit Sub
+        If dd.InnerType <> f.InnerType OrElse dd IsNot FldDataType(dds, f) Then
+            f.InnerType = dd.InnerType
+            f.BaseType = dd.BaseType
+            f.L = dd.DataLen
+        End If
+        f.DdId = dd.Id
     End Sub
 
     ''' <summary>The order choices' directions (ascending, descending), and the fields of m_oTab's record order (SysFldOrd) in m_arrOrdNo.</summary>
@@ -104,13 +120,7 @@ Partial Friend Class frmDgn_Tables
             f.Name = name
             f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
             f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)
-            Dim dd As ESDataDomain = m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType))
-            If dd IsNot Nothing AndAlso (dd.InnerType <> f.InnerType OrElse dd IsNot If(m_oDDs.ItemById(f.DdId), m_oDDs.GetByInnerType(f.InnerType))) Then
-                f.InnerType = dd.InnerType
-                f.BaseType = dd.BaseType
-                f.L = dd.DataLen
-            End If
-            If dd IsNot Nothing Then f.DdId = dd.Id
+            SetFldDataType(m_oDDs, f, m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType)))
             f.NotNull = grdFld.CheckedCell(i, CESEnum_Fld.NotNull) OrElse f.IsPk
             f.NoEdit = grdFld.CheckedCell(i, CESEnum_Fld.NoEdit)
             f.Hidden = grdFld.CheckedCell(i, CESEnum_Fld.Hidden)

@@ -480,6 +480,54 @@ Public Class TablesDesignTests
         Assert.False(deleted)
     End Sub
 
+    ''' <summary>62.2: a 日期 field (of DdId 4, as the grid's save leaves it) set to 整数 in its 属性 (frmDgn_FldProp) shows 整数 in the
+    ''' grid and keeps it, with its inner type, when the tables designer saves (it kept DdId 4: the grid showed 日期 and its save gave back datetime).</summary>
+    <Fact>
+    Public Sub FieldPropertiesKeepTheTypeChosen()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff")
+        Dim was As Integer = t.Fields.Item("BirthDate").DdId
+        t.Fields.Item("BirthDate").DdId = 4
+        Assert.True(repo.SaveFlds(t))
+        Dim shown As String = "", stepNo As Integer = 0
+        Dialog(Of Boolean)(Function()
+                               CMControl.ShowTables("1")
+                               Return True
+                           End Function, Sub(f)
+                                         End Sub,
+                           Function(f)
+                               stepNo += 1
+                               If stepNo = 1 Then
+                                   Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                   tv.SelectedNode = tv.GetNode("N2_1")
+                                   Return False
+                               ElseIf f.Text = "Staff.BirthDate" Then ' its 属性
+                                   CType(f.Controls.Find("cboType", True)(0), ComboBox).SelectedItem = "整数"
+                                   CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                                   Return False
+                               ElseIf stepNo > 2 Then
+                                   Return False ' the designer, while its 属性 opens
+                               End If
+                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                               Dim items As ToolStripItemCollection = CType(f.Controls.Find("tb", True)(0), ToolStrip).Items
+                               grd.SelectedRow(2) ' BirthDate
+                               items("prop").PerformClick()
+                               shown = grd.Text(2, 4)
+                               items("save").PerformClick()
+                               f.Close()
+                               Return True
+                           End Function)
+        Dim fld As ESRtField = repo.GetAll("1", True).Item("Staff").Fields.Item("BirthDate")
+        t.Fields.Item("BirthDate").DdId = was
+        Assert.True(repo.SaveFlds(t))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("整数", shown)
+        Assert.Equal(2, fld.DdId)
+        Assert.Equal("int", fld.InnerType)
+    End Sub
+
     ''' <summary>The table Staff of template 1 with its attached fields, as the tables designer's field menu loads it.</summary>
     Private Shared Function StaffTab() As ESRtTable
         Dim repo As New ESRtTableRepo, aRepo As New ESAttchFieldRepo
