@@ -180,8 +180,10 @@ Public Class CMControl
 
     ''' <summary>
     ''' Places fields on the selected cells (spec: xlOperator.SelectCellSpec's &lt;flds sheetId&gt;
-    ''' &lt;simple&gt;&lt;fld address left/&gt;): a table chosen, then a field a cell, proposed by the
-    ''' label left of it. The table's place (RttId), 0 when cancelled or failed.
+    ''' &lt;simple&gt;&lt;fld address left/&gt;, or for an area &lt;fld rng top/&gt;, the nearest label first): a table chosen,
+    ''' or a new one (its name asked, rtName proposed), then a field a cell, proposed by the label left of it;
+    ''' a table not yet created takes a label as a new field of the first data type (cESM.saveRegFldsTable keeps it).
+    ''' The table's place (RttId), 0 when cancelled or failed.
     ''' </summary>
     Public Shared Function DefineFlds(ByVal rtId As String, ByVal rtName As String, ByVal spec As String, ByVal simple As Boolean) As Integer
         Dim doc As New Xml.XmlDocument
@@ -189,15 +191,20 @@ Public Class CMControl
         Dim sheetId As Integer = CInt(doc.DocumentElement.GetAttribute("sheetId"))
         Dim dtRepo As New ESDBTableRepo
         dtRepo.Connect(St)
-        Dim tabs As ESDBTables = dtRepo.GetAll(New CESType_FilterTable With {.createdOnly = True}, True, False)
-        If tabs Is Nothing OrElse tabs.Count = 0 Then Return 0
-        Dim names As New List(Of String)
+        Dim tabs As ESDBTables = dtRepo.GetAll(Nothing, True, False)
+        If tabs Is Nothing Then Return 0
+        Dim names As New List(Of String) From {"新建数据表"}
         For Each t As ESDBTable In tabs
             names.Add(t.Name)
         Next
         Dim ti As Integer = PickOne("数据表", names, 0)
         If ti < 0 Then Return 0
-        Dim tab As ESDBTable = tabs.Item(ti)
+        Dim tab As ESDBTable = tabs.Item(ti - 1)
+        If ti = 0 Then
+            Dim name As String = Pubfunc.ClearSpecChar(InputBox("数据表名称", "新建数据表", rtName))
+            If name = "" Then Return 0
+            tab = New ESDBTable With {.Name = name, .RealName = name, .CanMap = True}
+        End If
         Using f As New Form With {.Text = tab.Name, .ClientSize = New Size(420, 320), .StartPosition = FormStartPosition.CenterScreen}
             Dim grd As New DataGridView With {.Name = "grdFlds", .Dock = DockStyle.Top, .Height = 280, .AllowUserToAddRows = False, .RowHeadersVisible = False}
             grd.Columns.Add("colCell", "单元格")
@@ -209,13 +216,32 @@ Public Class CMControl
             Next
             grd.Columns.Add(col)
             For Each e As Xml.XmlElement In doc.SelectNodes("//fld")
-                Dim label As String = e.GetAttribute("left")
-                grd.Rows.Add(e.GetAttribute("address"), label, If(col.Items.Contains(label), label, ""))
+                Dim label As String = Pubfunc.ClearSpecChar(If(e.HasAttribute("left"), e.GetAttribute("left"), Split(e.GetAttribute("top"), "##@+__+@##")(0)))
+                If Not tab.Created AndAlso label <> "" AndAlso Not col.Items.Contains(label) Then col.Items.Add(label)
+                grd.Rows.Add(If(e.HasAttribute("address"), e.GetAttribute("address"), e.GetAttribute("rng")), label, If(col.Items.Contains(label), label, ""))
             Next
             Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(256, 288, 76, 26)}
             Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(338, 288, 76, 26)}
             f.Controls.AddRange(New Control() {grd, ok, cancel})
             If f.ShowDialog() <> DialogResult.OK Then Return 0
+            If grd.Rows.Cast(Of DataGridViewRow).All(Function(r) String.IsNullOrEmpty(CStr(r.Cells("colFld").Value))) Then Return 0
+            Dim count As Integer = tab.Fields.Count
+            Dim dds As New ESDataDomainRepo
+            dds.Connect(St)
+            Dim dd As ESDataDomain = dds.GetAll("").Item(0)
+            For Each r As DataGridViewRow In grd.Rows
+                Dim fn As String = CStr(r.Cells("colFld").Value)
+                If String.IsNullOrEmpty(fn) OrElse tab.Fields.Item(fn) IsNot Nothing Then Continue For
+                tab.Fields.Add(New ESDBField With {.Name = fn, .RealName = fn, .BaseType = dd.BaseType, .InnerType = dd.InnerType, .L = dd.DataLen})
+            Next
+            If tab.Id = 0 OrElse tab.Fields.Count > count Then
+                Dim em As New cESM
+                em.Connect(St)
+                If Not em.saveRegFldsTable(tab, tab.Name) Then
+                    MessageBox.Show(em.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Return 0
+                End If
+            End If
             Dim cells As New List(Of Object())
             For Each r As DataGridViewRow In grd.Rows
                 Dim fn As String = CStr(r.Cells("colFld").Value)
@@ -224,7 +250,6 @@ Public Class CMControl
                 CellBounds(CStr(r.Cells("colCell").Value), r1, c1, r2, c2)
                 cells.Add(New Object() {tab.Fields.Item(fn).Id, r1, c1, r2, c2, CStr(r.Cells("colCell").Value)})
             Next
-            If cells.Count = 0 Then Return 0
             Dim repo As New ESRtTableRepo
             repo.Connect(St)
             Dim rttId As Integer = repo.PlaceFields(rtId, tab.Id, sheetId, "", cells)

@@ -118,9 +118,11 @@ namespace Microsoft.Office.Interop.Excel
         public int Column { get; private set; }
         internal int LastRow { get; private set; }
         internal int LastColumn { get; private set; }
-        public int Count { get { return (LastRow - Row + 1) * (LastColumn - Column + 1); } }
-        public Range Rows { get { return this; } }
-        public Range Columns { get { return this; } }
+        /// <summary>The cells, or the rows of Rows and the columns of Columns, as Excel counts them.</summary>
+        public int Count { get { return m_iBy == 1 ? LastRow - Row + 1 : m_iBy == 2 ? LastColumn - Column + 1 : (LastRow - Row + 1) * (LastColumn - Column + 1); } }
+        private int m_iBy;
+        public Range Rows { get { return new Range(m_sh, Row, Column, LastRow, LastColumn) { m_iBy = 1 }; } }
+        public Range Columns { get { return new Range(m_sh, Row, Column, LastRow, LastColumn) { m_iBy = 2 }; } }
         public Range Cells { get { return this; } }
 
         /// <summary>The cell at the 1-based row and column inside this range.</summary>

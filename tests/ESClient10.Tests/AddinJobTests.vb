@@ -291,6 +291,54 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 62.1 定义单元 on a new template's cells labelled 物品 and 数量 gives it a table of its own: 新建数据表, its name
+    ''' (the template's proposed), a field a cell named by its label, of the first data type; defined, not yet created.
+    ''' </summary>
+    <Fact>
+    Public Sub DefineFldsMakesANewTableOfTheLabels()
+        Dim host As AddinHost = OwnHost()
+        Dim name As String = "T62" & (Now.Ticks Mod 100000000)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.Text = "新建模板" Then f.Controls.OfType(Of TextBox).First().Text = name
+                                   If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.No Else f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_10"))
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+            sh.Range("A1").Value = "物品" : sh.Range("A2").Value = "数量"
+            sh.Range("B1:B2").Select()
+            host.Click(host.Item("Menu_22"))
+            Dim ps As New cESParams()
+            ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select d.Created,f.FldName,f.InnerType,r.DataRng from ES_Dt d join ES_DtFld f on f.DtId=d.DtId join ES_Rtf r on r.FldId=f.FldId where d.DtName=? order by f.No", ps)
+                Dim rows As New List(Of String)
+                Do While Not rs.eof
+                    rows.Add(String.Join("|", rs.get_fieldsText("Created"), rs.get_fieldsText("FldName"), rs.get_fieldsText("InnerType"), rs.get_fieldsText("DataRng"))) : rs.MoveNext()
+                Loop
+                Assert.Equal({"0|物品|nvarchar(100)|B1", "0|数量|nvarchar(100)|B2"}, rows)
+            End Using
+        Finally
+            host.Stop()
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Dim repo As New cTmpRepo
+            repo.Connect(App())
+            For Each rtId As String In TmpIds(name) : repo.Delete(rtId) : Next
+            Dim dt As String = "(select DtId from ES_Dt where DtName=?)"
+            Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in " & dt & ")", name)
+            Exec("delete from ES_Rtt where DtId in " & dt, name)
+            Exec("delete from ES_DtFld where DtId in " & dt, name)
+            Exec("delete from ES_Dt where DtName=?", name)
+        End Try
+    End Sub
+
     ''' <summary>The size of the workbook stored for template name (0: none).</summary>
     Private Shared Function TmpFileSize(ByVal name As String) As Integer
         Dim ps As New cESParams()

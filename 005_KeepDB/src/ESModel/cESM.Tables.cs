@@ -5,8 +5,8 @@ using CLDBCommon;
 /// <summary>What the tables designer (frmDgn_Tables, frmAdm_RegFdsTable) asks of the model.</summary>
 public partial class cESM
 {
-    /// <summary>Keeps registered table t (of an external data source, Created) in ES_Dt with its fields and its
-    /// designers' rights (Acl); oldName: the name it was kept under, "" when new. t.Id and the fields' ids come back set.</summary>
+    /// <summary>Keeps table t in ES_Dt (registered of an external data source, Created; or defined on a template, not yet created)
+    /// with its fields and its designers' rights (Acl); oldName: the name it was kept under, "" when new. t.Id and the fields' ids come back set.</summary>
     public bool saveRegFldsTable(ESDBTable t, string oldName)
     {
         const ESDataTypes S = ESDataTypes.ESDtString, I = ESDataTypes.ESDtInt4;
@@ -15,14 +15,14 @@ public partial class cESM
             if (Convert.ToInt32(Scalar("select count(*) from ES_Dt where DtName=? and DtId<>?", ESUserRepo.Pars("DtName", S, t.Name, "DtId", I, t.Id))) > 0)
             { SetErr("数据表 " + t.Name + " 已存在"); return false; }
             cESParams p = ESUserRepo.Pars("DtName", S, t.Name, "RealName", S, t.RealName, "DsId", I, t.DsId, "Catalog", S, t.Catalog, "Schem", S, t.Schem, "LinkName", S, t.LinkName,
-                "IsView", I, t.IsView ? 1 : 0, "CanMap", I, t.CanMap ? 1 : 0, "Acl", S, t.Acl, "DtId", I, t.Id);
+                "IsView", I, t.IsView ? 1 : 0, "CanMap", I, t.CanMap ? 1 : 0, "Acl", S, t.Acl, "Created", I, t.Created ? 1 : 0, "DtId", I, t.Id);
             if (t.Id != 0)
             {
-                if (!_Exec("update ES_Dt set DtName=?,RealName=?,DsId=?,Catalog=?,Schem=?,LinkName=?,IsView=?,CanMap=?,Acl=?,Created=1 where DtId=?", p)) return false;
+                if (!_Exec("update ES_Dt set DtName=?,RealName=?,DsId=?,Catalog=?,Schem=?,LinkName=?,IsView=?,CanMap=?,Acl=?,Created=? where DtId=?", p)) return false;
             }
             else
             {
-                if (!_Exec("insert into ES_Dt (DtName,RealName,DsId,Catalog,Schem,LinkName,IsView,CanMap,Acl,Created,CreTime) values (?,?,?,?,?,?,?,?,?,1,now())", p)) return false;
+                if (!_Exec("insert into ES_Dt (DtName,RealName,DsId,Catalog,Schem,LinkName,IsView,CanMap,Acl,Created,CreTime) values (?,?,?,?,?,?,?,?,?,?,now())", p)) return false;
                 t.Id = Convert.ToInt32(Scalar("select DtId from ES_Dt where DtName=?", ESUserRepo.Pars("DtName", S, t.Name)));
             }
             return SaveDtFlds(t.Id, t.Fields);
