@@ -9,11 +9,11 @@ Partial Public Class CesControl
         oRepo.Connect(g_newConnState, "", "")
         Dim tabs As ESRtTables = oRepo.GetAll(rtId, True, True)
         If tabs Is Nothing Then Throw New Exception(oRepo.ErrDescription)
-        ' Who may fill the template (ES_TmpAcl) may also export, print and import its records.
+        ' Who may fill the template (ES_v_TmpAcl) may also export, print and import its records.
         Dim ps As New cESParams
         ps.SetValue(-1, "RtId", rtId, ESDataTypes.ESDtString)
         ps.SetValue(-1, "UserId", g_newConnState.loginInfo.userId, ESDataTypes.ESDtInt4)
-        Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select count(*) from ES_TmpAcl where RtId=? and CanFill=1 and (UserId=0 or UserId=?)", ps)
+        Using rs As IESRecordset = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select count(*) from ES_v_TmpAcl where RtId=? and CanFill=1 and (UserId=0 or UserId=?)", ps)
             tabs.bExport = CInt(rs.fields(0)) > 0
         End Using
         tabs.bPrint = tabs.bExport

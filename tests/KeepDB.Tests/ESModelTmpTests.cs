@@ -126,6 +126,36 @@ public class ESModelTmpTests
         }
     }
 
+    /// <summary>63.1: a template given to a role reaches a user (dgn) given the role afterwards, and leaves him once it is taken away.</summary>
+    [Fact]
+    public void MenuRepo_ListsATemplateToThoseWhoHoldItsRoleNow()
+    {
+        IDBAccessor dba = Db.Dba();
+        Db.Exec(dba, "replace into ES_Role (RoleId,RoleName) values (9063,'t_63角色')");
+        cTmpRepo t = Repo<cTmpRepo>();
+        cTmp tmp = new cTmp();
+        Assert.True(t.GetAcl(tmp, "供应商登记"), t.ErrDescription);
+        cBOAcl acl = tmp.Acl;
+        Func<bool> offered = () => Repo<cMenuRepo>().GetAll(931, 0).Exists(m => m.Name == "供应商登记");
+        try
+        {
+            tmp.Acl = new cBOAcl { new cBOAci { RoleId = 9063, C = true, R = true } };
+            Assert.True(t.SaveAcl(tmp, 1), t.ErrDescription);
+            Assert.False(offered());
+            Db.Exec(dba, "insert into ES_UserRole (UserId,RoleId) values (931,9063)");
+            Assert.True(offered());
+            Db.Exec(dba, "delete from ES_UserRole where RoleId=9063");
+            Assert.False(offered());
+        }
+        finally
+        {
+            Db.Exec(dba, "delete from ES_UserRole where RoleId=9063");
+            Db.Exec(dba, "delete from ES_Role where RoleId=9063");
+            tmp.Acl = acl;
+            Assert.True(t.SaveAcl(tmp, 1), t.ErrDescription);
+        }
+    }
+
     [Fact]
     public void RepCaseRepo_OpenLockFreesALockedRecordAndLocksAFreeOne()
     {

@@ -199,10 +199,10 @@ public partial class cESM
     /// <summary>The template's tables are read again by the books when needed; nothing is cached here.</summary>
     public bool refreshTmpTable(string rtId, bool oneTable) { return true; }
 
-    /// <summary>Whether user userId may fill template rtId (ES_TmpAcl: the user or everyone).</summary>
+    /// <summary>Whether user userId may fill template rtId (ES_v_TmpAcl: the user, a role of his or everyone).</summary>
     public bool GetTmpAcl_withUser(string rtId, int userId, object acl)
     {
-        using (IESRecordset rs = m_oDba.ExecQuery("select 1 from ES_TmpAcl where RtId=? and UserId in (0,?) and CanFill=1",
+        using (IESRecordset rs = m_oDba.ExecQuery("select 1 from ES_v_TmpAcl where RtId=? and UserId in (0,?) and CanFill=1",
             ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "UserId", ESDataTypes.ESDtInt4, userId)))
             return !rs.eof;
     }

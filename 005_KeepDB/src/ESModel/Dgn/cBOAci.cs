@@ -93,7 +93,7 @@ public partial class cTmpRepo
     }
 
     /// <summary>Writes the template's rights and designers; who may fill it (ES_TmpAcl) follows the rights
-    /// that may create: everyone (0, also for 所有人员, role 1, which every user holds), the users named and the users of the roles named. The updater is updUid.</summary>
+    /// that may create: everyone (0, also for 所有人员, role 1, which every user holds), the users named and the roles named (read as their users, ES_v_TmpAcl). The updater is updUid.</summary>
     public bool SaveAcl(cTmp tmp, int updUid)
     {
         cESParams o = ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId);
@@ -102,7 +102,7 @@ public partial class cTmpRepo
         BeginTrans(ref intran);
         bool ok = _Exec("update ES_Obj set UpdUid=?,UpdTime=? where ObjId=?", ESUserRepo.Pars("UpdUid", ESDataTypes.ESDtInt4, updUid, "UpdTime", ESDataTypes.esDateTime, DateTime.Now, "ObjId", ESDataTypes.ESDtInt4, tmp.ObjId))
             && _Exec("delete from ES_BOAci where ObjId=?", o) && _Exec("delete from ES_BODesigner where ObjId=?", o) && _Exec("delete from ES_TmpAcl where RtId=?", r);
-        HashSet<int> fill = new HashSet<int>();
+        HashSet<int> fill = new HashSet<int>(); // a user, 0 everyone, a role as its negative id
         foreach (cBOAci a in tmp.Acl)
         {
             if (!ok) break;
@@ -111,18 +111,11 @@ public partial class cTmpRepo
             foreach (bool b in new[] { a.C, a.U, a.D, a.R, a.Prt, a.CanLock, a.CanUnlock, a.SaveLocal, a.Export, a.InitData, a.DeleteDetails, a.CanWatchWfProc })
                 p.SetValue(-1, "b" + p.count, b ? 1 : 0, ESDataTypes.ESDtInt4, false);
             ok = _Exec("insert into ES_BOAci (ObjId,RoleId,UserId,DeptScope,DeptIds,DeptNames,C,U,D,R,Prt,CanLock,CanUnlock,SaveLocal,Export,InitData,DeleteDetails,CanWatchWfProc) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", p);
-            if (!ok || !a.C) continue;
-            if (a.RoleId > 1)
-                try
-                {
-                    using (IESRecordset rs = m_oDba.ExecQuery("select UserId from ES_v_UserRole where RoleId=?", ESUserRepo.Pars("RoleId", ESDataTypes.ESDtInt4, a.RoleId)))
-                        for (; !rs.eof; rs.MoveNext()) fill.Add(Convert.ToInt32(rs.get_fields(0)));
-                }
-                catch (Exception ex) { SetErr(ex); ok = false; }
-            else fill.Add(a.RoleId == 1 ? 0 : a.UserId);
+            if (ok && a.C) fill.Add(a.RoleId > 1 ? -a.RoleId : a.RoleId == 1 ? 0 : a.UserId);
         }
         foreach (int u in fill)
-            ok = ok && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId, "UserId", ESDataTypes.ESDtInt4, u));
+            ok = ok && _Exec("insert into ES_TmpAcl (RtId,UserId,RoleId,CanFill) values (?,?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, tmp.RtId,
+                "UserId", ESDataTypes.ESDtInt4, Math.Max(u, 0), "RoleId", ESDataTypes.ESDtInt4, Math.Max(-u, 0)));
         foreach (cBODesignAci d in tmp.DesignAcl.Values)
             ok = ok && _Exec("insert into ES_BODesigner (ObjId,UserId) values (?,?)", ESUserRepo.Pars("ObjId", ESDataTypes.ESDtInt4, tmp.ObjId, "UserId", ESDataTypes.ESDtInt4, d.DesignerId));
         if (ok) ok = CommitTrans(ref intran);

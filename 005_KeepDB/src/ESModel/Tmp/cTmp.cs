@@ -120,10 +120,10 @@ public partial class cTmpRepo : ESListRepoBase
         return l;
     }
 
-    /// <summary>The templates the user (or the one he works for, agentId) may fill (ES_TmpAcl, 0 for everyone).</summary>
+    /// <summary>The templates the user (or the one he works for, agentId) may fill (ES_v_TmpAcl: his own, his roles', 0 for everyone).</summary>
     public cTmps GetAll(int userId, int agentId, bool canFill, bool withWorkflow)
     {
-        string w = " and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.UserId in (0,?,?)" + (canFill ? " and a.CanFill=1" : "") + ")";
+        string w = " and exists (select 1 from ES_v_TmpAcl a where a.RtId=t.RtId and a.UserId in (0,?,?)" + (canFill ? " and a.CanFill=1" : "") + ")";
         if (withWorkflow) w += " and exists (select 1 from ES_wfTask k where k.RtId=t.RtId)";
         return _Tmps(w, ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, userId, "AgentId", ESDataTypes.ESDtInt4, agentId));
     }
@@ -272,12 +272,12 @@ public partial class cTmpRepo : ESListRepoBase
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>User userId's rights on template rtId: fill (ES_TmpAcl, the user or everyone), unlock (a designer of it).</summary>
+    /// <summary>User userId's rights on template rtId: fill (ES_v_TmpAcl: the user, a role of his or everyone), unlock (a designer of it).</summary>
     public bool GetUserAuthData_(string rtId, int userId, int other, ref string actState, cUserTmpAcl acl)
     {
         try
         {
-            acl.canFill = Convert.ToInt32(_Scalar("select count(*) from ES_TmpAcl where RtId=? and UserId in (0,?) and CanFill=1",
+            acl.canFill = Convert.ToInt32(_Scalar("select count(*) from ES_v_TmpAcl where RtId=? and UserId in (0,?) and CanFill=1",
                 ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId, "UserId", ESDataTypes.ESDtInt4, userId))) > 0;
             cTmp t = new cTmp { RtId = rtId };
             if (!GetDesigners(t, "")) return false;

@@ -33,7 +33,7 @@ public class cMenuRepo : ESListRepoBase
     private const string cstClassPath = "coalesce((select concat(case when p.ClassName is null then '' else concat(p.ClassName,'/') end, c.ClassName) from ES_TmpClass c left join ES_TmpClass p on p.ClassId=c.SuperId where c.ClassId=o.ClassId),'')";
 
     /// <summary>
-    /// The templates the user (or the agent's principal) may fill (ES_TmpAcl, 0 for everyone) and
+    /// The templates the user (or the agent's principal) may fill (ES_v_TmpAcl: his own, his roles', 0 for everyone) and
     /// the custom queries the user, a role of his or everyone may read (ES_BOAci R), in the order of
     /// their design objects, with withMap the navigation maps the user made or may use (ES_BOAci);
     /// a banner of the user's own (bannerId) shows only its items (ES_BannerItem), IsStart the one it starts on.
@@ -43,7 +43,7 @@ public class cMenuRepo : ESListRepoBase
         int uid = agentId != 0 ? agentId : userId;
         string inBanner = bannerId > 0 ? " join ES_BannerItem b on b.ObjId=o.ObjId and b.BannerId=?" : "", isStart = bannerId > 0 ? ",b.IsStart" : ",0";
         string sql = "select cast(t.RtId as char) as Id,o.Name," + cstClassPath + " as MenuPath,'TRWC' as ItmType,o.ObjType" + isStart + " as IsStart from ES_Tmp t join ES_Obj o on o.ObjId=t.ObjId" + inBanner
-            + " where o.ObjType=1 and exists (select 1 from ES_TmpAcl a where a.RtId=t.RtId and a.CanFill=1 and (a.UserId=0 or a.UserId=?))"
+            + " where o.ObjType=1 and exists (select 1 from ES_v_TmpAcl a where a.RtId=t.RtId and a.CanFill=1 and (a.UserId=0 or a.UserId=?))"
             + " union all select cast(o.ObjId as char),o.Name," + cstClassPath + ",'V',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=2"
             + " and exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and (a.UserId=? or (a.RoleId=0 and a.UserId=0) or a.RoleId in (select RoleId from ES_v_UserRole where UserId=?)))"
             + (withMap ? " union all select cast(o.ObjId as char),o.Name,'','M',o.ObjType" + isStart + " from ES_Obj o" + inBanner + " where o.ObjType=5 and (o.CreUid=? or exists (select 1 from ES_BOAci a where a.ObjId=o.ObjId and a.R=1 and a.UserId in (0,?)))" : "")
