@@ -215,10 +215,17 @@ Public Class CMControl
                 col.Items.Add(fld.Name)
             Next
             grd.Columns.Add(col)
+            Dim proposed As New List(Of Integer())
             For Each e As Xml.XmlElement In doc.SelectNodes("//fld")
                 Dim label As String = Pubfunc.ClearSpecChar(If(e.HasAttribute("left"), e.GetAttribute("left"), Split(e.GetAttribute("top"), "##@+__+@##")(0)))
                 If Not tab.Created AndAlso label <> "" AndAlso Not col.Items.Contains(label) Then col.Items.Add(label)
-                grd.Rows.Add(If(e.HasAttribute("address"), e.GetAttribute("address"), e.GetAttribute("rng")), label, If(col.Items.Contains(label), label, ""))
+                Dim address As String = If(e.HasAttribute("address"), e.GetAttribute("address"), e.GetAttribute("rng"))
+                Dim b(3) As Integer
+                CellBounds(address, b(0), b(1), b(2), b(3))
+                ' An area's columns and its rows share cells: a label is proposed on cells no field is proposed on yet.
+                Dim fld As String = If(label <> "" AndAlso col.Items.Contains(label) AndAlso Not proposed.Any(Function(p) b(0) <= p(2) AndAlso p(0) <= b(2) AndAlso b(1) <= p(3) AndAlso p(1) <= b(3)), label, "")
+                If fld <> "" Then proposed.Add(b)
+                grd.Rows.Add(address, label, fld)
             Next
             Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(256, 288, 76, 26)}
             Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(338, 288, 76, 26)}

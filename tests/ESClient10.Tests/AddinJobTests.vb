@@ -297,6 +297,21 @@ Public Class AddinJobTests
     ''' </summary>
     <Fact>
     Public Sub DefineFldsMakesANewTableOfTheLabels()
+        Assert.Equal({"0|物品|nvarchar(100)|B1", "0|数量|nvarchar(100)|B2"}, DefinedFlds("Menu_22", "B1:B2", "A1", "物品", "A2", "数量"))
+    End Sub
+
+    ''' <summary>
+    ''' 选择区域 over B2:C2 under the labels 物品 and 数量, with 单号 left of it: its columns take the labels above; its
+    ''' row, on the same cells, is proposed no field (it was, and the template's save refused the overlapping fields).
+    ''' </summary>
+    <Fact>
+    Public Sub SelectAreaProposesNoFieldOnCellsProposedAlready()
+        Assert.Equal({"0|物品|nvarchar(100)|B2", "0|数量|nvarchar(100)|C2"}, DefinedFlds("Menu_23", "B2:C2", "B1", "物品", "C1", "数量", "A2", "单号"))
+    End Sub
+
+    ''' <summary>The fields (Created|name|inner type|cells) that menu (定义单元 or 选择区域) over the selection makes on a new
+    ''' template whose cells hold labels (address, text, ...), every dialog answered with its first item and OK.</summary>
+    Private Function DefinedFlds(ByVal menu As String, ByVal selection As String, ByVal ParamArray labels() As String) As List(Of String)
         Dim host As AddinHost = OwnHost()
         Dim name As String = "T62" & (Now.Ticks Mod 100000000)
         Dim t As New Timer With {.Interval = 100}
@@ -312,9 +327,11 @@ Public Class AddinJobTests
             t.Start()
             host.Click(host.Item("Menu_10"))
             Dim sh As Microsoft.Office.Interop.Excel.Worksheet = CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
-            sh.Range("A1").Value = "物品" : sh.Range("A2").Value = "数量"
-            sh.Range("B1:B2").Select()
-            host.Click(host.Item("Menu_22"))
+            For i As Integer = 0 To labels.Length - 1 Step 2
+                sh.Range(labels(i)).Value = labels(i + 1)
+            Next
+            sh.Range(selection).Select()
+            host.Click(host.Item(menu))
             Dim ps As New cESParams()
             ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
             Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select d.Created,f.FldName,f.InnerType,r.DataRng from ES_Dt d join ES_DtFld f on f.DtId=d.DtId join ES_Rtf r on r.FldId=f.FldId where d.DtName=? order by f.No", ps)
@@ -322,7 +339,7 @@ Public Class AddinJobTests
                 Do While Not rs.eof
                     rows.Add(String.Join("|", rs.get_fieldsText("Created"), rs.get_fieldsText("FldName"), rs.get_fieldsText("InnerType"), rs.get_fieldsText("DataRng"))) : rs.MoveNext()
                 Loop
-                Assert.Equal({"0|物品|nvarchar(100)|B1", "0|数量|nvarchar(100)|B2"}, rows)
+                Return rows
             End Using
         Finally
             host.Stop()
@@ -337,7 +354,7 @@ Public Class AddinJobTests
             Exec("delete from ES_DtFld where DtId in " & dt, name)
             Exec("delete from ES_Dt where DtName=?", name)
         End Try
-    End Sub
+    End Function
 
     ''' <summary>The size of the workbook stored for template name (0: none).</summary>
     Private Shared Function TmpFileSize(ByVal name As String) As Integer
