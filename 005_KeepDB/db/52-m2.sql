@@ -175,7 +175,6 @@ INSERT IGNORE INTO ESApp.ES_Obj (ObjId, ObjType, Name, RtId, ClassId, CreUid, Cr
     (3, 2, '员工查询', '1', 1, 1, NOW(), 3);
 INSERT IGNORE INTO ESApp.ES_Tmp (RtId, ObjId, TmpNo) VALUES ('1', 1, 'T01'), ('2', 2, 'T02');
 INSERT IGNORE INTO ESApp.ES_TmpSheet (RtId, SheetId, SheetName) VALUES ('1', 1, 'Sheet1'), ('2', 1, 'Sheet1');
-INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) VALUES ('1', 0, 1), ('2', 0, 1);
 INSERT IGNORE INTO ESApp.ES_Workflow (PId, RtId, Name) VALUES (1, '1', '员工登记审批');
 -- The task 审批 may send its items back (退回) to 填写 (CanReturn) and do them together (批量办理, CanBatchDealWi),
 -- set as the row is made.

@@ -52,6 +52,9 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Map (
 );
 
 INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (2, '财务', 0, 2), (3, '报销', 2, 1);
+-- The seeded templates may be filled by everyone (ES_TmpAcl), set with their rights, so rights saved since stay.
+INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) SELECT o.RtId, 0, 1 FROM ESApp.ES_Obj o
+    WHERE o.ObjId IN (1, 2) AND NOT EXISTS (SELECT 1 FROM ESApp.ES_BOAci a WHERE a.ObjId = o.ObjId);
 INSERT INTO ESApp.ES_BOAci (ObjId, C, U, D, R) SELECT o.ObjId, 1, 1, 1, 1 FROM ESApp.ES_Obj o
     WHERE o.ObjId IN (1, 2) AND NOT EXISTS (SELECT 1 FROM ESApp.ES_BOAci a WHERE a.ObjId = o.ObjId);
 INSERT IGNORE INTO ESApp.ES_ViewClass (Id, Name, SuperId, OrdNum) VALUES (1, '人事视图', 0, 1);

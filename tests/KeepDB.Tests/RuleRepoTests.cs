@@ -205,6 +205,29 @@ public class RuleRepoTests
         }
     }
 
+    // 63.1/63.3: 供应商登记 given to a role alone (属性 → 权限) is not given back to everyone when start-db.sh loads the scripts
+    // again (52-m2.sql wrote its ES_TmpAcl row for everyone at each start).
+    [Fact]
+    public void SeedTemplate_KeepsItsRightsAtTheNextStart()
+    {
+        cTmpRepo t = Repo<cTmpRepo>();
+        cTmp tmp = new cTmp();
+        Assert.True(t.GetAcl(tmp, "供应商登记"), t.ErrDescription);
+        cBOAcl acl = tmp.Acl;
+        tmp.Acl = new cBOAcl { new cBOAci { RoleId = 9064, C = true, R = true } };
+        Assert.True(t.SaveAcl(tmp, 1), t.ErrDescription);
+        try
+        {
+            StartDb();
+            Assert.Equal("0", Db.Dba().ExecQuery("select count(*) from ES_TmpAcl where RtId='2' and RoleId=0").get_fieldsText(0));
+        }
+        finally
+        {
+            tmp.Acl = acl;
+            Assert.True(t.SaveAcl(tmp, 1), t.ErrDescription);
+        }
+    }
+
     private static void StartDb()
     {
         using (System.Diagnostics.Process p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("bash",
