@@ -31,12 +31,12 @@ static class Program
         return rc;
     }
 
-    // Marshal.IsTypeVisibleFromCom, which Mono does not implement: a public type is visible unless
-    // ComVisible(false) hides it, on the type, else on its assembly
+    // Marshal.IsTypeVisibleFromCom, which Mono does not implement: a public type that is not generic (COM has
+    // no generic types) is visible unless ComVisible(false) hides it, on the type, else on its assembly
     static bool IsVisibleFromCom(Type t)
     {
         var a = (ComVisibleAttribute)(Attribute.GetCustomAttribute(t, typeof(ComVisibleAttribute), false) ?? Attribute.GetCustomAttribute(t.Assembly, typeof(ComVisibleAttribute)));
-        return t.IsVisible && (a == null || a.Value);
+        return t.IsVisible && !t.IsGenericType && (a == null || a.Value);
     }
 
     // "-s", "/u", "/codebase"; an absolute Unix path also begins with '/'
