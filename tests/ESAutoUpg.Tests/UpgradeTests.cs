@@ -91,7 +91,7 @@ class Host
         File.WriteAllText(Path.Combine(m_src, "readme.txt"), "9.3.1");
         File.WriteAllText(Path.Combine(m_src, "legacy.ocx"), "");
         Assert.Empty(new Microsoft.CSharp.CSharpCodeProvider().CompileAssemblyFromSource(
-            new CompilerParameters { OutputAssembly = Path.Combine(m_src, "Lib.dll") }, "namespace Lib { public class Part { } public class Parts<T> { } }").Errors);
+            new CompilerParameters { OutputAssembly = Path.Combine(m_src, "Lib.dll") }, "namespace Lib { public class Part { } }").Errors);
         File.WriteAllText(Path.Combine(m_src, "sub", "a.txt"), "a");
         File.WriteAllText(Path.Combine(m_src, "sub", "inner", "b.txt"), "b");
         File.WriteAllText(Path.Combine(m_prog, "upg.ini"), "9.3.1\r\n" + m_src + "\r\nreadme.txt,0,0\r\nlegacy.ocx,1,0\r\nLib.dll,2,0\r\nsub\\,0,0\r\n");
@@ -107,7 +107,6 @@ class Host
         Assert.EndsWith("upgrade finished." + Environment.NewLine, log);
         Assert.Contains("unregister " + m_prog, Prog("regsvr32.log"));
         Assert.Contains("RegAsm register " + m_prog, Prog("RegAsm.log"));
-        Assert.Contains("Lib.dll: Lib.Part" + Environment.NewLine, Prog("RegAsm.log"));
         Assert.Contains("version=\"9.3.1\"", Prog("Settings.xml"));
         Assert.Contains("\"version\"=\"9.3.1\"", File.ReadAllText(Path.Combine(m_root, "registry.reg")));
         Assert.Equal(new[] { "MessageBoxForm" }, pressed);

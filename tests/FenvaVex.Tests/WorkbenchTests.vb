@@ -62,40 +62,43 @@ Partial Public Class WorkbenchTests
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
         IO.File.WriteAllText(ini, "[IM]" & vbLf & "IMPORT=" & CType(l.LocalEndpoint, Net.IPEndPoint).Port)
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              Dim st As Net.Sockets.NetworkStream = l.AcceptTcpClient().GetStream(), b(65535) As Byte, n As Integer = 1
-                                              While n > 0
-                                                  n = st.Read(b, 0, b.Length)
-                                                  heard &= Text.Encoding.UTF8.GetString(b, 0, n)
-                                              End While
-                                          Catch ex As Exception
-                                          End Try
-                                      End Sub) With {.IsBackground = True}
-        t.Start()
-        Dim host As Form = Nothing
-        Dim uo As uo_Data = Open(host)
-        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
-        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.Todo, "1/2"))
-        Application.DoEvents()
-        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
-        Dim rcId As String = CStr(g.Rows(0).Cells("_rcId").Value), wiId As String = CStr(g.Rows(0).Cells("_wiId").Value)
-        CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbBack").PerformClick()
-        Dim until As Date = Now.AddSeconds(15)
-        While Not heard.Contains("ESop=""10""") AndAlso Now < until
+        Try
+            Dim t As New Threading.Thread(Sub()
+                                              Try
+                                                  Dim st As Net.Sockets.NetworkStream = l.AcceptTcpClient().GetStream(), b(65535) As Byte, n As Integer = 1
+                                                  While n > 0
+                                                      n = st.Read(b, 0, b.Length)
+                                                      heard &= Text.Encoding.UTF8.GetString(b, 0, n)
+                                                  End While
+                                              Catch ex As Exception
+                                              End Try
+                                          End Sub) With {.IsBackground = True}
+            t.Start()
+            Dim host As Form = Nothing
+            Dim uo As uo_Data = Open(host)
+            Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+            tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.Todo, "1/2"))
             Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-        Dim dba = DBHelper.CreateDba(g_newConnState, "")
-        Assert.Equal(2, CInt(dba.ExecQuery("select State1 from ES_WorkItem where WiId='" & wiId & "'").fields(0)))
-        Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_WorkItem where RcId='" & rcId & "' and TId=1 and UserId=1 and State1=0").fields(0)))
-        dba.ExecSql("delete from ES_WorkItem where RcId='" & rcId & "' and TId=1")
-        dba.ExecSql("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId='" & wiId & "'")
-        host.Close()
-        ModUIPubDef.LogOut(0, True)
-        IO.File.WriteAllText(ini, given)
-        l.Stop()
-        Assert.Contains("ESop=""10""", heard)
+            Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+            Dim rcId As String = CStr(g.Rows(0).Cells("_rcId").Value), wiId As String = CStr(g.Rows(0).Cells("_wiId").Value)
+            CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbBack").PerformClick()
+            Dim until As Date = Now.AddSeconds(15)
+            While Not heard.Contains("ESop=""10""") AndAlso Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            Dim dba = DBHelper.CreateDba(g_newConnState, "")
+            Assert.Equal(2, CInt(dba.ExecQuery("select State1 from ES_WorkItem where WiId='" & wiId & "'").fields(0)))
+            Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_WorkItem where RcId='" & rcId & "' and TId=1 and UserId=1 and State1=0").fields(0)))
+            dba.ExecSql("delete from ES_WorkItem where RcId='" & rcId & "' and TId=1")
+            dba.ExecSql("update ES_WorkItem set State1=0,DoneBy=0,DoneTime=null where WiId='" & wiId & "'")
+            host.Close()
+            ModUIPubDef.LogOut(0, True)
+            Assert.Contains("ESop=""10""", heard)
+        Finally
+            IO.File.WriteAllText(ini, given)
+            l.Stop()
+        End Try
     End Sub
     ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记;
     ''' a second import in the same session does the same (its temporary table is made anew).</summary>
