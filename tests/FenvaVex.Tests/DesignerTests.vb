@@ -79,6 +79,24 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>66.4: a new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
+    ''' is closed with 确定: the page shows the maker's right that the template was made with.</summary>
+    <Fact>
+    Public Sub NewTemplateKeepsItsMakersRightAtItsFirstSave()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim rtId As String = "", name As String = "", tmps As New cTmpRepo, menus As New cMenuRepo
+        tmps.Connect(g_newConnState) : menus.Connect(g_newConnState)
+        Assert.True(tmps.Create("T66新模板", 0, rtId, "T66"), tmps.ErrDescription)
+        Try
+            Assert.True(Dialog(Function() CMControl.TmpProp(rtId, name, 2), "模板属性", "btnOK", Sub(f)
+                                                                                           End Sub))
+            Assert.Contains(menus.GetAll(1, 0), Function(m) m.Name = "T66新模板")
+        Finally
+            tmps.Delete(rtId)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>B19: the application backed up from its dialog into a folder, and the file restored into another database
     ''' with its tables as they were.</summary>
     <Fact>

@@ -319,7 +319,8 @@ public partial class cTmpRepo : ESListRepoBase
             bool ok = _Exec("insert into ES_Obj (ObjType,Name,RtId,ClassId,CreUid,CreTime) values (1,?,?,?,?,?)", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, name,
                 "RtId", ESDataTypes.ESDtString, id, "ClassId", ESDataTypes.ESDtInt4, classId, "CreUid", ESDataTypes.ESDtInt4, uid, "CreTime", ESDataTypes.esDateTime, DateTime.Now))
                 && _Exec("insert into ES_Tmp (RtId,ObjId,TmpNo) select ?,ObjId,? from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "TmpNo", ESDataTypes.ESDtString, no, "Name", ESDataTypes.ESDtString, name))
-                && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "UserId", ESDataTypes.ESDtInt4, uid));
+                && _Exec("insert into ES_TmpAcl (RtId,UserId,CanFill) values (?,?,1)", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, id, "UserId", ESDataTypes.ESDtInt4, uid))
+                && _Exec("insert into ES_BOAci (ObjId,UserId,C) select ObjId,?,1 from ES_Obj where ObjType=1 and Name=?", ESUserRepo.Pars("UserId", ESDataTypes.ESDtInt4, uid, "Name", ESDataTypes.ESDtString, name));
             if (ok) ok = CommitTrans(ref intran);
             if (ok) rtId = id;
             return ok;
