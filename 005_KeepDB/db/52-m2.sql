@@ -169,6 +169,9 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_GlobalSafe (
 INSERT IGNORE INTO ESApp.ES_GlobalSafe (Id) VALUES (1);
 
 INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (1, '人事', 0, 1);
+-- The seeded templates are fillable by everyone as they are made (their right in 58-dg.sql), not at a later start: rights saved since stay.
+INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) SELECT t.RtId, 0, 1 FROM (SELECT '1' AS RtId UNION ALL SELECT '2') t
+    WHERE NOT EXISTS (SELECT 1 FROM ESApp.ES_Tmp m WHERE m.RtId = t.RtId);
 INSERT IGNORE INTO ESApp.ES_Obj (ObjId, ObjType, Name, RtId, ClassId, CreUid, CreTime, OrdNum) VALUES
     (1, 1, '员工登记', '1', 1, 1, NOW(), 1),
     (2, 1, '供应商登记', '2', 1, 1, NOW(), 2),

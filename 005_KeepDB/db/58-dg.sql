@@ -52,11 +52,9 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Map (
 );
 
 INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (2, '财务', 0, 2), (3, '报销', 2, 1);
--- The seeded templates may be filled by everyone (ES_TmpAcl), set with their rights, so rights saved since stay.
-INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) SELECT o.RtId, 0, 1 FROM ESApp.ES_Obj o
-    WHERE o.ObjId IN (1, 2) AND NOT EXISTS (SELECT 1 FROM ESApp.ES_BOAci a WHERE a.ObjId = o.ObjId);
+-- The seeded templates' right for everyone, beside the ES_TmpAcl row 52-m2.sql gives them as it makes them (so rights saved since stay).
 INSERT INTO ESApp.ES_BOAci (ObjId, C, U, D, R) SELECT o.ObjId, 1, 1, 1, 1 FROM ESApp.ES_Obj o
-    WHERE o.ObjId IN (1, 2) AND NOT EXISTS (SELECT 1 FROM ESApp.ES_BOAci a WHERE a.ObjId = o.ObjId);
+    WHERE o.ObjId IN (1, 2) AND NOT EXISTS (SELECT 1 FROM ESApp.ES_BOAci a WHERE a.ObjId = o.ObjId) AND EXISTS (SELECT 1 FROM ESApp.ES_TmpAcl t WHERE t.RtId = o.RtId);
 INSERT IGNORE INTO ESApp.ES_ViewClass (Id, Name, SuperId, OrdNum) VALUES (1, '人事视图', 0, 1);
 INSERT IGNORE INTO ESApp.ES_View (Id, Name, BaseTables, ClassId, CreUid, CreTime, UpdUName, UpdTime) VALUES (1, 'v_Staff', 'Staff', 1, 1, NOW(), 'admin', NOW());
 INSERT IGNORE INTO ESApp.ES_CaxWriterClass (ClassId, ClassName, SuperId, ClassType, OrdNum) VALUES (1, '图框', 0, 1, 1);

@@ -206,7 +206,7 @@ public class RuleRepoTests
     }
 
     // 63.1/63.3: 供应商登记 given to a role alone (属性 → 权限) is not given back to everyone when start-db.sh loads the scripts
-    // again (52-m2.sql wrote its ES_TmpAcl row for everyone at each start).
+    // again (52-m2.sql wrote its ES_TmpAcl row for everyone at each start); 66.5: nor once given to nobody.
     [Fact]
     public void SeedTemplate_KeepsItsRightsAtTheNextStart()
     {
@@ -220,6 +220,11 @@ public class RuleRepoTests
         {
             StartDb();
             Assert.Equal("0", Db.Dba().ExecQuery("select count(*) from ES_TmpAcl where RtId='2' and RoleId=0").get_fieldsText(0));
+            // 66.5: its rights all taken away stay so (the seed gave them back where it found none)
+            tmp.Acl = new cBOAcl();
+            Assert.True(t.SaveAcl(tmp, 1), t.ErrDescription);
+            StartDb();
+            Assert.DoesNotContain(Repo<cMenuRepo>().GetAll(1, 0), m => m.Name == "供应商登记");
         }
         finally
         {
