@@ -6,12 +6,13 @@ Partial Public Class CesControl
     ''' <summary>
     ''' Starts Excel by its ProgId with the client's operator (FenvaVexOperator) running, so that the
     ''' add-in, loaded at Excel's start, takes the client's session and hands back its own operator
-    ''' (SetExcelOpt); True once it has. A running Excel with the add-in is used again.
+    ''' (SetExcelOpt); True once it has. A running Excel with the add-in is used again; once it has ended (the
+    ''' add-in's CloseExcel raises onCloseExcel), the next call starts Excel anew.
     ''' </summary>
     Friend Shared Function StartExcel() As Boolean
         If m_oESClient10Operator IsNot Nothing Then Return True
         Try
-            WinCom.ComClasses.CreateInstance(GetType(FenvaVexOperator))
+            AddHandler CType(WinCom.ComClasses.CreateInstance(GetType(FenvaVexOperator)), FenvaVexOperator).onCloseExcel, Sub() m_oESClient10Operator = Nothing
             Dim t As Type = WinCom.ComClasses.GetTypeFromProgID(IIf(AppInstance.Host = CESEnum_AppType.Wps, "KET.Application", "Excel.Application"))
             If t Is Nothing Then
                 EchoMsg(LoadResString("R24582", "未找到 Excel.Application 组件"))

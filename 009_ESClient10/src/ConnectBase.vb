@@ -69,8 +69,9 @@ Public Class ConnectBase
         Return StartSession(p("conn").ToObject(Of CESTypeConnState)(), True)
     End Function
 
-    ''' <summary>Excel is closing: the session ends with it.</summary>
+    ''' <summary>Excel is closing: a session signed in here ends with it; with a client (the session is the client's) the controller checks its books in and tells the client (ESXlMain.CloseExcel).</summary>
     Public Sub closeMe()
+        If m_oClient IsNot Nothing Then g_oXlMain.CloseExcel() : Return
         If g_newConnState.loginInfo.loginOk Then logout()
     End Sub
 

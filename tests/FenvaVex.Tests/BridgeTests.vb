@@ -74,6 +74,30 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>J5: once the user has closed the Excel window, a new record from the client starts Excel again and opens its form.</summary>
+    <Fact>
+    Public Sub NewRecordAfterExcelWasClosedStartsExcelAgain()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            CesControl.GetAppInfo("Excel")
+            Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)").Close()
+            ' the add-in's shutdown tells the client, which hears it on another thread (FenvaVexOperator.CloseExcel)
+            Dim until As Date = Now.AddSeconds(5)
+            While m_oESClient10Operator IsNot Nothing AndAlso Now < until : Threading.Thread.Sleep(50) : End While
+            CesControl.NewCase("2", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            Assert.Equal("供应商登记.xlsx", xl.ActiveWorkbook.Name)
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
     ''' <summary>J5: a second record of a template whose book is open shows its own values too.</summary>
     <Fact>
     Public Sub SecondRecordOfAnOpenTemplateShowsItsValues()
