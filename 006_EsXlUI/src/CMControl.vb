@@ -178,8 +178,11 @@ Public Class CMControl
         Client().TmpProp(rtId, rtName, tabIndex)
     End Sub
 
+    ''' <summary>Checks a new table's name by the add-in's rule (its modValid.Valid_TableName): errMsg gets why it is refused.</summary>
+    Public Shared Event ValidTableName(ByVal name As String, ByRef errMsg As String)
+
     ''' <summary>
-    ''' Places fields on the selected cells (spec: xlOperator.SelectCellSpec's &lt;flds sheetId&gt;
+    ''' Places fields on the selected cells (spec: xlOperator.SelectCellSpec's &lt;flds sheetId sheetName&gt;
     ''' &lt;simple&gt;&lt;fld address left/&gt;, or for an area &lt;fld rng top/&gt;, the nearest label first): a table chosen,
     ''' or a new one (its name asked, rtName proposed), then a field a cell, proposed by the label left of it;
     ''' a table not yet created takes a label as a new field of the first data type (cESM.saveRegFldsTable keeps it).
@@ -201,8 +204,13 @@ Public Class CMControl
         If ti < 0 Then Return 0
         Dim tab As ESDBTable = tabs.Item(ti - 1)
         If ti = 0 Then
-            Dim name As String = Pubfunc.ClearSpecChar(InputBox("数据表名称", "新建数据表", rtName))
+            Dim name As String = Pubfunc.ClearSpecChar(InputBox("数据表名称", "新建数据表", rtName)), sErr As String = ""
             If name = "" Then Return 0
+            RaiseEvent ValidTableName(name, sErr)
+            If sErr <> "" Then
+                MessageBox.Show(sErr, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return 0
+            End If
             tab = New ESDBTable With {.Name = name, .RealName = name, .CanMap = True}
         End If
         Using f As New Form With {.Text = tab.Name, .ClientSize = New Size(420, 320), .StartPosition = FormStartPosition.CenterScreen}
@@ -239,7 +247,7 @@ Public Class CMControl
             For Each r As DataGridViewRow In grd.Rows
                 Dim fn As String = CStr(r.Cells("colFld").Value)
                 If String.IsNullOrEmpty(fn) OrElse tab.Fields.Item(fn) IsNot Nothing Then Continue For
-                tab.Fields.Add(New ESDBField With {.Name = fn, .RealName = fn, .BaseType = dd.BaseType, .InnerType = dd.InnerType, .L = dd.DataLen})
+                tab.Fields.Add(New ESDBField With {.Name = fn, .RealName = fn, .BaseType = dd.BaseType, .InnerType = dd.InnerType, .L = dd.DataLen, .DdId = dd.Id})
             Next
             If tab.Id = 0 OrElse tab.Fields.Count > count Then
                 Dim em As New cESM
@@ -259,7 +267,7 @@ Public Class CMControl
             Next
             Dim repo As New ESRtTableRepo
             repo.Connect(St)
-            Dim rttId As Integer = repo.PlaceFields(rtId, tab.Id, sheetId, "", cells)
+            Dim rttId As Integer = repo.PlaceFields(rtId, tab.Id, sheetId, doc.DocumentElement.GetAttribute("sheetName"), cells)
             If rttId = 0 Then MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return rttId
         End Using

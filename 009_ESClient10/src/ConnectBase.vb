@@ -46,6 +46,7 @@ Public Class ConnectBase
         g_oXlMain = New ESXlMain(If(m_oClient, NewOperator())) With {.SyncContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())}
         g_oOperator = New xlOperator()
         AddHandler EsXlUI.CMControl.CloseAfterSave, AddressOf g_oXlMain.CaseCloseAfterSave
+        AddHandler EsXlUI.CMControl.ValidTableName, AddressOf Valid_TableName
         LoginStateChanged(False)
         If m_oClient Is Nothing Then Return
         g_oConnectBase = Me

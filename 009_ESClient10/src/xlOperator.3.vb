@@ -361,6 +361,7 @@ Partial Public Class xlOperator
             Dim oRg As Excel.Range = CType(m_oXl.Selection, Excel.Range)
             Dim e As Xml.XmlElement = m_oXml.CreateElement("flds")
             e.SetAttribute("sheetId", CStr(oSh.Index))
+            e.SetAttribute("sheetName", oSh.Name)
             e.SetAttribute("cells", oRg.Address)
             If simple Then
                 Call SelectCellSpec_1(oSh, oRg, e)

@@ -297,7 +297,7 @@ Public Class AddinJobTests
     ''' </summary>
     <Fact>
     Public Sub DefineFldsMakesANewTableOfTheLabels()
-        Assert.Equal({"0|物品|nvarchar(100)|B1", "0|数量|nvarchar(100)|B2"}, DefinedFlds("Menu_22", "B1:B2", "A1", "物品", "A2", "数量"))
+        Assert.Equal({"0|物品|nvarchar(100)|B1|Sheet1|1", "0|数量|nvarchar(100)|B2|Sheet1|1"}, DefinedFlds("Menu_22", "B1:B2", "A1", "物品", "A2", "数量"))
     End Sub
 
     ''' <summary>
@@ -306,10 +306,22 @@ Public Class AddinJobTests
     ''' </summary>
     <Fact>
     Public Sub SelectAreaProposesNoFieldOnCellsProposedAlready()
-        Assert.Equal({"0|物品|nvarchar(100)|B2", "0|数量|nvarchar(100)|C2"}, DefinedFlds("Menu_23", "B2:C2", "B1", "物品", "C1", "数量", "A2", "单号"))
+        Assert.Equal({"0|物品|nvarchar(100)|B2|Sheet1|1", "0|数量|nvarchar(100)|C2|Sheet1|1"}, DefinedFlds("Menu_23", "B2:C2", "B1", "物品", "C1", "数量", "A2", "单号"))
     End Sub
 
-    ''' <summary>The fields (Created|name|inner type|cells) that menu (定义单元 or 选择区域) over the selection makes on a new
+    ''' <summary>66.7 定义单元's new table named as Staff's backup table (Staff_bak) is refused by the designer's name rule, with its message.</summary>
+    <Fact>
+    Public Sub DefineFldsRefusesATableNameTheRuleKeepsForTheSystem()
+        m_sTableName = "Staff_bak"
+        Assert.Empty(DefinedFlds("Menu_22", "B1", "A1", "物品"))
+        Assert.Contains("您自己定义的表名请不要以 _wi 或 _bak 结尾，以免和系统表重名", m_lMessages)
+    End Sub
+
+    ''' <summary>The name DefinedFlds gives the new table (Nothing: the proposed, the template's), and the messages shown.</summary>
+    Private m_sTableName As String
+    Private ReadOnly m_lMessages As New List(Of String)
+
+    ''' <summary>The fields (Created|name|inner type|cells|sheet|data type) that menu (定义单元 or 选择区域) over the selection makes on a new
     ''' template whose cells hold labels (address, text, ...), every dialog answered with its first item and OK.</summary>
     Private Function DefinedFlds(ByVal menu As String, ByVal selection As String, ByVal ParamArray labels() As String) As List(Of String)
         Dim host As AddinHost = OwnHost()
@@ -318,6 +330,8 @@ Public Class AddinJobTests
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
                                    If f.Text = "新建模板" Then f.Controls.OfType(Of TextBox).First().Text = name
+                                   If f.Text = "新建数据表" AndAlso m_sTableName IsNot Nothing Then f.Controls.OfType(Of TextBox).First().Text = m_sTableName
+                                   If f.GetType().Name = "MessageBoxForm" Then m_lMessages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                    If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.No Else f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                Next
                            End Sub
@@ -333,11 +347,11 @@ Public Class AddinJobTests
             sh.Range(selection).Select()
             host.Click(host.Item(menu))
             Dim ps As New cESParams()
-            ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
-            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select d.Created,f.FldName,f.InnerType,r.DataRng from ES_Dt d join ES_DtFld f on f.DtId=d.DtId join ES_Rtf r on r.FldId=f.FldId where d.DtName=? order by f.No", ps)
+            ps.SetValue(-1, "p", If(m_sTableName, name), ESDataTypes.ESDtString)
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select d.Created,f.FldName,f.InnerType,r.DataRng,t.SheetName,f.DdId from ES_Dt d join ES_DtFld f on f.DtId=d.DtId join ES_Rtf r on r.FldId=f.FldId join ES_Rtt t on t.RttId=r.RttId where d.DtName=? order by f.No", ps)
                 Dim rows As New List(Of String)
                 Do While Not rs.eof
-                    rows.Add(String.Join("|", rs.get_fieldsText("Created"), rs.get_fieldsText("FldName"), rs.get_fieldsText("InnerType"), rs.get_fieldsText("DataRng"))) : rs.MoveNext()
+                    rows.Add(String.Join("|", rs.get_fieldsText("Created"), rs.get_fieldsText("FldName"), rs.get_fieldsText("InnerType"), rs.get_fieldsText("DataRng"), rs.get_fieldsText("SheetName"), rs.get_fieldsText("DdId"))) : rs.MoveNext()
                 Loop
                 Return rows
             End Using
@@ -349,10 +363,11 @@ Public Class AddinJobTests
             repo.Connect(App())
             For Each rtId As String In TmpIds(name) : repo.Delete(rtId) : Next
             Dim dt As String = "(select DtId from ES_Dt where DtName=?)"
-            Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in " & dt & ")", name)
-            Exec("delete from ES_Rtt where DtId in " & dt, name)
-            Exec("delete from ES_DtFld where DtId in " & dt, name)
-            Exec("delete from ES_Dt where DtName=?", name)
+            Dim tab As String = If(m_sTableName, name)
+            Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in " & dt & ")", tab)
+            Exec("delete from ES_Rtt where DtId in " & dt, tab)
+            Exec("delete from ES_DtFld where DtId in " & dt, tab)
+            Exec("delete from ES_Dt where DtName=?", tab)
         End Try
     End Function
 

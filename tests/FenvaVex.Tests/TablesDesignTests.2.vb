@@ -3,7 +3,8 @@ Imports FenvaVex
 
 Partial Public Class TablesDesignTests
     ''' <summary>The designer tab's nodes: the seeded data types (日期 a date type), the system variables, the user,
-    ''' system and external tables each apart; the 2-D bar code kind (licence level 2) shows no class at level 0.</summary>
+    ''' system and external tables each apart, a user table with the names of the templates it is on (用于模板, 66.6);
+    ''' the 2-D bar code kind (licence level 2) shows no class at level 0.</summary>
     <Fact>
     Public Sub DesignerTabListsDataTypesSystemVariablesAndTables()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -33,6 +34,7 @@ Partial Public Class TablesDesignTests
                 Dim l = names(k)
                 Assert.Equal({k = "N14", k = "N15", k = "N16"}, {"Staff", "T32Sys", "T32Ext"}.Select(Function(n) l.Contains(n)))
             Next
+            Assert.Equal("员工登记", grd.Text(Array.IndexOf(names("N14"), "Staff"), 4))
             Assert.Null(tv.GetNode("N9_2"))
             Assert.Equal("", errors)
         Finally

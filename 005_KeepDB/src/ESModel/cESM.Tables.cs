@@ -44,14 +44,14 @@ public partial class cESM
             f.No = ++no;
             cESParams p = ESUserRepo.Pars("No", I, f.No, "FldName", S, f.Name, "RealName", S, f.RealName, "BaseType", I, (int)f.BaseType, "DataType", I, (int)f.DataType,
                 "InnerType", S, f.InnerType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0, "NotNull", I, f.NotNull ? 1 : 0, "IsVirtual", I, f.IsVirtual ? 1 : 0, "Expr", S, f.Expr,
-                "PicType", S, f.PicType ?? "", "DtId", I, dtId, "FldId", I, f.Id);
+                "PicType", S, f.PicType ?? "", "DdId", I, f.DdId, "DtId", I, dtId, "FldId", I, f.Id);
             if (f.Id != 0)
             {
-                if (!_Exec("update ES_DtFld set No=?,FldName=?,RealName=?,BaseType=?,DataType=?,InnerType=?,L=?,IsPk=?,NotNull=?,IsVirtual=?,Expr=?,PicType=? where DtId=? and FldId=?", p)) return false;
+                if (!_Exec("update ES_DtFld set No=?,FldName=?,RealName=?,BaseType=?,DataType=?,InnerType=?,L=?,IsPk=?,NotNull=?,IsVirtual=?,Expr=?,PicType=?,DdId=? where DtId=? and FldId=?", p)) return false;
             }
             else
             {
-                if (!_Exec("insert into ES_DtFld (No,FldName,RealName,BaseType,DataType,InnerType,L,IsPk,NotNull,IsVirtual,Expr,PicType,DtId,FldId) values (?,?,?,?,?,?,?,?,?,?,?,?,?,null)", p)) return false;
+                if (!_Exec("insert into ES_DtFld (No,FldName,RealName,BaseType,DataType,InnerType,L,IsPk,NotNull,IsVirtual,Expr,PicType,DdId,DtId,FldId) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,null)", p)) return false;
                 f.Id = Convert.ToInt32(Scalar("select FldId from ES_DtFld where DtId=? and FldName=?", ESUserRepo.Pars("DtId", I, dtId, "FldName", S, f.Name)));
             }
         }

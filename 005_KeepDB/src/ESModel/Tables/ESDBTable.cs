@@ -57,6 +57,8 @@ public class ESDBField
     public CESEnum_BaseType BaseType = CESEnum_BaseType.esBaseTypeString;
     public ESDataTypes DataType = ESDataTypes.DB_STRING;
     public string InnerType = "";
+    /// <summary>Its data type (ES_DtFld.DdId, an ES_DataDomain id); 0: the first data type of its inner type.</summary>
+    public int DdId;
     public int L;
     public bool IsPk;
     public bool NotNull;

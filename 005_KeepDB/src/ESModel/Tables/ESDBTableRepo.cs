@@ -9,7 +9,7 @@ using CLDBCommon;
 public class ESDBTableRepo : ESRepoBase
 {
     private const string cstDtCols = "d.DtId as Id,d.DtName as Name,d.RealName,d.DsId,isnull(s.DsName,'') as FdsName,isnull(s.DbmsType,0) as FdsDbmsType,d.Catalog,d.Schem,d.LinkName,d.IsView,d.BuiltIn,d.Created,d.CanMap,d.CreTime,d.Acl";
-    private const string cstFldCols = "FldId as Id,No,FldName as Name,RealName,BaseType,DataType,InnerType,L,IsPk,NotNull,IsVirtual,Expr,PicType";
+    private const string cstFldCols = "FldId as Id,No,FldName as Name,RealName,BaseType,DataType,InnerType,DdId,L,IsPk,NotNull,IsVirtual,Expr,PicType";
 
     /// <summary>The tables filter lets through, with their fields when withFlds, and the templates placing them when withRts.</summary>
     public ESDBTables GetAll(CESType_FilterTable filter, bool withFlds, bool withRts)
@@ -144,10 +144,12 @@ public class ESDBTableRepo : ESRepoBase
                         for (; !rs.eof; rs.MoveNext())
                             t.Fields.Add(ESModelRow.Fill(new ESDBField(), rs));
                 if (withRts)
-                    using (IESRecordset rs = m_oDba.ExecQuery("select distinct RtId from ES_Rtt where DtId=?", p))
+                    using (IESRecordset rs = m_oDba.ExecQuery("select distinct r.RtId,o.Name from ES_Rtt r left join ES_Tmp m on m.RtId=r.RtId left join ES_Obj o on o.ObjId=m.ObjId where r.DtId=?", p))
                         for (; !rs.eof; rs.MoveNext())
+                        {
                             t.MapByRtIds += (t.MapByRtIds == "" ? "" : ",") + rs.get_fieldsText("RtId");
-                t.MapByRtNames = t.MapByRtIds;
+                            t.MapByRtNames += (t.MapByRtNames == "" ? "" : ",") + rs.get_fieldsText("Name");
+                        }
                 if (t.IsView)
                     for (object c = Scalar("select ClassId from ES_View where Name=?", ESUserRepo.Pars("Name", ESDataTypes.ESDtString, t.Name)); c != null && Convert.ToInt32(c) > 0;
                          c = Scalar("select SuperId from ES_ViewClass where Id=?", ESUserRepo.Pars("Id", ESDataTypes.ESDtInt4, Convert.ToInt32(c))))
