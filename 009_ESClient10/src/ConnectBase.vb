@@ -83,6 +83,7 @@ Public Class ConnectBase
         goUser = Nothing
         RibbonXControl.setRibbonX(Nothing)
         If g_oXlMain IsNot Nothing Then RemoveHandler EsXlUI.CMControl.CloseAfterSave, AddressOf g_oXlMain.CaseCloseAfterSave
+        RemoveHandler EsXlUI.CMControl.ValidTableName, AddressOf Valid_TableName
         g_oXlMain = Nothing
         g_oOperator = Nothing
     End Sub
