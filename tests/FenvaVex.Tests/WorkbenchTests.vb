@@ -105,31 +105,62 @@ Partial Public Class WorkbenchTests
         For Each no As String In {"T901", "T902"}
             Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb3-import.xlsx")
             CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"StaffNo", "StaffName"}, {no, "导入甲"}}})
-            Dim steps() As Action(Of frmAdm_InitData) = {
-                Sub(f) GetType(frmAdm_InitData).GetMethod("LoadMainFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {file}), ' what the file picker (cmd_SelMainFile) hands on
-                Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
-                Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
-                Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()))}
-            Dim i As Integer = 0, until As Date = Now.AddSeconds(20)
-            Dim tmr As New Timer With {.Interval = 300}
-            AddHandler tmr.Tick, Sub()
-                                     Dim f = Application.OpenForms.OfType(Of frmAdm_InitData).FirstOrDefault(Function(x) x.Visible)
-                                     For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                         If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then o.Close() : Exit Sub
+            Assert.Equal(4, ImportByWizard("1", "员工登记", file))
+            Dim dba = DBHelper.CreateDba(g_newConnState, "")
+            Dim rcId As String = CStr(dba.ExecQuery("select RcId from Staff where StaffNo='" & no & "' and StaffName='导入甲'").fields(0))
+            Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_RepCase where RtId='1' and RcId='" & rcId & "'").fields(0)))
+            dba.ExecSql("delete from ES_RepCase where RcId='" & rcId & "'")
+            dba.ExecSql("delete from Staff where RcId=" & rcId)
+        Next
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>导入数据 of template rtId (name) through its wizard: file picked, next, next, 完成 (any other dialog closed); the steps taken.</summary>
+    Private Shared Function ImportByWizard(ByVal rtId As String, ByVal name As String, ByVal file As String) As Integer
+        Dim steps() As Action(Of frmAdm_InitData) = {
+            Sub(f) GetType(frmAdm_InitData).GetMethod("LoadMainFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {file}), ' what the file picker (cmd_SelMainFile) hands on
+            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+            Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()))}
+        Dim i As Integer = 0, until As Date = Now.AddSeconds(20)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f = Application.OpenForms.OfType(Of frmAdm_InitData).FirstOrDefault(Function(x) x.Visible)
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then o.Close() : Exit Sub
                                  Next
                                  If f IsNot Nothing AndAlso i < steps.Length Then i += 1 : steps(i - 1)(f)
                              End Sub
         tmr.Start()
-        CesControl.InitData("1", "员工登记")
+        CesControl.InitData(rtId, name)
         tmr.Dispose()
-        Assert.Equal(steps.Length, i)
+        Return i
+    End Function
+
+    ''' <summary>66.1: a table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
+    ''' takes 导入数据 of two rows (it said Unknown column 'ExcelServerRn', the import's row number, and imported none).</summary>
+    <Fact>
+    Public Sub ImportWizardFillsATableMadeByCreate()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim r As New ESRtTableRepo
+        r.Connect(g_newConnState)
+        Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, r.ErrDescription)
+        Dim t As ESRtTable = r.GetAll("2", True)("Supplier")
+        Assert.True(r.Create(t), r.ErrDescription)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "i66a-import.xlsx"), rows As New List(Of String)
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"SupplierName", "Phone"}, {"甲供", "101"}, {"乙供", "102"}}})
+        Dim steps As Integer = ImportByWizard("2", "供应商登记", file)
         Dim dba = DBHelper.CreateDba(g_newConnState, "")
-        Dim rcId As String = CStr(dba.ExecQuery("select RcId from Staff where StaffNo='" & no & "' and StaffName='导入甲'").fields(0))
-        Assert.Equal(1, CInt(dba.ExecQuery("select count(*) from ES_RepCase where RtId='1' and RcId='" & rcId & "'").fields(0)))
-        dba.ExecSql("delete from ES_RepCase where RcId='" & rcId & "'")
-        dba.ExecSql("delete from Staff where RcId=" & rcId)
-        Next
+        Using rs As IESRecordset = dba.ExecQuery("select SupplierName from Supplier order by RcId")
+            Do While Not rs.eof
+                rows.Add(rs.fieldsText("SupplierName")) : rs.MoveNext()
+            Loop
+        End Using
+        dba.ExecSql("delete from ES_RepCase where RtId='2'")
+        Assert.True(r.UnCreateTable(t) AndAlso r.Delete(t), r.ErrDescription)
         ModUIPubDef.LogOut(0, True)
+        Assert.Equal(4, steps)
+        Assert.Equal({"甲供", "乙供"}, rows)
     End Sub
     ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
     <Fact>

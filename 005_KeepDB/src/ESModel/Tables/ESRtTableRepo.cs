@@ -136,7 +136,7 @@ public partial class ESRtTableRepo : ESListRepoBase
 
     /// <summary>
     /// Creates the real table of t in the database: the record id RcId, then a column a field
-    /// (its field definition in ES_DtFld), and marks the table created.
+    /// (its field definition in ES_DtFld) and the row number ExcelServerRn that 导入数据 writes, and marks the table created.
     /// </summary>
     public bool Create(ESRtTable t)
     {
@@ -153,7 +153,7 @@ public partial class ESRtTableRepo : ESListRepoBase
                     sb.Append(",[" + col + "] " + (string.IsNullOrEmpty(inner) ? DBHelper.InnerType(m_oConnState.dbmsType, (ESDataTypes)Convert.ToInt32(rs.get_fields("DataType")), Convert.ToInt32(rs.get_fields("L"))) : inner)
                         + (Convert.ToInt32(rs.get_fields("NotNull")) == 1 ? " not null" : " null"));
                 }
-            sb.Append(")");
+            sb.Append(",ExcelServerRn int null)");
             if (!_Exec(sb.ToString(), null)) return false;
             if (!_Exec("update ES_Dt set Created=1,CreTime=getdate() where DtId=?", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId))) return false;
             t.Created = true;
