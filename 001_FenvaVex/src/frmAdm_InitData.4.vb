@@ -120,7 +120,7 @@ Partial Public Class frmAdm_InitData
 
     ''' <summary>
     ''' Reads the first sheet of fileName (its first row names the columns) into the local table of
-    ''' t: the columns named like a field of t (the main table's rows get their record ids), shown on
+    ''' t: the columns named like a field of t, a cell's text as a value of its field's type (the main table's rows get their record ids), shown on
     ''' page; arrCol gets the staged columns. False, with the reason in lbl, when no column fits.
     ''' </summary>
     Private Function ReadXls2LocalDB(ByVal fileName As String, ByVal t As ESRtTable, ByVal page As Uo_PageData, ByRef arrCol() As ColInfo, ByVal lbl As Control) As Boolean
@@ -148,7 +148,9 @@ Partial Public Class frmAdm_InitData
                 Dim ps As New cESParams
                 For i As Integer = 1 To arrCol.Length - 1
                     Dim v As String = If(arrCol(i).Name = "RcId" AndAlso isMain, DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), CStr(rows(r, arrCol(i).ColIndex)))
-                    ps.SetValue(-1, arrCol(i).Name, v, ESDataTypes.ESDtString, v = "")
+                    Dim f As New BOFld With {.DataType = arrCol(i).DataType, .FldNameDisp = arrCol(i).Name}
+                    f.SetValue(v, 0, True)
+                    ps.SetValue(-1, arrCol(i).Name, f.Value(0), arrCol(i).DataType, v = "")
                 Next
                 m_oDba.ExecSql(sql, ps)
             Next

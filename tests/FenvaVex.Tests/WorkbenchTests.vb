@@ -162,6 +162,33 @@ Partial Public Class WorkbenchTests
         Assert.Equal(4, steps)
         Assert.Equal({"甲供", "乙供"}, rows)
     End Sub
+
+    ''' <summary>66.2: 导入数据 stages a cell as a value of its field's type: a BirthDate as 导出数据清单 writes it (the date's text)
+    ''' and a real date cell come back as the dates they were (they came back 0001-01-01, MariaDB's zero date of the text).</summary>
+    <Fact>
+    Public Sub ImportedDatesKeepTheirDates()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "i66a-dates.xlsx"), dates As New List(Of Date)
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("Sheet1")
+            ws.Cell(1, 1).SetValue("StaffNo") : ws.Cell(1, 2).SetValue("BirthDate")
+            ws.Cell(2, 1).SetValue("T661") : ws.Cell(2, 2).SetValue(CStr(#3/1/1990#))
+            ws.Cell(3, 1).SetValue("T662") : ws.Cell(3, 2).SetValue(#12/31/1985#)
+            wb.SaveAs(file)
+        End Using
+        Dim steps As Integer = ImportByWizard("1", "员工登记", file)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Using rs As IESRecordset = dba.ExecQuery("select BirthDate from Staff where StaffNo in ('T661','T662') order by StaffNo")
+            Do While Not rs.eof
+                dates.Add(CDate(rs.fields("BirthDate"))) : rs.MoveNext()
+            Loop
+        End Using
+        dba.ExecSql("delete from ES_RepCase where RcId in (select RcId from Staff where StaffNo in ('T661','T662'))")
+        dba.ExecSql("delete from Staff where StaffNo in ('T661','T662')")
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(4, steps)
+        Assert.Equal({#3/1/1990#, #12/31/1985#}, dates)
+    End Sub
     ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
     <Fact>
     Public Sub CheckedToDoItemsAreDoneTogether()
