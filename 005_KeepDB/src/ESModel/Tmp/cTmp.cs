@@ -218,14 +218,15 @@ public partial class cTmpRepo : ESListRepoBase
         return _Exec("update ES_Tmp set CheckOutBy='' where RtId=?", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId));
     }
 
-    /// <summary>Deletes a template with its options, sheets, rights and workflow.</summary>
+    /// <summary>Deletes a template with its options, sheets, placed tables, rights and workflow.</summary>
     public bool Delete(string rtId)
     {
         cESParams p = ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId);
         bool intran = false;
         BeginTrans(ref intran);
-        bool ok = _Exec("delete from ES_Obj where ObjType=1 and ObjId in (select ObjId from ES_Tmp where RtId=?)", p);
-        foreach (string t in new[] { "ES_TmpProp", "ES_TmpSheet", "ES_TmpAcl", "ES_wfTask", "ES_wfTaskFld", "ES_Workflow", "ES_Tmp" })
+        bool ok = _Exec("delete from ES_BOAci where ObjId in (select ObjId from ES_Tmp where RtId=?)", p)
+            && _Exec("delete from ES_Obj where ObjType=1 and ObjId in (select ObjId from ES_Tmp where RtId=?)", p);
+        foreach (string t in new[] { "ES_TmpProp", "ES_TmpSheet", "ES_Rtf", "ES_Rtt", "ES_TmpAcl", "ES_wfTask", "ES_wfTaskFld", "ES_Workflow", "ES_Tmp" })
             ok = ok && _Exec("delete from " + t + " where RtId=?", p);
         if (ok) ok = CommitTrans(ref intran);
         EndTrans(intran);
