@@ -278,6 +278,7 @@ Partial Public Class frmAdm_InitData
                 End While
 
             Catch ex As Exception
+                oDba.RollbackTrans()
                 ErrorControl.EchoError(ex)
             End Try
 

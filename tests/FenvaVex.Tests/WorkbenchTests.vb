@@ -166,6 +166,27 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"甲供", "乙供"}, rows)
     End Sub
 
+    ''' <summary>导入数据 whose copy into the table fails (a table made before 66.1, without ExcelServerRn) rolls its transaction back:
+    ''' it stayed open on the connection the client's later statements share, so what the user did next was never committed.</summary>
+    <Fact>
+    Public Sub FailedImportLeavesNoTransactionOpen()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim r As New ESRtTableRepo
+        r.Connect(g_newConnState)
+        Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, r.ErrDescription)
+        Dim t As ESRtTable = r.GetAll("2", True)("Supplier")
+        Assert.True(r.Create(t), r.ErrDescription)
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("alter table Supplier drop column ExcelServerRn")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "v66a-import.xlsx")
+        CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"SupplierName", "Phone"}, {"丙供", "103"}}})
+        ImportByWizard("2", "供应商登记", file)
+        Dim inTrans As Boolean = dba.inTrans
+        Assert.True(r.UnCreateTable(t) AndAlso r.Delete(t), r.ErrDescription)
+        ModUIPubDef.LogOut(0, True)
+        Assert.False(inTrans)
+    End Sub
+
     ''' <summary>66.2: 导入数据 stages a cell as a value of its field's type: a BirthDate as 导出数据清单 writes it (the date's text)
     ''' and a real date cell come back as the dates they were (they came back 0001-01-01, MariaDB's zero date of the text).</summary>
     <Fact>
