@@ -140,16 +140,22 @@ Partial Public Class WorkbenchTests
         Return i
     End Function
 
-    ''' <summary>66.1: a table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
-    ''' takes 导入数据 of two rows (it said Unknown column 'ExcelServerRn', the import's row number, and imported none).</summary>
-    <Fact>
-    Public Sub ImportWizardFillsATableMadeByCreate()
+    ''' <summary>Signed in as admin, Supplier placed on 供应商登记 (B2:B3) and made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it).</summary>
+    Private Shared Function CreateSupplier(ByRef t As ESRtTable) As ESRtTableRepo
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim r As New ESRtTableRepo
         r.Connect(g_newConnState)
         Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, r.ErrDescription)
-        Dim t As ESRtTable = r.GetAll("2", True)("Supplier")
+        t = r.GetAll("2", True)("Supplier")
         Assert.True(r.Create(t), r.ErrDescription)
+        Return r
+    End Function
+
+    ''' <summary>66.1: a table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
+    ''' takes 导入数据 of two rows (it said Unknown column 'ExcelServerRn', the import's row number, and imported none).</summary>
+    <Fact>
+    Public Sub ImportWizardFillsATableMadeByCreate()
+        Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "i66a-import.xlsx"), rows As New List(Of String)
         CesControl.PopExportExl(file, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"SupplierName", "Phone"}, {"甲供", "101"}, {"乙供", "102"}}})
         Dim steps As Integer = ImportByWizard("2", "供应商登记", file)
@@ -170,12 +176,7 @@ Partial Public Class WorkbenchTests
     ''' it stayed open on the connection the client's later statements share, so what the user did next was never committed.</summary>
     <Fact>
     Public Sub FailedImportLeavesNoTransactionOpen()
-        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim r As New ESRtTableRepo
-        r.Connect(g_newConnState)
-        Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, r.ErrDescription)
-        Dim t As ESRtTable = r.GetAll("2", True)("Supplier")
-        Assert.True(r.Create(t), r.ErrDescription)
+        Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t)
         Dim dba = DBHelper.CreateDba(g_newConnState, "")
         dba.ExecSql("alter table Supplier drop column ExcelServerRn")
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "v66a-import.xlsx")
