@@ -159,6 +159,9 @@ Public Class XlCaseBook
                     End If
                 Next
                 xt.Rng.SetRng(xt.Rng0.r1, xt.Rng0.c1, xt.Rng0.r2, xt.Rng0.c2, t.SheetId)
+                ' A table by row repeats its fields' cells down RecNum rows (row x of a field at Rng.r1 + x), one by column across RecNum columns.
+                If xt.Style = CESEnum_TabStyle.Row Then xt.RecNum = xt.Rng0.r2 - xt.Rng0.r1 + 1
+                If xt.Style = CESEnum_TabStyle.Col Then xt.RecNum = xt.Rng0.c2 - xt.Rng0.c1 + 1
                 If Not XlTables.Exists(xt.LocalName) Then XlTables.Add(xt, xt.LocalName)
             Next
             Return True

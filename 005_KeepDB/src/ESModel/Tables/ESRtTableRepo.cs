@@ -135,15 +135,16 @@ public partial class ESRtTableRepo : ESListRepoBase
     }
 
     /// <summary>
-    /// Creates the real table of t in the database: the record id RcId, then a column a field
-    /// (its field definition in ES_DtFld) and the row number ExcelServerRn that 导入数据 writes, and marks the table created.
+    /// Creates the real table of t in the database: the record id RcId (a record of a table by row or by column keeps a row
+    /// each of its rows under it), then a column a field (its field definition in ES_DtFld) and the row number ExcelServerRn,
+    /// and marks the table created.
     /// </summary>
     public bool Create(ESRtTable t)
     {
         try
         {
             string real = string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName;
-            StringBuilder sb = new StringBuilder("create table [" + real + "] (RcId int identity(1,1) primary key");
+            StringBuilder sb = new StringBuilder("create table [" + real + "] (RcId int not null");
             using (IESRecordset rs = m_oDba.ExecQuery("select FldName,RealName,DataType,InnerType,L,NotNull from ES_DtFld where DtId=? and IsVirtual=0 order by No,FldId", ESUserRepo.Pars("DtId", ESDataTypes.ESDtInt4, t.DtId)))
                 for (; !rs.eof; rs.MoveNext())
                 {
