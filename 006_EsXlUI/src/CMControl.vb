@@ -183,7 +183,8 @@ Public Class CMControl
 
     ''' <summary>
     ''' Places fields on the selected cells (spec: xlOperator.SelectCellSpec's &lt;flds sheetId sheetName&gt;
-    ''' &lt;simple&gt;&lt;fld address left/&gt;, or for an area &lt;fld rng top/&gt;, the nearest label first): a table chosen,
+    ''' &lt;simple&gt;&lt;fld address left/&gt;, or for an area its layouts &lt;byRow&gt;, &lt;byCol&gt; of &lt;fld rng top/&gt;, the nearest label first):
+    ''' an area's layout taken (by its fields' cells; it gives the table's style, byRow 2, byCol 3), a table chosen,
     ''' or a new one (its name asked, rtName proposed), then a field a cell, proposed by the label left of it;
     ''' a table not yet created takes a label as a new field of the first data type (cESM.saveRegFldsTable keeps it).
     ''' The table's place (RttId), 0 when cancelled or failed.
@@ -192,6 +193,14 @@ Public Class CMControl
         Dim doc As New Xml.XmlDocument
         doc.LoadXml(spec)
         Dim sheetId As Integer = CInt(doc.DocumentElement.GetAttribute("sheetId"))
+        Dim layout As Xml.XmlNode = doc.DocumentElement, style As Integer = 1
+        If Not simple Then
+            ' The cross layout holds no fields (its area only): it is not offered.
+            Dim layouts As Xml.XmlNodeList = doc.SelectNodes("/flds/*[fld]")
+            Dim li As Integer = PickOne("样式", layouts.Cast(Of Xml.XmlNode).Select(Function(n) String.Join(",", n.SelectNodes("fld/@rng").Cast(Of Xml.XmlNode).Select(Function(a) a.Value))).ToList(), 0)
+            If li < 0 Then Return 0
+            layout = layouts(li) : style = If(layout.Name = "byRow", 2, 3)
+        End If
         Dim dtRepo As New ESDBTableRepo
         dtRepo.Connect(St)
         Dim tabs As ESDBTables = dtRepo.GetAll(Nothing, True, False)
@@ -223,17 +232,11 @@ Public Class CMControl
                 col.Items.Add(fld.Name)
             Next
             grd.Columns.Add(col)
-            Dim proposed As New List(Of Integer())
-            For Each e As Xml.XmlElement In doc.SelectNodes("//fld")
+            For Each e As Xml.XmlElement In layout.SelectNodes(".//fld")
                 Dim label As String = Pubfunc.ClearSpecChar(If(e.HasAttribute("left"), e.GetAttribute("left"), Split(e.GetAttribute("top"), "##@+__+@##")(0)))
                 If Not tab.Created AndAlso label <> "" AndAlso Not col.Items.Contains(label) Then col.Items.Add(label)
                 Dim address As String = If(e.HasAttribute("address"), e.GetAttribute("address"), e.GetAttribute("rng"))
-                Dim b(3) As Integer
-                CellBounds(address, b(0), b(1), b(2), b(3))
-                ' An area's columns and its rows share cells: a label is proposed on cells no field is proposed on yet.
-                Dim fld As String = If(label <> "" AndAlso col.Items.Contains(label) AndAlso Not proposed.Any(Function(p) b(0) <= p(2) AndAlso p(0) <= b(2) AndAlso b(1) <= p(3) AndAlso p(1) <= b(3)), label, "")
-                If fld <> "" Then proposed.Add(b)
-                grd.Rows.Add(address, label, fld)
+                grd.Rows.Add(address, label, If(label <> "" AndAlso col.Items.Contains(label), label, ""))
             Next
             Dim ok As New Button With {.Name = "btnOk", .Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(256, 288, 76, 26)}
             Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(338, 288, 76, 26)}
@@ -267,7 +270,7 @@ Public Class CMControl
             Next
             Dim repo As New ESRtTableRepo
             repo.Connect(St)
-            Dim rttId As Integer = repo.PlaceFields(rtId, tab.Id, sheetId, doc.DocumentElement.GetAttribute("sheetName"), cells)
+            Dim rttId As Integer = repo.PlaceFields(rtId, tab.Id, sheetId, doc.DocumentElement.GetAttribute("sheetName"), cells, style)
             If rttId = 0 Then MessageBox.Show(repo.ErrDescription, "ESClient10", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return rttId
         End Using

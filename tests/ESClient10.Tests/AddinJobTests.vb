@@ -297,16 +297,29 @@ Public Class AddinJobTests
     ''' </summary>
     <Fact>
     Public Sub DefineFldsMakesANewTableOfTheLabels()
-        Assert.Equal({"0|物品|nvarchar(100)|B1|Sheet1|1", "0|数量|nvarchar(100)|B2|Sheet1|1"}, DefinedFlds("Menu_22", "B1:B2", "A1", "物品", "A2", "数量"))
+        Assert.Equal({"0|物品|nvarchar(100)|B1|Sheet1|1|1", "0|数量|nvarchar(100)|B2|Sheet1|1|1"}, DefinedFlds("Menu_22", "B1:B2", "A1", "物品", "A2", "数量"))
     End Sub
 
     ''' <summary>
-    ''' 选择区域 over B2:C2 under the labels 物品 and 数量, with 单号 left of it: its columns take the labels above; its
-    ''' row, on the same cells, is proposed no field (it was, and the template's save refused the overlapping fields).
+    ''' 选择区域 over B2:C2 under the labels 物品 and 数量, with 单号 left of it, taken by row: its columns take the labels above; its
+    ''' row, on the same cells, is not offered with them (it was, and the template's save refused the overlapping fields).
     ''' </summary>
     <Fact>
     Public Sub SelectAreaProposesNoFieldOnCellsProposedAlready()
-        Assert.Equal({"0|物品|nvarchar(100)|B2|Sheet1|1", "0|数量|nvarchar(100)|C2|Sheet1|1"}, DefinedFlds("Menu_23", "B2:C2", "B1", "物品", "C1", "数量", "A2", "单号"))
+        Assert.Equal({"0|物品|nvarchar(100)|B2|Sheet1|1|2", "0|数量|nvarchar(100)|C2|Sheet1|1|2"}, DefinedFlds("Menu_23", "B2:C2", "B1", "物品", "C1", "数量", "A2", "单号"))
+    End Sub
+
+    ''' <summary>
+    ''' 69.1 选择区域 over A5:C7 under 品名, 数量 and 单价, taken by row (样式's first layout), places a field a column in a table by row
+    ''' (style 2); over B5:D7 with them left of its rows, taken by column (the second), a field a row in a table by column (style 3).
+    ''' </summary>
+    <Fact>
+    Public Sub SelectAreaPlacesTheLayoutTakenInItsStyle()
+        Assert.Equal({"0|品名|nvarchar(100)|A5:A7|Sheet1|1|2", "0|数量|nvarchar(100)|B5:B7|Sheet1|1|2", "0|单价|nvarchar(100)|C5:C7|Sheet1|1|2"},
+                     DefinedFlds("Menu_23", "A5:C7", "A4", "品名", "B4", "数量", "C4", "单价"))
+        m_iLayout = 1
+        Assert.Equal({"0|品名|nvarchar(100)|B5:D5|Sheet1|1|3", "0|数量|nvarchar(100)|B6:D6|Sheet1|1|3", "0|单价|nvarchar(100)|B7:D7|Sheet1|1|3"},
+                     DefinedFlds("Menu_23", "B5:D7", "A5", "品名", "A6", "数量", "A7", "单价"))
     End Sub
 
     ''' <summary>66.7 定义单元's new table named as Staff's backup table (Staff_bak) is refused by the designer's name rule, with its message.</summary>
@@ -317,11 +330,11 @@ Public Class AddinJobTests
         Assert.Contains("您自己定义的表名请不要以 _wi 或 _bak 结尾，以免和系统表重名", m_lMessages)
     End Sub
 
-    ''' <summary>The name DefinedFlds gives the new table (Nothing: the proposed, the template's), and the messages shown.</summary>
-    Private m_sTableName As String
+    ''' <summary>The name DefinedFlds gives the new table (Nothing: the proposed, the template's), the layout it takes in 样式, and the messages shown.</summary>
+    Private m_sTableName As String, m_iLayout As Integer
     Private ReadOnly m_lMessages As New List(Of String)
 
-    ''' <summary>The fields (Created|name|inner type|cells|sheet|data type) that menu (定义单元 or 选择区域) over the selection makes on a new
+    ''' <summary>The fields (Created|name|inner type|cells|sheet|data type|table's style) that menu (定义单元 or 选择区域) over the selection makes on a new
     ''' template whose cells hold labels (address, text, ...), every dialog answered with its first item and OK.</summary>
     Private Function DefinedFlds(ByVal menu As String, ByVal selection As String, ByVal ParamArray labels() As String) As List(Of String)
         Dim host As AddinHost = OwnHost()
@@ -331,6 +344,7 @@ Public Class AddinJobTests
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
                                    If f.Text = "新建模板" Then f.Controls.OfType(Of TextBox).First().Text = name
                                    If f.Text = "新建数据表" AndAlso m_sTableName IsNot Nothing Then f.Controls.OfType(Of TextBox).First().Text = m_sTableName
+                                   If f.Text = "样式" Then CType(f.Controls("lstItems"), ListBox).SelectedIndex = m_iLayout
                                    If f.GetType().Name = "MessageBoxForm" Then m_lMessages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                    If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.No Else f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                Next
@@ -348,10 +362,10 @@ Public Class AddinJobTests
             host.Click(host.Item(menu))
             Dim ps As New cESParams()
             ps.SetValue(-1, "p", If(m_sTableName, name), ESDataTypes.ESDtString)
-            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select d.Created,f.FldName,f.InnerType,r.DataRng,t.SheetName,f.DdId from ES_Dt d join ES_DtFld f on f.DtId=d.DtId join ES_Rtf r on r.FldId=f.FldId join ES_Rtt t on t.RttId=r.RttId where d.DtName=? order by f.No", ps)
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select d.Created,f.FldName,f.InnerType,r.DataRng,t.SheetName,f.DdId,t.Style from ES_Dt d join ES_DtFld f on f.DtId=d.DtId join ES_Rtf r on r.FldId=f.FldId join ES_Rtt t on t.RttId=r.RttId where d.DtName=? order by f.No", ps)
                 Dim rows As New List(Of String)
                 Do While Not rs.eof
-                    rows.Add(String.Join("|", rs.get_fieldsText("Created"), rs.get_fieldsText("FldName"), rs.get_fieldsText("InnerType"), rs.get_fieldsText("DataRng"), rs.get_fieldsText("SheetName"), rs.get_fieldsText("DdId"))) : rs.MoveNext()
+                    rows.Add(String.Join("|", rs.get_fieldsText("Created"), rs.get_fieldsText("FldName"), rs.get_fieldsText("InnerType"), rs.get_fieldsText("DataRng"), rs.get_fieldsText("SheetName"), rs.get_fieldsText("DdId"), rs.get_fieldsText("Style"))) : rs.MoveNext()
                 Loop
                 Return rows
             End Using

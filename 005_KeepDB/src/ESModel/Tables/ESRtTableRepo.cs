@@ -242,9 +242,9 @@ public partial class ESRtTableRepo : ESListRepoBase
     /// <summary>
     /// Places fields of table dtId on sheet sheetId of template rtId, each in its cells
     /// (fldId, first row, first column, last row, last column, address); the table is placed first
-    /// when it is not yet. Its place (RttId), 0 and the error when a write fails.
+    /// when it is not yet, in style (CESEnum_TabStyle). Its place (RttId), 0 and the error when a write fails.
     /// </summary>
-    public int PlaceFields(string rtId, int dtId, int sheetId, string sheetName, System.Collections.Generic.IList<object[]> cells)
+    public int PlaceFields(string rtId, int dtId, int sheetId, string sheetName, System.Collections.Generic.IList<object[]> cells, int style = 1)
     {
         bool intran = false;
         try
@@ -254,8 +254,8 @@ public partial class ESRtTableRepo : ESListRepoBase
             object id = RttId(k);
             if (id == null)
             {
-                if (!_Exec("insert into ES_Rtt (RtId,DtId,SheetId,SheetName,Num) values (?,?,?,?,(select count(*)+1 from ES_Rtt r where r.RtId=?))", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId,
-                    "DtId", ESDataTypes.ESDtInt4, dtId, "SheetId", ESDataTypes.ESDtInt4, sheetId, "SheetName", ESDataTypes.ESDtString, sheetName, "RtId2", ESDataTypes.ESDtString, rtId))) return 0;
+                if (!_Exec("insert into ES_Rtt (RtId,DtId,SheetId,SheetName,Style,Num) values (?,?,?,?,?,(select count(*)+1 from ES_Rtt r where r.RtId=?))", ESUserRepo.Pars("RtId", ESDataTypes.ESDtString, rtId,
+                    "DtId", ESDataTypes.ESDtInt4, dtId, "SheetId", ESDataTypes.ESDtInt4, sheetId, "SheetName", ESDataTypes.ESDtString, sheetName, "Style", ESDataTypes.ESDtInt4, style, "RtId2", ESDataTypes.ESDtString, rtId))) return 0;
                 id = RttId(k);
             }
             int rttId = Convert.ToInt32(id);
