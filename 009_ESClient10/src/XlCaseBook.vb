@@ -3,8 +3,8 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ''' <summary>
 ''' A form being filled: a copy of its template's workbook in the session's folder KK, the record
 ''' RcId it shows, the work item it belongs to, and its tables as they stand on the sheets
-''' (XlTables). Its data is read from and written to the tables' real tables, one row a table keyed
-''' by the record id.
+''' (XlTables). Its data is read from and written to the tables' real tables, one row a table (a table by
+''' row or by column a row each of its records, numbered) keyed by the record id.
 ''' </summary>
 Public Class XlCaseBook
     Inherits XlBook
@@ -712,6 +712,20 @@ Public Class XlCaseBook
         Next
     End Sub
 
+    ''' <summary>Whether table xt repeats its records, by row or by column (RecNum of them).</summary>
+    Private Shared Function IsRepeating(ByVal xt As XlTable) As Boolean
+        Return xt.Style = CESEnum_TabStyle.Row OrElse xt.Style = CESEnum_TabStyle.Col
+    End Function
+
+    ''' <summary>The row and the column of field f's cell in record x (0-based) of table xt: down a table by row, across one by column.</summary>
+    Private Shared Function RowOf(ByVal xt As XlTable, ByVal f As XlField, ByVal x As Integer) As Integer
+        Return f.Rng.r1 + If(xt.Style = CESEnum_TabStyle.Row, x, 0)
+    End Function
+
+    Private Shared Function ColOf(ByVal xt As XlTable, ByVal f As XlField, ByVal x As Integer) As Integer
+        Return f.Rng.c1 + If(xt.Style = CESEnum_TabStyle.Col, x, 0)
+    End Function
+
     Private Function RealName(ByVal t As ESRtTable) As String
         Return If(t.RealName = "", t.Name, t.RealName)
     End Function
@@ -749,7 +763,8 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>
-    ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
+    ''' Writes the form's record: a row a table in its real table (a table by row or by column a row each of its records that
+    ''' holds a value, numbered 1..n in ExcelServerRn), keyed by the record id, and the
     ''' record in ES_RepCase when new; not saved for now, the write-back rules of the save run (a delete rule set
     ''' also before an edit's save first, on the record as stored), the work item it was opened or made for is done
     ''' and the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
@@ -770,18 +785,27 @@ Public Class XlCaseBook
             dba.BeginTrans()
             For Each t As ESRtTable In Tables
                 If Not XlTables.Exists("T" & t.Id) Then Continue For
-                Dim cols As String = "RcId", qs As String = "?"
-                Dim ps As cESParams = RcParams()
-                For Each f As XlField In XlTables.Item("T" & t.Id)
-                    Dim v As Object = GetRngVal_(f.Rng, True, False, "")
-                    Xl_getV(v, f.BaseType, True, True)
-                    cols &= ",[" & f.LocalName & "]" : qs &= ",?"
-                    ps.SetValue(-1, f.LocalName, v, ParamType(v), v Is Nothing)
-                Next
+                Dim xt As XlTable = XlTables.Item("T" & t.Id)
                 Dim sql As String = "delete from [" & RealName(t) & "] where RcId=?"
                 dba.ExecSql(sql, RcParams())
-                sql = "insert into [" & RealName(t) & "] (" & cols & ") values (" & qs & ")"
-                dba.ExecSql(sql, ps)
+                ' A row a record of the table (RecNum of a table by row or by column), numbered 1..n; an empty one of those is not kept.
+                Dim n As Integer = 0
+                For x As Integer = 0 To If(IsRepeating(xt), xt.RecNum, 1) - 1
+                    Dim cols As String = "RcId", qs As String = "?", filled As Boolean = Not IsRepeating(xt)
+                    Dim ps As cESParams = RcParams()
+                    For Each f As XlField In xt
+                        Dim v As Object = GetVal(f, xt.Style, RowOf(xt, f, x), ColOf(xt, f, x))
+                        Xl_getV(v, f.BaseType, True, True)
+                        filled = filled OrElse v IsNot Nothing
+                        cols &= ",[" & f.LocalName & "]" : qs &= ",?"
+                        ps.SetValue(-1, f.LocalName, v, ParamType(v), v Is Nothing)
+                    Next
+                    If Not filled Then Continue For
+                    n += 1
+                    ps.SetValue(-1, "ExcelServerRn", n, ESDataTypes.ESDtInt4, False)
+                    sql = "insert into [" & RealName(t) & "] (" & cols & ",ExcelServerRn) values (" & qs & ",?)"
+                    dba.ExecSql(sql, ps)
+                Next
             Next
             If IsNew Then
                 Dim sql As String = "insert into ES_RepCase (RcId,RtId,CreUid,CreTime) values (?,?,?,?)"

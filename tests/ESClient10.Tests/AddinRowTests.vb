@@ -1,0 +1,95 @@
+Imports CLDBCommon
+Imports ExcelHost
+Imports Microsoft.Office.Interop
+
+''' <summary>69: a table by row on 员工登记 (T69明细: 品名 A8:A10, 数量 B8:B10, 可向下扩展), its records' rows saved, shown, inserted and deleted.</summary>
+Partial Public Class AddinJobTests
+    ''' <summary>Places T69明细 on 员工登记 as a table by row over A8:B10, 可向下扩展, and makes it (创建).</summary>
+    Private Shared Sub PlaceItems()
+        DropItems()
+        Exec("insert into ES_Dt (DtName) values ('T69明细')")
+        Exec("insert into ES_DtFld (DtId,No,FldName,InnerType) select DtId,1,'品名','nvarchar(100)' from ES_Dt where DtName='T69明细'")
+        Exec("insert into ES_DtFld (DtId,No,FldName,InnerType) select DtId,2,'数量','nvarchar(100)' from ES_Dt where DtName='T69明细'")
+        Dim r As New ESRtTableRepo, ids As New List(Of Integer)
+        r.Connect(App())
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select f.DtId,f.FldId from ES_DtFld f join ES_Dt d on d.DtId=f.DtId where d.DtName='T69明细' order by f.No")
+            Do While Not rs.eof
+                ids.Add(rs.get_fieldsInt("DtId")) : ids.Add(rs.get_fieldsInt("FldId")) : rs.MoveNext()
+            Loop
+        End Using
+        Assert.True(r.PlaceFields("1", ids(0), 1, "Sheet1", New List(Of Object()) From {New Object() {ids(1), 8, 1, 10, 1, "A8:A10"}, New Object() {ids(3), 8, 2, 10, 2, "B8:B10"}}, 2) > 0, r.ErrDescription)
+        Exec("update ES_Rtt set ExtDownward=1 where DtId=?", CStr(ids(0)))
+        Assert.True(r.Create(r.GetAll("1", True)("T69明细")), r.ErrDescription)
+    End Sub
+
+    Private Shared Sub DropItems()
+        Exec("drop table if exists T69明细")
+        Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in (select DtId from ES_Dt where DtName='T69明细'))")
+        Exec("delete from ES_Rtt where DtId in (select DtId from ES_Dt where DtName='T69明细')")
+        Exec("delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName='T69明细')")
+        Exec("delete from ES_Dt where DtName='T69明细'")
+    End Sub
+
+    ''' <summary>The dialogs answered: 员工登记 picked, the save choice 保存, a message (删除行's question) yes, the count 插入行 asks as offered (1).</summary>
+    Private Shared Function AnswerRows() As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   Dim lst As ListBox = TryCast(f.Controls("lstItems"), ListBox)
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       f.DialogResult = DialogResult.Yes
+                                   ElseIf lst Is Nothing Then
+                                       f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                   Else
+                                       If f.Text = "选择模板" Then lst.SelectedItem = "员工登记" Else lst.SelectedIndex = 1
+                                       CType(f.Controls("btnOk"), Button).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>A new form of 员工登记 (FillSelect), number no, with rows ("品名,数量", "" none) from A8 down; then act, then its save (保存).</summary>
+    Private Shared Sub SaveItems(ByVal host As AddinHost, ByVal no As String, ByVal rows() As String, Optional ByVal act As Action(Of Excel.Worksheet) = Nothing)
+        host.Click(host.Item("Menu_35"))
+        Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+        sh.Range("B2").Value = no : sh.Range("B3").Value = "T69"
+        For i As Integer = 0 To rows.Length - 1
+            If rows(i) <> "" Then sh.Range("A" & 8 + i).Value = rows(i).Split(","c)(0) : sh.Range("B" & 8 + i).Value = rows(i).Split(","c)(1)
+        Next
+        act?.Invoke(sh)
+        Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+    End Sub
+
+    ''' <summary>The rows of T69明细 of the record of number no, "ExcelServerRn:品名:数量" in their order.</summary>
+    Private Shared Function Items(ByVal no As String) As String
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select group_concat(concat(i.ExcelServerRn,':',i.品名,':',i.数量) order by i.ExcelServerRn) from T69明细 i join Staff s on s.RcId=i.RcId where s.StaffNo=?", ps)
+            Return rs.get_fieldsText(0)
+        End Using
+    End Function
+
+    ''' <summary>69.2: records of a table by row of three rows and of two (its middle row left empty) are saved with all their rows, numbered in order.</summary>
+    <Fact>
+    Public Sub RecordsOfATableByRowKeepAllTheirRows()
+        PlaceItems()
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = AnswerRows()
+            SaveItems(host, "S69a", {"螺丝,3", "螺母,2", "垫片,1"})
+            SaveItems(host, "S69b", {"螺栓,5", "", "弹簧,4"})
+            Assert.Equal("1:螺丝:3,2:螺母:2,3:垫片:1", Items("S69a"))
+            Assert.Equal("1:螺栓:5,2:弹簧:4", Items("S69b"))
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S69a") : DropOwnRecords("S69b")
+            DropItems()
+        End Try
+    End Sub
+End Class
