@@ -583,13 +583,13 @@ Public Class XlCaseBook
                 CType(sh.Columns(idx + 1), Excel.Range).Insert()
             End If
         Next
-        MoveFields(tab.SheetId, byRow, idx, count)
+        MoveFields(tab, byRow, idx, count)
         If byRow Then tab.Rng.r2 += count Else tab.Rng.c2 += count
         tab.RecNum += count
         m_bChanged = True
     End Sub
 
-    ''' <summary>Deletes the record of the selection from table ActT (rcFlag: the rows, else the columns).</summary>
+    ''' <summary>Deletes the record of the selection from table ActT (rcFlag: the rows, else the columns); the table keeps its last one.</summary>
     Public Sub DeleteRC(ByVal rcFlag As Object, Optional ByVal base As Integer = 0, Optional ByVal num As Integer = 1, Optional ByVal tab As XlTable = Nothing,
                         Optional ByVal shIdx As Integer = 0, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False)
         If tab Is Nothing Then tab = ActT
@@ -600,19 +600,25 @@ Public Class XlCaseBook
         For i As Integer = 1 To num
             If byRow Then CType(sh.Rows(base), Excel.Range).Delete() Else CType(sh.Columns(base), Excel.Range).Delete()
         Next
-        MoveFields(tab.SheetId, byRow, base, -num)
+        MoveFields(tab, byRow, base, -num)
         If byRow Then tab.Rng.r2 -= num Else tab.Rng.c2 -= num
         tab.RecNum -= num
         m_bChanged = True
     End Sub
 
-    Private Sub MoveFields(ByVal sheetId As Integer, ByVal byRow As Boolean, ByVal after As Integer, ByVal n As Integer)
+    ''' <summary>Table tab's fields take n rows (columns) more; the other fields after row (column) after move along.</summary>
+    Private Sub MoveFields(ByVal tab As XlTable, ByVal byRow As Boolean, ByVal after As Integer, ByVal n As Integer)
         For Each t As XlTable In XlTables
-            If t.SheetId <> sheetId Then Continue For
+            If t.SheetId <> tab.SheetId Then Continue For
             For Each f As XlField In t
                 With f.Rng
-                    If byRow AndAlso .r1 > after Then .r1 += n : .r2 += n
-                    If Not byRow AndAlso .c1 > after Then .c1 += n : .c2 += n
+                    If t Is tab Then
+                        If byRow Then .r2 += n Else .c2 += n
+                    ElseIf byRow AndAlso .r1 > after Then
+                        .r1 += n : .r2 += n
+                    ElseIf Not byRow AndAlso .c1 > after Then
+                        .c1 += n : .c2 += n
+                    End If
                 End With
             Next
         Next

@@ -237,8 +237,8 @@ namespace Microsoft.Office.Interop.Excel
 
     public partial class Worksheet
     {
-        public Range Rows { get { return new Range(this, 1, 1, XLHelper.MaxRowNumber, XLHelper.MaxColumnNumber); } }
-        public Range Columns { get { return Rows; } }
+        public Range Rows { get { return Cells.Rows; } }
+        public Range Columns { get { return Cells.Columns; } }
         public Hyperlinks Hyperlinks { get { return new Hyperlinks(this, null); } }
         public Names Names { get { return new Names(m_wb, this); } }
         public PageSetup PageSetup { get { return new PageSetup(Xl.PageSetup); } }

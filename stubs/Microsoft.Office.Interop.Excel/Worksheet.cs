@@ -132,8 +132,10 @@ namespace Microsoft.Office.Interop.Excel
             {
                 if (ColumnIndex == null)
                 {
-                    // One index counts the cells row by row.
+                    // One index counts the cells row by row; of Rows or Columns it is the row or column.
                     int i = Convert.ToInt32(RowIndex) - 1, w = LastColumn - Column + 1;
+                    if (m_iBy == 1) return new Range(m_sh, Row + i, Column, Row + i, LastColumn);
+                    if (m_iBy == 2) return new Range(m_sh, Row, Column + i, LastRow, Column + i);
                     return this[i / w + 1, i % w + 1];
                 }
                 int r = Row + Convert.ToInt32(RowIndex) - 1, c = Column + Convert.ToInt32(ColumnIndex) - 1;

@@ -92,4 +92,35 @@ Partial Public Class AddinJobTests
             DropItems()
         End Try
     End Sub
+
+    ''' <summary>69.4: 插入行 on a row of T69明细 (the count offered, 1) adds a row under the table that takes a value and is saved; 删除行
+    ''' (answered 是) removes the row of the selection; deleting down to the table's last row, the last is kept.</summary>
+    <Fact>
+    Public Sub InsertRowAndDeleteRowOfATableByRow()
+        PlaceItems()
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = AnswerRows()
+            SaveItems(host, "S69c", {"螺丝,3", "螺母,2", "垫片,1"}, Sub(sh)
+                                                                        sh.Range("A9").Select() : host.Click(host.Item("Menu_41"))
+                                                                        sh.Range("A11").Value = "垫圈" : sh.Range("B11").Value = "4"
+                                                                        sh.Range("A9").Select() : host.Click(host.Item("Menu_42"))
+                                                                    End Sub)
+            SaveItems(host, "S69d", {"螺丝,3", "螺母,2", "垫片,1"}, Sub(sh)
+                                                                        For i As Integer = 1 To 3
+                                                                            sh.Range("A8").Select() : host.Click(host.Item("Menu_42"))
+                                                                        Next
+                                                                    End Sub)
+            Assert.Equal("1:螺丝:3,2:垫片:1,3:垫圈:4", Items("S69c"))
+            Assert.Equal("1:垫片:1", Items("S69d"))
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S69c") : DropOwnRecords("S69d")
+            DropItems()
+        End Try
+    End Sub
 End Class
