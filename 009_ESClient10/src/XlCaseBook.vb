@@ -687,20 +687,27 @@ Public Class XlCaseBook
         Return True
     End Function
 
-    ''' <summary>Shows the stored record RcId: each table's row goes into its fields' cells.</summary>
+    ''' <summary>
+    ''' Shows the stored record RcId: each table's row goes into its fields' cells, the rows of a table by row (column) in the
+    ''' order of their numbers (ExcelServerRn) down (across) its rows, which are inserted first where the form has fewer, as CopyData does.
+    ''' </summary>
     Public Sub ShowDataOnOpenCase_()
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
             For Each t As ESRtTable In Tables
                 If Not XlTables.Exists("T" & t.Id) Then Continue For
                 Dim xt As XlTable = XlTables.Item("T" & t.Id)
-                Using rs As IESRecordset = dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?", RcParams())
+                Using rs As IESRecordset = dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=? order by ExcelServerRn", RcParams())
                     If rs.eof Then Continue For
-                    For Each f As XlField In xt
-                        Dim v As Object = rs.get_fields(f.LocalName)
-                        If TypeOf v Is DBNull Then v = Nothing
-                        ' A date goes in as a date (Value), so that the cell shows it as one.
-                        CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
+                    If IsRepeating(xt) AndAlso rs.rowCount > xt.RecNum Then InsertRow(xt.Style, xt.SheetId, If(xt.Style = CESEnum_TabStyle.Row, xt.Rng.r2, xt.Rng.c2) - 1, rs.rowCount - xt.RecNum, xt)
+                    For x As Integer = 0 To Math.Min(rs.rowCount, xt.RecNum) - 1
+                        For Each f As XlField In xt
+                            Dim v As Object = rs.get_fields(f.LocalName)
+                            If TypeOf v Is DBNull Then v = Nothing
+                            ' A date goes in as a date (Value), so that the cell shows it as one.
+                            CType(Sheet(f.Rng.sheetIdx).Cells(RowOf(xt, f, x), ColOf(xt, f, x)), Excel.Range).Value = v
+                        Next
+                        rs.MoveNext()
                     Next
                 End Using
             Next

@@ -71,7 +71,23 @@ Partial Public Class AddinJobTests
         End Using
     End Function
 
-    ''' <summary>69.2: records of a table by row of three rows and of two (its middle row left empty) are saved with all their rows, numbered in order.</summary>
+    ''' <summary>The rows A8:B(7 + n) of the record of number no opened again read-only (as the workbench's 查看 opens it), "品名,数量" each.</summary>
+    Private Shared Function Shown(ByVal host As AddinHost, ByVal no As String, ByVal n As Integer) As String
+        Dim ps As New cESParams()
+        ps.SetValue(-1, "p", no, ESDataTypes.ESDtString)
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select c.RcId from ES_RepCase c join Staff s on s.RcId=c.RcId where s.StaffNo=?", ps)
+            Call New ESClient10.ESClient10Operator().OpenCase(rs.get_fieldsText(0), True, False, Nothing, 0)
+        End Using
+        Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1), rows As New List(Of String)
+        For r As Integer = 8 To 7 + n
+            rows.Add(sh.Range("A" & r).Text & "," & sh.Range("B" & r).Text)
+        Next
+        host.App.ActiveWorkbook.Close(False)
+        Return String.Join("|", rows)
+    End Function
+
+    ''' <summary>69.2/69.3: records of a table by row of three rows and of two (its middle row left empty) are saved with all their rows,
+    ''' numbered in order, and opened again show them so.</summary>
     <Fact>
     Public Sub RecordsOfATableByRowKeepAllTheirRows()
         PlaceItems()
@@ -84,6 +100,8 @@ Partial Public Class AddinJobTests
             SaveItems(host, "S69b", {"螺栓,5", "", "弹簧,4"})
             Assert.Equal("1:螺丝:3,2:螺母:2,3:垫片:1", Items("S69a"))
             Assert.Equal("1:螺栓:5,2:弹簧:4", Items("S69b"))
+            Assert.Equal("螺丝,3|螺母,2|垫片,1", Shown(host, "S69a", 3))
+            Assert.Equal("螺栓,5|弹簧,4|,", Shown(host, "S69b", 3))
         Finally
             host.Stop()
             t?.Dispose()
@@ -93,8 +111,9 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>69.4: 插入行 on a row of T69明细 (the count offered, 1) adds a row under the table that takes a value and is saved; 删除行
-    ''' (answered 是) removes the row of the selection; deleting down to the table's last row, the last is kept.</summary>
+    ''' <summary>69.4: 插入行 on a row of T69明细 (the count offered, 1) adds a row under the table that takes a value and is saved (69.3: opened
+    ''' again on the form's three rows, one is inserted for it); 删除行 (answered 是) removes the row of the selection; deleting down to the table's
+    ''' last row, the last is kept.</summary>
     <Fact>
     Public Sub InsertRowAndDeleteRowOfATableByRow()
         PlaceItems()
@@ -106,15 +125,15 @@ Partial Public Class AddinJobTests
             SaveItems(host, "S69c", {"螺丝,3", "螺母,2", "垫片,1"}, Sub(sh)
                                                                         sh.Range("A9").Select() : host.Click(host.Item("Menu_41"))
                                                                         sh.Range("A11").Value = "垫圈" : sh.Range("B11").Value = "4"
-                                                                        sh.Range("A9").Select() : host.Click(host.Item("Menu_42"))
                                                                     End Sub)
             SaveItems(host, "S69d", {"螺丝,3", "螺母,2", "垫片,1"}, Sub(sh)
-                                                                        For i As Integer = 1 To 3
-                                                                            sh.Range("A8").Select() : host.Click(host.Item("Menu_42"))
+                                                                        For Each a As String In {"A9", "A8", "A8"}
+                                                                            sh.Range(a).Select() : host.Click(host.Item("Menu_42"))
                                                                         Next
                                                                     End Sub)
-            Assert.Equal("1:螺丝:3,2:垫片:1,3:垫圈:4", Items("S69c"))
+            Assert.Equal("1:螺丝:3,2:螺母:2,3:垫片:1,4:垫圈:4", Items("S69c"))
             Assert.Equal("1:垫片:1", Items("S69d"))
+            Assert.Equal("螺丝,3|螺母,2|垫片,1|垫圈,4", Shown(host, "S69c", 4))
         Finally
             host.Stop()
             t?.Dispose()
