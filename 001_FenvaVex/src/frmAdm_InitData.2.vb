@@ -104,7 +104,7 @@ Partial Public Class frmAdm_InitData
     ''' Switching detail tables discards the chosen file, the join selections and the preview. The
     ''' join dropdown is then rebuilt from that table's fields.
     ''' </summary>
-    Private Sub cbo_SelTable_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbo_SelTable.SelectedIndexChanged
+    Private Sub cbo_SelTable_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbo_SelTable.SelectionChangeCommitted
         Try
             Me.txt_DetailFile.Text = ""
             Dim arrList As New ArrayList

@@ -213,7 +213,7 @@ Partial Public Class frmAdm_InitData
 
                 Dim linkCriteria As String = ""
                 ' Rows of a detail table are inserted only if a main-table row matches through
-                ' every join node and that row has a null excelserverrcid.
+                ' every join node and that row is the one whose record id the row took, one this import brought.
                 If t.Name <> m_oMainTable.Name Then
                     Dim oTableNode As XmlElement = m_oPara.SelectSingleNode("t[@name = '" + t.Name + "']")
                     Dim oJoinNode As XmlElement
@@ -221,7 +221,7 @@ Partial Public Class frmAdm_InitData
                         PubFunc.AppItemToList("temp." + BracketFormat(oJoinNode.GetAttribute("fk")) + " = main." + BracketFormat(oJoinNode.GetAttribute("pk")), linkCriteria, " and ")
                     Next
 
-                    linkCriteria &= " and main.excelserverrcid Is null"
+                    linkCriteria &= " and main.RcId = temp.RcId"
 
 
                     PubFunc.AppItemToList(" exists (select 1 from " + BracketFormat(m_oMainTable.Name) + " as main where " + linkCriteria + ")", crt, " and ")

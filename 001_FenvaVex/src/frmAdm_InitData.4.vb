@@ -120,34 +120,38 @@ Partial Public Class frmAdm_InitData
 
     ''' <summary>
     ''' Reads the first sheet of fileName (its first row names the columns) into the local table of
-    ''' t: the columns named like a field of t, a cell's text as a value of its field's type (the main table's rows get their record ids), shown on
-    ''' page; arrCol gets the staged columns. False, with the reason in lbl, when no column fits.
+    ''' t: the columns named like a field of t, a cell's text as a value of its field's type (the main table's rows get their record ids, a detail table's rows
+    ''' their main rows' as its join is recorded, DeleteNoJoinData), shown on page; arrCol gets the staged columns. False, with the reason in lbl,
+    ''' when no column fits or a detail table's file lacks a field of its join.
     ''' </summary>
     Private Function ReadXls2LocalDB(ByVal fileName As String, ByVal t As ESRtTable, ByVal page As Uo_PageData, ByRef arrCol() As ColInfo, ByVal lbl As Control) As Boolean
         m_bCanNext = False
         Try
             Dim rows(,) As Object = CesControl.ReadXlsData(fileName, 1, 0, True)
             Dim isMain As Boolean = t Is m_oMainTable
-            Dim cols As List(Of ColInfo) = TableCols(t, isMain)
+            Dim cols As List(Of ColInfo) = TableCols(t, True)
             Dim used As New List(Of ColInfo) From {cols(0)}
-            If isMain Then used.Add(cols(1))
+            used.Add(cols(1))
             For c As Integer = 0 To rows.GetUpperBound(1)
                 For Each f As ColInfo In cols
                     If f.Name <> "rowId" AndAlso f.Name <> "RcId" AndAlso String.Equals(f.Name, CStr(rows(0, c)), StringComparison.OrdinalIgnoreCase) Then used.Add(New ColInfo With {.Name = f.Name, .DataType = f.DataType, .IsPk = f.IsPk, .InnerType = f.InnerType, .ColIndex = c})
                 Next
             Next
-            If used.Count = If(isMain, 2, 1) Then
+            If used.Count = 2 Then
                 lbl.Text = ResourceControl.GetErrMsg(LoadResString("R54946", "导入文件的第一行没有表 @ 的字段"), t.Name)
                 Return False
             End If
             arrCol = used.ToArray
+            Dim sErr As String = ""
+            If Not isMain Then CheckJoin(arrCol, sErr)
+            If sErr <> "" Then lbl.Text = sErr : Return False
             m_oDba.ExecSql("drop table if exists " & BracketFormat(t.Name))
             m_oDba.ExecSql("create table " & BracketFormat(t.Name) & " (rowId int not null auto_increment invisible primary key," & FormatFields(arrCol, True) & ")")
             Dim sql As String = "insert into " & BracketFormat(t.Name) & " (" & SplitJointColName(arrCol) & ") values (" & String.Join(",", Enumerable.Repeat("?", arrCol.Length - 1)) & ")"
             For r As Integer = 1 To rows.GetUpperBound(0)
                 Dim ps As New cESParams
                 For i As Integer = 1 To arrCol.Length - 1
-                    Dim v As String = If(arrCol(i).Name = "RcId" AndAlso isMain, DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), CStr(rows(r, arrCol(i).ColIndex)))
+                    Dim v As String = If(arrCol(i).Name = "RcId", If(isMain, DBHelper.GetSysId_s(g_newConnState, CESEnum_SysId.SysIdRcId), ""), CStr(rows(r, arrCol(i).ColIndex)))
                     Dim f As New BOFld With {.DataType = arrCol(i).DataType, .FldNameDisp = arrCol(i).Name}
                     f.SetValue(v, 0, True)
                     ps.SetValue(-1, arrCol(i).Name, f.Value(0), arrCol(i).DataType, v = "")
@@ -215,13 +219,16 @@ Partial Public Class frmAdm_InitData
         If err <> "" Then err = ResourceControl.GetErrMsg(LoadResString("R54951", "导入文件没有关联字段 @"), err)
     End Sub
 
-    ''' <summary>The staged rows of the detail table chosen that match no staged row of the main table go.</summary>
+    ''' <summary>The staged rows of the detail table chosen that match no staged row of the main table go; the others take the record id
+    ''' of the main row they match (of the first, the one DelRepetitiveData keeps of a repeated key). A main table without key joins none.</summary>
     Private Sub DeleteNoJoinData()
         Dim cond As String = ""
         For i As Integer = 0 To grd_Join.RowCount - 1
             PubFunc.AppItemToList("m." & BracketFormat(grd_Join.Text(i, 3)) & "=d." & BracketFormat(CStr(grd_Join.FormattedValue(i, 1))), cond, " and ")
         Next
+        If cond = "" Then Throw New Exception(LoadResString("R54932", "该模板上没有定义主表或主表上没有定义主键！"))
         m_oDba.ExecSql("delete d from " & BracketFormat(cbo_SelTable.Text) & " d where not exists (select 1 from " & BracketFormat(m_oMainTable.Name) & " m where " & cond & ")")
+        m_oDba.ExecSql("update " & BracketFormat(cbo_SelTable.Text) & " d set RcId=(select min(m.RcId) from " & BracketFormat(m_oMainTable.Name) & " m where " & cond & ")")
     End Sub
 
     ''' <summary>完成: the settings go back (import task), or the staged rows go into the tables and become records; 取消 closes.</summary>

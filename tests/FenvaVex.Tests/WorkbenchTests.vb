@@ -118,21 +118,39 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>导入数据 of template rtId (name) through its wizard: file picked, next, next, 完成 (any other dialog closed); the steps taken.</summary>
-    Private Shared Function ImportByWizard(ByVal rtId As String, ByVal name As String, ByVal file As String) As Integer
-        Dim steps() As Action(Of frmAdm_InitData) = {
+    ''' <summary>导入数据 of template rtId (name) through its wizard: file picked, next, next, (with a detail file: next, the first detail
+    ''' table picked and joined by its field join, the file picker given detail, next), 完成 (any other dialog closed, its texts added to said); the steps taken.</summary>
+    Private Shared Function ImportByWizard(ByVal rtId As String, ByVal name As String, ByVal file As String, Optional ByVal detail As String = "", Optional ByVal join As String = "", Optional ByVal said As List(Of String) = Nothing) As Integer
+        Dim steps As New List(Of Action(Of frmAdm_InitData)) From {
             Sub(f) GetType(frmAdm_InitData).GetMethod("LoadMainFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {file}), ' what the file picker (cmd_SelMainFile) hands on
             Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
-            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
-            Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()))}
+            Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick()}
+        If detail <> "" Then steps.AddRange({Sub(f) CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick(),
+            Sub(f)
+                Dim cbo As Ocx11.MyNoEditCbo = CType(f.Controls.Find("cbo_SelTable", True)(0), Ocx11.MyNoEditCbo)
+                cbo.SelectedIndex = 0
+                GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cbo, {EventArgs.Empty}) ' as the user's pick raises it
+                CType(f.Controls.Find("grd_Join", True)(0), Ocx11.MyGrid).Text(0, 1) = join
+            End Sub,
+            Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdSelDetail", True)(0), Button).PerformClick())),
+            Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdNext", True)(0), Button).PerformClick()))})
+        steps.Add(Sub(f) f.BeginInvoke(New Action(Sub() CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick())))
         Dim i As Integer = 0, until As Date = Now.AddSeconds(20)
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  Dim f = Application.OpenForms.OfType(Of frmAdm_InitData).FirstOrDefault(Function(x) x.Visible)
                                  For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then o.Close() : Exit Sub
+                                     If o.Text = "Open" AndAlso o.Modal AndAlso Now < until Then ' Mono's file picker: the file's name typed, Open
+                                         o.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = detail
+                                         o.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick() : Exit Sub
+                                     End If
+                                     If (o IsNot f AndAlso o.Visible AndAlso o.Modal) OrElse Now > until Then
+                                         Dim m As Reflection.FieldInfo = o.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) ' what Mono's message box draws
+                                         said?.Add(If(m IsNot Nothing, CStr(m.GetValue(o)), o.Controls(0).Text)) ' else the error's text (EchoError)
+                                         o.Close() : Exit Sub
+                                     End If
                                  Next
-                                 If f IsNot Nothing AndAlso i < steps.Length Then i += 1 : steps(i - 1)(f)
+                                 If f IsNot Nothing AndAlso i < steps.Count Then i += 1 : steps(i - 1)(f)
                              End Sub
         tmr.Start()
         CesControl.InitData(rtId, name)
@@ -140,13 +158,13 @@ Partial Public Class WorkbenchTests
         Return i
     End Function
 
-    ''' <summary>Signed in as admin, Supplier placed on 供应商登记 (B2:B3) and made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it).</summary>
-    Private Shared Function CreateSupplier(ByRef t As ESRtTable) As ESRtTableRepo
+    ''' <summary>Signed in as admin, Supplier placed on 供应商登记 (or template rtId; B2:B3) and made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it).</summary>
+    Private Shared Function CreateSupplier(ByRef t As ESRtTable, Optional ByVal rtId As String = "2") As ESRtTableRepo
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim r As New ESRtTableRepo
         r.Connect(g_newConnState)
-        Assert.True(r.PlaceFields("2", 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, r.ErrDescription)
-        t = r.GetAll("2", True)("Supplier")
+        Assert.True(r.PlaceFields(rtId, 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, r.ErrDescription)
+        t = r.GetAll(rtId, True)("Supplier")
         Assert.True(r.Create(t), r.ErrDescription)
         Return r
     End Function
@@ -170,6 +188,38 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
         Assert.Equal(4, steps)
         Assert.Equal({"甲供", "乙供"}, rows)
+    End Sub
+
+    ''' <summary>69.5: 导入数据 of a template with a detail table (Supplier placed on 员工登记 and made by 创建, its Phone holding its record's
+    ''' StaffNo) puts each row of the detail file under the record of the main row its Phone names (the join was blanked as the detail
+    ''' table was recorded, then the detail rows got no record id and none went in); a detail file without the join's field, and a detail
+    ''' table of a main table without key, are refused with the code's messages (they said the SQL's errors: unknown column, `where )`).</summary>
+    <Fact>
+    Public Sub ImportWizardPutsDetailRowsUnderTheirRecords()
+        Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t, "1")
+        Dim main As String = IO.Path.Combine(IO.Path.GetTempPath(), "i69c-main.xlsx"), detail As String = IO.Path.Combine(IO.Path.GetTempPath(), "i69c-detail.xlsx"), rows As New List(Of String)
+        CesControl.PopExportExl(main, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"StaffNo", "StaffName"}, {"T691", "导入甲"}, {"T692", "导入乙"}}})
+        CesControl.PopExportExl(detail, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"SupplierName", "Phone"}, {"甲供", "T691"}, {"乙供", "T692"}, {"丙供", "T691"}}})
+        Dim steps As Integer = ImportByWizard("1", "员工登记", main, detail, "Phone")
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Using rs As IESRecordset = dba.ExecQuery("select s.StaffNo,d.SupplierName from Supplier d left join Staff s on s.RcId=d.RcId order by d.ExcelServerRn")
+            Do While Not rs.eof
+                rows.Add(rs.fieldsText(0) & " " & rs.fieldsText(1)) : rs.MoveNext()
+            Loop
+        End Using
+        Dim said As New List(Of String)
+        CesControl.PopExportExl(detail, New List(Of String) From {"Sheet1"}, New ArrayList From {New String(,) {{"SupplierName", "Tel"}, {"丁供", "T691"}}})
+        ImportByWizard("1", "员工登记", main, detail, "Phone", said)
+        dba.ExecSql("update ES_DtFld set IsPk=0 where FldId=1") ' StaffNo
+        ImportByWizard("1", "员工登记", main, detail, "Phone", said)
+        dba.ExecSql("update ES_DtFld set IsPk=1 where FldId=1")
+        dba.ExecSql("delete from ES_RepCase where RcId in (select RcId from Staff where StaffNo in ('T691','T692'))")
+        dba.ExecSql("delete from Staff where StaffNo in ('T691','T692')")
+        Assert.True(r.UnCreateTable(t) AndAlso r.Delete(t), r.ErrDescription)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(8, steps)
+        Assert.Equal({"T691 甲供", "T692 乙供", "T691 丙供"}, rows)
+        Assert.Equal({"导入文件没有关联字段 [Phone]", "该模板上没有定义主表或主表上没有定义主键！"}, said)
     End Sub
 
     ''' <summary>导入数据 whose copy into the table fails (a table made before 66.1, without ExcelServerRn) rolls its transaction back:
