@@ -3,8 +3,8 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ''' <summary>
 ''' A form being filled: a copy of its template's workbook in the session's folder KK, the record
 ''' RcId it shows, the work item it belongs to, and its tables as they stand on the sheets
-''' (XlTables). Its data is read from and written to the tables' real tables, one row a table keyed
-''' by the record id.
+''' (XlTables). Its data is read from and written to the tables' real tables, one row a table (a table by
+''' row or by column a row each of its records, numbered) keyed by the record id.
 ''' </summary>
 Public Class XlCaseBook
     Inherits XlBook
@@ -583,13 +583,13 @@ Public Class XlCaseBook
                 CType(sh.Columns(idx + 1), Excel.Range).Insert()
             End If
         Next
-        MoveFields(tab.SheetId, byRow, idx, count)
+        MoveFields(tab, byRow, idx, count)
         If byRow Then tab.Rng.r2 += count Else tab.Rng.c2 += count
         tab.RecNum += count
         m_bChanged = True
     End Sub
 
-    ''' <summary>Deletes the record of the selection from table ActT (rcFlag: the rows, else the columns).</summary>
+    ''' <summary>Deletes the record of the selection from table ActT (rcFlag: the rows, else the columns); the table keeps its last one.</summary>
     Public Sub DeleteRC(ByVal rcFlag As Object, Optional ByVal base As Integer = 0, Optional ByVal num As Integer = 1, Optional ByVal tab As XlTable = Nothing,
                         Optional ByVal shIdx As Integer = 0, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False)
         If tab Is Nothing Then tab = ActT
@@ -600,19 +600,25 @@ Public Class XlCaseBook
         For i As Integer = 1 To num
             If byRow Then CType(sh.Rows(base), Excel.Range).Delete() Else CType(sh.Columns(base), Excel.Range).Delete()
         Next
-        MoveFields(tab.SheetId, byRow, base, -num)
+        MoveFields(tab, byRow, base, -num)
         If byRow Then tab.Rng.r2 -= num Else tab.Rng.c2 -= num
         tab.RecNum -= num
         m_bChanged = True
     End Sub
 
-    Private Sub MoveFields(ByVal sheetId As Integer, ByVal byRow As Boolean, ByVal after As Integer, ByVal n As Integer)
+    ''' <summary>Table tab's fields take n rows (columns) more; the other fields after row (column) after move along.</summary>
+    Private Sub MoveFields(ByVal tab As XlTable, ByVal byRow As Boolean, ByVal after As Integer, ByVal n As Integer)
         For Each t As XlTable In XlTables
-            If t.SheetId <> sheetId Then Continue For
+            If t.SheetId <> tab.SheetId Then Continue For
             For Each f As XlField In t
                 With f.Rng
-                    If byRow AndAlso .r1 > after Then .r1 += n : .r2 += n
-                    If Not byRow AndAlso .c1 > after Then .c1 += n : .c2 += n
+                    If t Is tab Then
+                        If byRow Then .r2 += n Else .c2 += n
+                    ElseIf byRow AndAlso .r1 > after Then
+                        .r1 += n : .r2 += n
+                    ElseIf Not byRow AndAlso .c1 > after Then
+                        .c1 += n : .c2 += n
+                    End If
                 End With
             Next
         Next
@@ -681,20 +687,27 @@ Public Class XlCaseBook
         Return True
     End Function
 
-    ''' <summary>Shows the stored record RcId: each table's row goes into its fields' cells.</summary>
+    ''' <summary>
+    ''' Shows the stored record RcId: each table's row goes into its fields' cells, the rows of a table by row (column) in the
+    ''' order of their numbers (ExcelServerRn) down (across) its rows, which are inserted first where the form has fewer, as CopyData does.
+    ''' </summary>
     Public Sub ShowDataOnOpenCase_()
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
             For Each t As ESRtTable In Tables
                 If Not XlTables.Exists("T" & t.Id) Then Continue For
                 Dim xt As XlTable = XlTables.Item("T" & t.Id)
-                Using rs As IESRecordset = dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?", RcParams())
+                Using rs As IESRecordset = dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=? order by ExcelServerRn", RcParams())
                     If rs.eof Then Continue For
-                    For Each f As XlField In xt
-                        Dim v As Object = rs.get_fields(f.LocalName)
-                        If TypeOf v Is DBNull Then v = Nothing
-                        ' A date goes in as a date (Value), so that the cell shows it as one.
-                        CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
+                    If IsRepeating(xt) AndAlso rs.rowCount > xt.RecNum Then InsertRow(xt.Style, xt.SheetId, If(xt.Style = CESEnum_TabStyle.Row, xt.Rng.r2, xt.Rng.c2) - 1, rs.rowCount - xt.RecNum, xt)
+                    For x As Integer = 0 To Math.Min(rs.rowCount, xt.RecNum) - 1
+                        For Each f As XlField In xt
+                            Dim v As Object = rs.get_fields(f.LocalName)
+                            If TypeOf v Is DBNull Then v = Nothing
+                            ' A date goes in as a date (Value), so that the cell shows it as one.
+                            CType(Sheet(f.Rng.sheetIdx).Cells(RowOf(xt, f, x), ColOf(xt, f, x)), Excel.Range).Value = v
+                        Next
+                        rs.MoveNext()
                     Next
                 End Using
             Next
@@ -711,6 +724,20 @@ Public Class XlCaseBook
             FillFld("F" & n.GetAttribute("f"), n.InnerText, "", 0, "", "", False)
         Next
     End Sub
+
+    ''' <summary>Whether table xt repeats its records, by row or by column (RecNum of them).</summary>
+    Private Shared Function IsRepeating(ByVal xt As XlTable) As Boolean
+        Return xt.Style = CESEnum_TabStyle.Row OrElse xt.Style = CESEnum_TabStyle.Col
+    End Function
+
+    ''' <summary>The row and the column of field f's cell in record x (0-based) of table xt: down a table by row, across one by column.</summary>
+    Private Shared Function RowOf(ByVal xt As XlTable, ByVal f As XlField, ByVal x As Integer) As Integer
+        Return f.Rng.r1 + If(xt.Style = CESEnum_TabStyle.Row, x, 0)
+    End Function
+
+    Private Shared Function ColOf(ByVal xt As XlTable, ByVal f As XlField, ByVal x As Integer) As Integer
+        Return f.Rng.c1 + If(xt.Style = CESEnum_TabStyle.Col, x, 0)
+    End Function
 
     Private Function RealName(ByVal t As ESRtTable) As String
         Return If(t.RealName = "", t.Name, t.RealName)
@@ -749,7 +776,8 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>
-    ''' Writes the form's record: a row a table in its real table, keyed by the record id, and the
+    ''' Writes the form's record: a row a table in its real table (a table by row or by column a row each of its records that
+    ''' holds a value, numbered 1..n in ExcelServerRn), keyed by the record id, and the
     ''' record in ES_RepCase when new; not saved for now, the write-back rules of the save run (a delete rule set
     ''' also before an edit's save first, on the record as stored), the work item it was opened or made for is done
     ''' and the record goes on to the next task nextWftsUsers ("TId,TName", cESM.CheckNextWfts).
@@ -770,18 +798,27 @@ Public Class XlCaseBook
             dba.BeginTrans()
             For Each t As ESRtTable In Tables
                 If Not XlTables.Exists("T" & t.Id) Then Continue For
-                Dim cols As String = "RcId", qs As String = "?"
-                Dim ps As cESParams = RcParams()
-                For Each f As XlField In XlTables.Item("T" & t.Id)
-                    Dim v As Object = GetRngVal_(f.Rng, True, False, "")
-                    Xl_getV(v, f.BaseType, True, True)
-                    cols &= ",[" & f.LocalName & "]" : qs &= ",?"
-                    ps.SetValue(-1, f.LocalName, v, ParamType(v), v Is Nothing)
-                Next
+                Dim xt As XlTable = XlTables.Item("T" & t.Id)
                 Dim sql As String = "delete from [" & RealName(t) & "] where RcId=?"
                 dba.ExecSql(sql, RcParams())
-                sql = "insert into [" & RealName(t) & "] (" & cols & ") values (" & qs & ")"
-                dba.ExecSql(sql, ps)
+                ' A row a record of the table (RecNum of a table by row or by column), numbered 1..n; an empty one of those is not kept.
+                Dim n As Integer = 0
+                For x As Integer = 0 To If(IsRepeating(xt), xt.RecNum, 1) - 1
+                    Dim cols As String = "RcId", qs As String = "?", filled As Boolean = Not IsRepeating(xt)
+                    Dim ps As cESParams = RcParams()
+                    For Each f As XlField In xt
+                        Dim v As Object = GetVal(f, xt.Style, RowOf(xt, f, x), ColOf(xt, f, x))
+                        Xl_getV(v, f.BaseType, True, True)
+                        filled = filled OrElse v IsNot Nothing
+                        cols &= ",[" & f.LocalName & "]" : qs &= ",?"
+                        ps.SetValue(-1, f.LocalName, v, ParamType(v), v Is Nothing)
+                    Next
+                    If Not filled Then Continue For
+                    n += 1
+                    ps.SetValue(-1, "ExcelServerRn", n, ESDataTypes.ESDtInt4, False)
+                    sql = "insert into [" & RealName(t) & "] (" & cols & ",ExcelServerRn) values (" & qs & ",?)"
+                    dba.ExecSql(sql, ps)
+                Next
             Next
             If IsNew Then
                 Dim sql As String = "insert into ES_RepCase (RcId,RtId,CreUid,CreTime) values (?,?,?,?)"
