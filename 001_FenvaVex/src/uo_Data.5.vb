@@ -17,7 +17,7 @@ Partial Public Class uo_Data
 
     ''' <summary>
     ''' Rebuilds m_oState from the selected grid row, then derives m_oMenuState from it and applies
-    ''' it through AdjustMenu. Nothing happens until m_oState exists.
+    ''' it through AdjustMenu, and shows the row's detail rows. Nothing happens until m_oState exists.
     ''' </summary>
     Private Sub RowColChanged(ByVal rowIndex As Integer)
         Dim bCanLock As Boolean
@@ -252,6 +252,13 @@ Partial Public Class uo_Data
         ' branch's value.
         m_oMenuState.bProc = m_oMenuState.bProc AndAlso m_oState.CanWatchWfProc
         AdjustMenu()
+
+        ' The detail tabs show the record at hand: the tab shown reads its rows now, the others when chosen.
+        If UoData.DetailNum > 0 Then
+            UoData.uoDetailTables.RefreshData()
+            Dim i As Integer = UoData.uoDetailTables.tab.SelectedIndex
+            Page_RefreshData(i, rowIndex, 1, UoData.uoDetailTables.PageSize(i), UoData.uoDetailTables.SortName(i), UoData.uoDetailTables.sortMode(i))
+        End If
     End Sub
 
 #End Region

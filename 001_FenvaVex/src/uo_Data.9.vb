@@ -71,15 +71,18 @@ Partial Public Class uo_Data
         Return ""
     End Function
 
-    ''' <summary>Collects the picture, file and multi-file columns of the loaded tables (by column name).</summary>
+    ''' <summary>Collects the picture, file and multi-file columns of the loaded tables (by column name), and those of each detail table (m_arr*, by tab).</summary>
     Private Sub GetPicLinkColsInTables()
         m_sPicCols = "" : m_sLinkCols = "" : m_sMultiFileCols = "" : m_sFldLinkCols = ""
         If m_oTabsNew Is Nothing Then Exit Sub
+        ReDim m_arrPicCols(m_oTabsNew.Count - 1), m_arrLinkCols(m_oTabsNew.Count - 1), m_arrFldLinkCols(m_oTabsNew.Count - 1), m_arrMultiFileCols(m_oTabsNew.Count - 1)
         For t As Integer = 0 To m_oTabsNew.Count - 1
             For Each f As ESRtField In m_oTabsNew(t).Fields
                 Dim n As String = IIf(f.Alias = "", f.Name, f.Alias)
                 If f.BaseType = CESEnum_BaseType.tPICTURE Then AppItemToList(n, m_sPicCols, ",", False)
                 If f.BaseType = CESEnum_BaseType.tFILE Then AppItemToList(n, m_sLinkCols, ",", False)
+                If t > 0 AndAlso f.BaseType = CESEnum_BaseType.tPICTURE Then AppItemToList(n, m_arrPicCols(t - 1), ",", False)
+                If t > 0 AndAlso f.BaseType = CESEnum_BaseType.tFILE Then AppItemToList(n, m_arrLinkCols(t - 1), ",", False)
             Next
         Next
     End Sub
@@ -371,6 +374,11 @@ Partial Public Class uo_Data
     ''' <summary>Another page or order of the main list.</summary>
     Private Sub UoData_PageIndexChangedWithOrderBy(pageIndex As Integer, pageSize As Integer, sortName As String, sortMode As SortOrder) Handles UoData.PageIndexChangedWithOrderBy
         RefreshGrid(pageIndex, pageSize, sortName, sortMode)
+    End Sub
+
+    ''' <summary>A detail tab chosen, or another page or order of it: its rows of the record at hand.</summary>
+    Private Sub UoData_PageIndexChangedWithOrderByOnTabPage(tabIndex As Integer, pageIndex As Integer, pageSize As Integer, sortName As String, sortMode As SortOrder) Handles UoData.PageIndexChangedWithOrderByOnTabPage
+        Page_RefreshData(tabIndex, grd.CurrentRowIndex, pageIndex, pageSize, sortName, sortMode)
     End Sub
 
     ''' <summary>A field linking to another record: that record opens to be looked at.</summary>

@@ -222,6 +222,26 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"导入文件没有关联字段 [Phone]", "该模板上没有定义主表或主表上没有定义主键！"}, said)
     End Sub
 
+    ''' <summary>69.6: the record clicked in 员工登记's list shows its rows of the detail table (Supplier placed on it, made by 创建) in
+    ''' the tab under the list, and another record clicked its own (the tab stayed empty, (0)).</summary>
+    <Fact>
+    Public Sub ClickedRecordShowsItsDetailRows()
+        Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t, "1")
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("insert into Supplier (RcId,SupplierName,Phone,ExcelServerRn) values (2,'甲供','1',1),(2,'乙供','2',2),(3,'丙供','3',1)")
+        Dim host As Form = Nothing, tmr As Timer = Watchdog(Now.AddSeconds(20)), seen As New List(Of String)
+        Dim uo As uo_Data = Open(host)
+        Dim tabs As Uo_DetailTables = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).uoDetailTables
+        For Each no As String In {"S002", "S003"}
+            ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", no)
+            seen.Add(String.Join(",", CType(tabs.tab.TabPages(0).Controls(0), Uo_PageData).dataGrid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("SupplierName").Value))))
+        Next
+        tmr.Dispose()
+        host.Close()
+        Assert.True(r.UnCreateTable(t) AndAlso r.Delete(t), r.ErrDescription)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"甲供,乙供", "丙供"}, seen)
+    End Sub
+
     ''' <summary>导入数据 whose copy into the table fails (a table made before 66.1, without ExcelServerRn) rolls its transaction back:
     ''' it stayed open on the connection the client's later statements share, so what the user did next was never committed.</summary>
     <Fact>
