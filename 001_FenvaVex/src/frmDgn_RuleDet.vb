@@ -51,14 +51,17 @@ Friend Class frmDgn_RuleDet
         SetFieldChoices(m_oDts.Item(CStr(cboTarget.SelectedItem)).Fields.Cast(Of ESDBField)().Select(Function(f) f.Name))
     End Sub
 
-    ''' <summary>"..." picks a detail table of a template in frmDgn_Rule_TableOnTmp; for a delete, with the condition on the rows.</summary>
+    ''' <summary>
+    ''' "..." picks a detail table of a template in frmDgn_Rule_TableOnTmp with its 匹配条件 (the condition): for an insert the records
+    ''' (by their template's one-row table) whose detail table gets the rows, for a delete the rows.
+    ''' </summary>
     Private Sub cmdTarget_Click(sender As Object, e As EventArgs) Handles cmdTarget.Click
         Dim f As New frmDgn_Rule_TableOnTmp, dtId As String = "", dtName As String = "", rtId As String = "", rtName As String = "", cond As String = ""
-        f.SetPubVar(0, CStr(cboTarget.SelectedItem), "", "", Not IsIns AndAlso txtCond.Text <> "", txtCond.Text)
-        If f.ShowAndReturn(m_sRtId, If(IsIns, Enum_RuleType.ERTT_TransToTmp, Enum_RuleType.ERTT_TableOnTmp)) <> DialogResult.OK Then Exit Sub
+        f.SetPubVar(0, CStr(cboTarget.SelectedItem), "", "", txtCond.Text <> "", txtCond.Text)
+        If f.ShowAndReturn(m_sRtId, Enum_RuleType.ERTT_TableOnTmp) <> DialogResult.OK Then Exit Sub
         f.GetPubVar(dtId, dtName, rtId, rtName, cond)
         cboTarget.SelectedItem = dtName
-        If Not IsIns Then txtCond.Text = cond
+        txtCond.Text = cond
     End Sub
 
     Protected Overrides Function SaveRule(ByVal rule As cRuleBase) As Boolean

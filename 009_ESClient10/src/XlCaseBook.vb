@@ -253,7 +253,7 @@ Public Class XlCaseBook
                     ok = agent.ApplyUpd(u, KK)
                 Case Enum_RuleType.eRuleInsDetail
                     Dim d As cRuleInsDetail = Rule_Get(New cRuleInsDetailRepo, id)
-                    Rule_GetRepVar(agent.getRepVar(d.FldSpec), 0, False, Nothing, False)
+                    Rule_GetRepVar(agent.getRepVar(d.FldSpec & " " & d.FilterCond), 0, False, Nothing, False)
                     ok = agent.ApplyInsDetail(d, KK)
                 Case Enum_RuleType.eRuleDelDetail
                     Dim d As cRuleDelDetail = Rule_Get(New cRuleDelDetailRepo, id)
@@ -322,26 +322,45 @@ Public Class XlCaseBook
         Return False
     End Function
 
-    ''' <summary>Each field a fill of items names (locked ones are left) takes the value value gives for that fill (null: empty).</summary>
-    Private Sub FillFlds(ByVal items As IEnumerable(Of ESRuleQry_FillItem), ByVal value As Func(Of ESRuleQry_FillItem, Object))
+    ''' <summary>
+    ''' Each field a fill of items names (locked ones are left) takes the value value gives for that fill (null: empty): in its row x
+    ''' (row x of a table by row, column x of one by column; one-row tables their row).
+    ''' </summary>
+    Private Sub FillFlds(ByVal items As IEnumerable(Of ESRuleQry_FillItem), ByVal value As Func(Of ESRuleQry_FillItem, Object), Optional ByVal x As Integer = 0)
         For Each it As ESRuleQry_FillItem In items
             Dim f As XlField = XlTables.GetFld(it.RtfIdDest)
             If f Is Nothing OrElse f.isLock Then Continue For
             Dim v As Object = value(it)
             If TypeOf v Is DBNull Then v = Nothing
             ' A date goes in as a date (Value), so that the cell shows it as one.
-            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1, f.Rng.c1), Excel.Range).Value = v
+            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1 + If(f.Parent.Style = CESEnum_TabStyle.Row, x, 0), f.Rng.c1 + If(f.Parent.Style = CESEnum_TabStyle.Col, x, 0)), Excel.Range).Value = v
         Next
         m_bChanged = True
     End Sub
 
-    ''' <summary>Runs fetch rule q: the first row it gets goes into the fields its fills name (locked ones are left).</summary>
+    ''' <summary>
+    ''' Runs fetch rule q: the first row it gets goes into the fields its fills name (locked ones are left); a table by row or by column
+    ''' takes a row each of the rows it gets, rows inserted (as CopyData does) when the form has fewer and the table extends.
+    ''' </summary>
     Private Function Rule_ApplyQry(ByVal agent As cRuleAgent, ByVal q As cRuleQry) As Boolean
         Rule_GetRepVar(agent.getRepVar(q.RuleSpec), 0, False, Nothing, False)
         Using rs As IESRecordset = agent.ApplySimple(q.RuleSpec, CESRunRuleType.Fill, 1, RcId, WiId, RtId, KK, Tables)
             If rs Is Nothing Then Return False
             If rs.eof Then Return True
-            FillFlds(q.FillManner.Items, Function(it) rs.get_fields(it.FldName))
+            For Each g In q.FillManner.Items.Where(Function(it) XlTables.GetFld(it.RtfIdDest) IsNot Nothing).GroupBy(Function(it) XlTables.GetFld(it.RtfIdDest).Parent)
+                Dim tab As XlTable = g.Key, n As Integer = 1
+                If tab.Style = CESEnum_TabStyle.Row OrElse tab.Style = CESEnum_TabStyle.Col Then
+                    If rs.rowCount > tab.RecNum AndAlso (tab.ExtDownward OrElse tab.ExtRightward) Then
+                        InsertRow(tab.Style, tab.SheetId, If(tab.Style = CESEnum_TabStyle.Row, tab.Rng.r2, tab.Rng.c2) - 1, rs.rowCount - tab.RecNum, tab, 0, False, False, False, False)
+                    End If
+                    n = Math.Min(rs.rowCount, tab.RecNum)
+                End If
+                rs.MoveFirst()
+                For x As Integer = 0 To n - 1
+                    FillFlds(g, Function(it) rs.get_fields(it.FldName), x)
+                    rs.MoveNext()
+                Next
+            Next
         End Using
         Return True
     End Function
@@ -429,7 +448,8 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Puts the form's values where its rules read them: each table spec names (RuleAgent.getRepVar's
-    ''' &lt;vars&gt;&lt;t name=".."&gt;, or &lt;rtts&gt;&lt;t id=".."&gt;) gets this form's row (by KK) in its local table T&lt;id&gt;.
+    ''' &lt;vars&gt;&lt;t name=".."&gt;, or &lt;rtts&gt;&lt;t id=".."&gt;) gets this form's row (by KK) in its local table T&lt;id&gt;; a table
+    ''' by row or by column a row each of its rows that holds a value (of the record's rows when they are read as stored), numbered in ExcelServerRn.
     ''' </summary>
     Public Sub Rule_GetRepVar(ByRef spec As String, ByVal tabId As Integer, ByVal autoSelect As Boolean, ByVal rng As XlRng, ByVal quote As Boolean)
         If spec = "" Then Exit Sub
@@ -442,21 +462,33 @@ Public Class XlCaseBook
             For Each n As Xml.XmlElement In doc.DocumentElement.SelectNodes("t")
                 Dim t As ESRtTable = If(n.HasAttribute("id"), Tables.ItemById(CInt(n.GetAttribute("id"))), Tables.Item(n.GetAttribute("name")))
                 If t Is Nothing OrElse Not XlTables.Exists("T" & t.Id) Then Continue For
-                Dim cols As String = "kk", qs As String = "?"
+                Dim xt As XlTable = XlTables.Item("T" & t.Id), rows As Boolean = xt.Style = CESEnum_TabStyle.Row OrElse xt.Style = CESEnum_TabStyle.Col
                 Dim ps As New cESParams
                 ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
                 Dim sql As String = "delete from T" & t.Id & " where kk=?"
                 dba.ExecSql(sql, ps)
-                Dim stored As IESRecordset = If(m_bStoredVals, dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?", RcParams()), Nothing)
-                For Each f As XlField In XlTables.Item("T" & t.Id)
-                    Dim v As Object = If(stored Is Nothing, GetRngVal_(f.Rng, True, False, ""), If(stored.eof, Nothing, stored.get_fields(f.LocalName)))
-                    Xl_getV(v, f.BaseType, True, True)
-                    cols &= ",F" & f.FldId : qs &= ",?"
-                    ps.SetValue(-1, "F" & f.FldId, v, ParamType(v), v Is Nothing)
+                Dim stored As IESRecordset = If(m_bStoredVals, dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=?" & If(rows, " order by ExcelServerRn", ""), RcParams()), Nothing)
+                Dim rn As Integer = 0
+                For x As Integer = 0 To If(Not rows, 0, If(stored Is Nothing, xt.RecNum, stored.rowCount) - 1)
+                    Dim cols As String = "kk,ExcelServerRn", qs As String = "?,?", empty As Boolean = True
+                    ps = New cESParams
+                    ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
+                    ps.SetValue(-1, "ExcelServerRn", rn + 1, ESDataTypes.ESDtInt4, False)
+                    For Each f As XlField In xt
+                        Dim v As Object = If(stored Is Nothing, GetVal(f, xt.Style, f.Rng.r1 + If(xt.Style = CESEnum_TabStyle.Col, 0, x), f.Rng.c1 + If(xt.Style = CESEnum_TabStyle.Col, x, 0)),
+                                             If(stored.eof, Nothing, stored.get_fields(f.LocalName)))
+                        Xl_getV(v, f.BaseType, True, True)
+                        empty = empty AndAlso v Is Nothing
+                        cols &= ",F" & f.FldId : qs &= ",?"
+                        ps.SetValue(-1, "F" & f.FldId, v, ParamType(v), v Is Nothing)
+                    Next
+                    If stored IsNot Nothing Then stored.MoveNext()
+                    If rows AndAlso empty Then Continue For
+                    rn += 1
+                    sql = "insert into T" & t.Id & " (" & cols & ") values (" & qs & ")"
+                    dba.ExecSql(sql, ps)
                 Next
                 If stored IsNot Nothing Then stored.Dispose()
-                sql = "insert into T" & t.Id & " (" & cols & ") values (" & qs & ")"
-                dba.ExecSql(sql, ps)
             Next
         Finally
             dba.Close()

@@ -325,4 +325,137 @@ Partial Public Class AddinJobTests
             Exec("update Staff set Salary=7200 where StaffNo='S003'")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A template name on 员工登记's workbook, filled by everyone, with the one-row table head (单号 in B1; none when Nothing) and the table
+    ''' by row lines (品名, 数量 in A5:B6, 可向下扩展), made by 创建 as the designer makes them; its id.
+    ''' </summary>
+    Private Shared Function Template(ByVal name As String, ByVal head As String, ByVal lines As String) As String
+        Dim tmps As New cTmpRepo, m As New cESM, r As New ESRtTableRepo, rtId As String = ""
+        tmps.Connect(App()) : m.Connect(App()) : r.Connect(App())
+        Assert.True(tmps.Create(name, 1, rtId), tmps.ErrDescription)
+        Exec("update ES_Tmp set TmpFile=(select f from (select TmpFile f from ES_Tmp where RtId='1') x) where RtId=?", rtId)
+        For Each t As String() In {New String() {head, "单号", "B1"}, New String() {lines, "品名", "A5:A6", "数量", "B5:B6"}}
+            If t(0) Is Nothing Then Continue For
+            Dim dt As New ESDBTable With {.Name = t(0), .RealName = t(0), .CanMap = True}
+            For i As Integer = 1 To t.Length - 1 Step 2
+                dt.Fields.Add(New ESDBField With {.Name = t(i), .RealName = t(i), .InnerType = "nvarchar(50)", .L = 50})
+            Next
+            Assert.True(m.saveRegFldsTable(dt, dt.Name), m.ErrDescription)
+            Dim cells As New List(Of Object())
+            For i As Integer = 1 To t.Length - 1 Step 2
+                Dim a() As String = t(i + 1).Split(":"c)
+                cells.Add({dt.Fields.Item(t(i)).Id, CInt(a(0).Substring(1)), Asc(a(0)(0)) - 64, CInt(a.Last().Substring(1)), Asc(a.Last()(0)) - 64, t(i + 1)})
+            Next
+            Dim rttId As Integer = r.PlaceFields(rtId, dt.Id, 1, "Sheet1", cells)
+            If t.Length > 3 Then Exec("update ES_Rtt set Style=2,ExtDownward=1 where RttId=?", CStr(rttId))
+            Assert.True(r.Create(New ESRtTable With {.DtId = dt.Id, .Name = dt.Name}), r.ErrDescription)
+        Next
+        Return rtId
+    End Function
+
+    ''' <summary>The templates named t69d... go, with the tables named.</summary>
+    Private Shared Sub DropTemplates(ByVal ParamArray tables() As String)
+        For Each t In tables
+            Exec("drop table if exists [" & t & "]")
+            Exec("delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName=?)", t)
+            Exec("delete from ES_Dt where DtName=?", t)
+        Next
+        Dim repo As New cTmpRepo
+        repo.Connect(App())
+        Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select RtId from ES_Obj where ObjType=1 and Name like 't69d%'")
+            Do While Not rs.eof
+                repo.Delete(rs.get_fieldsText(0)) : rs.MoveNext()
+            Loop
+        End Using
+        Exec("delete from ES_Rule where RuleId like 'RT69%'")
+    End Sub
+
+    ''' <summary>The form's cells, "a:b" a row from row 5 to row last.</summary>
+    Private Shared Function Lines(ByVal host As AddinHost, ByVal last As Integer) As String
+        Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+        Return String.Join(",", Enumerable.Range(5, last - 4).Select(Function(r) sh.Cells(r, 1).Value2 & ":" & sh.Cells(r, 2).Value2))
+    End Function
+
+    ''' <summary>
+    ''' 69.5: a fetch rule run by hand (the bar's 运算规则) whose fills go into a table by row fills a row each of the three rows it reads,
+    ''' a row inserted into the form's two (it filled the first alone).
+    ''' </summary>
+    <Fact>
+    Public Sub FetchRuleFillsARowEachOfTheRowsItReadsIntoATableByRow()
+        DropTemplates("t69d提数明细")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, filled As String = ""
+        Try
+            Dim rtId As String = Template("t69d提数", Nothing, "t69d提数明细")
+            Dim r As New ESRtTableRepo
+            r.Connect(App())
+            Dim flds As ESRtFields = r.GetAll(rtId, True).Item("t69d提数明细").Fields
+            Exec("insert into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,Spec) values ('RT69d',?,'RT69d',0,'0',1,?)", rtId,
+                 "<cRuleQry><RuleSpec>" & Security.SecurityElement.Escape("<q t=""Staff"" f=""StaffNo,StaffName"" s=""StaffNo"" c=""StaffNo in ('S001','S002','S003')""/>") &
+                 "</RuleSpec><FillManner><Items><ESRuleQry_FillItem><FldName>StaffNo</FldName><RtfIdDest>" & flds.Item("品名").Id & "</RtfIdDest></ESRuleQry_FillItem>" &
+                 "<ESRuleQry_FillItem><FldName>StaffName</FldName><RtfIdDest>" & flds.Item("数量").Id & "</RtfIdDest></ESRuleQry_FillItem></Items></FillManner></cRuleQry>")
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            modESXlMain.g_oXlMain.NewCase(rtId, "t69d提数", False)
+            t = Answer(0)
+            host.Click(host.Item("Menu_39"))   ' 运算规则: its one rule
+            filled = Lines(host, 8)
+            t.Dispose()
+            t = Answer(2)   ' closed: 暂存, not kept
+            host.App.ActiveWorkbook.Close(False)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropTemplates("t69d提数明细")
+        End Try
+        Assert.Equal("S001:张三,S002:李四,S003:王五,:", filled)
+    End Sub
+
+    ''' <summary>
+    ''' 69.5: 插入明细 run by hand (运算规则) on a form of 领料 (单号 P2, rows 螺丝 3 and 螺母 2) writes a row each of its rows into 出库明细, under the
+    ''' record of 出库 whose 出库单 its condition (frmDgn_Rule_TableOnTmp's 匹配条件) matches, after that record's row (it wrote 螺丝 alone, under
+    ''' no record); a record of 出库 saved after it leaves them.
+    ''' </summary>
+    <Fact>
+    Public Sub InsertDetailRuleWritesTheFormsRowsUnderItsRecordAndALaterSaveLeavesThem()
+        DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, rows As New List(Of String)
+        Try
+            Dim from As String = Template("t69d领料", "t69d领料单", "t69d领料明细"), [to] As String = Template("t69d出库", "t69d出库单", "t69d出库明细")
+            Exec("insert into t69d出库单 (RcId,单号) values (991,'P1'),(992,'P2')")
+            Exec("insert into t69d出库明细 (RcId,品名,数量,ExcelServerRn) values (992,'旧','1',1)")
+            Exec("insert into ES_Rule (RuleId,RtId,RuleName,RuleType,Op,AppOrder,FilterCond,Spec) values ('RT69e',?,'RT69e',3,'4',1,?,?)", from, "单号 = t69d领料单.单号",
+                 "<cRuleInsDetail><DestTab>t69d出库明细</DestTab><FldSpec>" & Security.SecurityElement.Escape("<fs><f n=""品名"" v=""t69d领料明细.品名""/><f n=""数量"" v=""t69d领料明细.数量""/></fs>") & "</FldSpec></cRuleInsDetail>")
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            modESXlMain.g_oXlMain.NewCase(from, "t69d领料", False)
+            Dim sh As Excel.Worksheet = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B1").Value = "P2" : sh.Range("A5").Value = "螺丝" : sh.Range("B5").Value = "3" : sh.Range("A6").Value = "螺母" : sh.Range("B6").Value = "2"
+            t = Answer(0)
+            host.Click(host.Item("Menu_39"))   ' 运算规则: its one rule
+            t.Dispose()
+            t = Answer(2)
+            host.App.ActiveWorkbook.Close(False)
+            modESXlMain.g_oXlMain.NewCase([to], "t69d出库", False)
+            sh = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B1").Value = "P3" : sh.Range("A5").Value = "新"
+            t.Dispose()
+            t = Answer(1)   ' 保存
+            Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+            Application.DoEvents()
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select concat(RcId,'|',ExcelServerRn,'|',品名,'|',数量) from t69d出库明细 where RcId in (991,992) union all select count(*) from t69d出库单 where 单号='P3' order by 1")
+                Do While Not rs.eof
+                    rows.Add(rs.get_fieldsText(0)) : rs.MoveNext()
+                Loop
+            End Using
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细")
+            Exec("delete from ES_RepCase where CreUid=9911")
+        End Try
+        Assert.Equal({"1", "992|1|旧|1", "992|2|螺丝|3", "992|3|螺母|2"}, rows.ToArray())   ' P3 saved
+    End Sub
 End Class

@@ -85,13 +85,12 @@ public class RuleRepoTests
         m.Connect(Db.State());
         Assert.True(m.RefreshTmp("1"), m.ErrDescription);
         IDBAccessor dba = Db.Dba();
-        string sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007; insert into T1 (kk,F1) values ('u_kk','U7')";
+        string sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007; insert into T1 (kk,F1) values ('u_kk','U7'); insert into Staff (RcId,StaffNo,StaffName,Salary) values (990007,'U7','u',10)";
         dba.ExecSql(ref sql);
         cRuleAgent a = new cRuleAgent();
         a.Connect(Db.State());
         a.InitForApp("1", 1, "", "u_kk", "", Repo<ESRtTableRepo>().GetRtTablesOnRt("1", true), null);
         const string mine = "StaffNo = 本报表.Staff.StaffNo";
-        Assert.True(a.ApplyInsDetail(new cRuleInsDetail { DestTab = "Staff", FldSpec = "<fs><f n=\"RcId\" v=\"990007\"/><f n=\"StaffNo\" v=\"本报表.Staff.StaffNo\"/><f n=\"StaffName\" v=\"'u'\"/><f n=\"Salary\" v=\"10\"/></fs>" }, "u_kk"), a.ErrDescription);
         cRuleUpd r = new cRuleUpd { DestTab = "Staff", UpdSpec = "<fs><f n=\"Salary\" v=\"Salary+1\"/></fs>", FilterCond = mine };
         Assert.True(a.ApplyUpd(r, "u_kk"), a.ErrDescription);
         using (IESRecordset rs = dba.ExecQuery("select Salary from Staff where StaffNo='U7'", null))
@@ -111,6 +110,83 @@ public class RuleRepoTests
         Assert.False(a.ApplyNewCase(new cRuleNewCase { DestRtId = "2" }, "u_kk"));   // template 2 has no tables
         sql = "delete from T1 where kk='u_kk'";
         dba.ExecSql(ref sql);
+    }
+
+    /// <summary>
+    /// A template name with the one-row table head (单号 in B1) and the table by row lines (品名, 数量 in A5:B6, 可向下扩展), made by
+    /// 创建 as the designer makes them (saveRegFldsTable, PlaceFields, ES_Rtt's style, ESRtTableRepo.Create); its id.
+    /// </summary>
+    private static string Template(string name, string head, string lines)
+    {
+        cTmpRepo tr = Repo<cTmpRepo>();
+        cESM m = new cESM();
+        m.Connect(Db.State());
+        ESRtTableRepo r = Repo<ESRtTableRepo>();
+        string rtId = "";
+        Assert.True(tr.Create(name, 1, ref rtId), tr.ErrDescription);
+        foreach (object[][] t in new[] { new[] { new object[] { head }, new object[] { "单号", 1, 2, 1, 2, "B1" } },
+            new[] { new object[] { lines }, new object[] { "品名", 5, 1, 6, 1, "A5:A6" }, new object[] { "数量", 5, 2, 6, 2, "B5:B6" } } })
+        {
+            ESDBTable dt = new ESDBTable { Name = (string)t[0][0], RealName = (string)t[0][0], CanMap = true };
+            foreach (object[] f in t.Skip(1)) dt.Fields.Add(new ESDBField { Name = (string)f[0], RealName = (string)f[0], InnerType = "nvarchar(50)", L = 50 });
+            Assert.True(m.saveRegFldsTable(dt, dt.Name), m.ErrDescription);
+            int rttId = r.PlaceFields(rtId, dt.Id, 1, "Sheet1", t.Skip(1).Select(f => new[] { (object)dt.Fields[(string)f[0]].Id }.Concat(f.Skip(1)).ToArray()).ToList());
+            if (t.Length > 2) Db.Exec(Db.Dba(), "update ES_Rtt set Style=2,ExtDownward=1 where RttId=" + rttId);
+            Assert.True(r.Create(new ESRtTable { DtId = dt.Id, Name = dt.Name }), r.ErrDescription);
+        }
+        return rtId;
+    }
+
+    /// <summary>The first column of the rows of sql.</summary>
+    private static string[] Rows(string sql)
+    {
+        System.Collections.Generic.List<string> l = new System.Collections.Generic.List<string>();
+        using (IESRecordset rs = Db.Dba().ExecQuery(sql))
+            for (; !rs.eof; rs.MoveNext()) l.Add(rs.get_fieldsText(0));
+        return l.ToArray();
+    }
+
+    /// <summary>The templates Template made go, with their tables.</summary>
+    private static void DropTemplates(params string[] tables)
+    {
+        foreach (string t in tables)
+        {
+            Db.Exec(Db.Dba(), "drop table if exists [" + t + "]");
+            Db.Exec(Db.Dba(), "delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName='" + t + "')");
+            Db.Exec(Db.Dba(), "delete from ES_Dt where DtName='" + t + "'");
+        }
+        foreach (string rtId in Rows("select RtId from ES_Obj where Name like 't69d%'")) Repo<cTmpRepo>().Delete(rtId);
+    }
+
+    // 69.5: 插入明细 from the form's table by row (its two rows in the local table, as the add-in puts them there) writes a row each
+    // of them into 出库明细, under the record of 出库 whose 出库单 its condition (frmDgn_Rule_TableOnTmp's 匹配条件) matches, numbered
+    // after the record's row; the other record gets none.
+    [Fact]
+    public void InsertDetail_WritesARowEachOfTheFormsRowsUnderTheRecordItsConditionMatches()
+    {
+        DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细");
+        try
+        {
+            string from = Template("t69d领料", "t69d领料单", "t69d领料明细");
+            Template("t69d出库", "t69d出库单", "t69d出库明细");
+            IDBAccessor dba = Db.Dba();
+            Db.Exec(dba, "insert into t69d出库单 (RcId,单号) values (991,'P1'),(992,'P2'); insert into t69d出库明细 (RcId,品名,数量,ExcelServerRn) values (992,'旧','1',1)");
+            cESM m = new cESM();
+            m.Connect(Db.State());
+            Assert.True(m.RefreshTmp(from), m.ErrDescription);
+            ESRtTables tabs = Repo<ESRtTableRepo>().GetRtTablesOnRt(from, true);
+            ESRtTable head = tabs["t69d领料单"], lines = tabs["t69d领料明细"];
+            Db.Exec(dba, "insert into T" + head.Id + " (kk,ExcelServerRn,F" + head.Fields[0].Id + ") values ('i_kk',1,'P2'); insert into T" + lines.Id + " (kk,ExcelServerRn,F"
+                + lines.Fields["品名"].Id + ",F" + lines.Fields["数量"].Id + ") values ('i_kk',1,'螺丝','3'),('i_kk',2,'螺母','2')");
+            cRuleAgent a = new cRuleAgent();
+            a.Connect(Db.State());
+            a.InitForApp(from, 1, "", "i_kk", "", tabs, null);
+            Assert.True(a.ApplyInsDetail(new cRuleInsDetail { DestTab = "t69d出库明细", FilterCond = "单号 = t69d领料单.单号",
+                FldSpec = "<fs><f n=\"品名\" v=\"t69d领料明细.品名\"/><f n=\"数量\" v=\"t69d领料明细.数量\"/></fs>" }, "i_kk"), a.ErrDescription);
+            Assert.Equal(new[] { "992|1|旧|1", "992|2|螺丝|3", "992|3|螺母|2" },
+                Rows("select concat(RcId,'|',ExcelServerRn,'|',品名,'|',数量) from t69d出库明细 order by RcId,ExcelServerRn"));
+        }
+        finally { DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细"); }
     }
 
     // 48: the codes of when a rule runs agree across the dialogs' enums: a fetch rule's are the check boxes'

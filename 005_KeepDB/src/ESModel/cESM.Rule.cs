@@ -7,7 +7,8 @@ public partial class cESM
     /// <summary>
     /// Makes template rtId's local tables, where a form's values wait (by its key kk) while its
     /// formulas run: T&lt;RttId&gt; (T&lt;RttId&gt;_&lt;HeadMark&gt; for a cross table), with a column
-    /// F&lt;RtfId&gt; a field; fields added to the template since are added.
+    /// F&lt;RtfId&gt; a field and the row's number ExcelServerRn (a table by row or by column keeps a row each of the
+    /// form's rows); fields added to the template since are added.
     /// </summary>
     public bool RefreshTmp(string rtId)
     {
@@ -21,6 +22,7 @@ public partial class cESM
                 string tab = "T" + t.Id + (t.Style == 4 ? "_" + f.HeadMark : "");
                 string col = f.BaseType == CESEnum_BaseType.esBaseTypeNum ? "double" : f.BaseType == CESEnum_BaseType.esBaseTypeDate ? "datetime" : "text";
                 if (!_Exec("create table if not exists " + tab + " (kk varchar(50) not null, key (kk))", null)
+                    || !_Exec("alter table " + tab + " add column if not exists ExcelServerRn int null", null)
                     || !_Exec("alter table " + tab + " add column if not exists F" + f.Id + " " + col + " null", null)) return false;
             }
         return true;

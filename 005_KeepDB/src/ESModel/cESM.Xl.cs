@@ -301,7 +301,10 @@ public partial class cESM
         return 0;
     }
 
-    /// <summary>Record rcId's stored values in template rtId's local tables (RefreshTmp) under key kk, as a form's values wait there for its formulas.</summary>
+    /// <summary>
+    /// Record rcId's stored values in template rtId's local tables (RefreshTmp) under key kk, as a form's values wait there for its
+    /// formulas: a table by row or by column a row each of the record's rows, in their order, numbered in ExcelServerRn.
+    /// </summary>
     private bool RecordToLocal(string rtId, ESRtTables rtts, string rcId, string kk)
     {
         if (!RefreshTmp(rtId)) return false;
@@ -309,19 +312,19 @@ public partial class cESM
         {
             if (t.Style == 4) continue;
             if (!_Exec("delete from T" + t.Id + " where kk=?", P("kk", kk))) return false;
-            using (IESRecordset rs = m_oDba.ExecQuery("select * from [" + (t.RealName == "" ? t.Name : t.RealName) + "] where RcId=?", P("RcId", rcId)))
-            {
-                if (rs.eof) continue;
-                string cols = "kk", qs = "?";
-                cESParams ps = P("kk", kk);
-                foreach (ESRtField f in t.Fields)
+            using (IESRecordset rs = m_oDba.ExecQuery("select * from [" + (t.RealName == "" ? t.Name : t.RealName) + "] where RcId=?" + (t.Style == 1 ? "" : " order by ExcelServerRn"), P("RcId", rcId)))
+                for (int rn = 1; !rs.eof; rs.MoveNext(), rn++)
                 {
-                    object v = rs.get_fields(f.Name);
-                    cols += ",F" + f.Id; qs += ",?";
-                    ps.SetValue(-1, "F" + f.Id, v, v is DateTime ? ESDataTypes.esDateTime : v is string || v == null ? ESDataTypes.ESDtString : ESDataTypes.ESDtDouble, v == null);
+                    string cols = "kk,ExcelServerRn", qs = "?,?";
+                    cESParams ps = ESUserRepo.Pars("kk", ESDataTypes.ESDtString, kk, "ExcelServerRn", ESDataTypes.ESDtInt4, rn);
+                    foreach (ESRtField f in t.Fields)
+                    {
+                        object v = rs.get_fields(f.Name);
+                        cols += ",F" + f.Id; qs += ",?";
+                        ps.SetValue(-1, "F" + f.Id, v, v is DateTime ? ESDataTypes.esDateTime : v is string || v == null ? ESDataTypes.ESDtString : ESDataTypes.ESDtDouble, v == null);
+                    }
+                    if (!_Exec("insert into T" + t.Id + " (" + cols + ") values (" + qs + ")", ps)) return false;
                 }
-                if (!_Exec("insert into T" + t.Id + " (" + cols + ") values (" + qs + ")", ps)) return false;
-            }
         }
         return true;
     }

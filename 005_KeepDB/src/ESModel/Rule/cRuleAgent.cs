@@ -20,6 +20,8 @@ public class cRuleAgent : BaseDBOperator
     private string m_sRtId = "";
     private string m_sKK = "";
     private ESRtTables m_oRtts;
+    /// <summary>The form's row (ExcelServerRn) whose values a table by row or by column gives (0: its first row).</summary>
+    private int m_iRn;
     private readonly Queue<cRuleBase> m_oRules = new Queue<cRuleBase>();
 
     /// <summary>The input variables' values: name InputVarSpiltChar2 value, joined by InputVarSpiltChar1.</summary>
@@ -107,11 +109,13 @@ public class cRuleAgent : BaseDBOperator
         return null;
     }
 
-    /// <summary>The value of the form's field f of table t (its first row of kk); null when there is none.</summary>
+    /// <summary>The value of the form's field f of table t (of kk: its row m_iRn of a table by row or by column, else its first); null when there is none.</summary>
     private object LocalValue(ESRtTable t, ESRtField f, string kk)
     {
         string tab = "T" + t.Id + (t.Style == 4 ? "_" + f.HeadMark : "");
-        using (IESRecordset rs = m_oDba.ExecQuery("select F" + f.Id + " from " + tab + " where kk=?", ESUserRepo.Pars("kk", ESDataTypes.ESDtString, kk)))
+        bool row = (t.Style == 2 || t.Style == 3) && m_iRn > 0;
+        using (IESRecordset rs = m_oDba.ExecQuery("select F" + f.Id + " from " + tab + " where kk=?" + (row ? " and ExcelServerRn=?" : " order by ExcelServerRn"),
+            row ? ESUserRepo.Pars("kk", ESDataTypes.ESDtString, kk, "Rn", ESDataTypes.ESDtInt4, m_iRn) : ESUserRepo.Pars("kk", ESDataTypes.ESDtString, kk)))
             return rs.eof || rs.get_fields(0) is DBNull ? null : rs.get_fields(0);
     }
 
@@ -154,8 +158,51 @@ public class cRuleAgent : BaseDBOperator
     /// </summary>
     public bool ApplyUpd(cRuleUpd r, string kk) { return Write("update " + r.DestTab + " set ", r.UpdSpec, "{0}=({1})", "", r.FilterCond, kk); }
 
-    /// <summary>Runs insert-detail rule r for form kk: a row of the values of its FldSpec is added to its DestTab.</summary>
-    public bool ApplyInsDetail(cRuleInsDetail r, string kk) { return Write("insert into " + r.DestTab + " (", r.FldSpec, "{0}", ") values (", "", kk); }
+    /// <summary>
+    /// Runs insert-detail rule r for form kk: rows of the values of its FldSpec are added to its DestTab, a row each of the form's rows
+    /// of the tables by row or by column it reads (else one), under each record its FilterCond matches, numbered after the record's rows:
+    /// as frmDgn_Rule_TableOnTmp's 匹配条件 picks them, a record of a template DestTab is on as a detail table whose first one-row table's
+    /// row meets it (none: every record). False with the error when it fails.
+    /// </summary>
+    public bool ApplyInsDetail(cRuleInsDetail r, string kk)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        try
+        {
+            List<int> ids = new List<int>();
+            ESRtTableRepo repo = new ESRtTableRepo();
+            repo.Connect(m_oConnState);
+            foreach (ESRtTable d in repo.GetAll(new CESType_FilterRtTable(), false).Cast<ESRtTable>().Where(t => t.Name == r.DestTab && t.Style != 1))
+            {
+                ESRtTable m = DestTables(d.RtId).FirstOrDefault(t => t.Style == 1) ?? d;
+                cESParams ps = new cESParams();
+                string w = string.IsNullOrEmpty(r.FilterCond) ? "" : " where " + Bind(r.FilterCond, kk, ps);
+                using (IESRecordset rs = m_oDba.ExecQuery("select distinct RcId from [" + Real(m) + "]" + w, ps))
+                    for (; !rs.eof; rs.MoveNext()) ids.Add(Convert.ToInt32(rs.get_fields(0)));
+            }
+            int rows = -1;
+            foreach (Match x in s_Ref.Matches(Local(r.FldSpec)))
+            {
+                ESRtTable t = x.Groups[1].Success ? Table(x.Groups[1].Value) : null;
+                if (t != null && (t.Style == 2 || t.Style == 3))
+                    using (IESRecordset rs = m_oDba.ExecQuery("select count(*) from T" + t.Id + " where kk=?", ESUserRepo.Pars("kk", ESDataTypes.ESDtString, kk)))
+                        rows = Math.Max(rows, Convert.ToInt32(rs.get_fields(0)));
+            }
+            if (rows < 0) rows = 1;
+            foreach (int id in ids)
+            {
+                int last;
+                using (IESRecordset rs = m_oDba.ExecQuery("select coalesce(max(ExcelServerRn),0) from [" + r.DestTab + "] where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, id)))
+                    last = Convert.ToInt32(rs.get_fields(0));
+                for (m_iRn = 1; m_iRn <= rows; m_iRn++)
+                    if (!Write("insert into " + r.DestTab + " (RcId,ExcelServerRn,", r.FldSpec, "{0}", ") values (?,?,", "", kk,
+                        ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, id, "ExcelServerRn", ESDataTypes.ESDtInt4, last + m_iRn))) return false;
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
+        finally { m_iRn = 0; }
+    }
 
     /// <summary>Runs delete-detail rule r for form kk: the rows of its DestTab that meet its FilterCond are deleted.</summary>
     public bool ApplyDelDetail(cRuleDelDetail r, string kk) { return Write("delete from " + r.DestTab, "", "", "", r.FilterCond, kk); }
@@ -231,13 +278,13 @@ public class cRuleAgent : BaseDBOperator
 
     private static string Real(ESRtTable t) { return t.RealName == "" ? t.Name : t.RealName; }
 
-    /// <summary>head, the columns of spec by fmt ({0} name, {1} value), then for an insert mid and the values, then where cond.</summary>
-    private bool Write(string head, string spec, string fmt, string mid, string cond, string kk)
+    /// <summary>head, the columns of spec by fmt ({0} name, {1} value), then for an insert mid and the values, then where cond; ps the values head and mid hold.</summary>
+    private bool Write(string head, string spec, string fmt, string mid, string cond, string kk, cESParams ps = null)
     {
         SetErr("", 0, CESEnum_ErrType.Customed);
         try
         {
-            cESParams ps = new cESParams();
+            if (ps == null) ps = new cESParams();
             List<string> cols = new List<string>(), vals = new List<string>();
             if (spec != "")
             {
