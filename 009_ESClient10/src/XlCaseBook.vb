@@ -333,7 +333,7 @@ Public Class XlCaseBook
             Dim v As Object = value(it)
             If TypeOf v Is DBNull Then v = Nothing
             ' A date goes in as a date (Value), so that the cell shows it as one.
-            CType(Sheet(f.Rng.sheetIdx).Cells(f.Rng.r1 + If(f.Parent.Style = CESEnum_TabStyle.Row, x, 0), f.Rng.c1 + If(f.Parent.Style = CESEnum_TabStyle.Col, x, 0)), Excel.Range).Value = v
+            CType(Sheet(f.Rng.sheetIdx).Cells(RowOf(f.Parent, f, x), ColOf(f.Parent, f, x)), Excel.Range).Value = v
         Next
         m_bChanged = True
     End Sub
@@ -349,7 +349,7 @@ Public Class XlCaseBook
             If rs.eof Then Return True
             For Each g In q.FillManner.Items.Where(Function(it) XlTables.GetFld(it.RtfIdDest) IsNot Nothing).GroupBy(Function(it) XlTables.GetFld(it.RtfIdDest).Parent)
                 Dim tab As XlTable = g.Key, n As Integer = 1
-                If tab.Style = CESEnum_TabStyle.Row OrElse tab.Style = CESEnum_TabStyle.Col Then
+                If IsRepeating(tab) Then
                     If rs.rowCount > tab.RecNum AndAlso (tab.ExtDownward OrElse tab.ExtRightward) Then
                         InsertRow(tab.Style, tab.SheetId, If(tab.Style = CESEnum_TabStyle.Row, tab.Rng.r2, tab.Rng.c2) - 1, rs.rowCount - tab.RecNum, tab, 0, False, False, False, False)
                     End If
@@ -462,7 +462,7 @@ Public Class XlCaseBook
             For Each n As Xml.XmlElement In doc.DocumentElement.SelectNodes("t")
                 Dim t As ESRtTable = If(n.HasAttribute("id"), Tables.ItemById(CInt(n.GetAttribute("id"))), Tables.Item(n.GetAttribute("name")))
                 If t Is Nothing OrElse Not XlTables.Exists("T" & t.Id) Then Continue For
-                Dim xt As XlTable = XlTables.Item("T" & t.Id), rows As Boolean = xt.Style = CESEnum_TabStyle.Row OrElse xt.Style = CESEnum_TabStyle.Col
+                Dim xt As XlTable = XlTables.Item("T" & t.Id), rows As Boolean = IsRepeating(xt)
                 Dim ps As New cESParams
                 ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
                 Dim sql As String = "delete from T" & t.Id & " where kk=?"
@@ -475,7 +475,7 @@ Public Class XlCaseBook
                     ps.SetValue(-1, "kk", KK, ESDataTypes.ESDtString, False)
                     ps.SetValue(-1, "ExcelServerRn", rn + 1, ESDataTypes.ESDtInt4, False)
                     For Each f As XlField In xt
-                        Dim v As Object = If(stored Is Nothing, GetVal(f, xt.Style, f.Rng.r1 + If(xt.Style = CESEnum_TabStyle.Col, 0, x), f.Rng.c1 + If(xt.Style = CESEnum_TabStyle.Col, x, 0)),
+                        Dim v As Object = If(stored Is Nothing, GetVal(f, xt.Style, RowOf(xt, f, x), ColOf(xt, f, x)),
                                              If(stored.eof, Nothing, stored.get_fields(f.LocalName)))
                         Xl_getV(v, f.BaseType, True, True)
                         empty = empty AndAlso v Is Nothing
