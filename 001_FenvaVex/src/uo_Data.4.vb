@@ -47,6 +47,8 @@ Partial Public Class uo_Data
             ''筛选条件 字段换行处理
             sFilter = m_oTabsNew.ReplaceFilterFlds(m_oState.DataFilter, False)
 
+            ' The detail tabs built next read their rows at once (UoData_PageIndexChangedWithOrderByOnTabPage): their picture and file columns first.
+            GetPicLinkColsInTables()
             ' The first table is the main table and the rest are details. For example, 3 tables
             ' give 2 detail grids, captioned from tables 1 and 2.
             PrepareDetTbs(iRecordAffected - 1)
@@ -69,7 +71,6 @@ Partial Public Class uo_Data
             ' Nothing.
             Dim dtFormat = GetFieldsDataFormat(oESTab)
 
-            GetPicLinkColsInTables()
             Dim sLinkNos As String = ""
             Dim sPicNos As String = ""
             Dim sMultiFileNos As String = ""

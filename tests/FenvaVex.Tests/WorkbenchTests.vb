@@ -223,14 +223,16 @@ Partial Public Class WorkbenchTests
     End Sub
 
     ''' <summary>69.6: the record clicked in 员工登记's list shows its rows of the detail table (Supplier placed on it, made by 创建) in
-    ''' the tab under the list, and another record clicked its own (the tab stayed empty, (0)).</summary>
+    ''' the tab under the list, and another record clicked its own (the tab stayed empty, (0)); the list shown first in the workbench
+    ''' says no (91): its tab, built, read its rows before their picture and file columns were known.</summary>
     <Fact>
     Public Sub ClickedRecordShowsItsDetailRows()
         Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t, "1")
         DBHelper.CreateDba(g_newConnState, "").ExecSql("insert into Supplier (RcId,SupplierName,Phone,ExcelServerRn) values (2,'甲供','1',1),(2,'乙供','2',2),(3,'丙供','3',1)")
-        Dim host As Form = Nothing, tmr As Timer = Watchdog(Now.AddSeconds(20)), seen As New List(Of String)
+        Dim host As Form = Nothing, seen As New List(Of String), tmr As Timer = Watchdog(Now.AddSeconds(20), seen)
         Dim uo As uo_Data = Open(host)
         Dim tabs As Uo_DetailTables = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).uoDetailTables
+        Dim h As IntPtr = tabs.tab.Handle   ' the detail tabs made, as the workbench shown by hand has them: a tab page added then raises its event
         For Each no As String In {"S002", "S003"}
             ClickRow(uo, CESEnum_DataTvType.TmpRWC, "1", no)
             seen.Add(String.Join(",", CType(tabs.tab.TabPages(0).Controls(0), Uo_PageData).dataGrid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("SupplierName").Value))))
@@ -464,10 +466,11 @@ Partial Public Class WorkbenchTests
     End Sub
 
     ''' <summary>Closes the dialogs (modal forms) as they come, and after until every form.</summary>
-    Private Shared Function Watchdog(ByVal until As Date) As Timer
+    Private Shared Function Watchdog(ByVal until As Date, Optional ByVal errors As List(Of String) = Nothing) As Timer
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If errors IsNot Nothing AndAlso o.Visible AndAlso TypeOf o Is frmPub_EchoError Then errors.Add(o.Controls.Find("txtDesc", True)(0).Text)
                                      If o.Visible AndAlso (o.Modal OrElse Now > until) AndAlso Not BridgeTests.SaveIfAsked(o) Then o.Close()
                                  Next
                              End Sub
