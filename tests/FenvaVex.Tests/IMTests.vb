@@ -21,7 +21,8 @@ Public Class IMTests
             dba.ExecSql(sql)
         Next
         Dim agent As cMsgAgent = Nothing
-        File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Server.ini"), String.Join(vbLf,
+        Dim ini As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Server.ini"), was As String = If(File.Exists(ini), File.ReadAllText(ini), Nothing)
+        File.WriteAllText(ini, String.Join(vbLf,
             "[Database]", "db=ESImTest", "[Test]", "imPort=" & port, "[System]", "FWDisabled=1", "[IM]", "USEIM=1", "IMPORT=" & port))
         Dim t As New Threading.Thread(Sub() agent = New cMsgAgent())
         t.Start()
@@ -46,6 +47,8 @@ Public Class IMTests
         clientB.Close()
         Assert.True(ModUIPubDef.LogOut(0, True))
         dog.Dispose()
+        ' the later tests' sessions are no IM ones: the server runs on, and its notices to them would open their messaging windows
+        If was Is Nothing Then File.Delete(ini) Else File.WriteAllText(ini, was)
         Assert.False(BridgeTests.m_bStuck)
         Assert.True(seen)
         Assert.True(ended)
