@@ -351,7 +351,7 @@ Public Class XlCaseBook
                 Dim tab As XlTable = g.Key, n As Integer = 1
                 If IsRepeating(tab) Then
                     If rs.rowCount > tab.RecNum AndAlso (tab.ExtDownward OrElse tab.ExtRightward) Then
-                        InsertRow(tab.Style, tab.SheetId, If(tab.Style = CESEnum_TabStyle.Row, tab.Rng.r2, tab.Rng.c2) - 1, rs.rowCount - tab.RecNum, tab, 0, False, False, False, False)
+                        InsertRow(tab.Style, tab.SheetId, If(tab.Style = CESEnum_TabStyle.Row, tab.Rng.r2, tab.Rng.c2) - 1, rs.rowCount - tab.RecNum, tab)
                     End If
                     n = Math.Min(rs.rowCount, tab.RecNum)
                 End If
