@@ -268,6 +268,11 @@ Module ModUIPubDef
             End If
 
             g_oUserOpt = goUser.Options
+            '读规则表，记录该用户对规则表的操作权限: the designer's dialogs read it, also those the add-in opens before the 设计 tab
+            Dim oGlobalSafe As New ESGlobalSafeRepo
+            oGlobalSafe.Connect(g_newConnState, "", "")
+            g_oAclRule = oGlobalSafe.GetAclRule
+            If g_oAclRule Is Nothing Then ErrorControl.EchoError(oGlobalSafe.ErrNumber, oGlobalSafe.ErrDescription, "", True, 0)
 
             g_newConnState.loginInfo.appNo = 1
 

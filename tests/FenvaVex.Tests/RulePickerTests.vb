@@ -34,12 +34,9 @@ Public Class RulePickerTests
         Return Nothing
     End Function
 
-    ''' <summary>Signs in as the administrator, with the access rules the designer tab reads first.</summary>
+    ''' <summary>Signs in as the administrator.</summary>
     Private Shared Sub Login()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim acl As New ESGlobalSafeRepo
-        acl.Connect(g_newConnState)
-        g_oAclRule = acl.GetAclRule
     End Sub
 
     Private Shared Sub Press(ByVal f As Form, ByVal name As String)
@@ -98,6 +95,27 @@ Public Class RulePickerTests
               End Sub)
         ModUIPubDef.LogOut(0, True)
         Assert.DoesNotContain(CInt(enumRuleOP.enumRule_Change_beTimeJudgeStart), codes)
+    End Sub
+
+    ''' <summary>73.2: signed in in a new process (the designer tab never shown), 插入明细's "..." (frmDgn_Rule_TableOnTmp) lists
+    ''' the templates: GetMenuOfDesigner reads the session's access rules (g_oAclRule).</summary>
+    <Fact>
+    Public Sub DetailRulePickerListsTemplatesBeforeTheDesignerTab()
+        g_oAclRule = Nothing
+        Login()
+        Dim state = 0, nodes = 0, saveAs = False
+        Drive(Function() New frmDgn_RuleDet().ShowAndReturn("", "1", "员工登记", False, Nothing, KeepDB.Enum_RuleType.RTypeDgn_PutDT, saveAs, Nothing),
+              Sub(top)
+                  If TypeOf top Is frmDgn_Rule_TableOnTmp Then
+                      nodes = CType(M(top, "tv"), TreeView).Nodes(0).Nodes.Count : top.Close()
+                  ElseIf TypeOf top Is frmDgn_RuleDet Then
+                      If state = 0 Then state = 1 : Press(top, "cmdTarget") Else top.Close()
+                  Else
+                      top.Close()     ' the picker's error
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(nodes > 0)
     End Sub
 
     ''' <summary>An update rule's table picked in frmDgn_RuleUpd_Table (by a click on its row), a delete-record rule's template in frmDgn_Rule_SelTmp.</summary>
