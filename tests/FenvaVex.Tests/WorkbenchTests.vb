@@ -376,6 +376,26 @@ Partial Public Class WorkbenchTests
     ''' <summary>C25: 导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>
     <Fact>
     Public Sub ListExportedToExcelReadsBack()
+        Dim a As Object(,) = ExportList()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("StaffNo", a(0, 0))
+        Assert.Contains("李四", Enumerable.Range(1, a.GetLength(0) - 1).Select(Function(r) CStr(a(r, 1))))
+    End Sub
+
+    ''' <summary>73.4: the detail sheet of 员工登记's export (Supplier placed on it, made by 创建) holds the table's fields, a record's rows
+    ''' by their row number (ExcelServerRn; it held _lstFiller, _lockState ... _unlock, and the rows in no set order).</summary>
+    <Fact>
+    Public Sub ExportedDetailSheetHoldsFieldsByRow()
+        Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t, "1")
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("insert into Supplier (RcId,SupplierName,Phone,ExcelServerRn) values (2,'甲供','1',1),(2,'乙供','2',2)")
+        Dim a As Object(,) = ExportList(2)
+        Assert.True(r.UnCreateTable(t) AndAlso r.Delete(t), r.ErrDescription)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"SupplierName,Phone", "甲供,1", "乙供,2"}, Enumerable.Range(0, a.GetLength(0)).Select(Function(i) String.Join(",", Enumerable.Range(0, a.GetLength(1)).Select(Function(c) a(i, c)))))
+    End Sub
+
+    ''' <summary>员工登记's list exported as admin by 导出数据清单 → Excel → 导出当前页 into the file typed in the save dialog (still signed in); its sheet read back.</summary>
+    Private Shared Function ExportList(Optional ByVal sheet As Integer = 1) As Object(,)
         Dim host As Form = Nothing, until As Date = Now.AddSeconds(20)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wc-export.xlsx")
         IO.File.Delete(file)
@@ -400,11 +420,8 @@ Partial Public Class WorkbenchTests
         exl.DropDownItems("mExportExlCurrentPage").PerformClick()
         tmr.Dispose()
         host.Close()
-        ModUIPubDef.LogOut(0, True)
-        Dim a As Object(,) = CesControl.ReadXlsData(file, 1, 0, True)
-        Assert.Equal("StaffNo", a(0, 0))
-        Assert.Contains("李四", Enumerable.Range(1, a.GetLength(0) - 1).Select(Function(r) CStr(a(r, 1))))
-    End Sub
+        Return CesControl.ReadXlsData(file, sheet, 0, True)
+    End Function
 
     ''' <summary>C26: a scheduled import (frmAdm_InitDataTask) saved for 员工登记 opens again by its name with its template, schedule and settings.</summary>
     <Fact>

@@ -18,7 +18,7 @@ public class cGetData : ESRepoBase
         int pageSize, int pageIndex, int userId, string filter, string dataFilter, string fields, string search, string sortName,
         SortOrder sortMode, string filterFlds, string other)
     {
-        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", ",'' as _wiId" + WatchCol(rtId, userId), userOpt);
+        return _Page(rtId, tabs[0], ref recordAffected, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode, "", cstRcCols + ",'' as _wiId" + WatchCol(rtId, userId), userOpt);
     }
 
     /// <summary>The records with a work item of the task tId (0: any task of the template) waiting for the user (rtId the template).</summary>
@@ -28,7 +28,7 @@ public class cGetData : ESRepoBase
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
             " join ES_WorkItem w on w.RtId=@rt and w.RcId=t.RcId" + TaskOf(tId) + " and w.State1<2 and (w.UserId=" + userId + " or w.UserId=0)",
-            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,(select k.CanReturn from ES_wfTask k where k.TId=w.TId) as _canReturn" + WatchCol(rtId, userId), userOpt);
+            cstRcCols + ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.IsFirst as _First,(select k.CanReturn from ES_wfTask k where k.TId=w.TId) as _canReturn" + WatchCol(rtId, userId), userOpt);
     }
 
     /// <summary>The records whose work item of the task tId (0: any task) the user has done.</summary>
@@ -38,7 +38,7 @@ public class cGetData : ESRepoBase
     {
         return _Page(rtId, tabs[0], ref pageCount, pageSize, pageIndex, dataFilter, search, filterFlds, sortName, sortMode,
             " join ES_WorkItem w on w.RtId=@rt and w.RcId=t.RcId" + TaskOf(tId) + " and w.State1=2 and w.DoneBy=" + userId,
-            ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate" + WatchCol(rtId, userId), userOpt);
+            cstRcCols + ",w.WiId as _wiId,w.State1 as _state1,w.TId as _tId,w.DoneTime as _comDate" + WatchCol(rtId, userId), userOpt);
     }
 
     /// <summary>The values of the table's first field, each with its number of records (the "..." groups of a node).</summary>
@@ -53,12 +53,12 @@ public class cGetData : ESRepoBase
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
-    /// <summary>The rows of the detail table tab that belong to the records rcIds (a comma list).</summary>
+    /// <summary>The rows of the detail table tab that belong to the records rcIds (a comma list), with their record _rcId and row _rn, by record and row.</summary>
     public IESRecordset GetData(ESRtTable tab, ref int recordCount, ref string hiddenCols, string rcIds, string wiId, int pageSize, int pageIndex,
         string sortName, SortOrder sortMode, string other = "", string search = "", string filterFlds = "")
     {
         string ids = string.Join(",", (rcIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(i => Convert.ToInt32(i).ToString()));
-        return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId in (" + (ids == "" ? "0" : ids) + ")", search, filterFlds, sortName, sortMode, "", "", null);
+        return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId in (" + (ids == "" ? "0" : ids) + ")", search, filterFlds, sortName, sortMode, "", "t.RcId as _rcId,t.ExcelServerRn as _rn", null, "t.RcId,t.ExcelServerRn");
     }
 
     /// <summary>A page of the backup rows of table t (ESDBTableRepo.BakName), newest first unless sorted; recordCount gets their number.</summary>
@@ -122,10 +122,14 @@ public class cGetData : ESRepoBase
     /// <summary>The work items' task condition: none for tId 0 (a template's node lists the items of all its tasks).</summary>
     private static string TaskOf(int tId) { return tId == 0 ? "" : " and w.TId=" + tId; }
 
+    /// <summary>The system columns of a record in the lists of records (ES_RepCase's), before those each list adds.</summary>
+    private const string cstRcCols = "coalesce(c.RcId,t.RcId) as _rcId,coalesce(c.CreUid,0) as _lstFiller,coalesce(c.LockState,0) as _lockState,coalesce(c.LockDeleteState,0) as _lockDeleteState,"
+        + "1 as _upd,1 as _del,1 as _exp,1 as _prt,1 as _lock,1 as _unlock";
+
     private static string Real(ESRtTable tab) { return string.IsNullOrEmpty(tab.RealName) ? tab.Name : tab.RealName; }
 
     private IESRecordset _Page(string rtId, ESRtTable tab, ref int recordAffected, int pageSize, int pageIndex, string dataFilter,
-        string search, string filterFlds, string sortName, SortOrder sortMode, string join, string sysCols, object userOpt)
+        string search, string filterFlds, string sortName, SortOrder sortMode, string join, string sysCols, object userOpt, string order0 = "t.RcId")
     {
         try
         {
@@ -157,10 +161,9 @@ public class cGetData : ESRepoBase
                     string col = f != null ? "t.[" + f.Name + "]" : r.GetAttribute("id") == "-1" ? "c.CreTime" : null;
                     if (col != null) sorts.Add(col + (r.GetAttribute("ordType") == "1" ? "" : " desc"));
                 }
-            string order = " order by " + (!string.IsNullOrEmpty(sortName) ? "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : "") : sorts.Count > 0 ? string.Join(",", sorts) : "t.RcId");
+            string order = " order by " + (!string.IsNullOrEmpty(sortName) ? "[" + sortName + "]" + (sortMode == SortOrder.Descending ? " desc" : "") : sorts.Count > 0 ? string.Join(",", sorts) : order0);
             string page = pageSize > 0 ? " limit " + pageSize + " offset " + (Math.Max(1, pageIndex) - 1) * pageSize : "";
-            string sql = "select coalesce(c.RcId,t.RcId) as _rcId,coalesce(c.CreUid,0) as _lstFiller,coalesce(c.LockState,0) as _lockState,coalesce(c.LockDeleteState,0) as _lockDeleteState,"
-                + "1 as _upd,1 as _del,1 as _exp,1 as _prt,1 as _lock,1 as _unlock" + sysCols + "," + string.Join(",", cols) + from + where + order + page;
+            string sql = "select " + sysCols + "," + string.Join(",", cols) + from + where + order + page;
             return m_oDba.ExecQuery(sql, ps);
         }
         catch (Exception ex) { SetErr(ex); return null; }
