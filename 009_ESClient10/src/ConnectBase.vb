@@ -302,19 +302,18 @@ Public Class ConnectBase
     Public Function ExecUpdate(ByVal uRuleNames As String) As Boolean
         Return g_oXlMain.ExecUpdate(uRuleNames)
     End Function
-    ' flag 0 inserts or deletes plain rows; 2 works on the across (横) tables, whose entries are
-    ' columns.
+    ' flag 0 (ESXlMain.InsertRow's 普通行) inserts or deletes rows, colTab columns.
     Public Sub InsertRow(ByVal shIdx As Integer, ByVal base As Integer, ByVal num As Integer)
         g_oXlMain.InsertRow(0, shIdx, base, num)
     End Sub
     Public Sub InsertColumn(ByVal shIdx As Integer, ByVal base As Integer, ByVal num As Integer)
-        g_oXlMain.InsertRow(2, shIdx, base, num)
+        g_oXlMain.InsertRow(CESEnum_TabStyle.colTab, shIdx, base, num)
     End Sub
     Public Sub DeleteRow(ByVal shIdx As Integer, ByVal base As Integer, ByVal num As Integer)
         g_oXlMain.DeleteRC(0, shIdx, base, num)
     End Sub
     Public Sub DeleteColumn(ByVal shIdx As Integer, ByVal base As Integer, ByVal num As Integer)
-        g_oXlMain.DeleteRC(2, shIdx, base, num)
+        g_oXlMain.DeleteRC(CESEnum_TabStyle.colTab, shIdx, base, num)
     End Sub
     ' execType 1 returns a record set, 2 only executes.
     Public Function ExecProc(ByVal procName As String, ByRef errMsg As String, ByVal ParamArray args() As Object) As Boolean

@@ -597,15 +597,15 @@ Public Class XlCaseBook
     End Function
 
     ''' <summary>
-    ''' Inserts count records into table tab (rows after row idx for a table by row, columns for one
-    ''' by column); the fields below or right of it move along.
+    ''' Inserts count records into table tab (columns after column idx when style is colTab, else rows
+    ''' after row idx); the fields below or right of it move along.
     ''' </summary>
     Public Sub InsertRow(ByVal style As CESEnum_TabStyle, Optional ByVal sheetId As Integer = 0, Optional ByVal idx As Integer = 0, Optional ByVal count As Integer = 1,
                          Optional ByVal tab As XlTable = Nothing, Optional ByVal x1 As Integer = 0, Optional ByVal x2 As Boolean = False,
                          Optional ByVal x3 As Boolean = False, Optional ByVal x4 As Boolean = False, Optional ByVal x5 As Boolean = False)
         If tab Is Nothing Then tab = ActT
         If tab Is Nothing OrElse count < 1 Then Exit Sub
-        Dim byRow As Boolean = tab.ExtDownward
+        Dim byRow As Boolean = style <> CESEnum_TabStyle.colTab
         If idx = 0 Then idx = If(byRow, tab.Rng.r2, tab.Rng.c2)
         Dim sh As Excel.Worksheet = Sheet(tab.SheetId)
         For i As Integer = 1 To count
@@ -621,12 +621,12 @@ Public Class XlCaseBook
         m_bChanged = True
     End Sub
 
-    ''' <summary>Deletes the record of the selection from table ActT (rcFlag: the rows, else the columns); the table keeps its last one.</summary>
+    ''' <summary>Deletes the record of the selection from table ActT (rcFlag colTab: the columns, else the rows); the table keeps its last one.</summary>
     Public Sub DeleteRC(ByVal rcFlag As Object, Optional ByVal base As Integer = 0, Optional ByVal num As Integer = 1, Optional ByVal tab As XlTable = Nothing,
                         Optional ByVal shIdx As Integer = 0, Optional ByVal x1 As Boolean = False, Optional ByVal x2 As Boolean = False)
         If tab Is Nothing Then tab = ActT
         If tab Is Nothing OrElse tab.RecNum <= num Then Exit Sub
-        Dim byRow As Boolean = tab.ExtDownward
+        Dim byRow As Boolean = CInt(rcFlag) <> CESEnum_TabStyle.colTab
         If base = 0 Then base = If(byRow, ActiveRng.r1, ActiveRng.c1)
         Dim sh As Excel.Worksheet = Sheet(tab.SheetId)
         For i As Integer = 1 To num
@@ -721,7 +721,8 @@ Public Class XlCaseBook
 
     ''' <summary>
     ''' Shows the stored record RcId: each table's row goes into its fields' cells, the rows of a table by row (column) in the
-    ''' order of their numbers (ExcelServerRn) down (across) its rows, which are inserted first where the form has fewer, as CopyData does.
+    ''' order of their numbers (ExcelServerRn) down (across) its rows, which are inserted first where the form has fewer and the table
+    ''' extends (可向下/可向右扩展), as CopyData does; else the form's rows only.
     ''' </summary>
     Public Sub ShowDataOnOpenCase_()
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
@@ -731,7 +732,7 @@ Public Class XlCaseBook
                 Dim xt As XlTable = XlTables.Item("T" & t.Id)
                 Using rs As IESRecordset = dba.ExecQuery("select * from [" & RealName(t) & "] where RcId=? order by ExcelServerRn", RcParams())
                     If rs.eof Then Continue For
-                    If IsRepeating(xt) AndAlso rs.rowCount > xt.RecNum Then InsertRow(xt.Style, xt.SheetId, If(xt.Style = CESEnum_TabStyle.Row, xt.Rng.r2, xt.Rng.c2) - 1, rs.rowCount - xt.RecNum, xt)
+                    If IsRepeating(xt) AndAlso rs.rowCount > xt.RecNum AndAlso (xt.ExtDownward OrElse xt.ExtRightward) Then InsertRow(xt.Style, xt.SheetId, If(xt.Style = CESEnum_TabStyle.Row, xt.Rng.r2, xt.Rng.c2) - 1, rs.rowCount - xt.RecNum, xt)
                     For x As Integer = 0 To Math.Min(rs.rowCount, xt.RecNum) - 1
                         For Each f As XlField In xt
                             Dim v As Object = rs.get_fields(f.LocalName)

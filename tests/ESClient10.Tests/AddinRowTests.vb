@@ -142,4 +142,29 @@ Partial Public Class AddinJobTests
             DropItems()
         End Try
     End Sub
+
+    ''' <summary>73.1: a record of four rows saved while 可向下扩展 was ticked (插入行), opened again once it is unticked, shows the form's
+    ''' three rows only: no row or column is inserted, nothing is written under the table.</summary>
+    <Fact>
+    Public Sub RecordReopenedOnATableThatDoesNotExtendShowsTheFormsRows()
+        PlaceItems()
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = AnswerRows()
+            SaveItems(host, "S73a", {"螺丝,3", "螺母,2", "垫片,1"}, Sub(sh)
+                                                                        sh.Range("A10").Select() : host.Click(host.Item("Menu_41"))
+                                                                        sh.Range("A11").Value = "垫圈" : sh.Range("B11").Value = "4"
+                                                                    End Sub)
+            Exec("update ES_Rtt set ExtDownward=0 where DtId in (select DtId from ES_Dt where DtName='T69明细')")
+            Assert.Equal("螺丝,3|螺母,2|垫片,1|,", Shown(host, "S73a", 4))
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S73a")
+            DropItems()
+        End Try
+    End Sub
 End Class
