@@ -37,8 +37,8 @@ Public Class frmDgn_Exp
     End Sub
 
     ''' <summary>
-    ''' Edits exp over the fields of sourceTables (comma list of table names; empty: all) on the
-    ''' template hostRtId. On OK, exp is the text; expIsFld tells whether it is one field alone, and
+    ''' Edits exp over the fields of the template hostRtId's tables and of sourceTables (comma list of
+    ''' table names) not on it. On OK, exp is the text; expIsFld tells whether it is one field alone, and
     ''' then expType is that field's type. The last three arguments the callers pass empty.
     ''' </summary>
     Public Function ShowAndReturn(ByRef exp As String, Optional ByRef expIsFld As Boolean = False, Optional ByRef expType As Enum_ExpDataType = 0,
@@ -73,7 +73,7 @@ Public Class frmDgn_Exp
                 Return
             End If
             For Each t As ESRtTable In tabs
-                If sourceTables <> "" AndAlso Not names.Contains(t.Name) AndAlso Not names.Contains(t.Alias) Then Continue For
+                names.Remove(t.Name) : names.Remove(t.Alias)
                 Dim tn As TreeNode = tvFld.Nodes.Add(If(t.Alias <> "", t.Alias, t.Name))
                 For Each f As ESRtField In t.Fields
                     Dim key As String = tn.Text & "." & If(f.Alias <> "", f.Alias, f.Name)
@@ -81,9 +81,11 @@ Public Class frmDgn_Exp
                     m_oFlds(key) = f
                 Next
             Next
-        ElseIf sourceTables <> "" Then
-            ' no template: the named database tables' fields (an SMS command's data source)
-            For Each t As ESDBTable In SimpleQry.GetDBTables(New CESType_FilterTable With {.dtNames = sourceTables})
+        End If
+        Dim others As String = String.Join(",", names)
+        If others <> "" Then
+            ' the named tables not on the template (another template's, a rule's or an SMS command's data source): their database tables' fields
+            For Each t As ESDBTable In SimpleQry.GetDBTables(New CESType_FilterTable With {.dtNames = others})
                 Dim tn As TreeNode = tvFld.Nodes.Add(t.Name)
                 For Each f As ESDBField In t.Fields
                     tn.Nodes.Add(t.Name & "." & f.Name, f.Name).Tag = t.Name & "." & f.Name
@@ -106,7 +108,9 @@ Public Class frmDgn_Exp
     Private Sub tvFld_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles tvFld.NodeMouseDoubleClick
         If e.Node.Tag Is Nothing Then Return
         txtExp.SelectedText = CStr(e.Node.Tag)
+        Dim caret As Integer = txtExp.SelectionStart
         txtExp.Focus()
+        txtExp.Select(caret, 0)     ' focused the first time, the box selects all its text (Mono): what is typed next goes after the field
     End Sub
 End Class
 End Namespace

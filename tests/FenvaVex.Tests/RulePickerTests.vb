@@ -182,6 +182,37 @@ Public Class RulePickerTests
         Assert.Equal("Staff.StaffNo,Staff.StaffName,Staff.BirthDate,Staff.Salary", flds)
     End Sub
 
+    ''' <summary>73.3: the insert-detail picker's 匹配条件 editor (frmDgn_Rule_TableOnTmp's 表达式) lists the destination template's
+    ''' one-row table (Staff, of 员工登记) beside the form's own (Supplier, placed on 供应商登记); a field double-clicked, then what is typed, give the condition.</summary>
+    <Fact>
+    Public Sub DetailConditionEditorListsTheDestinationsTables()
+        Login()
+        Dim r As New ESRtTableRepo
+        r.Connect(g_newConnState)
+        r.PlaceFields("2", 2, 1, "Sheet1", {New Object() {5, 2, 2, 2, 2, "B2"}})
+        Dim state = 0, tables = "", cond = "", f As New frmDgn_Rule_TableOnTmp
+        f.SetPubVar(0, "", "1", "员工登记", True, "")
+        Drive(Function() f.ShowAndReturn("2", KeepDB.Enum_RuleType.ERTT_TableOnTmp),
+              Sub(top)
+                  If TypeOf top Is frmDgn_Exp AndAlso state = 1 Then
+                      Dim tv = CType(M(top, "tvFld"), TreeView)
+                      tables = String.Join(",", tv.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                      For Each n In tv.Nodes.Find("Staff.StaffNo", True)
+                          top.GetType().GetMethod("tvFld_NodeMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(top, {tv, New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 2, 0, 0)})
+                      Next
+                      CType(M(top, "txtExp"), TextBox).SelectedText = " <> ''"    ' typed after it
+                      state = 2 : Press(top, "btnOK")
+                  ElseIf TypeOf top Is frmDgn_Rule_TableOnTmp Then
+                      If state = 0 Then state = 1 : Press(top, "cmdExpr")
+                      If state = 2 AndAlso CType(M(top, "txtcondition"), Control).Text <> "" Then cond = CType(M(top, "txtcondition"), Control).Text : top.Close()
+                  End If
+              End Sub)
+        r.Delete(r.GetAll("2", False)("Supplier"))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Supplier,Staff", tables)
+        Assert.Equal("Staff.StaffNo <> ''", cond)
+    End Sub
+
     ''' <summary>A query column's hyperlink (frmDgn_QryFldHpl): refused without a template, then linked to 员工登记 by its field.</summary>
     <Fact>
     Public Sub QueryColumnIsLinkedToATemplate()

@@ -23,6 +23,15 @@ public class ESTableRepoTests
         Assert.Single(r.GetAll(new CESType_FilterRtTable { RtId = "1", ExcludeHidden = true, CreatedOnly = true }, false));
     }
 
+    // 73.3: the tables of every template (the insert-detail picker's list) come with their template's name (its 模板名).
+    [Fact]
+    public void GetAll_ReadsEachTablesTemplateName()
+    {
+        ESRtTableRepo r = new ESRtTableRepo();
+        r.Connect(Db.State());
+        Assert.Equal("员工登记", r.GetAllForDesigner(0, false, false)["Staff"].RtName);
+    }
+
     // Create makes the real table from the field definitions and marks it created; a table a
     // template places, and a data type a field uses, can't be deleted.
     [Fact]

@@ -9,7 +9,7 @@ using CLDBCommon;
 /// </summary>
 public partial class ESRtTableRepo : ESListRepoBase
 {
-    private const string cstRttCols = "RttId as Id,RtId,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
+    private const string cstRttCols = "RttId as Id,RtId,(select o.Name from ES_Tmp m join ES_Obj o on o.ObjId=m.ObjId where m.RtId=ES_v_RTTS.RtId) as RtName,DtId,DtName as Name,RealName,Alias,SheetId,SheetName,Created,Hidden,Num,Style,Required,ExtDownward,ExtRightward,SysFldOrd,HiddenFlds";
     private const string cstRtfCols = "RtfId as Id,RttId,SheetId,FldId as BaseFldId,DtName,FldName as Name,Alias,BaseType,L,Rf,Cf,Rt,Ct,DataRng,DataFormat,TimeFmt,HeadMark,Hidden,NotNull,Prompt,GrpNo,GrpOrdType,IsFindFld,IsMerge,MergeDependFld,StdId,StdType,StdName,NotNullCond as NNCond,NotNullDistinct";
 
     /// <summary>Works on the local database db of this machine (the client's local copy).</summary>
