@@ -394,8 +394,20 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"SupplierName,Phone", "甲供,1", "乙供,2"}, Enumerable.Range(0, a.GetLength(0)).Select(Function(i) String.Join(",", Enumerable.Range(0, a.GetLength(1)).Select(Function(c) a(i, c)))))
     End Sub
 
-    ''' <summary>员工登记's list exported as admin by 导出数据清单 → Excel → 导出当前页 into the file typed in the save dialog (still signed in); its sheet read back.</summary>
-    Private Shared Function ExportList(Optional ByVal sheet As Integer = 1) As Object(,)
+    ''' <summary>73.4: the detail sheet exported from 员工登记's to-do node (its items W1 and W2, records 1 and 2) holds each record's rows
+    ''' once (each work item's read gave the rows of all the records listed, so each row came twice).</summary>
+    <Fact>
+    Public Sub DetailSheetExportedFromToDoHoldsEachRecordsRowsOnce()
+        Dim t As ESRtTable = Nothing, r As ESRtTableRepo = CreateSupplier(t, "1")
+        DBHelper.CreateDba(g_newConnState, "").ExecSql("insert into Supplier (RcId,SupplierName,Phone,ExcelServerRn) values (1,'甲供','1',1),(2,'乙供','2',1)")
+        Dim a As Object(,) = ExportList(2, CESEnum_DataTvType.Todo)
+        Assert.True(r.UnCreateTable(t) AndAlso r.Delete(t), r.ErrDescription)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"SupplierName", "甲供", "乙供"}, Enumerable.Range(0, a.GetLength(0)).Select(Function(i) CStr(a(i, 0))))
+    End Sub
+
+    ''' <summary>员工登记's list (its node of type tp) exported as admin by 导出数据清单 → Excel → 导出当前页 into the file typed in the save dialog (still signed in); its sheet read back.</summary>
+    Private Shared Function ExportList(Optional ByVal sheet As Integer = 1, Optional ByVal tp As CESEnum_DataTvType = CESEnum_DataTvType.TmpRWC) As Object(,)
         Dim host As Form = Nothing, until As Date = Now.AddSeconds(20)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wc-export.xlsx")
         IO.File.Delete(file)
@@ -411,7 +423,7 @@ Partial Public Class WorkbenchTests
         tmr.Start()
         Dim uo As uo_Data = Open(host)
         Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
-        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"))
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(tp, "1"))
         Application.DoEvents()
         Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 30, 0)})

@@ -53,10 +53,12 @@ public class cGetData : ESRepoBase
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
-    /// <summary>The rows of the detail table tab that belong to the records rcIds (a comma list), with their record _rcId and row _rn, by record and row.</summary>
+    /// <summary>The rows of the detail table tab that belong to the records rcIds (a comma list), or with a work item wiId to its record alone, with their record _rcId and row _rn, by record and row.</summary>
     public IESRecordset GetData(ESRtTable tab, ref int recordCount, ref string hiddenCols, string rcIds, string wiId, int pageSize, int pageIndex,
         string sortName, SortOrder sortMode, string other = "", string search = "", string filterFlds = "")
     {
+        if (!string.IsNullOrEmpty(wiId))
+            using (IESRecordset rs = m_oDba.ExecQuery("select RcId from ES_WorkItem where WiId=?", ESUserRepo.Pars("WiId", ESDataTypes.ESDtString, wiId))) rcIds = rs.eof ? "" : rs.get_fieldsText(0);
         string ids = string.Join(",", (rcIds ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(i => Convert.ToInt32(i).ToString()));
         return _Page("", tab, ref recordCount, pageSize, pageIndex, "t.RcId in (" + (ids == "" ? "0" : ids) + ")", search, filterFlds, sortName, sortMode, "", "t.RcId as _rcId,t.ExcelServerRn as _rn", null, "t.RcId,t.ExcelServerRn");
     }
