@@ -5,7 +5,7 @@ Namespace FenvaVex
 ''' <summary>
 ''' An insert-detail rule (cRuleInsDetail, RTypeDgn_PutDT: the rows appended to table cboTarget, its
 ''' fields with their value expressions, FldSpec) or a delete-detail rule (cRuleDelDetail,
-''' RTypeDgn_PutDtDelOneGrp: the rows of cboTarget that meet the condition).
+''' RTypeDgn_PutDtDelOneGrp: the rows of cboTarget under the records the condition matches).
 ''' </summary>
 Friend Class frmDgn_RuleDet
     Inherits frmDgn_RuleEdit
@@ -53,7 +53,7 @@ Friend Class frmDgn_RuleDet
 
     ''' <summary>
     ''' "..." picks a detail table of a template in frmDgn_Rule_TableOnTmp with its 匹配条件 (the condition): for an insert the records
-    ''' (by their template's one-row table) whose detail table gets the rows, for a delete the rows.
+    ''' (by their template's one-row table) whose detail table gets the rows, for a delete those whose rows go.
     ''' </summary>
     Private Sub cmdTarget_Click(sender As Object, e As EventArgs) Handles cmdTarget.Click
         Dim f As New frmDgn_Rule_TableOnTmp, dtId As String = "", dtName As String = "", rtId As String = "", rtName As String = "", cond As String = ""

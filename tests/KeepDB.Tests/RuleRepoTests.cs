@@ -97,9 +97,13 @@ public class RuleRepoTests
             Assert.Equal(11.0, Convert.ToDouble(rs.get_fields(0)));
         r.FilterCond = "StaffNo = 本报表.Staff.Nope";
         Assert.False(a.ApplyUpd(r, "u_kk"));   // an unknown field of the form is an error
-        Assert.True(a.ApplyDelDetail(new cRuleDelDetail { DestTab = "Staff", FilterCond = mine }, "u_kk"), a.ErrDescription);
-        using (IESRecordset rs = dba.ExecQuery("select count(*) from Staff where StaffNo='U7'", null))
-            Assert.Equal(0, Convert.ToInt32(rs.get_fields(0)));
+        // 73: 删除明细 deletes the rows of the records whose one-row table its condition (as the 表达式 editor writes it) matches
+        DropTemplates("t69d出库单", "t69d出库明细");
+        Template("t69d出库", "t69d出库单", "t69d出库明细");
+        Db.Exec(dba, "insert into t69d出库单 (RcId,单号) values (991,'U7'),(992,'P2'); insert into t69d出库明细 (RcId,品名,ExcelServerRn) values (991,'甲',1),(991,'乙',2),(992,'丙',1)");
+        Assert.True(a.ApplyDelDetail(new cRuleDelDetail { DestTab = "t69d出库明细", FilterCond = "t69d出库单.单号 = Staff.StaffNo" }, "u_kk"), a.ErrDescription);
+        Assert.Equal(new[] { "丙" }, Rows("select 品名 from t69d出库明细"));
+        DropTemplates("t69d出库单", "t69d出库明细");
         // a record of template 1 made from the form's number, then deleted by it
         const string made = "StaffNo = concat(本报表.Staff.StaffNo,'-n')";
         Assert.True(a.ApplyNewCase(new cRuleNewCase { DestRtId = "1", FldSpec = "<fs><f n=\"Staff.StaffNo\" v=\"concat(本报表.Staff.StaffNo,'-n')\"/><f n=\"Staff.StaffName\" v=\"'n'\"/></fs>" }, "u_kk"), a.ErrDescription);
@@ -108,7 +112,7 @@ public class RuleRepoTests
         Assert.True(a.ApplyDelCase(new cRuleDelCase { DestRtId = "1", FilterCond = made }, "u_kk"), a.ErrDescription);
         Assert.Equal("0", count());
         Assert.False(a.ApplyNewCase(new cRuleNewCase { DestRtId = "2" }, "u_kk"));   // template 2 has no tables
-        sql = "delete from T1 where kk='u_kk'";
+        sql = "delete from T1 where kk='u_kk'; delete from Staff where RcId=990007";
         dba.ExecSql(ref sql);
     }
 

@@ -169,17 +169,7 @@ public class cRuleAgent : BaseDBOperator
         SetErr("", 0, CESEnum_ErrType.Customed);
         try
         {
-            List<int> ids = new List<int>();
-            ESRtTableRepo repo = new ESRtTableRepo();
-            repo.Connect(m_oConnState);
-            foreach (ESRtTable d in repo.GetAll(new CESType_FilterRtTable(), false).Cast<ESRtTable>().Where(t => t.Name == r.DestTab && t.Style != 1))
-            {
-                ESRtTable m = DestTables(d.RtId).FirstOrDefault(t => t.Style == 1) ?? d;
-                cESParams ps = new cESParams();
-                string w = string.IsNullOrEmpty(r.FilterCond) ? "" : " where " + Bind(r.FilterCond, kk, ps);
-                using (IESRecordset rs = m_oDba.ExecQuery("select distinct RcId from [" + Real(m) + "]" + w, ps))
-                    for (; !rs.eof; rs.MoveNext()) ids.Add(Convert.ToInt32(rs.get_fields(0)));
-            }
+            List<int> ids = DetailRecords(r.DestTab, r.FilterCond, kk);
             int rows = -1;
             foreach (Match x in s_Ref.Matches(Local(r.FldSpec)))
             {
@@ -204,8 +194,41 @@ public class cRuleAgent : BaseDBOperator
         finally { m_iRn = 0; }
     }
 
-    /// <summary>Runs delete-detail rule r for form kk: the rows of its DestTab that meet its FilterCond are deleted.</summary>
-    public bool ApplyDelDetail(cRuleDelDetail r, string kk) { return Write("delete from " + r.DestTab, "", "", "", r.FilterCond, kk); }
+    /// <summary>The records (RcId) a detail rule on table dest with condition cond writes under for form kk, as ApplyInsDetail tells.</summary>
+    private List<int> DetailRecords(string dest, string cond, string kk)
+    {
+        List<int> ids = new List<int>();
+        ESRtTableRepo repo = new ESRtTableRepo();
+        repo.Connect(m_oConnState);
+        foreach (ESRtTable d in repo.GetAll(new CESType_FilterRtTable(), false).Cast<ESRtTable>().Where(t => t.Name == dest && t.Style != 1))
+        {
+            ESRtTable m = DestTables(d.RtId).FirstOrDefault(t => t.Style == 1) ?? d;
+            cESParams ps = new cESParams();
+            string w = string.IsNullOrEmpty(cond) ? "" : " where " + Bind(cond, kk, ps);
+            using (IESRecordset rs = m_oDba.ExecQuery("select distinct RcId from [" + Real(m) + "]" + w, ps))
+                for (; !rs.eof; rs.MoveNext()) ids.Add(Convert.ToInt32(rs.get_fields(0)));
+        }
+        return ids;
+    }
+
+    /// <summary>
+    /// Runs delete-detail rule r for form kk: the rows of its DestTab go under each record its FilterCond matches, as ApplyInsDetail
+    /// finds the records it inserts under (none: every record). False with the error when it fails.
+    /// </summary>
+    public bool ApplyDelDetail(cRuleDelDetail r, string kk)
+    {
+        SetErr("", 0, CESEnum_ErrType.Customed);
+        try
+        {
+            foreach (int id in DetailRecords(r.DestTab, r.FilterCond, kk))
+            {
+                string sql = "delete from [" + r.DestTab + "] where RcId=?";
+                m_oDba.ExecSql(ref sql, ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, id));
+            }
+            return true;
+        }
+        catch (Exception ex) { SetErr(ex.Message, -1, CESEnum_ErrType.Customed); return false; }
+    }
 
     /// <summary>
     /// Runs new-record rule r for form kk: a record of template DestRtId (a new record id, in ES_RepCase) with a row in

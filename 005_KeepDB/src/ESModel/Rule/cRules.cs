@@ -226,7 +226,7 @@ public class cRuleInsDetail : cRuleBase
     public cRuleInsDetail() { RuleType = (int)Enum_RuleType.RTypeDgn_PutDT; }
 }
 
-/// <summary>Delete-detail rule (RTypeDgn_PutDtDelOneGrp): deletes the rows of DestTab that meet FilterCond.</summary>
+/// <summary>Delete-detail rule (RTypeDgn_PutDtDelOneGrp): deletes the rows of DestTab under the records FilterCond matches (as an insert-detail rule finds them).</summary>
 public class cRuleDelDetail : cRuleBase
 {
     public string DestTab = "";
