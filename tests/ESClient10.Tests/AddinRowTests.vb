@@ -113,7 +113,7 @@ Partial Public Class AddinJobTests
 
     ''' <summary>69.4: 插入行 on a row of T69明细 (the count offered, 1) adds a row under the table that takes a value and is saved (69.3: opened
     ''' again on the form's three rows, one is inserted for it); 删除行 (answered 是) removes the row of the selection; deleting down to the table's
-    ''' last row, the last is kept.</summary>
+    ''' last row, the last is kept; 73.1: a record of more rows than a table that does not extend shows the form's rows.</summary>
     <Fact>
     Public Sub InsertRowAndDeleteRowOfATableByRow()
         PlaceItems()
@@ -134,36 +134,14 @@ Partial Public Class AddinJobTests
             Assert.Equal("1:螺丝:3,2:螺母:2,3:垫片:1,4:垫圈:4", Items("S69c"))
             Assert.Equal("1:垫片:1", Items("S69d"))
             Assert.Equal("螺丝,3|螺母,2|垫片,1|垫圈,4", Shown(host, "S69c", 4))
+            ' 73.1: once 可向下扩展 is unticked, the record opens on the form's three rows, nothing inserted or written under the table
+            Exec("update ES_Rtt set ExtDownward=0 where DtId in (select DtId from ES_Dt where DtName='T69明细')")
+            Assert.Equal("螺丝,3|螺母,2|垫片,1|,", Shown(host, "S69c", 4))
         Finally
             host.Stop()
             t?.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
             DropOwnRecords("S69c") : DropOwnRecords("S69d")
-            DropItems()
-        End Try
-    End Sub
-
-    ''' <summary>73.1: a record of four rows saved while 可向下扩展 was ticked (插入行), opened again once it is unticked, shows the form's
-    ''' three rows only: no row or column is inserted, nothing is written under the table.</summary>
-    <Fact>
-    Public Sub RecordReopenedOnATableThatDoesNotExtendShowsTheFormsRows()
-        PlaceItems()
-        Dim host As AddinHost = OwnHost(), t As Timer = Nothing
-        Try
-            host.Start()
-            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
-            t = AnswerRows()
-            SaveItems(host, "S73a", {"螺丝,3", "螺母,2", "垫片,1"}, Sub(sh)
-                                                                        sh.Range("A10").Select() : host.Click(host.Item("Menu_41"))
-                                                                        sh.Range("A11").Value = "垫圈" : sh.Range("B11").Value = "4"
-                                                                    End Sub)
-            Exec("update ES_Rtt set ExtDownward=0 where DtId in (select DtId from ES_Dt where DtName='T69明细')")
-            Assert.Equal("螺丝,3|螺母,2|垫片,1|,", Shown(host, "S73a", 4))
-        Finally
-            host.Stop()
-            t?.Dispose()
-            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
-            DropOwnRecords("S73a")
             DropItems()
         End Try
     End Sub
