@@ -118,6 +118,39 @@ Public Class RulePickerTests
         Assert.True(nodes > 0)
     End Sub
 
+    ''' <summary>76: a detail table on two templates (Supplier by row on 员工登记 and on 供应商登记) picked in 删除明细's "..." with
+    ''' 供应商登记: the rule keeps that template, and reopened, its picker opens on it.</summary>
+    <Fact>
+    Public Sub DetailRuleKeepsTheTemplatePickedWithItsTable()
+        Login()
+        Dim r As New ESRtTableRepo, back As New cRuleDelDetailRepo
+        r.Connect(g_newConnState) : back.Connect(g_newConnState)
+        For Each x In back.GetAll(New CESType_FilterRule With {.rtIds = "1", .Names = "t_两模板"}) : back.Delete(x.RuleId) : Next
+        For Each rtId In {"1", "2"} : r.PlaceFields(rtId, 2, 1, "Sheet1", {New Object() {5, 8, 2, 9, 2, "B8:B9"}}, 2) : Next
+        Dim state = 0, node = "", saveAs = False, saved As cRuleBase = Nothing
+        For Each pass In {"pick", "reopen"}
+            state = 0
+            Drive(Function() New frmDgn_RuleDet().ShowAndReturn(If(saved Is Nothing, "", saved.RuleId), "1", "员工登记", False, Nothing, KeepDB.Enum_RuleType.RTypeDgn_PutDtDelOneGrp, saveAs, saved),
+                  Sub(top)
+                      If TypeOf top Is frmDgn_Rule_TableOnTmp AndAlso state = 1 Then
+                          Dim g = CType(M(top, "grd"), Ocx11.MyGrid)
+                          node = CType(M(top, "tv"), TreeView).SelectedNode?.Name
+                          If pass = "pick" Then top.GetType().GetMethod("grd_RowEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(top, {g, New DataGridViewCellEventArgs(0, g.FindRow(2, "供应商登记", 0))})
+                          state = 2 : Press(top, If(pass = "pick", "cmdOk", "cmdCancel"))
+                      ElseIf TypeOf top Is frmDgn_RuleDet Then
+                          If state = 0 Then state = 1 : Press(top, "cmdTarget")
+                          If state = 2 Then CType(M(top, "txtName"), TextBox).Text = "t_两模板" : CType(M(top, "chkOp"), CheckedListBox).SetItemChecked(3, True) : state = 3 : Press(top, "cmdOk")
+                      End If
+                  End Sub)
+        Next
+        Dim kept = back.GetOne(saved.RuleId)
+        back.Delete(saved.RuleId)
+        For Each rtId In {"1", "2"} : r.Delete(r.GetAll(rtId, False)("Supplier")) : Next
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("Supplier|2", kept.DestTab & "|" & kept.DestRtId)
+        Assert.Equal("N2", node)
+    End Sub
+
     ''' <summary>An update rule's table picked in frmDgn_RuleUpd_Table (by a click on its row), a delete-record rule's template in frmDgn_Rule_SelTmp.</summary>
     <Fact>
     Public Sub TableAndTemplateArePicked()

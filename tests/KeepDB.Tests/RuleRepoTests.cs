@@ -118,7 +118,8 @@ public class RuleRepoTests
 
     /// <summary>
     /// A template name with the one-row table head (单号 in B1) and the table by row lines (品名, 数量 in A5:B6, 可向下扩展), made by
-    /// 创建 as the designer makes them (saveRegFldsTable, PlaceFields, ES_Rtt's style, ESRtTableRepo.Create); its id.
+    /// 创建 as the designer makes them (saveRegFldsTable, PlaceFields, ES_Rtt's style, ESRtTableRepo.Create), a table made already
+    /// placed as it is (选择区域 on a table of its 数据表 list); its id.
     /// </summary>
     private static string Template(string name, string head, string lines)
     {
@@ -131,12 +132,12 @@ public class RuleRepoTests
         foreach (object[][] t in new[] { new[] { new object[] { head }, new object[] { "单号", 1, 2, 1, 2, "B1" } },
             new[] { new object[] { lines }, new object[] { "品名", 5, 1, 6, 1, "A5:A6" }, new object[] { "数量", 5, 2, 6, 2, "B5:B6" } } })
         {
-            ESDBTable dt = new ESDBTable { Name = (string)t[0][0], RealName = (string)t[0][0], CanMap = true };
-            foreach (object[] f in t.Skip(1)) dt.Fields.Add(new ESDBField { Name = (string)f[0], RealName = (string)f[0], InnerType = "nvarchar(50)", L = 50 });
-            Assert.True(m.saveRegFldsTable(dt, dt.Name), m.ErrDescription);
+            ESDBTable had = Repo<ESDBTableRepo>().GetOne((string)t[0][0], true), dt = had ?? new ESDBTable { Name = (string)t[0][0], RealName = (string)t[0][0], CanMap = true };
+            if (had == null) foreach (object[] f in t.Skip(1)) dt.Fields.Add(new ESDBField { Name = (string)f[0], RealName = (string)f[0], InnerType = "nvarchar(50)", L = 50 });
+            Assert.True(had != null || m.saveRegFldsTable(dt, dt.Name), m.ErrDescription);
             int rttId = r.PlaceFields(rtId, dt.Id, 1, "Sheet1", t.Skip(1).Select(f => new[] { (object)dt.Fields[(string)f[0]].Id }.Concat(f.Skip(1)).ToArray()).ToList());
             if (t.Length > 2) Db.Exec(Db.Dba(), "update ES_Rtt set Style=2,ExtDownward=1 where RttId=" + rttId);
-            Assert.True(r.Create(new ESRtTable { DtId = dt.Id, Name = dt.Name }), r.ErrDescription);
+            Assert.True(had != null || r.Create(new ESRtTable { DtId = dt.Id, Name = dt.Name }), r.ErrDescription);
         }
         return rtId;
     }
@@ -164,17 +165,19 @@ public class RuleRepoTests
 
     // 69.5: 插入明细 from the form's table by row (its two rows in the local table, as the add-in puts them there) writes a row each
     // of them into 出库明细, under the record of 出库 whose 出库单 its condition (frmDgn_Rule_TableOnTmp's 匹配条件) matches, numbered
-    // after the record's row; the other record gets none.
+    // after the record's row; the other record gets none. 76: 出库明细 is on 调拨 too, and the rule, picked with 出库, writes under
+    // 出库's records alone (before, under 调拨's record of that 单号 as well).
     [Fact]
     public void InsertDetail_WritesARowEachOfTheFormsRowsUnderTheRecordItsConditionMatches()
     {
-        DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细");
+        DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细", "t69d调拨单");
         try
         {
             string from = Template("t69d领料", "t69d领料单", "t69d领料明细");
-            Template("t69d出库", "t69d出库单", "t69d出库明细");
+            string to = Template("t69d出库", "t69d出库单", "t69d出库明细");
+            Template("t69d调拨", "t69d调拨单", "t69d出库明细");
             IDBAccessor dba = Db.Dba();
-            Db.Exec(dba, "insert into t69d出库单 (RcId,单号) values (991,'P1'),(992,'P2'); insert into t69d出库明细 (RcId,品名,数量,ExcelServerRn) values (992,'旧','1',1)");
+            Db.Exec(dba, "insert into t69d调拨单 (RcId,单号) values (993,'P2'); insert into t69d出库单 (RcId,单号) values (991,'P1'),(992,'P2'); insert into t69d出库明细 (RcId,品名,数量,ExcelServerRn) values (992,'旧','1',1)");
             cESM m = new cESM();
             m.Connect(Db.State());
             Assert.True(m.RefreshTmp(from), m.ErrDescription);
@@ -185,12 +188,12 @@ public class RuleRepoTests
             cRuleAgent a = new cRuleAgent();
             a.Connect(Db.State());
             a.InitForApp(from, 1, "", "i_kk", "", tabs, null);
-            Assert.True(a.ApplyInsDetail(new cRuleInsDetail { DestTab = "t69d出库明细", FilterCond = "单号 = t69d领料单.单号",
+            Assert.True(a.ApplyInsDetail(new cRuleInsDetail { DestTab = "t69d出库明细", DestRtId = to, FilterCond = "单号 = t69d领料单.单号",
                 FldSpec = "<fs><f n=\"品名\" v=\"t69d领料明细.品名\"/><f n=\"数量\" v=\"t69d领料明细.数量\"/></fs>" }, "i_kk"), a.ErrDescription);
             Assert.Equal(new[] { "992|1|旧|1", "992|2|螺丝|3", "992|3|螺母|2" },
                 Rows("select concat(RcId,'|',ExcelServerRn,'|',品名,'|',数量) from t69d出库明细 order by RcId,ExcelServerRn"));
         }
-        finally { DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细"); }
+        finally { DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细", "t69d调拨单"); }
     }
 
     // 48: the codes of when a rule runs agree across the dialogs' enums: a fetch rule's are the check boxes'

@@ -161,15 +161,15 @@ public class cRuleAgent : BaseDBOperator
     /// <summary>
     /// Runs insert-detail rule r for form kk: rows of the values of its FldSpec are added to its DestTab, a row each of the form's rows
     /// of the tables by row or by column it reads (else one), under each record its FilterCond matches, numbered after the record's rows:
-    /// as frmDgn_Rule_TableOnTmp's 匹配条件 picks them, a record of a template DestTab is on as a detail table whose first one-row table's
-    /// row meets it (none: every record). False with the error when it fails.
+    /// as frmDgn_Rule_TableOnTmp's 匹配条件 picks them, a record of the template picked with DestTab (DestRtId; none: of each template DestTab
+    /// is on as a detail table) whose first one-row table's row meets it (none: every record). False with the error when it fails.
     /// </summary>
     public bool ApplyInsDetail(cRuleInsDetail r, string kk)
     {
         SetErr("", 0, CESEnum_ErrType.Customed);
         try
         {
-            List<int> ids = DetailRecords(r.DestTab, r.FilterCond, kk);
+            List<int> ids = DetailRecords(r.DestTab, r.DestRtId, r.FilterCond, kk);
             int rows = -1;
             foreach (Match x in s_Ref.Matches(Local(r.FldSpec)))
             {
@@ -194,13 +194,13 @@ public class cRuleAgent : BaseDBOperator
         finally { m_iRn = 0; }
     }
 
-    /// <summary>The records (RcId) a detail rule on table dest with condition cond writes under for form kk, as ApplyInsDetail tells.</summary>
-    private List<int> DetailRecords(string dest, string cond, string kk)
+    /// <summary>The records (RcId) a detail rule on table dest of template rtId with condition cond writes under for form kk, as ApplyInsDetail tells.</summary>
+    private List<int> DetailRecords(string dest, string rtId, string cond, string kk)
     {
         List<int> ids = new List<int>();
         ESRtTableRepo repo = new ESRtTableRepo();
         repo.Connect(m_oConnState);
-        foreach (ESRtTable d in repo.GetAll(new CESType_FilterRtTable(), false).Cast<ESRtTable>().Where(t => t.Name == dest && t.Style != 1))
+        foreach (ESRtTable d in repo.GetAll(new CESType_FilterRtTable(), false).Cast<ESRtTable>().Where(t => t.Name == dest && t.Style != 1 && (string.IsNullOrEmpty(rtId) || t.RtId == rtId)))
         {
             ESRtTable m = DestTables(d.RtId).FirstOrDefault(t => t.Style == 1) ?? d;
             cESParams ps = new cESParams();
@@ -220,7 +220,7 @@ public class cRuleAgent : BaseDBOperator
         SetErr("", 0, CESEnum_ErrType.Customed);
         try
         {
-            foreach (int id in DetailRecords(r.DestTab, r.FilterCond, kk))
+            foreach (int id in DetailRecords(r.DestTab, r.DestRtId, r.FilterCond, kk))
             {
                 string sql = "delete from [" + r.DestTab + "] where RcId=?";
                 m_oDba.ExecSql(ref sql, ESUserRepo.Pars("RcId", ESDataTypes.ESDtInt4, id));

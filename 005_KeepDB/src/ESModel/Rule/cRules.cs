@@ -218,18 +218,20 @@ public class cRuleDelCase : cRuleBase
     public cRuleDelCase() { RuleType = (int)Enum_RuleType.RTypeDgn_Label; }
 }
 
-/// <summary>Insert-detail rule (RTypeDgn_PutDT): appends rows to DestTab from the values of FldSpec.</summary>
+/// <summary>Insert-detail rule (RTypeDgn_PutDT): appends rows to DestTab (under records of template DestRtId, picked with it; none: of each template it is on) from the values of FldSpec.</summary>
 public class cRuleInsDetail : cRuleBase
 {
     public string DestTab = "";
+    public string DestRtId = "";
     public string FldSpec = "";
     public cRuleInsDetail() { RuleType = (int)Enum_RuleType.RTypeDgn_PutDT; }
 }
 
-/// <summary>Delete-detail rule (RTypeDgn_PutDtDelOneGrp): deletes the rows of DestTab under the records FilterCond matches (as an insert-detail rule finds them).</summary>
+/// <summary>Delete-detail rule (RTypeDgn_PutDtDelOneGrp): deletes the rows of DestTab under the records FilterCond matches (as an insert-detail rule finds them, DestRtId alike).</summary>
 public class cRuleDelDetail : cRuleBase
 {
     public string DestTab = "";
+    public string DestRtId = "";
     public cRuleDelDetail() { RuleType = (int)Enum_RuleType.RTypeDgn_PutDtDelOneGrp; }
 }
 
