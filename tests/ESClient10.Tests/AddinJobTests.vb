@@ -292,6 +292,58 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
+    ''' 76.3 a new template's design bar has 字段属性 (FldProp) and 删除工作流 (WorkflowRemove), which asks (24576) and takes the template's
+    ''' workflow away; its PrtProp (页眉页脚) stays hidden at licence level 0, and behind that its code stops at the print service (R33072).
+    ''' </summary>
+    <Fact>
+    Public Sub WorkflowRemoveOnTheDesignBarTakesTheWorkflowAway()
+        Dim host As AddinHost = OwnHost()
+        Dim name As String = "T76" & cLogin, asked As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.Text = "新建模板" Then
+                                       f.Controls.OfType(Of TextBox).First().Text = name
+                                       f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   ElseIf f.GetType().Name = "MessageBoxForm" Then
+                                       asked.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))) : f.DialogResult = DialogResult.Yes
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_10"))
+            Assert.True(host.Visible(host.Item("Menu_73")))
+            Assert.True(host.Visible(host.Item("Menu_28")))
+            Assert.False(host.Visible(host.Item("Menu_29")))
+            Exec("insert into ES_Workflow (RtId,Name) values (?,?)", TmpIds(name)(0), name)
+            Exec("insert into ES_wfTask (PId,RtId,TName) select PId,RtId,'填写' from ES_Workflow where RtId=?", TmpIds(name)(0))
+            host.Click(host.Item("Menu_28"))
+            Assert.Equal({"24576", "清除工作流成功！"}, asked)
+            Dim wf As New cWorkflowRepo
+            wf.Connect(App(), "", "")
+            Assert.False(wf.HasWorkflow(TmpIds(name)(0)))
+            host.Click(host.Item("Menu_29"))
+            Assert.Equal("R33072", asked.Last())
+        Finally
+            host.Stop()
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Dim repo As New cTmpRepo
+            repo.Connect(App())
+            For Each rtId As String In TmpIds(name)
+                Exec("delete from ES_wfTask where RtId=?", rtId)
+                Exec("delete from ES_Workflow where RtId=?", rtId)
+                repo.Delete(rtId)
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' 62.1 定义单元 on a new template's cells labelled 物品 and 数量 gives it a table of its own: 新建数据表, its name
     ''' (the template's proposed), a field a cell named by its label, of the first data type; defined, not yet created.
     ''' </summary>
