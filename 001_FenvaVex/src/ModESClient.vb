@@ -231,7 +231,7 @@ Public Class FenvaVexOperator
     ''' <summary>The add-in's tables of template rtId (late bound, as EsXlUI.CMControl calls it): deleteIds and tabRngChanged come back from frmDgn_Tables.</summary>
     Public Sub ShowTables(ByVal rtId As String, ByRef deleteIds As String, ByRef tabRngChanged As Boolean, ByVal toRtfId As Integer)
         Using frm As New frmDgn_Tables
-            frm.ShowAndReturn(rtId, deleteIds, tabRngChanged)
+            frm.ShowAndReturn(rtId, deleteIds, tabRngChanged, toRtfId)
         End Using
     End Sub
 

@@ -39,11 +39,12 @@ Partial Friend Class frmDgn_Tables
 
     ''' <summary>
     ''' The report id must be stored before the base dialog is shown, because the Load handler reads
-    ''' it to load settings, tables and sheets.
+    ''' it to load settings, tables and sheets; toRtfId (the add-in's 字段属性) is the field it opens at.
     ''' </summary>
     Public Overloads Function ShowAndReturn(rtId As String, ByRef deleteTabIds As String, _
-                                  ByRef tabRngChanged As Boolean) As DialogResult
+                                  ByRef tabRngChanged As Boolean, Optional ByVal toRtfId As Integer = 0) As DialogResult
         m_sRtId = rtId
+        m_iToRtfId = toRtfId
         ShowAndReturn = MyBase.ShowAndReturn()
         ' The out values are copied only after the dialog has closed, so they reflect the whole
         ' editing session.
@@ -194,6 +195,7 @@ Partial Friend Class frmDgn_Tables
             InitGrdTable()
             ' This needs the root node that ShowTree adds, so it must run after ShowTree.
             ClickTvByKey(tv.Nodes.Item(0).Name)
+            If m_iToRtfId > 0 Then ClickTvByKey(NodeKey(CESEnum_tvType.Fld, CStr(m_iToRtfId)))
 
             Call InitForm_SearchBox()
             '----有的行为需要在前端初始化之后才开启

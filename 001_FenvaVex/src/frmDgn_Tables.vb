@@ -60,6 +60,7 @@ Partial Friend Class frmDgn_Tables
     Dim m_sRtId As String
     Dim m_bTabRngChanged As Boolean
     Dim m_sDeleteTabIds As String   'list of ids delimited by |
+    Dim m_iToRtfId As Integer   'the field selected at Load (0: none)
 
 #Region " Properties Declarations "
 

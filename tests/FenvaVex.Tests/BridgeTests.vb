@@ -273,6 +273,52 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>76.3 字段属性 (FldProp) on the design bar opens the client's tables dialog at the field of the selected cell (数量, placed by 定义单元).</summary>
+    <Fact>
+    Public Sub FieldPropertiesOpenTheTablesDialogAtTheFieldOfTheCell()
+        UseExcel()
+        Dim name As String = "T" & (Now.Ticks Mod 100000000), fld As String = Nothing
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.GetType().Name = "frmDgn_Tables" Then
+                                       fld = CType(f.Controls.Find("tv", True)(0), TreeView).SelectedNode.Text : f.Close()
+                                   ElseIf {"新建模板", "数据表", "新建数据表", name}.Contains(f.Text) Then ' a new template, a new table of its name, its fields by their labels
+                                       If f.Text = "新建模板" Then AllControls(f).OfType(Of TextBox).First().Text = name
+                                       AllControls(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "dgn", "dgn123"))
+            CesControl.NewTmp(0)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.ActiveSheet.Range("A1").Value = "货号"
+            xl.ActiveSheet.Range("A2").Value = "数量"
+            xl.ActiveSheet.Range("B1:B2").Select()
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            AllControls(host).OfType(Of Button).First(Function(b) b.Text = "FldSingle" AndAlso b.Visible).PerformClick()
+            xl.ActiveSheet.Range("B2").Select()
+            AllControls(host).OfType(Of Button).First(Function(b) b.Text = "FldProp" AndAlso b.Visible).PerformClick()
+            Assert.Equal("数量", fld)
+            xl.ActiveWorkbook.Close()
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next ' its questions answered
+            t.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Dim dba = DBHelper.CreateDba(New CESTypeConnState With {.db = "ESApp"}, ""), ps As New cESParams()
+            ps.SetValue(-1, "p", name, ESDataTypes.ESDtString)
+            For Each sql As String In {"delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in (select DtId from ES_Dt where DtName=?))",
+                                       "delete from ES_Rtt where DtId in (select DtId from ES_Dt where DtName=?)", "delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName=?)", "delete from ES_Dt where DtName=?"}
+                dba.ExecSql(sql, ps)
+            Next
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Personal options applied at sign-in: the window opens on the banner chosen, a new record of the
     ''' form chosen opens, and the add-in's quick fill bar holds the templates chosen.
