@@ -4,8 +4,8 @@ Imports Microsoft.Office.Interop
 
 ''' <summary>69: a table by row on 员工登记 (T69明细: 品名 A8:A10, 数量 B8:B10, 可向下扩展), its records' rows saved, shown, inserted and deleted.</summary>
 Partial Public Class AddinJobTests
-    ''' <summary>Places T69明细 on 员工登记 as a table by row over A8:B10, 可向下扩展, and makes it (创建).</summary>
-    Private Shared Sub PlaceItems()
+    ''' <summary>Places T69明细 on 员工登记 (or template rtId) as a table by row over A8:B10, 可向下扩展, and makes it (创建).</summary>
+    Private Shared Sub PlaceItems(Optional ByVal rtId As String = "1")
         DropItems()
         Exec("insert into ES_Dt (DtName) values ('T69明细')")
         Exec("insert into ES_DtFld (DtId,No,FldName,InnerType) select DtId,1,'品名','nvarchar(100)' from ES_Dt where DtName='T69明细'")
@@ -17,9 +17,9 @@ Partial Public Class AddinJobTests
                 ids.Add(rs.get_fieldsInt("DtId")) : ids.Add(rs.get_fieldsInt("FldId")) : rs.MoveNext()
             Loop
         End Using
-        Assert.True(r.PlaceFields("1", ids(0), 1, "Sheet1", New List(Of Object()) From {New Object() {ids(1), 8, 1, 10, 1, "A8:A10"}, New Object() {ids(3), 8, 2, 10, 2, "B8:B10"}}, 2) > 0, r.ErrDescription)
+        Assert.True(r.PlaceFields(rtId, ids(0), 1, "Sheet1", New List(Of Object()) From {New Object() {ids(1), 8, 1, 10, 1, "A8:A10"}, New Object() {ids(3), 8, 2, 10, 2, "B8:B10"}}, 2) > 0, r.ErrDescription)
         Exec("update ES_Rtt set ExtDownward=1 where DtId=?", CStr(ids(0)))
-        Assert.True(r.Create(r.GetAll("1", True)("T69明细")), r.ErrDescription)
+        Assert.True(r.Create(r.GetAll(rtId, True)("T69明细")), r.ErrDescription)
     End Sub
 
     Private Shared Sub DropItems()
@@ -30,8 +30,8 @@ Partial Public Class AddinJobTests
         Exec("delete from ES_Dt where DtName='T69明细'")
     End Sub
 
-    ''' <summary>The dialogs answered: 员工登记 picked, the save choice 保存, a message (删除行's question) yes, the count 插入行 asks as offered (1).</summary>
-    Private Shared Function AnswerRows() As Timer
+    ''' <summary>The dialogs answered: 员工登记 (or tmp) picked, the save choice 保存, a message (删除行's question) yes, the count 插入行 asks as offered (1).</summary>
+    Private Shared Function AnswerRows(Optional ByVal tmp As String = "员工登记") As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
@@ -41,7 +41,7 @@ Partial Public Class AddinJobTests
                                    ElseIf lst Is Nothing Then
                                        f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                                    Else
-                                       If f.Text = "选择模板" Then lst.SelectedItem = "员工登记" Else lst.SelectedIndex = 1
+                                       If f.Text = "选择模板" Then lst.SelectedItem = tmp Else lst.SelectedIndex = 1
                                        CType(f.Controls("btnOk"), Button).PerformClick()
                                    End If
                                Next

@@ -78,15 +78,15 @@ public class cRepCaseRepo : ESListRepoBase
         catch (Exception ex) { SetErr(ex); return null; }
     }
 
-    /// <summary>Whether record rcId is checked out by a session (locked) and its lock state (actState).</summary>
-    public bool CheckState(string rcId, ref string s1, ref string s2, ref bool changed, ref string s3, ref string s4, ref bool locked, ref bool changed2, ref int actState)
+    /// <summary>Whether record rcId is free to edit in this session (free: checked out by no other session and not locked) and its lock state (actState).</summary>
+    public bool CheckState(string rcId, ref string s1, ref string s2, ref bool changed, ref string s3, ref string s4, ref bool free, ref bool changed2, ref int actState)
     {
         try
         {
             using (IESRecordset rs = m_oDba.ExecQuery("select CheckOutBy,LockState from ES_RepCase where RcId=?", ESUserRepo.Pars("RcId", ESDataTypes.ESDtString, rcId)))
             {
                 if (rs.eof) return false;
-                locked = rs.get_fieldsText("CheckOutBy") != "" || rs.get_fieldsInt("LockState") != 0;
+                free = (rs.get_fieldsText("CheckOutBy") == "" || rs.get_fieldsText("CheckOutBy") == m_oConnState.loginInfo.sesId) && rs.get_fieldsInt("LockState") == 0;
                 actState = rs.get_fieldsInt("LockState");
             }
             return true;
