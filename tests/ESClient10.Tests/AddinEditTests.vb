@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports ExcelHost
 Imports Microsoft.Office.Interop
 
-''' <summary>76: a form saved again, on 供应商登记 given T69明细 (A8:B10).</summary>
+''' <summary>76: a form saved again, and 修改 on the bar of a form opened read-only, on 供应商登记 given T69明细 (A8:B10).</summary>
 Partial Public Class AddinJobTests
     ''' <summary>A new form of 供应商登记 (FillSelect) with rows ("品名,数量") from A8 down, saved; the record's id.</summary>
     Private Shared Function NewItems(ByVal host As AddinHost, ByVal ParamArray rows() As String) As String
@@ -50,6 +50,43 @@ Partial Public Class AddinJobTests
             sh.Range("A11").Value = "垫圈" : sh.Range("B11").Value = "4"
             Assert.True(host.Call("SaveCase", False, False, False, False, ""))
             Assert.Equal("1:螺丝:5,2:垫圈:4", ItemsOf(rcId))
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropRecord(rcId)
+            DropItems()
+        End Try
+    End Sub
+
+    ''' <summary>76.3 修改 on the bar of a form opened read-only as 查看 opens it (with the right to update): a free record opens
+    ''' again for editing, nothing asked; one locked by 加锁 asks R27736 first and, answered 是, is unlocked. Each saves its change.</summary>
+    <Fact>
+    Public Sub EditFromTheBarOpensAViewedFormForEditing()
+        PlaceItems("2")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, rcId As String = "", asked As New List(Of String)
+        Const cLocked As String = "表单已锁定，是否先解锁再打开修改？"
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))   ' a designer of 供应商登记: may unlock
+            t = AnswerRows("供应商登记", asked)
+            rcId = NewItems(host, "螺丝,3")
+            host.App.ActiveWorkbook.Close(False)
+            Dim lock As New cRepCaseRepo
+            lock.Connect(App())
+            For Each n As String In {"5", "7"}
+                If n = "7" Then Assert.True(lock.OpenLock(rcId, 0, 0))   ' as the workbench's 加锁 locks it
+                Call New ESClient10.ESClient10Operator().OpenCase(rcId, True, False, Nothing, -1, True)
+                Assert.True(host.Visible(host.Item("Menu_63")))
+                asked.Clear()
+                host.Click(host.Item("Menu_63"))
+                Assert.Equal(n = "7", asked.Contains(cLocked))
+                Assert.Equal("0", Query("select LockState from ES_RepCase where RcId=?", rcId))
+                CType(host.App.ActiveWorkbook.Worksheets(1), Excel.Worksheet).Range("B8").Value = n
+                Assert.True(host.Call("SaveCase", False, False, False, False, ""))
+                Assert.Equal("1:螺丝:" & n, ItemsOf(rcId))
+                host.App.ActiveWorkbook.Close(False)
+            Next
         Finally
             host.Stop()
             t?.Dispose()

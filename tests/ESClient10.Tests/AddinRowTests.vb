@@ -30,13 +30,14 @@ Partial Public Class AddinJobTests
         Exec("delete from ES_Dt where DtName='T69明细'")
     End Sub
 
-    ''' <summary>The dialogs answered: 员工登记 (or tmp) picked, the save choice 保存, a message (删除行's question) yes, the count 插入行 asks as offered (1).</summary>
-    Private Shared Function AnswerRows(Optional ByVal tmp As String = "员工登记") As Timer
+    ''' <summary>The dialogs answered: 员工登记 (or tmp) picked, the save choice 保存, a message (删除行's question) yes, its text kept in asked, the count 插入行 asks as offered (1).</summary>
+    Private Shared Function AnswerRows(Optional ByVal tmp As String = "员工登记", Optional ByVal asked As List(Of String) = Nothing) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
                                    Dim lst As ListBox = TryCast(f.Controls("lstItems"), ListBox)
                                    If f.GetType().Name = "MessageBoxForm" Then
+                                       asked?.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                        f.DialogResult = DialogResult.Yes
                                    ElseIf lst Is Nothing Then
                                        f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()

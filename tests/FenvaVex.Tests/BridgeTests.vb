@@ -207,6 +207,48 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
+    ''' <summary>76.3 重新编辑 on the bar of a record of 供应商登记 (given the workflow 填写 → 审批) opened read-only with its done work
+    ''' item, as 已办's 查看 opens it: the item waits again at 填写, 审批's is gone, and the form is open at 填写 for editing (its bar offers 暂存).</summary>
+    <Fact>
+    Public Sub RedoFromTheBarOpensTheDoneItemAgain()
+        UseExcel()
+        Dim t As Timer = AnswerDialogs("")
+        Dim wf As New cWorkflowRepo, ps As New cESParams(), rcId As String
+        Dim items = Function() CStr(DBHelper.CreateDba(g_newConnState, "").ExecQuery("select group_concat(concat(t.TName,':',w.State1) order by w.TId) from ES_WorkItem w join ES_wfTask t on t.TId=w.TId where w.RcId=?", ps).fields(0))
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            g_fCaxMain = New Frm_CAXMain()
+            wf.Connect(g_newConnState)
+            Dim flow As cWorkflow = wf.GetFull("2")
+            flow.Tasks.Add(New cWfTask With {.TName = "填写"}) : flow.Tasks.Add(New cWfTask With {.TName = "审批"})
+            Assert.True(wf.Save(flow), wf.ErrDescription)
+            CesControl.NewCase("2", False, "", Nothing, 0, False)
+            Dim xl As Object = GetType(CesControl).GetField("m_oXlApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+            xl.ActiveWorkbook.Save() ' 保存: done at 填写, closed
+            rcId = CStr(DBHelper.CreateDba(g_newConnState, "").ExecQuery("select max(RcId) from ES_RepCase where RtId='2'").fields(0))
+            ps.SetValue(-1, "p", rcId, ESDataTypes.ESDtString)
+            Assert.Equal("填写:2,审批:0", items())
+            Dim wiId As String = CStr(DBHelper.CreateDba(g_newConnState, "").ExecQuery("select WiId from ES_WorkItem where State1=2 and RcId=?", ps).fields(0))
+            CesControl.OpenCase(rcId, True, False, Nothing, 0, False, True, wiId)
+            Dim host = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = "Excel (stand-in)")
+            AllControls(host).OfType(Of Button).First(Function(b) b.Text = "CaseRedo" AndAlso b.Visible).PerformClick()
+            Assert.Equal("填写:0", items())
+            Assert.Contains(AllControls(host), Function(c) TypeOf c Is Button AndAlso c.Text = "FillTempSave" AndAlso c.Visible)
+            Assert.True(ModUIPubDef.LogOut(0, True))
+        Finally
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Text = "Excel (stand-in)").ToList() : f.Close() : Next
+            t.Dispose()
+            g_fCaxMain = Nothing
+            If ps.count > 0 Then
+                DBHelper.CreateDba(New CESTypeConnState With {.db = "ESApp"}, "").ExecSql("delete from ES_WorkItem where RcId=?", ps)
+                DBHelper.CreateDba(New CESTypeConnState With {.db = "ESApp"}, "").ExecSql("delete from ES_RepCase where RcId=?", ps)
+            End If
+            wf.Delete("2")
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+        End Try
+        Assert.False(m_bStuck)
+    End Sub
+
     ''' <summary>J3: the ribbon's Logout in the Excel the client started signs the client out, and Excel ends with it.</summary>
     <Fact>
     Public Sub RibbonLogoutSignsTheClientOut()
