@@ -460,6 +460,7 @@ L1:
 
     Private Sub bindShapeAction()
         Dim shapeNames As List(Of Microsoft.Office.Interop.Excel.Shape) = New List(Of Microsoft.Office.Interop.Excel.Shape)
+        m_oActBook.TmpActions = LoadTmpActions()
         ' Only Shape keys get click bindings; the integer keys belong to ranges.
         For Each key As Object In m_oActBook.TmpActions.Keys
             If TypeOf key Is Microsoft.Office.Interop.Excel.Shape Then

@@ -35,12 +35,13 @@ Partial Public Class ESXlMain
         Invoke(New SendOrPostCallback(Sub(s) CaseSave_(False, False, True, False)), Nothing, False)
     End Sub
 
-    ''' <summary>Shows what the actions of the active field do, in Excel's status bar.</summary>
+    ''' <summary>Shows what the action of the active field does, in Excel's status bar, and runs it: the user clicked its cell.</summary>
     Private Sub FillActionsMsg(ByVal state As Object)
         Dim bk As XlCaseBook = TryCast(m_oActBook, XlCaseBook)
         If bk Is Nothing OrElse bk.ActF Is Nothing OrElse Not bk.TmpActions.ContainsKey(bk.ActF.FldId) Then Exit Sub
         Dim act As TmpAction = bk.TmpActions(bk.ActF.FldId)
         m_oXl.StatusBar = act.Type.ToString() & " " & act.TargetFieldName
+        ApplyAction(bk.ActF.FldId)
     End Sub
 
     ''' <summary>Shows the drop-down icon of standard stdName beside the active cell.</summary>

@@ -3,7 +3,8 @@ Imports CLDBCommon
 Public Enum CESEnum_TmpActObjType
     TmplArea = 1
     DrawObj = 2
-    OtApplyLink = 3
+    ' A field's cells, as the actions' list and their loading name them (AttachAction: TmplArea).
+    OtApplyLink = TmplArea
 End Enum
 
 Public Enum CESEnum_TmpActType
@@ -29,9 +30,8 @@ End Enum
 
 ''' <summary>
 ''' An action of a template (ES_TmpAction): what happens when the user clicks a field's cells
-''' (TmplArea, ObjId the field id), a drawn shape (DrawObj, ObjId the shape's id on SheetName) or a
-''' field's link (OtApplyLink): jump to a cell or field (Target), close, new book, run an operation
-''' group or a rule, print or save.
+''' (TmplArea, ObjId the field id) or a drawn shape (DrawObj, ObjId the shape's id on SheetName): jump
+''' to a cell or field (Target), close, new book, run an operation group or a rule, print or save.
 ''' </summary>
 Public Class TmpAction
     Public ObjType As CESEnum_TmpActObjType

@@ -292,6 +292,83 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
+    ''' 76.3 A template's actions from the design bar: 动作 (Menu_70) on 保存's cell sets a save, 挂接按钮 (Menu_71) on 单号's a jump, 全部动作
+    ''' (Menu_72) lists both; the template's save keeps them (ES_TmpAction), and on a new form of it a click on 保存's cell saves the record.
+    ''' The three show on the template, not on the form.
+    ''' </summary>
+    <Fact>
+    Public Sub ActionsFromTheDesignBarAreKeptAndRunOnTheForm()
+        Dim host As AddinHost = OwnHost(), name As String = "T76" & (Now.Ticks Mod 100000000), act As String() = {"保存", ""}
+        Dim listed As New List(Of String), bar As New List(Of Boolean), kept As New List(Of String), r As New ESRtTableRepo
+        Dim onBar As Func(Of Boolean) = Function() {"Menu_70", "Menu_71", "Menu_72"}.All(Function(m) host.Visible(host.Item(m)))
+        Dim ctx As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If f.Text = "新建模板" Then f.Controls.OfType(Of TextBox).First().Text = name
+                                   If f.Text = "选择模板" Then CType(f.Controls("lstItems"), ListBox).SelectedItem = name
+                                   If f.Text = "动作" Then CType(f.Controls("cboType"), ComboBox).SelectedItem = act(0) : f.Controls("txtTarget").Text = act(1)
+                                   If f.Text = "全部动作" Then listed.AddRange(CType(f.Controls("lstActions"), ListBox).Items.Cast(Of String))
+                                   If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes Else f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                               Next
+                           End Sub
+        Try
+            host.Start()
+            r.Connect(App())
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t.Start()
+            host.Click(host.Item("Menu_10"))
+            Dim book As Microsoft.Office.Interop.Excel.Workbook = host.App.ActiveWorkbook, sh As Microsoft.Office.Interop.Excel.Worksheet = book.Worksheets(1)
+            sh.Range("A1").Value = "单号" : sh.Range("A2").Value = "保存"
+            sh.Range("B1:B2").Select()
+            host.Click(host.Item("Menu_22"))
+            Assert.True(r.Create(r.GetAll(TmpIds(name)(0), True)(name)), r.ErrDescription)
+            bar.Add(onBar())
+            sh.Range("B2").Select()
+            host.Click(host.Item("Menu_70"))
+            act = {"跳转", "Sheet1!A1"}
+            sh.Range("B1").Select()
+            host.Click(host.Item("Menu_71"))
+            host.Click(host.Item("Menu_72"))
+            book.Save()
+            book.Close()
+            Dim ps As New cESParams()
+            ps.SetValue(-1, "p", TmpIds(name)(0), ESDataTypes.ESDtString)
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select concat(ObjName,':',Type,':',Target) a from ES_TmpAction where RtId=? order by Type", ps)
+                Do While Not rs.eof
+                    kept.Add(rs.get_fieldsText("a")) : rs.MoveNext()
+                Loop
+            End Using
+            host.Click(host.Item("Menu_35"))
+            bar.Add(onBar())
+            sh = host.App.ActiveWorkbook.Worksheets(1)
+            sh.Range("B1").Value = "D76"
+            sh.Range("B2").Select()
+            Application.DoEvents()
+            Assert.Equal({name & ".保存 -> ", name & ".单号 -> Sheet1!A1"}, listed.ToArray())
+            Assert.Equal({"单号:1:Sheet1!A1", "保存:7:"}, kept.ToArray())
+            Assert.Equal({True, False}, bar.ToArray())
+            Using rs = DBHelper.CreateDba(App(), "").ExecQuery("select count(*) n from " & name & " where 单号='D76'")
+                Assert.Equal(1, rs.get_fieldsInt("n"))
+            End Using
+        Finally
+            host.Stop()
+            t.Dispose()
+            Threading.SynchronizationContext.SetSynchronizationContext(ctx)
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Dim repo As New cTmpRepo
+            repo.Connect(App())
+            For Each rtId As String In TmpIds(name)
+                Dim tab As ESRtTable = r.GetAll(rtId, True)(name)
+                If tab IsNot Nothing Then r.UnCreateTable(tab) : r.Delete(tab)
+                Exec("delete from ES_TmpAction where RtId=?", rtId) : Exec("delete from ES_RepCase where RtId=?", rtId) : repo.Delete(rtId)
+            Next
+            Exec("delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName=?)", name) : Exec("delete from ES_Dt where DtName=?", name)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' 62.1 定义单元 on a new template's cells labelled 物品 and 数量 gives it a table of its own: 新建数据表, its name
     ''' (the template's proposed), a field a cell named by its label, of the first data type; defined, not yet created.
     ''' </summary>
