@@ -21,12 +21,18 @@ namespace Microsoft.Office.Interop.Excel
 
         public int Count { get { return Items.Count(); } }
 
+        /// <summary>By 1-based position.</summary>
+        public Hyperlink Item(object Index) { return new Hyperlink(m_sh, Items.ElementAt(Convert.ToInt32(Index) - 1)); }
+
+        [System.Runtime.CompilerServices.IndexerName("_Default")]
+        public Hyperlink this[object Index] { get { return Item(Index); } }
+
         /// <summary>Links a cell (or the first cell of a range) to an address, a file or a place in the book.</summary>
         public Hyperlink Add(object Anchor, string Address, object SubAddress = null, object ScreenTip = null, object TextToDisplay = null)
         {
             Range a = (Range)Anchor;
             IXLCell c = m_sh.Xl.Cell(a.Row, a.Column);
-            c.SetHyperlink(string.IsNullOrEmpty(Address) ? new XLHyperlink(Convert.ToString(SubAddress ?? ""), "") : new XLHyperlink(Address));
+            c.SetHyperlink(string.IsNullOrEmpty(Address) ? new XLHyperlink(Convert.ToString(SubAddress ?? c.Address.ToString()), "") : new XLHyperlink(Address));
             if (TextToDisplay != null) c.Value = Convert.ToString(TextToDisplay);
             m_sh.Parent.Saved = false;
             return new Hyperlink(m_sh, c.GetHyperlink());
@@ -330,11 +336,15 @@ namespace Microsoft.Office.Interop.Excel
 
         public void PrintOut(object From = null, object To = null, object Copies = null, object Preview = null, object ActivePrinter = null) { PrintTo(null, ActivePrinter); }
 
-        /// <summary>Opens the link's target with the system's program.</summary>
+        /// <summary>Opens the link's target with the system's program (off Windows, xdg-open's); the links followed are kept.</summary>
         public void FollowHyperlink(string Address, object SubAddress = null, object NewWindow = null)
         {
-            System.Diagnostics.Process.Start(Address);
+            Followed.Add(Address);
+            if (Environment.OSVersion.Platform == PlatformID.Win32NT) System.Diagnostics.Process.Start(Address);
+            else System.Diagnostics.Process.Start("xdg-open", "\"" + Address.Replace('\\', '/') + "\"");
         }
+
+        public List<string> Followed { get; } = new List<string>();
 
         public Microsoft.Vbe.Interop.VBProject VBProject { get; } = new Microsoft.Vbe.Interop.VBProject();
     }

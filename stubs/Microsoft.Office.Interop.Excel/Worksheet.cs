@@ -26,7 +26,7 @@ namespace Microsoft.Office.Interop.Excel
         {
             int r = 1, c = 1;
             for (double y = Xl.Row(1).Height; y <= top; y += Xl.Row(r).Height) r++;
-            for (double x = Xl.Column(1).Width * 7.5; x <= left; x += Xl.Column(c).Width * 7.5) c++;
+            for (double x = Microsoft.Office.Interop.Excel.Range.ColPoints(Xl, 1); x <= left + 0.001; x += Microsoft.Office.Interop.Excel.Range.ColPoints(Xl, c)) c++;
             return new Range(this, r, c, r, c);
         }
 
