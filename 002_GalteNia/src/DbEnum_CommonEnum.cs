@@ -269,7 +269,7 @@ public enum CESEnum_BaseType
     EB_Image = esBaseTypePic,
     BT_File = esBaseTypeLink,
     // The add-in's names for them.
-    FtCalcRight = esBaseTypeNum, FtString = esBaseTypeString, BsDttm = esBaseTypeDate,
+    FtCalcRight = esBaseTypeNum, FtString = esBaseTypeLink, BsDttm = esBaseTypeDate,
     Pic = esBaseTypePic, Cbt_Image = esBaseTypePic, controlImage = esBaseTypePic,
     Link = esBaseTypeLink, Cbt_File = esBaseTypeLink, FingerPrint = esBaseTypeFpTmp,
     // the import wizard's (frmAdm_InitData)

@@ -342,13 +342,14 @@ Partial Public Class ESXlMain
                 ' has a hyperlink.
                 isLink = fld.BaseType = CESEnum_BaseType.Link And Not CStr(g_oOperator.value2) = ""
                 If isLink Then isLink = g_oOperator.hasLink
-                g_oOperator.CustomUIMenuState(CESEnum_MenuPara.FillLinkSaveAs, isLink)
                 isPic = fld.BaseType = CESEnum_BaseType.Pic And Not CStr(g_oOperator.value2) = ""
 
-                g_oOperator.CustomUIMenuState(CESEnum_MenuPara.ShowPic, isPic)
-                g_oOperator.CustomUIMenuState(CESEnum_MenuPara.DeletePic, isPic AndAlso Not wBook.IsReadonly AndAlso Not fld.isLock)
                 finger = (fld.BaseType = CESEnum_BaseType.FingerPrint)
             End If
+            ' Outside a field isLink and isPic stay False, so the link and picture items hide there too.
+            g_oOperator.CustomUIMenuState(CESEnum_MenuPara.FillLinkSaveAs, isLink)
+            g_oOperator.CustomUIMenuState(CESEnum_MenuPara.ShowPic, isPic)
+            g_oOperator.CustomUIMenuState(CESEnum_MenuPara.DeletePic, isPic AndAlso Not wBook.IsReadonly AndAlso Not fld.isLock)
 
             ' Read-only books and work items stop here, after the view-only items (link save-as,
             ' show/delete picture) are set. The Finally still refreshes the toolbar.

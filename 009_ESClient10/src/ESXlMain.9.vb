@@ -218,7 +218,7 @@ ErrH:
         Dim oCase As XlCaseBook = m_oActBook
         If oCase.ActF Is Nothing Then Exit Sub
         Dim f As XlField = oCase.ActF
-        ' Hidden, signature and non-string fields end the sub without copying anything.
+        ' Hidden, signature and non-link (FtString) fields end the sub without copying anything.
         If f.isHidden Then GoTo SaveAsConn
 
         If f.CtlType = CESEnum_CtlType.BB_CTRLTYPE_SIGN Then GoTo SaveAsConn

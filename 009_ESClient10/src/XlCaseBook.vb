@@ -139,6 +139,8 @@ Public Class XlCaseBook
                                                 .isHidden = f.Hidden, .StdType = f.StdType, .stdName = f.StdName, .MergeDependFld = f.MergeDependFld}
                     ' The field's standards: a tree or list standard pops up over its cells (the control types' numbers are the kinds').
                     xf.m_oFldStdList = f.FldStdList
+                    ' A picture field is filled by 附加图片 and a link field by 添加超链接 (the control types the menu state and ShowPic read).
+                    If f.BaseType = CESEnum_BaseType.Pic OrElse f.BaseType = CESEnum_BaseType.Link Then xf.CtlType = If(f.BaseType = CESEnum_BaseType.Pic, CESxlEnum_ctlType.ctlPicture, CESxlEnum_ctlType.ctlAddLink)
                     If f.FldStdList.Count > 0 Then
                         With f.FldStdList(0)
                             If .StdType = CESEnum_StdType.stdTypeTree OrElse .StdType = CESEnum_StdType.stdTypeListView Then xf.CtlType = CType(.StdType, CESxlEnum_ctlType)
@@ -1004,9 +1006,9 @@ Public Class XlCaseBook
 #End Region
 
 #Region "pictures and links"
-    ''' <summary>The folder of the form's pictures and linked files.</summary>
+    ''' <summary>The file of the active cell's picture or link in the form's folder; "" when it has none.</summary>
     Public Function GetLinkPath() As String
-        Return DBHelper.GetKKWkDir(g_newConnState, KK)
+        Return If(ActF Is Nothing, "", GetFilePath(KK, ActF.FldId, ActiveRng.r1, ActiveRng.c1, CESEnum_PicOrLink.Link))
     End Function
 
     Public Function GetPicPath(ByVal em As Object) As String
@@ -1024,7 +1026,7 @@ Public Class XlCaseBook
     Public Sub AddPicture(ByVal path As String, ByVal sh As Integer, ByVal r As Integer, ByVal c As Integer, ByVal sizeLimit As Object, ByVal compress As Boolean)
         Dim target As String = CopyToKK(path, sh, r, c)
         Dim cell As Excel.Range = CType(Sheet(sh).Cells(r, c), Excel.Range)
-        Sheet(sh).Shapes.AddPicture(target, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, CSng(cell.Left), CSng(cell.Top), CSng(cell.Width), CSng(cell.Height))
+        cell.Value2 = Sheet(sh).Shapes.AddPicture(target, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, CSng(cell.Left), CSng(cell.Top), CSng(cell.Width), CSng(cell.Height)).Name
         m_bChanged = True
     End Sub
 
@@ -1033,7 +1035,7 @@ Public Class XlCaseBook
         If sh = 0 Then sh = g_oOperator.activeSheetId : r = ActiveRng.r1 : c = ActiveRng.c1
         Dim target As String = CopyToKK(path, sh, r, c)
         Dim cell As Excel.Range = CType(Sheet(sh).Cells(r, c), Excel.Range)
-        Sheet(sh).Hyperlinks.Add(cell, target, , , If(name = "", IO.Path.GetFileName(path), name))
+        Sheet(sh).Hyperlinks.Add(cell, "", , , If(name = "", IO.Path.GetFileName(path), name))
         m_bChanged = True
     End Sub
 
@@ -1048,7 +1050,7 @@ Public Class XlCaseBook
     Private Function CopyToKK(ByVal path As String, ByVal sh As Integer, ByVal r As Integer, ByVal c As Integer) As String
         Dim f As XlField = Nothing, t As XlTable = Nothing
         CheckCellInFld(sh, r, c, r, c, f, Nothing, t)
-        Dim target As String = IO.Path.Combine(GetLinkPath(), "F" & If(f Is Nothing, 0, f.FldId) & "_" & r & "_" & c & IO.Path.GetExtension(path))
+        Dim target As String = IO.Path.Combine(DBHelper.GetKKWkDir(g_newConnState, KK), "F" & If(f Is Nothing, 0, f.FldId) & "_" & r & "_" & c & IO.Path.GetExtension(path))
         If Not String.Equals(IO.Path.GetFullPath(path), IO.Path.GetFullPath(target), StringComparison.OrdinalIgnoreCase) Then IO.File.Copy(path, target, True)
         Return target
     End Function
@@ -1059,15 +1061,16 @@ Public Class XlCaseBook
             Dim tl As Excel.Range = shp.TopLeftCell
             If tl.Row = r AndAlso tl.Column = c Then shp.Delete()
         Next
-        For Each p As String In IO.Directory.GetFiles(GetLinkPath(), "F*_" & r & "_" & c & ".*")
+        For Each p As String In IO.Directory.GetFiles(DBHelper.GetKKWkDir(g_newConnState, KK), "F*_" & r & "_" & c & ".*")
             IO.File.Delete(p)
         Next
+        CType(Sheet(sh).Cells(r, c), Excel.Range).Value2 = Nothing
         m_bChanged = True
     End Sub
 
     ''' <summary>Moves the form's files to the folder of the new key newKk.</summary>
     Public Sub ChangeLinksToNewKK(ByVal newKk As String)
-        Dim src As String = GetLinkPath()
+        Dim src As String = DBHelper.GetKKWkDir(g_newConnState, KK)
         Dim dst As String = DBHelper.GetKKWkDir(g_newConnState, newKk)
         For Each p As String In IO.Directory.GetFiles(src)
             If Not String.Equals(IO.Path.GetFileName(p), FileName, StringComparison.OrdinalIgnoreCase) Then IO.File.Copy(p, IO.Path.Combine(dst, IO.Path.GetFileName(p)), True)
@@ -1076,7 +1079,7 @@ Public Class XlCaseBook
 
     ''' <summary>Shows each picture or link file of the form's folder in its cell again.</summary>
     Public Sub RefreshFieldWithFile(ByVal ParamArray other() As Object)
-        For Each p As String In IO.Directory.GetFiles(GetLinkPath(), "F*_*_*.*")
+        For Each p As String In IO.Directory.GetFiles(DBHelper.GetKKWkDir(g_newConnState, KK), "F*_*_*.*")
             Dim parts() As String = IO.Path.GetFileNameWithoutExtension(p).Split("_"c)
             Dim f As XlField = XlTables.GetFld(parts(0).Substring(1))
             If f Is Nothing Then Continue For
@@ -1241,7 +1244,7 @@ Public Class XlCaseBook
     Public Sub PastePicFromClipboard()
         Dim img As Drawing.Image = Clipboard.GetImage()
         If img Is Nothing Then Exit Sub
-        Dim p As String = IO.Path.Combine(GetLinkPath(), "clip" & Now.Ticks & ".png")
+        Dim p As String = IO.Path.Combine(DBHelper.GetKKWkDir(g_newConnState, KK), "clip" & Now.Ticks & ".png")
         img.Save(p, Drawing.Imaging.ImageFormat.Png)
         AddPicture(p, ActiveRng.sheetIdx, ActiveRng.r1, ActiveRng.c1, 0, False)
     End Sub

@@ -442,6 +442,12 @@ Partial Public Class xlOperator
         End Get
     End Property
 
+    ''' <summary>Whether a picture stands on the active cell (its top left corner there).</summary>
+    Public Function ActiveCellHasPic() As Boolean
+        Dim c As Excel.Range = m_oXl.ActiveCell
+        Return CType(m_oXl.ActiveSheet, Excel.Worksheet).Shapes.Cast(Of Excel.Shape).Any(Function(p) p.TopLeftCell.Row = c.Row AndAlso p.TopLeftCell.Column = c.Column)
+    End Function
+
 
     Public Sub AutoCalStop() Implements IOperator.AutoCalStop
         ' If calculation is already manual, nothing is saved. This keeps a second call from
