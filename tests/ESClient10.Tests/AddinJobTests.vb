@@ -310,6 +310,7 @@ Public Class AddinJobTests
                                    If f.Text = "选择模板" Then CType(f.Controls("lstItems"), ListBox).SelectedItem = name
                                    If f.Text = "动作" Then CType(f.Controls("cboType"), ComboBox).SelectedItem = act(0) : f.Controls("txtTarget").Text = act(1)
                                    If f.Text = "全部动作" Then listed.AddRange(CType(f.Controls("lstActions"), ListBox).Items.Cast(Of String))
+                                   If f.Text = name AndAlso f.Controls.ContainsKey("lstItems") Then CType(f.Controls("lstItems"), ListBox).SelectedItem = "暂存"   ' the saved form closed at the end
                                    If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes Else f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                Next
                            End Sub
