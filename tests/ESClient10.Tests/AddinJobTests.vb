@@ -20,6 +20,7 @@ Public Class AddinJobTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        m_oAnswer?.Dispose()
         m_oHost.Stop()
         Exec("delete from ES_User where UserLogin=?", cLogin)
     End Sub
@@ -458,6 +459,63 @@ Public Class AddinJobTests
         End Try
         Dim first As String = Date.Today.ToString("yyyyMMdd") & "-001"
         Assert.Equal({first, first}, numbers.ToArray())
+    End Sub
+
+    ''' <summary>The timer of FormOnItsOwn, which answers the dialogs until the test ends; its answer to the save question.</summary>
+    Private m_oAnswer As Timer, m_sSaveAnswer As String = "暂存"
+
+    ''' <summary>
+    ''' A new form of 员工登记 opened on its own by FillSelect as user, its fill bar's commands run by hand: the template picked,
+    ''' the save question answered m_sSaveAnswer (暂存 unless the test says 保存: a form left open closes unsaved), Mono's save
+    ''' dialog given file, the messages closed and kept in m_lMessages. The form's first sheet.
+    ''' </summary>
+    Private Function FormOnItsOwn(ByVal host As AddinHost, ByVal user As String, ByVal pwd As String, Optional ByVal file As String = "") As Microsoft.Office.Interop.Excel.Worksheet
+        Dim t As New Timer With {.Interval = 100}
+        m_oAnswer = t
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   Dim name As ComboBox = f.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                                   If f.Text = "选择模板" OrElse f.Text = "员工登记" Then
+                                       CType(f.Controls("lstItems"), ListBox).SelectedItem = If(f.Text = "选择模板", "员工登记", m_sSaveAnswer)
+                                       CType(f.Controls("btnOk"), Button).PerformClick()
+                                   ElseIf f.Text = "Save As" AndAlso name IsNot Nothing Then
+                                       name.Text = file
+                                       f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                                   Else
+                                       Dim m As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       m_lMessages.Add(If(m Is Nothing, f.Text, CStr(m.GetValue(f)))) : f.Close()
+                                   End If
+                               Next
+                           End Sub
+        host.Start()
+        Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", user, pwd))
+        t.Start()
+        host.Click(host.Item("Menu_35"))
+        Return CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+    End Function
+
+    ''' <summary>76.3 复制新建 (CaseCopyNew) on the fill bar of a form opens a new form with its values, saved as a record of its own.</summary>
+    <Fact>
+    Public Sub CopyNewFromTheFillBarGivesANewFormWithTheValues()
+        Dim host As AddinHost = OwnHost()
+        Try
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = FormOnItsOwn(host, cLogin, "pw1")
+            sh.Range("B2").Value = "S3" & cLogin : sh.Range("B3").Value = "Copied"
+            Assert.True(host.Visible(host.Item("Menu_68")))
+            host.Click(host.Item("Menu_68"))
+            Dim copy As Microsoft.Office.Interop.Excel.Worksheet = CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+            Assert.NotSame(sh.Parent, copy.Parent)
+            Assert.Equal("Copied", CStr(copy.Range("B3").Value))
+            copy.Range("B2").Value = "S4" & cLogin
+            m_sSaveAnswer = "保存"
+            host.App.ActiveWorkbook.Save()
+            Assert.True(Saved("S4" & cLogin))
+            m_sSaveAnswer = "暂存"
+        Finally
+            host.Stop()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S4" & cLogin)
+        End Try
     End Sub
 
     <Fact>
