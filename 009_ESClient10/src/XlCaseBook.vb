@@ -205,10 +205,15 @@ Public Class XlCaseBook
         OpGrps = repo.GetAll(RtId, 0)
     End Sub
 
-    ''' <summary>What the user may do with the record: nothing but read it when the form is read-only.</summary>
+    ''' <summary>What the user may do with the record: nothing but read it when the form is read-only; 本地保存 with the
+    ''' template's right SaveLocal given to the user, a role of his or everyone (ES_BOAci).</summary>
     Public Sub GetAcl()
         CanDeleteDetails = Not (IsReadonly OrElse WiIsReadOnly)
         CanPrint = True
+        Dim users As New ESUserRepo
+        users.Connect(g_newConnState)
+        Dim u As ESUser = users.GetUserAuth(g_newConnState.loginInfo.userId)
+        SaveLocal = u IsNot Nothing AndAlso Tmp IsNot Nothing AndAlso u.AuthList.Exists(Function(a) a.ObjId = Tmp.ObjId AndAlso a.SaveLocal)
     End Sub
 
     ''' <summary>Whether a new record may be made from the book (its template is known).</summary>

@@ -518,6 +518,26 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>76.3 本地保存 (SaveLocal) shows with the user's right SaveLocal on the template (ES_BOAci) and writes the form into the file chosen.</summary>
+    <Fact>
+    Public Sub SaveLocalFromTheFillBarWritesTheFormIntoTheFileChosen()
+        Dim host As AddinHost = OwnHost(), file As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_savelocal.xlsx")
+        IO.File.Delete(file)
+        Exec("insert into ES_BOAci (ObjId,UserId,SaveLocal) values (1,9911,1)")
+        Try
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = FormOnItsOwn(host, cLogin, "pw1", file)
+            sh.Range("B3").Value = "Local"
+            Assert.True(host.Visible(host.Item("Menu_61")))
+            host.Click(host.Item("Menu_61"))
+            Assert.Equal("Local", CStr(CType(host.App.Workbooks.Open(file).Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("B3").Value))
+        Finally
+            host.Stop()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_BOAci where ObjId=1 and UserId=9911")
+            DropOwnRecords("")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub WrongPasswordLeavesTheRibbonLoggedOut()
         Assert.False(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "bad"))
