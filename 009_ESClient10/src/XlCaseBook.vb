@@ -666,7 +666,7 @@ Public Class XlCaseBook
     ''' <summary>
     ''' Shows the form: the record's data when it is stored; then the fetch rules of its opening run, before the
     ''' fields in lockFlds are locked (every field of a read-only form, which they fill too) and those in hideFlds
-    ''' hidden (comma-separated field ids). False with the error when one fails.
+    ''' hidden (comma-separated field ids), and its sheets protected when its template is. False with the error when one fails.
     ''' </summary>
     Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
         Try
@@ -685,6 +685,7 @@ Public Class XlCaseBook
                     CType(sh.Range(sh.Cells(f.Rng.r1, f.Rng.c1), sh.Cells(f.Rng.r2, f.Rng.c2)), Excel.Range).Locked = f.isLock
                 Next
             Next
+            ProtectBook(0)
             If Not filled Then Return False
             InitTimeQry()
             Return True
@@ -923,8 +924,10 @@ Public Class XlCaseBook
 #End Region
 
 #Region "protection and events"
-    ''' <summary>Protects the form's sheets so only unlocked cells take input (with the template's password).</summary>
+    ''' <summary>Protects the form's sheets so only unlocked cells take input (with the template's password), when its
+    ''' template is protected (模板属性 → 表单 → 保护).</summary>
     Public Sub ProtectBook(Optional ByVal which As Integer = 0)
+        If TmpProp.ProtectType = CESEnum_ProtectType.NotProtected Then Exit Sub
         For Each sh As Excel.Worksheet In Book.Worksheets
             sh.Protect(ModESClient.g_sTmpPwd)
         Next

@@ -538,6 +538,31 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>76.3 A form of a protected template (its 保护, ES_TmpProp) opens protected; 解除保护 (Unprotect), offered to its designer
+    ''' (the user who changed it last) where ES_TmpSafe allows it, unprotects its sheets and says so.</summary>
+    <Fact>
+    Public Sub UnprotectFromTheFillBarUnprotectsAProtectedForm()
+        Dim host As AddinHost = OwnHost()
+        Exec("insert into ES_TmpProp (RtId,PropName,PropValue) values ('1','ProtectType','1')")
+        Exec("update ES_TmpSafe set AllowUnprotect=1")
+        Exec("update ES_Obj set UpdUid=9911 where ObjId=1")
+        Try
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = FormOnItsOwn(host, cLogin, "pw1")
+            Assert.True(sh.ProtectContents)
+            Assert.True(host.Visible(host.Item("Menu_69")))
+            host.Click(host.Item("Menu_69"))
+            Assert.False(sh.ProtectContents)
+            Assert.Contains("已解除保护", m_lMessages)
+        Finally
+            host.Stop()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_TmpProp where RtId='1' and PropName='ProtectType'")
+            Exec("update ES_TmpSafe set AllowUnprotect=0")
+            Exec("update ES_Obj set UpdUid=0 where ObjId=1")
+            DropOwnRecords("")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub WrongPasswordLeavesTheRibbonLoggedOut()
         Assert.False(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "bad"))
