@@ -3,7 +3,7 @@ Namespace FenvaVex
 Friend Class frmDgn_DataType
     Inherits frmAdm_SMForm
 
-    Private Shared ReadOnly s_aBaseTypes As CESEnum_BaseType() = {CESEnum_BaseType.esBaseTypeNum, CESEnum_BaseType.esBaseTypeString, CESEnum_BaseType.esBaseTypeDate, CESEnum_BaseType.esBaseTypePic, CESEnum_BaseType.esBaseTypeLink, CESEnum_BaseType.esBaseTypeNText}
+    Private Shared ReadOnly s_aBaseTypes As CESEnum_BaseType() = {CESEnum_BaseType.esBaseTypeNum, CESEnum_BaseType.esBaseTypeString, CESEnum_BaseType.esBaseTypeDate, CESEnum_BaseType.esBaseTypePic, CESEnum_BaseType.esBaseTypeLink, CESEnum_BaseType.esBaseTypeNText, CESEnum_BaseType.esBaseTypeFpTmp}
     Private ReadOnly txtName As TextBox = AddField(ResourceControl.LoadResString("R60041", "数据类型名称"), New TextBox With {.Name = "txtName"})
     Private ReadOnly cboBaseType As ComboBox = AddField(ResourceControl.LoadResString("R60043", "基类型"), New ComboBox With {.Name = "cboBaseType", .DropDownStyle = ComboBoxStyle.DropDownList})
     Private ReadOnly txtLen As NumericUpDown = AddField(ResourceControl.LoadResString("R60044", "长度"), New NumericUpDown With {.Name = "txtLen", .Maximum = 4000})
@@ -18,7 +18,7 @@ Friend Class frmDgn_DataType
     ''' <summary>name: the data type to edit ("" for a new one).</summary>
     Public Overloads Function ShowAndReturn(ByVal name As String) As DialogResult
         Me.Text = "数据类型"
-        cboBaseType.Items.AddRange(New Object() {"数值", "字符", "日期", "图片", "链接", "长文本"})
+        cboBaseType.Items.AddRange(New Object() {"数值", "字符", "日期", "图片", "链接", "长文本", "指纹"})
         m_oRepo.Connect(g_newConnState)
         m_sOldName = name
         m_oDd = If(name = "", New ESDataDomain With {.DataLen = 100}, m_oRepo.GetAll(name).Item(name))

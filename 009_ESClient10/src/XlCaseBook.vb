@@ -1216,9 +1216,12 @@ Public Class XlCaseBook
         Next
     End Sub
 
-    ''' <summary>Reads a fingerprint into the active field; this machine has no reader.</summary>
+    ''' <summary>Reads the finger on the reader (ESFpCore) into the active cell of the fingerprint field.</summary>
     Public Sub GetFingerTemplate()
-        Err.Raise(-1, , LoadResString("R24599", "fingerprint reader"))
+        Dim fp As String = ""
+        If Not New ESFpCore.EsFpCore().GatherFpFeatures(LoadResString("R50292", "请按手指"), ActF.FldName, fp, 10) Then Err.Raise(-1, , LoadResString("R50293", "未采集到指纹"))
+        CType(Sheet(ActiveRng.sheetIdx).Cells(ActiveRng.r1, ActiveRng.c1), Excel.Range).Value2 = fp
+        m_bChanged = True
     End Sub
 
     Public Sub ValueFromFingerCheck(ByVal r As Integer, ByVal c As Integer)

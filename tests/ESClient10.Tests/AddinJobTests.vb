@@ -563,6 +563,30 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>76.3 收集指纹 (GatherFingerprint) shows on a fingerprint field (员工登记's Salary, B5, given that base type for the test)
+    ''' and puts the finger on the reader (the stand-in's ES_FP_READER file) into it.</summary>
+    <Fact>
+    Public Sub GatherFingerprintFromTheFillBarTakesTheFingerOnTheReader()
+        Dim host As AddinHost = OwnHost(), finger As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_finger.txt")
+        Exec("update ES_DtFld set BaseType=11 where FldId=4")
+        Environment.SetEnvironmentVariable("ES_FP_READER", finger)
+        Try
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = FormOnItsOwn(host, cLogin, "pw1")
+            IO.File.WriteAllText(finger, "FP-1")
+            sh.Range("B5").Select()
+            Assert.True(host.Visible(host.Item("Menu_60")))
+            IO.File.WriteAllText(finger, "FP-2")
+            host.Click(host.Item("Menu_60"))
+            Assert.Equal("FP-2", CStr(sh.Range("B5").Value2))
+        Finally
+            host.Stop()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Environment.SetEnvironmentVariable("ES_FP_READER", Nothing)
+            Exec("update ES_DtFld set BaseType=1 where FldId=4")
+            DropOwnRecords("")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub WrongPasswordLeavesTheRibbonLoggedOut()
         Assert.False(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "bad"))
