@@ -207,10 +207,15 @@ Public Class XlCaseBook
         OpGrps = repo.GetAll(RtId, 0)
     End Sub
 
-    ''' <summary>What the user may do with the record: nothing but read it when the form is read-only.</summary>
+    ''' <summary>What the user may do with the record: nothing but read it when the form is read-only; 本地保存 with the
+    ''' template's right SaveLocal given to the user, a role of his or everyone (ES_BOAci).</summary>
     Public Sub GetAcl()
         CanDeleteDetails = Not (IsReadonly OrElse WiIsReadOnly)
         CanPrint = True
+        Dim users As New ESUserRepo
+        users.Connect(g_newConnState)
+        Dim u As ESUser = users.GetUserAuth(g_newConnState.loginInfo.userId)
+        SaveLocal = u IsNot Nothing AndAlso Tmp IsNot Nothing AndAlso u.AuthList.Exists(Function(a) a.ObjId = Tmp.ObjId AndAlso a.SaveLocal)
     End Sub
 
     ''' <summary>Whether a new record may be made from the book (its template is known).</summary>
@@ -663,7 +668,7 @@ Public Class XlCaseBook
     ''' <summary>
     ''' Shows the form: the record's data when it is stored; then the fetch rules of its opening run, before the
     ''' fields in lockFlds are locked (every field of a read-only form, which they fill too) and those in hideFlds
-    ''' hidden (comma-separated field ids). False with the error when one fails.
+    ''' hidden (comma-separated field ids), and its sheets protected when its template is. False with the error when one fails.
     ''' </summary>
     Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
         Try
@@ -682,6 +687,7 @@ Public Class XlCaseBook
                     CType(sh.Range(sh.Cells(f.Rng.r1, f.Rng.c1), sh.Cells(f.Rng.r2, f.Rng.c2)), Excel.Range).Locked = f.isLock
                 Next
             Next
+            ProtectBook(0)
             If Not filled Then Return False
             InitTimeQry()
             Return True
@@ -920,8 +926,10 @@ Public Class XlCaseBook
 #End Region
 
 #Region "protection and events"
-    ''' <summary>Protects the form's sheets so only unlocked cells take input (with the template's password).</summary>
+    ''' <summary>Protects the form's sheets so only unlocked cells take input (with the template's password), when its
+    ''' template is protected (模板属性 → 表单 → 保护).</summary>
     Public Sub ProtectBook(Optional ByVal which As Integer = 0)
+        If TmpProp.ProtectType = CESEnum_ProtectType.NotProtected Then Exit Sub
         For Each sh As Excel.Worksheet In Book.Worksheets
             sh.Protect(ModESClient.g_sTmpPwd)
         Next
@@ -1211,9 +1219,12 @@ Public Class XlCaseBook
         Next
     End Sub
 
-    ''' <summary>Reads a fingerprint into the active field; this machine has no reader.</summary>
+    ''' <summary>Reads the finger on the reader (ESFpCore) into the active cell of the fingerprint field.</summary>
     Public Sub GetFingerTemplate()
-        Err.Raise(-1, , LoadResString("R24599", "fingerprint reader"))
+        Dim fp As String = ""
+        If Not New ESFpCore.EsFpCore().GatherFpFeatures(LoadResString("R50292", "请按手指"), ActF.FldName, fp, 10) Then Err.Raise(-1, , LoadResString("R50293", "未采集到指纹"))
+        CType(Sheet(ActiveRng.sheetIdx).Cells(ActiveRng.r1, ActiveRng.c1), Excel.Range).Value2 = fp
+        m_bChanged = True
     End Sub
 
     Public Sub ValueFromFingerCheck(ByVal r As Integer, ByVal c As Integer)
