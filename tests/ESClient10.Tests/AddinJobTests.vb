@@ -130,8 +130,8 @@ Public Class AddinJobTests
         Dim t As New Timer With {.Interval = 100}, errors As New List(Of String)
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                   If f.Text = "选择模板" Then
-                                       CType(f.Controls("lstItems"), ListBox).SelectedItem = "员工登记"
+                                   If f.Controls.ContainsKey("lstItems") Then   ' the form's close: 暂存
+                                       CType(f.Controls("lstItems"), ListBox).SelectedItem = If(f.Text = "选择模板", "员工登记", "暂存")
                                        CType(f.Controls("btnOk"), Button).PerformClick()
                                    Else
                                        errors.Add(String.Join(";", f.Controls.Cast(Of Control).Select(Function(c) c.Text))) : f.Close()
@@ -377,7 +377,7 @@ Public Class AddinJobTests
     <Fact>
     Public Sub WorkflowRemoveOnTheDesignBarTakesTheWorkflowAway()
         Dim host As AddinHost = OwnHost()
-        Dim name As String = "T76" & cLogin, asked As New List(Of String)
+        Dim name As String = "T76" & cLogin, asked As New List(Of String), answer As DialogResult = DialogResult.Yes
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
@@ -385,7 +385,7 @@ Public Class AddinJobTests
                                        f.Controls.OfType(Of TextBox).First().Text = name
                                        f.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                                    ElseIf f.GetType().Name = "MessageBoxForm" Then
-                                       asked.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))) : f.DialogResult = DialogResult.Yes
+                                       asked.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))) : f.DialogResult = answer
                                    Else
                                        f.Close()
                                    End If
@@ -409,6 +409,7 @@ Public Class AddinJobTests
             host.Click(host.Item("Menu_29"))
             Assert.Equal("R33072", asked.Last())
         Finally
+            answer = DialogResult.No   ' the template closed unsaved
             host.Stop()
             t.Dispose()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
@@ -659,7 +660,9 @@ Public Class AddinJobTests
             sh.Range("B3").Value = "Local"
             Assert.True(host.Visible(host.Item("Menu_61")))
             host.Click(host.Item("Menu_61"))
-            Assert.Equal("Local", CStr(CType(host.App.Workbooks.Open(file).Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("B3").Value))
+            Dim copy As Microsoft.Office.Interop.Excel.Workbook = host.App.Workbooks.Open(file)
+            Assert.Equal("Local", CStr(CType(copy.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet).Range("B3").Value))
+            copy.Close(False)
         Finally
             host.Stop()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)

@@ -50,6 +50,9 @@ Partial Public Class AddinJobTests
                                                                     If f.Text = "选择模板" Then
                                                                         CType(f.Controls("lstItems"), ListBox).SelectedItem = "员工登记"
                                                                         CType(f.Controls("btnOk"), Button).PerformClick()
+                                                                    ElseIf f.Controls.ContainsKey("lstItems") Then   ' the form's close: 暂存
+                                                                        CType(f.Controls("lstItems"), ListBox).SelectedItem = "暂存"
+                                                                        CType(f.Controls("btnOk"), Button).PerformClick()
                                                                     ElseIf f.GetType().Name = "DialogForm" AndAlso files.Count > 0 Then
                                                                         all(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = files.Dequeue()
                                                                         all(f).OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()

@@ -70,8 +70,8 @@ Public Class WebApiRuleTests
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                   If f.Text <> "选择模板" Then f.Close() : Continue For
-                                   CType(f.Controls("lstItems"), ListBox).SelectedItem = "员工登记"
+                                   If Not f.Controls.ContainsKey("lstItems") Then f.Close() : Continue For
+                                   CType(f.Controls("lstItems"), ListBox).SelectedItem = If(f.Text = "选择模板", "员工登记", "暂存")   ' the form's close: 暂存
                                    CType(f.Controls("btnOk"), Button).PerformClick()
                                Next
                            End Sub
