@@ -165,8 +165,8 @@ namespace ExcelHost
                         page.Controls.Add(groups);
                         foreach (RibbonItem grp in tab.Children)
                         {
-                            GroupBox box = new GroupBox() { AutoSize = true, Tag = grp, Padding = new Padding(3, 3, 3, 3) };
-                            FlowLayoutPanel btns = new FlowLayoutPanel() { AutoSize = true, Dock = DockStyle.Fill, FlowDirection = FlowDirection.TopDown, WrapContents = true, MaximumSize = new Size(0, 110) };
+                            GroupBox box = new GroupBox() { AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink, Tag = grp, Padding = new Padding(3, 3, 3, 3) };
+                            FlowLayoutPanel btns = new ButtonColumns() { AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink, Location = box.DisplayRectangle.Location, FlowDirection = FlowDirection.TopDown, WrapContents = true, MaximumSize = new Size(0, 110) };
                             box.Controls.Add(btns);
                             foreach (RibbonItem b in grp.Children) btns.Controls.Add(MakeButton(b));
                             groups.Controls.Add(box);
@@ -176,6 +176,19 @@ namespace ExcelHost
                         m_oPages.Add(page);
                     }
             RefreshRibbon();
+        }
+
+        /// <summary>A group's buttons in columns as wide as the columns they fill: Mono sizes a wrapping top-down flow as one
+        /// column, and its group clipped the columns past the second (the design bar's TmpAuth ... AllActions).</summary>
+        private class ButtonColumns : FlowLayoutPanel
+        {
+            protected override void OnLayout(LayoutEventArgs e)
+            {
+                base.OnLayout(e);
+                int w = 0;
+                foreach (Control c in Controls) if (c.Visible) w = Math.Max(w, c.Right + c.Margin.Right);
+                if (MinimumSize.Width != w) MinimumSize = new Size(w, 0);
+            }
         }
 
         private Button MakeButton(RibbonItem b)
