@@ -1060,6 +1060,10 @@ Public Class XlCaseBook
         CheckCellInFld(sh, r, c, r, c, f, Nothing, t)
         Dim target As String = IO.Path.Combine(DBHelper.GetKKWkDir(g_newConnState, KK), "F" & If(f Is Nothing, 0, f.FldId) & "_" & r & "_" & c & IO.Path.GetExtension(path))
         If Not String.Equals(IO.Path.GetFullPath(path), IO.Path.GetFullPath(target), StringComparison.OrdinalIgnoreCase) Then IO.File.Copy(path, target, True)
+        ' The cell's earlier file of another type goes, so that GetFilePath finds the one just put.
+        For Each p As String In IO.Directory.GetFiles(IO.Path.GetDirectoryName(target), IO.Path.GetFileNameWithoutExtension(target) & ".*")
+            If IO.Path.GetFileName(p) <> IO.Path.GetFileName(target) Then IO.File.Delete(p)
+        Next
         Return target
     End Function
 

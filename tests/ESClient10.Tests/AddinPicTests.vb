@@ -122,14 +122,18 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3: FillLinkSaveAs shows only on a link field that holds a link, and copies its linked file where the user saves it.</summary>
+    ''' <summary>76.3: FillLinkSaveAs shows only on a link field that holds a link, and copies its linked file where the user saves it, the last one linked where it replaced a link to a file of another type.</summary>
     <Fact>
     Public Sub FillLinkSaveAsCopiesTheLinkedFile()
         Dim host As AddinHost = OwnHost()
         Dim src As String = IO.Path.Combine(IO.Path.GetTempPath(), "t76合同.txt"), dst As String = IO.Path.Combine(IO.Path.GetTempPath(), "t76合同副本.txt")
+        Dim src2 As String = IO.Path.Combine(IO.Path.GetTempPath(), "t76报价.pdf"), dst2 As String = dst & ".2", dst3 As String = dst & ".3"
         IO.File.WriteAllText(src, "合同 甲")
-        IO.File.Delete(dst)
-        Dim t As Threading.CancellationTokenSource = AnswerFiles(New Queue(Of String)({src, dst}))
+        IO.File.WriteAllText(src2, "报价 乙")
+        For Each f As String In {dst, dst2, dst3}
+            IO.File.Delete(f)
+        Next
+        Dim t As Threading.CancellationTokenSource = AnswerFiles(New Queue(Of String)({src, dst, src2, dst2, src, dst3}))
         Try
             Dim sh As Excel.Worksheet = PicForm(host)
             sh.Range("D3").Select()
@@ -140,6 +144,12 @@ Partial Public Class AddinJobTests
             Assert.True(host.Visible(host.Item("Menu_57")))
             host.Click(host.Item("Menu_57"))
             Assert.Equal("合同 甲", IO.File.ReadAllText(dst))
+            host.Click(host.Item("Menu_45"))
+            host.Click(host.Item("Menu_57"))
+            Assert.Equal("报价 乙", IO.File.ReadAllText(dst2))
+            host.Click(host.Item("Menu_45"))
+            host.Click(host.Item("Menu_57"))
+            Assert.Equal("合同 甲", IO.File.ReadAllText(dst3))
         Finally
             host.Stop()
             t.Cancel()
