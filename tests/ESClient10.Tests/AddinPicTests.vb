@@ -4,16 +4,9 @@ Imports Microsoft.Office.Interop
 
 ''' <summary>76.3: a picture field (照片, D2) and a link field (附件, D3) of T76图档 on 员工登记, filled by 附加图片 and 添加超链接, and the fill bar's ShowPic, DeletePic and FillLinkSaveAs on them.</summary>
 Partial Public Class AddinJobTests
-    Private Shared Sub DropPicTable()
-        Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in (select DtId from ES_Dt where DtName='T76图档'))")
-        Exec("delete from ES_Rtt where DtId in (select DtId from ES_Dt where DtName='T76图档')")
-        Exec("delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName='T76图档')")
-        Exec("delete from ES_Dt where DtName='T76图档'")
-    End Sub
-
     ''' <summary>Places T76图档 (照片 a picture, 附件 a link) on 员工登记 over D2:D3, opens a new form of it and selects D2.</summary>
     Private Shared Function PicForm(ByVal host As AddinHost) As Excel.Worksheet
-        DropPicTable()
+        DropItems("T76图档")
         Exec("insert into ES_Dt (DtName) values ('T76图档')")
         Exec("insert into ES_DtFld (DtId,No,FldName,BaseType,InnerType) select DtId,1,'照片',6,'nvarchar(100)' from ES_Dt where DtName='T76图档'")
         Exec("insert into ES_DtFld (DtId,No,FldName,BaseType,InnerType) select DtId,2,'附件',7,'nvarchar(100)' from ES_Dt where DtName='T76图档'")
@@ -98,7 +91,7 @@ Partial Public Class AddinJobTests
             host.Stop()
             t.Cancel()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
-            DropPicTable()
+            DropItems("T76图档")
         End Try
     End Sub
 
@@ -121,7 +114,7 @@ Partial Public Class AddinJobTests
             host.Stop()
             t.Cancel()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
-            DropPicTable()
+            DropItems("T76图档")
         End Try
     End Sub
 
@@ -157,7 +150,7 @@ Partial Public Class AddinJobTests
             host.Stop()
             t.Cancel()
             Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
-            DropPicTable()
+            DropItems("T76图档")
         End Try
     End Sub
 End Class

@@ -22,12 +22,13 @@ Partial Public Class AddinJobTests
         Assert.True(r.Create(r.GetAll(rtId, True)("T69明细")), r.ErrDescription)
     End Sub
 
-    Private Shared Sub DropItems()
-        Exec("drop table if exists T69明细")
-        Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in (select DtId from ES_Dt where DtName='T69明细'))")
-        Exec("delete from ES_Rtt where DtId in (select DtId from ES_Dt where DtName='T69明细')")
-        Exec("delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName='T69明细')")
-        Exec("delete from ES_Dt where DtName='T69明细'")
+    ''' <summary>Takes table dtName (T69明细, T76图档) away: its real table, its places and its fields.</summary>
+    Private Shared Sub DropItems(Optional ByVal dtName As String = "T69明细")
+        Exec("drop table if exists " & dtName)
+        Exec("delete from ES_Rtf where RttId in (select RttId from ES_Rtt where DtId in (select DtId from ES_Dt where DtName=?))", dtName)
+        Exec("delete from ES_Rtt where DtId in (select DtId from ES_Dt where DtName=?)", dtName)
+        Exec("delete from ES_DtFld where DtId in (select DtId from ES_Dt where DtName=?)", dtName)
+        Exec("delete from ES_Dt where DtName=?", dtName)
     End Sub
 
     ''' <summary>The dialogs answered: 员工登记 (or tmp) picked, the save choice 保存, a message (删除行's question) yes, its text kept in asked, the count 插入行 asks as offered (1).</summary>
