@@ -146,7 +146,10 @@ Partial Friend Class frmDgn_Tables
         For i As Integer = 0 To grdFld.RowCount - 1
             grdFld.Text(i, CESEnum_Fld.OldName) = grdFld.Text(i, CESEnum_Fld.FldName)
         Next
+        Dim key As String = m_oState.NodKey ' the entry saved from (a field's own is removed by the rebuild: the tree's next one asks nothing) is chosen again
+        ChangeOff()
         AddColToTree(m_oTab, True)
+        ClickTvByKey(key)
         SetForm_InitTabOrd(m_oTab)
         SetForm_initTabGrp(m_oTab)
         m_bMonitorChange = monitor

@@ -153,4 +153,43 @@ Partial Public Class TablesDesignTests
         End Try
         Assert.Equal("{Staff.StaffName}/{Staff.StaffNo}", shown)
     End Sub
+
+    ''' <summary>80.1: a field's alias saved from its own entry (字段 → StaffName) is kept, and the dialog stays on that entry asking nothing (the save
+    ''' built the field entries again, and the entry the tree took next asked to save again: (5) index, on 分类显示).</summary>
+    <Fact>
+    Public Sub FieldSavedFromItsOwnEntryStaysOnIt()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), key As String = "N3_" & t.Fields.Item("StaffName").Id, shown As String = "", stepNo As Integer
+        Dialog(Of Boolean)(Function()
+                               CMControl.ShowTables("1")
+                               Return True
+                           End Function, Sub(f)
+                                             Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                             tv.SelectedNode = tv.GetNode(key)
+                                         End Sub,
+                           Function(f)
+                               If f.Name <> "frmDgn_Tables" Then
+                                   shown &= f.Name & ";"
+                                   Dismiss(f)
+                                   Return False
+                               End If
+                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                               stepNo += 1
+                               If stepNo = 1 Then
+                                   grd.Text(grd.CurrentRowIndex, 21) = "姓名80"
+                                   CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
+                                   Return False
+                               End If
+                               shown &= CType(f.Controls.Find("tv", True)(0), TreeView).SelectedNode.Name
+                               f.Close()
+                               Return True
+                           End Function)
+        Dim kept As String = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").Alias
+        Assert.True(repo.SaveFlds(t))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(key, shown)
+        Assert.Equal("姓名80", kept)
+    End Sub
 End Class
