@@ -291,6 +291,7 @@ L1:
                 If oResult = DialogResult.Yes Then
                     Dim bResult As Boolean = oCs.OpenLock(oActBook.RcId, -1, -1)
                     If bResult Then
+                        IsLocked = True
                     Else
                         Err.Raise(oCs.ErrNumber, , oCs.ErrDescription)
                     End If
@@ -304,8 +305,9 @@ L1:
         oActBook.NeedRestoreWorkBench = False
         '//先关闭当期的表单
         CloseBook(oActBook.FullName, True, False, False, "")
-        ' The form is closed and reopened from its record so it opens for editing.
-        OpenCase(oActBook.RcId, False, "", "", False, False, Nothing, True, False, -1, False, "", True, False, False, True, False, False)
+        ' The form is closed and reopened from its record so it opens for editing; a record still not free (IsLocked False:
+        ' locked or held, and the user may not unlock it) opens read-only, as the workbench offers no 修改 on it.
+        OpenCase(oActBook.RcId, Not IsLocked, "", "", False, False, Nothing, True, False, -1, False, "", True, False, False, True, False, False)
     End Sub
 
     '//重做

@@ -95,4 +95,38 @@ Partial Public Class AddinJobTests
             DropItems()
         End Try
     End Sub
+
+    ''' <summary>80.4 修改 on the bar by a user who may not unlock (no designer of 供应商登记), nothing asked: a free record opens for editing
+    ''' checked out by the session, checked in at its close; one locked by 加锁 opens read-only (R24516, 锁定), still locked.</summary>
+    <Fact>
+    Public Sub EditFromTheBarOfALockedRecordOpensItReadOnly()
+        PlaceItems("2")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, rcId As String = "", asked As New List(Of String)
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = AnswerRows("供应商登记", asked)
+            rcId = NewItems(host, "螺丝,3")
+            host.App.ActiveWorkbook.Close(False)
+            Dim lock As New cRepCaseRepo
+            lock.Connect(App())
+            For Each locked As Boolean In {False, True}
+                If locked Then Assert.True(lock.OpenLock(rcId, 0, 0))
+                Call New ESClient10.ESClient10Operator().OpenCase(rcId, True, False, Nothing, -1, True)
+                host.Click(host.Item("Menu_63"))
+                Assert.Equal(If(locked, "R24516供应商登记 (锁定)", "R24519供应商登记"), host.App.Caption)
+                Assert.Equal(If(locked, "", modESXlMain.g_newConnState.loginInfo.sesId), Query("select CheckOutBy from ES_RepCase where RcId=?", rcId))
+                host.App.ActiveWorkbook.Close(False)
+                Assert.Equal("", Query("select CheckOutBy from ES_RepCase where RcId=?", rcId))
+            Next
+            Assert.Equal("1", Query("select LockState from ES_RepCase where RcId=?", rcId))
+            Assert.DoesNotContain("表单已锁定，是否先解锁再打开修改？", asked)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropRecord(rcId)
+            DropItems()
+        End Try
+    End Sub
 End Class

@@ -74,18 +74,19 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
-    /// <summary>Opens record rcId (with work item wiId: its task, and whether it was saved for now) in a copy of its template's workbook in a new session folder; false and the error when there is no such record.</summary>
+    /// <summary>Opens record rcId (with work item wiId: its task, and whether it was saved for now) in a copy of its template's workbook in a new session folder, checked out by this session when not read-only (MarkOpen), locked when checked out or locked (LockState); false and the error when there is no such record or another session has it.</summary>
     public bool CaseOpen(cOpenResult r, string rcId, bool isReadonly, string wiId, bool noCheckAuth, bool noError, bool getFile, string localPath,
                          bool b1, bool b2, ref bool enableShareDoc, bool forExport)
     {
         try
         {
-            using (IESRecordset rs = m_oDba.ExecQuery("select RtId,CheckOutBy from ES_RepCase where RcId=?", P("RcId", rcId)))
+            using (IESRecordset rs = m_oDba.ExecQuery("select RtId,CheckOutBy,LockState from ES_RepCase where RcId=?", P("RcId", rcId)))
             {
                 if (rs.eof) { SetErr("表单不存在: " + rcId); return false; }
                 r.rtId = rs.get_fieldsText("RtId");
-                r.locked = rs.get_fieldsText("CheckOutBy") != "";
+                r.locked = rs.get_fieldsText("CheckOutBy") != "" || rs.get_fieldsInt("LockState") != 0;
             }
+            if (!isReadonly && !MarkOpen(rcId, wiId, false, false)) return false;
             if (!string.IsNullOrEmpty(wiId))
                 using (IESRecordset w = m_oDba.ExecQuery("select w.TId,w.IsFirst,w.State1,t.TName from ES_WorkItem w join ES_wfTask t on t.TId=w.TId where w.WiId=?", P("WiId", wiId)))
                     if (!w.eof) { r.wftId = w.get_fieldsInt("TId"); r.isFirst = w.get_fieldsInt("IsFirst"); r.wftName = w.get_fieldsText("TName"); r.wiIsTempSaved = w.get_fieldsInt("State1") == 1; }
