@@ -672,7 +672,7 @@ Public Class XlCaseBook
     ''' </summary>
     Public Function Show(ByVal lockFlds As String, ByVal hideFlds As String, ByVal linkKkName As String, ByVal ParamArray other() As Object) As Boolean
         Try
-            If Not IsNew Then ShowDataOnOpenCase_()
+            If Not IsNew Then ShowDataOnOpenCase_(other.Length > 0 AndAlso CBool(other(0)))
             If IsNew AndAlso Not OrderAutoIds(CesEnum_AutoIdGen.IdGenMercury) Then Return False
             m_bChanged = False
             ' The fetch rules of the opening: of a new form, a read-only one, one saved temporarily, else one edited or dealt with.
@@ -730,9 +730,10 @@ Public Class XlCaseBook
     ''' <summary>
     ''' Shows the stored record RcId: each table's row goes into its fields' cells, the rows of a table by row (column) in the
     ''' order of their numbers (ExcelServerRn) down (across) its rows, which are inserted first where the form has fewer and the table
-    ''' extends (可向下/可向右扩展), as CopyData does; else the form's rows only.
+    ''' extends (可向下/可向右扩展), as CopyData does; else the form's rows only. withFile: the record's pictures and linked files lie in the
+    ''' form's folder (cESM.CaseOpen), each shown in the cell of its number.
     ''' </summary>
-    Public Sub ShowDataOnOpenCase_()
+    Public Sub ShowDataOnOpenCase_(Optional ByVal withFile As Boolean = False)
         Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
         Try
             For Each t As ESRtTable In Tables
@@ -747,6 +748,7 @@ Public Class XlCaseBook
                             If TypeOf v Is DBNull Then v = Nothing
                             ' A date goes in as a date (Value), so that the cell shows it as one.
                             CType(Sheet(f.Rng.sheetIdx).Cells(RowOf(xt, f, x), ColOf(xt, f, x)), Excel.Range).Value = v
+                            If withFile AndAlso v IsNot Nothing AndAlso (f.BaseType = CESEnum_BaseType.Pic OrElse f.BaseType = CESEnum_BaseType.Link) Then ShowFile(f, CStr(v), RowOf(xt, f, x), ColOf(xt, f, x))
                         Next
                         rs.MoveNext()
                     Next
@@ -840,6 +842,10 @@ Public Class XlCaseBook
             For Each t As ESRtTable In Tables
                 If Not XlTables.Exists("T" & t.Id) Then Continue For
                 Dim xt As XlTable = XlTables.Item("T" & t.Id)
+                ' The files the record's pictures and links kept (ES_Pic) go with its rows; the save stores those of the form again.
+                For Each f As XlField In xt
+                    If f.BaseType = CESEnum_BaseType.Pic OrElse f.BaseType = CESEnum_BaseType.Link Then dba.ExecSql("delete from ES_Pic where PicNo in (select [" & f.LocalName & "] from [" & RealName(t) & "] where RcId=?)", RcParams())
+                Next
                 Dim sql As String = "delete from [" & RealName(t) & "] where RcId=?"
                 dba.ExecSql(sql, RcParams())
                 ' A row a record of the table (RecNum of a table by row or by column), numbered 1..n; an empty one of those is not kept.
@@ -850,6 +856,7 @@ Public Class XlCaseBook
                     For Each f As XlField In xt
                         Dim v As Object = GetVal(f, xt.Style, RowOf(xt, f, x), ColOf(xt, f, x))
                         Xl_getV(v, f.BaseType, True, True)
+                        If v IsNot Nothing AndAlso (f.BaseType = CESEnum_BaseType.Pic OrElse f.BaseType = CESEnum_BaseType.Link) Then v = FileToDb(dba, f, RowOf(xt, f, x), ColOf(xt, f, x), CStr(v))
                         filled = filled OrElse v IsNot Nothing
                         cols &= ",[" & f.LocalName & "]" : qs &= ",?"
                         ps.SetValue(-1, f.LocalName, v, ParamType(v), v Is Nothing)
@@ -888,6 +895,23 @@ Public Class XlCaseBook
         Finally
             dba.Close()
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Stores the file of field f's picture or link at cell r,c in the form's folder in ES_Pic under a new number, named by the cell's
+    ''' text with the file's extension; the number, which the field's column holds, or text where the cell has no file.
+    ''' </summary>
+    Private Function FileToDb(ByVal dba As IDBAccessor, ByVal f As XlField, ByVal r As Integer, ByVal c As Integer, ByVal text As String) As String
+        Dim path As String = GetFilePath(KK, f.FldId, r, c, CESEnum_PicOrLink.Link)
+        If path = "" Then Return text
+        Dim prefix As String = "", size As Integer = 0, ext As String = IO.Path.GetExtension(path)
+        Dim n As Long = DBHelper.GetSysId_ns(dba, CESEnum_SysId.Ys_Pic, 1, prefix, size)
+        Dim no As String = prefix & Format(n, StrDup(size, "0")), ps As New cESParams
+        ps.SetValue(-1, "PicNo", no, ESDataTypes.ESDtString, False)
+        ps.SetValue(-1, "FileName", If(text.EndsWith(ext, StringComparison.OrdinalIgnoreCase), text, text & ext), ESDataTypes.ESDtString, False)
+        ps.SetValue(-1, "Data", IO.File.ReadAllBytes(path), ESDataTypes.esLongVarBinary, False)
+        dba.ExecSql("insert into ES_Pic (PicNo,FileName,Data) values (?,?,?)", ps)
+        Return no
     End Function
 
     ''' <summary>The values the form holds now, by "F" &amp; field id, for comparing with VInDb.</summary>
@@ -1078,6 +1102,16 @@ Public Class XlCaseBook
         Next
         CType(Sheet(sh).Cells(r, c), Excel.Range).Value2 = Nothing
         m_bChanged = True
+    End Sub
+
+    ''' <summary>Shows in cell r,c of field f the picture or the linked file that the record's opening put in the folder of its number no.</summary>
+    Private Sub ShowFile(ByVal f As XlField, ByVal no As String, ByVal r As Integer, ByVal c As Integer)
+        Dim dir As String = IO.Path.Combine(DBHelper.GetKKWkDir(g_newConnState, KK), no)
+        If Not IO.Directory.Exists(dir) Then Return
+        For Each p As String In IO.Directory.GetFiles(dir)
+            If f.BaseType = CESEnum_BaseType.Pic Then AddPicture(p, f.Rng.sheetIdx, r, c, 0, False) Else AddLink(p, f.Rng.sheetIdx, r, c, 0, "")
+        Next
+        IO.Directory.Delete(dir, True)
     End Sub
 
     ''' <summary>Moves the form's files to the folder of the new key newKk.</summary>

@@ -153,4 +153,40 @@ Partial Public Class AddinJobTests
             DropItems("T76图档")
         End Try
     End Sub
+
+    ''' <summary>80.2: the picture and the linked file of a saved form go with its record: closed and opened again (查看) in a new session,
+    ''' the picture stands in its cell and ShowPic opens it, the link is there and FillLinkSaveAs copies its file.</summary>
+    <Fact>
+    Public Sub PictureAndLinkAreBackWhenTheRecordIsOpenedAgain()
+        Dim host As AddinHost = OwnHost(), pic As String = PicFile("t80红花.png"), rcId As String = ""
+        Dim src As String = IO.Path.Combine(IO.Path.GetTempPath(), "t80报价.txt"), dst As String = src & ".copy"
+        IO.File.WriteAllText(src, "报价 丙") : IO.File.Delete(dst)
+        Dim t As Threading.CancellationTokenSource = AnswerFiles(New Queue(Of String)({pic, src, dst}))
+        Try
+            Dim sh As Excel.Worksheet = PicForm(host), r As New ESRtTableRepo
+            r.Connect(App())
+            Assert.True(r.Create(r.GetAll("1", True)("T76图档")), r.ErrDescription)
+            host.Click(host.Item("Menu_46"))
+            sh.Range("D3").Select() : host.Click(host.Item("Menu_45"))
+            sh.Range("B2").Value = "S80" & cLogin : sh.Range("B3").Value = "Pic"
+            Assert.True(host.Call("SaveCase", False, False, False, True, ""))
+            rcId = Query("select c.RcId from ES_RepCase c join Staff s on s.RcId=c.RcId where s.StaffNo=?", "S80" & cLogin)
+            host.Stop() : host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            Call New ESClient10.ESClient10Operator().OpenCase(rcId, True, False, Nothing, -1)
+            sh = host.App.ActiveWorkbook.Worksheets(1)
+            Assert.Equal(1, sh.Shapes.Count)
+            sh.Range("D2").Select() : host.Click(host.Item("Menu_59"))
+            Assert.Equal(IO.File.ReadAllBytes(pic), IO.File.ReadAllBytes(host.App.ActiveWorkbook.Followed.Single().Replace("\", "/")))
+            sh.Range("D3").Select() : host.Click(host.Item("Menu_57"))
+            Assert.Equal("报价 丙", IO.File.ReadAllText(dst))
+        Finally
+            host.Stop()
+            t.Cancel()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropOwnRecords("S80" & cLogin)
+            Exec("delete from ES_Pic where PicNo in (select 照片 from T76图档 union select 附件 from T76图档)")
+            DropItems("T76图档")
+        End Try
+    End Sub
 End Class

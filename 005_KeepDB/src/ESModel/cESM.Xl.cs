@@ -93,6 +93,11 @@ public partial class cESM
             if (!string.IsNullOrEmpty(wiId)) m_kkWi[r.kk] = new[] { r.rtId, wiId, rcId };
             r.fileName = CopyTmpFile(r.rtId, r.kk);
             r.openTime = DateTime.Now;
+            // The record's pictures and linked files go into the form's folder (withFile); where one cannot be had (nfsErr), the
+            // record opens again read-only without them (b2).
+            if (r.fileName != null && !b2)
+                try { r.withFile = PicsToKK(r.rtId, rcId, DBHelper.GetKKWkDir(m_oConnState, r.kk)); }
+                catch (Exception ex) { r.nfsErr = true; SetErr(ex); return false; }
             return r.fileName != null;
         }
         catch (Exception ex) { SetErr(ex); return false; }

@@ -38,6 +38,18 @@ public partial class cESM
         catch (Exception ex) { SetErr(ex); return false; }
     }
 
+    /// <summary>
+    /// Writes the pictures and linked files of record rcId of template rtId (ES_Pic, by the numbers its fields hold) into dir, each
+    /// in a folder of its number under its stored name, for the form to show in their cells; whether it has any.
+    /// </summary>
+    private bool PicsToKK(string rtId, string rcId, string dir)
+    {
+        List<string> nos = _Pics(rtId, rcId, false).Concat(_Pics(rtId, rcId, true)).Distinct().ToList();
+        foreach (string no in nos)
+            if (!PicToDir(no, "", Directory.CreateDirectory(Path.Combine(dir, no)).FullName, false)) throw new Exception(ErrDescription);
+        return nos.Count > 0;
+    }
+
     private bool PicToDir(string picNo, string name, string dir, bool unzip)
     {
         using (IESRecordset rs = m_oDba.ExecQuery("select p.FileName,p.Data,p.FolderId,coalesce(f.Path,'') as Path from ES_Pic p left join ES_NFSFolder f on f.FolderId=p.FolderId where p.PicNo=?",
