@@ -209,14 +209,16 @@ Partial Class frmDgn_TmpProp
         For r As Integer = 0 To GrdAuth.RowCount - 1
             If GrdAuth.Text(r, AuthCol.RoleId) = CStr(roleId) AndAlso GrdAuth.Text(r, AuthCol.UserId) = CStr(userId) Then Exit Sub
         Next
-        If a Is Nothing Then a = New cBOAci With {.R = True}
-        GrdAuth.Rows.Add(roleId, userId, name, If(a.DeptNames = "", "全部部门", a.DeptNames), a.C, a.U, a.D, a.R, a.Prt, a.Export, a.DeptIds)
+        If a Is Nothing Then a = New cBOAci With {.R = True, .CanWatchWfProc = True}
+        GrdAuth.Rows(GrdAuth.Rows.Add(roleId, userId, name, If(a.DeptNames = "", "全部部门", a.DeptNames), a.C, a.U, a.D, a.R, a.Prt, a.Export, a.DeptIds)).Tag = a
     End Sub
 
     Private Function ReadAcl() As cBOAcl
         Dim l As New cBOAcl
         For r As Integer = 0 To GrdAuth.RowCount - 1
-            Dim a As New cBOAci With {.AuthBy = CESEnum_DgnScope.Obj, .CanWatchWfProc = True}
+            ' the row's rights as loaded (or copied), the grid's columns set over them: the others it does not show stay
+            Dim a As cBOAci = CType(GrdAuth.Rows(r).Tag, cBOAci)
+            a.AuthBy = CESEnum_DgnScope.Obj
             a.RoleId = CInt(GrdAuth.Text(r, AuthCol.RoleId)) : a.UserId = CInt(GrdAuth.Text(r, AuthCol.UserId))
             a.DeptIds = GrdAuth.Text(r, AuthCol.DeptIds)
             a.DeptNames = If(a.DeptIds = "", "", GrdAuth.Text(r, AuthCol.DeptNames))

@@ -79,6 +79,25 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>80.3: 模板属性's 确定 keeps the rights its 权限 page does not show (本地保存 and 删除明细, as 角色授权's 填报 gives them).</summary>
+    <Fact>
+    Public Sub TemplatePropertiesKeepTheRightsTheyDoNotShow()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cTmpRepo, t As New cTmp, name As String = ""
+        repo.Connect(g_newConnState)
+        Assert.True(repo.GetAcl(t, "供应商登记"))
+        t.Acl(0).SaveLocal = True : t.Acl(0).DeleteDetails = True
+        Assert.True(repo.SaveAcl(t, 1))
+        Assert.True(Dialog(Function() CMControl.TmpProp("2", name, 2), "模板属性", "btnOK", Sub(f)
+                                                                                        End Sub))
+        Assert.True(repo.GetAcl(t, "供应商登记"))
+        Dim kept() As Boolean = {t.Acl(0).SaveLocal, t.Acl(0).DeleteDetails}
+        t.Acl(0).SaveLocal = False : t.Acl(0).DeleteDetails = False
+        Assert.True(repo.SaveAcl(t, 1))
+        Assert.Equal({True, True}, kept)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
     ''' <summary>66.4: a new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
     ''' is closed with 确定: the page shows the maker's right that the template was made with.</summary>
     <Fact>
