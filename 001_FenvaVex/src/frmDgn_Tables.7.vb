@@ -111,7 +111,8 @@ Partial Friend Class frmDgn_Tables
         For i As Integer = 0 To grdFld.RowCount - 1
             Dim f As ESRtField = m_oTab.Fields.Item(grdFld.Text(i, CESEnum_Fld.OldName))
             Dim name As String = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.FldName))
-            If ItemExists(name, names) OrElse (name <> f.Name AndAlso Not Valid_ObjName(name, sErr)) Then
+            If name = "" Then sErr = ResourceControl.LoadResString("R35725") ' an empty name is refused, as the table page refuses one
+            If sErr <> "" OrElse ItemExists(name, names) OrElse (name <> f.Name AndAlso Not Valid_ObjName(name, sErr)) Then
                 grdFld.SelectedRow(i)
                 EchoError(-1, If(sErr = "", ErrMsg(35724, name), sErr), Me.Text)
                 Return False
