@@ -108,17 +108,19 @@ Partial Friend Class frmDgn_Tables
         Dim names As String = ""
         Dim sErr As String = ""
         grdFld.EndEdit()
-        For i As Integer = 0 To grdFld.RowCount - 1
-            Dim f As ESRtField = m_oTab.Fields.Item(grdFld.Text(i, CESEnum_Fld.OldName))
+        For i As Integer = 0 To grdFld.RowCount - 1 ' the names first: a refused save renames no field of m_oTab (the grid's OldName keys them)
             Dim name As String = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.FldName))
             If name = "" Then sErr = ResourceControl.LoadResString("R35725") ' an empty name is refused, as the table page refuses one
-            If sErr <> "" OrElse ItemExists(name, names) OrElse (name <> f.Name AndAlso Not Valid_ObjName(name, sErr)) Then
+            If sErr <> "" OrElse ItemExists(name, names) OrElse (name <> grdFld.Text(i, CESEnum_Fld.OldName) AndAlso Not Valid_ObjName(name, sErr)) Then
                 grdFld.SelectedRow(i)
                 EchoError(-1, If(sErr = "", ErrMsg(35724, name), sErr), Me.Text)
                 Return False
             End If
             AppItemToList(name, names)
-            f.Name = name
+        Next
+        For i As Integer = 0 To grdFld.RowCount - 1
+            Dim f As ESRtField = m_oTab.Fields.Item(grdFld.Text(i, CESEnum_Fld.OldName))
+            f.Name = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.FldName))
             f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
             f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)
             SetFldDataType(m_oDDs, f, m_oDDs.Item(grdFld.Text(i, CESEnum_Fld.DataType)))

@@ -155,7 +155,8 @@ Partial Public Class TablesDesignTests
     End Sub
 
     ''' <summary>80.1: a field's alias saved from its own entry (字段 → StaffName) is kept, and the dialog stays on that entry asking nothing (the save
-    ''' built the field entries again, and the entry the tree took next asked to save again: (5) index, on 分类显示).</summary>
+    ''' built the field entries again, and the entry the tree took next asked to save again: (5) index, on 分类显示); after a refused save
+    ''' (another field renamed, an empty name) too (the refusal had renamed the field: (91)).</summary>
     <Fact>
     Public Sub FieldSavedFromItsOwnEntryStaysOnIt()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -177,8 +178,15 @@ Partial Public Class TablesDesignTests
                                End If
                                Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
                                stepNo += 1
-                               If stepNo = 1 Then
-                                   grd.Text(grd.CurrentRowIndex, 21) = "姓名80"
+                               If stepNo = 1 Then ' a mistake first: StaffNo renamed and the third row's name emptied, refused
+                                   grd.Text(0, 2) = "StaffNo80"
+                                   grd.Text(2, 2) = ""
+                               ElseIf stepNo = 2 Then
+                                   grd.Text(0, 2) = grd.Text(0, 19)
+                                   grd.Text(2, 2) = grd.Text(2, 19)
+                                   grd.Text(grd.FindRow(19, "StaffName", 0), 21) = "姓名80"
+                               End If
+                               If stepNo < 3 Then
                                    CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
                                    Return False
                                End If
@@ -189,7 +197,7 @@ Partial Public Class TablesDesignTests
         Dim kept As String = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").Alias
         Assert.True(repo.SaveFlds(t))
         ModUIPubDef.LogOut(0, True)
-        Assert.Equal(key, shown)
+        Assert.Equal("frmPub_EchoError;" & key, shown)
         Assert.Equal("姓名80", kept)
     End Sub
 End Class
