@@ -107,6 +107,7 @@ Partial Friend Class frmDgn_Tables
         Dim flds As New ESRtFields
         Dim names As String = ""
         Dim sErr As String = ""
+        Dim rowFlds As New List(Of ESRtField) ' each row's own field, as its OldName named it before any row is renamed
         grdFld.EndEdit()
         For i As Integer = 0 To grdFld.RowCount - 1 ' the names first: a refused save renames no field of m_oTab (the grid's OldName keys them)
             Dim name As String = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.FldName))
@@ -117,9 +118,10 @@ Partial Friend Class frmDgn_Tables
                 Return False
             End If
             AppItemToList(name, names)
+            rowFlds.Add(m_oTab.Fields.Item(grdFld.Text(i, CESEnum_Fld.OldName)))
         Next
         For i As Integer = 0 To grdFld.RowCount - 1
-            Dim f As ESRtField = m_oTab.Fields.Item(grdFld.Text(i, CESEnum_Fld.OldName))
+            Dim f As ESRtField = rowFlds(i)
             f.Name = ClearSpecChar(grdFld.Text(i, CESEnum_Fld.FldName))
             f.IsPk = grdFld.CheckedCell(i, CESEnum_Fld.Pk)
             f.DataRng = grdFld.Text(i, CESEnum_Fld.Rng)

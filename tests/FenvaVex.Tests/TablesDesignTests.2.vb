@@ -200,4 +200,37 @@ Partial Public Class TablesDesignTests
         Assert.Equal("frmPub_EchoError;" & key, shown)
         Assert.Equal("姓名80", kept)
     End Sub
+
+    ''' <summary>83: two fields' names exchanged in one save of the field grid (BirthDate and Salary, 必填 ticked on the first row): each field
+    ''' keeps its cell and takes its new name and flag (the second row took the first row's field again by its old name, the other was lost).</summary>
+    <Fact>
+    Public Sub FieldNamesExchangedInOneSaveKeepTheirCells()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), key As String = "N3_" & t.Fields.Item("BirthDate").Id, shown As String = ""
+        Dialog(Of Boolean)(Function()
+                               CMControl.ShowTables("1")
+                               Return True
+                           End Function, Sub(f)
+                                             Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                             tv.SelectedNode = tv.GetNode(key)
+                                             Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                                             Dim b As Integer = grd.FindRow(19, "BirthDate"), s As Integer = grd.FindRow(19, "Salary")
+                                             grd.Text(b, 2) = "Salary"
+                                             grd.Text(s, 2) = "BirthDate"
+                                             grd.CheckedCell(b, 6) = True
+                                             CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
+                                         End Sub,
+                           Function(f)
+                               If f.Name <> "frmDgn_Tables" Then shown &= f.Name & ";"
+                               If f.Name <> "frmDgn_Tables" Then Dismiss(f) Else f.Close()
+                               Return f.Name = "frmDgn_Tables"
+                           End Function)
+        Dim saved As ESRtFields = repo.GetAll("1", True).Item("Staff").Fields
+        Assert.True(repo.SaveFlds(t))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("", shown)
+        Assert.Equal({"B5", "B4", "True"}, {saved.Item("BirthDate").DataRng, saved.Item("Salary").DataRng, CStr(saved.Item("Salary").NotNull)})
+    End Sub
 End Class

@@ -118,6 +118,8 @@ public partial class ESRtTableRepo : ESListRepoBase
         {
             BeginTrans(ref intran);
             int no = 0;
+            foreach (ESRtField f in t.Fields) // a name of its id first: a field may take another's old name (ES_DtFld's key DtId, FldName)
+                if (!_Exec("update ES_DtFld set FldName=? where FldId=?", ESUserRepo.Pars("FldName", S, "~" + f.BaseFldId, "FldId", I, f.BaseFldId))) return false;
             foreach (ESRtField f in t.Fields)
             {
                 if (!_Exec("update ES_DtFld set No=?,FldName=?,InnerType=?,DdId=?,DataType=case when BaseType=? then DataType else ? end,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
