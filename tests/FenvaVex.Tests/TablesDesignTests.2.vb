@@ -2,6 +2,18 @@ Imports CLDBCommon
 Imports FenvaVex
 
 Partial Public Class TablesDesignTests
+    ''' <summary>The tables dialog of template 1 (CMControl.ShowTables) opened at the tree's entry key, then fill and act as Dialog gives them.</summary>
+    Private Shared Sub ShowTablesAt(ByVal key As String, ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean))
+        Dialog(Of Boolean)(Function()
+                               CMControl.ShowTables("1")
+                               Return True
+                           End Function, Sub(f)
+                                             Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+                                             tv.SelectedNode = tv.GetNode(key)
+                                             fill(f)
+                                         End Sub, act)
+    End Sub
+
     ''' <summary>The designer tab's nodes: the seeded data types (日期 a date type), the system variables, the user,
     ''' system and external tables each apart, a user table with the names of the templates it is on (用于模板, 66.6);
     ''' the 2-D bar code kind (licence level 2) shows no class at level 0.</summary>
@@ -134,19 +146,14 @@ Partial Public Class TablesDesignTests
         rf.FldLinks.Add(New ESRtFldLink With {.LinkToUrl = "{" & t.Fields.Item("StaffName").Id & "}/{" & rf.Id & "}"})
         Assert.True(repo.SaveLink(rf))
         Try
-            Dialog(Of Boolean)(Function()
-                                   CMControl.ShowTables("1")
-                                   Return True
-                               End Function, Sub(f)
-                                                 Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
-                                                 tv.SelectedNode = tv.GetNode("N2_1")
-                                             End Sub,
-                               Function(f)
-                                   Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
-                                   shown = grd.Text(grd.FindRow(2, "StaffNo"), 16)
-                                   f.Close()
-                                   Return True
-                               End Function)
+            ShowTablesAt("N2_1", Sub(f)
+                                 End Sub,
+                         Function(f)
+                             Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                             shown = grd.Text(grd.FindRow(2, "StaffNo"), 16)
+                             f.Close()
+                             Return True
+                         End Function)
         Finally
             repo.RemoveLink(rf)
             ModUIPubDef.LogOut(0, True)
@@ -163,37 +170,32 @@ Partial Public Class TablesDesignTests
         Dim repo As New ESRtTableRepo
         repo.Connect(g_newConnState)
         Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), key As String = "N3_" & t.Fields.Item("StaffName").Id, shown As String = "", stepNo As Integer
-        Dialog(Of Boolean)(Function()
-                               CMControl.ShowTables("1")
-                               Return True
-                           End Function, Sub(f)
-                                             Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
-                                             tv.SelectedNode = tv.GetNode(key)
-                                         End Sub,
-                           Function(f)
-                               If f.Name <> "frmDgn_Tables" Then
-                                   shown &= f.Name & ";"
-                                   Dismiss(f)
-                                   Return False
-                               End If
-                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
-                               stepNo += 1
-                               If stepNo = 1 Then ' a mistake first: StaffNo renamed and the third row's name emptied, refused
-                                   grd.Text(0, 2) = "StaffNo80"
-                                   grd.Text(2, 2) = ""
-                               ElseIf stepNo = 2 Then
-                                   grd.Text(0, 2) = grd.Text(0, 19)
-                                   grd.Text(2, 2) = grd.Text(2, 19)
-                                   grd.Text(grd.FindRow(19, "StaffName", 0), 21) = "姓名80"
-                               End If
-                               If stepNo < 3 Then
-                                   CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
-                                   Return False
-                               End If
-                               shown &= CType(f.Controls.Find("tv", True)(0), TreeView).SelectedNode.Name
-                               f.Close()
-                               Return True
-                           End Function)
+        ShowTablesAt(key, Sub(f)
+                          End Sub,
+                     Function(f)
+                         If f.Name <> "frmDgn_Tables" Then
+                             shown &= f.Name & ";"
+                             Dismiss(f)
+                             Return False
+                         End If
+                         Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                         stepNo += 1
+                         If stepNo = 1 Then ' a mistake first: StaffNo renamed and the third row's name emptied, refused
+                             grd.Text(0, 2) = "StaffNo80"
+                             grd.Text(2, 2) = ""
+                         ElseIf stepNo = 2 Then
+                             grd.Text(0, 2) = grd.Text(0, 19)
+                             grd.Text(2, 2) = grd.Text(2, 19)
+                             grd.Text(grd.FindRow(19, "StaffName", 0), 21) = "姓名80"
+                         End If
+                         If stepNo < 3 Then
+                             CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
+                             Return False
+                         End If
+                         shown &= CType(f.Controls.Find("tv", True)(0), TreeView).SelectedNode.Name
+                         f.Close()
+                         Return True
+                     End Function)
         Dim kept As String = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").Alias
         Assert.True(repo.SaveFlds(t))
         ModUIPubDef.LogOut(0, True)
@@ -209,24 +211,19 @@ Partial Public Class TablesDesignTests
         Dim repo As New ESRtTableRepo
         repo.Connect(g_newConnState)
         Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), key As String = "N3_" & t.Fields.Item("BirthDate").Id, shown As String = ""
-        Dialog(Of Boolean)(Function()
-                               CMControl.ShowTables("1")
-                               Return True
-                           End Function, Sub(f)
-                                             Dim tv As Ocx11.MyNewTree = CType(f.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
-                                             tv.SelectedNode = tv.GetNode(key)
-                                             Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
-                                             Dim b As Integer = grd.FindRow(19, "BirthDate"), s As Integer = grd.FindRow(19, "Salary")
-                                             grd.Text(b, 2) = "Salary"
-                                             grd.Text(s, 2) = "BirthDate"
-                                             grd.CheckedCell(b, 6) = True
-                                             CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
-                                         End Sub,
-                           Function(f)
-                               If f.Name <> "frmDgn_Tables" Then shown &= f.Name & ";"
-                               If f.Name <> "frmDgn_Tables" Then Dismiss(f) Else f.Close()
-                               Return f.Name = "frmDgn_Tables"
-                           End Function)
+        ShowTablesAt(key, Sub(f)
+                              Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                              Dim b As Integer = grd.FindRow(19, "BirthDate"), s As Integer = grd.FindRow(19, "Salary")
+                              grd.Text(b, 2) = "Salary"
+                              grd.Text(s, 2) = "BirthDate"
+                              grd.CheckedCell(b, 6) = True
+                              CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
+                          End Sub,
+                     Function(f)
+                         If f.Name <> "frmDgn_Tables" Then shown &= f.Name & ";"
+                         If f.Name <> "frmDgn_Tables" Then Dismiss(f) Else f.Close()
+                         Return f.Name = "frmDgn_Tables"
+                     End Function)
         Dim saved As ESRtFields = repo.GetAll("1", True).Item("Staff").Fields
         Assert.True(repo.SaveFlds(t))
         ModUIPubDef.LogOut(0, True)
