@@ -141,9 +141,15 @@ Partial Friend Class frmDgn_Tables
             flds.Add(f)
         Next
         m_oTab.Fields = flds
-        If Not CheckCanMergeDepend() Then Return False
-        If Not m_oRepo.SaveFlds(m_oTab) Then
+        Dim saved As Boolean = CheckCanMergeDepend()
+        If saved AndAlso Not m_oRepo.SaveFlds(m_oTab) Then
             EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, Me.Text)
+            saved = False
+        End If
+        If Not saved Then ' the fields take their names back: the grid's OldName keys them at the next save
+            For i As Integer = 0 To grdFld.RowCount - 1
+                rowFlds(i).Name = grdFld.Text(i, CESEnum_Fld.OldName)
+            Next
             Return False
         End If
         Dim monitor As Boolean = m_bMonitorChange

@@ -163,12 +163,15 @@ Partial Public Class TablesDesignTests
 
     ''' <summary>80.1: a field's alias saved from its own entry (字段 → StaffName) is kept, and the dialog stays on that entry asking nothing (the save
     ''' built the field entries again, and the entry the tree took next asked to save again: (5) index, on 分类显示); after a refused save
-    ''' (another field renamed, an empty name) too (the refusal had renamed the field: (91)).</summary>
+    ''' (another field renamed, an empty name) too (the refusal had renamed the field: (91)), and after one the database refuses (86.3: StaffName
+    ''' given the name of Staff's field Extra86, which the template does not place).</summary>
     <Fact>
     Public Sub FieldSavedFromItsOwnEntryStaysOnIt()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim repo As New ESRtTableRepo
         repo.Connect(g_newConnState)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        dba.ExecSql("insert into ES_DtFld (FldId,DtId,No,FldName,RealName,BaseType,DataType,InnerType,L,NotNull,IsPk) values (9386,1,9,'Extra86','Extra86',2,1,'nvarchar(100)',20,0,0)", New cESParams())
         Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), key As String = "N3_" & t.Fields.Item("StaffName").Id, shown As String = "", stepNo As Integer
         ShowTablesAt(key, Sub(f)
                           End Sub,
@@ -184,11 +187,15 @@ Partial Public Class TablesDesignTests
                              grd.Text(0, 2) = "StaffNo80"
                              grd.Text(2, 2) = ""
                          ElseIf stepNo = 2 Then
-                             grd.Text(0, 2) = grd.Text(0, 19)
                              grd.Text(2, 2) = grd.Text(2, 19)
+                             grd.Text(grd.FindRow(19, "StaffName", 0), 2) = "Extra86"
+                         ElseIf stepNo = 3 Then
+                             For i As Integer = 0 To grd.RowCount - 1
+                                 grd.Text(i, 2) = grd.Text(i, 19)
+                             Next
                              grd.Text(grd.FindRow(19, "StaffName", 0), 21) = "姓名80"
                          End If
-                         If stepNo < 3 Then
+                         If stepNo < 4 Then
                              CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
                              Return False
                          End If
@@ -198,18 +205,22 @@ Partial Public Class TablesDesignTests
                      End Function)
         Dim kept As String = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").Alias
         Assert.True(repo.SaveFlds(t))
+        dba.ExecSql("delete from ES_DtFld where FldId=9386", New cESParams())
         ModUIPubDef.LogOut(0, True)
-        Assert.Equal("frmPub_EchoError;" & key, shown)
+        Assert.Equal("frmPub_EchoError;frmPub_EchoError;" & key, shown)
         Assert.Equal("姓名80", kept)
     End Sub
 
     ''' <summary>83: two fields' names exchanged in one save of the field grid (BirthDate and Salary, 必填 ticked on the first row): each field
-    ''' keeps its cell and takes its new name and flag (the second row took the first row's field again by its old name, the other was lost).</summary>
+    ''' keeps its cell and takes its new name and flag (the second row took the first row's field again by its old name, the other was lost);
+    ''' 86: its RealName and the made table's column go with its name, so a record's value stays with its field.</summary>
     <Fact>
     Public Sub FieldNamesExchangedInOneSaveKeepTheirCells()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
         Dim repo As New ESRtTableRepo
         repo.Connect(g_newConnState)
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState)
+        Dim born As String = dba.ExecQuery("select BirthDate from Staff where RcId=1").get_fieldsText("BirthDate")
         Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), key As String = "N3_" & t.Fields.Item("BirthDate").Id, shown As String = ""
         ShowTablesAt(key, Sub(f)
                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
@@ -225,9 +236,12 @@ Partial Public Class TablesDesignTests
                          Return f.Name = "frmDgn_Tables"
                      End Function)
         Dim saved As ESRtFields = repo.GetAll("1", True).Item("Staff").Fields
+        Dim rs As IESRecordset = dba.ExecQuery("select Salary,(select RealName from ES_DtFld where FldId=3) as RealCol from Staff where RcId=1")
+        Dim moved() As String = {rs.get_fieldsText("Salary"), rs.get_fieldsText("RealCol")}
         Assert.True(repo.SaveFlds(t))
         ModUIPubDef.LogOut(0, True)
         Assert.Equal("", shown)
+        Assert.Equal({born, "Salary"}, moved)
         Assert.Equal({"B5", "B4", "True"}, {saved.Item("BirthDate").DataRng, saved.Item("Salary").DataRng, CStr(saved.Item("Salary").NotNull)})
     End Sub
 End Class

@@ -107,7 +107,8 @@ public partial class ESRtTableRepo : ESListRepoBase
 
     /// <summary>
     /// Keeps what the table designer edits of t's fields, in their order: the definition in the data
-    /// table (ES_DtFld: name, data type, key, not null, not made; the column type follows a changed base type) and the place on the template
+    /// table (ES_DtFld: name, its column's RealName with it, data type, key, not null, not made; the column type follows a changed base type; a created table's
+    /// column is renamed with its field) and the place on the template
     /// (ES_Rtf: alias, cells, hidden, search, merge, prompt and the form's flags).
     /// </summary>
     public bool SaveFlds(ESRtTable t)
@@ -118,18 +119,24 @@ public partial class ESRtTableRepo : ESListRepoBase
         {
             BeginTrans(ref intran);
             int no = 0;
+            StringBuilder cols = new StringBuilder(); // a created table's columns renamed with their fields (in one alter, so names may be exchanged)
             foreach (ESRtField f in t.Fields) // a name of its id first: a field may take another's old name (ES_DtFld's key DtId, FldName)
+            {
+                string col = Convert.ToString(_Scalar("select coalesce(nullif(RealName,''),FldName) from ES_DtFld where FldId=?", ESUserRepo.Pars("FldId", I, f.BaseFldId)));
+                if (t.Created && !f.IsVirtual && col != f.Name) cols.Append((cols.Length == 0 ? " rename column [" : ",rename column [") + col + "] to [" + f.Name + "]");
                 if (!_Exec("update ES_DtFld set FldName=? where FldId=?", ESUserRepo.Pars("FldName", S, "~" + f.BaseFldId, "FldId", I, f.BaseFldId))) return false;
+            }
             foreach (ESRtField f in t.Fields)
             {
-                if (!_Exec("update ES_DtFld set No=?,FldName=?,InnerType=?,DdId=?,DataType=case when BaseType=? then DataType else ? end,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
-                    "FldName", S, f.Name, "InnerType", S, f.InnerType, "DdId", I, f.DdId, "OldBase", I, (int)f.BaseType, "DataType", I, (int)DBHelper.BaseType2DataType(f.BaseType), "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
+                if (!_Exec("update ES_DtFld set No=?,FldName=?,RealName=?,InnerType=?,DdId=?,DataType=case when BaseType=? then DataType else ? end,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
+                    "FldName", S, f.Name, "RealName", S, f.Name, "InnerType", S, f.InnerType, "DdId", I, f.DdId, "OldBase", I, (int)f.BaseType, "DataType", I, (int)DBHelper.BaseType2DataType(f.BaseType), "BaseType", I, (int)f.BaseType, "L", I, f.L, "IsPk", I, f.IsPk ? 1 : 0,
                     "NotNull", I, f.NotNull ? 1 : 0, "IsVirtual", I, f.IsVirtual ? 1 : 0, "FldId", I, f.BaseFldId))) return false;
                 if (!_Exec("update ES_Rtf set Alias=?,DataRng=?,Hidden=?,NotNull=?,IsFindFld=?,IsMerge=?,MergeDependFld=?,Prompt=?,NoEdit=?,NoClear=?,Special=?,InputFinger=? where RtfId=?",
                     ESUserRepo.Pars("Alias", S, f.Alias, "DataRng", S, f.DataRng, "Hidden", I, f.Hidden ? 1 : 0, "NotNull", I, f.NotNull ? 1 : 0, "IsFindFld", I, f.IsFindFld ? 1 : 0,
                     "IsMerge", I, f.IsMerge ? 1 : 0, "MergeDependFld", I, f.MergeDependFld, "Prompt", S, f.Prompt, "NoEdit", I, f.NoEdit ? 1 : 0, "NoClear", I, f.NoClear ? 1 : 0,
                     "Special", I, f.Special ? 1 : 0, "InputFinger", I, f.InputFinger ? 1 : 0, "RtfId", I, f.Id))) return false;
             }
+            if (cols.Length > 0 && !_Exec("alter table [" + (string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName) + "]" + cols, null)) return false; // last: in MariaDB it commits the fields' rows
             return CommitTrans(ref intran);
         }
         catch (Exception ex) { SetErr(ex); return false; }
