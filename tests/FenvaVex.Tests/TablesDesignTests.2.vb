@@ -164,7 +164,7 @@ Partial Public Class TablesDesignTests
     ''' <summary>80.1: a field's alias saved from its own entry (字段 → StaffName) is kept, and the dialog stays on that entry asking nothing (the save
     ''' built the field entries again, and the entry the tree took next asked to save again: (5) index, on 分类显示); after a refused save
     ''' (another field renamed, an empty name) too (the refusal had renamed the field: (91)), and after one the database refuses (86.3: StaffName
-    ''' given the name of Staff's field Extra86, which the template does not place).</summary>
+    ''' given the name of Staff's field Extra86, which the template does not place), and after one its column refuses (89: RcId).</summary>
     <Fact>
     Public Sub FieldSavedFromItsOwnEntryStaysOnIt()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -189,13 +189,15 @@ Partial Public Class TablesDesignTests
                          ElseIf stepNo = 2 Then
                              grd.Text(2, 2) = grd.Text(2, 19)
                              grd.Text(grd.FindRow(19, "StaffName", 0), 2) = "Extra86"
-                         ElseIf stepNo = 3 Then
+                         ElseIf stepNo = 3 Then ' 89: a name the column's rename refuses (the record id's column)
+                             grd.Text(grd.FindRow(19, "StaffName", 0), 2) = "RcId"
+                         ElseIf stepNo = 4 Then
                              For i As Integer = 0 To grd.RowCount - 1
                                  grd.Text(i, 2) = grd.Text(i, 19)
                              Next
                              grd.Text(grd.FindRow(19, "StaffName", 0), 21) = "姓名80"
                          End If
-                         If stepNo < 4 Then
+                         If stepNo < 5 Then
                              CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save").PerformClick()
                              Return False
                          End If
@@ -204,10 +206,11 @@ Partial Public Class TablesDesignTests
                          Return True
                      End Function)
         Dim kept As String = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffName").Alias
+        dba.ExecQuery("select StaffName from Staff where RcId=1") ' the refused renames left the column its name
         Assert.True(repo.SaveFlds(t))
         dba.ExecSql("delete from ES_DtFld where FldId=9386", New cESParams())
         ModUIPubDef.LogOut(0, True)
-        Assert.Equal("frmPub_EchoError;frmPub_EchoError;" & key, shown)
+        Assert.Equal("frmPub_EchoError;frmPub_EchoError;frmPub_EchoError;" & key, shown)
         Assert.Equal("姓名80", kept)
     End Sub
 

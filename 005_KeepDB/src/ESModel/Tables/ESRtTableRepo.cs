@@ -114,18 +114,23 @@ public partial class ESRtTableRepo : ESListRepoBase
     public bool SaveFlds(ESRtTable t)
     {
         const ESDataTypes S = ESDataTypes.ESDtString, I = ESDataTypes.ESDtInt4;
-        bool intran = false;
+        bool intran = false, renamed = false, saved = false;
+        string table = "alter table [" + (string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName) + "]";
+        StringBuilder cols = new StringBuilder(), back = new StringBuilder(); // a created table's columns renamed with their fields (in one alter, so names may be exchanged), and back
         try
         {
-            BeginTrans(ref intran);
-            int no = 0;
-            StringBuilder cols = new StringBuilder(); // a created table's columns renamed with their fields (in one alter, so names may be exchanged)
-            foreach (ESRtField f in t.Fields) // a name of its id first: a field may take another's old name (ES_DtFld's key DtId, FldName)
+            foreach (ESRtField f in t.Fields)
             {
                 string col = Convert.ToString(_Scalar("select coalesce(nullif(RealName,''),FldName) from ES_DtFld where FldId=?", ESUserRepo.Pars("FldId", I, f.BaseFldId)));
-                if (t.Created && !f.IsVirtual && col != f.Name) cols.Append((cols.Length == 0 ? " rename column [" : ",rename column [") + col + "] to [" + f.Name + "]");
-                if (!_Exec("update ES_DtFld set FldName=? where FldId=?", ESUserRepo.Pars("FldName", S, "~" + f.BaseFldId, "FldId", I, f.BaseFldId))) return false;
+                if (!t.Created || f.IsVirtual || col == f.Name) continue;
+                cols.Append((cols.Length == 0 ? " rename column [" : ",rename column [") + col + "] to [" + f.Name + "]");
+                back.Append((back.Length == 0 ? " rename column [" : ",rename column [") + f.Name + "] to [" + col + "]");
             }
+            if (cols.Length > 0 && !(renamed = _Exec(table + cols, null))) return false; // first, out of the fields' transaction (in MariaDB an alter commits it): a refused rename stores nothing
+            BeginTrans(ref intran);
+            int no = 0;
+            foreach (ESRtField f in t.Fields) // a name of its id first: a field may take another's old name (ES_DtFld's key DtId, FldName)
+                if (!_Exec("update ES_DtFld set FldName=? where FldId=?", ESUserRepo.Pars("FldName", S, "~" + f.BaseFldId, "FldId", I, f.BaseFldId))) return false;
             foreach (ESRtField f in t.Fields)
             {
                 if (!_Exec("update ES_DtFld set No=?,FldName=?,RealName=?,InnerType=?,DdId=?,DataType=case when BaseType=? then DataType else ? end,BaseType=?,L=?,IsPk=?,NotNull=?,IsVirtual=? where FldId=?", ESUserRepo.Pars("No", I, ++no,
@@ -136,11 +141,14 @@ public partial class ESRtTableRepo : ESListRepoBase
                     "IsMerge", I, f.IsMerge ? 1 : 0, "MergeDependFld", I, f.MergeDependFld, "Prompt", S, f.Prompt, "NoEdit", I, f.NoEdit ? 1 : 0, "NoClear", I, f.NoClear ? 1 : 0,
                     "Special", I, f.Special ? 1 : 0, "InputFinger", I, f.InputFinger ? 1 : 0, "RtfId", I, f.Id))) return false;
             }
-            if (cols.Length > 0 && !_Exec("alter table [" + (string.IsNullOrEmpty(t.RealName) ? t.Name : t.RealName) + "]" + cols, null)) return false; // last: in MariaDB it commits the fields' rows
-            return CommitTrans(ref intran);
+            return saved = CommitTrans(ref intran);
         }
         catch (Exception ex) { SetErr(ex); return false; }
-        finally { EndTrans(intran); }
+        finally
+        {
+            EndTrans(intran);
+            if (renamed && !saved) _Exec(table + back, null); // the fields' rows refused: the columns take their names back
+        }
     }
 
     /// <summary>
