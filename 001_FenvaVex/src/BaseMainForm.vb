@@ -52,7 +52,11 @@ Public Class BaseMainForm
         If m_hPageFirstSelected.ContainsKey(name) Then
             m_hPageFirstSelected.Remove(name)
         End If
+        Dim page As TabPage = tabMain.TabPages(name)
         tabMain.TabPages.RemoveByKey(name)
+        If page IsNot Nothing Then
+            page.Dispose()
+        End If
     End Sub
     Protected Sub SetTabPageUO(ByVal name As String, ByVal uo As Uo_BaseControl)
         If tabMain.TabPages(name) Is Nothing Then
