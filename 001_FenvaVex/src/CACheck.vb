@@ -110,10 +110,17 @@ Friend Class CACheck
 
         'button
         configElement = DirectCast(configElement.SelectSingleNode("Login/CAButton"), XmlElement)
+        If (configElement Is Nothing) Then
+            Return
+        End If
+        Dim clickElement As XmlElement = DirectCast(configElement.SelectSingleNode("Click"), XmlElement)
+        If (clickElement Is Nothing) Then
+            Return
+        End If
         m_sCAButtonText = configElement.GetAttribute("name")
 
         'click
-        configElement = DirectCast(configElement.SelectSingleNode("Click"), XmlElement)
+        configElement = clickElement
         With configElement
             m_sCaAssembly = .GetAttribute("assembly")
             m_sCaClass = .GetAttribute("class")
