@@ -20,7 +20,10 @@ Public Class CaxFunc
 
         ' This is late bound. Any object exposing RefreshTable(tableNames, dbFile, errMsg) that
         ' returns a Boolean works, and a missing member fails here at run time.
-        bReturn = CallByName(caxCaller, "RefreshTable", CallType.Method, tableNames, localDbFileName, emsg)
+        Dim refreshArgs() As Object = {tableNames, localDbFileName, emsg}
+        bReturn = CBool(Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateCall(caxCaller, Nothing, "RefreshTable", refreshArgs, Nothing, Nothing, New Boolean() {False, True, True}, False))
+        localDbFileName = CStr(refreshArgs(1))
+        emsg = CStr(refreshArgs(2))
         If bReturn = False Then
             Err.Raise(-1, , ResourceControl.LoadResString("R45908", "获取 Cax 文档数据失败，") + emsg)
             Exit Sub
