@@ -161,6 +161,7 @@ Friend Class CesDebug
     '开始日志
     Public Shared Sub SetLogFile(ByVal filePath As String, Optional ByVal clearOldLog As Boolean = False)
         m_sLogFilePath = filePath
+        StopTrace()
         '系统内置的日志记录函数
         m_oTraceLog = New System.IO.StreamWriter(filePath, Not clearOldLog)
         m_oListener = New Diagnostics.TextWriterTraceListener(m_oTraceLog)
@@ -169,8 +170,9 @@ Friend Class CesDebug
 
 
     Public Shared Sub StopTrace() '停止跟踪
-        ' The listener is closed but stays in Trace.Listeners.
+        ' The listener is removed from Trace.Listeners and closed.
         If m_oListener IsNot Nothing Then
+            Diagnostics.Trace.Listeners.Remove(m_oListener)
             m_oListener.Close()
         End If
         If m_oTraceLog IsNot Nothing Then
