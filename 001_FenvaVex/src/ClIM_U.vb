@@ -415,22 +415,21 @@ Module modFldFormat
             Case CESEnum_FontTimeType.Format1
                 s = Format(d, "H:mm")
             Case CESEnum_FontTimeType.Format2
-                ' These indexes select entries from the list GetDateTimeFormats returns for the
-                ' culture. The entry at a given position depends on that culture's pattern data,
-                ' and an index past the end throws IndexOutOfRangeException.
-                s = d.GetDateTimeFormats(ciEn)(73)
+                ' These samples use explicit 12-hour patterns with a fixed culture, so the text does
+                ' not depend on the order of that culture's pattern list.
+                s = d.ToString("h:mm tt", System.Globalization.CultureInfo.InvariantCulture)
             Case CESEnum_FontTimeType.Format3
                 s = Format(d, "H:mm:ss")
             Case CESEnum_FontTimeType.Format4
-                s = d.GetDateTimeFormats(ciEn)(77)
+                s = d.ToString("h:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
             Case CESEnum_FontTimeType.Format5
                 s = Format(d, "H时mm分")
             Case CESEnum_FontTimeType.Format6
                 s = Format(d, "H时mm分ss秒")
             Case CESEnum_FontTimeType.Format7
-                s = d.GetDateTimeFormats(ciCn)(135)
+                s = d.ToString("tt h:mm", ciCn)
             Case CESEnum_FontTimeType.Format8
-                s = d.GetDateTimeFormats(ciCn)(139)
+                s = d.ToString("tt h:mm:ss", ciCn)
         End Select
         Return s
     End Function
@@ -513,7 +512,7 @@ Module ModIniFunc
 #Region "  服务端 使用"
     Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-    Public Declare Function GetPrivateProfileInt Lib "kernel32" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Long, ByVal lpFileName As String) As Integer
+    Public Declare Function GetPrivateProfileInt Lib "kernel32" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
 
 
     Public Structure ServerIni
