@@ -105,15 +105,15 @@ Public Class DataKey
             Next
 
         Else
-            ' UBound is one less than the segment count, so the loop skips the node's own last
-            ' segment and walks its ancestors from nearest to root.
+            ' UBound is one less than the segment count, so the loop skips the last segment (the
+            ' template's node) and walks the time folders from the year down to the node itself.
             fds = Split(key, "|")
             fdCount = UBound(fds)
             For idx = fdCount - 1 To 0 Step -1
                 Call TvNodeKey.SplitNodeKey(fds(idx), nodeType, lKey)
                 pos = InStr(1, lKey, ":")
                 typestr = Mid(lKey, 1, pos - 1)
-                ' Joins the text before ":" of each ancestor id, nearest first. GetTime reads the
+                ' Joins the text before ":" of each folder id, year first. GetTime reads the
                 ' first part as year and the second as month, so at most two ancestors are
                 ' expected and each id must contain ":".
                 fs = fs & IIf(fs = "", "", ":") & typestr
@@ -298,7 +298,9 @@ Public Structure dataMenuState
         Me.bCloseNotice = False
         Me.bResave = False
         Me.bExpired = False
-        Me.bProc = False
+        Me.bCaseInfo = False
+        Me.bSelectHiddenField = False
+        Me.bCreateWord = False
         Me.bReDo = False
         Me.bUndo = False
         Me.bRollback = False
