@@ -240,13 +240,24 @@ errH:
             ' The standard id in column 20 is emptied together with the name. A string-type
             ' standard needs no repo call.
             grdFld.Text(rowIndex, 20) = ""
-            If oFld.StdType = CESEnum_StdType.CESEnum_STDTYPE_STR Then Exit Sub
-            If Not m_oFldRepo.RemoveStds(oFld) Then Err.Raise(m_oFldRepo.ErrNumber, , m_oFldRepo.ErrDescription)
+            If oFld.StdType = CESEnum_StdType.CESEnum_STDTYPE_STR Then
+                grdFld.Text(rowIndex, columnIndex) = ""
+                m_bMonitorChange = True
+                Exit Sub
+            End If
+            ' On a refusal the standard stays, so its id is put back in column 20.
+            If Not m_oFldRepo.RemoveStds(oFld) Then grdFld.Text(rowIndex, 20) = oFld.StdId : Err.Raise(m_oFldRepo.ErrNumber, , m_oFldRepo.ErrDescription)
         ElseIf columnIndex = 16 Then                    '-- clear link
-            If oFld.LinkType = 0 Then Exit Sub
+            If oFld.LinkType = 0 Then
+                m_bMonitorChange = True
+                Exit Sub
+            End If
             If Not m_oFldRepo.RemoveLink(oFld) Then Err.Raise(m_oFldRepo.ErrNumber, , m_oFldRepo.ErrDescription)
         ElseIf columnIndex = 24 Then                    '-- clear dataFormat
-            If oFld.DataFormat = "" Then Exit Sub
+            If oFld.DataFormat = "" Then
+                m_bMonitorChange = True
+                Exit Sub
+            End If
             If Not m_oFldRepo.RemoveDataFormat(oFld) Then Err.Raise(m_oFldRepo.ErrNumber, , m_oFldRepo.ErrDescription)
         End If
 
@@ -544,6 +555,7 @@ errH:
                 ShowItemProp()
 
             Case "flds"
+                If GetNowTab() Is Nothing Then Exit Select
                 ClickTvByKey(NodeKey(CESEnum_tvType.Flds, _
                                      GetNowTab.Id))
 
