@@ -25,9 +25,9 @@ Public Class ExportData
     ''' <remarks>目前暂时支持主表+子表的形式的数据列表导出</remarks>
     Friend Shared Sub ExportToTxt(ByVal multiFile As Boolean, ByVal tabName As String, ByVal grd As MyGrid, ByVal realType As CESEnum_DataTvType, ByVal hiddenCols As String, ByVal wftId As Int32, ByVal state As CESEnum_wiState, ByVal state1 As CESEnum_wiState1, _
                                  ByVal tabs As ESRtTables, ByVal rcId As Integer, ByVal wiId As Integer, ByVal canExport As Integer, ByVal exportT As Boolean)
-        ' With Resume Next in effect, a failing statement, including the Err.Raise calls below,
-        ' does not stop the export. Execution continues with the next statement.
-        On Error Resume Next
+        ' A failing statement, including the Err.Raise calls below, stops the export and is
+        ' reported once through EchoError.
+        On Error GoTo ErrLine
         Dim i As Int32, cnt As Int32, tmstr As String, l As Integer, col As Integer, pos As Integer
         Dim fileName As String, fileExt As String, ftitle As String, fileTitle As String
         Dim tempParentPath As String
@@ -103,9 +103,9 @@ Public Class ExportData
             fileName = fileName & ".txt"
         End If
 
-        ' The writer is opened in append mode, so an existing file keeps its content and the
-        ' export is added after it.
-        ff = New StreamWriter(fileName, True)
+        ' The writer is opened in overwrite mode, so an existing file's content is replaced by
+        ' the export.
+        ff = New StreamWriter(fileName, False)
 
         tabStr = tabName
         ff.WriteLine(tabStr)
@@ -138,7 +138,7 @@ Public Class ExportData
         cols = String.Empty
         wiIds = String.Empty
         bDetail = (realType = CESEnum_DataTvType.TmpRW Or realType = CESEnum_DataTvType.TmpRWC Or realType = CESEnum_DataTvType.TmpRO Or realType = CESEnum_DataTvType.Todo Or _
-                          realType = CESEnum_DataTvType.Done) And tabs.Count > 1
+                          realType = CESEnum_DataTvType.Done) AndAlso tabs.Count > 1
         i_total = grd.RowCount
         bIsExport = exportT
         t_select = 0
@@ -194,7 +194,7 @@ Public Class ExportData
                 If multiFile Then
                     ' Each detail table gets its own file beside the main one. For
                     ' "C:\out\data.txt", tabs.Item(1) goes to "C:\out\data_0.txt".
-                    ff = New StreamWriter(tempParentPath & ftitle & "_" & (l - 1) & fileExt, True)
+                    ff = New StreamWriter(tempParentPath & ftitle & "_" & (l - 1) & fileExt, False)
                 End If
                 ff.WriteLine(tabs.Item(l).RealName)
                 ff.WriteLine("---------------------------------------------")
@@ -278,6 +278,7 @@ Public Class ExportData
         EchoMsg(ResourceControl.LoadResString(27649))
 
 ExitLine:
+        If ff IsNot Nothing Then ff.Close()
         ff = Nothing
         rs = Nothing
         Exit Sub
