@@ -21,6 +21,7 @@ Public Class FrmPub_SelectRts
              .AddCol(ResourceControl.LoadResString(32207), 200)
          End With
       
+         txtSeledRt.Text = m_sTmpRtNms
          Call GetTmpClass()
 ExitProc:
          Exit Sub
@@ -116,9 +117,9 @@ ErrHandle:
     Private Sub grdRt_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdRt.CellContentClick
          Dim i As Integer
          On Error Resume Next
-         ' The list is rebuilt only from rows in the current grid, so names ticked under another
-         ' category are dropped here.
-         m_sTmpRtNms = ""
+         ' Names of rows in the current grid are replaced by its ticked rows; names ticked under
+         ' another category are kept.
+         Call RemoveGridNames()
          For i = 0 To grdRt.RowCount - 1
              If grdRt.Checked(i) Then
                  If InStr(m_sTmpRtNms, "," & grdRt.Text(i, 2) & ",") = 0 Then
@@ -169,7 +170,7 @@ ErrHandle:
     Private Sub grdRt_CheckBoxHeaderClicked(ByVal sender As Object, ByVal e As Ocx11.DataGridViewCheckBoxHeaderEventArgs) Handles grdRt.CheckBoxHeaderClicked
          Dim i As Integer
          On Error Resume Next
-         m_sTmpRtNms = ""
+         Call RemoveGridNames()
          For i = 0 To grdRt.RowCount - 1
              If grdRt.Checked(i) Then
                  If InStr(m_sTmpRtNms, "," & grdRt.Text(i, 2) & ",") = 0 Then
@@ -178,6 +179,21 @@ ErrHandle:
              End If
          Next
          txtSeledRt.Text = m_sTmpRtNms
+    End Sub
+
+    Private Sub RemoveGridNames()
+         Dim i As Integer
+         Dim sItem As String
+         Dim sKept As String = ""
+         For Each sItem In Split(m_sTmpRtNms, ",")
+             If sItem <> "" Then
+                 For i = 0 To grdRt.RowCount - 1
+                     If grdRt.Text(i, 2) = sItem Then Exit For
+                 Next
+                 If i = grdRt.RowCount Then Call PubFunc.AppItemToList(sItem, sKept, ",", False)
+             End If
+         Next
+         m_sTmpRtNms = sKept
     End Sub
 
 #End Region
