@@ -98,7 +98,7 @@ Public Class FenvaVexOperator
         ' Limits are raised only for Excel 2007 or later. Otherwise MaxCol and MaxRow keep their
         ' current values.
         If m_oESClient10Operator.IsEqualOrGreaterExcel2007 Then
-            MaxCol = 65535
+            MaxCol = 16384
             MaxRow = 1048576
         End If
     End Sub
