@@ -30,14 +30,14 @@ Module ModMain_new
         If tmpNo = "" Then
             TmpInputValidation = 1
             Err.Raise(vbObjectError + 36707, , LoadResString(36707))
-        ElseIf Len(tmpNo) > 49 Then
+        ElseIf Len(tmpNo) > 50 Then
             TmpInputValidation = 1
             Err.Raise(vbObjectError + 36712, , ErrorControl.GetErrMsg(LoadResString("R36712", "模板编号长度不能大于 @ 个字符"), 50))
         End If
         If tmpName = "" Then
             TmpInputValidation = 2
             Err.Raise(vbObjectError + 36708, , LoadResString(36708))
-        ElseIf Len(tmpName) > 49 Then
+        ElseIf Len(tmpName) > 50 Then
             TmpInputValidation = 2
             Err.Raise(vbObjectError + 36713, , ErrorControl.GetErrMsg(LoadResString("R36713", "模板名称长度不能大于 @ 个字符"), 50))
         End If
