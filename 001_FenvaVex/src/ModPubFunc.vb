@@ -212,7 +212,7 @@ Module ModPubFunc
             '用户选择打开方式	
             Dim strParam As String
             strParam = "SHELL32 OpenAs_RunDLL " & lpFile
-            intReturn = ShellExecute(0, "open", "rundll32.exe", strParam, 0, _
+            intReturn = ShellExecute(0, "open", "rundll32.exe", strParam, vbNullString, _
                       SW_SHOWDEFAULT)
             '返回大于32说明成功	
             If intReturn > 32 Then
@@ -240,6 +240,7 @@ Module ModPubFunc
             End If
         Catch ex As Exception
             MsgBox("open the excel file[" & FileName & "]occur exception:" & ex.Message)
+            Return False
         End Try
         Return True
     End Function
