@@ -450,6 +450,7 @@ L_CheckSaveLoginInfos:
                             End If
 
                             If Not CMControl.ChgPwdWhenLogin(connApply.newPwd) Then GoTo L_Exit
+                            sNewPwd = connApply.newPwd
 
                             ' With changePwd set and newPwd filled, the next pass asks the server
                             ' to change the password.
@@ -536,6 +537,8 @@ L_ConnToServer:
                         GoTo L_Exit
                     End If
                 Else
+                    TerminateSession()
+                    g_newConnState.loginInfo.loginOk = False
                     GoTo L_Exit
                 End If
             End If
@@ -631,7 +634,7 @@ L_Exit:
 
         ' Names are matched case-insensitively. translate lowers the stored name, and the argument
         ' is lowered before the comparison.
-        srvElmt = root.SelectSingleNode(".//server[translate(@name,'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz')='" & server.ToLower() & "']")
+        srvElmt = root.SelectSingleNode(".//server[translate(@name,'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz')=" & XPathLiteral(server.ToLower()) & "]")
         If srvElmt Is Nothing Then
             srvElmt = docTmp.CreateElement("server")
         Else
@@ -645,7 +648,7 @@ L_Exit:
         End With
         root.AppendChild(srvElmt)
 
-        appElmt = srvElmt.SelectSingleNode(".//app[translate(@name,'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz')='" & appDb.ToLower() & "']")
+        appElmt = srvElmt.SelectSingleNode(".//app[translate(@name,'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz')=" & XPathLiteral(appDb.ToLower()) & "]")
         If appElmt Is Nothing Then
             appElmt = docTmp.CreateElement("app")
         Else
@@ -656,7 +659,7 @@ L_Exit:
         End With
         srvElmt.AppendChild(appElmt)
 
-        userElmt = appElmt.SelectSingleNode(".//user[translate(@name,'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz')='" & uId.ToLower() & "']")
+        userElmt = appElmt.SelectSingleNode(".//user[translate(@name,'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz')=" & XPathLiteral(uId.ToLower()) & "]")
         If userElmt Is Nothing Then
             userElmt = docTmp.CreateElement("user")
         Else
@@ -696,6 +699,11 @@ L_Exit:
         userElmt = Nothing
 
     End Sub
+    Private Function XPathLiteral(s As String) As String
+        If Not s.Contains("'") Then Return "'" & s & "'"
+        If Not s.Contains("""") Then Return """" & s & """"
+        Return "concat('" & s.Replace("'", "',""'"",'") & "')"
+    End Function
     Private Sub AddLoginLog()
         Dim action As Integer
         On Error Resume Next
@@ -724,15 +732,6 @@ L_Exit:
             Exit Sub
         End If
 
-        OSesBuz = New ESSessionRepo
-        OSesBuz.Connect(g_newConnState)
-        ' The server session is switched before any local field changes, so a failure leaves
-        ' loginInfo untouched.
-        If Not OSesBuz.OnBehalf(g_newConnState.loginInfo.sesId, agentId) Then
-            Err.Raise(OSesBuz.ErrNumber, , OSesBuz.ErrDescription)
-        End If
-        OSesBuz = Nothing
-
         oUserRepo = New ESUserRepo
         oUserRepo.Connect(g_newConnState, "", "")
 
@@ -741,6 +740,15 @@ L_Exit:
         If oUser Is Nothing Then
             Err.Raise(oUserRepo.ErrNumber, , oUserRepo.ErrDescription)
         End If
+
+        OSesBuz = New ESSessionRepo
+        OSesBuz.Connect(g_newConnState)
+        ' The server session is switched before any local field changes, so a failure leaves
+        ' loginInfo untouched.
+        If Not OSesBuz.OnBehalf(g_newConnState.loginInfo.sesId, agentId) Then
+            Err.Raise(OSesBuz.ErrNumber, , OSesBuz.ErrDescription)
+        End If
+        OSesBuz = Nothing
         ' The signed-in user is copied into the agent fields before the user fields are
         ' overwritten. Reversing this order would lose the original identity.
         g_newConnState.loginInfo.agentId = g_newConnState.loginInfo.userId
@@ -801,8 +809,8 @@ ErrHand:
 
         g_oGridLayout.Connect(g_newConnState, "", "")
         g_oGridLayout.GetInfo(goUser.Id)
-        If goUser.ErrNumber <> 0 Then
-            ErrorControl.EchoError(goUser.ErrNumber, goUser.ErrDescription, "", True, 0)
+        If g_oGridLayout.ErrNumber <> 0 Then
+            ErrorControl.EchoError(g_oGridLayout.ErrNumber, g_oGridLayout.ErrDescription, "", True, 0)
             Exit Sub
         End If
 
@@ -1124,6 +1132,7 @@ ErrHand:
         p.StartInfo.RedirectStandardError = True
         p.StartInfo.CreateNoWindow = hide
         p.Start()
+        p.BeginErrorReadLine()
         ' &exit makes cmd close after the command, so WaitForExit returns once the command
         ' finishes.
         p.StandardInput.WriteLine(cmd & "&exit")
