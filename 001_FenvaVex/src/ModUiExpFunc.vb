@@ -107,7 +107,11 @@ Module ModUiExpFunc
                 End If
             Next
         Catch exXml As Xml.XmlException
-            rtx.Rtf = ruleDesc
+            Try
+                rtx.Rtf = ruleDesc
+            Catch exRtf As ArgumentException
+                rtx.Text = ruleDesc
+            End Try
         Catch exArg As ArgumentException
             rtx.Text = ruleDesc
         Catch ex As Exception
@@ -167,16 +171,16 @@ Module ModUiExpFunc
                 wfTask = wfTasks(arr(i))
                 If Not wfTask Is Nothing Then
                     With wfTask
-                        grd.SetRow(i, .TName, .TId)
-                        grd.Checked(i) = True
+                        grd.SetRow(m, .TName, .TId)
+                        grd.Checked(m) = True
+                        m = m + 1
                     End With
                 End If
             Next
         End If
 
-        ' After the loop, i equals the number of listed names, so unselected tasks are placed
+        ' After the loop, m equals the number of listed names found, so unselected tasks are placed
         ' after them.
-        m = i
         Dim cou As Integer = wfTasks.Count
         For i = 0 To cou - 1
             With wfTasks.Item(i)
