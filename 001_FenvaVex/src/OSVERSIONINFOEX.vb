@@ -11,10 +11,10 @@ Public Structure OSVERSIONINFOEX
     ''' structure rather than as a pointer.
     ''' </summary>
     <VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Dim szCSDVersion As String
-    Dim wServicePackMajor As Integer
-    Dim wServicePackMinor As Integer
-    Dim wSuiteMask As Integer
-    Dim wProductType As Integer 'RTM:1  WorkStation:2  Server:3
-    Dim wReserved As Integer
+    Dim wServicePackMajor As Short
+    Dim wServicePackMinor As Short
+    Dim wSuiteMask As Short
+    Dim wProductType As Byte 'RTM:1  WorkStation:2  Server:3
+    Dim wReserved As Byte
 End Structure
 End Namespace
