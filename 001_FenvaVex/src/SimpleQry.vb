@@ -795,7 +795,7 @@ Module SimpleQry
         obj.Connect(g_newConnState, "", "")
         GetWaterMarking = obj.GetWaterMarking(rtId, sheetId)
         ' Failure here is judged by a non-empty ErrDescription rather than by the returned object.
-        If obj.ErrDescription <> "" Then Err.Raise(-1, obj.ErrDescription)
+        If obj.ErrDescription <> "" Then Err.Raise(-1, , obj.ErrDescription)
     End Function
 
 End Module
