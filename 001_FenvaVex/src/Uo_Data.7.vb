@@ -573,6 +573,8 @@ ErrHandler:
                                 ' stopping the loop. delIds collects deleted ids across all calls.
                                 If Undo(wiId, False, delIds, lstHasCom.Contains(wiId)) Then
                                     iDone += 1
+                                Else
+                                    iFail += 1
                                 End If
                             Else
                                 iFail += 1
@@ -581,6 +583,8 @@ ErrHandler:
                             If bUnlocked And wiId <> "" Then
                                 If Undo(wiId, False, delIds, lstHasCom.Contains(wiId)) Then
                                     iDone += 1
+                                Else
+                                    iFail += 1
                                 End If
                             Else
                                 iFail += 1
@@ -589,6 +593,8 @@ ErrHandler:
                             If wiId <> "" And CDbl(grd.Text(i, m_oGridHeader.lstFiller)) = goUser.Id And bUnlocked Then
                                 If Undo(wiId, False, delIds, lstHasCom.Contains(wiId)) Then
                                     iDone += 1
+                                Else
+                                    iFail += 1
                                 End If
                             Else
                                 iFail += 1
