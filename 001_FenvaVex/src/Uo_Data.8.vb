@@ -21,6 +21,7 @@ Partial Public Class uo_Data
     Private Sub txtFilter_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFilter.TextChanged
         Dim g As Graphics = Me.CreateGraphics()
         Dim sizeText As SizeF = g.MeasureString(txtFilter.Text, txtFilter.Font)
+        g.Dispose()
         ' The text must fit between the box's left edge and the toolbar's right edge with room
         ' left for both filter buttons, and the drop-down button must still lie inside the
         ' toolbar. For example, a toolbar right edge of 600, a box left edge of 300 and two
