@@ -849,6 +849,7 @@ L1:
             ' Column 0 is left to its own handling; clicks in other columns toggle the row's
             ' check. Rows of node type 19 cannot be toggled this way.
             If (e.ColumnIndex < 1) Then Return
+            If (e.RowIndex < 0) Then Return
             If (Me.m_oState.NodType = 19) Then Return
             Me.grd.Checked(e.RowIndex) = Not Me.grd.Checked(e.RowIndex)
 
