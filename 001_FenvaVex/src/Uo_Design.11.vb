@@ -319,6 +319,7 @@ Partial Public Class Uo_Design
 
             If repo.Delete(sel) = False Then
                 EchoError(repo.ErrNumber, repo.ErrDescription, "", True, 0)
+                Exit Sub
             End If
             RefreshGrid()
             EchoMsg(ResourceControl.LoadResString("R52469", "清理完毕"), MessageBoxButtons.OK)
