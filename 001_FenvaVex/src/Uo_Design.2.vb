@@ -444,7 +444,7 @@ errHandle:
         Dim ds As New cESDataSources
         Dim i, iCount As Integer
 
-        ' Any error ends loading without a message; the root node and the sources already added
+        ' Any error ends loading with an error message; the root node and the sources already added
         ' stay in the tree.
         On Error GoTo ExitPoint
 
@@ -466,6 +466,7 @@ errHandle:
         Next i
 
 ExitPoint:
+        If Err.Number <> 0 Then ErrorControl.EchoError(Err.Number, Err.Description, Parent.Text, True, 0)
         ds = Nothing
 
     End Sub
@@ -547,6 +548,9 @@ ExitPoint:
             End If
 
         Catch ex As Exception
+            If Not bNewWait Then
+                Me.ApplyCursor()
+            End If
             ErrorControl.EchoError(ex, -1, "", 0)
         End Try
     End Sub
