@@ -638,10 +638,10 @@ ErrHandle:
                     End If
                 End With
             Next
-            grd.ChkMultiSelect = False
-            grd.FilteringEnabled = True
-            grd.SetDataSource(dt, "1,6", "", SortOrder.None, Nothing)
         End If
+        grd.ChkMultiSelect = False
+        grd.FilteringEnabled = True
+        grd.SetDataSource(dt, "1,6", "", SortOrder.None, Nothing)
 ExitProc:
         oViews = Nothing
         Exit Sub
@@ -688,10 +688,10 @@ ErrHandle:
                     dt.Rows.Add(dr)
                 End With
             Next
-            grd.ChkMultiSelect = False
-            grd.FilteringEnabled = True
-            grd.SetDataSource(dt, "1", "", SortOrder.None, Nothing)
         End If
+        grd.ChkMultiSelect = False
+        grd.FilteringEnabled = True
+        grd.SetDataSource(dt, "1", "", SortOrder.None, Nothing)
 ExitProc:
         oTables = Nothing
         Exit Sub
