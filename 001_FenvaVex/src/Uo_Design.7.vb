@@ -182,7 +182,7 @@ ErrorHandler:
 
 			mapOne = bodbc.GetOne(mapId)
 			If bodbc.ErrNumber <> 0 Then
-				ErrorControl.EchoError(mapOne.ErrNumber, mapOne.ErrDescription, Me.Parent.Text)
+				ErrorControl.EchoError(bodbc.ErrNumber, bodbc.ErrDescription, Me.Parent.Text)
 				Return
 			End If
 
@@ -281,11 +281,14 @@ ErrorHandler:
 
 		Dim crow As DataGridViewRow
 		Dim sDel As String
+		Dim ids As New Dictionary(Of DataGridViewRow, Integer)
 		sDel = ""
 		For Each crow In grd.SelectedRows
 			' Each name is put in front of the list, so the names appear in reverse selection
 			' order, e.g. A then B gives "B, A".
 			sDel = grd.Text(crow.Index, m_oState.Name) + IIf(sDel = "", sDel, ", " & sDel)
+			' The ids are read before any row is removed, as a removal moves the rows after it.
+			ids(crow) = grd.Text(crow.Index, m_oState.Id)
 		Next
 		' One confirmation covers every selected row.
 		If ErrorControl.EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString(50211), sDel), ErrorControl.QuestionStyle(), ResourceControl.LoadResString("14")).Equals(DialogResult.No) Then
@@ -293,7 +296,7 @@ ErrorHandler:
 		End If
 
 		For Each crow In grd.SelectedRows
-			iId = grd.Text(crow.Index, m_oState.Id)
+			iId = ids(crow)
 
 			' Deleting stops at the first failure. Rows already deleted stay deleted and are not
 			' restored.
@@ -301,7 +304,7 @@ ErrorHandler:
 				ErrorControl.EchoError(ofunc.Err)
 				Return
 			End If
-			grd.Rows.RemoveAt(grd.CurrentRowIndex)
+			grd.Rows.Remove(crow)
 			m_bDeleteData = True
 		Next
 	End Sub
