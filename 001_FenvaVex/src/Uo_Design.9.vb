@@ -301,7 +301,7 @@ ErrorHandler:
                 If oldId = 0 Then
                     Class_AddToTree(classId, className, superId)
                     superKey = CStr(IIf(superId = 0, "", superId.ToString()))
-                    RefreshNode_(TvNodeKey.NodeKey(2, superKey))
+                    RefreshNode_(TvNodeKey.NodeKey(1 + CInt(IIf(superKey = "", 0, 1)), superKey))
                 Else
                     Dim parentKey As String
                     ' The old parent's key is read before Class_UpdTree can remove or move the
