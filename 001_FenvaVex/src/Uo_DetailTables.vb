@@ -227,6 +227,7 @@ Public Class Uo_DetailTables
                     tb.Controls.Remove(Uo)
                 End If
                 Me.tab.TabPages.RemoveAt(i)
+                tb.Dispose()
             Next
         End If
     End Sub
