@@ -116,7 +116,7 @@ Namespace FenvaVex
             mOpProp.Visible = m_oMenuState.bProp Or m_oMenuState.bGProp
 
             '删除
-            mOpDel.Visible = m_oMenuState.bDel Or m_oMenuState.bProp
+            mOpDel.Visible = m_oMenuState.bDel Or m_oMenuState.bGDel
 
             '管理,已由数据库管理代替
             mOpManage.Visible = tPopManage.Visible
@@ -336,7 +336,7 @@ Namespace FenvaVex
             oRpo.Connect(g_newConnState, "", "")
             oNfsFolders = oRpo.GetAll(Nothing)
 
-            For i = 0 To oNfsFolders.Count
+            For i = 0 To oNfsFolders.Count - 1
                 oObj = oNfsFolders.Item(i)
                 If oObj.FolderId = grd.Text(rowIndex, m_oState.Id) Then
                     ' Delete is offered only when the repository allows it for this folder.
