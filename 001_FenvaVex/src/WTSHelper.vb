@@ -31,10 +31,12 @@ Friend Class WTSHelper
         Dim username As [String] = "SYSTEM"
         ' strLen counts the terminating null, so 1 means an empty name; on failure or empty name
         ' "SYSTEM" is returned.
-        If WTSQuerySessionInformation(IntPtr.Zero, sessionId, WtsInfoClass.WTSUserName, buffer, strLen) And strLen > 1 Then
+        If WTSQuerySessionInformation(IntPtr.Zero, sessionId, WtsInfoClass.WTSUserName, buffer, strLen) Then
             ' The string is copied before WTSFreeMemory releases the buffer, so this order must
             ' stay.
-            username = Marshal.PtrToStringAnsi(buffer)
+            If strLen > 1 Then
+                username = Marshal.PtrToStringAnsi(buffer)
+            End If
             WTSFreeMemory(buffer)
         End If
         Return username
@@ -45,9 +47,9 @@ Friend Class WTSHelper
         Dim strLen As Integer
         Dim sessionId As Integer = 0
         ' Returns 0 when the call fails or returns at most one byte; otherwise the first four
-        ' bytes of the buffer as Int32.
-        If WTSQueryUserConfig(MachineName, UserName, WtsInfoClass.WTSSessionInfo, buffer, strLen) And strLen > 1 Then
-            sessionId = Marshal.ReadInt32(buffer)
+        ' bytes of the buffer as Int32. A buffer the call gave is freed either way.
+        If WTSQueryUserConfig(MachineName, UserName, WtsInfoClass.WTSSessionInfo, buffer, strLen) Then
+            If strLen > 1 Then sessionId = Marshal.ReadInt32(buffer)
             WTSFreeMemory(buffer)
         End If
         Return sessionId
