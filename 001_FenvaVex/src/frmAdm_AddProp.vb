@@ -225,6 +225,7 @@ Public Class frmAdm_AddProp
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
+        Dim oDBA As IDBAccessor = Nothing
         Try
             '输入合法性
             ValidInput()
@@ -232,7 +233,6 @@ Public Class frmAdm_AddProp
             Dim bChangeInnerType As Boolean
             Dim iInnerType As Integer
             Dim oDD As ESDataDomain
-            Dim oDBA As IDBAccessor
             oDBA = DBHelper.CreateDba(g_newConnState)
 
             m_oESAddPropSettingRepo = New ESAddPropSettingRepo
@@ -297,6 +297,12 @@ Public Class frmAdm_AddProp
             DialogResult = DialogResult.OK
             Close()
         Catch ex As Exception
+            If oDBA IsNot Nothing Then
+                Try
+                    oDBA.RollbackTrans()
+                Catch
+                End Try
+            End If
             ErrorControl.EchoError(ex)
         End Try
     End Sub
