@@ -275,6 +275,9 @@ ErrHandler:
             ' The timer is stopped first so that one failing status query is reported once, not
             ' again every second.
             Me.Timer1.Enabled = False
+            GroupBox1.Enabled = True
+            CmdOK.Enabled = True
+            Me.Cursor = Cursors.Arrow
             ErrorControl.EchoError(-1, ex.Message, ex.Source, True, 0)
         End Try
     End Sub
