@@ -133,6 +133,8 @@ Public Class frmAdm_CaseFldCellFormat
         If Not String.IsNullOrEmpty(ModUIPubDef.g_oHome.WorkSectionPromptStyle) Then
             m_oDoc.LoadXml(ModUIPubDef.g_oHome.WorkSectionPromptStyle)
             m_oCellStyles = m_oDoc.DocumentElement
+            m_oBorders = Nothing
+            m_oFont = Nothing
             ' The target is placed inside a quoted XPath literal, so a target containing a single
             ' quote breaks the query.
             m_oCellStyle = m_oCellStyles.SelectSingleNode(String.Format("cellstyle[@target='{0}']", m_sTarget))
@@ -391,6 +393,7 @@ Public Class frmAdm_CaseFldCellFormat
         m_oFill = m_oCellStyles.SelectSingleNode(String.Format("cellstyle[@target='{0}']/fill", m_sTarget))
         If m_oFill IsNot Nothing Then
             m_oFill.ParentNode.RemoveChild(m_oFill)
+            m_oFill = Nothing
             ' White is how the dialog shows "no fill color".
             Me.cboBackgroundColor.BackColor = Color.White
         End If
@@ -404,12 +407,16 @@ Public Class frmAdm_CaseFldCellFormat
     ''' </summary>
     Private Sub lblDisplayBorderInvalidate()
         Dim sDisplayPosition As String = ""
+        Dim oOldImage As Image = Me.lblDisplay.Image
         Me.lblDisplay.Image = Nothing
+        If oOldImage IsNot Nothing Then oOldImage.Dispose()
 
         Dim oImage As New Bitmap(Me.lblDisplay.Width, Me.lblDisplay.Height)
         Dim g As Graphics = Graphics.FromImage(oImage)
 
         If m_oBorders Is Nothing Then
+            g.Dispose()
+            oImage.Dispose()
             Return
         End If
 
@@ -418,6 +425,7 @@ Public Class frmAdm_CaseFldCellFormat
         Dim oBorder As Xml.XmlElement
         Dim oPen As Pen = Nothing
         For i As Integer = 0 To m_oBorders.ChildNodes.Count - 1
+            If oPen IsNot Nothing Then oPen.Dispose()
             oBorder = m_oBorders.ChildNodes.Item(i)
             If String.IsNullOrEmpty(oBorder.GetAttribute("color")) Then
                 oPen = New Pen(Color.Black)
@@ -513,6 +521,8 @@ Public Class frmAdm_CaseFldCellFormat
         Next
 
 
+        If oPen IsNot Nothing Then oPen.Dispose()
+
         Me.lblDisplay.Image = oImage
 
         g.Dispose()
@@ -591,9 +601,9 @@ Public Class frmAdm_CaseFldCellFormat
         Me.cboTxtFont.Items.Add(modFldFormat.GetFontTxtFontName(modFldFormat.CESEnum_FontTxtFont.Bold))
         Me.cboTxtFont.Items.Add(modFldFormat.GetFontTxtFontName(modFldFormat.CESEnum_FontTxtFont.BoldAndItalic))
 
+        m_oFont = Nothing
         Me.cboTxtFont.SelectedIndex = 0
 
-        m_oFont = Nothing
         Me.cboTxtColor.BackColor = Color.Black
     End Sub
 
