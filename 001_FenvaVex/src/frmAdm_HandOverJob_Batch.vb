@@ -42,6 +42,7 @@ Public Class frmAdm_HandOverJob_Batch
     Private Sub frmAdm_HandOverJob_Batch_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim tmpUsers() As String
         Dim tmpNames() As String
+        On Error GoTo ErrorHandler
         ' Ids and names are parallel comma-separated lists, so the i-th name must belong to the
         ' i-th id.
         tmpUsers = m_sUserIds.Split(",")
