@@ -29,6 +29,10 @@ Partial Friend Class frmAdm_ImportLDUsers
     ''' creating one.
     ''' </summary>
     Private m_oOus As New ESUsers
+    ''' <summary>
+    ''' Set when at least one user was saved in this session.
+    ''' </summary>
+    Private m_bSaved As Boolean = False
 
     '导入LDAP用户界面
 
@@ -203,7 +207,7 @@ ErrHand:
 
             sUAC = GetAttr_RenamedNew(item, "useraccountcontrol")
             ' These values and an empty attribute show as "正常", and every other value as "停用".
-            If sUAC = "66048" OrElse sUAC = "512" OrElse sUAC = "514" OrElse sUAC = "544" OrElse sUAC = "" Then
+            If sUAC = "66048" OrElse sUAC = "512" OrElse sUAC = "544" OrElse sUAC = "" Then
                 sUAC = "正常"
             Else
                 sUAC = "停用"
@@ -419,6 +423,7 @@ ErrHand:
                     .DispName = .Name
                 End With
                 If l_oESUsers.Save(l_User, False, False, False, Nothing, Nothing, True) = True Then
+                    m_bSaved = True
                     If bImported = False Then
 
                         grdU.RowCount = grdU.RowCount + 1
@@ -427,10 +432,9 @@ ErrHand:
                         Next
                         m_oOus.Add(l_User.Name, l_User, 0)
                     Else
-                        ' Imported rows are matched by name in column 2, not by login, so every
-                        ' row with the same name is overwritten.
+                        ' Imported rows are matched by login in column 3.
                         For lngCount2 = 0 To grdU.RowCount - 1
-                            If grdU.Text(lngCount2, 2) = l_User.Name Then
+                            If grdU.Text(lngCount2, 3) = l_User.Login Then
                                 For lngCount = 1 To grd.ColumnCount - 1
                                     grdU.Text(lngCount2, lngCount) = grd.Text(i, lngCount)
                                 Next
@@ -472,9 +476,9 @@ ErrHand:
     End Function
 
     Private Sub frmAdm_ImportLDUsers_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Any row in grdU, including rows loaded at start, turns the result to OK, even after
-        ' cmdCancel_Click set Cancel.
-        If grdU.RowCount > 0 Then
+        ' A user saved in this session turns the result to OK, even after cmdCancel_Click set
+        ' Cancel.
+        If m_bSaved Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
     End Sub
