@@ -178,6 +178,7 @@ ErrHandle:
         'arr的第一行是列标题，所以只读取从第二行开始的数据
         Dim iLoop As Integer
         Dim iLoop2 As Integer
+        Dim iSwap As Integer
 
         ' Swapped cells pass through this String array, so moved rows hold text afterwards.
         Dim vTemp(2) As String
@@ -186,10 +187,12 @@ ErrHandle:
             Exit Sub
         End If
 
-        ' A single pass that swaps a row with the later row named as its parent. With data rows C
+        ' Each row is swapped with the later row named as its parent, and the row moved up is
+        ' checked again, a bounded number of times. With data rows C
         ' (parent B), B (parent A) and A, the first row becomes B and then A, leaving A, C, B; the
         ' second row then swaps C with B, giving A, B, C.
         For iLoop = 1 To UBound(arr, 1)
+            iSwap = 0
             For iLoop2 = iLoop To UBound(arr, 1)
                 If arr(iLoop, 3) = arr(iLoop2, 1) Then
                     vTemp(0) = arr(iLoop2, 1)
@@ -202,6 +205,10 @@ ErrHandle:
                     arr(iLoop, 1) = vTemp(0)
                     arr(iLoop, 2) = vTemp(1)
                     arr(iLoop, 3) = vTemp(2)
+                    iSwap = iSwap + 1
+                    If iSwap <= UBound(arr, 1) Then
+                        iLoop2 = iLoop
+                    End If
                 End If
             Next
         Next
