@@ -313,7 +313,7 @@ Partial Public Class frmAdm_InitData
 
             ElseIf Me.Tc_Pages.SelectedTab Is Me.Tp_Wf Then
                 Me.Tc_Pages.SelectTab(Me.Tp_Option)
-                If Me.cbo_SelTable.SelectedIndex = 0 Then
+                If Me.cbo_SelTable.Items.Count = 0 Then
                     Me.cmdNext.Enabled = False
                 End If
 
@@ -380,9 +380,9 @@ Partial Public Class frmAdm_InitData
                 arrList.Add(New CboItem(" ", " "))
                 Me.grd_Join.SetDropDown(1, arrList)
                 For i As Integer = 0 To Me.grd_Join.RowCount - 1
-                    ' Reset to a single space to match the blank dropdown item; the empty-text
-                    ' checks in this form do not treat a space as empty.
-                    Me.grd_Join.Text(i, 1) = " "
+                    ' Cleared so the empty-text checks in this form treat each join row as
+                    ' unset until a column is chosen again.
+                    Me.grd_Join.Text(i, 1) = ""
                 Next
                 Me.UoPage_DetailData.ClearCols()
                 Me.UoPage_DetailData.ShowPageInfo("", Me.UoPage_DetailData.PageSize, 0, 1)
