@@ -27,7 +27,7 @@ Public Class frmAdm_InitDataTask
         With m_oInitDataTask
             ' A template task's stored name keeps its internal prefix while txtName shows the
             ' display form, so copying txtName back would overwrite the stored name.
-            If .Name.StartsWith("tmp_dgn_initdatatask_") = False Then
+            If .Name.StartsWith("tmp_dgn_initdatatask") = False Then
                 .Name = txtName.Text
             End If
         End With
@@ -107,7 +107,7 @@ Error_Handler:
 
         If txtName.Text = "" Then RaiseError(24710, "")
 
-        If Trim(txtName.Text).Length > 49 Then
+        If Trim(txtName.Text).Length > 50 Then
             EchoMsg(ResourceControl.GetErrMsg(LoadResString("R24719", "任务名称的长度不能大于 @"), 50))
         Else
             If txtSch.Text = "" Then RaiseError(24718, "")
@@ -128,9 +128,9 @@ Error_Handler:
     End Function
 
     Private Sub txtName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtName.KeyPress
-        ' Once the trimmed name reaches 49 characters, only backspace gets through. Pasted text
+        ' Once the trimmed name reaches 50 characters, only backspace gets through. Pasted text
         ' skips KeyPress, so Valid checks the length again.
-        If Trim(txtName.Text).Length >= 49 And Not (e.KeyChar = ChrW(8)) Then
+        If Trim(txtName.Text).Length >= 50 And Not (e.KeyChar = ChrW(8)) Then
             e.Handled = True
         End If
     End Sub
@@ -156,6 +156,7 @@ Error_Handler:
     End Sub
 
     Private Sub btnSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetting.Click
+        On Error GoTo Error_Handler
         If String.IsNullOrEmpty(m_oInitDataTask.RtId) Then
             EchoMsg(LoadResString("R24730", "请选择模板"))
             Exit Sub
@@ -181,6 +182,9 @@ Error_Handler:
             ShowDesc()
         End If
         dialog = Nothing
+        Exit Sub
+Error_Handler:
+        EchoError(Err.Number, Err.Description, Me.Text, True, 0)
     End Sub
     Private Sub ShowDesc()
         If String.IsNullOrEmpty(m_oInitDataTask.XmlData) Then txtDesc.Text = "" : Exit Sub
