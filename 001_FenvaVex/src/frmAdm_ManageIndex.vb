@@ -99,6 +99,7 @@ Friend Class frmAdm_ManageIndex
         End With
         If grd.RowCount > 0 Then grd.SelectedRow(0)
         m_sName = idxName
+        m_bChange = False
         m_bMonitor = True
     End Sub
 
@@ -162,7 +163,6 @@ Friend Class frmAdm_ManageIndex
             m_bMonitor = bMonitor
             ChangeStatus()
         End If
-        m_bChange = True
 ExitSub:
         m_bMonitor = bMonitor
     End Sub
@@ -177,7 +177,7 @@ ExitSub:
         ' Re-runs the option logic so the type text and constraint choice follow the new unique
         ' state.
         optIdx_CheckedChanged(_optIdx_0, New System.EventArgs())
-        m_bChange = True
+        ChangeStatus()
     End Sub
     Private Sub OptEnabled()
         ' Constraint versus index can only be chosen for an enabled, checked unique box.
@@ -374,6 +374,8 @@ Err_Renamed:
         Exit Sub
 Err_Renamed:
         ErrorControl.EchoError(Err.Number, Err.Description, Me.Text, True, 0)
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
     End Sub
     Public Overloads Function ShowAndReturn(ByVal dtId As Int32, ByVal dtName As String) As System.Windows.Forms.DialogResult
         ' These must be set before ShowDialog because the Load handler reads them.
