@@ -188,6 +188,8 @@ Public Class frmAdm_NFSRegFolder
     End Function
     Private Function ValidFolder() As Boolean
         Dim oRepo As NFSFolderRepo
+        Dim oServerRepo As NFSServerRepo
+        Dim oCurServer As cNFSServer
         ValidFolder = False
         If TextFolderPath.Text = "" Then
             EchoMsg(LoadResString(49219))
@@ -200,23 +202,25 @@ Public Class frmAdm_NFSRegFolder
         Else
             oRepo = New NFSFolderRepo
             oRepo.Connect(g_newConnState, "", "")
-            ' Name uniqueness is checked only when the name differs from the stored folder.
-            If m_oFolder.FolderName <> TextFolderName.Text Then
-                If oRepo.CheckUnique(TextFolderName.Text, m_oFolder.ServerID, True) = False Then
+            oServerRepo = New NFSServerRepo
+            oServerRepo.Connect(g_newConnState, "", "")
+            oCurServer = oServerRepo.GetOne(cmbServer.Text)
+            ' Name uniqueness is checked only when the name or the server differs from the stored folder.
+            If m_oFolder.FolderName <> TextFolderName.Text Or m_oFolder.ServerID <> oCurServer.ServerID Then
+                If oRepo.CheckUnique(TextFolderName.Text, oCurServer.ServerID, True) = False Then
                     MsgBox(oRepo.ErrDescription)
                     TextFolderName.Focus()
                     Exit Function
                 End If
             End If
-            If m_oFolder.Path <> TextFolderPath.Text Then
-                ' The path is written into m_oFolder before its check, so it keeps the new path
-                ' even if the check fails.
-                m_oFolder.Path = TextFolderPath.Text
-                If oRepo.CheckUnique(TextFolderPath.Text, m_oFolder.ServerID, False) = False Then
+            If m_oFolder.Path <> TextFolderPath.Text Or m_oFolder.ServerID <> oCurServer.ServerID Then
+                If oRepo.CheckUnique(TextFolderPath.Text, oCurServer.ServerID, False) = False Then
                     MsgBox(oRepo.ErrDescription)
                     CmdFolder.Focus()
                     Exit Function
                 End If
+                ' The path is written into m_oFolder only after its check passes.
+                m_oFolder.Path = TextFolderPath.Text
             End If
         End If
         ValidFolder = True
@@ -355,7 +359,11 @@ errProc:
         Dim sTmp As String
         oDmCmd = New NFS_CmdClass
         Dim server As String
-        server = g_newConnState.server
+        If g_newConnState.isLocal <> 0 Then
+            server = My.Computer.Name
+        Else
+            server = g_newConnState.server
+        End If
         oDmCmd.LogIn(server, g_newConnState.port, "", "system", g_oEMnew.GetSysPwd())
 
         sTmp = oDmCmd.dir(TextIp.Text, TextPort.Text, txtWinUser.Text, GetWinUserPwdEncryped, TextFolderPath.Text)
