@@ -318,6 +318,7 @@ Public Class frmAdm_RepairData
 
 
         Catch ex As Exception
+            CesControl.EndWaiting()
             ErrorControl.EchoMsg(ex.Message)
 
         End Try
