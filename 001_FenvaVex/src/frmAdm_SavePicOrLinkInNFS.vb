@@ -190,6 +190,7 @@ ErrHandle:
             ErrorControl.EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString(45606), lSucceedCount, lFailCount), ResourceControl.LoadResString(14))
         End If
 ProcessEnd:
+        cmdOk.Enabled = True
         pgbSave.Visible = False
         lblTmp.Visible = False
         Me.UseWaitCursor = False
