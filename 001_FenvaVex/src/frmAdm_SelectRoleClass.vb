@@ -105,7 +105,7 @@ Public Class frmAdm_SelectRoleClass
                 superId = nodeT.Name
             End If
 
-            Dim frmRoleInput As New frmAdm_RoleClass
+            Using frmRoleInput As New frmAdm_RoleClass
             If frmRoleInput.ShowAndReturn(superId, id, sClassName) Then
                 If superId = 0 Then
                     tv.AddNode(id, sClassName, "", "", "", False, True, False)
@@ -116,6 +116,7 @@ Public Class frmAdm_SelectRoleClass
                 ' This stays set even if the dialog is later cancelled.
                 m_bAddNew = True
             End If
+            End Using
         Catch ex As Exception
             ErrorControl.EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
