@@ -171,17 +171,19 @@ Partial Public Class frmAdm_SysOption
                     oElement = oXmlDoc.DocumentElement.SelectSingleNode("cellstyle[@target='enabledit']")
                     If Not oElement Is Nothing Then
                         oElement.ParentNode.RemoveChild(oElement)
+                        g_oHome.WorkSectionPromptStyle = oXmlDoc.OuterXml
                     End If
 
                 End If
-                ' LoadXml parses the stored string again, so this block starts from the stored
-                ' style rather than from the result of the block above.
+                ' LoadXml parses the stored string again, which already holds the result of the
+                ' block above.
                 If chkCaseUnableditStyle.Checked = False AndAlso Not String.IsNullOrEmpty(g_oHome.WorkSectionPromptStyle) = True Then
                     oXmlDoc.LoadXml(g_oHome.WorkSectionPromptStyle)
                     Dim oElement As XmlElement
                     oElement = oXmlDoc.DocumentElement.SelectSingleNode("cellstyle[@target='unabledit']")
                     If Not oElement Is Nothing Then
                         oElement.ParentNode.RemoveChild(oElement)
+                        g_oHome.WorkSectionPromptStyle = oXmlDoc.OuterXml
                     End If
                 End If
 
