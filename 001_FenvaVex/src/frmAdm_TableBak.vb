@@ -132,6 +132,7 @@ Public Class frmAdm_TableBak
 
             If Not m_oRep.DelBakData(m_oDt) Then
                 EchoError(m_oRep)
+                Exit Sub
             End If
 
             m_bChg = True
@@ -190,6 +191,7 @@ Public Class frmAdm_TableBak
                         EchoError(m_oRep)
                         Exit Sub
                     End If
+                    m_bChg = True
 
                 End If
             Next
