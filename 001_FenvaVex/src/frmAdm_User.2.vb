@@ -40,11 +40,12 @@ Partial Public Class frmAdm_User
             oOtpAuthClass = New CoESDBAdapterLib.ESOtpAuth
             oOuterInfo = Nothing
             With m_oUser
-                ' Unbind the old token when the stored user has OTP on and one of these holds: the
+                ' Unbind the old token when the OTP frame is shown, the stored user has OTP on and
+                ' one of these holds: the
                 ' login was changed, OTP was unchecked, or the token id was changed. The pair is
                 ' taken from the stored user, not the form, so this must run before the With block
                 ' below overwrites Login and OtpTokenId.
-                If .UseOtpAuth And ((.Login <> PubFunc.ClearSpecChar(txtUserLogin.Text)) Or _
+                If Me.fraUseOTPAuth.Visible And .UseOtpAuth And ((.Login <> PubFunc.ClearSpecChar(txtUserLogin.Text)) Or _
                     ((.Login = PubFunc.ClearSpecChar(txtUserLogin.Text)) And ((Not chkUseOTPAuth.Checked) Or _
                     (chkUseOTPAuth.Checked And (.OtpTokenId <> txtOtpTokenId.Text))))) Then
                     bAuthChanged = True
@@ -256,7 +257,7 @@ Partial Public Class frmAdm_User
                 ' department.
                 iDeptID = m_iDeptID
                 ' An empty id becomes 0.
-                m_iDeptID = CType(IIf(aryStr(0).Equals(""), 0, CInt(aryStr(0))), Integer)
+                m_iDeptID = CType(If(aryStr(0).Equals(""), 0, CInt(aryStr(0))), Integer)
                 If Not GetRestrictRoles() Then
                     m_iDeptID = iDeptID
                     Exit Sub
@@ -284,7 +285,7 @@ Partial Public Class frmAdm_User
                 txtSuperDept.Text = CStr(aryStr(1))
                 ' Here 0 means no department. The OK handler then stores DeptId 0 for a role-type
                 ' manager.
-                m_iSuperDeptID = CType(IIf(aryStr(0).Equals(""), 0, CInt(aryStr(0))), Integer)
+                m_iSuperDeptID = CType(If(aryStr(0).Equals(""), 0, CInt(aryStr(0))), Integer)
             End If
         Catch ex As Exception
             ErrorControl.EchoError(, ex.Message, Me.Text)
