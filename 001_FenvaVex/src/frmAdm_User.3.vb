@@ -508,7 +508,9 @@ ErrorHandler:
 
             iCol = grdAddProp.RealColumnIndex(grdAddProp.CurrentCell.ColumnIndex)
             tx = DirectCast(e.Control, TextBox)
-            p = DirectCast(tx.Parent, Panel)
+            ' A grid that hosts its text box without a panel (Mono's) keeps the plain text box.
+            p = TryCast(tx.Parent, Panel)
+            If p Is Nothing Then Exit Sub
             p.Controls.Clear()
             p.Dock = DockStyle.Fill
 
@@ -530,7 +532,16 @@ ErrorHandler:
             p.Controls.Add(tx)
             tx.Dock = DockStyle.Fill
         Catch ex As Exception
-
+            If Not m_oButDate Is Nothing Then
+                If Not m_oButDate.Parent Is Nothing Then m_oButDate.Parent.Controls.Remove(m_oButDate)
+                m_oButDate.Dispose()
+                m_oButDate = Nothing
+            End If
+            If Not p Is Nothing AndAlso Not tx Is Nothing AndAlso Not p.Controls.Contains(tx) Then
+                p.Controls.Add(tx)
+                tx.Dock = DockStyle.Fill
+            End If
+            EchoError(Err.Number, ex.Message, Me.Text, True, 0)
         End Try
     End Sub
 
@@ -556,7 +567,7 @@ ErrorHandler:
                     txtData.Text = grdAddProp.Text(iRow, 2)
                     ' Checked must be read before ShowDateEnd, because ShowDateEnd sets m_oButDate
                     ' to Nothing.
-                    bCkd = m_oButDate.Checked
+                    bCkd = m_oButDate Is Nothing OrElse m_oButDate.Checked
                     ShowDateEnd()
 
                     ' ShowDateEnd has already written the picker's formatted value, so an
@@ -587,6 +598,7 @@ ErrorHandler:
                 grdAddProp.Text(grdAddProp.CurrentRowIndex, iCol) = m_oButDate.EditingControlFormattedValue
                 p = DirectCast(m_oButDate.Parent, Panel)
                 p.Controls.Remove(m_oButDate)
+                m_oButDate.Dispose()
                 m_oButDate = Nothing
             End If
         Catch ex As Exception
@@ -608,6 +620,7 @@ ErrorHandler:
 
         p = DirectCast(m_oFld.Parent, Panel)
         p.Controls.Remove(m_oFld)
+        m_oFld.Dispose()
         m_oFld = Nothing
 
     End Sub
