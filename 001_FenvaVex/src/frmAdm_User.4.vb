@@ -49,6 +49,7 @@ Partial Public Class frmAdm_User
             Dim pnlTmp As Panel
             pnlTmp = m_oButSel.Parent
             pnlTmp.Controls.Remove(m_oButSel)
+            m_oButSel.Dispose()
             m_oButSel = Nothing
         End If
     End Sub
@@ -515,7 +516,7 @@ Partial Public Class frmAdm_User
         m_bIsOuter = isOuter
         m_iUserId = userId
         m_sDeptNo = deptNo
-        m_sNodeKey = deptNo
+        m_sNodeKey = nodeKey
         Me.ShowDialog()
         Return Me.DialogResult
     End Function
@@ -616,13 +617,13 @@ Partial Public Class frmAdm_User
 
         '显示图像
         Try
-            picSign.LoadAsync(m_sSignPath)
+            picSign.Load(m_sSignPath)
             m_sSignName = System.IO.Path.GetFileName(m_sSignPath)
+            ' Enabled only when the image loaded.
+            btnAdd.Enabled = True
         Catch ex As Exception
+            btnAdd.Enabled = False
         End Try
-
-        ' Enabled even when loading failed, because the handler above swallows the error.
-        btnAdd.Enabled = True
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
@@ -685,12 +686,12 @@ Partial Public Class frmAdm_User
         If frm.showAndReturn(m_sSignPath) Then
             '显示图像
             Try
-                picSign.LoadAsync(m_sSignPath)
+                picSign.Load(m_sSignPath)
                 m_sSignName = System.IO.Path.GetFileName(m_sSignPath)
+                btnAdd.Enabled = True
             Catch ex As Exception
+                btnAdd.Enabled = False
             End Try
-
-            btnAdd.Enabled = True
         End If
     End Sub
 End Class
