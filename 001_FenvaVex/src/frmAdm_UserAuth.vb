@@ -18,7 +18,7 @@ Public Class frmAdm_UserAuth
     ''' </summary>
     Public Overloads Function ShowAndReturn(ByVal userId As String) As System.Windows.Forms.DialogResult
         Me.m_iUserId = CInt(userId)
-        Me.ShowDialog()
+        Return Me.ShowDialog()
     End Function
 #End Region
 
