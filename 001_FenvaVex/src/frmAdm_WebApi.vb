@@ -28,8 +28,7 @@ Public Class frmAdm_WebApi
     Private m_oDDs As New ESDataDomains
     Private m_arrFldType As New ArrayList
     ''' <summary>
-    ''' Loop index into m_oDDs of the first string domain offered; zero also means none was found
-    ''' yet.
+    ''' Index into m_arrFldType of the first string domain offered; zero also when none was found.
     ''' </summary>
     Private m_iFirstStringIdx As Integer = 0
 
@@ -202,6 +201,7 @@ Public Class frmAdm_WebApi
         End Try
         Dim oDD As ESDataDomain
         Dim i As Integer
+        Dim bStrFound As Boolean = False
 
         For i = 0 To m_oDDs.Count - 1
             oDD = m_oDDs(i)
@@ -213,8 +213,9 @@ Public Class frmAdm_WebApi
             If (oDD.BaseType = CESEnum_BaseType.Const_TypeString AndAlso oDD.LocType = CESEnum_LocType.Const_StringEnum) OrElse _
                 oDD.BaseType = CESEnum_BaseType.Const_TypeTimestamp OrElse oDD.BaseType = CESEnum_BaseType.const_TypeNumber Then
                 m_arrFldType.Add(New Ocx11.CboItem(oDD.Name, oDD.Name))
-                If oDD.BaseType = CESEnum_BaseType.Const_TypeString AndAlso m_iFirstStringIdx = 0 Then
-                    m_iFirstStringIdx = i
+                If oDD.BaseType = CESEnum_BaseType.Const_TypeString AndAlso Not bStrFound Then
+                    m_iFirstStringIdx = m_arrFldType.Count - 1
+                    bStrFound = True
                 End If
             End If
         Next
@@ -512,6 +513,7 @@ Public Class frmAdm_WebApi
             .RowCount = 0
             If m_oESWebApi.RequestTabs.Count = 0 Then
                 grdRequestFld.RowCount = 0
+                m_bLoading = False
                 Exit Sub
             End If
 
@@ -574,6 +576,7 @@ HError:
             .RowCount = 0
             If m_oESWebApi.ResponseTabs.Count = 0 Then
                 grdResponseFld.RowCount = 0
+                m_bLoading = False
                 Exit Sub
             End If
 
