@@ -104,8 +104,9 @@ Partial Public Class frmAdm_WebApiNew
         Catch ex As Exception
             ' Load errors are reported here and not rethrown, so the dialog still opens.
             EchoError(ex, -1, "", 0)
+        Finally
+            m_bLoading = False
         End Try
-        m_bLoading = False
     End Sub
 #End Region
 
