@@ -103,6 +103,7 @@ Partial Public Class frmAdm_WebApiNew
     ''' </summary>
     Private Sub InitGrdFld_SetDataTypeCbo()
         Dim iCnt As Integer
+        Dim bStringFound As Boolean = False
 
         ' On failure the error is shown and the type list keeps whatever it held before.
         Try
@@ -128,8 +129,9 @@ Partial Public Class frmAdm_WebApiNew
 
                     ' Zero doubles as "not yet set" here. The Show methods use the remembered
                     ' entry as the type of any field whose DataType is blank.
-                    If poDD.BaseType = CESEnum_BaseType.eString AndAlso m_iFirstStringIdx = 0 Then
+                    If poDD.BaseType = CESEnum_BaseType.eString AndAlso m_iFirstStringIdx = 0 AndAlso Not bStringFound Then
                         m_iFirstStringIdx = m_arrFldType.Count - 1
+                        bStringFound = True
                     End If
                 End If
             End If
