@@ -17,6 +17,8 @@ Public Class frmAdm_WebApiRequestLog
 
     Private m_oLogRepo As New ESWebApiRequestLogRepo
     Private Const cstPageSize As Integer = 50
+    Private m_sortName As String = ""
+    Private m_sortOrder As SortOrder = SortOrder.None
     Public Overloads Function ShowAndReturn() As DialogResult
         MyBase.ShowAndReturn()
         Return Me.DialogResult
@@ -62,7 +64,7 @@ Public Class frmAdm_WebApiRequestLog
                         .endDate = DateAdd(DateInterval.Day, -1, Today())
                     Case DateType.log_thisWeek
                         Dim ddd As Integer = Weekday(Today(), FirstDayOfWeek.Monday)
-                        .startDate = DateAdd(DateInterval.Day, -Weekday(Today(), FirstDayOfWeek.Monday), Today())
+                        .startDate = DateAdd(DateInterval.Day, 1 - Weekday(Today(), FirstDayOfWeek.Monday), Today())
                         .endDate = Today()
                     Case DateType.log_thisMonth
                         .startDate = CDate(Year(Today()) & "-" & Month(Today()) & "-1")
@@ -87,6 +89,8 @@ Public Class frmAdm_WebApiRequestLog
                 Dim oTbl As DataTable = TransData.TransRs(oRs)
                 Dim hiddenCols As String = GetHiddenCols(oRs)
                 grd.SetDataSource(oTbl, hiddenCols, sort, order, PubFunc.FixDateSecondFmt(oTbl))
+                m_sortName = sort
+                m_sortOrder = order
                 page.ShowPageInfo("", page.PageSize, totalRecord, pageIndex)
             End Using
         Catch ex As Exception
@@ -96,7 +100,7 @@ Public Class frmAdm_WebApiRequestLog
 
     Private Sub page_PageIndexChanged(ByVal pageIndex As Integer, pageSize As Integer) Handles page.PageIndexChanged
         Try
-            ShowGrid(pageIndex)
+            ShowGrid(pageIndex, m_sortName, m_sortOrder)
         Catch ex As Exception
             ErrorControl.EchoError(-1, ex.Message, Me.Text)
         End Try
@@ -151,7 +155,7 @@ Public Class frmAdm_WebApiRequestLog
                 ErrorControl.EchoError(m_oLogRepo.ErrInfo)
                 Exit Sub
             End If
-            ShowGrid(1, cstPageSize, SortOrder.None)
+            ShowGrid(1, "", SortOrder.None)
         Catch ex As Exception
             ErrorControl.EchoError(-1, ex.Message, Me.Text)
         End Try
