@@ -41,8 +41,8 @@ Friend Class frmConnDomain
     End Sub
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
+        Dim de As System.DirectoryServices.DirectoryEntry = Nothing
         Try
-            Dim de As System.DirectoryServices.DirectoryEntry
 
             ' Only an empty box is rejected. Whitespace passes to the bind.
             If Me.txtDomainName.Text = "" Then
@@ -81,6 +81,7 @@ Friend Class frmConnDomain
                 bSuccess = False
             End If
             If bSuccess Then
+                de.Dispose()
                 de = New System.DirectoryServices.DirectoryEntry("WinNT://" & m_sDomainName, m_sDomainName & "\" & m_sUsrName, m_sUsrPassword)
                 If de Is Nothing Then
                     bSuccess = False
@@ -93,12 +94,14 @@ Friend Class frmConnDomain
                     ' A domain with no children, or none whose Name can be read, leaves bSuccess
                     ' False and shows the failure message.
                     For Each deCmp As System.DirectoryServices.DirectoryEntry In de.Children
-                        If deCmp.Name Is Nothing Then
-                            '没有权限访问子节点
-                            Continue For
-                        End If
-                        bSuccess = True
-                        Exit For
+                        Using deCmp
+                            If deCmp.Name Is Nothing Then
+                                '没有权限访问子节点
+                                Continue For
+                            End If
+                            bSuccess = True
+                            Exit For
+                        End Using
                     Next
                 End If
             End If
@@ -112,6 +115,8 @@ Friend Class frmConnDomain
         Catch ex As Exception
             ' Any exception leaves DialogResult unset, so the dialog stays open for another try.
             ErrorControl.EchoError(ex, -1, "", 0)
+        Finally
+            If de IsNot Nothing Then de.Dispose()
         End Try
 
     End Sub
