@@ -265,8 +265,9 @@ Public Class frmDgn_AttchFldJoin
             Next
             For Each it In attchToadd
                 ' it is always counted once against itself, so a count above 1 means a real
-                ' duplicate. Only bound entries are compared here.
-                If attchToadd.Where(Function(t) it.BindRtfId <> 0 AndAlso t.BindRtfId = it.BindRtfId).Count > 1 Then
+                ' duplicate, as is a bind id held by an attached field outside the group. Only bound
+                ' entries are compared here.
+                If it.BindRtfId <> 0 AndAlso (attchToadd.Where(Function(t) t.BindRtfId = it.BindRtfId).Count > 1 OrElse m_oTab.AttchFields.Any(Function(o) Not oAttchs.Contains(o) AndAlso o.BindRtfId = it.BindRtfId)) Then
                     EchoMsg(ErrorControl.GetErrMsg(LoadResString("R87221", "字段 @ 绑定重复，请重新选择。"), m_oTab.Fields.ItemById(it.BindRtfId).Name))
                     Exit Sub
                 End If
@@ -460,9 +461,9 @@ Public Class frmDgn_AttchFldJoin
 
             oTab.Columns.Add(LoadResString("R87222", "未创建字段"))
             Dim oAttched = (From it In m_oJoinTab.Fields Select m_oJoinTab.Name & "." & it.Name).ToList
-            ' Bind ids held by attached fields from other tables are left out. Fields bound by
-            ' this join table's own fields stay in the list so they can be rebound.
-            Dim oAttchedFlds = (From it In m_oTab.AttchFields Where Not oAttched.Contains(it.AttchExpr) And it.BindRtfId <> 0 Select it.BindRtfId).ToList
+            ' Bind ids held by attached fields outside the group being edited are left out. Fields
+            ' bound within that group stay in the list so they can be rebound.
+            Dim oAttchedFlds = (From it In m_oTab.AttchFields Where Not (it.AttchType = CESEnum_AttchFldType.Join AndAlso it.Dt = m_sDt AndAlso it.JoinCond = m_sJoin) And it.BindRtfId <> 0 Select it.BindRtfId).ToList
             For Each fld As ESRtField In m_oTab.Fields
                 If fld.IsVirtual Then
                     If Not oAttchedFlds.Contains(fld.Id) Then
@@ -498,6 +499,7 @@ Public Class frmDgn_AttchFldJoin
     ''' </summary>
     Private Sub JoinCondChg()
         Dim bSelBind As Boolean = False         '选择了字段绑定
+        If m_oJoinTab Is Nothing Then Exit Sub
         '关联关系已改变，设置字段信息
 
         Dim oDoc As New Xml.XmlDocument
