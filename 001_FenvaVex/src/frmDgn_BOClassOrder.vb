@@ -102,9 +102,9 @@ Public Class frmDgn_BOClassOrder
         Dim oTgtOrdBOClasss As cBOClasss = New cBOClasss
         Dim i As Integer
         For i = 0 To Me.grd.RowCount - 1
-            ' The stored class is looked up by key "K" followed by the text in the ClassName
-            ' column.
-            Dim oOneClass As cBOClass = m_oBOClasss.Item(String.Format("K{0}", Me.grd.Text(i, CESEnum_Col.ClassName)))
+            ' The stored class is looked up by the id in the ClassId column, as a class name is
+            ' unique only among its siblings.
+            Dim oOneClass As cBOClass = m_oBOClasss.ItemById(Me.grd.Text(i, CESEnum_Col.ClassId))
             ' The new order is the zero-based row position, so the third row gets OrdNum 2.
             oOneClass.OrdNum = i
             oTgtOrdBOClasss.Add(oOneClass)
