@@ -185,7 +185,7 @@ Partial Class frmDgn_BannerDynamic
         Me.MetroLabel1.Name = "MetroLabel1"
         Me.MetroLabel1.Size = New System.Drawing.Size(177, 20)
         Me.MetroLabel1.TabIndex = 7
-        Me.MetroLabel1.Tag = "45441"
+        Me.MetroLabel1.Tag = "45442"
         Me.MetroLabel1.Text = "多个动态栏目的布局方式："
         '
         'btnSelect
