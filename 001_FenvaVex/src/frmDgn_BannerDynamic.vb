@@ -31,9 +31,10 @@ Public Class frmDgn_BannerDynamic
         oRepo = New cBORepo
         oRepo.Connect(g_newConnState, "", "")
         m_oObjs = oRepo.GetAll(New CESType_FilterObj() With {.OpType = enumOpType.enumOpTypeView})
-        ' On failure the dialog stays open with empty controls; only a missing banner closes it.
+        ' On failure the dialog closes, as it does for a missing banner.
         If m_oObjs Is Nothing Then
             EchoError(oRepo.ErrNumber, oRepo.ErrDescription, "", True, 0)
+            Close()
             Return
         End If
 
