@@ -165,10 +165,11 @@ JumpSkipInit:
         If m_sSavePath <> "" Then
             Try
                 Call CreateFile()
+                Me.DialogResult = Windows.Forms.DialogResult.OK
             Catch ex As Exception
                 ErrorControl.EchoError(ex, -1)
+                Me.DialogResult = Windows.Forms.DialogResult.Cancel
             End Try
-            Me.DialogResult = Windows.Forms.DialogResult.OK
         Else
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End If
@@ -611,6 +612,7 @@ ErrHand:
             grd.Text(grd.CurrentRowIndex, CurrentCol) = m_oButSel.EditingControlFormattedValue
             Dim oPnl As Panel = m_oButSel.Parent
             oPnl.Controls.Remove(m_oButSel)
+            m_oButSel.Dispose()
             m_oButSel = Nothing
         End If
     End Sub
