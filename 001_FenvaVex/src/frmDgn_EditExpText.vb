@@ -65,10 +65,10 @@ Public Class frmDgn_EditExpText
 
                     ErrorControl.EchoMsg(oExpVerifier.ErrDescription)
                     Dim iPos As Integer = 0
-                    ' Each match is the tab-field-newline ending of one line. The text from the
+                    ' Each match is the tab-field ending of one line (newline or end of text). The text from the
                     ' previous match's end up to this match is that field's expression, which may
                     ' span lines, so that span gets highlighted.
-                    For Each oMatch As Match In Regex.Matches(txtText.Text, "\t(\s*)(?<fld>\S*)(\s*)\n")
+                    For Each oMatch As Match In Regex.Matches(txtText.Text, "\t(\s*)(?<fld>\S*)(\s*)(?:\n|$)")
                         If oMatch.Result("${fld}") = expField Then
                             txtText.SelectionStart = iPos
                             txtText.SelectionLength = oMatch.Index - iPos
