@@ -87,6 +87,7 @@ Friend Class frmDgn_EditWordTable
             ' With no tables the field grid is cleared, and the method returns before Item(row) is
             ' read.
             If m_OldTabs.Count = 0 Then
+                m_OldTab = Nothing
                 grdOldFld.RowCount = 0
                 Return
             End If
@@ -104,6 +105,7 @@ Friend Class frmDgn_EditWordTable
             Next
         Else
             If m_NewTabs.Count = 0 Then
+                m_NewTab = Nothing
                 grdNewFld.RowCount = 0
                 Return
             End If
@@ -194,6 +196,7 @@ Friend Class frmDgn_EditWordTable
         Dim names As String = ""
         Dim fldName As String
         Dim existedFlds As String = ""
+        If m_OldTab Is Nothing Then Return
 
         For i = 0 To grdNewFld.RowCount - 1
             If grdNewFld.Checked(i) Then
@@ -234,6 +237,7 @@ Friend Class frmDgn_EditWordTable
         Dim i As Integer
         Dim indexs As String = ""
         Dim names As String = ""
+        If m_NewTab Is Nothing Then Return
         For i = 0 To grdOldFld.RowCount - 1
             If grdOldFld.Checked(i) Then
                 ' This runs while the field is still in m_OldTab, because AddFld2New looks it up
