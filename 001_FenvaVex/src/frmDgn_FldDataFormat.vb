@@ -27,6 +27,8 @@ On Error GoTo errProc
         Dim cCell As New Ocx11.CellCustomStyle
         Dim localCustomCodes As New Hashtable '暂存收集用户的自定义格式代码
         Dim sError As String = ""
+        Dim sOldFormat As String = Nothing
+        Dim bFormatSet As Boolean = False
         
         '如果不是数字，检查用户输入的自定义数字类型格式的合法性，特别规避汉字日期格式
         If Not String.IsNullOrEmpty(Me.txtCustom.Text.Trim) Then
@@ -40,6 +42,8 @@ On Error GoTo errProc
         End If
 
         ' The XML is written into the field object before the database save is attempted.
+        sOldFormat = m_oRf.DataFormat
+        bFormatSet = True
         m_oRf.DataFormat = CreateFormatXml()
 
         m_oRepo.Connect(g_newConnState, "", "")
@@ -55,6 +59,7 @@ On Error GoTo errProc
         ' This stops the success path from falling into errProc.
         Exit Sub
 errProc:
+        If bFormatSet Then m_oRf.DataFormat = sOldFormat
         EchoError(Err.Number, Err.Description, "save", True, 0)
     End Sub
 
