@@ -165,7 +165,7 @@ Partial Class frmDgn_FldStds
                     Else
                         strInfoName = ""
                     End If
-                    grdInfoCollection.SetRow(i, .Content, .BindRtfId, .PartId, .BindRtfId, strInfoName)
+                    grdInfoCollection.SetRow(i, .Content, .BindRtfName, .PartId, .BindRtfId, strInfoName)
                 End With
             Next
         End With
