@@ -179,8 +179,12 @@ Partial Class frmDgn_FldStds
             Pnl = CType(m_oButSel.Parent, Panel)
 
             Pnl.Controls.Remove(m_oButSel)
+            RemoveHandler m_oButSel.Popup, AddressOf Me.grdDynamic_popup
+            RemoveHandler m_oButSel.popClear, AddressOf Me.grdDynamic_popClear
+            m_oButSel.Dispose()
 
             m_oFld = Nothing
+            m_oButSel = Nothing
         End If
     End Sub
 
