@@ -264,10 +264,11 @@ Friend Class frmDgn_GridStyle
         sFilePath = ModFolder.SelectFileDlg(sFilter, sFilePath)
 
         If String.IsNullOrEmpty(sFilePath) Then Exit Sub
-        ' The exception leaves the handler before the path is stored, so the previous icon is
+        ' The handler exits before the path is stored, so the previous icon is
         ' kept.
         If PubFunc.IsForbiddonUploadFile(sFilePath) Then
-            Throw New Exception("forbidden file")
+            ErrorControl.EchoError(-1, "forbidden file", "", True, 0)
+            Exit Sub
         End If
         Try
             picLogo.LoadAsync(sFilePath)
