@@ -18,9 +18,10 @@ Public Class frmDgn_ImLog
     Private m_oFilter As New CESType_ImFilter
 
     Public Overloads Function ShowAndReturn() As Boolean
-        ShowDialog()
+        Dim bRet As Boolean = (ShowDialog() = System.Windows.Forms.DialogResult.OK)
 
         SettingXmlHelper.SaveFormSettingsXml(Me)
+        Return bRet
     End Function
     Private Sub frmDgn_Log_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
