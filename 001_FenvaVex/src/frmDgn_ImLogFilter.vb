@@ -46,8 +46,8 @@ Public Class frmDgn_ImLogFilter
 
             '获取查询条件
             With Me.m_oFilter
-                .StartDate = CDate(Trim(Me.txtStartDate.Text))
-                .EndDate = CDate(Trim(Me.txtEndDate.Text))
+                If Trim(Me.txtStartDate.Text) <> "" Then .StartDate = CDate(Trim(Me.txtStartDate.Text))
+                If Trim(Me.txtEndDate.Text) <> "" Then .EndDate = CDate(Trim(Me.txtEndDate.Text))
 
                 ' The selected item's value is cast straight to the enum.
                 .SourceType = CType(Me.cboSourceType.ItemData, CESEnum_ImQSourceType)
