@@ -27,6 +27,8 @@ Friend Class frmDgn_NotNullCond
     End Sub
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
+        Dim sOldCond As String = m_oFld.NotNullCond.Cond
+        Dim bOldDistinct As Boolean = m_oFld.NotNullCond.Distinct
         Try
             m_oFld.NotNullCond.Cond = txtExp.Text
             m_oFld.NotNullCond.Distinct = ChkDistinctFromSelf.Checked
@@ -46,6 +48,8 @@ Friend Class frmDgn_NotNullCond
 
             Me.Close()
         Catch ex As Exception
+            m_oFld.NotNullCond.Cond = sOldCond
+            m_oFld.NotNullCond.Distinct = bOldDistinct
             EchoError(-1, ex.Message, Me.Text, True, 0)
         End Try
     End Sub
@@ -64,8 +68,9 @@ Friend Class frmDgn_NotNullCond
     ''' </summary>
     Private Sub btnExp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExp.Click
         Dim dlg As New frmDgn_Exp
-        If dlg.ShowAndReturn(m_oFld.NotNullCond.Cond, False, Enum_ExpDataType.etString, Enum_esExpUseFor.exForSql, Enum_ExpDataType.etString, "", m_sRtId, ResourceControl.LoadResString("2700"), False, 0, "", "", "", "", False) = Windows.Forms.DialogResult.OK Then
-            txtExp.Text = m_oFld.NotNullCond.Cond
+        Dim sCond As String = txtExp.Text
+        If dlg.ShowAndReturn(sCond, False, Enum_ExpDataType.etString, Enum_esExpUseFor.exForSql, Enum_ExpDataType.etString, "", m_sRtId, ResourceControl.LoadResString("2700"), False, 0, "", "", "", "", False) = Windows.Forms.DialogResult.OK Then
+            txtExp.Text = sCond
         End If
     End Sub
 End Class
