@@ -159,6 +159,7 @@ Public Class frmDgn_OpGrp
             Next
 
         End If
+        If index < grdRule.RowCount Then grdRule.RowCount = index
         SetFormOp(grp.FormOp)
         chkHide.Checked = grp.Hide
     End Sub
