@@ -461,12 +461,14 @@ Partial Public Class frmDgn_QryFldHpl
             ofrm.SetDataSource(GetQryFldDataTable(), "1")
         ElseIf e.ColumnIndex = CESEnum_GrdCol.ToFldName Then
             If grdTmp.RowCount = 0 Then
+                ofrm.Dispose()
                 Exit Sub
             End If
             ofrm.SetDataSource(GetTmpFldDataTable(), "1")
         End If
 
         ofrm.ShowDialog()
+        ofrm.Dispose()
     End Sub
 
     Private Function GetQryFldName(ByVal index As Integer) As String
