@@ -399,8 +399,8 @@ ErrorHandler:
 				ErrorControl.RaiseError(53918, "")
 			End If
 
-			' A name of 50 or more characters after ClearSpecChar is rejected.
-			If ClearSpecChar(txtQryName.Text).Length > 49 Then
+			' A name of more than 50 characters after ClearSpecChar is rejected.
+			If ClearSpecChar(txtQryName.Text).Length > 50 Then
 				ErrorControl.EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R53959", "查询名称长度不能大于 @"), 50))
 				Exit Function
 			End If
