@@ -124,11 +124,11 @@ Partial Public Class frmDgn_QryNew
         ' Hashtable.Item returns Nothing for a missing key, so a DtId with no loaded field list
         ' ends here with an empty grid.
         Dim oCESFlds As cESQryFlds = DirectCast(m_hFlds.Item(m_iDtId), cESQryFlds)
+        ' Clear the rows first so rows from the previously shown table don't remain.
+        Me.grdFld.RowCount = 0
         If oCESFlds Is Nothing Then Exit Sub
 
         Dim iIndex As Integer = 0
-        ' Clear the rows first so rows from the previously shown table don't remain.
-        Me.grdFld.RowCount = 0
         For Each oCESFId As cESQryFld In oCESFlds
             Me.grdFld.RowCount = Me.grdFld.RowCount + 1
             ' Values follow column order. FldId goes into the field-name combo, whose items
