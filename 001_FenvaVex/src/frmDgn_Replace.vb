@@ -109,12 +109,14 @@ Public Class frmDgn_Replace
 
     Private Sub expMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles meuItem2.Click, meuItem1.Click, meuItem0.Click, meuItem3.Click
         ' Replaces the current selection with the menu item's text.
+        Dim iStart As Integer = m_oTxtPop.SelectionStart
+        Dim sIns As String = DirectCast(sender, ToolStripMenuItem).Text
         m_oTxtPop.Text = m_oTxtPop.Text.Substring(0, m_oTxtPop.SelectionStart) + DirectCast(sender, ToolStripMenuItem).Text + m_oTxtPop.Text.Substring(m_oTxtPop.SelectionStart + m_oTxtPop.SelectionLength)
         ' Selects the first angle-bracketed placeholder in the inserted text so typing replaces
         ' it. With no placeholder, the caret goes to the end.
-        If System.Text.RegularExpressions.Regex.IsMatch(m_oTxtPop.Text, "\<.*?\>") Then
-            Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(m_oTxtPop.Text, "\<.*?\>")
-            m_oTxtPop.SelectionStart = m.Index
+        If System.Text.RegularExpressions.Regex.IsMatch(sIns, "\<.*?\>") Then
+            Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(sIns, "\<.*?\>")
+            m_oTxtPop.SelectionStart = iStart + m.Index
             m_oTxtPop.SelectionLength = m.Length
         Else
             m_oTxtPop.SelectionStart = m_oTxtPop.Text.Length
