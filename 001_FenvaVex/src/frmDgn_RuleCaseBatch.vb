@@ -34,7 +34,7 @@ Public Class frmDgn_RuleCaseBatch
 
         ' When workflow is in effect, _optOp_0 is hidden, so _optOp_2 moves into its top-left
         ' slot.
-        If _optOp_2.Visible AndAlso m_bHasWf Then
+        If m_bHasWf Then
             _optOp_2.Location = New Point(19, 19)
         End If
 
@@ -192,9 +192,9 @@ Public Class frmDgn_RuleCaseBatch
                     sError = ""
                     If m_bHasWf Then
                         sWfTasks = GetRuleProp_Tids(grd, sWfNames, sError)
-                        If Len(sError) > 0 Then
-                            ' This sits inside the loop, so the same grid warning is asked once
-                            ' per rule. The default is No, which aborts.
+                        If Len(sError) > 0 AndAlso i = 0 Then
+                            ' The same grid warning is asked on the first rule only, before anything
+                            ' is saved. The default is No, which aborts.
                             If MsgBox(sError, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, LoadResString("R14")) = MsgBoxResult.No Then
                                 Exit Sub
                             End If
@@ -272,8 +272,8 @@ Public Class frmDgn_RuleCaseBatch
 
     Private Sub chkAppVBA_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkAppVBA.CheckedChanged
         ' VBA execution rules out the hide and menu options.
-        chkAppHide.Enabled = Not chkAppVBA.Checked
-        chkAppMenu.Enabled = Not chkAppVBA.Checked
+        chkAppHide.Enabled = Not chkAppVBA.Checked AndAlso _optOp_3.Checked
+        chkAppMenu.Enabled = Not chkAppVBA.Checked AndAlso _optOp_3.Checked
         If chkAppVBA.Checked Then
             chkAppHide.Checked = False
             chkAppMenu.Checked = False
