@@ -70,9 +70,9 @@ Public Class frmDgn_RuleNewWordBatch
     End Sub
 
     ''' <summary>
-    ''' Rules are loaded and saved one at a time, so stopping on an error, an empty trigger choice
-    ''' or a "No" answer leaves the rules before it already saved. Sections whose top checkbox is
-    ''' unchecked keep each rule's existing values.
+    ''' Rules are loaded and saved one at a time, so stopping on an error or an empty trigger choice
+    ''' leaves the rules before it already saved; the workflow question is asked on the first rule,
+    ''' before any is saved. Sections whose top checkbox is unchecked keep each rule's existing values.
     ''' </summary>
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Try
@@ -116,7 +116,7 @@ Public Class frmDgn_RuleNewWordBatch
                     Dim sFix As String = ""
                     If m_bHasWf Then
                         wfIds = GetRuleProp_Tids(grd, wfTasks, sFix)
-                        If Len(sFix) > 0 Then
+                        If Len(sFix) > 0 AndAlso i = 0 Then
                             If MsgBox(sFix, vbYesNo + vbDefaultButton2, LoadResString("R14")) = vbNo Then Exit Sub
                         End If
                     Else
@@ -186,8 +186,8 @@ Public Class frmDgn_RuleNewWordBatch
     ''' VBA execution excludes hiding the formula and the quick-button option.
     ''' </summary>
     Private Sub chkAppVBA_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAppVBA.CheckedChanged
-        chkAppHide.Enabled = Not chkAppVBA.Checked
-        chkAppMenu.Enabled = Not chkAppVBA.Checked
+        chkAppHide.Enabled = Not chkAppVBA.Checked AndAlso Me._optOp_3.Checked
+        chkAppMenu.Enabled = Not chkAppVBA.Checked AndAlso Me._optOp_3.Checked
         If chkAppVBA.Checked Then
             chkAppHide.Checked = False
             chkAppMenu.Checked = False
