@@ -35,8 +35,8 @@ Friend Class frmDgn_RuleProcedure
 
     Private Sub _chkop_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _chkop_0.CheckedChanged
         ' The three flags only apply to manual application, so they follow _chkop_0.
-        chkAppHide.Enabled = _chkop_0.Checked
-        chkAppMenu.Enabled = _chkop_0.Checked
+        chkAppHide.Enabled = _chkop_0.Checked AndAlso Not chkAppVBA.Checked
+        chkAppMenu.Enabled = _chkop_0.Checked AndAlso Not chkAppVBA.Checked
         chkAppVBA.Enabled = _chkop_0.Checked
 
         ' Clearing on uncheck keeps disabled flags from being written to the rule.
@@ -286,6 +286,10 @@ ErrHandler:
         Exit Sub
 ErrHandler:
         ErrorControl.EchoError(Err.Number, Err.Description, Me.Text, True, 0)
+        If m_oRule Is Nothing Then
+            Me.DialogResult = DialogResult.Cancel
+            Me.Close()
+        End If
 
     End Sub
 
