@@ -71,6 +71,7 @@ Public Class frmDgn_RuleProcedureQryBatch
         Me.btnOK.Enabled = Not (Me.tabs.TabPages.Count = 0)
     End Sub
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        Dim bKeepOpen As Boolean = False
         Try
             Dim aryRuleIds As Array, rule As New cRuleProcedure, ruleRepo As New cRuleProceduresRepo
             ruleRepo.Connect(g_newConnState, "", "")
@@ -83,8 +84,11 @@ Public Class frmDgn_RuleProcedureQryBatch
                 If rule Is Nothing Then Throw New Exception(ruleRepo.ErrDescription)
 
                 ' A False here stops the whole batch. Rules saved earlier in the loop stay saved,
-                ' and the dialog still closes through Finally without DialogResult OK.
-                If Not SetProperty(rule) Then Exit Sub
+                ' and the dialog stays open so the choices can be corrected.
+                If Not SetProperty(rule, i = 0) Then
+                    bKeepOpen = True
+                    Exit Sub
+                End If
 
                 If Not ruleRepo.Update(rule, Nothing, "", "") Then
                     ErrorControl.EchoMsg(rule.RuleName & " " & ruleRepo.ErrDescription)
@@ -96,12 +100,12 @@ Public Class frmDgn_RuleProcedureQryBatch
         Catch ex As Exception
             ErrorControl.EchoError(ex, -1, "", 0)
         Finally
-            ' This runs on success, on a validation stop and on an exception alike, so any early
-            ' exit still closes the dialog.
-            Me.Close()
+            ' This runs on success, on a save error and on an exception alike; only a validation
+            ' stop keeps the dialog open.
+            If Not bKeepOpen Then Me.Close()
         End Try
     End Sub
-    Private Function SetProperty(ByRef rule As cRuleProcedure) As Boolean
+    Private Function SetProperty(ByRef rule As cRuleProcedure, Optional ByVal bAsk As Boolean = True) As Boolean
 
         If Me.chkTriggers.Checked Then
             Dim strTemp As String = ""
@@ -171,9 +175,9 @@ Public Class frmDgn_RuleProcedureQryBatch
             Dim sWFTIds As String = ""
             Dim strMsg As String = ""
             sWFTIds = GetRuleProp_Tids(Me.grd, wfTaskNames, strMsg)
-            If Len(strMsg) > 0 Then
-                ' No is the default button. Choosing it returns False and abandons the remaining
-                ' rules.
+            If Len(strMsg) > 0 AndAlso bAsk Then
+                ' Asked on the first rule only. No is the default button. Choosing it returns False
+                ' before anything is saved.
                 If MsgBox(strMsg, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, ResourceControl.LoadResString("R14")) = MsgBoxResult.No Then
                     Me.tabs.SelectedTab = Me.TabPage4
                     Exit Function
@@ -225,8 +229,8 @@ Public Class frmDgn_RuleProcedureQryBatch
     End Sub
     Private Sub chkAppVBA_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkAppVBA.CheckedChanged
         ' VBA execution excludes the hide and menu options.
-        Me.chkAppHide.Enabled = Not Me.chkAppVBA.Checked
-        Me.chkAppMenu.Enabled = Not Me.chkAppVBA.Checked
+        Me.chkAppHide.Enabled = Me._chkop_0.Checked And Not Me.chkAppVBA.Checked
+        Me.chkAppMenu.Enabled = Me._chkop_0.Checked And Not Me.chkAppVBA.Checked
         If Me.chkAppVBA.Checked Then
             '如果选择VBA执行，则上述选项目将被关闭
             Me.chkAppHide.Checked = False
