@@ -112,7 +112,7 @@ Public Class frmDgn_RuleProcedureUpdBatch
             oRule = New cRuleProcedure
             oRepo = New cRuleProceduresRepo
 
-            ' There is no rollback here. If a later rule fails or the user answers No, rules saved
+            ' There is no rollback here. If a later rule fails, rules saved
             ' in earlier passes stay updated.
             aRuleIds = m_sRuleIds.Split(",")
             For i = 0 To aRuleIds.Length - 1
@@ -155,9 +155,9 @@ Public Class frmDgn_RuleProcedureUpdBatch
                     wfIds = ""
                     num = ""
                     If m_bHasWf Then
-                        ' This confirmation sits inside the loop, so it is asked once per rule.
+                        ' This confirmation is asked only on the first rule, before anything is saved.
                         wfIds = GetRuleProp_Tids(grd, wfNames, num)
-                        If Len(num) > 0 Then
+                        If Len(num) > 0 AndAlso i = 0 Then
                             If MsgBox(num, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, LoadResString("R14")) = MsgBoxResult.No Then
                                 Exit Sub
                             End If
