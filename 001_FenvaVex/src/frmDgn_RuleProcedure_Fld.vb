@@ -515,6 +515,16 @@ L1:
         ' Columns are still absent during the first selection made in InitForm_CboTab, before
         ' InitGrd runs.
         If Me.grdRecordset.Columns.Count = 0 Then Exit Sub
+        Dim listItems As New ArrayList
+        listItems.Add(New Ocx11.CboItem("", -1))
+        listItems.Add(New Ocx11.CboItem(m_arrOpText(0), 0))
+        listItems.Add(New Ocx11.CboItem(m_arrOpText(1), 1))
+        listItems.Add(New Ocx11.CboItem(m_arrOpText(4), 4))
+        listItems.Add(New Ocx11.CboItem(m_arrOpText(2), 2))
+        If m_oESTab.Style <> CESEnum_TabStyle.eFreeType Then
+            listItems.Add(New Ocx11.CboItem(m_arrOpText(3), 3))
+        End If
+        Me.grdRecordset.SetDropDown(CESEnum_GH_Recordset.eOpText, listItems)
         Me.grdRecordset.Columns(CESEnum_GH_Recordset.eHeadMarkDesc).Width = IIf(m_oESTab.Style = CESEnum_TabStyle.Eas, 80, 0)
         Me.grdRecordset.Columns(CESEnum_GH_Recordset.eHeadMarkDesc).Visible = (m_oESTab.Style = CESEnum_TabStyle.Eas)
 
@@ -528,6 +538,8 @@ L1:
             Me.grdRecordset.Text(iRow, CESEnum_GH_Recordset.eHeadMark) = 0
 
         Next iRow
+        GetFillOpInfo()
+        SetChkEnableProp()
 L0:
         Exit Sub
 L1:
