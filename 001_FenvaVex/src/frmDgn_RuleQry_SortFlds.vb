@@ -236,7 +236,7 @@ Public Class frmDgn_RuleQry_SortFlds
     End Sub
 
     Private Sub grd_popClear(ByVal rowIndex As Integer, ByVal columnIndex As Integer) Handles grd.popClear
-        grd.Text(grd.CurrentRowIndex, 0) = ""
+        grd.Text(grd.CurrentRowIndex, 2) = ""
     End Sub
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
