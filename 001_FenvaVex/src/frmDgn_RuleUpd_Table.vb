@@ -152,7 +152,7 @@ ErrorHandler:
             ' A menu item whose node already exists is skipped, because TmpClass may have built it
             ' earlier as an ancestor folder of another item. That folder keeps its fullPath name
             ' and folder icon.
-            If tvTb.Nodes("T" & oMi.Id) Is Nothing Then
+            If tvTb.GetNode("T" & oMi.Id) Is Nothing Then
                 If oMi.Path = "" Then
                     sMPath = ""
                 Else
@@ -222,7 +222,7 @@ ErrorHandler:
     End Sub
 
 	Private Sub grdTb_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdTb.CellClick
-		If grdTb.RowCount = 0 Then
+		If grdTb.RowCount = 0 OrElse e.RowIndex < 0 Then
 			Return
 		End If
 		' Grid columns are 1-based: column 1 holds the table name, column 2 the comma-separated
@@ -286,6 +286,7 @@ ErrorHandler:
                         If DirectCast(.Item(i), cPureDt).FdsName <> "" Then
                             Me.grdTb.RowCount = Me.grdTb.RowCount + 1
                             Me.grdTb.Text(Me.grdTb.RowCount - 1, 1) = DirectCast(.Item(i), cPureDt).Name
+                            Me.grdTb.Text(Me.grdTb.RowCount - 1, 2) = .Item(i).MapByRtIds
                         End If
                     Next i
                 Case "Tmp"
