@@ -749,16 +749,17 @@ errH:
         Dim nWebApiIdDest As Integer = m_oRule.WebApiIdDest
         Dim sWebApiNameDest As String
         If dlg.ShowAndReturn(nWebApiIdDest, sWebApiNameDest) = Windows.Forms.DialogResult.OK Then
-            m_oESWebApi = m_oESWebApiRepo.GetOne(nWebApiIdDest, True)
-            If m_oESWebApi Is Nothing Then
+            Dim oNewWebApi As ESWebApi = m_oESWebApiRepo.GetOne(nWebApiIdDest, True)
+            If oNewWebApi Is Nothing Then
                 EchoError(m_oESWebApiRepo.ErrInfo, 0)
                 Exit Sub
             End If
             ' Only APIs marked as a data source may be used.
-            If Not m_oESWebApi.IsDataSource Then
+            If Not oNewWebApi.IsDataSource Then
                 EchoError(-1, LoadResString("R85648", "选择的WebApi需勾选存入数据库"), "", True, 0)
                 Return
             End If
+            m_oESWebApi = oNewWebApi
 
             Dim sOldWebApiName As String = m_oRule.WebApiNameDest
             m_oRule.WebApiIdDest = nWebApiIdDest
