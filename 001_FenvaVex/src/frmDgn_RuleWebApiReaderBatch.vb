@@ -88,9 +88,11 @@ Public Class frmDgn_RuleWebApiReaderBatch
     ''强制读取勾选项值保存，
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        ' The Finally clause closes the dialog on every path, including the early Exit Sub exits.
+        ' The Finally clause closes the dialog on every path except a failed form check, which
+        ' keeps it open so the input can be corrected.
         ' Rules updated before a failure stay updated, and DialogResult is OK only when the whole
         ' loop finishes.
+        Dim bKeepOpen As Boolean = False
         Try
             Dim rule As New cRuleWebApiReader
             Dim repo As New cRuleWebApiReaderRepo
@@ -103,8 +105,11 @@ Public Class frmDgn_RuleWebApiReaderBatch
                 If rule Is Nothing Then Throw New Exception(repo.ErrDescription)
 
                 ' SetProperty reads the same form state for every rule, so its workflow
-                ' confirmation prompt appears once per rule.
-                If SetProperty(rule) = False Then Exit Sub
+                ' confirmation prompt is asked on the first rule only.
+                If SetProperty(rule, i = 0) = False Then
+                    bKeepOpen = True
+                    Exit Sub
+                End If
 
                 If repo.Update(rule) = False Then
                     EchoMsg(rule.RuleName & " " & repo.ErrDescription)
@@ -118,11 +123,11 @@ Public Class frmDgn_RuleWebApiReaderBatch
         Catch ex As Exception
             EchoError(ex)
         Finally
-            Close()
+            If Not bKeepOpen Then Close()
         End Try
     End Sub
 
-    Private Function SetProperty(ByRef rule As cRuleWebApiReader) As Boolean
+    Private Function SetProperty(ByRef rule As cRuleWebApiReader, Optional ByVal bAsk As Boolean = True) As Boolean
         Dim op As String, wftNames As String, wftIds As String, json As String
         If chkTriggers.Checked Then
             op = ""
@@ -192,7 +197,7 @@ Public Class frmDgn_RuleWebApiReaderBatch
             wftIds = ""
             json = ""
             wftIds = GetRuleProp_Tids(grd, wftNames, json)
-            If Len(json) > 0 Then
+            If Len(json) > 0 AndAlso bAsk Then
                 If MsgBox(json, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, LoadResString("R14")) = vbNo Then
                     tabs.SelectedTab = TabPage4
                     Return False
@@ -284,8 +289,8 @@ Public Class frmDgn_RuleWebApiReaderBatch
     ''' clears them.
     ''' </summary>
     Private Sub chkAppVBA_CheckedChanged(sender As Object, e As EventArgs) Handles chkAppVBA.CheckedChanged
-        chkAppHide.Enabled = Not chkAppVBA.Checked
-        chkAppMenu.Enabled = Not chkAppVBA.Checked
+        chkAppHide.Enabled = Not chkAppVBA.Checked AndAlso _chkop_0.Checked
+        chkAppMenu.Enabled = Not chkAppVBA.Checked AndAlso _chkop_0.Checked
         If chkAppVBA.Checked Then
             chkAppHide.Checked = False
             chkAppMenu.Checked = False
