@@ -329,6 +329,7 @@ Friend Class frmDgn_RuleWebApiWriter
             m_bFormLoading = False
         Catch ex As Exception
             EchoError(Err.Number, Err.Description, Me.Text, True, 0)
+            Me.DialogResult = DialogResult.Cancel
         End Try
 
     End Sub
