@@ -219,6 +219,8 @@ Friend Class frmDgn_RuleWebApi_Fill
             End If
         Catch ex As Exception
             EchoError(ex, -1, "", 0)
+        Finally
+            If Not dlg Is Nothing Then dlg.Dispose()
         End Try
     End Sub
 
