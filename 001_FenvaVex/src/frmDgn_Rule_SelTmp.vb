@@ -124,7 +124,7 @@ ErrorHandler:
                     ' preselected id.
                     tv_AfterSelect(tv, New TreeViewEventArgs(oNode))
                     lnKeyIndex = grd.FindRow(CInt(CESEnum_GH.RtId), m_sRtIdDest, 0)
-                    If lnKeyIndex > 0 Then
+                    If lnKeyIndex >= 0 Then
                         grd.SelectedRow(lnKeyIndex)
                     End If
                 End If
@@ -137,7 +137,7 @@ ErrorHandler:
                     tv.SelectedNode = oNode
                     tv_AfterSelect(tv, New TreeViewEventArgs(oNode))
                     lnKeyIndex = grd.FindRow(CInt(CESEnum_GH.RtId), m_sRtIdDest, 0)
-                    If lnKeyIndex > 0 Then
+                    If lnKeyIndex >= 0 Then
                         grd.SelectedRow(lnKeyIndex)
                     End If
                 End If
