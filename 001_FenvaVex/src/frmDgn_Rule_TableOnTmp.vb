@@ -160,6 +160,7 @@ ErrHandler:
             Err.Raise(37508, , ResourceControl.LoadResString("R37509"))
         End If
 
+        m_sCond = txtcondition.Text
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
 
@@ -270,7 +271,7 @@ ErrHandler:
 
             ' An id may already be in the tree as a folder created for an earlier item, so it is
             ' not added twice.
-            If tv.Nodes.Item("N" & oMenuItem.Id) Is Nothing Then
+            If tv.GetNode("N" & oMenuItem.Id) Is Nothing Then
                 '获取结点的父结点
                 If oMenuItem.Path = "" Then
                     L_Key = ""
@@ -430,7 +431,7 @@ ErrHandle:
                 rtIds = GetRtIdsFromMenu()
                 For i = 0 To RecCount - 1
                     oTab = m_oTabs.Item(i)
-                    If InStr(rtIds, oTab.RtId) > 0 And oTab.Style <> CESEnum_TabStyle.EStyle_Master Then
+                    If InStr("," & rtIds & ",", "," & oTab.RtId & ",") > 0 And oTab.Style <> CESEnum_TabStyle.EStyle_Master Then
                         '非明细主表
                         grd.RowCount = grd.RowCount + 1
                         If Microsoft.VisualBasic.Right(oTab.Name, Microsoft.VisualBasic.Len(oTab.RtName) + 2) = "(" & oTab.RtName & ")" Then
