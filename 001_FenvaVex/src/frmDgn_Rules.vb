@@ -1253,7 +1253,7 @@ err_Renamed:
         For ii = 0 To UBound(s1)
             s2 = s1(ii).Split(New Char() {":"c})
             o = s2(0)
-            v = s1(ii).Split(New Char() {":"c})(1)
+            v = s1(ii).Split(New Char() {":"c}, 2)(1)
 
             s2 = o.Split(New Char() {"."c})
             ' Anything that does not split into exactly prefix, table and field is skipped.
