@@ -217,6 +217,10 @@ Error_Renamed:
             oNode = m_oRulesRoot.SelectSingleNode("r[@i='" & sRuleId & "']")
             m_oRulesRoot.RemoveChild(oNode)
             grd.Rows.RemoveAt(grd.CurrentRowIndex)
+            ' Reloads m_oRules so that ValidParam no longer sees the deleted rule.
+            Dim oFilterQry As New CESType_FilterRule()
+            oFilterQry.rtIds = m_sRtId
+            m_oRules = m_oRuleQryRepo.GetAll(oFilterQry)
         Else
             ' 验证参数
             Dim toCheck = grd.Text(grd.CurrentRowIndex, CESEnum_Param.ParamName)
@@ -320,6 +324,7 @@ Error_Renamed:
             End With
             ' Reloads the rules from the database so the XML copy holds the new AppOrder values.
             InitForm_Data()
+            m_bMove = False
         Else
             ' param
             SaveParams()
