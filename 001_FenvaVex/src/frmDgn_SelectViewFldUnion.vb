@@ -152,7 +152,11 @@ Public Class frmDgn_SelectViewFldUnion
     End Sub
 
     Private Sub cboTabName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTabName.SelectedIndexChanged
-        InitField()
+        Try
+            InitField()
+        Catch ex As Exception
+            ErrorControl.EchoError(-1, ex.Message, "", True, 0)
+        End Try
     End Sub
 End Class
 End Namespace
