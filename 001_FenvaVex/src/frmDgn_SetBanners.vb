@@ -86,6 +86,7 @@ Public Class frmDgn_SetBanners
 
         If Not oUserRepo.SetHiddenBanners(goUser.Id, sHideBannerIds) Then
             ErrorControl.EchoMsg(oUserRepo.ErrDescription)
+            Exit Sub
         End If
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
