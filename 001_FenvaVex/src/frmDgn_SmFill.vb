@@ -40,6 +40,8 @@ Friend Class frmDgn_SmFill
         Dim KeyCode As Integer = eventArgs.KeyCode
         If KeyCode = System.Windows.Forms.Keys.Space Then
             KeyCode = 0
+            eventArgs.Handled = True
+            eventArgs.SuppressKeyPress = True
         End If
     End Sub
 	
@@ -64,7 +66,7 @@ Friend Class frmDgn_SmFill
         sRs = Nothing
         sTs = Nothing
 
-        ' Any error ends the load silently at the exit label, leaving later settings unfilled.
+        ' Any error is reported and ends the load at the exit label, leaving later settings unfilled.
         On Error GoTo ErrHandler
 
         chkAllow.CheckState = CheckState.Unchecked
@@ -159,6 +161,7 @@ LABEL_EXIT:
         oRts = Nothing
         Exit Sub
 ErrHandler:
+        ErrorControl.EchoError(Err.Number, Err.Description, Me.Text, True, 0)
         Resume LABEL_EXIT
     End Sub
 
@@ -293,8 +296,8 @@ LABEL_EXIT:
             End With
         Else
             For i = 0 To grd.RowCount - 1
-                ' Rows are matched on the field name column, and only the first match is removed.
-                If grd.Text(i, 2) = node.Text Then
+                ' Rows are matched on the field node name column, and only the first match is removed.
+                If grd.Text(i, 3) = node.Name Then
                     grd.Rows.RemoveAt(i)
                     Exit For
                 End If
