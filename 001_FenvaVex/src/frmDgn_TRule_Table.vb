@@ -594,7 +594,7 @@ ErrHandler:
 
             ' Class and rule nodes share the "T" key space. A rule whose id already exists as a
             ' node key is not added again.
-            If tv.Nodes.Item("T" & tmpMenu.Id) Is Nothing Then
+            If tv.GetNode("T" & tmpMenu.Id) Is Nothing Then
                 If tmpMenu.Path = "" Then
                     sFullPath = ""
                 Else
@@ -696,10 +696,10 @@ ErrHandler:
             cmdDelJoin.Enabled = False
         End If
         'save data first
-        If grd.RealColumnIndex(e.ColumnIndex) = 1 Or e.ColumnIndex = 4 Then
+        If grd.RealColumnIndex(e.ColumnIndex) = 1 Or grd.RealColumnIndex(e.ColumnIndex) = 4 Then
             ' Remembers the table cell text before the drop-down changes it, so
             ' grd_SelectedIndexChanged can tell whether the table really changed.
-            m_sCellText = grd.Text(e.RowIndex, e.ColumnIndex)
+            m_sCellText = grd.Text(e.RowIndex, grd.RealColumnIndex(e.ColumnIndex))
         End If
     End Sub
 
@@ -1075,6 +1075,7 @@ ErrHandler:
         frm.SetDataSource(m_oTable)
         AddHandler frm.OkHandler, AddressOf grd_SelectField
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
 
