@@ -61,11 +61,10 @@ Partial Friend Class frmDgn_Tables
     Private Sub GetTables()
         m_oRepo.Connect(g_newConnState)
         m_oTabs = m_oRepo.GetAll(m_sRtId, True, False, False)
-        ' GetAll returns Nothing on failure; the error is only shown here and not raised, and
-        ' m_oTabs is left as Nothing.
+        ' GetAll returns Nothing on failure; the error is raised, so it reaches the Catch in the
+        ' Load handler and the rest of the form setup is skipped (as in InitSheetName).
         If m_oTabs Is Nothing Then
-            ErrorControl.EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription, "getTables")
-            Exit Sub
+            Err.Raise(m_oRepo.ErrNumber, , m_oRepo.ErrDescription)
         End If
     End Sub
 
@@ -115,7 +114,7 @@ Partial Friend Class frmDgn_Tables
         ' With bDelete the existing field nodes are removed first, so calling this again rebuilds
         ' the field list without duplicates.
         If bDelete = True Then
-            nd = tv.GetNode(strKey).Nodes(0)        'Child
+            nd = tv.GetNode(strKey).FirstNode        'Child
             While Not nd Is Nothing
                 ndTmp = nd
                 ' The next sibling is read before the current node is removed, because a removed
