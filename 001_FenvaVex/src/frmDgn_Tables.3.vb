@@ -153,7 +153,9 @@ Partial Friend Class frmDgn_Tables
             FldProp(grdFld.Text(grdFld.CurrentRowIndex, 19))
         Else
             ' On the table pages, this opens the table's node in the tree.
-            ClickTvByKey(NodeKey(frmDgn_Tables.CESEnum_tvType.Table, GetNowTab.Id))
+            Dim oTab As ESRtTable = GetNowTab()
+            If oTab Is Nothing Then Exit Sub
+            ClickTvByKey(NodeKey(frmDgn_Tables.CESEnum_tvType.Table, oTab.Id))
         End If
     End Sub
 
@@ -370,6 +372,7 @@ ErrHandler:
 
         Dim iFld As Integer
         Dim sGrpFlds As String
+        Dim sGrpIds As String = ""
 
         '保存表格的分组信息的改变
         '保存表格的分组信息的改变
@@ -381,12 +384,13 @@ ErrHandler:
             If grdGrp.Text(i, 1) <> "" And grdGrp.Text(i, 1) <> "0" Then 'SC_COL_GRP_FLDID
 
                 iFld = grdGrp.Text(i, 1) 'SC_COL_GRP_FLDID
-                ' A group field counts as a duplicate whether it was stored bare or with ":2".
+                ' A group field counts as a duplicate whatever level it was stored with.
                 ' Level 1 is stored bare and higher levels get ":level", so field 5 at level 1 and
                 ' field 8 at level 2 give "5,8:2".
-                If ItemExists(iFld, sGrpFlds) Or ItemExists(iFld & ":2", sGrpFlds) Then 'TM0135
+                If ItemExists(iFld, sGrpIds) Then 'TM0135
                     Err.Raise(-1, , ErrMsg(35999, grdGrp.FormattedValue(i, 1)))
                 End If
+                sGrpIds = sGrpIds & "," & iFld
                 sGrpFlds = sGrpFlds & "," & iFld
 
                 If CDbl(grdGrp.Text(i, 2)) > 1 Then
