@@ -278,6 +278,7 @@ Partial Friend Class frmDgn_Tables
             Me.grdGrp.SetRow(0, 0, 1)
             '清空第一行，锁定删除按钮
             Me.btnRemove.Enabled = False
+            ChangeOn()
         Else
             Me.grdGrp.Rows.Remove(Me.grdGrp.CurrentRow)
             AdjustBtnState()
@@ -622,7 +623,7 @@ errH:
             s = id
             If Not m_oRepo.DeleteFlds(m_oTab, s) Then
                 ' This repository error text is replaced with a "field is referenced" message.
-                If m_oRepo.ErrDescription.IndexOf("Error in ESRtField.DeleteFlds: (0)") > 0 Then
+                If m_oRepo.ErrDescription.IndexOf("Error in ESRtField.DeleteFlds: (0)") >= 0 Then
                     ' ESRtField.DeleteFlds 重新定义的错误描述
                     Err.Raise(m_oRepo.ErrNumber, , LoadResString("R21318", "该字段已被引用，不能删除。"))
                 Else
