@@ -21,7 +21,7 @@ Partial Friend Class frmDgn_TablesWord
 		' The library Id must be stored before the dialog is shown, because the Load handler reads
 		' it when it fetches the tables.
 		m_sRtId = rtId
-		Call MyBase.ShowAndReturn()
+		Return MyBase.ShowAndReturn()
 	End Function
 
 	Private Sub GetTables()
@@ -122,6 +122,7 @@ Partial Friend Class frmDgn_TablesWord
 		If grdGrp.RowCount = 1 Then
 			grdGrp.SetRow(0, 0, 1)
 			btnRemove.Enabled = False
+			ChangeOn()
 		Else
 			grdGrp.Rows.Remove(grdGrp.CurrentRow)
 			AdjustBtnState()
