@@ -334,7 +334,7 @@ ErrHandler:
 		
 		GetTables()
 		m_oTab = m_oTabs.Item(name)
-		tv.Remove(CStr(fldId))
+		tv.Remove(NodeKey(CESEnum_tvType.Fld, CStr(fldId)))
 		
 		
 		If m_oTab.Fields.Count = 0 Then
@@ -453,15 +453,15 @@ ErrHandler:
                 ' Change monitoring is off while the cells are cleared, so clearing them is not
                 ' flagged as an unsaved edit. The standard is removed in the database straight
                 ' away by RemoveStds, not through save.
-                m_bMonitorChange = False
-                grdFld.Text(rowIndex, CESEnum_Fld.StdId) = ""
-                grdFld.Text(rowIndex, CESEnum_Fld.StdName) = ""
                 Dim objRepo As ESDBFieldWordRepo
                 objRepo = New ESDBFieldWordRepo
                 objRepo.Connect(g_newConnState, "", "")
                 If Not objRepo.RemoveStds(oFld.Id) Then
                     Err.Raise(objRepo.ErrNumber, , objRepo.ErrDescription)
                 End If
+                m_bMonitorChange = False
+                grdFld.Text(rowIndex, CESEnum_Fld.StdId) = ""
+                grdFld.Text(rowIndex, CESEnum_Fld.StdName) = ""
 
                 oFld.StdId = 0
                 oFld.StdName = ""
