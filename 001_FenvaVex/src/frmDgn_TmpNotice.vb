@@ -190,6 +190,8 @@ ErrorHandler:
         End With
         Exit Sub
 ErrorHandler:
+        cmdExpress.Enabled = False
+        cmdOk.Enabled = False
         EchoError(Err.Number, Err.Description, Me.Text, True, 0)
         Exit Sub
     End Sub
