@@ -40,6 +40,7 @@ Public Class frmDgn_TmpWordSaveAs
     ''' SaveTables runs.
     ''' </summary>
     Private m_sReplaceTabs As String
+    Private m_bTablesSaved As Boolean
     Private m_iClassIdSelected As Integer
     Private m_sClassNameSelected As String
     Private m_iCurrentPage As Integer
@@ -317,7 +318,7 @@ Public Class frmDgn_TmpWordSaveAs
         m_oRules = m_oRuleRepo.GetAll(filterR)
 
         If m_oRules Is Nothing Then _
-            ErrorControl.EchoError(m_oRuleRepo.ErrNumber, "", m_oRuleRepo.ErrDescription, True, 0) : Exit Sub
+            ErrorControl.EchoError(m_oRuleRepo.ErrNumber, m_oRuleRepo.ErrDescription, "", True, 0) : Exit Sub
 
         ' With no rules, the rules option is disabled, so page 1 becomes the finishing page.
         If m_oRules.Count = 0 Then
@@ -478,6 +479,7 @@ Public Class frmDgn_TmpWordSaveAs
 
             '再另存数据表
             Call SaveTables(strFolder)
+            If Not m_bTablesSaved Then Exit Function
 
             Dim oFilterT As New CESType_FilterTable
             Dim oOld_Tb As ESDBTablesWord
@@ -735,6 +737,7 @@ Public Class frmDgn_TmpWordSaveAs
             ' This is reset on each call, so a retried save does not keep pairs from an earlier
             ' attempt.
             m_sReplaceTabs = ""
+            m_bTablesSaved = False
 
             lR = gridTab.RowCount
             For lC = 1 To lR
@@ -786,6 +789,7 @@ Public Class frmDgn_TmpWordSaveAs
                         ErrorControl.EchoError(m_oRttRepo.ErrNumber, m_oRttRepo.ErrDescription, Me.Text, True, 0) : Exit Sub
                 Next
             End If
+            m_bTablesSaved = True
 
         Catch ex As Exception
             ErrorControl.EchoError(-1, ResourceControl.LoadResString(27237) & ex.Message, Me.Text, True, 0)
