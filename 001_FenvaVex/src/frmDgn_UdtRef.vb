@@ -23,7 +23,7 @@ Public Class frmDgn_UdtRef
     Public Overloads Function ShowAndReturn(ByVal dataType As String) As Boolean
         ' Set before ShowDialog because the Load handler reads it to query references.
         m_sDataType = dataType
-        Me.ShowDialog()
+        Return (Me.ShowDialog() = DialogResult.OK)
     End Function
 
     Private Sub frmDgn_UdtRef_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
