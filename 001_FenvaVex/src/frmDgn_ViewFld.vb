@@ -63,7 +63,7 @@ Partial Friend Class frmDgn_ViewFld
     Private Sub cmdAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdd.Click
 
         grd.RowCount = grd.RowCount + 1
-        UpDownState(grd.RowCount)
+        UpDownState(grd.CurrentRowIndex)
 
     End Sub
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
@@ -321,7 +321,7 @@ vbErrHnd:
 
 
     Private Sub btnBatchSetting_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBatchSetting.Click
-        Dim oFrm As New frmDgn_SelectViewFld
+        Using oFrm As New frmDgn_SelectViewFld
         AddHandler oFrm.AfterGridLoad, AddressOf AfterGridLoad
 
         '打开字段选择窗体
@@ -357,6 +357,8 @@ vbErrHnd:
             Next
 
         End If
+        RemoveHandler oFrm.AfterGridLoad, AddressOf AfterGridLoad
+        End Using
     End Sub
 
     Private Sub AfterGridLoad(grid As Ocx11.MyGrid)
