@@ -143,7 +143,7 @@ ErrorHandle:
     Private Sub btnAddRole_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddRole.Click
         Dim ids As String = ""
         Dim names As String = ""
-        ' Holds the RoleId column of every row, passed so the picker leaves those ids out.
+        ' Holds the RoleId column of every role row, passed so the picker leaves those ids out.
         Dim excids As String = GetRolesInGrd()
         If PubSelectFunc.SelectRole(ids, names, excids) Then
             AddItem(ids, names, 0)
@@ -201,7 +201,7 @@ ErrorHandle:
         If grd.RowCount = 0 Then Return ""
         Dim retID As String = ""
         For r = 0 To grd.RowCount - 1
-            AppItemToList(grd.Text(r, CESEnum_GrdCol.RoleId), retID, ",", False)
+            If grd.Text(r, CESEnum_GrdCol.AuthBy) = "0" Then AppItemToList(grd.Text(r, CESEnum_GrdCol.RoleId), retID, ",", False)
         Next
         Return retID
     End Function
