@@ -95,6 +95,10 @@ Public Class frmDgn_WordSubTmp
         Dim oRepo As New ESTmpWordRepo()
         oRepo.Connect(g_newConnState)
         Dim bReturn As Boolean = oRepo.DeleteSubTmp(m_oESTmpWord.RtId, g_newConnState.loginInfo.userId)
+        If Not bReturn Then
+            EchoError(oRepo.ErrNumber, oRepo.ErrDescription, , True)
+            Return
+        End If
         m_oESTmpWord.SubTmpFile = ""
 
         BtnState()
