@@ -6,9 +6,15 @@ Public Class frmDgn_cBOClass
     ''' Returns OK only after a successful save.
     ''' </summary>
     Public Function ShowAndReturn(ByRef boClass As cBOClass, ByVal boRepo As IcBOClassRepo) As DialogResult
+        Dim sOldName As String = boClass.ClassName
+        Dim iOldSuperId As Integer = boClass.SuperId
         Me.m_oBOClassTemp = boClass
         Me.m_oBOClassRepo = boRepo
         Me.ShowDialog()
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
+            Me.m_oBOClassTemp.ClassName = sOldName
+            Me.m_oBOClassTemp.SuperId = iOldSuperId
+        End If
         boClass = Me.m_oBOClassTemp
         Return Me.DialogResult
     End Function
