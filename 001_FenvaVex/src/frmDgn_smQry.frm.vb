@@ -578,12 +578,12 @@ L1:
                 If sVarName <> "" Then
                     ' 判断calNode1是否存在
                     If Not xmlVars Is Nothing Then
-                        xmlNode1 = xmlVars.SelectSingleNode("var[@name='" & sVarName & "']")
+                        xmlNode1 = FindVar(xmlVars, sVarName)
                     End If
                     ' The first occurrence moves the old node into the new list, so a repeated
                     ' name is found there instead of in xmlVars. This keeps one var per name.
                     If xmlNode1 Is Nothing Then
-                        xmlNode1 = xmlNodeNew.SelectSingleNode("var[@name='" & sVarName & "']")
+                        xmlNode1 = FindVar(xmlNodeNew, sVarName)
                         If xmlNode1 Is Nothing Then
                             xmlNode1 = xmlDoc.CreateElement("var")
                             xmlNode1.SetAttribute("name", sVarName)
@@ -617,6 +617,16 @@ L1:
         Call ErrorControl.EchoError(Err.Number, Err.Description, Me.Text)
         Resume L0
     End Sub
+
+    Private Function FindVar(ByVal parent As Xml.XmlElement, ByVal varName As String) As Xml.XmlElement
+        For Each node As Xml.XmlNode In parent.ChildNodes
+            If node.NodeType = Xml.XmlNodeType.Element AndAlso node.Name = "var" AndAlso _
+                CType(node, Xml.XmlElement).GetAttribute("name") = varName Then
+                Return CType(node, Xml.XmlElement)
+            End If
+        Next
+        Return Nothing
+    End Function
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
         ' The dialog closes only after a successful save.
@@ -834,7 +844,7 @@ L1:
     End Sub
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 
@@ -943,8 +953,9 @@ L1:
     End Sub
 
     ''' <summary>
-    ''' Rows with the same Id must have different, non-overlapping department lists. sDeptId and
-    ''' sDeptName collect the Id and DeptIds of earlier rows, "|"-separated and index-aligned. E.g.
+    ''' Rows with the same AuthType and Id must have different, non-overlapping department lists.
+    ''' sDeptId and sDeptName collect the AuthType:Id key and DeptIds of earlier rows, "|"-separated
+    ''' and index-aligned. E.g.
     ''' role 4 with "1,2" and role 4 with "2,5" share 2 and are rejected. "1" and "3" pass. Two
     ''' unrestricted rows are equal and are rejected. An unrestricted row and "3" pass.
     ''' </summary>
@@ -963,18 +974,18 @@ L1:
                     aDeptName = Split(sDeptName, "|")
 
                     For j = 0 To UBound(aDeptId)
-                        If aDeptId(j) = .Text(i, CESEnum_GrdQry.Id) And Not IsSame(aDeptName(j), .Text(i, CESEnum_GrdQry.DeptIds)) Then
+                        If aDeptId(j) = .Text(i, CESEnum_GrdQry.AuthType) & ":" & .Text(i, CESEnum_GrdQry.Id) And Not IsSame(aDeptName(j), .Text(i, CESEnum_GrdQry.DeptIds)) Then
                             Call ErrorControl.EchoMsg(ResourceControl.LoadResString("R52993", "不能在同一部门中设置相同的角色。"))
                             SSTab1.SelectedTab = _SSTab1_TabPage1
                             Exit Function
                         End If
                     Next j
 
-                    sDeptId = sDeptId & "|" & .Text(i, CESEnum_GrdQry.Id)
+                    sDeptId = sDeptId & "|" & .Text(i, CESEnum_GrdQry.AuthType) & ":" & .Text(i, CESEnum_GrdQry.Id)
                     sDeptName = sDeptName & "|" & .Text(i, CESEnum_GrdQry.DeptIds)
 
                 Else
-                    sDeptId = .Text(i, CESEnum_GrdQry.Id)
+                    sDeptId = .Text(i, CESEnum_GrdQry.AuthType) & ":" & .Text(i, CESEnum_GrdQry.Id)
                     sDeptName = .Text(i, CESEnum_GrdQry.DeptIds)
                 End If
             Next i
