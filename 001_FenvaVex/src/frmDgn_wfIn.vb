@@ -20,10 +20,13 @@ Friend Class frmDgn_wfIn
             txtTaskName.Focus()
             Exit Sub
         End If
-        ' Commas on both ends make a number match only a whole entry: with existing "11,12", "1"
-        ' becomes ",1,", which is not found in ",11,12,".
-        Dim sTasksTmp As String = "," & m_sTasksExists & ","
-        If InStr(1, sTasksTmp, "," & txtTaskName.Text & ",") > 0 Then
+        ' Each existing entry is compared as a number, so "012" or "12.0" matches an existing "12",
+        ' while "1" still does not match "11".
+        Dim bTaskExists As Boolean = False
+        For Each sTaskTmp As String In Split(m_sTasksExists, ",")
+            If IsNumeric(sTaskTmp) AndAlso CDbl(sTaskTmp) = CDbl(txtTaskName.Text) Then bTaskExists = True
+        Next
+        If bTaskExists Then
             ErrorControl.EchoMsg(ResourceControl.LoadResString("R35089"), True, ResourceControl.LoadResString("R14"))
             txtTaskName.Focus()
             Exit Sub
