@@ -54,6 +54,18 @@ Friend Class frmDgn_wfJoint
             txtTaskName.Focus() : Exit Sub
         End If
 
+        ' When data conditions are on, at least one row must be ticked before the task is changed.
+        If m_bInJoint AndAlso CBool(cboCond.ItemData) Then
+            Dim bAnyChecked As Boolean = False
+            For i = 0 To grd.RowCount - 1
+                If grd.Checked(i) Then bAnyChecked = True
+            Next
+            If Not bAnyChecked Then
+                ErrorControl.EchoMsg(ResourceControl.LoadResString("R34812"), True, ResourceControl.LoadResString("R14"))
+                grd.Focus() : Exit Sub
+            End If
+        End If
+
         With m_oWfTask
             .TName = PubFunc.ClearSpecChar(txtTaskName.Text)
             .RtId = m_sRtId
