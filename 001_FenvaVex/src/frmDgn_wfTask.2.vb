@@ -197,6 +197,7 @@ Partial Friend Class frmDgn_wfTask
 		
 		' Auto-submit is offered only while P3 is shown and _optDlType_0 is not selected.
 		chkAutoSubmit.Enabled = SSTab1.TabPages.Contains(P3) And (Not _optDlType_0.Checked)
+		If grdFlds.ColumnCount > 7 Then Call chkAutoSubmit_CheckStateChanged(chkAutoSubmit, New System.EventArgs)
 		chkCommitByData.Enabled = chkSendBack.Enabled
 		chkTempSave.Enabled = (Not chkReadOnly.Checked) And (Not m_iTaskType = 2)
 		
