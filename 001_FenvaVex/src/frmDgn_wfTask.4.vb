@@ -176,7 +176,7 @@ Partial Friend Class frmDgn_wfTask
                         Exit Function
                     End If
                     If Not IsNumeric(PubFunc.ClearSpecChar(Me._txtDlNum_0.Text)) Then
-                        ErrorControl.EchoMsg(ResourceControl.LoadResString("R4994"), True, ResourceControl.LoadResString("R14"))
+                        ErrorControl.EchoMsg(ResourceControl.LoadResString("R34994"), True, ResourceControl.LoadResString("R14"))
                         SSTab1.SelectedTab = P2
                         Me._txtDlNum_0.Focus()
                         ValidInput = False
@@ -474,7 +474,7 @@ Partial Friend Class frmDgn_wfTask
             oDataTran = Me.m_oWfTask.DataTrans.Item(i)
             ' Column 5 holds the target field id used to match a saved mapping to its row.
             iRowIndex = Me.grdTrans.FindRow(5, oDataTran.RtfIdTo, 0)
-            If iRowIndex < 0 Then Exit Sub
+            If iRowIndex < 0 Then Continue For
 
             ' Column 1 shows the source as "table.field", column 7 keeps the source field id, and
             ' column 6 stores "True" or "False" depending on whether IfIndex is non-zero.
