@@ -218,6 +218,7 @@ Partial Friend Class frmDgn_wfTaskAuth
         If lRoleNum > 0 Then
             For lRow = 0 To lRoleNum - 1
                 bEnterDept = m_oWftRoles.Item(lRow)
+                sRoleName = ""
                 For lRoleIndex = 0 To m_oRoles.Count - 1
                     If m_oRoles.Item(lRoleIndex).Id = bEnterDept.RoleId Then
                         sRoleName = m_oRoles.Item(lRoleIndex).Name
