@@ -76,7 +76,7 @@ EventErr:
         Try
             sRoles = ""
             For i As Integer = 0 To grd.RowCount - 1
-                If SimpleQry.RoleIsBuiltIn(grd.Text(i, grdCol.RoleId)) Then
+                If grd.Text(i, grdCol.AuthType) = "0" AndAlso SimpleQry.RoleIsBuiltIn(grd.Text(i, grdCol.RoleId)) Then
                     AppItemToList(grd.Text(i, grdCol.RoleId), sRoles, ",", False)
                 End If
             Next i
@@ -261,10 +261,12 @@ EventErr:
         Dim oNfsFolderRepo As NFSFolderRepo
         '给服务器发请求
         oNfsFolderRepo = New NFSFolderRepo
+        If m_oFolder.FolderId = 0 Then m_oFolder.FolderName = txtName.Text
         With oNfsFolderRepo
             .Connect(g_newConnState, "", "")
             If Not .SetAcl(m_oFolder) Then
-                Err.Raise(.ErrNumber, , .ErrDescription)
+                EchoError(.ErrNumber, .ErrDescription, Me.Text, True, 0)
+                Exit Sub
             End If
         End With
 
