@@ -35,8 +35,13 @@ Public Class frmPub_ImagePreview
         ' A missing or non-image path clears the picture.
         If System.IO.File.Exists(path) AndAlso PubFunc.FileIsImage(path) Then
             Dim fs As New System.IO.FileStream(path, FileMode.Open, FileAccess.Read, FileShare.Delete)
-            pImage = Image.FromStream(fs)
-            fs.Close()
+            Try
+                Using src As Image = Image.FromStream(fs)
+                    pImage = New Bitmap(src)
+                End Using
+            Finally
+                fs.Close()
+            End Try
         End If
         picMain.Image = pImage
     End Sub
@@ -116,7 +121,9 @@ Public Class frmPub_ImagePreview
             Dim pImage As Image
             Using fs = System.IO.File.Open(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 Try
-                    pImage = Image.FromStream(fs)
+                    Using src As Image = Image.FromStream(fs)
+                        pImage = New Bitmap(src)
+                    End Using
                 Catch ex As Exception
                     ' An unreadable image hides the form instead of reporting an error.
                     Me.Hide()
