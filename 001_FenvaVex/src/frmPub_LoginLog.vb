@@ -107,10 +107,11 @@ Public Class frmPub_LoginLog
     Private Sub Find_Click(sender As Object, e As EventArgs) Handles Find.Click
         ClearFilter()
 
-        Dim frm = New frmPub_LoginLogFilter()
+        Using frm = New frmPub_LoginLogFilter()
         If frm.ShowAndReturn(m_oFilter, Not m_bOnlyCurrUser) = DialogResult.OK Then
             ShowGrid_Log(LogType.log_find)
         End If
+        End Using
 
     End Sub
 
