@@ -72,9 +72,10 @@ Public Class frmPub_LoginLogFilter
         End If
 
         Dim aryUserInfo As UserSimples
-        m_bSelUserIds = ""
+        Dim strSelUserIds As String = ""
         aryUserInfo = Nothing
-        If PubSelectFunc.SelectUsers(m_bSelUserIds, aryUserInfo, strDeptId, 0, "", True) Then
+        If PubSelectFunc.SelectUsers(strSelUserIds, aryUserInfo, strDeptId, 0, "", True) Then
+            m_bSelUserIds = strSelUserIds
             Me.txtUserLogins.Text = aryUserInfo.UserNames
         End If
 
