@@ -59,7 +59,7 @@ Public Class frmPub_LoginProp
             m_proxy.server = txtProxyIp.Text
             m_proxy.port = txtProxyPort.Text
             m_proxy.userName = txtProxyUserName.Text
-            m_proxy.userPwd = txtProxyUserPwd.Text.Trim
+            m_proxy.userPwd = txtProxyUserPwd.Text
         End If
 
         DialogResult = Windows.Forms.DialogResult.OK
