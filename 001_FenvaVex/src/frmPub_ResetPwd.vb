@@ -12,6 +12,7 @@ Public Class frmPub_ResetPwd
     Private Sub frmPub_ResetPwd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not sendVerCode() Then
             MyClass.Close()
+            Return
         End If
         MyClass.Timer1.Enabled = True
         MyClass.btnSendVerCode.Enabled = False
@@ -69,9 +70,10 @@ Public Class frmPub_ResetPwd
                     m_oUser.SendVerCode(sSendMsg, sVerCode, 5)
                     bEmailSent = True
                 Catch ex As Exception
-                    ErrorControl.EchoMsg(m_oUser.ErrDescription, MyClass.Text)
-                    bEmailSent = False
-                    Return False
+                    If Not bEmailSent Then
+                        ErrorControl.EchoMsg(m_oUser.ErrDescription, MyClass.Text)
+                        Return False
+                    End If
                 End Try
 
             End If
