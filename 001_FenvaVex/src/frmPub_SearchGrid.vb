@@ -52,6 +52,7 @@ Public Class frmPub_SearchGrid
 
     Private Sub Grid_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Grid.CellDoubleClick
         ' Double-clicking a cell confirms exactly like the OK button.
+        If e.RowIndex < 0 Then Return
         btnOk_Click(btnOk, New EventArgs)
     End Sub
 
