@@ -320,9 +320,10 @@ Partial Public Class frmPub_StoreBuyList
 
         If m_oNetImages.ContainsKey(url) Then
             oStream = m_oNetImages.Item(url)
+            oStream.Position = 0
         Else
             Dim netRequest As System.Net.HttpWebRequest
-            Dim netResp As System.Net.WebResponse
+            Dim netResp As System.Net.WebResponse = Nothing
             Dim buf() As Byte
             Dim size As Integer
 
@@ -339,6 +340,7 @@ Partial Public Class frmPub_StoreBuyList
                     size = netResp.GetResponseStream.Read(buf, 0, buf.Length)
                     oStream.Write(buf, 0, size)
                 Loop While size > 0
+                oStream.Position = 0
 
                 m_oNetImages.Add(url, oStream)
 
@@ -346,6 +348,7 @@ Partial Public Class frmPub_StoreBuyList
                 oStream = Nothing
 
             Finally
+                If netResp IsNot Nothing Then netResp.Close()
                 netRequest = Nothing
             End Try
         End If
@@ -495,7 +498,8 @@ Partial Public Class frmPub_StoreBuyList
                     Dim oRestore As New cESRestore
                     oRestore.Connect(g_newConnState, "", "")
                     If Not oRestore.RestoreDB(g_newConnState.loginInfo.appId, sSbakPath) Then
-                        EchoError(-1, oRestore.ErrNumber, oRestore.ErrDescription, Me.Text, True)
+                        EchoError(oRestore.ErrNumber, oRestore.ErrDescription, Me.Text, True, 0)
+                        Exit Sub
                     End If
 
                     '升级
