@@ -28,7 +28,8 @@ Friend Class frmPub_StoreLogin
             Dim sMsg As String
 
             sPostData = "Platform=5&LoginName={0}&UserPwd={1}"
-            sPostData = String.Format(sPostData, txtUserName.Text, txtPwd.Text)
+            ' The values are form-encoded in GB2312, the encoding PostData sends the body in.
+            sPostData = String.Format(sPostData, System.Web.HttpUtility.UrlEncode(txtUserName.Text, System.Text.Encoding.GetEncoding("GB2312")), System.Web.HttpUtility.UrlEncode(txtPwd.Text, System.Text.Encoding.GetEncoding("GB2312")))
 
             sResp = PostData(m_sApiRootUrl & m_sActionUrl, sPostData)
             oStatus = JsonConvert.DeserializeObject(sResp)
