@@ -9,6 +9,7 @@ Imports ESFramework11.Common.Exceptions
 Imports ESFramework11.ClientUtils
 Imports ESFramework11.Dal
 Imports CLDBCommon
+Imports System.Collections.Generic
 
 Namespace FenvaVex
 Friend Class frmRun_AutoFill
@@ -22,6 +23,10 @@ Friend Class frmRun_AutoFill
     ''' A comma-separated list of the ids of the people to run for.
     ''' </summary>
     Private m_sUserIds As String
+    ''' <summary>
+    ''' The plans already saved from this dialog, by person id, so that pressing OK again updates them.
+    ''' </summary>
+    Private m_oSaved As New Dictionary(Of String, ESAFPlan)
 
     <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
         MyBase.New()
@@ -63,7 +68,7 @@ Friend Class frmRun_AutoFill
                 x = m_oX
                 x.Name = txtName.Text
             Else
-                x = New ESAFPlan()
+                If Not m_oSaved.TryGetValue(sAllOp(i), x) Then x = New ESAFPlan()
                 x.RtIds = m_oX.RtIds
                 x.RtNames = m_oX.RtNames
                 x.Schedule = m_oX.Schedule
@@ -72,6 +77,7 @@ Friend Class frmRun_AutoFill
                 x.Name = IIf(sAllOp.Length = 1, Me.txtName.Text, Me.txtName.Text & "_" & sOp.Split(",")(i))
             End If
             SaveOneAfPlan(x, Integer.Parse(sAllOp(i)))
+            m_oSaved(sAllOp(i)) = x
         Next
         ' The caller gets m_oX's id even when several plans were saved.
         Me.a_tid = m_oX.Id
@@ -155,6 +161,7 @@ ErrHand:
             txtTmps.Text = m_oX.RtNames
         End If
 ExitHand:
+        If dlg IsNot Nothing Then dlg.Dispose()
         dlg = Nothing
         Exit Sub
 ErrHand:
