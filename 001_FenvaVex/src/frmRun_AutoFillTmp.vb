@@ -160,7 +160,7 @@ L0:
                 Else
                     fillUser2.Checked = True
                 End If
-                m_sUserIds = .UserId
+                m_sUserIds = .UserIds
                 If .FillType = 1 Then
                     fillType1.Checked = True
                 Else
