@@ -147,7 +147,7 @@ Partial Class frmRun_BatchDealWi
                                 End If
                                 oRs = oStdRepo.Execute(oStdInfo)
                                 If oStdInfo.ErrNumber <> 0 Then
-                                    Err.Raise(oStdRepo.ErrNumber, , oStdRepo.ErrDescription)
+                                    Err.Raise(oStdInfo.ErrNumber, , oStdInfo.ErrDescription)
                                 End If
                                 For j = 1 To oRs.rowCount
                                     cboCol.AddItem(oRs.fields(0), "", True)
@@ -319,6 +319,7 @@ ER:
             grd.Text(grd.CurrentRowIndex, iCol) = m_oFld.Text
             Dim pnl As Panel = CType(m_oFld.Parent, Panel)
             pnl.Controls.Remove(m_oFld)
+            m_oFld.Dispose()
             ' Cleared so a later end-edit on another cell does not write this combo's text there.
             m_oFld = Nothing
         End If
@@ -377,6 +378,7 @@ ER:
             grd.Text(grd.CurrentRowIndex, iCol) = m_oButSel.EditingControlFormattedValue
             Dim pnl As Panel = CType(m_oButSel.Parent, Panel)
             pnl.Controls.Remove(m_oButSel)
+            m_oButSel.Dispose()
             m_oButSel = Nothing
         End If
     End Sub
@@ -388,7 +390,9 @@ ER:
             iCol = grd.RealColumnIndex(grd.CurrentCell.ColumnIndex)
             Dim pnl As Panel
             Dim ctl As TextBox = CType(e.Control, TextBox)
-            pnl = CType(ctl.Parent, Panel)
+            ' A grid that hosts its text box without a panel (Mono's) keeps the plain text box.
+            pnl = TryCast(ctl.Parent, Panel)
+            If pnl Is Nothing Then Exit Sub
             pnl.Controls.Clear()
             pnl.Dock = DockStyle.Fill
             m_oButDate = New Ocx11.DataGridViewCalendarEditingControl
@@ -406,6 +410,7 @@ ER:
             pnl.Controls.Add(ctl)
             ctl.Dock = DockStyle.Fill
         Catch ex As Exception
+            EchoError(-1, ex.Message, ex.Source, True, 0)
         End Try
     End Sub
     Private Sub ShowDateEnd()
@@ -416,6 +421,7 @@ ER:
                 grd.Text(grd.CurrentRowIndex, iCol) = m_oButDate.EditingControlFormattedValue
                 Dim pnl As Panel = CType(m_oButDate.Parent, Panel)
                 pnl.Controls.Remove(m_oButDate)
+                m_oButDate.Dispose()
                 m_oButDate = Nothing
             End If
         Catch ex As Exception
@@ -449,7 +455,7 @@ ER:
                         str2 = Split(str(j), "->")
                         lCol = CInt(str2(1))
                         iRow2 = grd.FindRow(CESEnum_GrdCol.RtfId, lCol, 0)
-                        If iRow2 > 0 Then
+                        If iRow2 >= 0 Then
                             grd.Text(iRow2, CESEnum_GrdCol.V1) = oData(j, 0)
                             grd.Checked(iRow2) = True
                         End If
