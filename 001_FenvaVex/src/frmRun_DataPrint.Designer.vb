@@ -541,7 +541,7 @@ Partial Class frmRun_DataPrint
 		Me.Label3.Name = "Label3"
 		Me.Label3.Size = New System.Drawing.Size(139, 20)
 		Me.Label3.TabIndex = 25
-		Me.Label3.Tag = "5528"
+		Me.Label3.Tag = "5527"
 		Me.Label3.Text = "选择打印方式：5527"
 		'
 		'Picture2
