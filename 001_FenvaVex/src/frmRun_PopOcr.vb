@@ -69,6 +69,11 @@ Public Class frmRun_PopOcr
 
     Private Function showGrid_VatInvoice(oInfo As ESClient10.OCRInfo) As Boolean
 
+        For Each oRow As DataGridViewRow In Me.grdMain.Rows
+            If Not oRow.IsNewRow Then
+                oRow.Cells(1).Value = ""
+            End If
+        Next
         For Each KeyValue As KeyValuePair(Of String, String) In oInfo.Infos
             With Me.grdMain
                 Dim row As Int32 = .FindRow(1, KeyValue.Key, 0)
@@ -78,8 +83,8 @@ Public Class frmRun_PopOcr
                 End If
             End With
         Next
-        ' Detail rows are cleared on every run, but header cells are not, so a key missing from a
-        ' later result keeps the earlier value.
+        ' Detail rows and header cells are cleared on every run, so a key missing from a later
+        ' result shows empty.
         Me.grdDetail.Rows.Clear()
         For Each oDetail As ESClient10.VatInvoiceItem In oInfo.Items
             ' Values go in by position, so this order must match the detail columns added in
