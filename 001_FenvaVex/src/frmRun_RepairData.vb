@@ -93,7 +93,11 @@ ErrHandler:
         ' with an empty sErr does not stop validation.
         If txtName.Text <> m_oX.Name Then
             Dim sErr As String = ""
-            If m_oRepo.CheckUnique(m_oX, sErr) = False Then
+            Dim sOldName As String = m_oX.Name
+            m_oX.Name = txtName.Text
+            Dim bUnique As Boolean = m_oRepo.CheckUnique(m_oX, sErr)
+            m_oX.Name = sOldName
+            If bUnique = False Then
                 If sErr <> "" Then
                     Err.Raise(-1, , sErr)
                 End If
