@@ -169,7 +169,7 @@ ErrHandler:
                 txtData.Text = grd.Text(iRow, CESEnum_GrdCol.V1)
                 ' Checked must be read before ShowDateEnd releases m_oButDate. An unchecked box
                 ' blanks the cell after the picker's value was written.
-                bFill = m_oButDate.Checked
+                bFill = m_oButDate Is Nothing OrElse m_oButDate.Checked
                 ShowDateEnd()
                 If bFill = False Then
                     grd.Text(iRow, CESEnum_GrdCol.V1) = ""
@@ -271,6 +271,7 @@ ErrHandler:
             grd.Text(grd.CurrentRowIndex, iCol) = m_oFld.Text
             pSel = CType(m_oFld.Parent, Panel)
             pSel.Controls.Remove(m_oFld)
+            m_oFld.Dispose()
             m_oFld = Nothing
         End If
         Exit Sub
@@ -344,6 +345,7 @@ ErrHandler:
             grd.Text(grd.CurrentRowIndex, iCol) = CStr(m_oButSel.EditingControlFormattedValue)
             pSel = CType(m_oButSel.Parent, Panel)
             pSel.Controls.Remove(m_oButSel)
+            m_oButSel.Dispose()
             m_oButSel = Nothing
         End If
         Exit Sub
@@ -379,7 +381,7 @@ ErrHandler:
                         sTmp2 = Split(sInfoList(i), "->")
                         iTmp = CInt(sTmp2(1))
                         j = grd.FindRow(CESEnum_GrdCol.RtfId, iTmp, 0)
-                        If j > 0 Then
+                        If j >= 0 Then
                             grd.Text(j, CESEnum_GrdCol.V1) = sTmp3(i, 0)
                         End If
                     Next
@@ -420,7 +422,9 @@ ErrHandler:
 
             iCol = grd.RealColumnIndex(grd.CurrentCell.ColumnIndex)
             txtSel = CType(e.Control, TextBox)
-            pSel = CType(txtSel.Parent, Panel)
+            ' A grid that hosts its text box without a panel (Mono's) keeps the plain text box.
+            pSel = TryCast(txtSel.Parent, Panel)
+            If pSel Is Nothing Then Exit Sub
             pSel.Controls.Clear()
             pSel.Dock = DockStyle.Fill
 
@@ -443,7 +447,7 @@ ErrHandler:
             txtSel.Dock = DockStyle.Fill
 
         Catch ex As Exception
-
+            EchoError(-1, ex.Message, ex.Source, True, 0)
         End Try
     End Sub
     Private Sub ShowDateEnd()
@@ -455,6 +459,7 @@ ErrHandler:
                 grd.Text(grd.CurrentRowIndex, iCol) = CStr(m_oButDate.EditingControlFormattedValue)
                 pSel = CType(m_oButDate.Parent, Panel)
                 pSel.Controls.Remove(m_oButDate)
+                m_oButDate.Dispose()
                 m_oButDate = Nothing
             End If
         Catch ex As Exception
