@@ -34,7 +34,7 @@ Friend Class frmRun_SelectColumn
             .AddItem(2, ResourceControl.LoadResString("R5419", "已处理工作(分模板)"), True)
             .AddItem(3, ResourceControl.LoadResString("R5420", "全部待办事宜"), True)
             .AddItem(4, ResourceControl.LoadResString("R5421", "待办事宜(分模板)"), True)
-            .ItemData = m_iType
+            .ItemData = m_iType - 1
         End With
     End Sub
 
@@ -185,7 +185,7 @@ Friend Class frmRun_SelectColumn
                         ' Bubbles the checked row up until it sits at the top or under another
                         ' checked row. Checked columns thus gather at the top in saved order.
                         Do While .CurrentRowIndex <> 0
-                            If .Checked(.CurrentRowIndex) Then
+                            If .Checked(.CurrentRowIndex - 1) Then
                                 Exit Do
                             Else
                                 ChangeRow(-1)
