@@ -395,9 +395,14 @@ Friend Class frmRun_TmpRmd
                 m_oTmpRmd.CreUName = g_newConnState.loginInfo.userName
             End If
 
+            If Not m_oTmpRmdRepo.CheckUnique(m_oTmpRmd) Then
+                ErrorControl.EchoError(m_oTmpRmdRepo.ErrNumber, m_oTmpRmdRepo.ErrDescription, Me.Text, True, 0)
+                Exit Sub
+            End If
+
             ' The task is saved first so its Id can be copied into TaskId before the reminder is
             ' saved. Setting DialogResult to Abort closes the modal dialog. Uniqueness and save
-            ' failures below leave it open for correction.
+            ' failures of the reminder leave it open for correction.
             If Not m_oESAutoTaskRepo.Save(m_oTmpRmd.Task, True) Then
                 ErrorControl.EchoError(m_oESAutoTaskRepo.ErrNumber, m_oESAutoTaskRepo.ErrDescription, Me.Text, True, 0)
                 Me.DialogResult = Windows.Forms.DialogResult.Abort
@@ -405,11 +410,6 @@ Friend Class frmRun_TmpRmd
             End If
 
             m_oTmpRmd.TaskId = m_oTmpRmd.Task.Id
-
-            If Not m_oTmpRmdRepo.CheckUnique(m_oTmpRmd) Then
-                ErrorControl.EchoError(m_oTmpRmdRepo.ErrNumber, m_oTmpRmdRepo.ErrDescription, Me.Text, True, 0)
-                Exit Sub
-            End If
 
             If Not m_oTmpRmdRepo.Save(m_oTmpRmd) Then
                 ErrorControl.EchoError(m_oTmpRmdRepo.ErrNumber, m_oTmpRmdRepo.ErrDescription, Me.Text, True, 0)
@@ -558,9 +558,9 @@ Friend Class frmRun_TmpRmd
 
     Private Function ShowCustomNotice(ByVal showQryDataDetail As Boolean, ByVal hasNewLine As Boolean, ByRef desc As String) As Boolean
         Dim frm As frmDgn_CustomNoticeRmd = New frmDgn_CustomNoticeRmd
-        ' Only the first table's fields are offered for insertion. The title passes False, False,
-        ' and the body passes True, True.
-        ShowCustomNotice = frm.ShowAndReturn(showQryDataDetail, hasNewLine, m_oRtts(0).Fields, m_arrSysVarNames, desc)
+        ' Only the first table's fields are offered for insertion, none without a table. The title
+        ' passes False, False, and the body passes True, True.
+        ShowCustomNotice = frm.ShowAndReturn(showQryDataDetail, hasNewLine, If(m_oRtts Is Nothing OrElse m_oRtts.Count = 0, New ESRtFields, m_oRtts(0).Fields), m_arrSysVarNames, desc)
         frm = Nothing
 
     End Function
