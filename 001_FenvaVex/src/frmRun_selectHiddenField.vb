@@ -328,6 +328,9 @@ ErrHandel:
             Exit Sub
         End If
 
+        If grd.RowCount = 0 Then
+            Exit Sub
+        End If
         vRttId = grd.Text(0, Enum_GH.eRttId)
         vRttElement = m_oXml.SelectSingleNode("root/rtt[@id='" & vRttId & "']")
         If vRttElement Is Nothing Then
