@@ -630,7 +630,7 @@ Public Class frmSys_ChgUserInfo
                 txtData.Text = Me.grdAddProp.Text(rowIndex, CESEnum_GH.Value)
                 ' Read before ShowDateEnd, which sets m_oButDate to Nothing. The clear below
                 ' overrides the date that ShowDateEnd writes.
-                bShowCheck = m_oButDate.Checked
+                bShowCheck = m_oButDate Is Nothing OrElse m_oButDate.Checked
 
                 ShowDateEnd()
 
