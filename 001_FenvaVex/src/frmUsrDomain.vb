@@ -157,6 +157,7 @@ L1:
             m_hDeNameIndex.Clear()
 
             Dim sLdapPath As String = "LDAP://" & txtDomainServer.Text
+            If m_oDE IsNot Nothing Then m_oDE.Dispose()
             m_oDE = SearchUser_ADHelper(sLdapPath, usrName, usrPassword)
 
             ' Starts at -1 so the first result gets 0. It counts every result, skipped ones
@@ -207,8 +208,8 @@ L1:
     End Sub
 
     Private Function SearchUser_ADHelper(ByVal domainADsPath As String, ByVal username As String, ByVal password As String) As DirectoryServices.SearchResultCollection
-        Dim de As DirectoryEntry = New DirectoryEntry(domainADsPath, username, password, AuthenticationTypes.Signing)
-        Dim adSearcher As DirectorySearcher = New DirectorySearcher(de, Me.AcceptButton)
+        Dim de As DirectoryEntry = New DirectoryEntry(domainADsPath, username, password, AuthenticationTypes.Secure Or AuthenticationTypes.Signing)
+        Dim adSearcher As DirectorySearcher = New DirectorySearcher(de)
 
         adSearcher.Filter = "(&(objectCategory=person)(objectClass=user))" 'find user
         ' At most 10000 entries are returned. The sort on name keeps grdUser alphabetical.
@@ -220,6 +221,10 @@ L1:
 
     Private Sub frmUsrDomain_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         m_oUsers = Nothing
+        If m_oDE IsNot Nothing Then
+            m_oDE.Dispose()
+            m_oDE = Nothing
+        End If
     End Sub
 
     Private Sub lstSel_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
