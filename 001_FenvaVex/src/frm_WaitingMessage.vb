@@ -66,8 +66,8 @@ Public Class frm_WaitingMessage
     ''' Invoke waits for it. m_oD points here, so the owner closing also closes this window.
     ''' </summary>
     Public Sub Close()
-        ClearOwner()
         Me.Invoke(New MethodInvoker(Sub()
+                                        ClearOwner()
                                         If Me.Owner IsNot Nothing Then
                                             RemoveHandler Me.Owner.FormClosed, m_oD
                                         End If
@@ -118,10 +118,11 @@ Public Class frm_WaitingMessage
         If Me.Owner IsNot Nothing Then
             RemoveHandler Me.Owner.FormClosed, m_oD
         End If
-        ' The flag is process-wide, so it is switched back on straight after the Owner change.
+        ' The flag is process-wide, so its previous value is restored straight after the Owner change.
+        Dim bCheck As Boolean = Control.CheckForIllegalCrossThreadCalls
         Control.CheckForIllegalCrossThreadCalls = False
         Me.Owner = Nothing
-        Control.CheckForIllegalCrossThreadCalls = True
+        Control.CheckForIllegalCrossThreadCalls = bCheck
     End Sub
     Private Sub SetOwner(ByVal parent As Form)
         ' Without a parent the window is made topmost instead of owned.
@@ -129,10 +130,11 @@ Public Class frm_WaitingMessage
             Me.TopMost = True
             Return
         End If
+        Dim bCheck As Boolean = Control.CheckForIllegalCrossThreadCalls
         Control.CheckForIllegalCrossThreadCalls = False
         Me.Owner = parent
         AddHandler Me.Owner.FormClosed, m_oD
-        Control.CheckForIllegalCrossThreadCalls = True
+        Control.CheckForIllegalCrossThreadCalls = bCheck
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If m_iDelay > 0 Then
