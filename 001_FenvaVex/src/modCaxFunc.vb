@@ -29,7 +29,10 @@ Module modCaxFunc
         Dim sErr As String = ""
         ' The late-bound GetDD call reports failure through sErr. Any non-empty text raises an
         ' error.
-        Dim sXML As String = CStr(CallByName(caxCaller, "GetDD", CallType.Method, caxType, sErr))
+        Dim oArgs() As Object = {caxType, sErr}
+        Dim bCopyBack() As Boolean = {False, True}
+        Dim sXML As String = CStr(Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateCall(caxCaller, Nothing, "GetDD", oArgs, Nothing, Nothing, bCopyBack, False))
+        sErr = CStr(oArgs(1))
         If Len(sErr) > 0 Then
             Err.Raise(-1, , "获取 cax 数据结构出错，" & sErr)
         End If
