@@ -13,9 +13,11 @@ Module modCompression
         Dim decompressedSize As Integer
 
         Dim fileStreamIn As IO.FileStream = New IO.FileStream(sourceFile, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim zipInStream As ZipInputStream = New ZipInputStream(fileStreamIn)
-        Dim entry As ZipEntry = zipInStream.GetNextEntry()
+        Dim zipInStream As ZipInputStream = Nothing
         Dim fileStreamOut As IO.FileStream = Nothing
+        Try
+        zipInStream = New ZipInputStream(fileStreamIn)
+        Dim entry As ZipEntry = zipInStream.GetNextEntry()
         While (entry IsNot Nothing)
             Dim fileDirectory = IO.Path.Combine(destFolder, IO.Path.GetDirectoryName(entry.Name))
             Dim fileName = IO.Path.Combine(fileDirectory, IO.Path.GetFileName(entry.Name))
@@ -38,8 +40,11 @@ Module modCompression
             End If
             entry = zipInStream.GetNextEntry()
         End While
-        zipInStream.Close()
-        If fileStreamOut IsNot Nothing Then fileStreamOut.Close()
+        Finally
+            If fileStreamOut IsNot Nothing Then fileStreamOut.Close()
+            If zipInStream IsNot Nothing Then zipInStream.Close()
+            fileStreamIn.Close()
+        End Try
     End Sub
 
     ''' <summary>
