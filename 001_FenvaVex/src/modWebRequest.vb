@@ -20,6 +20,7 @@ Module modWebRequest
             ' Only the message is kept; the original exception type and stack trace are lost.
             Throw New Exception(ex.Message)
         Finally
+            If stmR IsNot Nothing Then stmR.Close()
             req = Nothing
         End Try
 
@@ -37,13 +38,15 @@ Module modWebRequest
             ' string length.
             Dim bs As Byte() = Encoding.GetEncoding("GB2312").GetBytes(param)
             req.ContentLength = bs.Length
-            Dim stm As Stream = req.GetRequestStream
-            stm.Write(bs, 0, bs.Length)
-            ' The request stream must be closed before GetResponse can send the request.
-            stm.Close()
+            Using stm As Stream = req.GetRequestStream
+                stm.Write(bs, 0, bs.Length)
+                ' The request stream must be closed before GetResponse can send the request.
+                stm.Close()
+            End Using
 
-            Dim stmR As StreamReader = New StreamReader(req.GetResponse().GetResponseStream())
-            respHtml = stmR.ReadToEnd()
+            Using stmR As StreamReader = New StreamReader(req.GetResponse().GetResponseStream())
+                respHtml = stmR.ReadToEnd()
+            End Using
             Return respHtml
         Catch ex As Exception
             Throw New Exception(ex.Message)
