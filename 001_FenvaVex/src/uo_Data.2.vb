@@ -100,11 +100,11 @@ err_:
 
 
         '有效通知
-        ken = TvNodeKey.NodeKey(CESEnum_DataTvType.TmpValidNotice)
+        ken = TvNodeKey.NodeKey(CESEnum_DataTvType.TmpValidNotice, rtId)
         tv.AddNode(ken, m_sValue, keb, DataKey.NodeIcon(CESEnum_DataTvType.TmpValidNotice))
 
         '过期通知
-        ken = TvNodeKey.NodeKey(CESEnum_DataTvType.TmpExpiredNotice)
+        ken = TvNodeKey.NodeKey(CESEnum_DataTvType.TmpExpiredNotice, rtId)
         tv.AddNode(ken, m_sOverDue, keb, DataKey.NodeIcon(CESEnum_DataTvType.TmpExpiredNotice))
     End Sub
 
@@ -438,6 +438,8 @@ err_:
                 nodType = CESEnum_DataTvType.View
             Case "Q"
                 nodType = CESEnum_DataTvType.Qry
+            Case "W"
+                nodType = CESEnum_DataTvType.TmpWord
             Case "TRW"
                 nodType = CESEnum_DataTvType.TmpRW
             Case "TRWC"
@@ -453,6 +455,10 @@ err_:
             Case Else
                 nodType = CESEnum_DataTvType.TmpRWC
         End Select
+
+        If objType = CESEnum_objType.DashBoard Then
+            nodType = CESEnum_DataTvType.DashBoard
+        End If
 
         ken = TvNodeKey.NodeKey(nodType, id)
 
@@ -565,6 +571,9 @@ err_:
                 Me.UoData.Statistic()
             End If
         Catch ex As Exception
+            If Not busy Then
+                ApplyCursor()
+            End If
             Call EchoError(ex)
         Finally
             ' Drawing always resumes, even when loading the grid throws.
@@ -780,9 +789,9 @@ err_:
 
         ' The stored count leaves out the grid's own helper columns, so the index is shifted past
         ' them. Example: a saved count of 2 with "_chkMultiSelect" then "_rowNum" in front gives
-        ' freeze 4, and Columns(4) is the one marked frozen.
+        ' freeze 3, and Columns(3) is the one marked frozen.
         If key <> "" AndAlso m_hFrozenCols.ContainsKey(key) Then
-            Dim freeze As Integer = m_hFrozenCols(key)
+            Dim freeze As Integer = m_hFrozenCols(key) - 1
             If grd.Columns(0).Name = "_rowNum" Then
                 freeze += 1
             ElseIf grd.Columns(0).Name = "_chkMultiSelect" Then
@@ -791,7 +800,9 @@ err_:
                     freeze += 1
                 End If
             End If
-            grd.Columns(freeze).Frozen = True
+            If freeze >= 0 Then
+                grd.Columns(freeze).Frozen = True
+            End If
         End If
 
     End Sub
