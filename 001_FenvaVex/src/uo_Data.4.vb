@@ -194,7 +194,7 @@ Partial Public Class uo_Data
             Dim sCodeValLinkNos As String = ""
             Dim sFileLinkFields As String = ""
 
-            If m_sPicCols = "" And m_sLinkCols = "" And m_sFldLinkCols = "" Then
+            If m_sPicCols = "" And m_sLinkCols = "" And m_sFldLinkCols = "" And m_sMultiFileCols = "" Then
 
             Else
                 For i As Integer = 0 To oRs.fieldCount - 1
