@@ -51,6 +51,7 @@ Partial Public Class uo_Data
             .BExpired = False
             .State1 = 0
             .IsFirst = False
+            .CanWatchWfProc = False
             .CanReturn = False
 
             If .BEmpty Then
@@ -228,6 +229,7 @@ Partial Public Class uo_Data
                     m_oMenuState.bProc = False
                     m_oMenuState.bDelProc = False
                     m_oMenuState.bDel = m_oState.BDel And bCanLock
+                    m_oMenuState.bRepeal = False
                     m_oMenuState.bStopProc = False
                 End If
             Case CESEnum_DataTvType.TmpWord '个人模板
