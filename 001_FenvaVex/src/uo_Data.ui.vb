@@ -254,7 +254,7 @@ Partial Public Class uo_Data
         Dim sFldName As String = ""
         Select Case Me.m_oState.RealType
             Case CESEnum_DataTvType.TmpRW, CESEnum_DataTvType.TmpRO, CESEnum_DataTvType.TmpRWC, CESEnum_DataTvType.Done _
-                    , CESEnum_DataTvType.DoneRoot, CESEnum_DataTvType.TodoRoot
+                    , CESEnum_DataTvType.DoneRoot, CESEnum_DataTvType.TodoRoot, CESEnum_DataTvType.Todo
 
                 Dim sPicCols, sLinkCols, sFldLinkCols, sMultiFileCols As String
                 ' These arrays are indexed by the zero-based tab index and need an entry for every
