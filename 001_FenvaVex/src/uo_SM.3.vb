@@ -122,8 +122,8 @@ MyErr:
         grd.RowCount = rowCount
 
         Dim logintypename As String
-        logintypename = ""
         For row = 0 To rowCount - 1
+            logintypename = ""
             With sess.Item(row)
                 lClientType = .LoginType
                 Select Case lClientType
