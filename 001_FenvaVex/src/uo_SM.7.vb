@@ -7,6 +7,7 @@ Namespace FenvaVex
 Partial Public Class uo_SM
     Inherits Uo_BaseControl
 #Region "变量"
+    Private m_bImSaved As Boolean = False
 #End Region
 
 #Region "池中附件，另存附件"
@@ -331,8 +332,8 @@ Partial Public Class uo_SM
 
             End Select
 
-            ' Opened in append mode: choosing an existing file adds to it instead of replacing it.
-            Dim SW As New StreamWriter(fileName, True)
+            ' Overwritten: choosing an existing file replaces its content.
+            Using SW As New StreamWriter(fileName, False)
             Dim strTmp As String = "", i As Int32
             Dim iFCount As Integer = rs.fieldCount
             ' Field 0 is never written, only fields 1 to fieldCount - 1. Every line ends with a
@@ -351,7 +352,7 @@ Partial Public Class uo_SM
                 End If
                 rs.MoveNext()
             Next
-            SW.Close()
+            End Using
 
             EchoMsg(ResourceControl.LoadResString(27649))
         Catch ex As Exception
@@ -466,8 +467,8 @@ Partial Public Class uo_SM
             End If
 
         Catch ex As Exception
-            ' Errors are shown here and not passed on, so rs keeps whatever value it had on entry.
-            EchoError(ex, -1, "", 0)
+            ' Errors are passed on to the caller, which reports them and stops the export.
+            Throw
         End Try
     End Sub
 #End Region
@@ -537,6 +538,7 @@ Partial Public Class uo_SM
         Me.ClearIm()
     End Sub
     Private Sub SaveIm()
+        m_bImSaved = False
         Try
             Dim q As New ESImQ
             q.Connect(g_newConnState, "", "")
@@ -549,6 +551,7 @@ Partial Public Class uo_SM
                     Err.Raise(q.ErrNumber, , q.ErrDescription)
                     Exit Sub
                 End If
+                m_bImSaved = True
             Else
                 Exit Sub
             End If
@@ -561,11 +564,12 @@ Partial Public Class uo_SM
             Dim q As New ESImQ
             q.Connect(g_newConnState, "", "")
 
-            ' Yes saves the messages first and then clears, No clears without saving, and Cancel
-            ' leaves everything as it is.
+            ' Yes saves the messages first and clears only once they are saved, No clears without
+            ' saving, and Cancel leaves everything as it is.
             Dim ret As DialogResult = EchoMsg(ResourceControl.LoadResString(50289), MessageBoxButtons.YesNoCancel, ResourceControl.LoadResString(14))
             If ret.Equals(DialogResult.Yes) Then
                 Me.SaveIm()
+                If Not m_bImSaved Then Exit Sub
             ElseIf ret.Equals(DialogResult.Cancel) Then
                 Exit Sub
             End If
