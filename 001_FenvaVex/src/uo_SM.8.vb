@@ -166,10 +166,10 @@ Partial Public Class uo_SM
         Dim objNfs As New cNFSServer()
         Dim objNfsMan As New NFSServerRepo
         objNfsMan.Connect(g_newConnState, "", "")
-        ' The trimmed password is stored only in encrypted form. A failed update is raised as an
-        ' error to the caller rather than shown through EchoError.
+        ' The trimmed password is stored only in encrypted form. A failed update is shown through
+        ' EchoError.
         If Not objNfsMan.UpdatePwd(objNfs.EncrpytWinUserPwd(Trim(sPwd))) Then
-            Err.Raise(objNfsMan.ErrNumber, , objNfsMan.ErrDescription)
+            EchoError(objNfsMan.ErrNumber, objNfsMan.ErrDescription, "", True, 0)
         End If
     End Sub
 
