@@ -108,16 +108,16 @@ Public Class CVbaPub
 
     ''' <summary>
     ''' Resolves "Table.Field" or a bare "Field"; a bare name takes the first table in tabs order
-    ''' that has it. Results are cached as "Table.Field" until Clear, but only qualified names read
-    ''' the cache. Returns Nothing when the table or field is missing, and t is then left as passed
-    ''' in.
+    ''' that has it. Results for the source set (m_oSrcTabs) are cached as "Table.Field" until
+    ''' Clear, but only qualified names read the cache. Returns Nothing when the table or field is
+    ''' missing, and t is then left as passed in.
     ''' </summary>
     Friend Function GetFldObj(ByVal fldName As String, ByRef tabs As ESRtTables, ByRef t As ESRtTable) As ESRtField
         Dim i As Integer, f As ESRtField
         Dim tabName As String = String.Empty
         Dim fName As String = String.Empty
         If InStr(fldName, ".") > 0 Then
-            If m_hFlds.ContainsKey(fldName) Then
+            If tabs Is m_oSrcTabs AndAlso m_hFlds.ContainsKey(fldName) Then
                 f = m_hFlds.Item(fldName)
                 t = tabs.ItemById(f.RttId)
                 Return f
@@ -159,7 +159,7 @@ Public Class CVbaPub
             If tabName = "" Then
                 tabName = tab.Name
             End If
-            If m_hFlds.ContainsKey(tabName & "." & fName) = False Then
+            If tabs Is m_oSrcTabs AndAlso m_hFlds.ContainsKey(tabName & "." & fName) = False Then
                 m_hFlds.Add(tabName & "." & fName, f)
             End If
             t = tabs.ItemById(f.RttId)
@@ -345,6 +345,9 @@ Public Class CVbaPub
             destF = GetFldObj(destFld, destTabs, destTab)
             destXlF = ESF2XLF(destF, destTab, destXlTabs)
 
+            If destXlF Is Nothing Then
+                Continue For
+            End If
             destXlTab = destXlF.Parent
 
 
@@ -374,6 +377,9 @@ Public Class CVbaPub
                     oldEf = GetFldObj(c.Item(k), Me.m_oSrcTabs, srcTab)
                     isValue = False
                     srcXlF = ESF2XLF(oldEf, srcTab, srcXlTabs)
+                    If srcXlF Is Nothing Then
+                        Continue For
+                    End If
                     srcXlTab = srcXlF.Parent
                 End If
 
