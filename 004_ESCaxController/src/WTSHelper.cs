@@ -23,9 +23,9 @@ namespace ESCaxController
             IntPtr buffer;
             int bytes;
             string userName = "";
-            if (WTSQuerySessionInformation(new IntPtr(WTS_CURRENT_SERVER_HANDLE), sessionId, WTSUserName, out buffer, out bytes) && bytes > 1)
+            if (WTSQuerySessionInformation(new IntPtr(WTS_CURRENT_SERVER_HANDLE), sessionId, WTSUserName, out buffer, out bytes))
             {
-                userName = Marshal.PtrToStringAnsi(buffer);
+                if (bytes > 1) userName = Marshal.PtrToStringAnsi(buffer);
                 WTSFreeMemory(buffer);
             }
             return userName;
