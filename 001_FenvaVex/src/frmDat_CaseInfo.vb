@@ -62,9 +62,8 @@ Public Class frmDat_CaseInfo
         Dim Stream As StreamWriter
         Try
             If SaveFileDialog.ShowDialog() = DialogResult.OK Then
-                ' The second argument opens the file in append mode, so saving onto an existing
-                ' file adds a new header and rows after its old content.
-                Stream = New StreamWriter(SaveFileDialog.FileName, True)
+                ' The file is overwritten, so saving onto an existing file replaces its old content.
+                Stream = New StreamWriter(SaveFileDialog.FileName, False)
                 Dim tmp As String = ""
                 Dim i As Integer, k As Integer
                 ' Every field, including the last, is followed by a tab; header and data rows use
