@@ -48,9 +48,9 @@ Partial Class frmDgn_QryNewName
             ErrorControl.RaiseError(CInt(enumQryErrNumber.Obj_NameCanNotEmpty), "")
         End If
 
-        ' Typing is capped at 49 characters, but pasted text skips KeyPress, so the length is
+        ' Typing is capped at 50 characters, but pasted text skips KeyPress, so the length is
         ' checked again here.
-        If PubFunc.ClearSpecChar(txtName.Text).Length > 49 Then
+        If PubFunc.ClearSpecChar(txtName.Text).Length > 50 Then
             ErrorControl.EchoMsg(ErrorControl.GetErrMsg(ResourceControl.LoadResString("R53959", "查询名称长度不能大于 @"), 50))
             Exit Sub
         End If
@@ -91,7 +91,7 @@ LErrorHandler:
         End If
     End Sub
     Private Sub TxtName_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtName.KeyPress
-        If Trim(txtName.Text).Length >= 49 And Not e.KeyChar = Chr(Keys.Back) Then
+        If Trim(txtName.Text).Length >= 50 And Not e.KeyChar = Chr(Keys.Back) Then
             e.Handled = True
         End If
     End Sub
