@@ -23,9 +23,10 @@ Public Class frmDgn_Log
     Private m_oFilter As New CESType_FilterLog
 
     Public Shadows Function ShowAndReturn() As Boolean
-        Me.ShowDialog()
+        Dim bRet As Boolean = (Me.ShowDialog() = System.Windows.Forms.DialogResult.OK)
 
         SettingXmlHelper.SaveFormSettingsXml(Me, "", 0)
+        Return bRet
     End Function
 
     Private Sub frmDgn_Log_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -65,7 +66,7 @@ Public Class frmDgn_Log
 
                 ' Keys are "M" plus the user id, so a user returned twice gets one node; these
                 ' nodes reach the Case Else branch of AfterSelect.
-                If Me.tv.Nodes("M" & oESUser.Id) Is Nothing Then
+                If Me.tv.GetNode("M" & oESUser.Id) Is Nothing Then
                     Me.tv.AddNode("M" & oESUser.Id, oESUser.Name, "mgrUser", "folder", "", False, False, False, Nothing)
                 End If
 
