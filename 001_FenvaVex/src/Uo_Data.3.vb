@@ -406,7 +406,7 @@ Err_:
         field_rel = ""
         fldName = ""
         If m_sPicCols = "" And m_sLinkCols = "" Then
-            If m_sFldLinkCols = "" Then GoTo lbl_ShowGrid
+            If m_sFldLinkCols = "" And m_sMultiFileCols = "" Then GoTo lbl_ShowGrid
         End If
 
         ' 控制显示链接的字段顺序
