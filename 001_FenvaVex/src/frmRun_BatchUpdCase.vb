@@ -390,6 +390,7 @@ err_:
 
         pn = m_oButSel.Parent
         pn.Controls.Remove(m_oButSel)
+        m_oButSel.Dispose()
         m_oButSel = Nothing
         Exit Sub
     End Sub
