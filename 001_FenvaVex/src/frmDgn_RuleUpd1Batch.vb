@@ -95,7 +95,7 @@ Public Class frmDgn_RuleUpd1Batch
           Call EchoError(rRepo.ErrNumber, rRepo.ErrDescription, Me.Text)
           Return
         End If
-        If Not SetProperty(oRule) Then
+        If Not SetProperty(oRule, i = 0) Then
           Return
         End If
         If Not rRepo.Update(oRule) Then
@@ -114,7 +114,7 @@ Public Class frmDgn_RuleUpd1Batch
   ''' Writes only the checked groups; fields of unchecked groups keep their loaded values. False
   ''' stops the whole batch.
   ''' </summary>
-  Private Function SetProperty(ByRef rule As cRuleUpd) As Boolean
+  Private Function SetProperty(ByRef rule As cRuleUpd, Optional ByVal bAsk As Boolean = True) As Boolean
     Dim sTemp As String
     Dim sOp As String = ""
     Dim sTids As String
@@ -153,9 +153,9 @@ Public Class frmDgn_RuleUpd1Batch
     sTemp = ""
     If chkWorkFlowTask.Checked Then
       sTemp = GetRuleProp_Tids(grd, sTids, sTnames)
-      ' A non-empty sTnames is shown for confirmation; answering No stops the batch on the task
-      ' tab.
-      If Not String.IsNullOrEmpty(sTnames) Then
+      ' A non-empty sTnames is shown for confirmation on the first rule; answering No stops the
+      ' batch on the task tab.
+      If Not String.IsNullOrEmpty(sTnames) AndAlso bAsk Then
         If MsgBox(sTnames, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, LoadResString("R14")) = MsgBoxResult.No Then
           tabs.SelectedTab = TabPage2
           Return False
@@ -183,8 +183,8 @@ Public Class frmDgn_RuleUpd1Batch
   ''' VBA execution excludes hiding the formula and showing a shortcut button.
   ''' </summary>
   Private Sub chkAppVBA_CheckedChanged(sender As Object, e As EventArgs) Handles chkAppVBA.CheckedChanged
-    chkAppHide.Enabled = Not chkAppVBA.Checked
-    chkAppMenu.Enabled = Not chkAppVBA.Checked
+    chkAppHide.Enabled = Not chkAppVBA.Checked AndAlso _optOp_3.Checked
+    chkAppMenu.Enabled = Not chkAppVBA.Checked AndAlso _optOp_3.Checked
     If chkAppVBA.Checked Then
       chkAppHide.Checked = False
       chkAppMenu.Checked = False
