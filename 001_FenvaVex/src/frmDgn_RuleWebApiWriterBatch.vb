@@ -153,11 +153,10 @@ Public Class frmDgn_RuleWebApiWriterBatch
                     Dim sTasksId As String = ""
                     Dim msg As String = ""
                     If m_bHasWf Then
-                        ' This runs once per rule against the same grid, so a non-empty message is
-                        ' asked again for every rule. Answering No stops the batch after the rules
-                        ' already saved.
+                        ' The same grid gives the same message for every rule, so it is asked on the
+                        ' first rule only, before anything is saved.
                         sTasksId = GetRuleProp_Tids(grd, sTasksName, msg)
-                        If Len(msg) > 0 Then
+                        If Len(msg) > 0 AndAlso i = 0 Then
                             If MsgBox(msg, vbYesNo + vbDefaultButton2, LoadResString("R14")) = vbNo Then
                                 Return
                             End If
