@@ -104,6 +104,29 @@ Public Class StartPathTests
         Assert.True(ModUIPubDef.LogOut(0, True))
     End Sub
 
+    ''' <summary>A2: with the administrator's extra password on (MultiPwd), cancelling its input ends the session and the sign-in.</summary>
+    <Fact>
+    Public Sub CancelledExtraPasswordEndsTheSignIn()
+        Dim dba = DBHelper.CreateDba(New CESTypeConnState() With {.db = "ESApp"}, "")
+        dba.ExecSql("update ES_Home set MultiPwd=1 where Id=1")
+        Try
+            Dim ok As Boolean
+            ' the input has no cancel button shown: closing it cancels
+            WithDialogSteps(Sub() ok = ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd),
+                            Function()
+                                Dim frm = OpenForm(Of FrmPubInput)()
+                                If frm Is Nothing Then Return False
+                                frm.Close()
+                                Return True
+                            End Function)
+            Assert.False(ok)
+            Assert.False(g_newConnState.loginInfo.loginOk)
+            Assert.True(SessionEnded(g_newConnState.loginInfo.sesId))
+        Finally
+            dba.ExecSql("update ES_Home set MultiPwd=0 where Id=1")
+        End Try
+    End Sub
+
     ''' <summary>
     ''' A3: the main window has a tab per banner (the system tab for the administrator) and the
     ''' applications under ChangeApp; re-login (from the system tab) signs in anew, log-out ends the

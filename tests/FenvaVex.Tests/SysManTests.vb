@@ -207,6 +207,32 @@ Public Class SysManTests
         End Try
     End Sub
 
+    ''' <summary>D32: with OTP off for the application, a user saved in frmAdm_User (属性, OK) keeps the token bound to him.</summary>
+    <Fact>
+    Public Sub SavedUserKeepsHisTokenWhenOtpIsOff()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        g_oHome.UseOtpAuth = False
+        Dim repo As New ESUserRepo
+        repo.Connect(g_newConnState)
+        Dim u As New ESUser With {.Login = "t32o", .Name = "令牌测试", .CheckGeneral = True, .UseOtpAuth = True, .OtpTokenId = "tok32"}
+        Assert.True(repo.Save(u))
+        ' the OTP stand-in's bindings
+        Dim bind As String = IO.Path.Combine(Application.StartupPath, "OtpBind.txt")
+        Dim old As String() = If(IO.File.Exists(bind), IO.File.ReadAllLines(bind), Nothing)
+        IO.File.WriteAllLines(bind, If(old, {}).Concat({"t32o,tok32"}))
+        Try
+            Dim ok As Boolean
+            OnDialog(Of frmAdm_User)(Sub() ok = CMControl.EditUser(u.Id, "", False),
+                                     Sub(f) CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick())
+            Assert.True(ok)
+            Assert.Contains("t32o,tok32", IO.File.ReadAllLines(bind))
+        Finally
+            If old Is Nothing Then IO.File.Delete(bind) Else IO.File.WriteAllLines(bind, old)
+            repo.Delete(u.Id)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>D38: 图片/附件转存网盘 (frmAdm_SavePicOrLinkInNFS) moves the pictures of a template's records into the system store's folder.</summary>
     <Fact>
     Public Sub RecordPicturesAreMovedToTheStore()
@@ -374,6 +400,34 @@ Public Class SysManTests
             frm.Dispose()
             dba.ExecSql("update ESSystem.ES_SysSetting set UseIm=0 where Id=1", New cESParams())
             dba.ExecSql("delete from ESSystem.ES_ImQ where ImBody='t37'", New cESParams())
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
+    ''' <summary>D37: 清除消息 answered Yes (save them first) with the save dialog cancelled clears nothing.</summary>
+    <Fact>
+    Public Sub ClearingMessagesUnsavedKeepsThem()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("update ESSystem.ES_SysSetting set UseIm=1 where Id=1", New cESParams())
+        dba.ExecSql("insert into ESSystem.ES_ImQ (CreTime,UserId,AppId,ImBody,UserName,UserLogin,State,ErrDesc) values (now(),905,1,'t37c','PS Test','pstest',2,'offline')", New cESParams())
+        Dim frm As New Frm_CAXMain, t As New Timer With {.Interval = 200}
+        ' Yes to the question, then the save dialog is closed unsaved
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                   If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes Else f.Close()
+                               Next
+                           End Sub
+        Try
+            Dim uo = SystemTab(frm, "N51")
+            t.Start()
+            Item(uo, "tPopClearIm").PerformClick()
+            Assert.False(dba.ExecQuery("select ImId from ESSystem.ES_ImQ where ImBody='t37c'").eof)
+        Finally
+            t.Dispose()
+            frm.Dispose()
+            dba.ExecSql("update ESSystem.ES_SysSetting set UseIm=0 where Id=1", New cESParams())
+            dba.ExecSql("delete from ESSystem.ES_ImQ where ImBody='t37c'", New cESParams())
             ModUIPubDef.LogOut(0, True)
         End Try
     End Sub
