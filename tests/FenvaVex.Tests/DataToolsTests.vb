@@ -52,6 +52,31 @@ Public Class DataToolsTests
         Assert.Equal(1, x.Step(0).Op)
     End Sub
 
+    ''' <summary>C29: a new task named as another task is refused (the check ran on the dialog's old name, "", and stored it again).</summary>
+    <Fact>
+    Public Sub RepairTaskOfATakenNameIsRefused()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim name As String = "wb7同名" & (Now.Ticks Mod 100000), repo As New ESRepairDataTaskRepo
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Save(New ESRepairDataTask With {.Name = name}))
+        Dim r As DialogResult = Drive(Of frmRun_RepairData)(
+            Sub(f)
+                f.Controls.Find("txtName", True)(0).Text = name
+                f.Controls.Find("txtSche", True)(0).Text = New ESSchedule().Description
+                Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                g.RowCount = 1
+                g.SetRow(0, "员工登记", 1, "1")
+                CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+                If f.Visible Then f.Close() ' refused: the dialog stays open
+            End Sub, Function() New frmRun_RepairData().ShowAndReturn(""))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim rows As Integer = CInt(dba.ExecQuery("select count(*) from ESSystem.ES_RepairDataTask where TaskName='" & name & "'").fields(0))
+        dba.ExecSql("delete from ESSystem.ES_RepairDataTask where TaskName='" & name & "'")
+        ModUIPubDef.LogOut(0, True)
+        Assert.NotEqual(DialogResult.OK, r)
+        Assert.Equal(1, rows)
+    End Sub
+
     <Fact>
     Public Sub StaffRowWithoutSystemDataBecomesRecordAgain()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

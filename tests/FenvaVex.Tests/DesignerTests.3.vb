@@ -4,12 +4,15 @@ Imports FenvaVex
 
 ''' <summary>Area T: the designer tab's deletes, class pickers, recent list and the watermark's dialog.</summary>
 Partial Public Class DesignerTests
-    ''' <summary>Answers Yes to the message boxes (and closes the notes) until disposed.</summary>
+    ''' <summary>Answers Yes to the message boxes (and closes the notes and the errors shown) until disposed.</summary>
     Private Shared Function AnswerYes() As Timer
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
                                    f.DialogResult = DialogResult.Yes
+                               Next
+                               For Each f As Form In Application.OpenForms.OfType(Of frmPub_EchoError).ToList()
+                                   f.Close()
                                Next
                            End Sub
         t.Start()
@@ -62,6 +65,37 @@ Partial Public Class DesignerTests
         End Try
     End Sub
 
+    ''' <summary>T31: 删除 of the mobile functions selected in 手机应用模块 (behind the licence, raised here) deletes them and
+    ''' no other (the grid's current row was taken off for each: with 甲 current but not selected, 丙 and 甲 went, 乙 stayed).</summary>
+    <Fact>
+    Public Sub DesignerDeletesTheSelectedMobileFunctions()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        g_newConnState.loginInfo.feature = 2
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        dba.ExecSql("insert into ES_MbFunc (FuncNo,FuncName) values ('T92a','T92甲'),('T92b','T92乙'),('T92c','T92丙')")
+        Dim frm As New Frm_CAXMain, yes As Timer = AnswerYes()
+        Try
+            frm.Show()
+            Dim tab = CType(frm.Controls.Find("tabMain", True)(0), TabControl)
+            tab.SelectedTab = tab.TabPages("3")
+            Dim uo As Object = tab.TabPages("3").Controls(0), tv As Ocx11.MyNewTree = Fld(uo, "tv"), grd As Ocx11.MyGrid = Fld(uo, "grd")
+            tv.SelectedNode = tv.GetNode("N24")
+            ' 甲 clicked, 乙 and 丙 added with Ctrl, 甲 taken off again with Ctrl (its click leaves it the current row)
+            grd.SelectedRow(0)
+            grd.Rows(1).Selected = True
+            grd.Rows(2).Selected = True
+            grd.Rows(0).Selected = False
+            CType(Fld(uo, "tbDelete"), ToolStripItem).PerformClick()
+            Assert.Equal("T92甲", CStr(dba.ExecQuery("select group_concat(FuncName) from ES_MbFunc where FuncNo like 'T92%'").fields(0)))
+        Finally
+            yes.Dispose()
+            frm.Dispose()
+            dba.ExecSql("delete from ES_MbFunc where FuncNo like 'T92%'")
+            g_newConnState.loginInfo.feature = 0
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>B6: the class pickers keep the class chosen when OK is pressed: a new class's parent (frmDgn_cBOClass's
     ''' "...", frmDgn_SelectcBOClass) and the class 修改分类 moves to (frmDgn_selectTmpClass).</summary>
     <Fact>
@@ -94,6 +128,37 @@ Partial Public Class DesignerTests
                           End Sub))
         Assert.Equal({"2", "财务"}, {CStr(cid), cname})
         ModUIPubDef.LogOut(0, True)
+    End Sub
+
+    ''' <summary>B6: 分类排序 stores the new order of a parent's classes when a class under another parent has the name
+    ''' of one of them (the class was looked up by name, the namesake found and the order not stored).</summary>
+    <Fact>
+    Public Sub ClassOrderIsStoredBesideANamesake()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As IcBOClassRepo = cBOClassRepoFacotry.Create(ESClassType.TmpClass, g_newConnState)
+        Dim p1 As New cBOClass With {.ClassName = "T92甲", .SuperId = 1}, p2 As New cBOClass With {.ClassName = "T92乙", .SuperId = 1}
+        Assert.True(repo.Save(p1) AndAlso repo.Save(p2))
+        Dim x1 As New cBOClass With {.ClassName = "T92同名", .SuperId = p1.ClassId}
+        Dim y As New cBOClass With {.ClassName = "T92次", .SuperId = p2.ClassId}, x2 As New cBOClass With {.ClassName = "T92同名", .SuperId = p2.ClassId}
+        Assert.True(repo.Save(x1) AndAlso repo.Save(y) AndAlso repo.Save(x2))
+        Try
+            ' p2's rows: 次, 同名; 同名 moved up
+            Assert.True(Modal(Function() CMControl.OrderClass(p2.ClassId),
+                              Sub(f)
+                                  Dim g As Ocx11.MyGrid = Fld(f, "grd")
+                                  g.SelectedRow(1)
+                                  GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {EventArgs.Empty}) ' the click on the row enables 上移
+                                  Click(f, "btnUp")
+                                  Click(f, "btnSave")
+                              End Sub))
+            Dim all As cBOClasss = repo.GetAll(0)
+            Assert.Equal({0, 1}, {all.ItemById(x2.ClassId).OrdNum, all.ItemById(y.ClassId).OrdNum})
+        Finally
+            For Each c As cBOClass In {x2, y, x1, p2, p1}
+                repo.Delete(c.ClassId)
+            Next
+            ModUIPubDef.LogOut(0, True)
+        End Try
     End Sub
 
     ''' <summary>43.1: 修改分类 moves a template made in the client (RtId "0000…n", no ObjId) to the class chosen, and
