@@ -125,4 +125,37 @@ Public Class WordRmdTests
         dba.ExecSql("delete from ES_TmpRmd where RmdName='WB6生日'")
         ModUIPubDef.LogOut(0, True)
     End Sub
+
+    ''' <summary>C29: a reminder under another reminder's name is refused and leaves no task of that name (its task was
+    ''' saved before the name was checked, and stayed).</summary>
+    <Fact>
+    Public Sub TemplateReminderUnderATakenNameLeavesNoTask()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba As IDBAccessor = DBHelper.CreateDba(g_newConnState, "")
+        Dim clean As Action = Sub()
+                                  dba.ExecSql("delete from ESSystem.ES_AutoTask where TaskName='WB6重名'")
+                                  dba.ExecSql("delete from ES_TmpRmd where RmdName='WB6重名'")
+                              End Sub
+        clean()
+        Dim repo As New cTmpRmdRepo
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Save(New cTmpRmd With {.RmdName = "WB6重名", .RtId = "1"}), repo.ErrDescription)
+        Dim refused As Boolean
+        Assert.NotEqual(DialogResult.OK, Dialog(Function() New frmRun_TmpRmd().ShowAndReturn(0), "智能提醒",
+                                                Sub(f)
+                                                    f.GetType().GetMethod("GetRtts", fl).Invoke(f, {"1"})
+                                                    f.GetType().GetMethod("InitCboFld", fl).Invoke(f, Nothing)
+                                                    CType(Ctl(f, "m_oTmpRmd"), cTmpRmd).RtId = "1"
+                                                    CType(Ctl(f, "txtTmp"), Control).Text = "员工登记"
+                                                    CType(Ctl(f, "txtName"), Control).Text = "WB6重名"
+                                                    Ctl(f, "cmdOk").PerformClick()
+                                                    refused = f.Visible
+                                                    f.Close()
+                                                End Sub))
+        Dim tasks As Integer = CInt(dba.ExecQuery("select count(*) from ESSystem.ES_AutoTask where TaskName='WB6重名'").fields(0))
+        clean()
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(refused)
+        Assert.Equal(0, tasks)
+    End Sub
 End Class

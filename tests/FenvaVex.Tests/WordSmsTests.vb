@@ -229,6 +229,35 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>B15: an SMS command for the role 所有人员 (role 1) and the user admin (user 1) is saved with both rights
+    ''' (they were taken for one role twice, R52993); 取消 on a new command is no save.</summary>
+    <Fact>
+    Public Sub SmsQueryCommandForRoleAndUserOfOneIdIsSaved()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESSmCmdQryRepo
+        repo.Connect(g_newConnState)
+        If CmdId("CXRY") > 0 Then repo.Delete(CmdId("CXRY"))
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Assert.True(Dialog(Function() CMControl.EditSMQry(0, False), "命令设计 21616",
+                           Sub(f)
+                               f.GetType().GetField("m_sDS", fl).SetValue(f, "Staff")
+                               f.GetType().GetField("m_sVars", fl).SetValue(f, "<vars><var name=""name"">Staff.StaffName</var></vars>")
+                               CType(Ctl(f, "txtCmd"), Control).Text = "CXRY"
+                               CType(Ctl(f, "txtRecv"), Control).Text = "姓名 ${name}"
+                               Dim g As Ocx11.MyGrid = CType(Ctl(f, "grdQry"), Ocx11.MyGrid)
+                               g.RowCount = 2
+                               g.Text(0, 1) = "所有人员" : g.Text(0, 3) = "1" : g.Text(0, 6) = "0"
+                               g.Text(1, 1) = "admin" : g.Text(1, 3) = "1" : g.Text(1, 6) = "1"
+                               Click(f, "cmdOk")
+                           End Sub))
+        Dim id As Integer = CmdId("CXRY")
+        Dim acl As cBOAcl = repo.GetOne(id, True).Acl
+        Assert.True(repo.Delete(id))
+        Assert.Equal("0:1:0,1:0:1", String.Join(",", acl.Select(Function(a) CInt(a.AuthBy) & ":" & a.RoleId & ":" & a.UserId)))
+        Assert.False(Dialog(Function() CMControl.EditSMQry(0, False), "命令设计 21616", Sub(f) Click(f, "cmdCancel")))
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
     ''' <summary>B15: 添加角色 of an SMS command: the role picker's OK with no role ticked keeps the picker open, and 取消 then
     ''' adds no row (an empty row made 保存 fail converting "" to Integer).</summary>
     <Fact>
@@ -345,5 +374,50 @@ Public Class WordSmsTests
         Assert.Equal("Staff:StaffNo,StaffName", q.Ds.DtName & ":" & String.Join(",", q.Flds.Select(Function(f) f.FldName)))
         Assert.All(q.Flds, Sub(f) Assert.Equal("0:", f.OrdType & ":" & f.DataFormat))
         Assert.Equal("所有人员", q.Acl(0).RoleName)
+    End Sub
+
+    ''' <summary>B14: in the custom query designer, with Staff's field StaffNo picked, the main table changed to Supplier
+    ''' (made for it; no fields yet) shows an empty field grid (Staff's rows stayed, to be saved under Supplier).</summary>
+    <Fact>
+    Public Sub CustomQueryTableWithoutFieldsShowsNoRows()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim safe As New ESGlobalSafeRepo
+        safe.Connect(g_newConnState)
+        g_oAclRule = safe.GetAclRule
+        Dim tr As New ESRtTableRepo, sup As New ESRtTable With {.DtId = 2, .Name = "Supplier"}
+        tr.Connect(g_newConnState)
+        Assert.True(tr.Create(sup), tr.ErrDescription)
+        Dim started = Now, state = 0, rows = -1
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                                 If (Now - started).TotalSeconds > 20 Then
+                                     For Each o In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                 ElseIf TypeOf top Is frmPub_SelectQryFlds Then
+                                     Dim g As Ocx11.MyGrid = CType(Ctl(top, "grd"), Ocx11.MyGrid)
+                                     For i = 0 To g.RowCount - 1 : g.Checked(i) = CStr(g.Text(i, 1)) = "StaffNo" : Next
+                                     top.BeginInvoke(New Action(Sub() Click(top, "btnOk")))
+                                 ElseIf TypeOf top Is frmDgn_QryNew Then
+                                     state += 1
+                                     Dim cbo As Ocx11.MyNoEditCbo = CType(Ctl(top, "cbotbName"), Ocx11.MyNoEditCbo), tv As Ocx11.MyTree = CType(Ctl(top, "tv"), Ocx11.MyTree)
+                                     If state = 1 Then
+                                         cbo.ItemData = 1
+                                         tv.SelectedNode = tv.GetNode("1")
+                                         top.BeginInvoke(New Action(Sub() Click(top, "btnSelFlds")))
+                                     Else
+                                         cbo.ItemData = 2
+                                         tv.SelectedNode = tv.GetNode("2")
+                                         rows = CType(Ctl(top, "grdFld"), Ocx11.MyGrid).RowCount
+                                         Click(top, "cmdCancel")
+                                     End If
+                                 End If
+                             End Sub
+        tmr.Start()
+        CMControl.EditQry(0)
+        tmr.Dispose()
+        Assert.True(tr.UnCreateTable(sup), tr.ErrDescription)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(2, state)
+        Assert.Equal(0, rows)
     End Sub
 End Class

@@ -35,6 +35,51 @@ Public Class WorkflowTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>B12: a data-transfer task of template 2 handing its data to the task 登记 (Supplier placed on 供应商登记), whose first
+    ''' mapping's target Staff.StaffNo is not on that template: opened and OK'd, its mapping to Supplier.Phone stays (the grid
+    ''' was filled only up to the missing target, so the mappings after it were lost).</summary>
+    <Fact>
+    Public Sub DataTransferTaskKeepsMappingsAfterAMissingTarget()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cWorkflowRepo, tr As New ESRtTableRepo
+        repo.Connect(g_newConnState) : tr.Connect(g_newConnState)
+        repo.Delete("2")
+        Assert.True(tr.PlaceFields("2", 2, 1, "Sheet1", New List(Of Object()) From {New Object() {5, 2, 2, 2, 2, "B2"}, New Object() {6, 3, 2, 3, 2, "B3"}}) > 0, tr.ErrDescription)
+        Dim sup As ESRtTable = tr.GetAll("2", True)("Supplier")
+        Dim wf As cWorkflow = repo.GetFull("2")
+        wf.Name = "供应商审批"
+        wf.Tasks.Add(New cWfTask With {.TName = "登记"})
+        Assert.True(repo.Save(wf), repo.ErrDescription)
+        Dim t As New cWfTask With {.TName = "转填", .TType = CESEnum_wfTaskType.cesDataTranTask, .PIdNew = wf.PId, .TIdNew = wf.Tasks(0).TId}
+        For Each f As String In {"StaffNo", "Phone"}
+            t.DataTrans.Add(New CESType_wftDataTran With {.DtName = If(f = "Phone", "Supplier", "Staff"), .RtfNameTo = f, .RtfIdTo = If(f = "Phone", sup.Fields("Phone").Id, 1),
+                            .DtNameFrom = "Supplier", .RtfNameFrom = "SupplierName", .RtfIdFrom = sup.Fields("SupplierName").Id})
+        Next
+        wf.Tasks.Add(t)
+        Assert.True(repo.Save(wf), repo.ErrDescription)
+        wf = repo.GetFull("2")
+        t = wf.Tasks.Single(Function(x) x.TName = "转填")
+        Dim pressed As Boolean = False, started = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                 If top Is Nothing Then Exit Sub
+                                 If pressed OrElse Not TypeOf top Is frmDgn_wfTask OrElse (Now - started).TotalSeconds > 20 Then top.Close() : Exit Sub
+                                 pressed = True
+                                 top.BeginInvoke(New Action(Sub() CType(top.Controls.Find("CmdOk", True)(0), Button).PerformClick()))
+                             End Sub
+        tmr.Start()
+        Dim ok As Boolean = ModMain_new.EditTask(t, False, "登记")
+        tmr.Dispose()
+        Dim saved As Boolean = ok AndAlso repo.Save(wf)
+        Dim back As cWftDataTrans = repo.GetFull("2").Tasks.Single(Function(x) x.TName = "转填").DataTrans
+        repo.Delete("2")
+        tr.Delete(sup)
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(saved)
+        Assert.Equal("Supplier.Phone", String.Join(",", back.Select(Function(d) d.DtName & "." & d.RtfNameTo)))
+    End Sub
+
     ''' <summary>B12: in the workflow designer an in-point (frmDgn_wfIn refuses a name that is no number) and a route to it with its condition (frmDgn_wfLine), saved and read back.</summary>
     <Fact>
     Public Sub InPointAndRouteAreMadeSavedAndReadBack()
