@@ -83,6 +83,40 @@ Public Class RulePickerTests
         Assert.Contains("s=""Staff.Salary desc""", back.RuleSpec)
     End Sub
 
+    ''' <summary>92: Delete (popClear) on the sort's field cell in frmDgn_RuleQry_SortFlds empties it, so OK gives the fetch rule no sort
+    ''' (it wrote column 0, Cells(-1), and threw; the sort stayed).</summary>
+    <Fact>
+    Public Sub FetchRuleSortFieldIsClearedByDelete()
+        Login()
+        Dim state = 0, sortBack As String = Nothing, thrown = "", saveAs = False
+        Drive(Function() New frmDgn_RuleQry().ShowAndReturn("", "1", "员工登记", False, Nothing, "", False, saveAs, Nothing),
+              Sub(top)
+                  If TypeOf top Is frmDgn_RuleQry_SortFlds AndAlso state = 1 Then
+                      state = 2
+                      Dim grd = CType(M(top, "grd"), Ocx11.MyGrid)
+                      grd.CurrentCell = grd.Rows(0).Cells(grd.ColumnIndex(2)) ' 列名: Salary
+                      Try
+                          GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {New KeyEventArgs(Keys.Delete)})
+                      Catch ex As Exception
+                          thrown = ex.GetBaseException().Message
+                      End Try
+                      Press(top, "cmdOk")
+                  ElseIf TypeOf top Is frmDgn_RuleQry Then
+                      If state = 0 Then
+                          CType(M(top, "cboTarget"), ComboBox).SelectedItem = "Staff"
+                          CType(M(top, "txtExtra"), TextBox).Text = "Salary desc"
+                          state = 1 : Press(top, "cmdExtra")
+                      ElseIf state = 2 Then
+                          sortBack = CType(M(top, "txtExtra"), TextBox).Text
+                          state = 3 : top.Close()
+                      End If
+                  End If
+              End Sub)
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal("", thrown)
+        Assert.Equal("", sortBack)
+    End Sub
+
     ''' <summary>55.5: a fetch rule's dialog does not offer 定时执行: its rule (cRuleQry) keeps no interval to run by.</summary>
     <Fact>
     Public Sub FetchRuleDialogOffersNoTimedRun()

@@ -232,6 +232,39 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>92: Delete (popClear) on the link cell of StaffNo, which has no link, leaves the field grid watched: an alias typed next
+    ''' turns 保存 on and is kept (change monitoring stayed off, 保存 stayed off and the alias was lost).</summary>
+    <Fact>
+    Public Sub EmptyLinkClearedLeavesLaterEditsToSave()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New ESRtTableRepo
+        repo.Connect(g_newConnState)
+        Dim t As ESRtTable = repo.GetAll("1", True).Item("Staff"), enabled As Boolean
+        ShowTablesAt("N2_1", Sub(f)
+                             End Sub,
+                     Function(f)
+                         If f.Name <> "frmDgn_Tables" Then
+                             Dismiss(f)
+                             Return False
+                         End If
+                         Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid)
+                         Dim save As ToolStripItem = CType(f.Controls.Find("tb", True)(0), ToolStrip).Items("save")
+                         Dim r As Integer = grd.FindRow(19, "StaffNo")
+                         grd.CurrentCell = grd.Rows(r).Cells(grd.ColumnIndex(16)) ' 链接, empty
+                         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {New KeyEventArgs(Keys.Delete)})
+                         grd.Text(r, 21) = "工号92"
+                         enabled = save.Enabled
+                         save.PerformClick()
+                         f.Close()
+                         Return True
+                     End Function)
+        Dim kept As String = repo.GetAll("1", True).Item("Staff").Fields.Item("StaffNo").Alias
+        Assert.True(repo.SaveFlds(t))
+        ModUIPubDef.LogOut(0, True)
+        Assert.True(enabled)
+        Assert.Equal("工号92", kept)
+    End Sub
+
     ''' <summary>B16: a drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
     <Fact>
     Public Sub FieldStandardIsSetAndCleared()

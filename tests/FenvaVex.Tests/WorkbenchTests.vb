@@ -382,6 +382,55 @@ Partial Public Class WorkbenchTests
         Assert.Contains("李四", Enumerable.Range(1, a.GetLength(0) - 1).Select(Function(r) CStr(a(r, 1))))
     End Sub
 
+    ''' <summary>92: 导出数据清单 → 文本 → 导出当前页 twice into one file (replacing it answered OK) leaves one export: the list's
+    ''' name heads the file once (the second export was appended after the first).</summary>
+    <Fact>
+    Public Sub ListExportedTwiceToTextHoldsOneExport()
+        Dim host As Form = Nothing, until As Date = Now.AddSeconds(30), notices As Integer
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "wc-export.txt")
+        IO.File.Delete(file)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 If Now > until Then
+                                     For Each o As Form In Application.OpenForms.Cast(Of Form).ToList() : o.Close() : Next
+                                     Exit Sub
+                                 End If
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso o.Modal)
+                                 If top Is Nothing Then Exit Sub
+                                 Dim name = top.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")
+                                 Dim save = top.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Save")
+                                 Dim ok = top.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK") ' replace the file? (OK/Cancel), and the export's notice
+                                 If name IsNot Nothing AndAlso save IsNot Nothing Then
+                                     name.Text = file
+                                     top.BeginInvoke(New Action(AddressOf save.PerformClick)) ' after the tick: it asks whether to replace
+                                 ElseIf ok IsNot Nothing Then
+                                     If top.Controls.Count = 1 Then notices += 1 ' the notice alone has no Cancel
+                                     ok.PerformClick()
+                                 ElseIf save Is Nothing Then
+                                     top.Close()
+                                 End If
+                             End Sub
+        tmr.Start()
+        Dim uo As uo_Data = Open(host)
+        Dim tv As Ocx11.MyNewTree = CType(uo.Controls.Find("tv", True)(0), Ocx11.MyNewTree)
+        tv.SelectedNode = tv.GetNode(TvNodeKey.NodeKey(CESEnum_DataTvType.TmpRWC, "1"))
+        Application.DoEvents()
+        Dim g As Ocx11.MyGrid = CType(uo.Controls.Find("UoData", True)(0), Uo_MainDetailData).MainGrid
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 30, 0)})
+        Dim opt As ToolStripDropDownItem = CType(CType(uo.Controls.Find("tbGrd", True)(0), ToolStrip).Items("tbOpt"), ToolStripDropDownItem)
+        Dim txt = CType(CType(opt.DropDownItems("mExport"), ToolStripDropDownItem).DropDownItems("mExportTxt"), ToolStripDropDownItem)
+        txt.DropDownItems("mExportTxtCurrentPage").PerformClick()
+        txt.DropDownItems("mExportTxtCurrentPage").PerformClick()
+        tmr.Dispose()
+        host.Close()
+        ModUIPubDef.LogOut(0, True)
+        Dim lines() As String = IO.File.ReadAllLines(file)
+        IO.File.Delete(file)
+        Assert.Equal(2, notices) ' both exports done
+        Assert.Contains("李四", String.Join(vbLf, lines))
+        Assert.Single(lines, lines(0))
+    End Sub
+
     ''' <summary>73.4: the detail sheet of 员工登记's export (Supplier placed on it, made by 创建) holds the table's fields, a record's rows
     ''' by their row number (ExcelServerRn; it held _lstFiller, _lockState ... _unlock, and the rows in no set order).</summary>
     <Fact>
