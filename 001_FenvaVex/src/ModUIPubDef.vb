@@ -699,7 +699,8 @@ L_Exit:
         userElmt = Nothing
 
     End Sub
-    Private Function XPathLiteral(s As String) As String
+    ''' <summary>s as an XPath string literal, whatever quotes it holds.</summary>
+    Friend Function XPathLiteral(s As String) As String
         If Not s.Contains("'") Then Return "'" & s & "'"
         If Not s.Contains("""") Then Return """" & s & """"
         Return "concat('" & s.Replace("'", "',""'"",'") & "')"

@@ -578,12 +578,12 @@ L1:
                 If sVarName <> "" Then
                     ' 判断calNode1是否存在
                     If Not xmlVars Is Nothing Then
-                        xmlNode1 = FindVar(xmlVars, sVarName)
+                        xmlNode1 = xmlVars.SelectSingleNode("var[@name=" & XPathLiteral(sVarName) & "]")
                     End If
                     ' The first occurrence moves the old node into the new list, so a repeated
                     ' name is found there instead of in xmlVars. This keeps one var per name.
                     If xmlNode1 Is Nothing Then
-                        xmlNode1 = FindVar(xmlNodeNew, sVarName)
+                        xmlNode1 = xmlNodeNew.SelectSingleNode("var[@name=" & XPathLiteral(sVarName) & "]")
                         If xmlNode1 Is Nothing Then
                             xmlNode1 = xmlDoc.CreateElement("var")
                             xmlNode1.SetAttribute("name", sVarName)
@@ -617,16 +617,6 @@ L1:
         Call ErrorControl.EchoError(Err.Number, Err.Description, Me.Text)
         Resume L0
     End Sub
-
-    Private Function FindVar(ByVal parent As Xml.XmlElement, ByVal varName As String) As Xml.XmlElement
-        For Each node As Xml.XmlNode In parent.ChildNodes
-            If node.NodeType = Xml.XmlNodeType.Element AndAlso node.Name = "var" AndAlso _
-                CType(node, Xml.XmlElement).GetAttribute("name") = varName Then
-                Return CType(node, Xml.XmlElement)
-            End If
-        Next
-        Return Nothing
-    End Function
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
         ' The dialog closes only after a successful save.
