@@ -27,6 +27,7 @@ Public Class Connect
     Private m_oConnectBase As ConnectBase
     Private m_bGetCustomUICalled As Boolean = False
     Private m_bWorkBookAdded As Boolean = False
+    Private m_oAddedBook As Excel.Workbook = Nothing
     Public Declare Function CoRegisterMessageFilter Lib "ole32.dll" _
        (ByVal lpMessageFilter As IMessageFilter, _
         ByVal lplpMessageFilter As IMessageFilter) As Integer
@@ -76,7 +77,7 @@ Public Class Connect
                         End With
                     Next
                     If bHasKTEnabled Then
-                        m_oXl.Workbooks.Add()
+                        m_oAddedBook = m_oXl.Workbooks.Add()
                         m_bWorkBookAdded = True
                     End If
                 End If
@@ -105,6 +106,7 @@ exit_here:
         End Try
         Try
             modESXlMain.g_newConnState = Nothing
+            m_oAddedBook = Nothing
             m_oXl = Nothing
             ' References are dropped first so the wrappers still holding Excel objects can be
             ' finalized. The second collect and wait picks up objects freed by finalizers in the
@@ -398,19 +400,17 @@ exit_here:
             Dim nR As Long, nC As Long
             nR = rng.Rows.Count
             nC = rng.Columns.Count
-            ' ReDim gives bounds 0..nR and 0..nC. Results go to 1-based positions, so row 0 and
-            ' column 0 stay Nothing.
-            ReDim v(nR, nC)
+            ' ReDim gives bounds 0..nR-1 and 0..nC-1. Cell (r, c) goes to position (r-1, c-1).
+            ReDim v(nR - 1, nC - 1)
             Dim r, c As Long
             For r = 1 To nR
 
                 For c = 1 To nC
                     '#N, 2018.2.27 正则位置搜索
-                    Dim mt As Match = Regex.Match(rng.Cells(r, c).Value, pattern, rgxOpts)
+                    Dim mt As Match = Regex.Match(If(rng.Cells(r, c).Value, ""), pattern, rgxOpts)
 
-                    ' An empty cell passes Nothing to Regex.Match, which throws. The Catch then
-                    ' returns Nothing for the whole range, not just that cell.
-                    v(r, c) = mt.Success
+                    ' An empty cell is matched as an empty string.
+                    v(r - 1, c - 1) = mt.Success
                 Next
             Next
             RegExpMatch = v
@@ -601,10 +601,14 @@ exit_here:
     Public Function outerLogin(ByRef connectBase As Object) As Boolean
 
         ' The flag is cleared before closing, so the startup workbook is closed at most once.
-        ' Windows(1) is whichever window is first at this moment.
+        ' Only the workbook added at startup is closed.
         If Me.m_bWorkBookAdded AndAlso m_oXl.Windows.Count > 0 Then
             m_bWorkBookAdded = False
-            m_oXl.Windows(1).Close()
+            Try
+                m_oAddedBook.Close()
+            Catch
+            End Try
+            m_oAddedBook = Nothing
         End If
         Return m_oConnectBase.outerLogin(connectBase)
     End Function
