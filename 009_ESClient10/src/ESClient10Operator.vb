@@ -82,7 +82,7 @@ Public Class ESClient10Operator
     End Sub
 
     Public Function InEditMode() As Boolean Implements IESClient10Operator.InEditMode
-        g_oOperator.InEditMode()
+        Return g_oOperator.InEditMode()
     End Function
 
     ''' <summary>
@@ -145,6 +145,7 @@ Public Class ESClient10Operator
                                                                      End If
 
                                                                  End Sub), Nothing, If(async IsNot Nothing, 1, 0))
+        saveSucceed = succeed
 
     End Sub
     Public Sub ExportExl(fileName As String, shNames As List(Of String), data As Object) Implements IESClient10Operator.ExportExl
