@@ -39,11 +39,13 @@ Public Class ESShareDocHelper
             ' A client left over from an earlier open of the same case is closed and dropped
             ' before the new connection is made.
             If m_hWs.ContainsKey(rcId) Then
-                ws = m_hWs(rcId)
+                Dim oldWs As ESShareDocWsClient = m_hWs(rcId)
 
-                Call ws.OnCaseClose()
+                Call oldWs.OnCaseClose()
 
-                m_hWs.Remove(rcId)
+                SyncLock m_hWs
+                    m_hWs.Remove(rcId)
+                End SyncLock
             End If
 
             Dim url = m_oShareDocSetting.GetShareDocServerUrl(g_newConnState)
@@ -53,7 +55,9 @@ Public Class ESShareDocHelper
                 Exit Try
             End If
 
-            m_hWs.Add(rcId, ws)
+            SyncLock m_hWs
+                m_hWs.Add(rcId, ws)
+            End SyncLock
 
             Return True
         Catch ex As Exception
@@ -101,11 +105,12 @@ Public Class ESShareDocHelper
     End Sub
 
     Private Sub OnCaseSaveEnd(rcId As String, updId As Int32, updStack As String)
-        If Not m_hWs.ContainsKey(rcId) Then
-            Exit Sub
-        End If
-
-        Dim ws As ESShareDocWsClient = m_hWs(rcId)
+        Dim ws As ESShareDocWsClient = Nothing
+        SyncLock m_hWs
+            If Not m_hWs.TryGetValue(rcId, ws) Then
+                Exit Sub
+            End If
+        End SyncLock
 
         Call ws.OnCaseSaveEnd(updId, updStack)
     End Sub
@@ -114,7 +119,15 @@ Public Class ESShareDocHelper
         ' BeginInvoke runs OnCaseSaveEnd on a thread-pool thread, so the caller does not wait for
         ' it.
         Dim dl As PubDelegate.dl_3(Of String, Int32, String) = AddressOf OnCaseSaveEnd
-        dl.BeginInvoke(rcId, updId, updStack, Nothing, Nothing)
+        dl.BeginInvoke(rcId, updId, updStack, AddressOf OnCaseSaveEndDone, dl)
+    End Sub
+
+    Private Sub OnCaseSaveEndDone(ar As System.IAsyncResult)
+        Try
+            DirectCast(ar.AsyncState, PubDelegate.dl_3(Of String, Int32, String)).EndInvoke(ar)
+        Catch ex As Exception
+            Call CesDebug.UnitTest_DEBUG(ex.ToString(), "ces_cax_log.txt", True, "")
+        End Try
     End Sub
 
     Public Sub OnCaseClose(rcId As String)
@@ -132,7 +145,9 @@ Public Class ESShareDocHelper
 
             Call ws.OnCaseClose()
 
-            m_hWs.Remove(rcId)
+            SyncLock m_hWs
+                m_hWs.Remove(rcId)
+            End SyncLock
         Catch ex As Exception
 
         End Try
