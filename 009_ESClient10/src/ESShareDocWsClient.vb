@@ -89,13 +89,13 @@ Public Class ESShareDocWsClient
         While (True)
             '发送给服务端的数据
             _returnWsData.Op = OpType.OpUnknow
+            _inWattingReceive = True
             sendWsDataToServer(New ShareDocData With {.Op = OpType.OpOpenXlBookBegin,
                                                           .RcId = _rcId, .SesId = _sesId,
                                                           .SesToken = _sesToken, .Created = DateTime.Now,
                                                           .XlBookUpdStack = ""})
             ' The receive and error handlers release the wait only while this flag is true, and
             ' they clear it before calling Set. Each request therefore gets at most one signal.
-            _inWattingReceive = True
             Me._waitHandle.WaitOne()
             If _returnWsData.Op = OpType.OpXlBookUnlock Then
                 InvokeShowMessage("可以打开表单")
@@ -177,21 +177,22 @@ Public Class ESShareDocWsClient
     End Sub
     ''' <summary>
     ''' Returns True once the server unlocks. On a lock or an error it asks again after one second,
-    ''' and it returns False only through an exception.
+    ''' and it returns False when the socket is not open or through an exception.
     ''' </summary>
     Public Function OnCaseSaveBegin() As Boolean
         Try
             While (True)
                 If _webSocket.State <> WebSocketState.Open Then
+                    Return False
                 End If
                 '发送给服务端的数据
+                _inWattingReceive = True
                 sendWsDataToServer(New ShareDocData With {.Op = OpType.OpSaveXlBookBegin, .RcId = _rcId,
                                                          .SesId = "", .SesToken = "", .Created = DateTime.Now,
                                                          .XlBookUpdStack = ""})
-                _inWattingReceive = True
                 Me._waitHandle.WaitOne()
                 If _returnWsData.Op = OpType.OpXlBookUnlock Then
-                    InvokeShowMessage("可以保存，开始保存{0}")
+                    InvokeShowMessage(String.Format("可以保存，开始保存{0}", _rcId))
                     Return True
                 ElseIf _returnWsData.Op = OpType.OpXlBookLock Then
                     InvokeShowMessage("表单被锁，等一会重新请求保存")
@@ -211,13 +212,15 @@ Public Class ESShareDocWsClient
     Public Sub OnCaseSaveCancel()
         Try
             If _webSocket.State <> WebSocketState.Open Then
+                _inWattingOpen = True
                 _webSocket.Open()
                 Dim i As Integer = 1
-                While _webSocket.State <> WebSocketState.Open
+                While _inWattingOpen AndAlso _webSocket.State <> WebSocketState.Open
                     InvokeShowMessage("连接中..." & i)
                     Math.Max(Threading.Interlocked.Increment(i), i - 1)
                     Threading.Thread.Sleep(1)
                 End While
+                If _webSocket.State <> WebSocketState.Open Then Return
 
             End If
             sendWsDataToServer(New ShareDocData With {.Op = OpType.OpSaveXlBookCancel, .RcId = _rcId,
@@ -230,14 +233,16 @@ Public Class ESShareDocWsClient
     Public Sub OnCaseSaveEnd(updId As Integer, updStack As String)
         Try
             If _webSocket.State <> WebSocketState.Open Then
+                _inWattingOpen = True
                 _webSocket.Open()
                 Dim i As Integer = 1
-                ' This spins with 1 ms sleeps until the state becomes Open.
-                While _webSocket.State <> WebSocketState.Open
+                ' This spins with 1 ms sleeps until the state becomes Open or the attempt fails.
+                While _inWattingOpen AndAlso _webSocket.State <> WebSocketState.Open
                     InvokeShowMessage("连接中..." & i)
                     Math.Max(Threading.Interlocked.Increment(i), i - 1)
                     Threading.Thread.Sleep(1)
                 End While
+                If _webSocket.State <> WebSocketState.Open Then Return
             End If
             '发送给服务端的数据
             sendWsDataToServer(New ShareDocData With {.Op = OpType.OpSaveXlBookEnd, .RcId = _rcId,
