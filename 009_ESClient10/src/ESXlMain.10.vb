@@ -316,7 +316,7 @@ Partial Public Class ESXlMain
                 If Not String.IsNullOrEmpty(path) Then
                     ' The file is copied beside the target workbook, so the new case does not
                     ' point into the source's folder.
-                    path = CopyFile(path, IO.Path.GetDirectoryName(target.Path))
+                    path = CopyFile(path, target.Path)
                     If targetFld.BaseType = CESEnum_BaseType.Pic Then
                         targetBook.AddPicture(path, sh, targetR, targetC, targetFld.FileSizeLimit, targetFld.AutoCompress)
                     Else
@@ -460,7 +460,7 @@ Partial Public Class ESXlMain
                     Me.CopyData(srcBook, targetBook, m_oXl.ActiveWorkbook)
                 End If
             Catch ex As Exception
-
+                ErrorControl.EchoError(AppInstance.ExcelAppHwnd, Err.Number, Err.Description, Err.Source, True, False)
             Finally
                 If bEnvChanged Then
                     g_oOperator.EnableEvent(True)
