@@ -102,11 +102,12 @@ Partial Public Class ESXlMain
                 bEM = g_oOperator.EnableEvent(False)
                 ' Events stay off for the whole copy and are turned back on in Finally only when
                 ' EnableEvent(False) returned True. An exception from CopyData or
-                ' SetFormControlValue is swallowed here, and the method continues to set the
-                ' caption.
+                ' SetFormControlValue is passed on to the outer handler, so the caption,
+                ' closing of the old case and auto-save are skipped.
                 Call CopyData(oldCase, book, xlBk, m_oXl.ActiveWorkbook, True)
                 xlBk.SetFormControlValue()
             Catch ex As Exception
+                Throw
             Finally
                 If bEM Then g_oOperator.EnableEvent(True)
             End Try
