@@ -299,13 +299,13 @@ L8:
             ' Set only around the dropdown picker and cleared on both outcomes.
             PopIco.IsDlgShowing = True
             If Not EsXlUI.CMControl.PopListDropdown(iPos.Left, iPos.Top, iPos.Right - iPos.Left, iPos.Bottom - iPos.Top,
-                                                    oBkC.RtId, oBkC.KK, sOp, sListExpSpec, sStdOutputAll, oFld.multiSel, sListGrpSpec, g_oEMnew.localConn, oStdlist, vv, CInt(oFld.m_oFldStdList.Item(0).DistinctFromSelf), iMaxFillNum, bMergeFill, separatorChar) Then
+                                                    oBkC.RtId, oBkC.KK, sOp, sListExpSpec, sStdOutputAll, oFld.multiSel, sListGrpSpec, g_oEMnew.localConn, oStdlist, vv, CInt(oFld.m_oFldStdList.ItemById(oStdlist.Id).DistinctFromSelf), iMaxFillNum, bMergeFill, separatorChar) Then
                 PopIco.IsDlgShowing = False
                 GoTo L1 '回车选择
             End If
             PopIco.IsDlgShowing = False
         Else
-            If Not EsXlUI.CMControl.PopList(oBkC.RtId, oBkC.KK, sOp, sListExpSpec, sStdOutputAll, oFld.multiSel, sListGrpSpec, g_oEMnew.localConn, oStdlist, vv, CInt(oFld.m_oFldStdList.Item(0).DistinctFromSelf), iMaxFillNum, bMergeFill, separatorChar) Then
+            If Not EsXlUI.CMControl.PopList(oBkC.RtId, oBkC.KK, sOp, sListExpSpec, sStdOutputAll, oFld.multiSel, sListGrpSpec, g_oEMnew.localConn, oStdlist, vv, CInt(oFld.m_oFldStdList.ItemById(oStdlist.Id).DistinctFromSelf), iMaxFillNum, bMergeFill, separatorChar) Then
                 GoTo L1 '回车选择
             End If
         End If
@@ -608,8 +608,8 @@ L3:
                     totalbindings1 = -1
                     Dim vv1(,) As String
                     vv1 = Nothing
-                    For index As Integer = 42 To 50
-                        If bField.m_oFldIdBinds.Item(index).BindRtfId <> 0 Then
+                    For index As Integer = 0 To 50
+                        If bField.m_oFldIdBinds.Item(index).BindRtfId <> 0 And bField.m_oFldIdBinds.Item(index).OCRPartType = 1 Then
                             totalbindings1 = totalbindings1 + 1
                         End If
                     Next
@@ -662,9 +662,18 @@ L3:
                             End If
                         Next
                         If bindOK Then
+                            On Error Resume Next
+                            Err.Clear()
                             obkc.FillFld(tmpFields, vv1, "", 0, "", "", True)
+                            Dim iFillErr As Integer = Err.Number
+                            Dim sFillSrc As String = Err.Source
+                            Dim sFillDesc As String = Err.Description
                             obkc.ActT = bTable
                             obkc.ActF = bField
+                            On Error GoTo L2
+                            If iFillErr <> 0 Then
+                                Err.Raise(iFillErr, sFillSrc, sFillDesc)
+                            End If
                         End If
                     End If
                 End If
