@@ -62,6 +62,7 @@ Partial Public Class ESXlMain
 		If ResourceControl.m_fDpiX = 0 Then
 			Dim f As New EsXlUI.frmRun_Date
 			MetroFramework.DpiHelper.GetDpi(f)
+			f.Dispose()
 		End If
 		g_oOperator.MoveFormToCellAt(xCurCell, xbt, ResourceControl.m_fDpiX, ResourceControl.m_fDpiY)
 		If bProtected Then bookCase.ProtectBook()
@@ -199,6 +200,7 @@ hErr:
 
             End If
         Catch ex As Exception
+            m_bShowDialog = False
             EchoError(AppInstance.ExcelAppHwnd, -1, ex.Message, "Apply Rule")
         End Try
     End Sub
@@ -313,6 +315,8 @@ hErr:
                 If m_oActBook.RtName <> rtName Then m_oActBook.RtName = rtName
             End If
         Catch ex As Exception
+            m_bShowDialog = False
+            EchoError(AppInstance.ExcelAppHwnd, -1, ex.Message, "TmpProp")
         End Try
     End Sub
     Private Sub CaseNew()
