@@ -50,16 +50,16 @@ Partial Public Class ESXlMain
         dba = DBHelper.CreateDba(g_newConnState)
         dbaLocal = DBHelper.CreateDba2Local(g_oEMnew.localConn)
         DBHelper.SetCol(oParam, "RtId", rtId)
-        ' Local rows for this RtId are cleared before the pictures are read. A re-save replaces
-        ' them, and a template with no pictures ends with none.
-        dbaLocal.ExecSql("delete from ES_TmpPic where RtId=?", oParam)
         Try
-            ' Any failure here is ignored. nRows then normally stays -1, and the check below
-            ' leaves the routine.
+            ' On a failure here the routine leaves at once, and the stored local rows are kept.
             g_oOperator.getTmpPics(tmpPath, mData, nRows)
         Catch ex As Exception
+            Exit Sub
 
         End Try
+        ' Local rows for this RtId are cleared after the pictures are read. A re-save replaces
+        ' them, and a template with no pictures ends with none.
+        dbaLocal.ExecSql("delete from ES_TmpPic where RtId=?", oParam)
         If nRows < 0 Then Exit Sub
 
         strPicPath = ""
@@ -107,6 +107,7 @@ Partial Public Class ESXlMain
         ' The question is asked again while defining the fields fails. The loop ends once flag is
         ' False after the prompt.
         Do While Not oTmpBook.AfterDefFlds(rttId)
+            flag = False
             If EchoQuestionInExcel(ResourceControl.GetErrMsg(ResourceControl.LoadResString(24545, "往模板设置字段区域时出错，@， 要打开管理数据表进行修改么？"), oTmpBook.ErrDescription), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ShowTables(oTmpBook.RtId, SubStr, flag)
             End If
