@@ -98,7 +98,7 @@ L1:
         EsXlUI.CMControl.EndShowMsg()
     End Sub
     Private Sub EchoMsgInExcel(ByVal msg As String, Optional icon As System.Windows.Forms.MessageBoxIcon = System.Windows.Forms.MessageBoxIcon.Information)
-        ErrorControl.EchoMsg(msg, MessageBoxButtons.OK, ResourceControl.LoadResString("R14"), MessageBoxIcon.None, MessageBoxDefaultButton.Button1)
+        ErrorControl.EchoMsg(msg, MessageBoxButtons.OK, ResourceControl.LoadResString("R14"), icon, MessageBoxDefaultButton.Button1)
     End Sub
 
     Private Function EchoQuestionInExcel(ByVal msg As String, ByVal buttons As MessageBoxButtons, Optional defaultButton As MessageBoxDefaultButton = MessageBoxDefaultButton.Button2) As System.Windows.Forms.DialogResult
@@ -158,11 +158,9 @@ L1:
                 ' the Finally block restore protection, even when saving fails.
                 If oCaseBook.ManualUnProtected = False Then
                     oCaseBook.UnProtectBook(True)
-                End If
-                g_oOperator.ActiveWorkbook.SaveCopyAs(sSourcePath)
-                If oCaseBook.ManualUnProtected = False Then
                     bSetFormFieldDirty = True
                 End If
+                g_oOperator.ActiveWorkbook.SaveCopyAs(sSourcePath)
             End If
 
             If sSourcePath <> sFile Then
@@ -243,8 +241,8 @@ L1:
     ''' <remarks></remarks>
     Private Sub FillDataByCmdLogin(ByVal datasNode As XmlElement)
         Dim bEvent As Boolean = False
+        Dim b As Boolean
         Try
-            Dim b As Boolean
             Dim oActBook As XlCaseBook = m_oActBook
             oActBook.SaveNodeData2LocalDB(datasNode)
             ' Protection is restored only if this call removed it, so a form that was already
@@ -254,11 +252,11 @@ L1:
             ' change handlers; they are turned back on only if this call turned them off.
             bEvent = g_oOperator.EnableEvent(False)
             oActBook.ShowDataOnOpenCase_()
-            If b Then ProtectBook("")
             Return
         Catch ex As Exception
             Throw New Exception(ex.Message)
         Finally
+            If b Then ProtectBook("")
             If bEvent Then g_oOperator.EnableEvent(True)
         End Try
 
