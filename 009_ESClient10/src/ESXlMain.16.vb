@@ -230,9 +230,9 @@ Partial Public Class ESXlMain
                         RuleCutApply(ruList(0).RuleId, ruList(0).RuleName, ruList(0).RuleType)
                     End If
                 Case CESEnum_TmpActType.OpSave
-                    ' Save is skipped for read-only books. The WiIsReadOnly flag is not checked
-                    ' here.
-                    If Not oCaseBook.IsReadonly Then
+                    ' Save is skipped for read-only books. The WiIsReadOnly flag is checked
+                    ' here as well.
+                    If Not bReadOnly Then
                         CaseSave_(False, True, False, True, False, False)
                     End If
             End Select
