@@ -117,6 +117,7 @@ Partial Public Class ESXlMain
         '把文件名赋值到Workbook工作薄名称后面，用于判断是否重名
         If docElement.GetAttribute("dir").Length >= 200 Then
             caseName = ""
+            Call CloseBook(m_oActBook.FullName, True, False, False, "")
             Exit Sub
         End If
 
@@ -373,6 +374,7 @@ SaveOver:
             ' printing sets the counting flag through its ByRef argument.
             If Not CheckPrintTimes() Then
                 Call EchoMsg(AppInstance.ExcelAppHwnd, ResourceExternal.LoadResString("R27731", "已经超过了打印次数的限制。"))
+                Call CloseBook(m_oActBook.FullName, True, False, False, "")
                 Exit Sub
             End If
             needLogPrintTimes = True
@@ -382,8 +384,8 @@ SaveOver:
         If needLogPrintTimes Then
             AfterPrint()
         End If
-        ' The book opened for printing is closed here. The limit-exceeded path exits before this
-        ' line.
+        ' The book opened for printing is closed here. The limit-exceeded path closes it before
+        ' exiting.
         Call CloseBook(m_oActBook.FullName, True, False, False, "")
 
     End Sub
