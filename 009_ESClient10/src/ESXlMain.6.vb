@@ -200,7 +200,7 @@ l1:
                             sLinkPara = sLinkPara.Substring(1, sLinkPara.Length - 2)
                             oNewField = oBook.XlTables.GetFld(Integer.Parse(sLinkPara))
                             vValue = oBook.GetVal(oNewField, oNewField.Parent.Style, r1, c1)
-                            oBook.Xl_getV(vValue, oFld.BaseType, True, True, 0, "")
+                            oBook.Xl_getV(vValue, oNewField.BaseType, True, True, 0, "")
                             sTmp = sTmp.Substring(0, iCtlId1) & vValue & sTmp.Substring(iFldId + 1)
                         Loop
                     End If
@@ -368,7 +368,8 @@ L0:
 
     Public Sub SheetBeforeRightClick(ByVal Sh As Object, ByVal Target As Microsoft.Office.Interop.Excel.Range, ByRef Cancel As Boolean)
         If g_bIsWps Then   '禁用右键菜单的粘贴，复制可保留
-            If CType(m_oActBook, XlCaseBook).TmpProp.NoPaste Then
+            Dim oCaseBook As XlCaseBook = TryCast(m_oActBook, XlCaseBook)
+            If oCaseBook IsNot Nothing AndAlso oCaseBook.TmpProp.NoPaste Then
                 CesClipBoard.Clear()
             End If
         End If
