@@ -52,7 +52,7 @@ Partial Public Class ESXlMain
             If Len(sApps) = 0 Then Exit Sub
 
             ' The timer is cleared before saving, so m_iTimingSaveID is 0. RaiseOnTimingSave then
-            ' sees no timer running and arms one for the time it is given.
+            ' sees no timer running and arms one for the earliest time on the list.
             RemoveTimingSaveTimer()
             '执行
             oAppArr = Split(sApps, ",")
@@ -122,7 +122,7 @@ Partial Public Class ESXlMain
             End If
         End If
         SortAppendObjs(execTime, fileName, m_oExecTimingSaveBySort)
-        If Not existTimer Then SetTimingSaveTime(execTime)
+        If Not existTimer Then SetTimingSaveTime(CDate(m_oExecTimingSaveBySort.GetKey(0)))
     End Sub
 
     Private Sub RemoveTimingSaveOnTime(execTime As Date, fileName As String)
@@ -453,7 +453,7 @@ L0:
             ' on.
             bDisplayAlerts = g_oOperator.DisplayAlerts(False)
             Dim oBook As XlBook = m_oBooks.Item(fileName)
-            If Not m_oActBook Is oBook Then
+            If oBook IsNot Nothing AndAlso Not m_oActBook Is oBook Then
                 ActiveBook_(oBook.FullName, oBook.FileName)
             End If
             ' A BookType at or below BkGeneral means neither a case nor a template; such a book is
@@ -548,6 +548,8 @@ L0:
                 CaseSave_(thenClose, , , , , cancel)
             End If
         Catch ex As Exception
+            cancel = True
+            EchoError(ex, , , AppInstance.ExcelAppHwnd)
         Finally
             If bDisplayAlerts Then g_oOperator.DisplayAlerts(True)
 
