@@ -73,6 +73,7 @@ Partial Public Class ESXlMain
         If eventNode IsNot Nothing Then eventNode = eventNode.CloneNode(True)
         m_bShowDialog = True
         rtn = CMControl.ShowPropSetup(oBook.RtId, g_oOperator.activeSheetName, sh, which, propNode, eventNode, paperChanged)
+        m_bShowDialog = False
         If rtn = DialogResult.OK Then
             ' The sheet node is read again from propNode, which the dialog may have edited.
             RefreshExcelPageSetup(propNode.SelectSingleNode("RT/Sheet[@sh='" & sh & "']"), paperChanged)
@@ -227,7 +228,7 @@ ErrH:
         Dim ls_Title As String
         ' The dialog title is the text after the first dot of the cell value, e.g. "plan.pdf"
         ' gives "pdf".
-        ls_Title = Split(o, ".")(1)
+        ls_Title = If(InStr(o, ".") > 0, Split(o, ".")(1), "")
         m_bShowDialog = True
         o = ModFolder.SelectFileDlg(ls_Title, o, False, "", DialogResult.OK, False)
         m_bShowDialog = False
