@@ -74,8 +74,8 @@ End Property
 
 
 ''' <summary>
-''' An unknown rcId returns without any action. Exceptions are swallowed, so the caller gets no
-''' failure signal.
+''' An unknown rcId returns without any action. The share-doc client calls this through
+''' BeginInvoke and never ends the call, so an exception is logged to ces_cax_log.txt here.
 ''' </summary>
 Public Sub ApplyUpdStack(ByVal rcId As String, ByVal rcUpdId As Integer, ByVal updStatckFromOtherClient As String)
     Try
@@ -86,7 +86,7 @@ Public Sub ApplyUpdStack(ByVal rcId As String, ByVal rcUpdId As Integer, ByVal u
         bk.ApplyUpdStack(rcUpdId, updStatckFromOtherClient)
 
     Catch ex As Exception
-
+        ESCore3.Public.CesDebug.UnitTest_DEBUG("ApplyUpdStack:" + ex.Message, "ces_cax_log.txt", True, "")
     End Try
 End Sub
 
