@@ -180,11 +180,12 @@ Public Class ErrorControl
         If IsArray(params) Then
             uBoundValue = UBound(params)
             For i = 0 To uBoundValue
-                ' Each search starts again at position 1, so an "@" inside a value already
-                ' inserted is taken by the next param.
-                pos = InStr(1, tmpStr, "@")
+                ' Each search starts after the value last inserted, so an "@" inside that
+                ' value is left as it is.
+                pos = InStr(pos + 1, tmpStr, "@")
                 If pos > 0 Then
                     tmpStr = Mid(tmpStr, 1, pos - 1) & "[" & params(i) & "]" & Mid(tmpStr, pos + 1)
+                    pos = pos + Len(CStr(params(i))) + 1
                 Else
                     Exit For
                 End If
@@ -205,9 +206,10 @@ Public Class ErrorControl
         If IsArray(params) Then
             uBoundValue = UBound(params)
             For i = 0 To uBoundValue
-                pos = InStr(1, tmpStr, "@")
+                pos = InStr(pos + 1, tmpStr, "@")
                 If pos > 0 Then
                     tmpStr = Mid(tmpStr, 1, pos - 1) & params(i) & Mid(tmpStr, pos + 1)
+                    pos = pos + Len(CStr(params(i))) - 1
                 Else
                     Exit For
                 End If
@@ -230,9 +232,10 @@ Public Class ErrorControl
         If IsArray(params) Then
             uBoundValue = UBound(params)
             For i = 0 To uBoundValue
-                pos = InStr(1, tmpStr, "@")
+                pos = InStr(pos + 1, tmpStr, "@")
                 If pos > 0 Then
                     tmpStr = Mid(tmpStr, 1, pos - 1) & "[" & params(i) & "]" & Mid(tmpStr, pos + 1)
+                    pos = pos + Len(CStr(params(i))) + 1
                 Else
                     Exit For
                 End If
@@ -267,9 +270,10 @@ Public Class ErrorControl
                 If bErr Then
                     tmpStr = tmpStr & IIf(i = 0, "", ",") & params(i)
                 Else
-                    pos = InStr(1, tmpStr, "@")
+                    pos = InStr(pos + 1, tmpStr, "@")
                     If pos > 0 Then
                         tmpStr = Mid(tmpStr, 1, pos - 1) & "[" & params(i) & "]" & Mid(tmpStr, pos + 1)
+                        pos = pos + Len(CStr(params(i))) + 1
                     Else
                         Exit For
                     End If
