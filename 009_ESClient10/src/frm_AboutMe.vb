@@ -51,7 +51,7 @@ Public Class frm_AboutMe
 
         If String.IsNullOrEmpty(vesion) Then
             Try
-                vesion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\" & Replace("SOFTWARE\Cynoren\ES2016", "ES2012", "ES2016"), "version", "").ToString
+                vesion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\" & Replace("SOFTWARE\Cynoren\ES2016", "ES2016", "ES2012"), "version", "").ToString
             Catch
 
             End Try
