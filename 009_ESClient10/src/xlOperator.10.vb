@@ -122,7 +122,7 @@ Partial Public Class xlOperator
                     ' columns c1 to c2.
                     curBlockVal = aryVal(i - r1 + 1, 1)
                     If withDependFld Then
-                        curBlockValDepend = IIf(dependR1 <= i <= dependR2, aryValDepend(i - r1 + 1, 1), "")
+                        curBlockValDepend = If(dependR1 <= i AndAlso i <= dependR2, aryValDepend(i - dependR1 + 1, 1), "")
                     End If
 
                     If withDependFld = False Then '不需要考虑依附字段的情况
@@ -195,7 +195,7 @@ Partial Public Class xlOperator
                     ' Only the first row decides the runs. Each merge spans rows r1 to r2.
                     curBlockVal = aryVal(1, i - c1 + 1)
                     If withDependFld Then
-                        curBlockValDepend = IIf(dependC1 <= i <= dependC2, aryValDepend(1, i - c1 + 1), "")
+                        curBlockValDepend = If(dependC1 <= i AndAlso i <= dependC2, aryValDepend(1, i - dependC1 + 1), "")
                     End If
 
                     If Not withDependFld Then
