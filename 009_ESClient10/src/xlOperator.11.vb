@@ -33,7 +33,7 @@ Partial Public Class xlOperator
         For Each kv As KeyValuePair(Of String, Tuple(Of String, MyCellStyleOfFillPromptCell)) In m_oFillPromptStyleCache
             ' Key layout is {bookName, sheetId, r, c}, so element 0 is the workbook name.
             aryCache = kv.Key.Split("-")
-            If aryCache(0) = name Then
+            If String.Join("-", aryCache, 0, aryCache.Length - 3) = name Then
                 lstKeysToDel.Add(kv.Key)
             End If
         Next
@@ -141,8 +141,8 @@ Partial Public Class xlOperator
                                     If Not .Italic.Equals(True) Then
                                         .Italic = True
                                     End If
-                                    If Not .Color.Equals(Color.Gray) Then
-                                        .Color = Color.Gray
+                                    If Not .Color.Equals(CDbl(System.Drawing.ColorTranslator.ToOle(Color.Gray))) Then
+                                        .Color = System.Drawing.ColorTranslator.ToOle(Color.Gray)
                                     End If
                                 End With
                             End If
@@ -172,8 +172,8 @@ Partial Public Class xlOperator
                 aryInfo = fillPromptCache.Key.Split("-")
                 ' Sheet ids in the key are indexes into ActiveWorkbook, so entries for other
                 ' workbooks can't be resolved here and are skipped.
-                If aryInfo(0) <> workbookName Then Continue For '只处理当前Excel文件
-                SetStyleOfFillPromptCell(CInt(aryInfo(1)), CInt(aryInfo(2)), CInt(aryInfo(3)), clearFillPrompt:=True)
+                If String.Join("-", aryInfo, 0, aryInfo.Length - 3) <> workbookName Then Continue For '只处理当前Excel文件
+                SetStyleOfFillPromptCell(CInt(aryInfo(aryInfo.Length - 3)), CInt(aryInfo(aryInfo.Length - 2)), CInt(aryInfo(aryInfo.Length - 1)), clearFillPrompt:=True)
             Next
         Catch ex As Exception
         Finally
@@ -193,8 +193,8 @@ Partial Public Class xlOperator
             Dim aryInfo As String(), workbookName As String = m_oXl.ActiveWorkbook.Name
             For Each fillPromptCache As KeyValuePair(Of String, Tuple(Of String, MyCellStyleOfFillPromptCell)) In m_oFillPromptStyleCache
                 aryInfo = fillPromptCache.Key.Split("-")
-                If aryInfo(0) <> workbookName Then Continue For '只处理当前Excel文件
-                SetStyleOfFillPromptCell(CInt(aryInfo(1)), CInt(aryInfo(2)), CInt(aryInfo(3)))
+                If String.Join("-", aryInfo, 0, aryInfo.Length - 3) <> workbookName Then Continue For '只处理当前Excel文件
+                SetStyleOfFillPromptCell(CInt(aryInfo(aryInfo.Length - 3)), CInt(aryInfo(aryInfo.Length - 2)), CInt(aryInfo(aryInfo.Length - 1)))
             Next
         Catch ex As Exception
         Finally
@@ -261,6 +261,7 @@ Partial Public Class xlOperator
         ' Zero means no sheet switch took place; worksheet indexes start at 1.
         Dim curWorksheetId As Integer = 0
         Dim selectAddress As String = ""
+        Try
         ' For a multi-cell range the target is selected. The previous sheet index or selection
         ' address is saved first so it can be restored afterwards.
         If Not isSingleCell Then
@@ -301,6 +302,7 @@ Partial Public Class xlOperator
             rng.NumberFormatLocal = ";;;"
             rng.FormulaHidden = True
         End If
+        Finally
         ' Puts back the sheet or selection saved before the range was selected.
         If curWorksheetId <> 0 Then
             TryCast(m_oXl.ActiveWorkbook.Worksheets(curWorksheetId), Microsoft.Office.Interop.Excel.Worksheet).Activate()
@@ -308,6 +310,7 @@ Partial Public Class xlOperator
             TryCast(m_oXl.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Range(selectAddress).Select()
         End If
         If bEnableEvent Then EnableEvent(True)
+        End Try
     End Sub
 
     Public Sub SetRngLocked(ByVal sheetID As Integer, ByVal r1 As Integer, ByVal r2 As Integer, ByVal c1 As Integer, ByVal c2 As Integer, ByVal locked As Boolean, Optional ByVal isSingleCell As Boolean = False, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = CESEnum_SetPromptStyleType.Hidden) Implements IOperator.SetRngLocked
