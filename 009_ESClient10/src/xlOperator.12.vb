@@ -336,8 +336,8 @@ nextLabel:
 
         ' FindFormat is reset and limited to merged cells, so Find with SearchFormat set returns
         ' something only if the range contains a merge. It is used only as an existence check.
-        m_oXl.Application.FindFormat.Clear()
         oldFind = m_oXl.Application.FindFormat.MergeCells
+        m_oXl.Application.FindFormat.Clear()
         m_oXl.Application.FindFormat.MergeCells = True
 
         rng1 = rng.Find("", , , , , Excel.XlSearchDirection.xlNext, , , True)
@@ -349,11 +349,11 @@ nextLabel:
                 i = r1
                 r = r1
                 Do While i <= r2
-                    rng1 = sh.Cells(i, c1)
+                    rng1 = DirectCast(DirectCast(sh.Cells(i, c1), Excel.Range).MergeArea.Cells(1, 1), Excel.Range)
 
                     If rng1.MergeArea.Rows.Count > 1 Then
-                        tmpValue = v(i - r1 + 1, 1)
-                        r = i + DirectCast(rng1.Cells(1, 1), Excel.Range).MergeArea.Rows.Count - 1
+                        tmpValue = rng1.Value2
+                        r = rng1.Row + rng1.MergeArea.Rows.Count - 1
                         rng = rng1.MergeArea
                         bWrap = CBool(rng.WrapText)
 
@@ -391,10 +391,10 @@ nextLabel:
                 i = c1
                 r = c1
                 Do While i <= c2
-                    rng1 = sh.Cells(r1, i)
+                    rng1 = DirectCast(DirectCast(sh.Cells(r1, i), Excel.Range).MergeArea.Cells(1, 1), Excel.Range)
                     If rng1.MergeArea.Columns.Count > 1 Then
-                        tmpValue = v(1, i - c1 + 1)
-                        r = i + DirectCast(sh.Cells(r1, i), Excel.Range).MergeArea.Columns.Count - 1
+                        tmpValue = rng1.Value2
+                        r = rng1.Column + rng1.MergeArea.Columns.Count - 1
                         rng = rng1.MergeArea
                         bWrap = CBool(rng.WrapText)
 
@@ -624,11 +624,13 @@ nextLabel:
         End If
         Dim restore As Boolean = screenRefresh(False)
 
-        wbk.Unprotect(pwd)
-
-        If restore Then
-            screenRefresh(True)
-        End If
+        Try
+            wbk.Unprotect(pwd)
+        Finally
+            If restore Then
+                screenRefresh(True)
+            End If
+        End Try
     End Sub
 
 End Class
