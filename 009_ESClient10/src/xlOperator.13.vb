@@ -156,7 +156,7 @@ Partial Public Class xlOperator
         ' copies rely on Copy alone.
         If rcFlag = CESEnum_TabStyle.Row Then
             Dim trgRng As Microsoft.Office.Interop.Excel.Range
-            For Each srcRng As Microsoft.Office.Interop.Excel.Range In sh.UsedRange.Rows(copyFrom).Cells ''对行或列内的每个单元格
+            For Each srcRng As Microsoft.Office.Interop.Excel.Range In sh.UsedRange.Rows(copyFrom - sh.UsedRange.Row + 1).Cells ''对行或列内的每个单元格
                 trgRng = sh.Cells(copyTo, srcRng.Column)
                 If trgRng.Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle <> srcRng.Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle Then
                     trgRng.Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = srcRng.Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle
