@@ -32,7 +32,7 @@ Partial Public Class xlOperator
                 End If
             Else
                 If shh.UsedRange.Column + shh.UsedRange.Columns.Count - 1 + num > CType(m_oXl.Cells(1, 1), Excel.Range).EntireRow.Columns.Count Then
-                    ShowError(String.Format(VB.Replace(ResourceExternal.LoadResString("R40701"), "@", "{0}"), CType(m_oXl.Cells(1, 1), Excel.Range).EntireColumn.Columns.Count), "InsertCol")
+                    ShowError(String.Format(VB.Replace(ResourceExternal.LoadResString("R40701"), "@", "{0}"), CType(m_oXl.Cells(1, 1), Excel.Range).EntireRow.Columns.Count), "InsertCol")
                     Return False
                 End If
             End If
