@@ -58,9 +58,13 @@ Partial Public Class xlOperator
         ' its range. Any other value is a literal comma-separated list.
         If Left(nameOnSheet, 1) = "=" Then
             IgnoreBlank1 = False
-            If (modAddin.m_oXl.ActiveWorkbook.Names.Item(Mid(nameOnSheet, 2)) Is Nothing) Then
+            Try
+                If (modAddin.m_oXl.ActiveWorkbook.Names.Item(Mid(nameOnSheet, 2)) Is Nothing) Then
+                    Return
+                End If
+            Catch ex As Exception
                 Return
-            End If
+            End Try
         End If
         Dim sa As Microsoft.Office.Interop.Excel.Worksheet = modAddin.m_oXl.ActiveWorkbook.Worksheets(sheetId)
         Dim rng As Microsoft.Office.Interop.Excel.Range = sa.Range(sa.Cells(r1, c1), sa.Cells(r2, c2))
@@ -93,6 +97,7 @@ Partial Public Class xlOperator
         End Try
         ' Multi-cell and merged targets are selected before validation is added. The active sheet
         ' index or the current selection address is saved so it can be restored afterwards.
+        Try
         If Not isSingleCell OrElse (Not IsDBNull(rng.MergeCells) AndAlso CBool(rng.MergeCells)) Then
             If sheetId <> DirectCast(modAddin.m_oXl.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Index Then
                 iActiveSheetId = DirectCast(modAddin.m_oXl.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Index
@@ -104,6 +109,11 @@ Partial Public Class xlOperator
             End If
             rng.Select()
         End If
+        Catch ex As Exception
+            If visFlag <> sa.Visible Then sa.Visible = visFlag
+            If uie Then EnableEvent(True)
+            Throw
+        End Try
         Try
             Dim ign As Boolean = True
             With rng.Validation
@@ -184,7 +194,9 @@ Partial Public Class xlOperator
                     If Not IsDBNull(c.MergeCells) AndAlso CBool(c.MergeCells) Then
                         Dim v As String = c.Value2
                         If v IsNot Nothing AndAlso v.Trim.Length > 0 Then
-                            If Not checkCellValInName(v, nameOnSheet, inString) Then
+                            Dim inList As Boolean = True
+                            inList = checkCellValInName(v, nameOnSheet, inString)
+                            If Not inList Then
                                 bClear = True
                                 c.MergeArea.ClearContents()
                                 If withLink Then
@@ -195,7 +207,9 @@ Partial Public Class xlOperator
                     Else
                         Dim v As String = c.Value2
                         If v IsNot Nothing AndAlso v.Trim.Length > 0 Then
-                            If Not checkCellValInName(v, nameOnSheet, inString) Then
+                            Dim inList As Boolean = True
+                            inList = checkCellValInName(v, nameOnSheet, inString)
+                            If Not inList Then
                                 bClear = True
                                 c.ClearContents()
                                 If withLink Then
