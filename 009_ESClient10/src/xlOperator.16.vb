@@ -69,7 +69,13 @@ Partial Public Class xlOperator
         Dim varGetV As Object
         ' This array is read once and used twice: to detect existing formulas and as the buffer
         ' for the bulk write. It is 1-based, so rowOff and curColOff index it directly.
-        Dim avFormula(,) As Object = rTarget.FormulaR1C1
+        Dim avFormula(,) As Object
+        If r1 = r2 AndAlso c1 = c2 Then
+            avFormula = CType(Array.CreateInstance(GetType(Object), New Integer() {1, 1}, New Integer() {1, 1}), Object(,))
+            avFormula(1, 1) = rTarget.FormulaR1C1
+        Else
+            avFormula = rTarget.FormulaR1C1
+        End If
         Dim varCheckExists As Object
         '设置数字格式为常规，防止设置的数字，比如0010，就是采用相邻行的列的格式，而导致变成10
         If Not matchSetV Then
@@ -255,7 +261,7 @@ next_ir:
             Exit Sub
         End If
 
-        If bt = 1 AndAlso CStr(bt) = "0" Then  '文本改为常规
+        If bt = 1 AndAlso CStr(v) = "0" Then  '文本改为常规
             Exit Sub
         End If
 
@@ -342,6 +348,12 @@ next_ir:
                             column.Validation.Add(Excel.XlDVType.xlValidateCustom, CESDVAlertStyle.CESValidAlertStop, , s)
                         Next
                     End If
+                Catch ex As Exception
+                    'OK
+                End Try
+            Else
+                Try
+                    rng.Validation.Add(Excel.XlDVType.xlValidateCustom, CESDVAlertStyle.CESValidAlertStop, , s)
                 Catch ex As Exception
                     'OK
                 End Try
