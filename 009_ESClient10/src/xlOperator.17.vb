@@ -44,7 +44,7 @@ Partial Public Class xlOperator
                 ' An area reaching past the bounds is clamped to them first.
                 If r1 < r1_0 Then r1 = r1_0
                 If r2 > r2_0 Then r2 = r2_0
-                If r2 < r1 Then r2 = r1
+                If r2 < r1 Then Continue For
                 ' The first and last rows of the bounds are always listed as their own one-row
                 ' entries. Example: bounds 3..10 and area 3..10 give "3:1", "10:1" and "4:6".
                 If r1 = r1_0 Then
@@ -61,7 +61,7 @@ Partial Public Class xlOperator
             Else
                 If c1 < c1_0 Then c1 = c1_0
                 If c2 > c2_0 Then c2 = c2_0
-                If c2 < c1 Then c2 = c1
+                If c2 < c1 Then Continue For
                 If c1 = c1_0 Then
                     DeleteRC_appendRC_(rngs1, c1, c1)
                     c1 = c1 + 1
@@ -326,10 +326,10 @@ Partial Public Class xlOperator
         End With
         h = r2 - r1 + 1
         w = c2 - c1 + 1
+        rn = h * w
         xmlT2.SetAttribute("rn", CStr(rn))
         xmlT2.SetAttribute("rn1", CStr(h))
         xmlT2.SetAttribute("rn2", CStr(w))
-        rn = h * w
         For i = r1 To r2
             For j = c1 To c2
                 xmlR = m_oXml.CreateElement("r")
