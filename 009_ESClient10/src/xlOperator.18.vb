@@ -425,7 +425,8 @@ Partial Public Class xlOperator
         Dim borderStyles() As String = styleXmlString.Split(",")
         If borderStyles.Length = 3 AndAlso IsNumeric(borderStyles(0)) AndAlso IsNumeric(borderStyles(1)) AndAlso IsNumeric(borderStyles(2)) Then
             If borderStyles(0) = "0" AndAlso borderStyles(1) = "0" AndAlso borderStyles(2) = "0" Then
-                GoTo UseXmlString
+                rootNode = xmlDocument.CreateElement("cellstyles")
+                GoTo ReadStyles
             End If
             rootNode = xmlDocument.CreateElement("cellstyles")
             cellstyleNode = xmlDocument.CreateElement("cellstyle")
