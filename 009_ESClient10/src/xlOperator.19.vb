@@ -186,6 +186,7 @@ Partial Public Class xlOperator
                 Try
                     xlSheet.Paste()
                 Catch ex2 As Exception
+                    ShowError(ex2, "Paste")
                 End Try
             End If
             cell.Merge()
@@ -199,6 +200,7 @@ Partial Public Class xlOperator
                 Try
                     xlSheet.Paste()
                 Catch ex2 As Exception
+                    ShowError(ex2, "Paste")
                 End Try
             End If
         End If
