@@ -217,6 +217,7 @@ Partial Public Class xlOperator
         Dim ds As Array = data
         Dim newb As Excel.Workbook = Nothing
         m_oXl.EnableEvents = False
+        Try
         newb = m_oXl.Workbooks.Add
         ' The new workbook's default sheets after the first are hidden. They are unhidden only
         ' when data reaches them, so unused ones stay hidden.
@@ -266,7 +267,7 @@ Partial Public Class xlOperator
                     For fCol = 1 To maxCol
                         If Not String.IsNullOrEmpty(eachSheetData(fRow, fCol)) Then
                             sCode = eachSheetData(fRow, fCol)
-                            If Not sCode.StartsWith("P") OrElse Not sCode.StartsWith("L") Then
+                            If Not sCode.StartsWith("P") AndAlso Not sCode.StartsWith("L") Then
                                 ' Link keys take the form "(row-2)_(col-1)_value". For
                                 ' example, "ABC" at cell (12,3) becomes "10_2_ABC".
                                 sCode = CStr(fRow - 2) + "_" + CStr(fCol - 1) + "_" + sCode
@@ -294,11 +295,13 @@ Partial Public Class xlOperator
         ' The last argument is 0 for names ending ".xls" or ".esd" and 1 otherwise, e.g.
         ' "report.xlsx" gives 1.
         saveBook("", fileName, , , , IIf(LCase(Right(fileName, 4)) = ".xls" OrElse LCase(Right(fileName, 4)) = ".esd", 0, 1))
+        Finally
         If Not newb Is Nothing Then
             ' Closed without saving, since the file was already written by saveBook.
             newb.Close(False)
         End If
         m_oXl.EnableEvents = True
+        End Try
         newb = Nothing
         newsh = Nothing
         If IsArray(eachSheetDataType) Then eachSheetDataType = Nothing
@@ -334,6 +337,7 @@ Partial Public Class xlOperator
         Dim newb As Excel.Workbook = Nothing
         Dim rngW As Excel.Range = Nothing
         m_oXl.EnableEvents = False
+        Try
 
         ' Only the call with start row 1 and sheet 1 deletes the file and creates a new
         ' workbook. Every other call opens the file saved by an earlier call, so calls must
@@ -373,7 +377,7 @@ Partial Public Class xlOperator
             eachSheetLinkets = ds(tmpIdx + 1)
             For fCol = 1 To UBound(eachSheetDataType, 1)
                 ' Here types go through CBool, so "1" or "True" marks a text column.
-                If CBool(eachSheetDataType(fCol)) Then '文本列
+                If Not String.IsNullOrEmpty(eachSheetDataType(fCol)) AndAlso CBool(eachSheetDataType(fCol)) Then '文本列
                     CType(newsh.Columns(fCol), Excel.Range).NumberFormatLocal = "@"
                 End If
             Next
@@ -418,10 +422,12 @@ Partial Public Class xlOperator
 
         saveBook("", fileName, , , , IIf(LCase(Right(fileName, 4)) = ".xls" OrElse LCase(Right(fileName, 4)) = ".esd", 0, 1))
 
+        Finally
         If Not newb Is Nothing Then
             newb.Close(False)
         End If
         m_oXl.EnableEvents = True
+        End Try
         rngW = Nothing
         newsh = Nothing
         newb = Nothing
@@ -433,6 +439,7 @@ Partial Public Class xlOperator
 
     Sub PrintBook2(ByVal fileName As String) Implements IOperator.PrintBook2
         Dim b As Excel.Workbook = m_oXl.Workbooks.Open(fileName)
+        Try
         ' 1 is xlContinuous and 2 is xlThin.
         b.ActiveSheet.UsedRange.Borders.LineStyle = 1 '设实线
         b.ActiveSheet.UsedRange.Borders.Weight = 2
@@ -444,10 +451,12 @@ Partial Public Class xlOperator
             m_oXl.Run("printBook", "")
         End If
 
+        Finally
         If Not b Is Nothing Then
             ' Closed without saving, so the borders are not written back to the file.
             b.Close(False)
         End If
+        End Try
         b = Nothing
 
     End Sub
