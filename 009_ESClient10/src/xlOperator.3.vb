@@ -28,16 +28,19 @@ Partial Public Class xlOperator
         shNames = New List(Of String)
         '获取指定的行,列
         m_oXl.EnableEvents = False
-        Dim oBk As Excel.Workbook = m_oXl.Workbooks.Open(fileName)
+        Dim oBk As Excel.Workbook = Nothing
+        Dim oDashSh As Excel.Worksheet = Nothing
+        Try
+        oBk = m_oXl.Workbooks.Open(fileName)
         Dim shNum As Integer = oBk.Worksheets.Count
         '添加一个辅助的工作表.
-        Dim oDashSh As Excel.Worksheet = oBk.Worksheets.Add(After:=oBk.Worksheets(shNum))
+        oDashSh = oBk.Worksheets.Add(After:=oBk.Worksheets(shNum))
         Dim rcIdsFlg As Boolean = False
         If Not String.IsNullOrEmpty(rcIds) Then
             Dim ary As String() = rcIds.Split(","c)
-            ' The criteria block is one column of shNum + 1 rows. The first id lands in row 1 and
+            ' The criteria block is one column with one row per id. The first id lands in row 1 and
             ' acts as the criteria header.
-            arRow = ArrayInstance.ArrDeclareWithLow(1, shNum + 1, 1, 1)
+            arRow = ArrayInstance.ArrDeclareWithLow(1, ary.Length, 1, 1)
             For i = 0 To ary.Length - 1
                 arRow(i + 1, 1) = ary(i)
             Next
@@ -101,7 +104,7 @@ Partial Public Class xlOperator
                 sCol = UBound(arRow, 2) - 2
                 Dim code As String
                 For j As Integer = 2 To UBound(arRow, 1)
-                    code = arRow(j, sCol).ToString
+                    code = Convert.ToString(arRow(j, sCol))
                     If Not hzOData.Contains(code) Then
                         hzOData.Add(code)
                     End If
@@ -128,12 +131,14 @@ Partial Public Class xlOperator
             data = Nothing
         End If
 
+        Finally
         If Not oBk Is Nothing Then
             ' The book is closed without saving, so the helper sheet, filter and deleted rows
             ' never reach the file.
             oBk.Close(False)
         End If
         m_oXl.EnableEvents = True
+        End Try
 
         oRg = Nothing
         oRg2 = Nothing
