@@ -149,8 +149,11 @@ Partial Public Class xlOperator
                 ' The name depends only on sheet index, row and column, so a later paste to the
                 ' same cell overwrites the file.
                 path = g_oXlMain.WorkDir & "\shape_" & sh.Index & "_" & r & "_" & c & ".jpg"
-                pic.Save(path)
-                pic.Dispose()
+                Try
+                    pic.Save(path)
+                Finally
+                    pic.Dispose()
+                End Try
                 Return True
             End If
         Catch ex As Exception
@@ -443,7 +446,7 @@ Partial Public Class xlOperator
             If CStr(cell.Value2) <> CStr(oldVal.v) Then
                 ' A cell showing TRUE/FALSE whose cached value is numeric with the same Boolean
                 ' meaning is left as is.
-                If LCase(CStr(cell.Value2)) = "true" Or LCase(CStr(cell.Value2)) = "false" AndAlso IsNumeric(oldVal.v) AndAlso CBool(cell.Value2) = CBool(oldVal.v) Then
+                If (LCase(CStr(cell.Value2)) = "true" OrElse LCase(CStr(cell.Value2)) = "false") AndAlso IsNumeric(oldVal.v) AndAlso CBool(cell.Value2) = CBool(oldVal.v) Then
                     Continue For
                 End If
                 cell.Value2 = oldVal.v2
