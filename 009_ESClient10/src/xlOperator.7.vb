@@ -64,12 +64,13 @@ Partial Public Class xlOperator
                 End If
             Else
                 Dim k As Integer = 0
-                ' From here to the end of the sub, runtime errors are skipped instead of raised.
+                ' During the formula lookup, runtime errors are skipped instead of raised.
                 ' If the formula lookup fails or finds nothing, k stays 0 and the plain clear
                 ' below runs.
                 On Error Resume Next
 
                 k = MyFindSpecialCellsNoEvent(rng, XlCellType.xlCellTypeFormulas).Count
+                On Error GoTo 0
                 If k > 0 Then
                     Dim arr As Object
                     ' Formula returns a 1-based 2-D array in which constants come back as text
@@ -472,6 +473,7 @@ Partial Public Class xlOperator
                 fileName = "pic_" & sh.Index & "_" & tl.Row & "_" & tl.Column & ".bmp"
 
                 If picDic.ContainsKey(fileName) Then
+                    pic.Dispose()
                     Continue For
                 Else
                     picDic.Add(fileName, shp.Name)
@@ -489,6 +491,7 @@ Partial Public Class xlOperator
                 picPath = path & "\" & fileName
                 rngMerge = Nothing
                 pic.Save(picPath)
+                pic.Dispose()
                 arrPic(3, picCount) = shp.Left
                 arrPic(4, picCount) = shp.Top
                 arrPic(6, picCount) = shp.Width
