@@ -8,19 +8,23 @@ Partial Public Class xlOperator
     Implements IOperator
     Implements IMacroHelper
     Private Sub GetFilesInXlsxFile(fileMaps As Dictionary(Of String, String), path As String) ' fileMaps: picture file name to shape name, path: folder of the picture files
+        Dim vTemp As String = Nothing
+        Dim zip As ICSharpCode.SharpZipLib.Zip.ZipFile = Nothing
         Try
-            Dim vTemp As String = System.IO.Path.GetTempFileName
+            vTemp = System.IO.Path.GetTempFileName
             m_oXl.ActiveWorkbook.SaveCopyAs(vTemp)
             ' Only an .xlsx copy has the zip layout read below; other formats are reopened and
             ' resaved as xlsx to a second temp file. The check is case-sensitive, so ".XLSX" is
             ' also converted.
             If m_oXl.ActiveWorkbook.FullName.EndsWith(".xlsx") = False Then
                 Dim wb = m_oXl.Workbooks.Open(vTemp)
+                Dim vTemp0 As String = vTemp
                 vTemp = System.IO.Path.GetTempFileName
                 wb.SaveAs(vTemp, Excel.XlFileFormat.xlOpenXMLWorkbook)
                 wb.Close()
+                System.IO.File.Delete(vTemp0)
             End If
-            Dim zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(vTemp)
+            zip = New ICSharpCode.SharpZipLib.Zip.ZipFile(vTemp)
             Dim dicXmlsInDrawing As New Dictionary(Of String, String)
             For Each entry As ICSharpCode.SharpZipLib.Zip.ZipEntry In zip
                 If entry.IsFile() AndAlso entry.Name.StartsWith("xl/drawings/") Then
@@ -105,9 +109,10 @@ Partial Public Class xlOperator
                     Next
                 End If
             Next
-            zip.Close()
-            System.IO.File.Delete(vTemp)
         Catch ex As Exception
+        Finally
+            If zip IsNot Nothing Then zip.Close()
+            If vTemp IsNot Nothing Then System.IO.File.Delete(vTemp)
         End Try
     End Sub
     Private Function GetNamespace(xml As XmlDocument) As XmlNamespaceManager
@@ -313,9 +318,9 @@ Partial Public Class xlOperator
                 Dim rng5 As Excel.Range = MyFindSpecialCellsNoEvent(rngMerge0, Excel.XlCellType.xlCellTypeFormulas)
                 If rng5 IsNot Nothing AndAlso rng5.Cells.Count > 0 Then
                     For Each rng6 As Excel.Range In rng5
-                        ' CInt rounds before comparing, so a formula result such as 0.4 is blanked
-                        ' as well; typed constants of 0 are kept.
-                        If IsNumeric(rng6.Value2) AndAlso CInt(rng6.Value2) = 0 Then
+                        ' Only a formula result of exactly 0 is blanked; typed constants of 0 are
+                        ' kept.
+                        If IsNumeric(rng6.Value2) AndAlso CDbl(rng6.Value2) = 0 Then
                             v(rng6.Row - r1 + 1, rng6.Column - c1 + 1) = ""
                         End If
                     Next rng6
