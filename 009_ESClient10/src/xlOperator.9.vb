@@ -20,9 +20,10 @@ Partial Public Class xlOperator
         Dim cf As Microsoft.Office.Interop.Excel.CellFormat
 
         ' MergeCells is DBNull for a mix of merged and unmerged cells, and True only when every
-        ' cell is merged. The all-merged case copies the top-left value into every slot of va.
+        ' cell is merged. When every cell lies in one merged area, the top-left value is copied
+        ' into every slot of va.
         If Not IsDBNull(rng.MergeCells) AndAlso CBool(rng.MergeCells) Then
-            If CType(rng.Cells(1, 1), WPS.Range).MergeArea.Areas.Count = 1 Then
+            If CType(rng.Cells(1, 1), WPS.Range).MergeArea.Address(, , Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1) = CType(rng.Cells(rng.Rows.Count, rng.Columns.Count), WPS.Range).MergeArea.Address(, , Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1) Then
                 v = CType(CType(rng.Cells(1, 1), WPS.Range).MergeArea.Cells(1, 1), WPS.Range).Value2
                 rstRow = r2 - r1 + 1
                 rstCol = c2 - c1 + 1
@@ -83,6 +84,12 @@ Partial Public Class xlOperator
                         End If
                         If c1 > mgCol And mgCol + mrCol - 1 >= c1 Then
                             mrCol = mgCol + mrCol - c1
+                        End If
+                        If Math.Max(r1, mgRow) + mrRow - 1 > r2 Then
+                            mrRow = r2 - Math.Max(r1, mgRow) + 1
+                        End If
+                        If Math.Max(c1, mgCol) + mrCol - 1 > c2 Then
+                            mrCol = c2 - Math.Max(c1, mgCol) + 1
                         End If
                     End If
                     For c = 1 To mrCol
@@ -451,6 +458,7 @@ Partial Public Class xlOperator
                 End With
             End If
         Next
+        Return True
 
 
     End Function
