@@ -392,8 +392,8 @@ Partial Public Class xlOperator
             Return Not m_oXl.ActiveWorkbook.Saved
         End Get
         Set(ByVal Value As Boolean)
-            ' Saved is written only when it differs from the requested value.
-            If (m_oXl.ActiveWorkbook.Saved <> Value) Then m_oXl.ActiveWorkbook.Saved = Value
+            ' Saved is written only when it differs from the negation of the requested value.
+            If (m_oXl.ActiveWorkbook.Saved <> (Not Value)) Then m_oXl.ActiveWorkbook.Saved = Not Value
         End Set
     End Property
 
@@ -408,7 +408,7 @@ Partial Public Class xlOperator
             If m_oXl.ActiveWorkbook Is Nothing Then Return ""
             ' Sheet ids are 1-based. Zero, negative or out-of-range ids give an empty name.
             If (sheetId <= 0) Then Return ""
-            If (sheetId > m_oXl.ActiveWorkbook.Sheets.Count) Then Return ""
+            If (sheetId > m_oXl.ActiveWorkbook.Worksheets.Count) Then Return ""
             Return (DirectCast(m_oXl.ActiveWorkbook.Worksheets(sheetId), Excel.Worksheet)).Name
         End Get
     End Property
