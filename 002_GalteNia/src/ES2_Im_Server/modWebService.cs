@@ -57,7 +57,10 @@ namespace ES2_Im_Server
                 // bytes, not characters, so Chinese text makes it longer than json.Length.
                 webRequestt.ContentLength = array.Length;
 
-                webRequestt.GetRequestStream().Write(array, 0, array.Length);
+                using (var requestStream = webRequestt.GetRequestStream())
+                {
+                    requestStream.Write(array, 0, array.Length);
+                }
 
                 // A non-2xx status throws WebException here, and the catch turns it into the
                 // exception message.
