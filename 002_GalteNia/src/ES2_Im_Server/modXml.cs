@@ -49,17 +49,17 @@ namespace ES2_Im_Server
                 for (var i = 0; i < modes.Count; i++)
                 {
                     webService = (XmlElement)modes.Item(i);
-                    // url is assigned before validation, so it ends up holding the last Modes
-                    // element's Url, even one that was skipped, not the last valid one.
-                    url = webService.GetAttribute("Url");
-                    if (string.IsNullOrEmpty(url))
+                    // url is assigned only after validation, so it ends up holding the last
+                    // valid Modes element's Url.
+                    var modeUrl = webService.GetAttribute("Url");
+                    if (string.IsNullOrEmpty(modeUrl))
                     {
                         continue;
                     }
 
                     // This is a substring check: any Url containing "http" anywhere passes,
                     // regardless of case.
-                    if (url.ToLower().IndexOf("http") == -1)
+                    if (modeUrl.ToLower().IndexOf("http") == -1)
                     {
                         continue;
                     }
@@ -76,6 +76,8 @@ namespace ES2_Im_Server
                         continue;
                     }
 
+                    url = modeUrl;
+
                     // The flags only ever turn on. Once any valid Modes element says "true", a
                     // later "false" cannot turn it off.
                     if (!useWorkItemSubmited)
@@ -90,7 +92,7 @@ namespace ES2_Im_Server
                     }
                 }
 
-                // This only catches a missing last Url. A non-empty but skipped Url still passes.
+                // This catches the case where no valid Url was read and none was passed in.
                 if (string.IsNullOrEmpty(url))
                 {
                     throw new Exception("配置文件 webServiceMode 或 default的项缺失");
