@@ -54,14 +54,14 @@ namespace ESCore3.Public
             Unindent();
             // If this marker is not found, the whole nesting list is cleared instead of trimming
             // one name.
-            int length = m_sFnNameLst.LastIndexOf(" <<" + fnName);
+            int length = m_sFnNameLst.LastIndexOf(" >> " + fnName);
             if (length < 0)
             {
                 m_sFnNameLst = "";
                 return;
             }
             // Cuts the marker and name out of the list and keeps the text on both sides of it.
-            m_sFnNameLst = m_sFnNameLst.Substring(0, length) + m_sFnNameLst.Substring(length + (" <<" + fnName).Length);
+            m_sFnNameLst = m_sFnNameLst.Substring(0, length) + m_sFnNameLst.Substring(length + (" >> " + fnName).Length);
         }
 
         public static void SetTimePoint()
