@@ -50,7 +50,7 @@ public static class ESHttpHelper
             }
             ServicePointManager.ServerCertificateValidationCallback = ServerCertificateValidationCallback;
 
-            ServicePointManager.SecurityProtocol = SecurityProtocolType.Ssl3 | SecurityProtocolType.Tls | SecurityProtocolType.Tls11 | SecurityProtocolType.Tls12;
+            ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls | SecurityProtocolType.Tls11 | SecurityProtocolType.Tls12;
             //如果你访问了大量的URL地址，发现程序运行一段时间后，会抛出错误：无法远程连接，连接数超过默认值
             //为了防止上面的错误，添加下面的设置
             ServicePointManager.DefaultConnectionLimit = 512;
@@ -83,6 +83,22 @@ public static class ESHttpHelper
                         continue;
                     }
 
+                    if (key.ToLower() == "accept")
+                    {
+                        req.Accept = headers[key];
+                        continue;
+                    }
+                    if (key.ToLower() == "user-agent")
+                    {
+                        req.UserAgent = headers[key];
+                        continue;
+                    }
+                    if (key.ToLower() == "referer")
+                    {
+                        req.Referer = headers[key];
+                        continue;
+                    }
+
                     req.Headers.Add(key, headers[key]);
                 }
             }
@@ -90,7 +106,7 @@ public static class ESHttpHelper
 
             if (type.ToUpper() != "GET")
             {
-                byte[] buff = encoding.GetBytes(body);
+                byte[] buff = encoding.GetBytes(body ?? string.Empty);
                 req.ContentLength = buff.Length;
                 reqStream = req.GetRequestStream();
                 reqStream.Write(buff, 0, buff.Length);
@@ -114,6 +130,16 @@ public static class ESHttpHelper
         finally
         {
             //关闭打开的流
+            try
+            {
+                if (reqStream != null)
+                {
+                    reqStream.Close();
+                    reqStream = null;
+                }
+            }
+            catch { }
+
             try
             {
                 if (rsp != null)
@@ -179,13 +205,18 @@ public static class ESHttpHelper
             ServicePointManager.ServerCertificateValidationCallback = WebServiceCertificateValidationCallback;
 
             stepMsg = stepMsg + "创建下载客户端...";
-            WebClient web = new WebClient();
-            stepMsg = stepMsg + "设置请求头...";
-            web.Headers.Add("User-Agent", "Mozilla/5.0");
-            stepMsg = stepMsg + "打开WSDL文档...";
-            Stream stream = web.OpenRead(url + "?WSDL");
-            stepMsg = stepMsg + "读取WSDL文档...";
-            ServiceDescription sd = ServiceDescription.Read(stream);
+            ServiceDescription sd;
+            using (WebClient web = new WebClient())
+            {
+                stepMsg = stepMsg + "设置请求头...";
+                web.Headers.Add("User-Agent", "Mozilla/5.0");
+                stepMsg = stepMsg + "打开WSDL文档...";
+                using (Stream stream = web.OpenRead(url + "?WSDL"))
+                {
+                    stepMsg = stepMsg + "读取WSDL文档...";
+                    sd = ServiceDescription.Read(stream);
+                }
+            }
 
             stepMsg = stepMsg + "创建客户端代理类...";
             ServiceDescriptionImporter sdi = new ServiceDescriptionImporter();
