@@ -61,10 +61,10 @@ namespace GalteNia
             }
             catch (Exception ex)
             {
-                // Any failure while creating or starting the agent stops the service instead of
-                // leaving it running without one.
+                // Any failure while creating or starting the agent is rethrown so the start fails
+                // instead of leaving the service running without one.
                 modLogFile.WriteLog_("\\GalteNia.log:" + ex.Message);
-                this.Stop();
+                throw;
             }
         }
 
