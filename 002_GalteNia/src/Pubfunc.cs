@@ -3,6 +3,7 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Diagnostics;
+using System.Globalization;
 using System.IO;
 using System.Security.Cryptography;
 using System.Text;
@@ -359,9 +360,8 @@ public static partial class Pubfunc
             itemList = "";
             return;
         }
-        // Drops one character from each end, which matches the wrapping separators when they are
-        // one character long.
-        itemList = itemList.Substring(1, itemList.Length - 2);
+        // Strips the wrapping separators from both ends.
+        itemList = itemList.Substring(splitChar.Length, itemList.Length - splitChar.Length * 2);
     }
     /// <summary>
     /// 检测一个值是否存在于一个分割字符串列表中（Param_itemExists）
@@ -469,7 +469,7 @@ public static partial class Pubfunc
             return;
         tmpList = minusSet.Split(new char[] { splitChar });
         for (i = 0; i < tmpList.Length; i++)
-            f_removeItemFromList(tmpList[i], ref fromSet, @"|");
+            f_removeItemFromList(tmpList[i], ref fromSet, splitChar.ToString());
     }
 
     /// <summary>
@@ -655,10 +655,10 @@ public static partial class Pubfunc
     {
         try
         {
-            var pname = @"\d+";
-            // Only the first run of digits is used, so "12.5%" gives 0.12. Input with no digits
-            // returns 1.
-            var pval = decimal.Parse(Regex.Match(perc, pname).Groups[0].ToString());
+            var pname = @"\d+(\.\d+)?";
+            // The first number, with any fraction, is used, so "12.5%" gives 0.125. Input with no
+            // digits returns 1.
+            var pval = decimal.Parse(Regex.Match(perc, pname).Groups[0].ToString(), CultureInfo.InvariantCulture);
             return pval / 100;
         }
         catch
@@ -726,7 +726,7 @@ public static partial class Pubfunc
         }
         // Only one character is stripped from each end. leftChar and rightChar are compared
         // against a single character each.
-        if (ret.Substring(0, 1) == leftChar)
+        if (ret.Length > 1 && ret.Substring(0, 1) == leftChar)
             if (ret.Substring(ret.Length - 1, 1) == rightChar)
                 ret = ret.Substring(1, ret.Length - 2);
         return ret;
@@ -1071,9 +1071,8 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static bool IsMail(string mail)
     {
-        // The pattern is not anchored, so it matches any string that contains an address-like
-        // part.
-        Regex reg = new Regex(@"[a-zA-Z]+[\w\.]*@[A-Za-z0-9\-]+(\.[A-Za-z0-9\-]+)*\.(com|net|org|edu.cn|com.cn|net.cn|org.cn|cn|cc|mobi|name|me|cm|tw|com.tw)");
+        // The pattern is anchored, so the whole string must be an address.
+        Regex reg = new Regex(@"^[a-zA-Z]+[\w\.]*@[A-Za-z0-9\-]+(\.[A-Za-z0-9\-]+)*\.(com|net|org|edu.cn|com.cn|net.cn|org.cn|cn|cc|mobi|name|me|cm|tw|com.tw)$");
         return reg.IsMatch(mail);
     }
     /// <summary>
@@ -1172,7 +1171,7 @@ public static partial class Pubfunc
         }
         // Invalid Base64 throws here, before any directory or file is touched.
         Byte[] bt = Convert.FromBase64String(base64);
-        if (!Directory.Exists(Path.GetDirectoryName(savePath)))
+        if (!string.IsNullOrEmpty(Path.GetDirectoryName(savePath)) && !Directory.Exists(Path.GetDirectoryName(savePath)))
         {
             Directory.CreateDirectory(Path.GetDirectoryName(savePath));
         }
@@ -1207,17 +1206,17 @@ public static partial class Pubfunc
             return true;
         }
         stack = new Stack();
-        BracketFrom = "\"([{";
-        BracketTo = "\")]}";
+        BracketFrom = "([{";
+        BracketTo = ")]}";
         i = 0;
         while (i < input.Length)
         {
             //抽取每个字符
             stackBracket = input.Substring(i, 1);
             //判断是不是左括号
-            if (ItemExists(stackBracket, BracketFrom))
+            if (ItemExists(stackBracket, BracketFrom, ""))
                 stack.Push(stackBracket);
-            else if (ItemExists(stackBracket, BracketTo))
+            else if (ItemExists(stackBracket, BracketTo, ""))
             {
                 // A closing bracket with nothing open, or one that does not pair with the most
                 // recent opening bracket, fails at once.
@@ -1291,13 +1290,14 @@ public static partial class Pubfunc
                 break;
             }
             p.Start();
+            p.BeginErrorReadLine();
             // The trailing "&exit" ends the shell after the command. Without it, the ReadToEnd
             // call below would not return, because the output stream stays open.
             p.StandardInput.WriteLine(cmd + "&exit");
             while (true)
             {
                 p.StandardInput.AutoFlush = true;
-                // Only standard output is read back; standard error is redirected but never read.
+                // Only standard output is returned; standard error is read in the background and discarded.
                 result = p.StandardOutput.ReadToEnd();
                 p.WaitForExit();
                 break;
