@@ -94,7 +94,7 @@ public class ServerIni : modIni
         }
 
         //
-        sFilePath = parentDir.Parent.FullName + "\\" + tmpFilePath;
+        sFilePath = parentDir.Parent == null ? "" : parentDir.Parent.FullName + "\\" + tmpFilePath;
         if (File.Exists(sFilePath))
         {
             return sFilePath;
