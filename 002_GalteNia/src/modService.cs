@@ -109,7 +109,11 @@ public class modService
 
         try
         {
-            // Start is only called from Stopped; a service still stopping is left as is.
+            // Start is only called from Stopped; a service still stopping is waited for first.
+            if (sc.Status == ServiceControllerStatus.StopPending)
+            {
+                sc.WaitForStatus(ServiceControllerStatus.Stopped);
+            }
             if (sc.Status == ServiceControllerStatus.Stopped)
             {
                 sc.Start();
@@ -136,9 +140,10 @@ public class modService
                 {
                     // Stop is called until the status reads StopPending; the call does not wait
                     // for Stopped.
-                    while (sc.Status != ServiceControllerStatus.StopPending)
+                    while (sc.Status != ServiceControllerStatus.StopPending && sc.Status != ServiceControllerStatus.Stopped)
                     {
                         sc.Stop();
+                        sc.Refresh();
                     }
                 }
             }
