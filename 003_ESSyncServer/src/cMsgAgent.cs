@@ -19,7 +19,7 @@ public class cMsgAgent
             return;
         }
         GetListenPort();
-        if (m_iImPort == 0)
+        if (m_iImPort <= 0)
         {
             modLogFile.WriteLog_("本机内部服务故障，启动服务失败！");
             return;
@@ -123,6 +123,8 @@ public class cMsgAgent
 
                 SyncMsg msg = modMQ.Dequeue(); 
                 CESEnum_Syncop eEnum_Syncop = msg.Op;
+                try
+                {
                 switch (eEnum_Syncop)
                     {
                      case CESEnum_Syncop.esopChangeServerName:
@@ -134,6 +136,11 @@ public class cMsgAgent
                      default:
                          break;
                     }                
+                }
+                catch (Exception e)
+                {
+                    modLogFile.WriteLog_("处理消息发生异常！" + e.Message);
+                }
         }
     }
 
