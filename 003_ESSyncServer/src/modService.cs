@@ -119,8 +119,8 @@ public class modService
     //
     public static void ServiceStart()
     {
-        // Start always stops first; a service still in StopPending makes the status check below
-        // skip Start, since only Stopped starts it.
+        // Start always stops first; a service still in StopPending is waited on until it is
+        // Stopped, since only Stopped starts it.
         ServiceStop();
 
         if (IsServiceExisted() == true)
@@ -131,6 +131,10 @@ public class modService
 
             try
             {
+                if (MyService.Status == ServiceControllerStatus.StopPending)
+                {
+                    MyService.WaitForStatus(ServiceControllerStatus.Stopped);
+                }
                 if (MyService.Status == ServiceControllerStatus.Stopped)
                 {
                     MyService.Start();
