@@ -124,8 +124,7 @@ namespace ESCaxController
                 return null;
             }
 
-            // Add throws if the handle is already a key, for example when a stale entry was not
-            // pruned because no handle was passed.
+            // Add throws if the handle is already a key.
             m_hControllers.Add(ret.HandleOfCaxApp, ret);
             return ret;
         }
@@ -207,7 +206,7 @@ namespace ESCaxController
                 return null;
             }
 
-            foreach (ICaxController visitor in m_hControllers.Values)
+            foreach (ICaxController visitor in new List<ICaxController>(m_hControllers.Values))
             {
                 if (visitor.DocType == docType && visitor.EsCaxVersion == esCaxVersion)
                 {
@@ -215,7 +214,7 @@ namespace ESCaxController
                     {
                         visitor.Release();
                         m_hControllers.Remove(visitor.HandleOfCaxApp);
-                        return null;
+                        continue;
                     }
                     return visitor;
                 }
