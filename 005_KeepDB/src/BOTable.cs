@@ -210,6 +210,10 @@ public class BOTable : BaseDBOperator
     private void Reset()
     {
         m_hAks.Clear();
+        m_hAkErrCode.Clear();
+        m_iAkNum = 0;
+        m_sPk = "";
+        m_iRecordNum = 0;
         m_hFlds.Clear();
         m_lSelfRela.Clear();
     }
@@ -284,8 +288,8 @@ public class BOTable : BaseDBOperator
         {
             m_sDb = db;
         }
-        // Setting a new table name clears fields, keys and self-relations, but not the key
-        // counter, the primary key list or loaded values.
+        // Setting a new table name clears fields, keys, the key counter, the primary key list,
+        // self-relations and the record count.
         Reset();
     }
 
@@ -517,11 +521,10 @@ public class BOTable : BaseDBOperator
         {
             at = m_iRecordNum - 1;
         }
-        // num is capped at the record count but not at the rows remaining after at, so a large num
-        // from a late position is passed to RemoveValues unchanged.
-        if (num > m_iRecordNum)
+        // num is capped at the rows remaining from at onward.
+        if (num > m_iRecordNum - at)
         {
-            num = m_iRecordNum;
+            num = m_iRecordNum - at;
         }
         foreach (BOFld f in m_hFlds.Values)
         {
@@ -1051,7 +1054,7 @@ public class BOTable : BaseDBOperator
             bool r = true;
             // Read-only, no-read and identity fields are left out of an insert when no field list
             // is given.
-            string fldsInCol = (flds == "" ? FldNames(EnumFldPrefix.none, false, false, true, false, "", false, false, true, false, true) : flds);
+            string fldsInCol = (flds == "" ? FldNames(EnumFldPrefix.none, false, false, true, false, "", false, false, true, false, true, false) : flds);
             bool hasBlobField = false;
             string[] bPs = fldsInCol.ToLower().Split(',');
             foreach (string f in bPs)
@@ -1087,7 +1090,7 @@ public class BOTable : BaseDBOperator
                     for (int i = 0; i < m_iRecordNum; i++)
                     {
                         //15.6 同时insert多行时，如果index=-1， 需要设置 generateSysId= false,因为GetSysId都是指向第0条记录
-                        if (checkUnique && !CheckUnique(0, false))
+                        if (checkUnique && !CheckUnique(i, false))
                         {
                             r = false;
                         }
@@ -1147,9 +1150,8 @@ public class BOTable : BaseDBOperator
         bool intran = false;
         try
         {
-            // Like the batch path, the uniqueness check reads record 0 whatever index is being
-            // saved.
-            if (checkUnique && !CheckUnique(0, false))
+            // The uniqueness check reads the record at the index being saved.
+            if (checkUnique && !CheckUnique(index, false))
             {
                 return false;
             }
@@ -1157,7 +1159,7 @@ public class BOTable : BaseDBOperator
             cESParams cols = new cESParams();
             cESParams blobCols = new cESParams();
 
-            string fldsInCol = (flds == "" ? FldNames(EnumFldPrefix.none, false, false, true, false, "", false, false, true, false, true) : flds);
+            string fldsInCol = (flds == "" ? FldNames(EnumFldPrefix.none, false, false, true, false, "", false, false, true, false, true, false) : flds);
             bool hasBlobField = false;
 
             // generateSysId = true
@@ -2542,9 +2544,8 @@ public class BOTable : BaseDBOperator
                     sqlFldStr = fldNameTemp + " like ?";
                     v = f.Filter.val1.ToString();
                     // A value with no % at either end is wrapped as %v%; a value starting or
-                    // ending with % is used as given. An empty value throws here, because v[0]
-                    // reads past the end.
-                    if (v[0] != '%' && v[v.Length - 1] != '%')
+                    // ending with % is used as given. An empty value becomes %%.
+                    if (v.Length == 0 || (v[0] != '%' && v[v.Length - 1] != '%'))
                     {
                         v = '%' + v + '%';
                     }
@@ -2553,7 +2554,7 @@ public class BOTable : BaseDBOperator
                     while (p < f.Filter.vals.Count)
                     {
                         v = f.Filter.vals[p].ToString();
-                        if (v[0] != '%' && v[v.Length - 1] != '%')
+                        if (v.Length == 0 || (v[0] != '%' && v[v.Length - 1] != '%'))
                         {
                             v = '%' + v + '%';
                         }
@@ -2984,7 +2985,18 @@ public class BOTable : BaseDBOperator
             {
                 dba = m_oDba;
             }
-            Dictionary<string, int> fldlens = DBHelper.GetColumnLen(dba, TableName);
+            Dictionary<string, int> fldlens;
+            try
+            {
+                fldlens = DBHelper.GetColumnLen(dba, TableName);
+            }
+            finally
+            {
+                if (dba != m_oDba)
+                {
+                    dba.Close();
+                }
+            }
             if (fldlens == null)
             {
                 return;
