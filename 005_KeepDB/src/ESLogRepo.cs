@@ -235,6 +235,7 @@ public class ESLogRepo : BOSet
         ClearValuesAndFilter();
 
         IESRecordset rs = null;
+        System.IO.StreamWriter sw = null;
         try
         {
             rs = MainTable.GetRs(false, "");
@@ -244,9 +245,8 @@ public class ESLogRepo : BOSet
             if (rs.eof)
                 return true;
 
-            // Closed only on the success path; an exception inside the loop leaves the writer
-            // unclosed.
-            System.IO.StreamWriter sw = new System.IO.StreamWriter(vBakFile, false, Encoding.UTF8);
+            // Closed on the success path and disposed in the finally block on every path.
+            sw = new System.IO.StreamWriter(vBakFile, false, Encoding.UTF8);
 
             StringBuilder sb = new StringBuilder();
             sb.Append(GetDisplayName(Enum_DispName.ES_Log_OpTime) + "\t");
@@ -297,6 +297,7 @@ public class ESLogRepo : BOSet
         }
         finally
         {
+            if (sw != null) sw.Dispose();
             if (rs != null) rs.Dispose();
         }
     }
@@ -326,11 +327,12 @@ public class ESLogRepo : BOSet
         // of the export.
         System.IO.FileStream fs = System.IO.File.Open(fileName, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None);        
         System.IO.StreamWriter sw = new System.IO.StreamWriter(fs);
+        IESRecordset rs = null;
         try
         {
             int rowCount = 0;
             System.Text.StringBuilder sb = new System.Text.StringBuilder();
-            IESRecordset rs = GetAll(filter, ref rowCount);
+            rs = GetAll(filter, ref rowCount);
 
             int i = 0;
             int j = 0;
@@ -374,6 +376,7 @@ public class ESLogRepo : BOSet
             fs.Close();
             sw.Dispose();
             fs.Dispose();
+            if (rs != null) rs.Dispose();
         }
     }
 
@@ -386,6 +389,7 @@ public class ESLogRepo : BOSet
         ClearValuesAndFilter();
 
         IESRecordset rs = null;
+        System.IO.StreamWriter sw = null;
         try
         {
             rs = MainTable.GetRs(false, "");
@@ -396,7 +400,7 @@ public class ESLogRepo : BOSet
                 return true;
 
             System.IO.FileInfo fi = new System.IO.FileInfo(vBakFile);
-            System.IO.StreamWriter sw = fi.AppendText();
+            sw = fi.AppendText();
 
             string s = "";
             while (!rs.eof)
@@ -433,6 +437,7 @@ public class ESLogRepo : BOSet
         }
         finally
         {
+            if (sw != null) sw.Dispose();
             if (rs != null) rs.Dispose();
         }
     }
