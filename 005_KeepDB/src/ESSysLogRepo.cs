@@ -140,7 +140,7 @@ public class ESSysLogRepo : CLDBCommon.BOSet
 
             // The backup runs inside the transaction opened here and writes its own log entry.
             // That entry is then removed by the Delete below, along with every other row.
-            if (saveBackUp) SaveSysLog(bkFilePath);
+            if (saveBackUp && !SaveSysLog(bkFilePath)) return false;
 
             // No filter is set after ClearValuesAndFilter, so this deletes every row in ES_SysLog.
             bool b = MainTable.Delete();
