@@ -386,7 +386,7 @@ public static class SqlHelper
                 selectList.Add(sbSql.ToString());
 
             }
-            else if (dba.DBMSType == DBMSTypes.MSSQL && dbVer >= 611)
+            else if (dba.DBMSType == DBMSTypes.MSSQL && dbVer >= 611 && !string.IsNullOrWhiteSpace(orderPart))
             {
                 //记录版本大于6.1.1才可以用row_number()over(..) ----4.15.9.xx（2014年6月份发行的ES企业92版(带有sql标准分页语法）)
                 //6.1.1 也就是2012年发行的es企业88版
@@ -449,7 +449,12 @@ public static class SqlHelper
         if (selectList.Count == 1)
         {
             sql = selectList[0];
-            sql = procAppendSql(selectList[0], appendSql, dba, noPage, orderPart);
+            if (!string.IsNullOrEmpty(appendSql))
+            {
+                sql = _Ask2ParaName(sql, pars);
+                dba.MakeSql(ref sql, pars);//顺带着把筛选条件替换掉
+            }
+            sql = procAppendSql(sql, appendSql, dba, noPage, orderPart);
 
             res = dba.CommitQuery(sql, pars,doScriptLog: true);
         }
@@ -1094,7 +1099,7 @@ public static class SqlHelper
                 beginTime = endTime.AddDays(-1);
                 break;
             case CesEnum_FilterDateType.CesWeek:
-                beginTime = Today.AddDays(1 - (int)(Today.DayOfWeek));
+                beginTime = Today.AddDays(-(((int)(Today.DayOfWeek) + 6) % 7));
                 endTime = beginTime.AddDays(7);
                 break;
             case CesEnum_FilterDateType.CesMonth:
@@ -1154,7 +1159,7 @@ public static class SqlHelper
                 rsCount = rsCount + 1;
                 s = string.Format(@"<@COND_{0}>", rsCount);
                 col = string.Format("({0} < {1})", fName, s);
-                DBHelper.SetCol(ref arrW, s, beginTime, ESDataTypes.dtDATE, opString: "<");
+                DBHelper.SetCol(ref arrW, s, endTime, ESDataTypes.dtDATE, opString: "<");
                 break;
             case "<":
                 rsCount = rsCount + 1;
