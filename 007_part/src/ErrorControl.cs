@@ -53,7 +53,7 @@ public class ErrorControl
             for (count = @params.Length, i = 0; i < count; i++)
             {
                 int n = outStr.IndexOf("@", 0);
-                if (n <= 0)
+                if (n < 0)
                     break;
 
 
