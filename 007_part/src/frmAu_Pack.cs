@@ -138,6 +138,7 @@ public class frmAu_Pack : baseForm
             ts = null;
             Cntl = 0;
             ts = File.OpenText(updFile_);
+            try {
             while (!(ts.Peek() == -1)) {
                 line = ts.ReadLine().Trim();
                 Cntl = Cntl + 1;
@@ -199,7 +200,10 @@ public class frmAu_Pack : baseForm
                     }
                 }
             }
-            ts.Close();
+            }
+            finally {
+                ts.Close();
+            }
 
             if (string.IsNullOrEmpty(updFileList))
             {
@@ -292,6 +296,7 @@ public class frmAu_Pack : baseForm
         }
         catch (Exception errM) {
             modFileSystem.WriteLog_(errM.Message);
+            m_bStop = true;
         }
         finally {
             modFileSystem.CloseLogFile();
