@@ -41,9 +41,13 @@ namespace ESSmsvr {
             int sp = 0;
             for (int i = 0; (i <= (args.Length - 1)); i++) {
                 
-                sp = msg.IndexOf('@');
+                sp = msg.IndexOf('@', sp);
                 if (sp >= 0) {
-                    msg = msg.Substring(0, sp) + "[" + args[i] + "]" + msg.Substring(sp + 1);
+                    string rep = "[" + args[i] + "]";
+                    msg = msg.Substring(0, sp) + rep + msg.Substring(sp + 1);
+                    sp += rep.Length;
+                } else {
+                    break;
                 }
             }
             
