@@ -35,10 +35,12 @@ Public Class ResourceControl
 
     ''' <summary>Replaces each "@" of msg, from left to right, with "[param]".</summary>
     Public Shared Function GetErrMsg(ByVal msg As String, ByVal ParamArray params() As Object) As String
+        Dim pos As Integer
         For Each p As Object In params
-            Dim pos As Integer = InStr(msg, "@")
+            pos = InStr(pos + 1, msg, "@")
             If pos = 0 Then Exit For
             msg = Left(msg, pos - 1) & "[" & CStr(p) & "]" & Mid(msg, pos + 1)
+            pos += Len(CStr(p)) + 1
         Next
         Return msg
     End Function
