@@ -55,8 +55,8 @@ Public Class AddinCommandTests
         Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
         sh.Range("A1").Value = "x1" : sh.Range("A3").Value = "y22"
         Assert.Equal("x1;y22", m_oHost.Call("ESF_combine", sh.Range("A1:A3"), ";"))
-        Assert.True(m_oHost.Call("RegExpMatch", sh.Range("A3"), "^y\d+$", True)(1, 1))
-        Assert.False(m_oHost.Call("RegExpMatch", sh.Range("A1"), "^y", True)(1, 1))
+        Assert.True(m_oHost.Call("RegExpMatch", sh.Range("A3"), "^y\d+$", True)(0, 0))
+        Assert.False(m_oHost.Call("RegExpMatch", sh.Range("A1"), "^y", True)(0, 0))
     End Sub
 
     <Fact>
