@@ -59,6 +59,15 @@ Public Class AddinCommandTests
         Assert.False(m_oHost.Call("RegExpMatch", sh.Range("A1"), "^y", True)(0, 0))
     End Sub
 
+    ''' <summary>Over a range (an array formula) each cell's result sits at its own place, an empty cell's too.</summary>
+    <Fact>
+    Public Sub RegExpMatchOverARangeGivesEachCellItsResult()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        sh.Range("A1").Value = "y1" : sh.Range("A3").Value = "x3"
+        Dim v As Object = m_oHost.Call("RegExpMatch", sh.Range("A1:A3"), "^y", True)
+        Assert.Equal(New Object() {True, False, False}, New Object() {v(0, 0), v(1, 0), v(2, 0)})
+    End Sub
+
     <Fact>
     Public Sub FileStoreMakesAFolderAndTakesAFile()
         Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xanfs")

@@ -59,6 +59,28 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>重新保存 of the workbench (the operator's ResaveCase) opens a closed record, saves it again and tells so.</summary>
+    <Fact>
+    Public Sub ResaveTellsTheRecordWasSaved()
+        PlaceItems("2")
+        Dim host As AddinHost = OwnHost(), t As Timer = Nothing, rcId As String = "", ok As Boolean
+        Try
+            host.Start()
+            Assert.True(host.Call("login", "127.0.0.1", 0, "ESApp", cLogin, "pw1"))
+            t = AnswerRows("供应商登记")
+            rcId = NewItems(host, "螺丝,3")
+            host.App.ActiveWorkbook.Close(False)
+            Call New ESClient10.ESClient10Operator().ResaveCase(rcId, ok)
+            Assert.True(ok)
+        Finally
+            host.Stop()
+            t?.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropRecord(rcId)
+            DropItems()
+        End Try
+    End Sub
+
     ''' <summary>76.3 修改 on the bar of a form opened read-only as 查看 opens it (with the right to update): a free record opens
     ''' again for editing, nothing asked; one locked by 加锁 asks R27736 first and, answered 是, is unlocked. Each saves its change.</summary>
     <Fact>

@@ -58,6 +58,23 @@ Public Class ShareDocTests
         End Try
     End Sub
 
+    ''' <summary>With the server out of reach a save waits for no answer and no connection: it is not begun, its cancel and end return.</summary>
+    <Fact>
+    Public Sub SaveWithTheServerOutOfReachReturns()
+        g_newConnState = New CESTypeConnState() With {.db = "ESApp"}
+        Dim ws As New ESShareDocWsClient, opened As Boolean = True, begun As Boolean = True
+        Dim job As New Threading.Thread(Sub()
+                                            opened = ws.OnCaseOpen("127.0.0.1:8793", "RC2", "t_sd", "tok", Nothing)
+                                            begun = ws.OnCaseSaveBegin()
+                                            ws.OnCaseSaveCancel()
+                                            ws.OnCaseSaveEnd(7, "s1")
+                                        End Sub) With {.IsBackground = True}
+        job.Start()
+        Assert.True(job.Join(20000), "no end in 20 s")
+        Assert.False(opened)
+        Assert.False(begun)
+    End Sub
+
     ''' <summary>Answers the handshake, unlocks each open/save request, and after the open tells of another user's save.</summary>
     Private Sub Serve(ByVal lsn As TcpListener)
         Try

@@ -13,4 +13,9 @@ Public Class ResourceTests
         Assert.Equal("14", ResourceControl.LoadResString(14))
         Assert.Equal("[a] @", ResourceControl.GetErrMsg("@ @", "a"))
     End Sub
+
+    <Fact>
+    Public Sub AtSignInAValueStaysAndTheNextValueFillsTheNextPlaceholder()
+        Assert.Equal("用户 [a@b.c] 的手机 [139]", ResourceControl.GetErrMsg("用户 @ 的手机 @", "a@b.c", "139"))
+    End Sub
 End Class
