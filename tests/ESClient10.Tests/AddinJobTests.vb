@@ -671,6 +671,26 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>94: 本地保存 of a form of a protected template whose local copies go unprotected (LocalUnprotect): a copy that
+    ''' cannot be written (its path a folder) leaves the form protected again.</summary>
+    <Fact>
+    Public Sub SaveLocalThatFailsLeavesTheFormProtected()
+        Dim host As AddinHost = OwnHost(), file As String = IO.Path.Combine(IO.Path.GetTempPath(), "t94_local.xlsx")
+        IO.Directory.CreateDirectory(file)
+        Exec("insert into ES_TmpProp (RtId,PropName,PropValue) values ('1','ProtectType','1'),('1','LocalUnprotect','1')")
+        Try
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = FormOnItsOwn(host, cLogin, "pw1")
+            Assert.True(sh.ProtectContents)
+            host.Call("SaveLocal", file)
+            Assert.True(sh.ProtectContents)
+        Finally
+            host.Stop()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_TmpProp where RtId='1' and PropName in ('ProtectType','LocalUnprotect')")
+            DropOwnRecords("")
+        End Try
+    End Sub
+
     ''' <summary>76.3 A form of a protected template (its 保护, ES_TmpProp) opens protected; 解除保护 (Unprotect), offered to its designer
     ''' (the user who changed it last) where ES_TmpSafe allows it, unprotects its sheets and says so.</summary>
     <Fact>

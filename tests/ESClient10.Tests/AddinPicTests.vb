@@ -154,6 +154,31 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>94: FillLinkSaveAs copies a linked file whose name has no extension (the cell's text without a dot).</summary>
+    <Fact>
+    Public Sub FillLinkSaveAsCopiesAFileWithoutExtension()
+        Dim host As AddinHost = OwnHost()
+        Dim src As String = IO.Path.Combine(IO.Path.GetTempPath(), "t94说明"), dst As String = src & "副本"
+        IO.File.WriteAllText(src, "说明 丙")
+        For Each f As String In IO.Directory.GetFiles(IO.Path.GetTempPath(), "t94说明副本*")
+            IO.File.Delete(f)
+        Next
+        Dim t As Threading.CancellationTokenSource = AnswerFiles(New Queue(Of String)({src, dst}))
+        Try
+            Dim sh As Excel.Worksheet = PicForm(host)
+            sh.Range("D3").Select()
+            host.Click(host.Item("Menu_45"))
+            host.Click(host.Item("Menu_57"))
+            ' Mono's save dialog adds the filter's empty extension (a dot)
+            Assert.Equal("说明 丙", IO.File.ReadAllText(IO.Directory.GetFiles(IO.Path.GetTempPath(), "t94说明副本*").Single()))
+        Finally
+            host.Stop()
+            t.Cancel()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            DropItems("T76图档")
+        End Try
+    End Sub
+
     ''' <summary>80.2: the picture and the linked file of a saved form go with its record: closed and opened again (查看) in a new session,
     ''' the picture stands in its cell and ShowPic opens it, the link is there and FillLinkSaveAs copies its file.</summary>
     <Fact>
