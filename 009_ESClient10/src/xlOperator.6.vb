@@ -167,7 +167,7 @@ Partial Public Class xlOperator
         picName = ""
         If m_oXl.ActiveWorkbook Is Nothing Then Exit Function
         If shIdx <= 0 Then Exit Function
-        If shIdx > m_oXl.ActiveWorkbook.Sheets.Count Then Exit Function
+        If shIdx > m_oXl.ActiveWorkbook.Worksheets.Count Then Exit Function
         Dim sh As Excel.Worksheet = CType(m_oXl.ActiveWorkbook.Worksheets(shIdx), Excel.Worksheet)
         cell = DirectCast(sh.Cells(r, c), Excel.Range)
         If cell Is Nothing Then Exit Function
