@@ -65,4 +65,53 @@ Public Class XlOperatorTests
         m_oOp.PrintBook()
         Assert.Single(IO.Directory.GetFiles(dir, "*.print.xlsx"))
     End Sub
+    <Fact>
+    Public Sub MacroMarksTheBookSavedWhenItSetsChangedOff()
+        CType(m_oBook.Worksheets(1), Excel.Worksheet).Range("A1").Value = "x"
+        m_oOp.changed = False
+        Assert.True(m_oBook.Saved)
+        m_oOp.changed = True
+        Assert.False(m_oBook.Saved)
+    End Sub
+
+    <Fact>
+    Public Sub MacroReadsEachMergedAreaOfARangeItsOwnValue()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        sh.Range("A1").Value = "p" : sh.Range("A1:A2").Merge()
+        sh.Range("A3").Value = "q" : sh.Range("A3:A4").Merge()
+        Dim v = m_oOp.GetRngVal_(1, 1, 1, 4, 1)
+        Assert.Equal("p", v(2, 1))
+        Assert.Equal("q", v(3, 1))
+        Assert.Equal("q", v(4, 1))
+    End Sub
+
+    <Fact>
+    Public Sub MacroExportsABlockWhoseColumnTypesAreLeftEmpty()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xaexp2.xlsx")
+        Dim a(,) As Object = CType(Array.CreateInstance(GetType(Object), New Integer() {2, 2}, New Integer() {1, 1}), Object(,))
+        a(1, 1) = "No" : a(1, 2) = "Tel" : a(2, 1) = "7" : a(2, 2) = "0571"
+        m_oOp.ExportExl2(file, "S1", 1, New Object() {a, New String() {"", "", "1"}, Nothing}, 1)
+        Dim b As Excel.Workbook = m_oHost.App.Workbooks.Open(file)
+        Assert.Equal("0571", CType(b.Worksheets(1), Excel.Worksheet).Range("B2").Value)
+        Assert.Equal("@", CType(b.Worksheets(1), Excel.Worksheet).Range("B2").NumberFormat)
+    End Sub
+
+    <Fact>
+    Public Sub MacroImportsTheRowsOfABookButThoseOfTheGivenIds()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_xaimp.xlsx")
+        Dim b As Excel.Workbook = m_oHost.App.Workbooks.Add()
+        b.Worksheets.Add(After:=b.Worksheets(1))
+        Dim want As New List(Of String)
+        For Each sh As Excel.Worksheet In b.Worksheets
+            sh.Range("A1:D1").Value = New Object(,) {{"RcId", "Code", "P", "Q"}}
+            sh.Range("A2:D3").Value = New Object(,) {{"1", "a", "x", "y"}, {"2", "b", "x", "y"}}
+            want.Add(sh.Name)
+        Next
+        want.Add("ES")
+        b.SaveAs(file) : b.Close()
+        Dim names As List(Of String) = Nothing, data As Object = Nothing
+        m_oOp.ImportData(file, "RcId,1", names, data)
+        Assert.Equal(want, names)
+        Assert.Equal("2", CStr(data(0)(2, 1)))
+    End Sub
 End Class
