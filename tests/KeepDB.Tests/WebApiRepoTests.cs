@@ -1,5 +1,9 @@
 using System.Collections.Generic;
 using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Text;
+using System.Threading;
 using CLDBCommon;
 using Xunit;
 
@@ -56,5 +60,32 @@ public class WebApiRepoTests
         Assert.Equal(code.ApiFId + ":状态", again.ResponseTabs[0].Flds.GetFldByPath("code").ApiFId + ":" + again.ResponseTabs[0].Flds.GetFldByPath("code").FldName);
         Assert.Equal(new[] { "code", "data.dept", "msg" }, again.ResponseTabs.SelectMany(t => t.Flds).Select(f => f.FldPath).ToArray());
         Assert.Equal(3, left);
+    }
+
+    // A WebApi's request headers are sent, those the request sets by its properties (Accept, User-Agent) too.
+    [Fact]
+    public void CallSendsTheRequestHeaders()
+    {
+        TcpListener l = new TcpListener(IPAddress.Loopback, 0);
+        l.Start();
+        string url = "http://127.0.0.1:" + ((IPEndPoint)l.LocalEndpoint).Port + "/";
+        l.Stop();
+        HttpListener http = new HttpListener();
+        http.Prefixes.Add(url);
+        http.Start();
+        string seen = null;
+        new Thread(() =>
+        {
+            HttpListenerContext c = http.GetContext();
+            seen = c.Request.Headers["Accept"] + "|" + c.Request.UserAgent + "|" + c.Request.Headers["X-Token"];
+            byte[] b = Encoding.UTF8.GetBytes("{\"code\":0}");
+            c.Response.OutputStream.Write(b, 0, b.Length);
+            c.Response.Close();
+        }) { IsBackground = true }.Start();
+        ESWebApi a = new ESWebApi { Name = "t_头", ApiUrl = url + "h", RequestHeaders = new ESWebApiTab("headers", CESEnum_WebApiTabType.Request) };
+        foreach (string h in new[] { "Accept", "User-Agent", "X-Token" }) a.RequestHeaders.Flds.Add(new ESWebApiFld(h) { DefaultVal = "v-" + h });
+        try { Assert.True(a.Call(null) != null, a.ErrInfo); }
+        finally { http.Close(); }
+        Assert.Equal("v-Accept|v-User-Agent|v-X-Token", seen);
     }
 }
