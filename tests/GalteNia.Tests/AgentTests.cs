@@ -1,3 +1,5 @@
+using System;
+using System.IO;
 using ES2_Im_Server;
 using Xunit;
 
@@ -161,6 +163,24 @@ namespace GalteNia.Tests
                     Assert.Equal("POST /api/mbopeninterface/SendReminder", f.Posts[1][0]);
                 }
             }
+        }
+
+        // G4: the open interface's address is the last valid Modes element's; a later one without
+        // Ling is skipped.
+        [Fact]
+        public void MbOpenInterfaceConfig_SkippedModes_KeepsTheValidUrl()
+        {
+            string file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MbOpenInterfaceInfo.config"), kept = File.ReadAllText(file);
+            string url = "", err = "";
+            bool wi = false, rmd = false;
+            try
+            {
+                File.WriteAllText(file, "<config name=\"MbOpenInterfaceInfo\"><Modes Url=\"http://127.0.0.1:1\"><Ling webServiceMode=\"1\"/></Modes><Modes Url=\"http://127.0.0.1:2\"/></config>");
+                modXml.GetMbOpeninterfaceInfo(ref url, ref wi, ref rmd, ref err);
+            }
+            finally { File.WriteAllText(file, kept); }
+            Assert.Equal("http://127.0.0.1:1", url);
+            Assert.Equal("", err);
         }
     }
 }

@@ -65,6 +65,21 @@ namespace GalteNia.Tests
             Directory.Delete(dir, true);
         }
 
+        // G1: a start that fails (imPort no number) ends mono-service with an error instead of
+        // leaving it running without the agent.
+        [Fact]
+        public void MonoService_FailedStart_EndsTheService()
+        {
+            string dir = CopyProgram(0);
+            File.WriteAllText(Path.Combine(dir, "Server.ini"), AgentFixture.WriteIni(0, true).Replace("imPort=0", "imPort=x"));
+            Process p = Process.Start(new ProcessStartInfo("mono-service", "--no-daemon -d:" + dir + " -l:" + Path.Combine(dir, "GalteNia.lock") + " -m:GalteNia " + Path.Combine(dir, "GalteNia.exe")) { UseShellExecute = false });
+            bool ended = p.WaitForExit(20000);
+            if (!ended) p.Kill();
+            Assert.True(ended, "mono-service still runs");
+            Assert.NotEqual(0, p.ExitCode);
+            Directory.Delete(dir, true);
+        }
+
         // G5: -u reaches the service manager through modService (which Mono lacks); a switch the
         // program does not know does nothing.
         [Fact]
