@@ -390,9 +390,8 @@ public static partial class Pubfunc
             itemList = "";
             return;
         }
-        // This trim drops one character from each end, so it matches the wrapping only while
-        // splitChar is one character long.
-        itemList = text1.Substring(1, text1.Length - 2);
+        // Strips the wrapping separators from both ends.
+        itemList = text1.Substring(splitChar.Length, text1.Length - splitChar.Length * 2);
     }
 
     public static bool f_itemExists(string item, string itemList, string splitChar = @",")
@@ -494,9 +493,7 @@ public static partial class Pubfunc
         string[] textArray1 = minusSet.Split(chArray1);
         for (int num1 = 0; num1 < textArray1.Length; num1++)
         {
-            // The empty separator is passed on, so each minus item is removed as a raw substring
-            // match anywhere in fromSet and splitChar is not used to mark item edges.
-            f_removeItemFromList(textArray1[num1], ref fromSet, "");
+            f_removeItemFromList(textArray1[num1], ref fromSet, splitChar.ToString());
         }
     }
 
@@ -706,7 +703,7 @@ public static partial class Pubfunc
         string text1 = sysVarCstName;
         // The wrapper is removed only when both ends match and only one level; leftChar and
         // rightChar are compared as single characters.
-        if (text1.Substring(0, 1) == leftChar && text1.Substring(text1.Length - 1) == rightChar)
+        if (text1.Length > 1 && text1.Substring(0, 1) == leftChar && text1.Substring(text1.Length - 1) == rightChar)
         {
             text1 = text1.Substring(1, text1.Length - 2);
         }
@@ -1080,7 +1077,7 @@ public static partial class Pubfunc
         // Decoding happens before the directory and file are touched, so bad Base64 throws without
         // deleting an existing file.
         buffer2 = Convert.FromBase64String(base64);
-        if (!Directory.Exists(Path.GetDirectoryName(savePath)))
+        if (!string.IsNullOrEmpty(Path.GetDirectoryName(savePath)) && !Directory.Exists(Path.GetDirectoryName(savePath)))
         {
             Directory.CreateDirectory(Path.GetDirectoryName(savePath));
         }
