@@ -145,4 +145,17 @@ public class CaxControllerFactoryTests : IDisposable
         Assert.False(ctrl.ConnIsValid());
         Assert.Null(CaxControllerFactory.GetVisitor(ctrl.HandleOfCaxApp));
     }
+
+    // With no handle given, a dead controller is passed over for a live one of the same type and version.
+    [Fact]
+    public void CreateController_SkipsADeadControllerForALiveOne()
+    {
+        Install(@"SOFTWARE\Autodesk\AutoCAD\R20.0");
+        CaxControllerFactory.CreateController(false, 1, "AutoCAD 2015", "", m_dir);
+        AcadApplication first = (AcadApplication)WinCom.ComClasses.GetActiveObject("AutoCAD.Application.20");
+        ICaxController live = CaxControllerFactory.CreateController(false, 1, "AutoCAD 2015", "0", m_dir); // a handle no controller has: a second AutoCAD
+        first.Quit();
+
+        Assert.Same(live, CaxControllerFactory.CreateController(true, 1, "AutoCAD 2015", "", m_dir));
+    }
 }
