@@ -96,4 +96,37 @@ public class BOTableTests
             dba.Close();
         }
     }
+
+    // The uniqueness check reads the record being saved: row 1 alone (row 0 repeating a key), then rows 0 and 1 together.
+    [Fact]
+    public void Add2DB_ChecksTheKeyOfEachRecordSaved()
+    {
+        IDBAccessor dba = Db.Dba();
+        try
+        {
+            BOTable t = Dept(dba);
+            Assert.True(t.Create(true), t.ErrInfo);
+            t.SetFldValue("DeptId", 1);
+            t.SetFldValue("Name", "A");
+            Assert.True(t.Add2DB(), t.ErrInfo);
+
+            t.ClearValues();
+            t.SetFldValue("DeptId", 1, 0);
+            t.SetFldValue("DeptId", 2, 1);
+            t.SetFldValue("Name", "B", 1);
+            Assert.True(t.Add2DB(1), t.ErrInfo);
+
+            t.ClearValues();
+            t.SetFldValue("DeptId", 3, 0);
+            t.SetFldValue("Name", "C", 0);
+            t.SetFldValue("DeptId", 1, 1);
+            t.SetFldValue("Name", "D", 1);
+            Assert.False(t.Add2DB());
+            Assert.Contains("Dept=1", t.ErrInfo);
+        }
+        finally
+        {
+            dba.Close();
+        }
+    }
 }
