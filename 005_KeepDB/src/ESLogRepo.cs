@@ -303,12 +303,12 @@ public class ESLogRepo : BOSet
     }
 
     /// <summary>
-    /// A failed backup does not stop the delete, since SaveLog's result is ignored.
+    /// A failed backup stops the delete.
     /// </summary>
     public bool ClearLog(bool vSaveBackup = false, string vBakFile = "")
     {
-        if (vSaveBackup && !string.IsNullOrEmpty(vBakFile))
-            SaveLog(vBakFile);
+        if (vSaveBackup && !string.IsNullOrEmpty(vBakFile) && !SaveLog(vBakFile))
+            return false;
 
         ClearValuesAndFilter();
         // Matches every row with a non-empty LogId, so the whole table is deleted.
