@@ -92,6 +92,19 @@ public class ESLogRepoTests
         Assert.Equal(1, rowCount);
         Assert.Equal("no case", rs.get_fieldsText("ES_Log_OpDesc"));
     }
+
+    // A backup that cannot be written stops the clearing: the log stays.
+    [Fact]
+    public void ClearLog_KeepsTheLogWhenTheBackupFails()
+    {
+        ESLogRepo r = Repo();
+        Assert.True(r.Add(new ESLogItem("Open", "kept")), r.ErrInfo);
+
+        Assert.False(r.ClearLog(true, Path.Combine(Path.GetTempPath(), "no-such-dir", "log.txt")));
+        int rowCount = 0;
+        r.GetAll(new CESType_FilterLog(), ref rowCount);
+        Assert.Equal(1, rowCount);
+    }
 }
 
 [Collection("db")]
@@ -155,5 +168,20 @@ public class ESSysLogRepoTests
         rs = r.GetTaskHis(77);
         Assert.Equal(2, rs.rowCount);
         Assert.Equal("second", rs.get_fieldsText("Msg"));
+    }
+
+    // A backup that cannot be written stops the clearing: the system log's one entry stays.
+    [Fact]
+    public void ClearSysLog_KeepsTheLogWhenTheBackupFails()
+    {
+        ESSysLogRepo r = Repo();
+        IDBAccessor dba = Db.Dba("ESSystem");
+        try { Db.Exec(dba, "delete from ES_SysLog"); } finally { dba.Close(); }
+        Assert.True(r.Add(new ESLogItem("Backup", "kept")), r.ErrInfo);
+
+        Assert.False(r.ClearSysLog(true, Path.Combine(Path.GetTempPath(), "no-such-dir", "syslog.txt")));
+        int rowCount = 0;
+        r.GetAll(new CESType_FilterSysLog() { Desc = "kept" }, ref rowCount);
+        Assert.Equal(1, rowCount);
     }
 }
