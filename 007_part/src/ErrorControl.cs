@@ -45,20 +45,22 @@ public class ErrorControl
     public static string GetErrMsg(string errMsg, params object[] @params)
     {
 
-        int i, count;
+        int i, count, start = 0;
         string outStr = errMsg;
 
         if (@params != null)
         {
             for (count = @params.Length, i = 0; i < count; i++)
             {
-                int n = outStr.IndexOf("@", 0);
+                int n = outStr.IndexOf("@", start);
                 if (n < 0)
                     break;
 
 
 
-                outStr = outStr.Substring(0, n) + "[" + (@params[i]).ToString() + "]" + outStr.Substring(n + 1);
+                string rep = "[" + (@params[i]).ToString() + "]";
+                outStr = outStr.Substring(0, n) + rep + outStr.Substring(n + 1);
+                start = n + rep.Length;
             }
 
         }
