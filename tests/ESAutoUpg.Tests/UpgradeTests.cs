@@ -139,4 +139,17 @@ class Host
         Assert.False(File.Exists(Path.Combine(m_prog, "readme.txt")));
         Assert.Contains("version=\"9.3.0\"", Prog("Settings.xml"));
     }
+
+    // A line of upg.ini without its type fields stops the upgrade: the version stays, the client is not started.
+    [Fact]
+    public void Upgrade_StopsOnAMalformedLine()
+    {
+        File.WriteAllText(Path.Combine(m_src, "readme.txt"), "9.3.1");
+        File.WriteAllText(Path.Combine(m_prog, "upg.ini"), "9.3.1\r\n" + m_src + "\r\nreadme.txt\r\n");
+
+        Run("9.3.0", "127.0.0.1", "3306", "9.3.1", "2");
+
+        Assert.Contains("version=\"9.3.0\"", Prog("Settings.xml"));
+        Assert.False(SpinWait.SpinUntil(() => File.Exists(Path.Combine(m_prog, "client-started.txt")), 1000));
+    }
 }
