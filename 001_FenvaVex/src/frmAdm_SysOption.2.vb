@@ -172,9 +172,9 @@ Partial Public Class frmAdm_SysOption
                 If Not String.IsNullOrEmpty(workSectionPrompt) Then
                     ' Two stored forms are accepted: three comma-separated numbers, or cell style
                     ' XML. The numeric form is used only when all three parts are numeric and at
-                    ' least one is not "0". Every other non-empty value, "0,0,0" included, goes to
-                    ' LoadXml and must be well-formed XML; otherwise the outer Catch reports it
-                    ' and the rest of the load is skipped.
+                    ' least one is not "0"; "0,0,0" means no style. Every other non-empty value
+                    ' goes to LoadXml and must be well-formed XML; otherwise the outer Catch
+                    ' reports it and the rest of the load is skipped.
                     style = workSectionPrompt.Split(",")
                     '将新模式拆分为三个部分，边框类型，边框颜色，背景颜色
 
@@ -242,6 +242,8 @@ Partial Public Class frmAdm_SysOption
                         ' form.
                         g_oHome.WorkSectionPromptStyle = root.OuterXml
                         chkCaseEnableditStyle.Checked = True
+                    ElseIf workSectionPrompt = "0,0,0" Then
+                        g_oHome.WorkSectionPromptStyle = ""
                     Else
                         myDoc.LoadXml(workSectionPrompt)
                         ' The XPath is relative to the root element, so only cellstyle elements
