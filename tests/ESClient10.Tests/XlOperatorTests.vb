@@ -36,6 +36,51 @@ Public Class XlOperatorTests
     End Sub
 
     <Fact>
+    Public Sub MacroMergesRunsByTheLinkFieldOnTheSameRows()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        For r As Integer = 2 To 7
+            sh.Range("B" & r).Value = If(r <= 4, "X", "Y")
+            sh.Range("C" & r).Value = "A"
+        Next
+        m_oOp.setMerge(2, 1, 4, 3, 7, 3, True, 2, 2, 7, 2)
+        Assert.Equal("$C$4", sh.Range("C4").MergeArea.Address())
+        Assert.Equal("$C$5:$C$7", sh.Range("C5").MergeArea.Address())
+    End Sub
+
+    <Fact>
+    Public Sub MacroSplitsMergesFromInsideOneKeepingTheirValues()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        sh.Range("B2").Value = "x"
+        sh.Range("B2:C4").Merge()
+        sh.Range("B5").Value = "y"
+        sh.Range("B5:C6").Merge()
+        m_oOp.UnMerge(2, 1, 3, 2, 6, 3)
+        Assert.Equal("$B$3:$C$3", sh.Range("B3").MergeArea.Address())
+        Assert.Equal("x", sh.Range("B2").Value)
+        Assert.Equal("y", sh.Range("B6").Value)
+    End Sub
+
+    <Fact>
+    Public Sub MacroShowsTheInputHintsGreyInABookWhoseNameHasAHyphen()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        m_oBook.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "t_xa-hint.xlsx"))
+        m_oOp.CacheStyleOfFillPromptCellOnFld("name?", 1, 2, 2)
+        m_oOp.SetStyleOfFillPromptCell_All()
+        Assert.Equal("name?", sh.Range("B2").Value)
+        Assert.Equal(CInt(&H808080), CInt(sh.Range("B2").Font.Color))
+    End Sub
+
+    <Fact>
+    Public Sub MacroWritesAOneRecordListIntoItsOneCell()
+        Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
+        Dim vals(0, 0) As Object
+        vals(0, 0) = "abc"
+        m_oOp.SetTableValsCache(vals)
+        m_oOp.SetRngVal_n_(1, 2, 2, 2, 2, 0, 2, 2, False)
+        Assert.Equal("abc", sh.Range("B2").Value)
+    End Sub
+
+    <Fact>
     Public Sub MacroProtectsTheActiveSheetAndTheBookStructure()
         Dim other As Excel.Worksheet = m_oBook.Worksheets.Add()
         Dim sh As Excel.Worksheet = m_oBook.Worksheets(1)
