@@ -37,7 +37,7 @@ Partial Public Class xlOperator
         Dim sCur As Object = ""
         If m_oXl.ActiveWorkbook Is Nothing Then Return
         If shIdx <= 0 Then Return
-        If shIdx > m_oXl.ActiveWorkbook.Sheets.Count Then Return
+        If shIdx > m_oXl.ActiveWorkbook.Worksheets.Count Then Return
         Dim localSh As Worksheet = m_oXl.ActiveWorkbook.Worksheets(shIdx)
         Try
             ' Matches are collected first so that deleting does not change the Shapes collection
@@ -86,7 +86,7 @@ Partial Public Class xlOperator
     Public Sub AddPopIco(ByVal shIdx As Integer, ByVal r As Integer, ByVal c As Integer, ByVal path As String, ByVal id As String, Optional size As Size = Nothing) Implements IOperator.AddPopIco
         If m_oXl.ActiveWorkbook Is Nothing Then Return
         If shIdx <= 0 Then Return
-        If shIdx > m_oXl.ActiveWorkbook.Sheets.Count Then Return
+        If shIdx > m_oXl.ActiveWorkbook.Worksheets.Count Then Return
         If size.IsEmpty Then size = New Size(12, 12)
         Dim localSh As Worksheet = m_oXl.ActiveWorkbook.Worksheets(shIdx)
         Dim cell As Excel.Range = localSh.Cells(r, c)
