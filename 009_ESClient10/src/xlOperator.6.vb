@@ -149,8 +149,11 @@ Partial Public Class xlOperator
                 ' The name depends only on sheet index, row and column, so a later paste to the
                 ' same cell overwrites the file.
                 path = g_oXlMain.WorkDir & "\shape_" & sh.Index & "_" & r & "_" & c & ".jpg"
-                pic.Save(path)
-                pic.Dispose()
+                Try
+                    pic.Save(path)
+                Finally
+                    pic.Dispose()
+                End Try
                 Return True
             End If
         Catch ex As Exception
@@ -164,7 +167,7 @@ Partial Public Class xlOperator
         picName = ""
         If m_oXl.ActiveWorkbook Is Nothing Then Exit Function
         If shIdx <= 0 Then Exit Function
-        If shIdx > m_oXl.ActiveWorkbook.Sheets.Count Then Exit Function
+        If shIdx > m_oXl.ActiveWorkbook.Worksheets.Count Then Exit Function
         Dim sh As Excel.Worksheet = CType(m_oXl.ActiveWorkbook.Worksheets(shIdx), Excel.Worksheet)
         cell = DirectCast(sh.Cells(r, c), Excel.Range)
         If cell Is Nothing Then Exit Function
@@ -443,7 +446,7 @@ Partial Public Class xlOperator
             If CStr(cell.Value2) <> CStr(oldVal.v) Then
                 ' A cell showing TRUE/FALSE whose cached value is numeric with the same Boolean
                 ' meaning is left as is.
-                If LCase(CStr(cell.Value2)) = "true" Or LCase(CStr(cell.Value2)) = "false" AndAlso IsNumeric(oldVal.v) AndAlso CBool(cell.Value2) = CBool(oldVal.v) Then
+                If (LCase(CStr(cell.Value2)) = "true" OrElse LCase(CStr(cell.Value2)) = "false") AndAlso IsNumeric(oldVal.v) AndAlso CBool(cell.Value2) = CBool(oldVal.v) Then
                     Continue For
                 End If
                 cell.Value2 = oldVal.v2
