@@ -1,4 +1,4 @@
-// Stands in for SQL Server's T-SQL dialect: rewrites the T-SQL constructs that 005_KeepDB's SQL
+// Stands in for SQL Server's T-SQL dialect: rewrites the T-SQL constructs that KeepDB's SQL
 // writes (top n, getdate(), isnull, db..table, #temp tables, select ... into, identity columns,
 // object_id guards, '%'+x+'%', nvarchar(max), "on primary", row_number() ... ,*) into MariaDB SQL,
 // and a procedure call's output arguments (OutArgs). Everything else passes unchanged; string literals

@@ -110,7 +110,7 @@ Public Class AddinJobTests
         m_oHost.Stop()
         Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "own.reg")
         IO.File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00", "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
-            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
+            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
         Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
         Dim xl As New Microsoft.Office.Interop.Excel.Application() With {.Version = "14.0"}
         Return New AddinHost(xl, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
@@ -558,7 +558,7 @@ Public Class AddinJobTests
         Exec("update ES_Rtf set StdId=?,StdType=2,StdName=?,Stds=? where RtfId=1", CStr(std.Id), std.Name, "[{""StdId"":" & std.Id & ",""StdType"":2,""StdName"":""T43编号""}]")
         Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "own.reg")
         IO.File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00", "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
-            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
+            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
         Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
         Dim host As New AddinHost(New Microsoft.Office.Interop.Excel.Application() With {.Version = "14.0"}, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
         Dim t As New Timer With {.Interval = 100}, numbers As New List(Of String)

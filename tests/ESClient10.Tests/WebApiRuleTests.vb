@@ -64,7 +64,7 @@ Public Class WebApiRuleTests
         Dim w As New cRuleWebApiWriter With {.RtId = "1", .RuleName = "T48写", .Op = "4"}
         Dim reg As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "webapi.reg")
         IO.File.WriteAllText(reg, String.Join(vbCrLf, "Windows Registry Editor Version 5.00", "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
-            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
+            """CodeBase""=""" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../FenvaVex/src/bin/Debug/FenvaVex.exe")) & """"))
         Environment.SetEnvironmentVariable("ES_REGISTRY", reg)
         Dim host As New AddinHost(New Excel.Application() With {.Version = "14.0"}, "ESClient10.EsExcelAddIn", AppDomain.CurrentDomain.BaseDirectory)
         Dim t As New Timer With {.Interval = 100}

@@ -517,7 +517,7 @@ Public Class BridgeTests
             "[HKEY_CLASSES_ROOT\Excel.Application]", """Class""=""ExcelHost.ExcelApplication""",
             """CodeBase""=""" & Path.Combine(root, "stubs/ExcelHost/bin/Debug/ExcelHost.exe") & """",
             "[HKEY_CURRENT_USER\Software\Microsoft\Office\Excel\Addins\ESClient10.EsExcelAddIn]",
-            "[HKEY_CLASSES_ROOT\ESClient10.EsExcelAddIn]", """CodeBase""=""" & Path.Combine(root, "009_ESClient10/src/bin/Debug/ESClient10.dll") & """",
+            "[HKEY_CLASSES_ROOT\ESClient10.EsExcelAddIn]", """CodeBase""=""" & Path.Combine(root, "ESClient10/src/bin/Debug/ESClient10.dll") & """",
             "[HKEY_CLASSES_ROOT\FenvaVex.FenvaVexOperator]", """Class""=""FenvaVex.FenvaVexOperator""",
             """CodeBase""=""" & GetType(FenvaVexOperator).Assembly.Location & """"))
         Environment.SetEnvironmentVariable("ES_REGISTRY", reg)

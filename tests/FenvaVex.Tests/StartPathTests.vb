@@ -3,7 +3,7 @@ Imports FenvaVex
 
 ''' <summary>
 ''' The client's start path (Main's login, the main window, its menu) against the ES database of
-''' 005_KeepDB/db, signing in as the seeded administrator.
+''' KeepDB/db, signing in as the seeded administrator.
 ''' </summary>
 Public Class StartPathTests
     Private Const cstPwd As String = "admin123"

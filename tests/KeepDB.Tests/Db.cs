@@ -24,7 +24,7 @@ public static class Db
     public static IDBAccessor Dba(string db = "")
     {
         IDBAccessor dba = DBHelper.CreateDba(State(), db);
-        Assert.True(dba != null, "no database: run 005_KeepDB/db/start-db.sh");
+        Assert.True(dba != null, "no database: run KeepDB/db/start-db.sh");
         return dba;
     }
 

@@ -2,7 +2,7 @@ using System;
 using CLDBCommon;
 using Xunit;
 
-// The client's sign-in (ESUserConnRepo.GetInitConn) against the ES database of 005_KeepDB/db.
+// The client's sign-in (ESUserConnRepo.GetInitConn) against the ES database of KeepDB/db.
 public class ESModelLoginTests : IDisposable
 {
     private const string Login = "t_login";

@@ -2,7 +2,7 @@ using System;
 using CLDBCommon;
 using Xunit;
 
-// System management's model: departments, users and roles against the ES database of 005_KeepDB/db.
+// System management's model: departments, users and roles against the ES database of KeepDB/db.
 [Collection("db")]
 public class ESModelSMTests : IDisposable
 {

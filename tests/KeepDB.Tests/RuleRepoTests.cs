@@ -319,7 +319,7 @@ public class RuleRepoTests
     private static void StartDb()
     {
         using (System.Diagnostics.Process p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("bash",
-            System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../005_KeepDB/db/start-db.sh")) { UseShellExecute = false }))
+            System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../KeepDB/db/start-db.sh")) { UseShellExecute = false }))
         {
             p.WaitForExit();
             Assert.Equal(0, p.ExitCode);

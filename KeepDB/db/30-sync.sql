@@ -1,4 +1,4 @@
--- 003_ESSyncServer: the data-sharing tables of the ES database (ESSync.ESSync reads and writes them).
+-- ESSyncServer: the data-sharing tables of the ES database (ESSync.ESSync reads and writes them).
 
 use ESSystem;
 

@@ -1,4 +1,4 @@
--- Tables and views of 005_KeepDB's jobs (system log, task schedule, id sequences, delete journal,
+-- Tables and views of KeepDB's jobs (system log, task schedule, id sequences, delete journal,
 -- operation log), and the seed: one application (ESApp) and one administrator (admin).
 
 use ESSystem;

@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts the local MariaDB that stands in for SQL Server (127.0.0.1, data folder <repo>/.db), creates
-# the database account and loads every 005_KeepDB/db/*.sql in name order. Idempotent: when a server
+# the database account and loads every KeepDB/db/*.sql in name order. Idempotent: when a server
 # already answers on the port, it only (re)loads the scripts.
 # Settings (the same the data layer reads): ES_DB_SERVER (127.0.0.1), ES_DB_PORT (3306),
 # ES_DB_USER (es), ES_DB_PASSWORD (es).

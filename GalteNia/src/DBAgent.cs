@@ -5,7 +5,7 @@ using CLDBCommon;
 namespace ES2_Im_Server.Agent
 {
     /// <summary>
-    /// The IM server's view of the ES database (tables in 005_KeepDB/db/40-galtenia.sql): the online sessions
+    /// The IM server's view of the ES database (tables in KeepDB/db/40-galtenia.sql): the online sessions
     /// (ES_ImUser, one row per client address), the message queue (ES_ImQ), the work-item notices to
     /// forward (ES_FW) and the apps that may push to WeChat/DingTalk (ES_WxDDApp). The socket threads
     /// and the agent's threads share one connection, so each call holds the lock.
