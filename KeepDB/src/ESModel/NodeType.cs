@@ -1,7 +1,7 @@
 /// <summary>
 /// The kinds of node in the system-management tree (TvNodeKey.NodeKey: "N" and the number). The IM
 /// search nodes run from SearchImSendWait to ImSearchResult, in one block. The four names of the
-/// designer's tree (Uo_Design.2.vb) take its numbers: the lists of design objects (a class's, all
+/// designer's tree (Uo_Design.Tree.vb) take its numbers: the lists of design objects (a class's, all
 /// modules', the recently opened) and the views' node.
 /// </summary>
 public enum NodeType
