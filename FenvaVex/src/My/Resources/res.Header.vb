@@ -1,8 +1,8 @@
 Namespace My.Resources
 
     '''<summary>
-    '''  The string table of the client; its properties are in the res*.Designer.vb and
-    '''  Resources*.Designer.vb pieces.
+    '''  The string table of the client; its properties are in the res.R*.Designer.vb
+    '''  pieces, each named by its run of ids.
     '''</summary>
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
     Partial Friend Class res
