@@ -2,7 +2,7 @@ using System;
 using CLDBCommon;
 using Xunit;
 
-// The templates, workflow and queries of 52-m2.sql through their repositories.
+// The templates, workflow and queries of 52-templates-workflows-queries.sql through their repositories.
 [Collection("db")]
 public class ESModelTmpTests
 {

@@ -3,7 +3,7 @@ using System.Linq;
 using CLDBCommon;
 using Xunit;
 
-// The formulas of 60-ru.sql through cRuleBaseRepo and the repositories of each kind.
+// The formulas of 60-formulas.sql through cRuleBaseRepo and the repositories of each kind.
 [Collection("db")]
 public class RuleRepoTests
 {
@@ -241,7 +241,7 @@ public class RuleRepoTests
     }
 
     // 58.4: the seed changes no formula already there: 取供应商员工 saved at 手动应用 (0), as its dialog saves it, stays so when
-    // start-db.sh loads the scripts again (60-ru.sql loaded it again at each start).
+    // start-db.sh loads the scripts again (60-formulas.sql loaded it again at each start).
     [Fact]
     public void SeedRules_KeepTheDesignersTimeAtTheNextStart()
     {
@@ -262,8 +262,8 @@ public class RuleRepoTests
     }
 
     // 63.3: the seed changes no row already there: 员工登记's 审批 saved with 可退给 and 允许批量办理 off (ReturnType and CanReturn 0,
-    // as the workflow designer's 保存 writes them) stays so when start-db.sh loads the scripts again (57-wb/61-wf/66-wb3 set them
-    // at each start), and so does StaffNo no longer a key (66-wb3).
+    // as the workflow designer's 保存 writes them) stays so when start-db.sh loads the scripts again (57-workbench/61-workflow-designer/66b-import-wizard set them
+    // at each start), and so does StaffNo no longer a key (66b-import-wizard).
     [Fact]
     public void SeedTask_KeepsSendBackTurnedOffAtTheNextStart()
     {
@@ -289,7 +289,7 @@ public class RuleRepoTests
     }
 
     // 63.1/63.3: 供应商登记 given to a role alone (属性 → 权限) is not given back to everyone when start-db.sh loads the scripts
-    // again (52-m2.sql wrote its ES_TmpAcl row for everyone at each start); 66.5: nor once given to nobody.
+    // again (52-templates-workflows-queries.sql wrote its ES_TmpAcl row for everyone at each start); 66.5: nor once given to nobody.
     [Fact]
     public void SeedTemplate_KeepsItsRightsAtTheNextStart()
     {

@@ -7,7 +7,7 @@ using System.Threading;
 using CLDBCommon;
 using Xunit;
 
-// The WebApi definitions (ESWebApi, ESWebApiRepo over 65-ru2.sql/67-ru3.sql): a JSON example read into tables, written again, saved.
+// The WebApi definitions (ESWebApi, ESWebApiRepo over 65a-builtin-tables-webapis.sql/67a-query-links-webapi-types.sql): a JSON example read into tables, written again, saved.
 [Collection("db")]
 public class WebApiRepoTests
 {

@@ -1,5 +1,5 @@
 -- The workflow designer (area K, cWorkflowRepo.GetFull/Save): a task's settings beside those of
--- 52-m2.sql (return, save prompt, deadline and reminder of CESEnum_wfdlType/CESEnum_wftimeUnit,
+-- 52-templates-workflows-queries.sql (return, save prompt, deadline and reminder of CESEnum_wfdlType/CESEnum_wftimeUnit,
 -- AuthType of CESEnum_wfAuthType), who may do it (scopes of CESEnum_wfScopeType and the roles of
 -- its role scope), the formulas (ES_Rule) it runs, its messages (NoticeType CESEnum_wftNoticeType),
 -- the fields it hands data on to, a joint's conditions, and who sees the workflow's records of
@@ -33,7 +33,7 @@ ALTER TABLE ESApp.ES_wfTask
     ADD COLUMN IF NOT EXISTS Remind1Unit INT NOT NULL DEFAULT 0,
     ADD COLUMN IF NOT EXISTS AuthType INT NOT NULL DEFAULT 0,
     ADD COLUMN IF NOT EXISTS ExceptCom INT NOT NULL DEFAULT 0;
--- The seed's task 2 (52-m2.sql: CanReturn) sends back to the sender (ReturnType 1), as CanReturn says, where no ReturnType
+-- The seed's task 2 (52-templates-workflows-queries.sql: CanReturn) sends back to the sender (ReturnType 1), as CanReturn says, where no ReturnType
 -- is set yet (the designer's 保存 writes both, 0 and 0 for 可退给 off).
 UPDATE ESApp.ES_wfTask SET ReturnType=1 WHERE TId=2 AND RtId='1' AND CanReturn=1 AND ReturnType=0;
 CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskScope (

@@ -1,7 +1,7 @@
 -- The designer's model (area T): the CAD writers' classes (cBOClass, ES_CaxWriterClass), the rights on
 -- design objects (cBOAci, ES_BOAci) and their designers (ES_BODesigner), the views and their classes
 -- (ESDBViewRepo, ES_View, ES_ViewClass), the navigation maps' drawings (ES_Map), the templates' design
--- password (ES_TmpSafe of 56-xl.sql). Seed: a second template class 财务 with the subclass 报销, the rights of
+-- password (ES_TmpSafe of 56-addin.sql). Seed: a second template class 财务 with the subclass 报销, the rights of
 -- the seeded templates (everyone may fill), a view class and a view over Staff.
 CREATE TABLE IF NOT EXISTS ESApp.ES_CaxWriterClass (
     ClassId INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -52,7 +52,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_Map (
 );
 
 INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (2, '财务', 0, 2), (3, '报销', 2, 1);
--- The seeded templates' right for everyone, beside the ES_TmpAcl row 52-m2.sql gives them as it makes them (so rights saved since stay).
+-- The seeded templates' right for everyone, beside the ES_TmpAcl row 52-templates-workflows-queries.sql gives them as it makes them (so rights saved since stay).
 INSERT INTO ESApp.ES_BOAci (ObjId, C, U, D, R) SELECT o.ObjId, 1, 1, 1, 1 FROM ESApp.ES_Obj o
     WHERE o.ObjId IN (1, 2) AND NOT EXISTS (SELECT 1 FROM ESApp.ES_BOAci a WHERE a.ObjId = o.ObjId) AND EXISTS (SELECT 1 FROM ESApp.ES_TmpAcl t WHERE t.RtId = o.RtId);
 INSERT IGNORE INTO ESApp.ES_ViewClass (Id, Name, SuperId, OrdNum) VALUES (1, '人事视图', 0, 1);

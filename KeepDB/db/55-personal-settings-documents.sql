@@ -75,7 +75,7 @@ INSERT IGNORE INTO ESApp.ES_DmDoc (DocId, FolderId, DocName, FileNameUser, Ext, 
 INSERT IGNORE INTO ESApp.ES_User (UserId, UserLogin, UserName, Email, MobilePhone, Pwd, PwdTime) VALUES
     (905, 'pstest', 'PS Test', 'pstest@example.com', '13800000005', SHA2('ps123', 256), NOW());
 
--- Additional properties: the users' (ES_UserAddPropSetting of 54-sm.sql) get what the settings
+-- Additional properties: the users' (ES_UserAddPropSetting of 54-system-management.sql) get what the settings
 -- dialogs read; a data table's are in ES_AddPropSetting by DtId.
 ALTER TABLE ESApp.ES_UserAddPropSetting
     ADD COLUMN IF NOT EXISTS No INT NOT NULL DEFAULT 0,

@@ -1,7 +1,7 @@
 -- The ES model of templates, template classes, Word templates, workflow tasks and custom queries
 -- (cTmpRepo, ESTmpClassRepo, ESTmpWordRepo, cWorkflowRepo, ESQryRepo, cBORepo, cRepCaseRepo,
 -- ESGlobalSafeRepo), with its seed: the template class 人事, the templates 员工登记 (RtId 1, the template
--- 51-m1.sql places the table Staff on) and 供应商登记 (RtId 2), the workflow of 员工登记 with the tasks
+-- 51-model-tables.sql places the table Staff on) and 供应商登记 (RtId 2), the workflow of 员工登记 with the tasks
 -- 填写 and 审批, and the custom query 员工查询 over Staff.
 
 -- Template classes; SuperId 0 for a top class.
@@ -169,7 +169,7 @@ CREATE TABLE IF NOT EXISTS ESApp.ES_GlobalSafe (
 INSERT IGNORE INTO ESApp.ES_GlobalSafe (Id) VALUES (1);
 
 INSERT IGNORE INTO ESApp.ES_TmpClass (ClassId, ClassName, SuperId, OrdNum) VALUES (1, '人事', 0, 1);
--- The seeded templates are fillable by everyone as they are made (their right in 58-dg.sql), not at a later start: rights saved since stay.
+-- The seeded templates are fillable by everyone as they are made (their right in 58-designer.sql), not at a later start: rights saved since stay.
 INSERT IGNORE INTO ESApp.ES_TmpAcl (RtId, UserId, CanFill) SELECT t.RtId, 0, 1 FROM (SELECT '1' AS RtId UNION ALL SELECT '2') t
     WHERE NOT EXISTS (SELECT 1 FROM ESApp.ES_Tmp m WHERE m.RtId = t.RtId);
 INSERT IGNORE INTO ESApp.ES_Obj (ObjId, ObjType, Name, RtId, ClassId, CreUid, CreTime, OrdNum) VALUES

@@ -1,6 +1,6 @@
 -- The import wizard (frmAdm_InitData, C26): the local database it stages the imported files in
 -- (the application's name + Init), the row number an imported row keeps in its table, and the key
--- of Staff (51-m1.sql: rows whose StaffNo stands already are not imported again).
+-- of Staff (51-model-tables.sql: rows whose StaffNo stands already are not imported again).
 CREATE DATABASE IF NOT EXISTS ESAppInit CHARACTER SET utf8mb4;
 ALTER TABLE ESApp.Staff ADD COLUMN IF NOT EXISTS ExcelServerRn INT NULL;
 -- Record ids handed out from now on stay clear of the seeded records'.

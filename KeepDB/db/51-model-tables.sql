@@ -1,7 +1,7 @@
 -- The ES model's tables and fields (ESDBTableRepo, ESRtTableRepo, ESDBTableWordRepo,
 -- ESDataDomainRepo, ESDataSourceRepo), and the seed: the data types, the user table Staff with
 -- four fields (defined, created as the real table ESApp.Staff and placed on sheet 1 of template 1
--- of 52-m2.sql), and the table Supplier, defined but not yet created.
+-- of 52-templates-workflows-queries.sql), and the table Supplier, defined but not yet created.
 
 use ESApp;
 

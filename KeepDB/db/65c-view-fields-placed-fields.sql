@@ -13,7 +13,7 @@ create table if not exists ES_ViewFld (
   primary key (ViewId, No)
 );
 
--- the seed view v_Staff of 58-dg.sql gets its fields and its database view
+-- the seed view v_Staff of 58-designer.sql gets its fields and its database view
 insert ignore into ES_ViewFld (ViewId, No, FldName, RealName, BaseType, Expr) values
   (1, 0, 'StaffNo', '[StaffNo]', 2, 'Staff.StaffNo'), (1, 1, 'StaffName', '[StaffName]', 2, 'Staff.StaffName');
 create or replace view v_Staff as select Staff.StaffNo as StaffNo, Staff.StaffName as StaffName from Staff Staff;
