@@ -1,5 +1,5 @@
 Namespace FenvaVex
-''' <summary>The designer's dialogs (area T), as Uo_Design and the add-in call them.</summary>
+''' <summary>The designer's dialogs, as Uo_Design and the add-in call them.</summary>
 Partial Public Class CMControl
     ''' <summary>A template class: new under superId (classId 0) or the class classId; True with the saved
     ''' id, parent and name.</summary>

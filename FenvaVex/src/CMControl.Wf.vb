@@ -1,5 +1,5 @@
 Namespace FenvaVex
-''' <summary>The workflow designer (area K), as Uo_Design calls it.</summary>
+''' <summary>The workflow designer, as Uo_Design calls it.</summary>
 Partial Public Class CMControl
     ''' <summary>The workflow of template rtId: its tasks and joints, its properties; saved on 保存.</summary>
     Public Shared Sub ShowWorkFlow(ByVal rtId As String, ByVal rtName As String)

@@ -1,4 +1,4 @@
--- Personal settings, password reset and documents (area P): the verification code of the
+-- Personal settings, password reset and documents: the verification code of the
 -- forgot-password dialog, the mail/SMS switches it checks, the document store (repositories and
 -- folders, documents with their content, the columns of each user's document list) and its seed.
 

@@ -1,4 +1,4 @@
--- The designer's model (area T): the CAD writers' classes (cBOClass, ES_CaxWriterClass), the rights on
+-- The designer's model: the CAD writers' classes (cBOClass, ES_CaxWriterClass), the rights on
 -- design objects (cBOAci, ES_BOAci) and their designers (ES_BODesigner), the views and their classes
 -- (ESDBViewRepo, ES_View, ES_ViewClass), the navigation maps' drawings (ES_Map), the templates' design
 -- password (ES_TmpSafe of 56-addin.sql). Seed: a second template class 财务 with the subclass 报销, the rights of

@@ -1,4 +1,4 @@
--- Area F (tables designer): the indexes of the data tables (ESDBIndexRepo), made on the real tables;
+-- The tables designer: the indexes of the data tables (ESDBIndexRepo), made on the real tables;
 -- Flds: the key fields as "FldId:order" (1 ascending, 2 descending), comma-separated, in key order.
 
 use ESApp;

@@ -1,4 +1,4 @@
--- The workflow designer (area K, cWorkflowRepo.GetFull/Save): a task's settings beside those of
+-- The workflow designer (cWorkflowRepo.GetFull/Save): a task's settings beside those of
 -- 52-templates-workflows-queries.sql (return, save prompt, deadline and reminder of CESEnum_wfdlType/CESEnum_wftimeUnit,
 -- AuthType of CESEnum_wfAuthType), who may do it (scopes of CESEnum_wfScopeType and the roles of
 -- its role scope), the formulas (ES_Rule) it runs, its messages (NoticeType CESEnum_wftNoticeType),

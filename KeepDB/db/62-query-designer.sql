@@ -1,4 +1,4 @@
--- Area Q (helper wq): what the custom query designer (frmDgn_QryNew) keeps beside ES_Qry's first columns:
+-- What the custom query designer (frmDgn_QryNew) keeps beside ES_Qry's first columns:
 -- the main table's filter, distinct rows, listing by class, the reminder (schedule, IM/mail/SMS texts),
 -- and per field its data format, standard, font class and hyperlinks (JSON).
 ALTER TABLE ESApp.ES_Qry

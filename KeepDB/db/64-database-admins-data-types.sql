@@ -1,4 +1,4 @@
--- Designer tab (issue 17): who may see the database and data-source nodes, and what the data-type list shows.
+-- Designer tab: who may see the database and data-source nodes, and what the data-type list shows.
 ALTER TABLE ESApp.ES_User
     ADD COLUMN IF NOT EXISTS IsDBAdmin TINYINT NOT NULL DEFAULT 0;
 UPDATE ESApp.ES_User SET IsDBAdmin = 1 WHERE IsAdmin = 1 AND BuiltIn = 1;

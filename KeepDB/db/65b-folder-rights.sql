@@ -1,4 +1,4 @@
--- System management, phase 3 (sm3): the file store folders' rights by role or user, the additional
+-- System management: the file store folders' rights by role or user, the additional
 -- properties' data type by name.
 
 -- A folder's rights as the administrator gives them (frmNFS_FolderAuth): AuthType 0 a role (RoleId, in the

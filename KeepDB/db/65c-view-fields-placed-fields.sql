@@ -1,4 +1,4 @@
--- Area F (tables designer, phase 3): a view's fields (ESDBViewRepo.Save/GetOne); the database view
+-- The tables designer: a view's fields (ESDBViewRepo.Save/GetOne); the database view
 -- ES_View.Name is made from them: select Expr as RealName, ... from the view's BaseTables.
 
 use ESApp;

@@ -1,4 +1,4 @@
--- The designer (issue 17): the templates and queries a banner of the user's own shows (ES_BannerItem, a
+-- The designer: the templates and queries a banner of the user's own shows (ES_BannerItem, a
 -- dynamic banner's field per item), a dynamic banner's layout and data standard, the mobile functions
 -- (ES_MbFunc: OpType of Enum_FuncOpType, LinkId the template's RtId or the query's, LinkType its ObjType).
 ALTER TABLE ESApp.ES_Banner ADD COLUMN IF NOT EXISTS Layout INT NOT NULL DEFAULT 0,

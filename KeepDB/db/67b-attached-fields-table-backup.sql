@@ -1,4 +1,4 @@
--- Area F (tables designer, phase 4): a template table's attached fields (ESAttchFieldRepo), a seeded
+-- The tables designer: a template table's attached fields (ESAttchFieldRepo), a seeded
 -- form-control standard (ESStdFormControlRepo: its settings in Def) and the backup table of Staff
 -- (frmAdm_TableBak: the table's columns, the row number _rn, record id _rcId and the time _ct kept).
 

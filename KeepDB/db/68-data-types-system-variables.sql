@@ -1,4 +1,4 @@
--- The data types and system variables as the designer reads them (issue 32).
+-- The data types and system variables as the designer reads them.
 
 USE ESApp;
 

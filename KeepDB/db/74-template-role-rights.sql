@@ -1,4 +1,4 @@
--- A template given to a role (issue 63.1): ES_TmpAcl keeps the role (RoleId; UserId 0 then), so that who may fill
+-- A template given to a role: ES_TmpAcl keeps the role (RoleId; UserId 0 then), so that who may fill
 -- it follows the role's users when it is read. UserId 0 with RoleId 0 is everyone.
 ALTER TABLE ESApp.ES_TmpAcl ADD COLUMN IF NOT EXISTS RoleId INT NOT NULL DEFAULT 0, DROP PRIMARY KEY, ADD PRIMARY KEY (RtId, UserId, RoleId);
 -- Who may fill a template, as it is read: the users and everyone (0) of its rows, and the users who hold its roles.

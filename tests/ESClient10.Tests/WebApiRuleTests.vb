@@ -5,7 +5,7 @@ Imports ExcelHost
 Imports Microsoft.Office.Interop
 
 ''' <summary>
-''' The WebApi formulas on a form (issue 48): a WebApi reader and a writer of template 员工登记, run by the macros ExecQuery
+''' The WebApi formulas on a form: a WebApi reader and a writer of template 员工登记, run by the macros ExecQuery
 ''' and ExecUpdate on a new form that the add-in opened on its own, call WebApis defined at the address of a listener on
 ''' this machine.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area T: save-as, export/import of templates, banners and navigation maps.</summary>
+''' <summary>Save-as, export/import of templates, banners and navigation maps.</summary>
 Partial Public Class DesignerTests
     ''' <summary>
     ''' Runs open; each dialog it shows is handed once to act (by its type name), which fills it and

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area T: the designer tab's deletes, class pickers, recent list and the watermark's dialog.</summary>
+''' <summary>The designer tab's deletes, class pickers, recent list and the watermark's dialog.</summary>
 Partial Public Class DesignerTests
     ''' <summary>Answers Yes to the message boxes (and closes the notes and the errors shown) until disposed.</summary>
     Private Shared Function AnswerYes() As Timer

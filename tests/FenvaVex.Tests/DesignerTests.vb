@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area T: the designer's dialogs, signed in as the seeded administrator.</summary>
+''' <summary>The designer's dialogs, signed in as the seeded administrator.</summary>
 Public Class DesignerTests
     ''' <summary>Opens a dialog with open and, from a timer on the UI thread, fills it with fill and clicks ok
     ''' (closing it when it stays open).</summary>

@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>
-''' Area P: personal settings saved and read back, the forgot-password code, the documents tab's
+''' Personal settings saved and read back, the forgot-password code, the documents tab's
 ''' batch rename; signed in as the seeded administrator (the reset as the seeded user pstest).
 ''' </summary>
 Public Class PersonalDocTests

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area R: an update rule made in frmDgn_RuleUpd (with the workflow task it runs in), saved, and read back into the dialog.</summary>
+''' <summary>An update rule made in frmDgn_RuleUpd (with the workflow task it runs in), saved, and read back into the dialog.</summary>
 Public Class RuleDesignTests
     Private Shared Function Open(Of T As Form)() As T
         For Each frm As Form In Application.OpenForms

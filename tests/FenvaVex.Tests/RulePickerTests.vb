@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area R: the formula dialogs' pickers (sort, fill, table, template) and a query column's hyperlink.</summary>
+''' <summary>The formula dialogs' pickers (sort, fill, table, template) and a query column's hyperlink.</summary>
 Public Class RulePickerTests
     ''' <summary>Runs show(); every 300 ms act gets the topmost open dialog; after 20 s every form is closed (the test then fails).</summary>
     Private Shared Function Drive(ByVal show As Func(Of DialogResult), ByVal act As Action(Of Form)) As DialogResult

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area S: system management's dialogs, signed in as the seeded administrator.</summary>
+''' <summary>System management's dialogs, signed in as the seeded administrator.</summary>
 Public Class SysManTests
     ''' <summary>
     ''' Runs open while a timer on the UI thread hands the first visible form of type F to act; after 20 s

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area F: the designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
+''' <summary>The designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
 Public Class TablesDesignTests
     ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True; after 20 s (or an exception) every open form is closed, on each tick till open returns, and the test fails.</summary>
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T

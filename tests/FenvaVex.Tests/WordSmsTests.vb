@@ -4,7 +4,7 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 Imports FenvaVex
 
-''' <summary>Area Q: Word templates and SMS commands, signed in as the seeded administrator.</summary>
+''' <summary>Word templates and SMS commands, signed in as the seeded administrator.</summary>
 Public Class WordSmsTests
     ''' <summary>Opens a dialog with open; a timer on the UI thread gives act the dialog captioned caption
     ''' (closing it when it stays open, and message boxes in its way); after 20 s every form is closed.</summary>

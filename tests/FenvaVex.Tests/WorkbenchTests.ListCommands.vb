@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area W, issue 38: custom display, lock, notices' expiry, progress, process administrators, to-do lists, recent list, print history, batch import.</summary>
+''' <summary>Custom display, lock, notices' expiry, progress, process administrators, to-do lists, recent list, print history, batch import.</summary>
 Partial Public Class WorkbenchTests
     ''' <summary>A menu item or toolbar button of the workbench by its name.</summary>
     Private Shared Function Item(ByVal uo As uo_Data, ByVal name As String) As ToolStripItem

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area W: the workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
+''' <summary>The workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
 Partial Public Class WorkbenchTests
     Private Shared Function Open(ByRef host As Form, Optional ByVal user As String = "admin", Optional ByVal pwd As String = "admin123") As uo_Data
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", user, pwd))

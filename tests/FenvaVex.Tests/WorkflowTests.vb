@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area K: a template's workflow, its tasks made in frmDgn_wfTask, its in-points and routes, saved and read back.</summary>
+''' <summary>A template's workflow, its tasks made in frmDgn_wfTask, its in-points and routes, saved and read back.</summary>
 Public Class WorkflowTests
     ''' <summary>B12: a task named in its dialog, with a message, saved with the workflow of template 2 and read back.</summary>
     <Fact>

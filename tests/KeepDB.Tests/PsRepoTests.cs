@@ -1,7 +1,7 @@
 using System;
 using Xunit;
 
-// The rules under the forgot-password code and the documents' batch rename (area P).
+// The rules under the forgot-password code and the documents' batch rename.
 [Collection("db")]
 public class PsRepoTests
 {

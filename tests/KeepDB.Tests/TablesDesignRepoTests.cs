@@ -1,7 +1,7 @@
 using CLDBCommon;
 using Xunit;
 
-/// <summary>Area F: the rules of the index and standard repositories the designer's dialogs rest on.</summary>
+/// <summary>The rules of the index and standard repositories the designer's dialogs rest on.</summary>
 [Collection("db")]
 public class TablesDesignRepoTests
 {
