@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports ExcelHost
 Imports Microsoft.Office.Interop
 
-''' <summary>76: a form saved again, and 修改 on the bar of a form opened read-only, on 供应商登记 given T69明细 (A8:B10).</summary>
+''' <summary>A form saved again, and 修改 on the bar of a form opened read-only, on 供应商登记 given T69明细 (A8:B10).</summary>
 Partial Public Class AddinJobTests
     ''' <summary>A new form of 供应商登记 (FillSelect) with rows ("品名,数量") from A8 down, saved; the record's id.</summary>
     Private Shared Function NewItems(ByVal host As AddinHost, ByVal ParamArray rows() As String) As String
@@ -33,7 +33,7 @@ Partial Public Class AddinJobTests
         Exec("delete from ES_RepCase where RcId=?", rcId)
     End Sub
 
-    ''' <summary>76.1 A new form of a template without a workflow stays editable after its save: 插入行 adds a row, and saved
+    ''' <summary>A new form of a template without a workflow stays editable after its save: 插入行 adds a row, and saved
     ''' again it stores the change.</summary>
     <Fact>
     Public Sub NewFormSavedAgainStoresTheChange()
@@ -81,7 +81,7 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3 修改 on the bar of a form opened read-only as 查看 opens it (with the right to update): a free record opens
+    ''' <summary>修改 on the bar of a form opened read-only as 查看 opens it (with the right to update): a free record opens
     ''' again for editing, nothing asked; one locked by 加锁 asks R27736 first and, answered 是, is unlocked. Each saves its change.</summary>
     <Fact>
     Public Sub EditFromTheBarOpensAViewedFormForEditing()
@@ -118,7 +118,7 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>80.4 修改 on the bar by a user who may not unlock (no designer of 供应商登记), nothing asked: a free record opens for editing
+    ''' <summary>修改 on the bar by a user who may not unlock (no designer of 供应商登记), nothing asked: a free record opens for editing
     ''' checked out by the session, checked in at its close; one locked by 加锁 opens read-only (R24516, 锁定), still locked.</summary>
     <Fact>
     Public Sub EditFromTheBarOfALockedRecordOpensItReadOnly()

@@ -239,7 +239,7 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 59.4 保存 on a template stores it and leaves it open: a new one, nothing defined, and then with a title typed, each asked
+    ''' 保存 on a template stores it and leaves it open: a new one, nothing defined, and then with a title typed, each asked
     ''' 模板已修改，是否保存 and answered 是; closed unchanged it asks nothing, and it opens again (as the client's designer opens it) as saved.
     ''' It keeps the number its name dialog asked, which the properties (权限) the first save opens require.
     ''' </summary>
@@ -293,7 +293,7 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 76.3 A template's actions from the design bar: 动作 (Menu_70) on 保存's cell sets a save, 挂接按钮 (Menu_71) on 单号's a jump, 全部动作
+    ''' A template's actions from the design bar: 动作 (Menu_70) on 保存's cell sets a save, 挂接按钮 (Menu_71) on 单号's a jump, 全部动作
     ''' (Menu_72) lists both; the template's save keeps them (ES_TmpAction), and on a new form of it a click on 保存's cell saves the record.
     ''' The three show on the template, not on the form.
     ''' </summary>
@@ -371,7 +371,7 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 76.3 a new template's design bar has 字段属性 (FldProp) and 删除工作流 (WorkflowRemove), which asks (24576) and takes the template's
+    ''' A new template's design bar has 字段属性 (FldProp) and 删除工作流 (WorkflowRemove), which asks (24576) and takes the template's
     ''' workflow away; its PrtProp (页眉页脚) stays hidden at licence level 0, and behind that its code stops at the print service (R33072).
     ''' </summary>
     <Fact>
@@ -424,7 +424,7 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 62.1 定义单元 on a new template's cells labelled 物品 and 数量 gives it a table of its own: 新建数据表, its name
+    ''' 定义单元 on a new template's cells labelled 物品 and 数量 gives it a table of its own: 新建数据表, its name
     ''' (the template's proposed), a field a cell named by its label, of the first data type; defined, not yet created.
     ''' </summary>
     <Fact>
@@ -442,7 +442,7 @@ Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 69.1 选择区域 over A5:C7 under 品名, 数量 and 单价, taken by row (样式's first layout), places a field a column in a table by row
+    ''' 选择区域 over A5:C7 under 品名, 数量 and 单价, taken by row (样式's first layout), places a field a column in a table by row
     ''' (style 2); over B5:D7 with them left of its rows, taken by column (the second), a field a row in a table by column (style 3).
     ''' </summary>
     <Fact>
@@ -454,7 +454,7 @@ Public Class AddinJobTests
                      DefinedFlds("Menu_23", "B5:D7", "A5", "品名", "A6", "数量", "A7", "单价"))
     End Sub
 
-    ''' <summary>66.7 定义单元's new table named as Staff's backup table (Staff_bak) is refused by the designer's name rule, with its message.</summary>
+    ''' <summary>定义单元's new table named as Staff's backup table (Staff_bak) is refused by the designer's name rule, with its message.</summary>
     <Fact>
     Public Sub DefineFldsRefusesATableNameTheRuleKeepsForTheSystem()
         m_sTableName = "Staff_bak"
@@ -547,7 +547,7 @@ Public Class AddinJobTests
         End Using
     End Function
 
-    ''' <summary>43.8: a new form's field bound to an auto-id (员工登记's StaffNo, pattern {yyyy}{mm}{dd}-###) gets the next
+    ''' <summary>A new form's field bound to an auto-id (员工登记's StaffNo, pattern {yyyy}{mm}{dd}-###) gets the next
     ''' number of its pattern; the form closed without being kept (暂存) gives it back, and the next new form takes it again.</summary>
     <Fact>
     Public Sub NewFormTakesTheNextAutoIdAndGivesItBackWhenNotKept()
@@ -625,7 +625,7 @@ Public Class AddinJobTests
         Return CType(host.App.ActiveWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
     End Function
 
-    ''' <summary>76.3 复制新建 (CaseCopyNew) on the fill bar of a form opens a new form with its values, saved as a record of its own.</summary>
+    ''' <summary>复制新建 (CaseCopyNew) on the fill bar of a form opens a new form with its values, saved as a record of its own.</summary>
     <Fact>
     Public Sub CopyNewFromTheFillBarGivesANewFormWithTheValues()
         Dim host As AddinHost = OwnHost()
@@ -649,7 +649,7 @@ Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3 本地保存 (SaveLocal) shows with the user's right SaveLocal on the template (ES_BOAci) and writes the form into the file chosen.</summary>
+    ''' <summary>本地保存 (SaveLocal) shows with the user's right SaveLocal on the template (ES_BOAci) and writes the form into the file chosen.</summary>
     <Fact>
     Public Sub SaveLocalFromTheFillBarWritesTheFormIntoTheFileChosen()
         Dim host As AddinHost = OwnHost(), file As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_savelocal.xlsx")
@@ -671,7 +671,7 @@ Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>94: 本地保存 of a form of a protected template whose local copies go unprotected (LocalUnprotect): a copy that
+    ''' <summary>本地保存 of a form of a protected template whose local copies go unprotected (LocalUnprotect): a copy that
     ''' cannot be written (its path a folder) leaves the form protected again.</summary>
     <Fact>
     Public Sub SaveLocalThatFailsLeavesTheFormProtected()
@@ -691,7 +691,7 @@ Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3 A form of a protected template (its 保护, ES_TmpProp) opens protected; 解除保护 (Unprotect), offered to its designer
+    ''' <summary>A form of a protected template (its 保护, ES_TmpProp) opens protected; 解除保护 (Unprotect), offered to its designer
     ''' (the user who changed it last) where ES_TmpSafe allows it, unprotects its sheets and says so.</summary>
     <Fact>
     Public Sub UnprotectFromTheFillBarUnprotectsAProtectedForm()
@@ -716,7 +716,7 @@ Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3 收集指纹 (GatherFingerprint) shows on a fingerprint field (员工登记's Salary, B5, given that base type for the test)
+    ''' <summary>收集指纹 (GatherFingerprint) shows on a fingerprint field (员工登记's Salary, B5, given that base type for the test)
     ''' and puts the finger on the reader (the stand-in's ES_FP_READER file) into it.</summary>
     <Fact>
     Public Sub GatherFingerprintFromTheFillBarTakesTheFingerOnTheReader()

@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports ExcelHost
 Imports Microsoft.Office.Interop
 
-''' <summary>76.3: a picture field (照片, D2) and a link field (附件, D3) of T76图档 on 员工登记, filled by 附加图片 and 添加超链接, and the fill bar's ShowPic, DeletePic and FillLinkSaveAs on them.</summary>
+''' <summary>A picture field (照片, D2) and a link field (附件, D3) of T76图档 on 员工登记, filled by 附加图片 and 添加超链接, and the fill bar's ShowPic, DeletePic and FillLinkSaveAs on them.</summary>
 Partial Public Class AddinJobTests
     ''' <summary>Places T76图档 (照片 a picture, 附件 a link) on 员工登记 over D2:D3, opens a new form of it and selects D2.</summary>
     Private Shared Function PicForm(ByVal host As AddinHost) As Excel.Worksheet
@@ -72,7 +72,7 @@ Partial Public Class AddinJobTests
         Return p
     End Function
 
-    ''' <summary>76.3: ShowPic shows only on a picture field that holds a picture, and hands its picture's file to Excel to open.</summary>
+    ''' <summary>ShowPic shows only on a picture field that holds a picture, and hands its picture's file to Excel to open.</summary>
     <Fact>
     Public Sub ShowPicOpensThePictureOfTheField()
         Dim host As AddinHost = OwnHost(), pic As String = PicFile("t76红花.png")
@@ -95,7 +95,7 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3: DeletePic takes the field's picture, its name and its file away; the picture commands hide.</summary>
+    ''' <summary>DeletePic takes the field's picture, its name and its file away; the picture commands hide.</summary>
     <Fact>
     Public Sub DeletePicRemovesThePictureOfTheField()
         Dim host As AddinHost = OwnHost()
@@ -118,7 +118,7 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>76.3: FillLinkSaveAs shows only on a link field that holds a link, and copies its linked file where the user saves it, the last one linked where it replaced a link to a file of another type.</summary>
+    ''' <summary>FillLinkSaveAs shows only on a link field that holds a link, and copies its linked file where the user saves it, the last one linked where it replaced a link to a file of another type.</summary>
     <Fact>
     Public Sub FillLinkSaveAsCopiesTheLinkedFile()
         Dim host As AddinHost = OwnHost()
@@ -154,7 +154,7 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>94: FillLinkSaveAs copies a linked file whose name has no extension (the cell's text without a dot).</summary>
+    ''' <summary>FillLinkSaveAs copies a linked file whose name has no extension (the cell's text without a dot).</summary>
     <Fact>
     Public Sub FillLinkSaveAsCopiesAFileWithoutExtension()
         Dim host As AddinHost = OwnHost()
@@ -179,7 +179,7 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>80.2: the picture and the linked file of a saved form go with its record: closed and opened again (查看) in a new session,
+    ''' <summary>The picture and the linked file of a saved form go with its record: closed and opened again (查看) in a new session,
     ''' the picture stands in its cell and ShowPic opens it, the link is there and FillLinkSaveAs copies its file.</summary>
     <Fact>
     Public Sub PictureAndLinkAreBackWhenTheRecordIsOpenedAgain()

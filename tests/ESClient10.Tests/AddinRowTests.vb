@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports ExcelHost
 Imports Microsoft.Office.Interop
 
-''' <summary>69: a table by row on 员工登记 (T69明细: 品名 A8:A10, 数量 B8:B10, 可向下扩展), its records' rows saved, shown, inserted and deleted.</summary>
+''' <summary>A table by row on 员工登记 (T69明细: 品名 A8:A10, 数量 B8:B10, 可向下扩展), its records' rows saved, shown, inserted and deleted.</summary>
 Partial Public Class AddinJobTests
     ''' <summary>Places T69明细 on 员工登记 (or template rtId) as a table by row over A8:B10, 可向下扩展, and makes it (创建).</summary>
     Private Shared Sub PlaceItems(Optional ByVal rtId As String = "1")
@@ -88,7 +88,7 @@ Partial Public Class AddinJobTests
         Return String.Join("|", rows)
     End Function
 
-    ''' <summary>69.2/69.3: records of a table by row of three rows and of two (its middle row left empty) are saved with all their rows,
+    ''' <summary>Records of a table by row of three rows and of two (its middle row left empty) are saved with all their rows,
     ''' numbered in order, and opened again show them so.</summary>
     <Fact>
     Public Sub RecordsOfATableByRowKeepAllTheirRows()
@@ -113,9 +113,9 @@ Partial Public Class AddinJobTests
         End Try
     End Sub
 
-    ''' <summary>69.4: 插入行 on a row of T69明细 (the count offered, 1) adds a row under the table that takes a value and is saved (69.3: opened
+    ''' <summary>插入行 on a row of T69明细 (the count offered, 1) adds a row under the table that takes a value and is saved (opened
     ''' again on the form's three rows, one is inserted for it); 删除行 (answered 是) removes the row of the selection; deleting down to the table's
-    ''' last row, the last is kept; 73.1: a record of more rows than a table that does not extend shows the form's rows.</summary>
+    ''' last row, the last is kept; a record of more rows than a table that does not extend shows the form's rows.</summary>
     <Fact>
     Public Sub InsertRowAndDeleteRowOfATableByRow()
         PlaceItems()
@@ -136,7 +136,7 @@ Partial Public Class AddinJobTests
             Assert.Equal("1:螺丝:3,2:螺母:2,3:垫片:1,4:垫圈:4", Items("S69c"))
             Assert.Equal("1:垫片:1", Items("S69d"))
             Assert.Equal("螺丝,3|螺母,2|垫片,1|垫圈,4", Shown(host, "S69c", 4))
-            ' 73.1: once 可向下扩展 is unticked, the record opens on the form's three rows, nothing inserted or written under the table
+            ' Once 可向下扩展 is unticked, the record opens on the form's three rows, nothing inserted or written under the table
             Exec("update ES_Rtt set ExtDownward=0 where DtId in (select DtId from ES_Dt where DtName='T69明细')")
             Assert.Equal("螺丝,3|螺母,2|垫片,1|,", Shown(host, "S69c", 4))
         Finally

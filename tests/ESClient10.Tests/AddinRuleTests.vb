@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports ExcelHost
 Imports Microsoft.Office.Interop
 
-''' <summary>48: the formulas of 员工登记 run at the times their Op holds (the codes the designer's dialogs write), at the tasks they name.</summary>
+''' <summary>The formulas of 员工登记 run at the times their Op holds (the codes the designer's dialogs write), at the tasks they name.</summary>
 Partial Public Class AddinJobTests
     ''' <summary>A rule of 员工登记 as the designer saves it: kind, Op, tasks (1 填写, 2 审批), condition, Spec, quick button.</summary>
     Private Shared Sub AddRule(ByVal id As String, ByVal type As Integer, ByVal op As String, ByVal wftIds As String, ByVal spec As String, Optional ByVal cond As String = "", Optional ByVal appMenu As String = "0")
@@ -194,8 +194,8 @@ Partial Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 55.3: a fetch formula at 暂存后打开时 (填写) fills the new form saved for now (暂存) when its work item is opened again;
-    ''' 59.3: that item is still the record's first, so its first real save (保存) runs the update formula at 新建保存时.
+    ''' A fetch formula at 暂存后打开时 (填写) fills the new form saved for now (暂存) when its work item is opened again;
+    ''' that item is still the record's first, so its first real save (保存) runs the update formula at 新建保存时.
     ''' </summary>
     <Fact>
     Public Sub TempSavedWorkItemRunsItsFormulasWhenOpenedAgain()
@@ -233,7 +233,7 @@ Partial Public Class AddinJobTests
         Assert.Equal("王五:王五+|100", filled)
     End Sub
 
-    ''' <summary>55.3: a fetch formula at 查看打开时 fills a record opened to be looked at (查看: record 3, at its last task 填写), whose fields it then locks.</summary>
+    ''' <summary>A fetch formula at 查看打开时 fills a record opened to be looked at (查看: record 3, at its last task 填写), whose fields it then locks.</summary>
     <Fact>
     Public Sub ReadOnlyOpeningFillsTheForm()
         AddRule("RT55b", 0, "4", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"))
@@ -280,7 +280,7 @@ Partial Public Class AddinJobTests
         Assert.Equal("S003", left)
     End Sub
 
-    ''' <summary>55.4: 修改 of a record with no work item (record 3, at its last task 填写) offers 运算规则 and the quick buttons of that task.</summary>
+    ''' <summary>修改 of a record with no work item (record 3, at its last task 填写) offers 运算规则 and the quick buttons of that task.</summary>
     <Fact>
     Public Sub EditedRecordOffersTheRulesOfItsLastTask()
         AddRule("RT55c", 0, "0", "1", Fetch("<q t=""Staff"" f=""StaffName"" s=""StaffNo"" c=""StaffNo = 'S002'""/>", "StaffName"), "", "1")
@@ -378,7 +378,7 @@ Partial Public Class AddinJobTests
     End Function
 
     ''' <summary>
-    ''' 69.5: a fetch rule run by hand (the bar's 运算规则) whose fills go into a table by row fills a row each of the three rows it reads,
+    ''' A fetch rule run by hand (the bar's 运算规则) whose fills go into a table by row fills a row each of the three rows it reads,
     ''' a row inserted into the form's two (it filled the first alone).
     ''' </summary>
     <Fact>
@@ -413,7 +413,7 @@ Partial Public Class AddinJobTests
     End Sub
 
     ''' <summary>
-    ''' 69.5: 插入明细 run by hand (运算规则) on a form of 领料 (单号 P2, rows 螺丝 3 and 螺母 2) writes a row each of its rows into 出库明细, under the
+    ''' 插入明细 run by hand (运算规则) on a form of 领料 (单号 P2, rows 螺丝 3 and 螺母 2) writes a row each of its rows into 出库明细, under the
     ''' record of 出库 whose 出库单 its condition (frmDgn_Rule_TableOnTmp's 匹配条件) matches, after that record's row (it wrote 螺丝 alone, under
     ''' no record); a record of 出库 saved after it leaves them.
     ''' </summary>

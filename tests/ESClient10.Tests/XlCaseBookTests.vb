@@ -68,7 +68,7 @@ Public Class XlCaseBookTests
         Assert.Equal(24557, bk.ErrNumber)
     End Sub
 
-    ''' <summary>43.8: a required field bound to an auto-id numbered when the form is saved (保存时) is left empty by
+    ''' <summary>A required field bound to an auto-id numbered when the form is saved (保存时) is left empty by
     ''' the check before the save and gets its number in the save.</summary>
     <Fact>
     Public Sub AutoIdNumberedAtSaveFillsTheRequiredField()
@@ -118,7 +118,7 @@ Public Class XlCaseBookTests
         Return p
     End Function
 
-    ''' <summary>48.3: a stored-procedure fetch formula fills the form (its procedure takes the form's StaffNo, its output
+    ''' <summary>A stored-procedure fetch formula fills the form (its procedure takes the form's StaffNo, its output
     ''' parameters fill StaffName and Salary); one whose procedure fails stops with the database's message.</summary>
     <Fact>
     Public Sub ProcedureRuleFillsTheFormAndAFailingOneGivesTheDatabasesMessage()
@@ -146,7 +146,7 @@ Public Class XlCaseBookTests
         End Try
     End Sub
 
-    ''' <summary>48.3: a stored-procedure run formula (执行存储过程) calls its procedure with the form's values: the row it writes is there.</summary>
+    ''' <summary>A stored-procedure run formula (执行存储过程) calls its procedure with the form's values: the row it writes is there.</summary>
     <Fact>
     Public Sub ProcedureRunRuleWritesWithTheFormsValues()
         Assert.True(m_oHost.Call("login", "127.0.0.1", 0, "ESApp", "admin", "admin123"))

@@ -207,7 +207,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>76.3 重新编辑 on the bar of a record of 供应商登记 (given the workflow 填写 → 审批) opened read-only with its done work
+    ''' <summary>重新编辑 on the bar of a record of 供应商登记 (given the workflow 填写 → 审批) opened read-only with its done work
     ''' item, as 已办's 查看 opens it: the item waits again at 填写, 审批's is gone, and the form is open at 填写 for editing (its bar offers 暂存).</summary>
     <Fact>
     Public Sub RedoFromTheBarOpensTheDoneItemAgain()
@@ -315,7 +315,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>76.3 字段属性 (FldProp) on the design bar opens the client's tables dialog at the field of the selected cell (数量, placed by 定义单元).</summary>
+    ''' <summary>字段属性 (FldProp) on the design bar opens the client's tables dialog at the field of the selected cell (数量, placed by 定义单元).</summary>
     <Fact>
     Public Sub FieldPropertiesOpenTheTablesDialogAtTheFieldOfTheCell()
         UseExcel()

@@ -123,7 +123,7 @@ Partial Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>49.3: a banner made with two navigation maps, the second the one it starts on, lists both in its workbench's
+    ''' <summary>A banner made with two navigation maps, the second the one it starts on, lists both in its workbench's
     ''' navigation and opens on the second.</summary>
     <Fact>
     Public Sub BannerOpensOnItsStartMap()

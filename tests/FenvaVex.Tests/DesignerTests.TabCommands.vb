@@ -161,7 +161,7 @@ Partial Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>43.1: 修改分类 moves a template made in the client (RtId "0000…n", no ObjId) to the class chosen, and
+    ''' <summary>修改分类 moves a template made in the client (RtId "0000…n", no ObjId) to the class chosen, and
     ''' no other template.</summary>
     <Fact>
     Public Sub ClassChangeMovesTheTemplateByItsRtId()
@@ -272,7 +272,7 @@ Partial Public Class DesignerTests
         Assert.Equal(2, kept)
     End Sub
 
-    ''' <summary>54.2: a query whose 查阅 is given to a user (dgn) reopens in its designer with that right on its rights page
+    ''' <summary>A query whose 查阅 is given to a user (dgn) reopens in its designer with that right on its rights page
     ''' (the user's row, AuthBy 1, stopped it: The value '1' is not a valid value for the enum 'CESEnum_DgnScope').</summary>
     <Fact>
     Public Sub QueryGivenToAUserReopensWithItsRights()

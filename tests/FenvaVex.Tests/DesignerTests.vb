@@ -79,7 +79,7 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>80.3: 模板属性's 确定 keeps the rights its 权限 page does not show (本地保存 and 删除明细, as 角色授权's 填报 gives them).</summary>
+    ''' <summary>模板属性's 确定 keeps the rights its 权限 page does not show (本地保存 and 删除明细, as 角色授权's 填报 gives them).</summary>
     <Fact>
     Public Sub TemplatePropertiesKeepTheRightsTheyDoNotShow()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -98,7 +98,7 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>66.4: a new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
+    ''' <summary>A new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
     ''' is closed with 确定: the page shows the maker's right that the template was made with.</summary>
     <Fact>
     Public Sub NewTemplateKeepsItsMakersRightAtItsFirstSave()

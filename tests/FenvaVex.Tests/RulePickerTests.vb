@@ -83,7 +83,7 @@ Public Class RulePickerTests
         Assert.Contains("s=""Staff.Salary desc""", back.RuleSpec)
     End Sub
 
-    ''' <summary>92: Delete (popClear) on the sort's field cell in frmDgn_RuleQry_SortFlds empties it, so OK gives the fetch rule no sort
+    ''' <summary>Delete (popClear) on the sort's field cell in frmDgn_RuleQry_SortFlds empties it, so OK gives the fetch rule no sort
     ''' (it wrote column 0, Cells(-1), and threw; the sort stayed).</summary>
     <Fact>
     Public Sub FetchRuleSortFieldIsClearedByDelete()
@@ -117,7 +117,7 @@ Public Class RulePickerTests
         Assert.Equal("", sortBack)
     End Sub
 
-    ''' <summary>55.5: a fetch rule's dialog does not offer 定时执行: its rule (cRuleQry) keeps no interval to run by.</summary>
+    ''' <summary>A fetch rule's dialog does not offer 定时执行: its rule (cRuleQry) keeps no interval to run by.</summary>
     <Fact>
     Public Sub FetchRuleDialogOffersNoTimedRun()
         Login()
@@ -131,7 +131,7 @@ Public Class RulePickerTests
         Assert.DoesNotContain(CInt(enumRuleOP.enumRule_Change_beTimeJudgeStart), codes)
     End Sub
 
-    ''' <summary>73.2: signed in in a new process (the designer tab never shown), 插入明细's "..." (frmDgn_Rule_TableOnTmp) lists
+    ''' <summary>Signed in in a new process (the designer tab never shown), 插入明细's "..." (frmDgn_Rule_TableOnTmp) lists
     ''' the templates: GetMenuOfDesigner reads the session's access rules (g_oAclRule).</summary>
     <Fact>
     Public Sub DetailRulePickerListsTemplatesBeforeTheDesignerTab()
@@ -152,7 +152,7 @@ Public Class RulePickerTests
         Assert.True(nodes > 0)
     End Sub
 
-    ''' <summary>76: a detail table on two templates (Supplier by row on 员工登记 and on 供应商登记) picked in 删除明细's "..." with
+    ''' <summary>A detail table on two templates (Supplier by row on 员工登记 and on 供应商登记) picked in 删除明细's "..." with
     ''' 供应商登记: the rule keeps that template, and reopened, its picker opens on it.</summary>
     <Fact>
     Public Sub DetailRuleKeepsTheTemplatePickedWithItsTable()
@@ -219,7 +219,7 @@ Public Class RulePickerTests
         Assert.Equal("员工登记", tmp)
     End Sub
 
-    ''' <summary>43.2: a stored-procedure formula's source table (来源数据) picked in frmDgn_TRule_Table, opened in the form
+    ''' <summary>A stored-procedure formula's source table (来源数据) picked in frmDgn_TRule_Table, opened in the form
     ''' the procedure and WebApi formulas call.</summary>
     <Fact>
     Public Sub ProcedureRuleSourceTableIsPicked()
@@ -243,7 +243,7 @@ Public Class RulePickerTests
         Assert.Equal("Staff", dts)
     End Sub
 
-    ''' <summary>43.3: an SMS query command's filter editor (frmDgn_Exp, naming its data source's tables, no template)
+    ''' <summary>An SMS query command's filter editor (frmDgn_Exp, naming its data source's tables, no template)
     ''' lists the fields of its data source.</summary>
     <Fact>
     Public Sub SmsCommandFilterListsItsSourceFields()
@@ -267,7 +267,7 @@ Public Class RulePickerTests
         Assert.Equal("Staff.StaffNo,Staff.StaffName,Staff.BirthDate,Staff.Salary", flds)
     End Sub
 
-    ''' <summary>73.3: the insert-detail picker's 匹配条件 editor (frmDgn_Rule_TableOnTmp's 表达式) lists the destination template's
+    ''' <summary>The insert-detail picker's 匹配条件 editor (frmDgn_Rule_TableOnTmp's 表达式) lists the destination template's
     ''' one-row table (Staff, of 员工登记) beside the form's own (Supplier, placed on 供应商登记); a field double-clicked, then what is typed, give the condition.</summary>
     <Fact>
     Public Sub DetailConditionEditorListsTheDestinationsTables()

@@ -153,7 +153,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D32: a user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department); 58.2: its role tab shows 所有人员 held.</summary>
+    ''' <summary>D32: a user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department); its role tab shows 所有人员 held.</summary>
     <Fact>
     Public Sub UserIsMadeInTheDepartment()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -464,7 +464,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>58.1: a user moved to another department with the department's "..." of frmAdm_User shows it, keeps his roles on the role tab and is stored with it.</summary>
+    ''' <summary>A user moved to another department with the department's "..." of frmAdm_User shows it, keeps his roles on the role tab and is stored with it.</summary>
     <Fact>
     Public Sub UserMovedToAnotherDepartmentKeepsHisRoles()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -618,7 +618,7 @@ Public Class SysManTests
         Assert.True(signedIn)
     End Sub
 
-    ''' <summary>36.6: 指纹采集 on a user row keeps the finger on the reader (the file ES_FP_READER names) as the user's template.</summary>
+    ''' <summary>指纹采集 on a user row keeps the finger on the reader (the file ES_FP_READER names) as the user's template.</summary>
     <Fact>
     Public Sub GatheredFingerIsKeptAsTheUsersTemplate()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

@@ -15,7 +15,7 @@ Partial Public Class TablesDesignTests
     End Sub
 
     ''' <summary>The designer tab's nodes: the seeded data types (日期 a date type), the system variables, the user,
-    ''' system and external tables each apart, a user table with the names of the templates it is on (用于模板, 66.6);
+    ''' system and external tables each apart, a user table with the names of the templates it is on (用于模板);
     ''' the 2-D bar code kind (licence level 2) shows no class at level 0.</summary>
     <Fact>
     Public Sub DesignerTabListsDataTypesSystemVariablesAndTables()
@@ -135,7 +135,7 @@ Partial Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>43.7: a web link kept as field ids ({2}/{1}) shows its fields' names when the tables designer opens again.</summary>
+    ''' <summary>A web link kept as field ids ({2}/{1}) shows its fields' names when the tables designer opens again.</summary>
     <Fact>
     Public Sub WebLinkShowsItsFieldNamesWhenReopened()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -161,10 +161,10 @@ Partial Public Class TablesDesignTests
         Assert.Equal("{Staff.StaffName}/{Staff.StaffNo}", shown)
     End Sub
 
-    ''' <summary>80.1: a field's alias saved from its own entry (字段 → StaffName) is kept, and the dialog stays on that entry asking nothing (the save
+    ''' <summary>A field's alias saved from its own entry (字段 → StaffName) is kept, and the dialog stays on that entry asking nothing (the save
     ''' built the field entries again, and the entry the tree took next asked to save again: (5) index, on 分类显示); after a refused save
-    ''' (another field renamed, an empty name) too (the refusal had renamed the field: (91)), and after one the database refuses (86.3: StaffName
-    ''' given the name of Staff's field Extra86, which the template does not place), and after one its column refuses (89: RcId).</summary>
+    ''' (another field renamed, an empty name) too (the refusal had renamed the field: (91)), and after one the database refuses (StaffName
+    ''' given the name of Staff's field Extra86, which the template does not place), and after one its column refuses (RcId).</summary>
     <Fact>
     Public Sub FieldSavedFromItsOwnEntryStaysOnIt()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -214,9 +214,9 @@ Partial Public Class TablesDesignTests
         Assert.Equal("姓名80", kept)
     End Sub
 
-    ''' <summary>83: two fields' names exchanged in one save of the field grid (BirthDate and Salary, 必填 ticked on the first row): each field
+    ''' <summary>Two fields' names exchanged in one save of the field grid (BirthDate and Salary, 必填 ticked on the first row): each field
     ''' keeps its cell and takes its new name and flag (the second row took the first row's field again by its old name, the other was lost);
-    ''' 86: its RealName and the made table's column go with its name, so a record's value stays with its field.</summary>
+    ''' its RealName and the made table's column go with its name, so a record's value stays with its field.</summary>
     <Fact>
     Public Sub FieldNamesExchangedInOneSaveKeepTheirCells()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

@@ -232,7 +232,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>92: Delete (popClear) on the link cell of StaffNo, which has no link, leaves the field grid watched: an alias typed next
+    ''' <summary>Delete (popClear) on the link cell of StaffNo, which has no link, leaves the field grid watched: an alias typed next
     ''' turns 保存 on and is kept (change monitoring stayed off, 保存 stayed off and the alias was lost).</summary>
     <Fact>
     Public Sub EmptyLinkClearedLeavesLaterEditsToSave()
@@ -406,7 +406,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>43.5: a date type's time format is chosen in its dialog (时间) and kept as its CESEnum_TimeFmt number.</summary>
+    ''' <summary>A date type's time format is chosen in its dialog (时间) and kept as its CESEnum_TimeFmt number.</summary>
     <Fact>
     Public Sub DataTypeKeepsItsTimeFormat()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -427,7 +427,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>43.4, 49.2: 查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
+    ''' <summary>查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
     ''' and fields of that type (a table no template places shows no template); a new date type lists none of 日期's, and 删除 removes it.</summary>
     <Fact>
     Public Sub DataTypeUsesAreListed()
@@ -458,8 +458,8 @@ Public Class TablesDesignTests
         Assert.True(deleted, repo.ErrDescription)
     End Sub
 
-    ''' <summary>54.5: a field set in the tables designer to a type of the inner type of 字符 (T54名称) keeps it: the reopened grid shows it
-    ''' beside 字符, its uses list the field, and its 删除 is refused. 58.3: it takes the type's length (100; it kept its own, 50).</summary>
+    ''' <summary>A field set in the tables designer to a type of the inner type of 字符 (T54名称) keeps it: the reopened grid shows it
+    ''' beside 字符, its uses list the field, and its 删除 is refused. It takes the type's length (100; it kept its own, 50).</summary>
     <Fact>
     Public Sub FieldKeepsItsDataType()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -513,7 +513,7 @@ Public Class TablesDesignTests
         Assert.False(deleted)
     End Sub
 
-    ''' <summary>62.2: a 日期 field (of DdId 4, as the grid's save leaves it) set to 整数 in its 属性 (frmDgn_FldProp) shows 整数 in the
+    ''' <summary>A 日期 field (of DdId 4, as the grid's save leaves it) set to 整数 in its 属性 (frmDgn_FldProp) shows 整数 in the
     ''' grid and keeps it, with its inner type, when the tables designer saves (it kept DdId 4: the grid showed 日期 and its save gave back datetime).</summary>
     <Fact>
     Public Sub FieldPropertiesKeepTheTypeChosen()

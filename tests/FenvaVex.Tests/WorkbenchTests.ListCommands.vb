@@ -391,7 +391,7 @@ Partial Public Class WorkbenchTests
         End Try
     End Sub
 
-    ''' <summary>59.3: a new record (cESM.CaseNew) saved for now (暂存: its rows, cESM.CheckOut, then closed, CheckIn) waits at 填写 as its
+    ''' <summary>A new record (cESM.CaseNew) saved for now (暂存: its rows, cESM.CheckOut, then closed, CheckIn) waits at 填写 as its
     ''' flow's first item: its row under 待办 offers 撤销 (mPopRepear), not 释放 or 退回, and 撤销, answered Yes, deletes the record with its item.</summary>
     <Fact>
     Public Sub NewRecordSavedForNowOffersRepealInToDo()
@@ -433,7 +433,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal("mPopRepear:0", offered & ":" & left)
     End Sub
 
-    ''' <summary>63.2: a record imported saved for now (导入数据's 暂存: cESM.InitDataCases mode 1, as frmAdm_InitData's 完成 calls it)
+    ''' <summary>A record imported saved for now (导入数据's 暂存: cESM.InitDataCases mode 1, as frmAdm_InitData's 完成 calls it)
     ''' waits at 填写 as its flow's first item, as a new record saved for now does: its row under 待办 offers 撤销, not 释放 or 退回.</summary>
     <Fact>
     Public Sub ImportedRecordSavedForNowOffersRepealInToDo()

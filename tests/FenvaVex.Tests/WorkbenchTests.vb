@@ -169,7 +169,7 @@ Partial Public Class WorkbenchTests
         Return r
     End Function
 
-    ''' <summary>66.1: a table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
+    ''' <summary>A table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
     ''' takes 导入数据 of two rows (it said Unknown column 'ExcelServerRn', the import's row number, and imported none).</summary>
     <Fact>
     Public Sub ImportWizardFillsATableMadeByCreate()
@@ -190,7 +190,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"甲供", "乙供"}, rows)
     End Sub
 
-    ''' <summary>69.5: 导入数据 of a template with a detail table (Supplier placed on 员工登记 and made by 创建, its Phone holding its record's
+    ''' <summary>导入数据 of a template with a detail table (Supplier placed on 员工登记 and made by 创建, its Phone holding its record's
     ''' StaffNo) puts each row of the detail file under the record of the main row its Phone names (the join was blanked as the detail
     ''' table was recorded, then the detail rows got no record id and none went in); a detail file without the join's field, and a detail
     ''' table of a main table without key, are refused with the code's messages (they said the SQL's errors: unknown column, `where )`).</summary>
@@ -222,7 +222,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"导入文件没有关联字段 [Phone]", "该模板上没有定义主表或主表上没有定义主键！"}, said)
     End Sub
 
-    ''' <summary>69.6: the record clicked in 员工登记's list shows its rows of the detail table (Supplier placed on it, made by 创建) in
+    ''' <summary>The record clicked in 员工登记's list shows its rows of the detail table (Supplier placed on it, made by 创建) in
     ''' the tab under the list, and another record clicked its own (the tab stayed empty, (0)); the list shown first in the workbench
     ''' says no (91): its tab, built, read its rows before their picture and file columns were known.</summary>
     <Fact>
@@ -244,7 +244,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"甲供,乙供", "丙供"}, seen)
     End Sub
 
-    ''' <summary>导入数据 whose copy into the table fails (a table made before 66.1, without ExcelServerRn) rolls its transaction back:
+    ''' <summary>导入数据 whose copy into the table fails (a table made without ExcelServerRn) rolls its transaction back:
     ''' it stayed open on the connection the client's later statements share, so what the user did next was never committed.</summary>
     <Fact>
     Public Sub FailedImportLeavesNoTransactionOpen()
@@ -260,7 +260,7 @@ Partial Public Class WorkbenchTests
         Assert.False(inTrans)
     End Sub
 
-    ''' <summary>66.2: 导入数据 stages a cell as a value of its field's type: a BirthDate as 导出数据清单 writes it (the date's text)
+    ''' <summary>导入数据 stages a cell as a value of its field's type: a BirthDate as 导出数据清单 writes it (the date's text)
     ''' and a real date cell come back as the dates they were (they came back 0001-01-01, MariaDB's zero date of the text).</summary>
     <Fact>
     Public Sub ImportedDatesKeepTheirDates()
@@ -382,7 +382,7 @@ Partial Public Class WorkbenchTests
         Assert.Contains("李四", Enumerable.Range(1, a.GetLength(0) - 1).Select(Function(r) CStr(a(r, 1))))
     End Sub
 
-    ''' <summary>92: 导出数据清单 → 文本 → 导出当前页 twice into one file (replacing it answered OK) leaves one export: the list's
+    ''' <summary>导出数据清单 → 文本 → 导出当前页 twice into one file (replacing it answered OK) leaves one export: the list's
     ''' name heads the file once (the second export was appended after the first).</summary>
     <Fact>
     Public Sub ListExportedTwiceToTextHoldsOneExport()
@@ -431,7 +431,7 @@ Partial Public Class WorkbenchTests
         Assert.Single(lines, lines(0))
     End Sub
 
-    ''' <summary>73.4: the detail sheet of 员工登记's export (Supplier placed on it, made by 创建) holds the table's fields, a record's rows
+    ''' <summary>The detail sheet of 员工登记's export (Supplier placed on it, made by 创建) holds the table's fields, a record's rows
     ''' by their row number (ExcelServerRn; it held _lstFiller, _lockState ... _unlock, and the rows in no set order).</summary>
     <Fact>
     Public Sub ExportedDetailSheetHoldsFieldsByRow()
@@ -443,7 +443,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"SupplierName,Phone", "甲供,1", "乙供,2"}, Enumerable.Range(0, a.GetLength(0)).Select(Function(i) String.Join(",", Enumerable.Range(0, a.GetLength(1)).Select(Function(c) a(i, c)))))
     End Sub
 
-    ''' <summary>73.4: the detail sheet exported from 员工登记's to-do node (its items W1 and W2, records 1 and 2) holds each record's rows
+    ''' <summary>The detail sheet exported from 员工登记's to-do node (its items W1 and W2, records 1 and 2) holds each record's rows
     ''' once (each work item's read gave the rows of all the records listed, so each row came twice).</summary>
     <Fact>
     Public Sub DetailSheetExportedFromToDoHoldsEachRecordsRowsOnce()

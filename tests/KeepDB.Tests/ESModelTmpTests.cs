@@ -66,7 +66,7 @@ public class ESModelTmpTests
         }
     }
 
-    /// <summary>54.2: a query shows in the workbench to those its rights (查阅) name: a user (dgn), a role he holds, everyone.</summary>
+    /// <summary>A query shows in the workbench to those its rights (查阅) name: a user (dgn), a role he holds, everyone.</summary>
     [Fact]
     public void MenuRepo_ListsAQueryToThoseItsRightsName()
     {
@@ -95,7 +95,7 @@ public class ESModelTmpTests
         }
     }
 
-    /// <summary>58.2: a query and a template given to 所有人员 (role 1) reach a user who was given no role (dgn): every user holds it.</summary>
+    /// <summary>A query and a template given to 所有人员 (role 1) reach a user who was given no role (dgn): every user holds it.</summary>
     [Fact]
     public void MenuRepo_ListsToEveryUserWhatIsGivenToAllStaff()
     {
@@ -126,7 +126,7 @@ public class ESModelTmpTests
         }
     }
 
-    /// <summary>63.1: a template given to a role reaches a user (dgn) given the role afterwards, and leaves him once it is taken away.</summary>
+    /// <summary>A template given to a role reaches a user (dgn) given the role afterwards, and leaves him once it is taken away.</summary>
     [Fact]
     public void MenuRepo_ListsATemplateToThoseWhoHoldItsRoleNow()
     {

@@ -23,7 +23,7 @@ public class ESTableRepoTests
         Assert.Single(r.GetAll(new CESType_FilterRtTable { RtId = "1", ExcludeHidden = true, CreatedOnly = true }, false));
     }
 
-    // 73.3: the tables of every template (the insert-detail picker's list) come with their template's name (its 模板名).
+    // The tables of every template (the insert-detail picker's list) come with their template's name (its 模板名).
     [Fact]
     public void GetAll_ReadsEachTablesTemplateName()
     {
@@ -69,8 +69,8 @@ public class ESTableRepoTests
         Assert.Contains("Staff.StaffName", dd.ErrDescription);
     }
 
-    // 54.5: a field changed in the designer from 字符 to 日期 (Supplier.Phone, placed on template 2) keeps the type, and
-    // Create makes a date column of it. 58.3: Create makes the column of the field's type (SupplierName 整数: int, not float).
+    // A field changed in the designer from 字符 to 日期 (Supplier.Phone, placed on template 2) keeps the type, and
+    // Create makes a date column of it. Create makes the column of the field's type (SupplierName 整数: int, not float).
     [Fact]
     public void SaveFlds_KeepsTheTypeCreateMakes()
     {

@@ -97,7 +97,7 @@ public class RuleRepoTests
             Assert.Equal(11.0, Convert.ToDouble(rs.get_fields(0)));
         r.FilterCond = "StaffNo = 本报表.Staff.Nope";
         Assert.False(a.ApplyUpd(r, "u_kk"));   // an unknown field of the form is an error
-        // 73: 删除明细 deletes the rows of the records whose one-row table its condition (as the 表达式 editor writes it) matches
+        // 删除明细 deletes the rows of the records whose one-row table its condition (as the 表达式 editor writes it) matches
         DropTemplates("t69d出库单", "t69d出库明细");
         Template("t69d出库", "t69d出库单", "t69d出库明细");
         Db.Exec(dba, "insert into t69d出库单 (RcId,单号) values (991,'U7'),(992,'P2'); insert into t69d出库明细 (RcId,品名,ExcelServerRn) values (991,'甲',1),(991,'乙',2),(992,'丙',1)");
@@ -163,7 +163,7 @@ public class RuleRepoTests
         foreach (string rtId in Rows("select RtId from ES_Obj where Name like 't69d%'")) Repo<cTmpRepo>().Delete(rtId);
     }
 
-    // 69.5: 插入明细 from the form's table by row (its two rows in the local table, as the add-in puts them there) writes a row each
+    // 插入明细 from the form's table by row (its two rows in the local table, as the add-in puts them there) writes a row each
     // of them into 出库明细, under the record of 出库 whose 出库单 its condition (frmDgn_Rule_TableOnTmp's 匹配条件) matches, numbered
     // after the record's row; the other record gets none. 76: 出库明细 is on 调拨 too, and the rule, picked with 出库, writes under
     // 出库's records alone (before, under 调拨's record of that 单号 as well).
@@ -196,7 +196,7 @@ public class RuleRepoTests
         finally { DropTemplates("t69d领料单", "t69d领料明细", "t69d出库单", "t69d出库明细", "t69d调拨单"); }
     }
 
-    // 48: the codes of when a rule runs agree across the dialogs' enums: a fetch rule's are the check boxes'
+    // The codes of when a rule runs agree across the dialogs' enums: a fetch rule's are the check boxes'
     // indices (CESEnum_RuleQryOp), a write-back rule's those its dialogs write (ERuleOp); a quick button's rule is one
     // run by hand.
     [Fact]
@@ -212,7 +212,7 @@ public class RuleRepoTests
         Assert.Equal(((int)Enum_RuleOp.RuleOpApp).ToString(), CesRuleOp.ChgDtRow);
     }
 
-    // 48: a rule runs at a time its Op holds in its kind's codes, never when 停用; on a template with a workflow only at
+    // A rule runs at a time its Op holds in its kind's codes, never when 停用; on a template with a workflow only at
     // the tasks it names (none named: never).
     [Fact]
     public void Rule_RunsAtItsTimesAndTasks()
@@ -227,7 +227,7 @@ public class RuleRepoTests
         Assert.True(new cRuleProcedure { RuleType = (int)KeepDB.Enum_RuleType.esDBProxy }.IsFetch());   // frmDgn_RuleProcedure's fetch page
     }
 
-    // 55.2: the seed's formulas hold the codes of their times as their dialogs write them: 取员工 at 修改（或办理）打开时,
+    // The seed's formulas hold the codes of their times as their dialogs write them: 取员工 at 修改（或办理）打开时,
     // 删除供应商 at 删除时, 取供应商员工 at 新建打开时, the others by hand; on 员工登记 at its tasks 填写 and 审批. 取员工's
     // condition (the dialog's 条件) is the one its query holds.
     [Fact]
@@ -240,7 +240,7 @@ public class RuleRepoTests
         Assert.Contains("c=\"" + all.Find(r => r.RuleId == "R001").FilterCond + "\"", Repo<cRuleQryRepo>().GetOne("R001").RuleSpec);
     }
 
-    // 58.4: the seed changes no formula already there: 取供应商员工 saved at 手动应用 (0), as its dialog saves it, stays so when
+    // The seed changes no formula already there: 取供应商员工 saved at 手动应用 (0), as its dialog saves it, stays so when
     // start-db.sh loads the scripts again (60-formulas.sql loaded it again at each start).
     [Fact]
     public void SeedRules_KeepTheDesignersTimeAtTheNextStart()
@@ -261,7 +261,7 @@ public class RuleRepoTests
         }
     }
 
-    // 63.3: the seed changes no row already there: 员工登记's 审批 saved with 可退给 and 允许批量办理 off (ReturnType and CanReturn 0,
+    // The seed changes no row already there: 员工登记's 审批 saved with 可退给 and 允许批量办理 off (ReturnType and CanReturn 0,
     // as the workflow designer's 保存 writes them) stays so when start-db.sh loads the scripts again (57-workbench/61-workflow-designer/66b-import-wizard set them
     // at each start), and so does StaffNo no longer a key (66b-import-wizard).
     [Fact]
@@ -288,8 +288,8 @@ public class RuleRepoTests
         }
     }
 
-    // 63.1/63.3: 供应商登记 given to a role alone (属性 → 权限) is not given back to everyone when start-db.sh loads the scripts
-    // again (52-templates-workflows-queries.sql wrote its ES_TmpAcl row for everyone at each start); 66.5: nor once given to nobody.
+    // 供应商登记 given to a role alone (属性 → 权限) is not given back to everyone when start-db.sh loads the scripts
+    // again (52-templates-workflows-queries.sql wrote its ES_TmpAcl row for everyone at each start); nor once given to nobody.
     [Fact]
     public void SeedTemplate_KeepsItsRightsAtTheNextStart()
     {
@@ -303,7 +303,7 @@ public class RuleRepoTests
         {
             StartDb();
             Assert.Equal("0", Db.Dba().ExecQuery("select count(*) from ES_TmpAcl where RtId='2' and RoleId=0").get_fieldsText(0));
-            // 66.5: its rights all taken away stay so (the seed gave them back where it found none)
+            // Its rights all taken away stay so (the seed gave them back where it found none)
             tmp.Acl = new cBOAcl();
             Assert.True(t.SaveAcl(tmp, 1), t.ErrDescription);
             StartDb();
@@ -353,7 +353,7 @@ public class RuleProcedureTests
         Assert.True(r.Delete(p.RuleId));
     }
 
-    /// <summary>48.3: a procedure called as the macros and procedure formulas call it gives its output parameter's value back (p_StaffCount: staff earning 9000 or more, 李四).</summary>
+    /// <summary>A procedure called as the macros and procedure formulas call it gives its output parameter's value back (p_StaffCount: staff earning 9000 or more, 李四).</summary>
     [Fact]
     public void ProcedureCall_GivesItsOutputParameterBack()
     {

@@ -117,7 +117,7 @@ public class StdRepoTests
         }
     }
 
-    // 43.8: a new record takes the next number of its auto-id's prefix; one not kept gives it back (taken
+    // A new record takes the next number of its auto-id's prefix; one not kept gives it back (taken
     // again first), one kept keeps it.
     [Fact]
     public void AutoId_OrderedNumberIsGivenBackUnlessKept()

@@ -37,7 +37,7 @@ public class TablesDesignRepoTests
         Assert.True(r.Delete(d.Id));
     }
 
-    // 43.6: a view over a table of an external source (ES_Dt.DsId) names the table under the source's database.
+    // A view over a table of an external source (ES_Dt.DsId) names the table under the source's database.
     [Fact]
     public void View_OverAnExternalTableNamesItsDatabase()
     {
