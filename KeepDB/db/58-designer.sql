@@ -58,7 +58,7 @@ INSERT INTO ESApp.ES_BOAci (ObjId, C, U, D, R) SELECT o.ObjId, 1, 1, 1, 1 FROM E
 INSERT IGNORE INTO ESApp.ES_ViewClass (Id, Name, SuperId, OrdNum) VALUES (1, '人事视图', 0, 1);
 INSERT IGNORE INTO ESApp.ES_View (Id, Name, BaseTables, ClassId, CreUid, CreTime, UpdUName, UpdTime) VALUES (1, 'v_Staff', 'Staff', 1, 1, NOW(), 'admin', NOW());
 INSERT IGNORE INTO ESApp.ES_CaxWriterClass (ClassId, ClassName, SuperId, ClassType, OrdNum) VALUES (1, '图框', 0, 1, 1);
--- The database FenvaVex.Tests restores an application backup into (B19), beside the application's own.
+-- The database FenvaVex.Tests restores an application backup into, beside the application's own.
 CREATE DATABASE IF NOT EXISTS ESAppDgRestore CHARACTER SET utf8mb4;
 -- A template's notice (frmDgn_TmpNotice): the condition on its records and how many days they show.
 ALTER TABLE ESApp.ES_TmpNotice ADD COLUMN IF NOT EXISTS AppId INT NOT NULL DEFAULT 0,

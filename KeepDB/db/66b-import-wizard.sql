@@ -1,4 +1,4 @@
--- The import wizard (frmAdm_InitData, C26): the local database it stages the imported files in
+-- The import wizard (frmAdm_InitData): the local database it stages the imported files in
 -- (the application's name + Init), the row number an imported row keeps in its table, and the key
 -- of Staff (51-model-tables.sql: rows whose StaffNo stands already are not imported again).
 CREATE DATABASE IF NOT EXISTS ESAppInit CHARACTER SET utf8mb4;

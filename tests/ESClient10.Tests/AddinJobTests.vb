@@ -2,8 +2,8 @@ Imports CLDBCommon
 Imports ExcelHost
 
 ''' <summary>
-''' The add-in as the Excel host stand-in loads it: startup and ribbon (J1), shutdown (J2), login
-''' and logout from the ribbon against the ES database (J3).
+''' The add-in as the Excel host stand-in loads it: startup and ribbon, shutdown, login
+''' and logout from the ribbon against the ES database.
 ''' </summary>
 <Collection("addin")>
 Public Class AddinJobTests

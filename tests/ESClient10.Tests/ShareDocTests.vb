@@ -6,7 +6,7 @@ Imports ESClient10
 Imports Newtonsoft.Json
 
 ''' <summary>
-''' Shared editing of a form (J15): ESShareDocHelper's client against a small WebSocket listener on
+''' Shared editing of a form: ESShareDocHelper's client against a small WebSocket listener on
 ''' port 8792 (ES_ShareDocSetting points it there), frames enciphered with SM4 under the client's key.
 ''' </summary>
 <Collection("addin")>

@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop
 
 ''' <summary>
 ''' A form of the seed template 1 (table Staff on sheet 1: StaffNo B2 and StaffName B3 required,
-''' BirthDate B4, Salary B5) saved to the database and read back (J8), as XlCaseBook does it in
+''' BirthDate B4, Salary B5) saved to the database and read back, as XlCaseBook does it in
 ''' the host's workbook.
 ''' </summary>
 <Collection("addin")>

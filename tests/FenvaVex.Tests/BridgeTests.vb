@@ -3,7 +3,7 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>
-''' A4: the client started for Excel starts it by its ProgId (the Excel stand-in, registered in the
+''' The client started for Excel starts it by its ProgId (the Excel stand-in, registered in the
 ''' registry file ES_REGISTRY names) with the add-in, which takes the client's session and hands back
 ''' its operator.
 ''' </summary>
@@ -32,7 +32,7 @@ Public Class BridgeTests
     End Sub
 
     ''' <summary>
-    ''' J5/J8: a record of template 1 (table Staff) made from the client, filled in the Excel stand-in and
+    ''' A record of template 1 (table Staff) made from the client, filled in the Excel stand-in and
     ''' saved by Excel's Save, which the add-in takes to the database; without the required name it is refused.
     ''' </summary>
     <Fact>
@@ -55,7 +55,7 @@ Public Class BridgeTests
             xl.ActiveSheet.Range("B3").Value = "Bob"
             xl.ActiveWorkbook.Save()
             Assert.Equal("Bob", StaffName(no))
-            ' J5: the record opened again from the client shows what was saved (its form closed with its work item's commit).
+            ' The record opened again from the client shows what was saved (its form closed with its work item's commit).
             Dim rcId As String
             Using rs = DBHelper.CreateDba(g_newConnState, "").ExecQuery("select RcId r from ES_RepCase where RtId='1' order by length(RcId) desc, RcId desc limit 1", New cESParams())
                 rcId = rs.get_fieldsText("r")
@@ -74,7 +74,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>J5: once the user has closed the Excel window, a new record from the client starts Excel again and opens its form.</summary>
+    ''' <summary>Once the user has closed the Excel window, a new record from the client starts Excel again and opens its form.</summary>
     <Fact>
     Public Sub NewRecordAfterExcelWasClosedStartsExcelAgain()
         UseExcel()
@@ -98,7 +98,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>J5: a second record of a template whose book is open shows its own values too.</summary>
+    ''' <summary>A second record of a template whose book is open shows its own values too.</summary>
     <Fact>
     Public Sub SecondRecordOfAnOpenTemplateShowsItsValues()
         UseExcel()
@@ -119,7 +119,7 @@ Public Class BridgeTests
     End Sub
 
     ''' <summary>
-    ''' J6/J10: template 1's name field given the tree standard 地区 pops its nodes when its cell is selected;
+    ''' Template 1's name field given the tree standard 地区 pops its nodes when its cell is selected;
     ''' the leaf taken lands in the cell and is saved; the bar's Print writes the form to the print folder.
     ''' </summary>
     <Fact>
@@ -154,7 +154,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>J7: 运算规则 on the bar of a new record (at 填写) runs the fetch rule picked (手动应用 at 填写): the name of the number typed comes into the form.</summary>
+    ''' <summary>运算规则 on the bar of a new record (at 填写) runs the fetch rule picked (手动应用 at 填写): the name of the number typed comes into the form.</summary>
     <Fact>
     Public Sub RuleFromTheBarFillsTheForm()
         UseExcel()
@@ -182,7 +182,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>J7: a macro's ExecQuery runs the rule its name names (取员工 fills the name, birth date and salary of the number typed); an id is no name.</summary>
+    ''' <summary>A macro's ExecQuery runs the rule its name names (取员工 fills the name, birth date and salary of the number typed); an id is no name.</summary>
     <Fact>
     Public Sub MacroQueryRunsTheRuleItNames()
         UseExcel()
@@ -249,7 +249,7 @@ Public Class BridgeTests
         Assert.False(m_bStuck)
     End Sub
 
-    ''' <summary>J3: the ribbon's Logout in the Excel the client started signs the client out, and Excel ends with it.</summary>
+    ''' <summary>The ribbon's Logout in the Excel the client started signs the client out, and Excel ends with it.</summary>
     <Fact>
     Public Sub RibbonLogoutSignsTheClientOut()
         UseExcel()
@@ -280,7 +280,7 @@ Public Class BridgeTests
     End Sub
 
     ''' <summary>
-    ''' J4: a template made from the client in the Excel stand-in by a designer, stored when its tables are first defined;
+    ''' A template made from the client in the Excel stand-in by a designer, stored when its tables are first defined;
     ''' the design bar's commands open the client's dialogs, and the stored template closes without an error.
     ''' </summary>
     <Fact>

@@ -20,7 +20,7 @@ Public Class DataFilterTests
     End Sub
 End Class
 
-''' <summary>C24: the workbench's 筛选 (btnFilterDown) opens frmDat_DataFilter; its condition narrows the template's list.</summary>
+''' <summary>The workbench's 筛选 (btnFilterDown) opens frmDat_DataFilter; its condition narrows the template's list.</summary>
 Public Class DataFilterDialogTests
     ''' <summary>An empty value is refused with a message first; StaffNo = S002 then leaves 李四 alone.</summary>
     <Fact>

@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>C29 repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData); C25 the export of pictures and attachments (frmRun_ExportLinkPic); the OCR standard's test (frmRun_PopOcr).</summary>
+''' <summary>Repair tasks and the repair of records that lack their system data (frmRun_RepairData, frmAdm_RepairData); the export of pictures and attachments (frmRun_ExportLinkPic); the OCR standard's test (frmRun_PopOcr).</summary>
 Public Class DataToolsTests
     ''' <summary>Runs dlg while a timer does act once on the first visible form of type T, answers Yes to questions, closes other dialogs, after 20 s every form.</summary>
     Private Shared Function Drive(Of T As Form)(ByVal act As Action(Of T), ByVal dlg As Func(Of DialogResult)) As DialogResult
@@ -52,7 +52,7 @@ Public Class DataToolsTests
         Assert.Equal(1, x.Step(0).Op)
     End Sub
 
-    ''' <summary>C29: a new task named as another task is refused (the check ran on the dialog's old name, "", and stored it again).</summary>
+    ''' <summary>A new task named as another task is refused (the check ran on the dialog's old name, "", and stored it again).</summary>
     <Fact>
     Public Sub RepairTaskOfATakenNameIsRefused()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

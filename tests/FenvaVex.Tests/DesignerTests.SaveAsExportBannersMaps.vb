@@ -52,7 +52,7 @@ Partial Public Class DesignerTests
         CType(Fld(f, button), IButtonControl).PerformClick()
     End Sub
 
-    ''' <summary>B7: template 1 saved as a copy with its placed table, exported and imported again under a new name
+    ''' <summary>Template 1 saved as a copy with its placed table, exported and imported again under a new name
     ''' (its own name is taken: the import asks for another).</summary>
     <Fact>
     Public Sub TemplateIsSavedAsExportedAndImported()
@@ -86,7 +86,7 @@ Partial Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B20: a banner made with two objects (an empty name refused first) shows only them on its workbench; a map
+    ''' <summary>A banner made with two objects (an empty name refused first) shows only them on its workbench; a map
     ''' made with two boxes shows them in the workbench's map.</summary>
     <Fact>
     Public Sub BannerAndMapAreMadeAndShown()

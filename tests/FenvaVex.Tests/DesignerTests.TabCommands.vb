@@ -25,7 +25,7 @@ Partial Public Class DesignerTests
         End Using
     End Function
 
-    ''' <summary>T31/T34: in the tab's modules node, 删除数据 of a new template takes its record's row from its table
+    ''' <summary>In the tab's modules node, 删除数据 of a new template takes its record's row from its table
     ''' (Staff); 删除 of the ticked template, custom query and SMS command deletes them with their rows.</summary>
     <Fact>
     Public Sub DesignerDeletesDataAndObjects()
@@ -65,7 +65,7 @@ Partial Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>T31: 删除 of the mobile functions selected in 手机应用模块 (behind the licence, raised here) deletes them and
+    ''' <summary>删除 of the mobile functions selected in 手机应用模块 (behind the licence, raised here) deletes them and
     ''' no other (the grid's current row was taken off for each: with 甲 current but not selected, 丙 and 甲 went, 乙 stayed).</summary>
     <Fact>
     Public Sub DesignerDeletesTheSelectedMobileFunctions()
@@ -96,7 +96,7 @@ Partial Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>B6: the class pickers keep the class chosen when OK is pressed: a new class's parent (frmDgn_cBOClass's
+    ''' <summary>The class pickers keep the class chosen when OK is pressed: a new class's parent (frmDgn_cBOClass's
     ''' "...", frmDgn_SelectcBOClass) and the class 修改分类 moves to (frmDgn_selectTmpClass).</summary>
     <Fact>
     Public Sub ClassPickersKeepTheChoice()
@@ -130,7 +130,7 @@ Partial Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B6: 分类排序 stores the new order of a parent's classes when a class under another parent has the name
+    ''' <summary>分类排序 stores the new order of a parent's classes when a class under another parent has the name
     ''' of one of them (the class was looked up by name, the namesake found and the order not stored).</summary>
     <Fact>
     Public Sub ClassOrderIsStoredBesideANamesake()
@@ -180,7 +180,7 @@ Partial Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>T31.3: a template the designer closes is in its recent list as the user's properties read it again
+    ''' <summary>A template the designer closes is in its recent list as the user's properties read it again
     ''' (goUser.RecentDgnTmps, which 最近打开 lists).</summary>
     <Fact>
     Public Sub ClosedTemplateIsRecent()
@@ -191,7 +191,7 @@ Partial Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>T31.7: the system options' 水印设置 (behind the licence, raised here) opens frmDgn_CustomWaterMarking; the
+    ''' <summary>The system options' 水印设置 (behind the licence, raised here) opens frmDgn_CustomWaterMarking; the
     ''' user's name taken from its tree is kept as the add-in fills it in (&lt;UserName&gt;).</summary>
     <Fact>
     Public Sub WatermarkIsSetInItsDialog()
@@ -225,7 +225,7 @@ Partial Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>B14: the seeded query 员工查询 reopened in its designer: its table's node shows its two fields, the
+    ''' <summary>The seeded query 员工查询 reopened in its designer: its table's node shows its two fields, the
     ''' class column hidden at width 0 (分类显示 off; the width was refused and the fields stayed out).</summary>
     <Fact>
     Public Sub QueryReopensWithItsFields()
@@ -246,7 +246,7 @@ Partial Public Class DesignerTests
         Assert.Equal("0,False", col.Width & "," & col.Visible)
     End Sub
 
-    ''' <summary>B14: a query field's data format of class 数值 (FormatClass 2) shows in its 数据格式 cell when the query is
+    ''' <summary>A query field's data format of class 数值 (FormatClass 2) shows in its 数据格式 cell when the query is
     ''' reopened, and 确定 keeps it.</summary>
     <Fact>
     Public Sub QueryFieldFormatShowsAndIsKept()

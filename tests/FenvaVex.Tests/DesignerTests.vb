@@ -38,7 +38,7 @@ Public Class DesignerTests
         Return f.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
     End Function
 
-    ''' <summary>B6: a template class made under 人事 from its dialog; a second of its name is refused.</summary>
+    ''' <summary>A template class made under 人事 from its dialog; a second of its name is refused.</summary>
     <Fact>
     Public Sub TemplateClassIsMadeAndItsNameKeptUnique()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -51,7 +51,7 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B8: template 2's options and rights changed in its properties and read back; an empty name or another
+    ''' <summary>Template 2's options and rights changed in its properties and read back; an empty name or another
     ''' template's number stops the save.</summary>
     <Fact>
     Public Sub TemplatePropertiesAreSavedAndReadBack()
@@ -116,7 +116,7 @@ Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>B19: the application backed up from its dialog into a folder, and the file restored into another database
+    ''' <summary>The application backed up from its dialog into a folder, and the file restored into another database
     ''' with its tables as they were.</summary>
     <Fact>
     Public Sub ApplicationIsBackedUpAndRestored()

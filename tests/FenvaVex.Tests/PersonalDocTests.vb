@@ -243,7 +243,7 @@ Public Class PersonalDocTests
     End Sub
 
     ''' <summary>
-    ''' E43: 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
+    ''' 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
     ''' token kept enciphered in Store.xml opens the list again without the sign-in.
     ''' </summary>
     <Fact>

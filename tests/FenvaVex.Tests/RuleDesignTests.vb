@@ -81,7 +81,7 @@ Public Class RuleDesignTests
         Return f.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
     End Function
 
-    ''' <summary>B10: a template's formulas listed (CMControl.ShowRules) and a fetch rule test-run: its input and the form's field asked for, its rows shown.</summary>
+    ''' <summary>A template's formulas listed (CMControl.ShowRules) and a fetch rule test-run: its input and the form's field asked for, its rows shown.</summary>
     <Fact>
     Public Sub RulesAreListedAndAFetchRuleRuns()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -164,7 +164,7 @@ Public Class RuleDesignTests
         f.BeginInvoke(New Action(Sub() CType(P(f, name), Button).PerformClick()))
     End Sub
 
-    ''' <summary>B11: a stored-procedure formula made in its dialogs: the procedure's parameters read from the database, one given a value, the output one
+    ''' <summary>A stored-procedure formula made in its dialogs: the procedure's parameters read from the database, one given a value, the output one
     ''' a field to fill (the fetch kind, esDBProxy = etQuery, maps them); an empty name refused.</summary>
     <Fact>
     Public Sub ProcedureRuleIsMadeFromTheDatabasesParameters()
@@ -217,7 +217,7 @@ Public Class RuleDesignTests
         Assert.Equal(4, back(0).ParamSet(1).FillItem.RtfIdDest)
     End Sub
 
-    ''' <summary>B11: the other stored-procedure kind (eRuleProcedureExec, 执行存储过程/函数) shows its page of when it runs (the page left after Load removed the first one; it stayed hidden under Mono).</summary>
+    ''' <summary>The other stored-procedure kind (eRuleProcedureExec, 执行存储过程/函数) shows its page of when it runs (the page left after Load removed the first one; it stayed hidden under Mono).</summary>
     <Fact>
     Public Sub ProcedureRuleOfTheOtherKindShowsWhenItRuns()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -240,7 +240,7 @@ Public Class RuleDesignTests
         Assert.True(shown)
     End Sub
 
-    ''' <summary>B11: a WebApi reader formula made in its dialogs: the WebApi picked, the value it sends, the field its answer fills.</summary>
+    ''' <summary>A WebApi reader formula made in its dialogs: the WebApi picked, the value it sends, the field its answer fills.</summary>
     <Fact>
     Public Sub WebApiRuleIsMadeInItsDialogs()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

@@ -333,7 +333,7 @@ Public Class RulePickerTests
         Assert.Equal("1", f.FldLinks(0).LinkRtId)
         Assert.Equal(toId & "=7", f.FldLinks(0).LinkPara)
     End Sub
-    ''' <summary>B11: a WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved with two query parameters, opened again by the picker's 修改, changed and read back.</summary>
+    ''' <summary>A WebApi defined in frmAdm_WebApiNew, as the formulas' WebApi picker opens it (CMControl.EditWebApi): an empty name refused, then saved with two query parameters, opened again by the picker's 修改, changed and read back.</summary>
     <Fact>
     Public Sub WebApiIsDefined()
         Login()
@@ -395,7 +395,7 @@ Public Class RulePickerTests
         Assert.Equal(1, back.ClassId)
     End Sub
 
-    ''' <summary>B11: a WebApi whose response is {"code":0,"data":[...]} is saved from frmAdm_WebApiNew (a success condition on code): the root's values keep their own subset.</summary>
+    ''' <summary>A WebApi whose response is {"code":0,"data":[...]} is saved from frmAdm_WebApiNew (a success condition on code): the root's values keep their own subset.</summary>
     <Fact>
     Public Sub WebApiResponseKeepsItsRootValues()
         Login()

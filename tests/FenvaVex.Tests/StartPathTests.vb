@@ -58,7 +58,7 @@ Public Class StartPathTests
         End Using
     End Function
 
-    ''' <summary>A1: the command line's server, port, app, user and password sign in without a dialog.</summary>
+    ''' <summary>The command line's server, port, app, user and password sign in without a dialog.</summary>
     <Fact>
     Public Sub CommandLineSignsInAndSavesLoginInfo()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", cstPwd))
@@ -81,7 +81,7 @@ Public Class StartPathTests
     End Sub
 
     ''' <summary>
-    ''' A2: the login dialog refuses a wrong password with the server's message and stays open;
+    ''' The login dialog refuses a wrong password with the server's message and stays open;
     ''' the right password then signs in.
     ''' </summary>
     <Fact>
@@ -104,7 +104,7 @@ Public Class StartPathTests
         Assert.True(ModUIPubDef.LogOut(0, True))
     End Sub
 
-    ''' <summary>A2: with the administrator's extra password on (MultiPwd), cancelling its input ends the session and the sign-in.</summary>
+    ''' <summary>With the administrator's extra password on (MultiPwd), cancelling its input ends the session and the sign-in.</summary>
     <Fact>
     Public Sub CancelledExtraPasswordEndsTheSignIn()
         Dim dba = DBHelper.CreateDba(New CESTypeConnState() With {.db = "ESApp"}, "")
@@ -128,7 +128,7 @@ Public Class StartPathTests
     End Sub
 
     ''' <summary>
-    ''' A3: the main window has a tab per banner (the system tab for the administrator) and the
+    ''' The main window has a tab per banner (the system tab for the administrator) and the
     ''' applications under ChangeApp; re-login (from the system tab) signs in anew, log-out ends the
     ''' session and closes it.
     ''' </summary>

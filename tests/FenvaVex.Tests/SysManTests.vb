@@ -43,7 +43,7 @@ Public Class SysManTests
         Return r
     End Function
 
-    ''' <summary>D31: a department made under the organisation from its dialog.</summary>
+    ''' <summary>A department made under the organisation from its dialog.</summary>
     <Fact>
     Public Sub DepartmentIsMadeUnderTheOrganisation()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -62,7 +62,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D40: the attachment limit set in the system options is stored and read back.</summary>
+    ''' <summary>The attachment limit set in the system options is stored and read back.</summary>
     <Fact>
     Public Sub SystemOptionIsStoredAndReadBack()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -80,7 +80,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D31-D41 start: the administrator's system tab makes uo_SM with its tree (organisation, roles, logs, queues ...).</summary>
+    ''' <summary>The administrator's system tab makes uo_SM with its tree (organisation, roles, logs, queues ...).</summary>
     <Fact>
     Public Sub SystemTabShowsItsTree()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -94,7 +94,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D38: a folder's rights saved from frmNFS_FolderAuth become the user's rights on the folder.</summary>
+    ''' <summary>A folder's rights saved from frmNFS_FolderAuth become the user's rights on the folder.</summary>
     <Fact>
     Public Sub FolderRightsBecomeTheUsersRights()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -112,7 +112,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D34: a user's rights list (frmAdm_UserAuth) shows the templates everyone may fill.</summary>
+    ''' <summary>A user's rights list (frmAdm_UserAuth) shows the templates everyone may fill.</summary>
     <Fact>
     Public Sub UserRightsListTheTemplates()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -125,7 +125,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D32 (a tree property of a user): PopTree gives the chosen node's path; a node with nodes below is not taken.</summary>
+    ''' <summary>A tree property of a user: PopTree gives the chosen node's path; a node with nodes below is not taken.</summary>
     <Fact>
     Public Sub TreeStandardGivesTheLeafsPath()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -143,7 +143,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D33: with no directory server here, reading its users fails as the import dialog reports it ("1").</summary>
+    ''' <summary>With no directory server here, reading its users fails as the import dialog reports it ("1").</summary>
     <Fact>
     Public Sub DirectoryServerNotReachedIsReported()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -153,7 +153,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D32: a user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department); its role tab shows 所有人员 held.</summary>
+    ''' <summary>A user made in frmAdm_User (CMControl.EditUser, the tab's 新建 on a department); its role tab shows 所有人员 held.</summary>
     <Fact>
     Public Sub UserIsMadeInTheDepartment()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -179,7 +179,7 @@ Public Class SysManTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>D32: a user stopped in frmAdm_User (属性 of the tab's user) cannot sign in; enabled again, can.</summary>
+    ''' <summary>A user stopped in frmAdm_User (属性 of the tab's user) cannot sign in; enabled again, can.</summary>
     <Fact>
     Public Sub StoppedUserCannotSignInUntilEnabled()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -207,7 +207,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D32: with OTP off for the application, a user saved in frmAdm_User (属性, OK) keeps the token bound to him.</summary>
+    ''' <summary>With OTP off for the application, a user saved in frmAdm_User (属性, OK) keeps the token bound to him.</summary>
     <Fact>
     Public Sub SavedUserKeepsHisTokenWhenOtpIsOff()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -233,7 +233,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D38: 图片/附件转存网盘 (frmAdm_SavePicOrLinkInNFS) moves the pictures of a template's records into the system store's folder.</summary>
+    ''' <summary>图片/附件转存网盘 (frmAdm_SavePicOrLinkInNFS) moves the pictures of a template's records into the system store's folder.</summary>
     <Fact>
     Public Sub RecordPicturesAreMovedToTheStore()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -278,7 +278,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>E42: the user's own e-mail changed in 个人信息 (frmSys_ChgUserInfo, from the 个人设置 menu) is stored.</summary>
+    ''' <summary>The user's own e-mail changed in 个人信息 (frmSys_ChgUserInfo, from the 个人设置 menu) is stored.</summary>
     <Fact>
     Public Sub OwnInformationIsStored()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "pstest", "ps123"))
@@ -311,7 +311,7 @@ Public Class SysManTests
         Return uo
     End Function
 
-    ''' <summary>D35: the tab's 权限策略 rows (设置) open their own dialogs: row 1's policy saved in frmAdm_SafeAcl is the application's rule, row 2's templates' password is saved from frmAdm_SafeTmp.</summary>
+    ''' <summary>The tab's 权限策略 rows (设置) open their own dialogs: row 1's policy saved in frmAdm_SafeAcl is the application's rule, row 2's templates' password is saved from frmAdm_SafeTmp.</summary>
     <Fact>
     Public Sub SecurityPolicyIsSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -350,7 +350,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D35: row 3 (设置) opens frmAdm_SafePwd; the password policy confirmed there is in ES_Home.</summary>
+    ''' <summary>Row 3 (设置) opens frmAdm_SafePwd; the password policy confirmed there is in ES_Home.</summary>
     <Fact>
     Public Sub PasswordPolicyIsSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -371,7 +371,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D36: the tab's 在线会话 node lists the open sessions, this one among them.</summary>
+    ''' <summary>The tab's 在线会话 node lists the open sessions, this one among them.</summary>
     <Fact>
     Public Sub SessionsNodeListsThisSession()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -385,7 +385,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D37: with IM on, the tab's 发送失败消息 node lists the messages that failed.</summary>
+    ''' <summary>With IM on, the tab's 发送失败消息 node lists the messages that failed.</summary>
     <Fact>
     Public Sub FailedMessagesAreListed()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -404,7 +404,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D37: 清除消息 answered Yes (save them first) with the save dialog cancelled clears nothing.</summary>
+    ''' <summary>清除消息 answered Yes (save them first) with the save dialog cancelled clears nothing.</summary>
     <Fact>
     Public Sub ClearingMessagesUnsavedKeepsThem()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -437,7 +437,7 @@ Public Class SysManTests
         Return CType(GetType(uo_SM).GetField("_" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(uo), ToolStripItem)
     End Function
 
-    ''' <summary>D32: a user is given a role on the role tab of frmAdm_User (属性), which lists the roles the user can be given though no user holds them yet.</summary>
+    ''' <summary>A user is given a role on the role tab of frmAdm_User (属性), which lists the roles the user can be given though no user holds them yet.</summary>
     <Fact>
     Public Sub UserIsGivenARole()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -518,7 +518,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D40: 定时同步 on the options' directory page opens its schedule group; the schedule set with 设置... is saved as the directory sync task.</summary>
+    ''' <summary>定时同步 on the options' directory page opens its schedule group; the schedule set with 设置... is saved as the directory sync task.</summary>
     <Fact>
     Public Sub ScheduledSyncIsSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -555,7 +555,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D34: after a role is edited (属性 of the roles' grid) its tree shows each role class once.</summary>
+    ''' <summary>After a role is edited (属性 of the roles' grid) its tree shows each role class once.</summary>
     <Fact>
     Public Sub RoleClassesStandOnceAfterARoleEdit()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -575,7 +575,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D32: 批量导入 is offered on 人员, whose import reads users, and not on a department under it.</summary>
+    ''' <summary>批量导入 is offered on 人员, whose import reads users, and not on a department under it.</summary>
     <Fact>
     Public Sub UserImportIsOfferedOnTheUsersNodeOnly()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -589,7 +589,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D32: a user from 批量导入's workbook (login, name, department number, e-mail, mobile) signs in as a new user does: by password, the empty one.</summary>
+    ''' <summary>A user from 批量导入's workbook (login, name, department number, e-mail, mobile) signs in as a new user does: by password, the empty one.</summary>
     <Fact>
     Public Sub ImportedUserSignsIn()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -671,7 +671,7 @@ Public Class SysManTests
         End Try
     End Sub
 
-    ''' <summary>D37: 按条件删除... on a short-message node (a licensed node: the test sets the level) deletes the messages FrmPub_SmsFilter picks.</summary>
+    ''' <summary>按条件删除... on a short-message node (a licensed node: the test sets the level) deletes the messages FrmPub_SmsFilter picks.</summary>
     <Fact>
     Public Sub ShortMessagesAreDeletedByFilter()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

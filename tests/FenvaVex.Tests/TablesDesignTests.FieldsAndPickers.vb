@@ -57,7 +57,7 @@ Partial Public Class TablesDesignTests
         End Try
     End Sub
 
-    ''' <summary>B17: the view dialog's table picker (frmDgn_SelectObject, a multiple choice) gives the tables ticked.</summary>
+    ''' <summary>The view dialog's table picker (frmDgn_SelectObject, a multiple choice) gives the tables ticked.</summary>
     <Fact>
     Public Sub ViewTablePickerGivesTheTickedTables()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -78,7 +78,7 @@ Partial Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B16: the auto-id standards' classes are ordered in frmDgn_StdClassOrder, as the designer tree's 分类排序 opens it.</summary>
+    ''' <summary>The auto-id standards' classes are ordered in frmDgn_StdClassOrder, as the designer tree's 分类排序 opens it.</summary>
     <Fact>
     Public Sub AutoIdClassesAreOrdered()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -105,7 +105,7 @@ Partial Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B9: a field's web link naming a field of its table ({StaffName}) is kept as the field's id, which the tables
+    ''' <summary>A field's web link naming a field of its table ({StaffName}) is kept as the field's id, which the tables
     ''' designer shows as {Staff.StaffName}; a name that is no field of the table is refused first.</summary>
     <Fact>
     Public Sub WebLinkNamingAFieldIsKept()

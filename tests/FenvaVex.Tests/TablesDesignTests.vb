@@ -66,7 +66,7 @@ Public Class TablesDesignTests
         f.Controls.Find("txtPwd", True)(0).Text = DBSettings.Password
     End Sub
 
-    ''' <summary>B18: an external source on this machine's database server is tested on saving and saved.</summary>
+    ''' <summary>An external source on this machine's database server is tested on saving and saved.</summary>
     <Fact>
     Public Sub DataSourceOnThisServerIsTestedAndSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -85,7 +85,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B18: a source at a port nothing listens on fails its test with the server's answer, and nothing is saved.</summary>
+    ''' <summary>A source at a port nothing listens on fails its test with the server's answer, and nothing is saved.</summary>
     <Fact>
     Public Sub DataSourceAtAWrongPortFailsItsTest()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -111,7 +111,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B16: a drop-down standard made from its dialog; saved with no items first, it is refused and the dialog stays.</summary>
+    ''' <summary>A drop-down standard made from its dialog; saved with no items first, it is refused and the dialog stays.</summary>
     <Fact>
     Public Sub DropdownStandardIsMadeWithItsItems()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -139,7 +139,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: an index added to the seeded table Staff from its dialog is made on the real table and read back; OK with
+    ''' <summary>An index added to the seeded table Staff from its dialog is made on the real table and read back; OK with
     ''' its name emptied shows the database's refusal, the next OK the same again (it raised (91)), OK with a name saves it.</summary>
     <Fact>
     Public Sub IndexIsMadeOnTheTable()
@@ -182,7 +182,7 @@ Public Class TablesDesignTests
         Assert.True(repo.Save(idxs))
         ModUIPubDef.LogOut(0, True)
     End Sub
-    ''' <summary>B9: the tables of template 1 open in the designer; a field's alias set on its grid is kept, an empty field name is refused.</summary>
+    ''' <summary>The tables of template 1 open in the designer; a field's alias set on its grid is kept, an empty field name is refused.</summary>
     <Fact>
     Public Sub TableFieldsAreEditedAndKept()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -265,7 +265,7 @@ Public Class TablesDesignTests
         Assert.Equal("工号92", kept)
     End Sub
 
-    ''' <summary>B16: a drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
+    ''' <summary>A drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
     <Fact>
     Public Sub FieldStandardIsSetAndCleared()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -305,7 +305,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: a view over Staff made from the view dialog with its fields (frmDgn_ViewFld) stands in the database; a view without a name is refused.</summary>
+    ''' <summary>A view over Staff made from the view dialog with its fields (frmDgn_ViewFld) stands in the database; a view without a name is refused.</summary>
     <Fact>
     Public Sub ViewIsMadeFromPickedFields()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -346,7 +346,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B18: table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
+    ''' <summary>Table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
     <Fact>
     Public Sub SourceTableIsRegistered()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -376,7 +376,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: a data type made from its dialog (an empty name refused first) is kept with its column type.</summary>
+    ''' <summary>A data type made from its dialog (an empty name refused first) is kept with its column type.</summary>
     <Fact>
     Public Sub DataTypeIsMade()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -578,7 +578,7 @@ Public Class TablesDesignTests
         Assert.True(aRepo.GetAll(t) AndAlso aRepo.UpdateFlds(t.AttchFields, New List(Of ESAttchField)))
     End Sub
 
-    ''' <summary>B9: a computed field of Staff; a name one of the table's fields holds is refused first.</summary>
+    ''' <summary>A computed field of Staff; a name one of the table's fields holds is refused first.</summary>
     <Fact>
     Public Sub ComputedFieldIsAddedToTheTable()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -606,7 +606,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B9: a joined field of Staff (Salary through StaffNo = StaffNo) made from the tables designer's field menu 引用字段; the menu then lists it.</summary>
+    ''' <summary>A joined field of Staff (Salary through StaffNo = StaffNo) made from the tables designer's field menu 引用字段; the menu then lists it.</summary>
     <Fact>
     Public Sub JoinedFieldIsAddedFromTheFieldMenu()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -657,7 +657,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B16: a form-control standard made with three options is kept with them and read back.</summary>
+    ''' <summary>A form-control standard made with three options is kept with them and read back.</summary>
     <Fact>
     Public Sub FormControlStandardIsMade()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -682,7 +682,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: Staff's backup rows kept before yesterday go by date, the last one ticked and deleted; no error shows.</summary>
+    ''' <summary>Staff's backup rows kept before yesterday go by date, the last one ticked and deleted; no error shows.</summary>
     <Fact>
     Public Sub TableBackupRowsAreDeleted()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

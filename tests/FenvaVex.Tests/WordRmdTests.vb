@@ -4,7 +4,7 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 Imports FenvaVex
 
-''' <summary>C27 Word documents from a Word template and C29 a template's reminder, signed in as the seeded administrator.</summary>
+''' <summary>Word documents from a Word template and a template's reminder, signed in as the seeded administrator.</summary>
 Public Class WordRmdTests
     Private Const fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
@@ -40,7 +40,7 @@ Public Class WordRmdTests
         Return If(p IsNot Nothing, p.GetValue(f), f.GetType().GetField(name, fl).GetValue(f))
     End Function
 
-    ''' <summary>C27: a Word template naming {WB6.Sex} (standard 性别, a drop-down the user fills in the dialog)
+    ''' <summary>A Word template naming {WB6.Sex} (standard 性别, a drop-down the user fills in the dialog)
     ''' makes a document in the chosen folder with the value put in; a list table's row is repeated per value. A template that is no .docx is refused (-1).</summary>
     <Fact>
     Public Sub WordDocumentIsMadeWithTheValueFilledIn()
@@ -88,7 +88,7 @@ Public Class WordRmdTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C29: a reminder on 员工登记's BirthDate, with the condition Staff.Salary &gt; 100, is saved with its daily
+    ''' <summary>A reminder on 员工登记's BirthDate, with the condition Staff.Salary &gt; 100, is saved with its daily
     ''' task; the condition is kept with the fields' ids. Without a name it is refused and the dialog stays.</summary>
     <Fact>
     Public Sub TemplateReminderIsSavedWithItsTask()
@@ -126,7 +126,7 @@ Public Class WordRmdTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C29: a reminder under another reminder's name is refused and leaves no task of that name (its task was
+    ''' <summary>A reminder under another reminder's name is refused and leaves no task of that name (its task was
     ''' saved before the name was checked, and stayed).</summary>
     <Fact>
     Public Sub TemplateReminderUnderATakenNameLeavesNoTask()

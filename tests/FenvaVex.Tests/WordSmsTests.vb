@@ -69,7 +69,7 @@ Public Class WordSmsTests
         Return tab.TabPages("3").Controls(0)
     End Function
 
-    ''' <summary>B13: a Word template made from its dialog with a document naming {Contract.Title} and
+    ''' <summary>A Word template made from its dialog with a document naming {Contract.Title} and
     ''' {Contract.Amount}; its table Contract is created from the tables' dialog. An empty name is refused.</summary>
     <Fact>
     Public Sub WordTemplateIsMadeAndItsTableCreated()
@@ -107,7 +107,7 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B13: a Word template saved as a new number and name: the copy has its file, its table
+    ''' <summary>A Word template saved as a new number and name: the copy has its file, its table
     ''' W13Src_Dt as W13Copy_Dt (created as the source's was) and its rule writing into the renamed table.</summary>
     <Fact>
     Public Sub WordTemplateIsSavedAs()
@@ -150,7 +150,7 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B15: template 1 filled by SMS: its fields StaffNo and StaffName under the code YG, saved and
+    ''' <summary>Template 1 filled by SMS: its fields StaffNo and StaffName under the code YG, saved and
     ''' read back; a message in that form is read, one naming another field is not.</summary>
     <Fact>
     Public Sub SmsFillCommandIsSavedAndReadsAMessage()
@@ -183,7 +183,7 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(c.CmdId))
         ModUIPubDef.LogOut(0, True)
     End Sub
-    ''' <summary>B15/T34: the SMS query command CXYG (parameter no, Staff filtered by it, the reply naming the staff's
+    ''' <summary>The SMS query command CXYG (parameter no, Staff filtered by it, the reply naming the staff's
     ''' name) made with the designer tab's class 人事 selected (新建 → 短信查询) for the role 所有人员: it lands in 人事,
     ''' whose list shows it, and is read back; run on "CXYG#S002" it answers with 李四. A reply without a value for
     ''' its variable is refused. A test under another name fails with a number the dialog raises; the name check
@@ -229,7 +229,7 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B15: an SMS command for the role 所有人员 (role 1) and the user admin (user 1) is saved with both rights
+    ''' <summary>An SMS command for the role 所有人员 (role 1) and the user admin (user 1) is saved with both rights
     ''' (they were taken for one role twice, R52993); 取消 on a new command is no save.</summary>
     <Fact>
     Public Sub SmsQueryCommandForRoleAndUserOfOneIdIsSaved()
@@ -258,7 +258,7 @@ Public Class WordSmsTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B15: 添加角色 of an SMS command: the role picker's OK with no role ticked keeps the picker open, and 取消 then
+    ''' <summary>添加角色 of an SMS command: the role picker's OK with no role ticked keeps the picker open, and 取消 then
     ''' adds no row (an empty row made 保存 fail converting "" to Integer).</summary>
     <Fact>
     Public Sub RolePickerWithNothingTickedAddsNoRow()
@@ -290,7 +290,7 @@ Public Class WordSmsTests
         Assert.True(stayed)
         Assert.Equal(0, rows)
     End Sub
-    ''' <summary>B13/T34: a Word template's parameter 合同号 (a number) added in its formulas' dialog, opened by the
+    ''' <summary>A Word template's parameter 合同号 (a number) added in its formulas' dialog, opened by the
     ''' designer tab's 表间公式 on its row in 人事 (the object type the designer reads), saved and read back; a
     ''' parameter without a name is refused first.</summary>
     <Fact>
@@ -321,7 +321,7 @@ Public Class WordSmsTests
         Assert.True(repo.Delete(t.RtId))
         ModUIPubDef.LogOut(0, True)
     End Sub
-    ''' <summary>B14: a custom query made in its designer as the designer tree's 新建 opens it: Staff, its fields StaffNo
+    ''' <summary>A custom query made in its designer as the designer tree's 新建 opens it: Staff, its fields StaffNo
     ''' and StaffName picked (new rows: unsorted, no data format), the role 所有人员 (named in the picker's role column)
     ''' given; saved and read back.</summary>
     <Fact>
@@ -376,7 +376,7 @@ Public Class WordSmsTests
         Assert.Equal("所有人员", q.Acl(0).RoleName)
     End Sub
 
-    ''' <summary>B14: in the custom query designer, with Staff's field StaffNo picked, the main table changed to Supplier
+    ''' <summary>In the custom query designer, with Staff's field StaffNo picked, the main table changed to Supplier
     ''' (made for it; no fields yet) shows an empty field grid (Staff's rows stayed, to be saved under Supplier).</summary>
     <Fact>
     Public Sub CustomQueryTableWithoutFieldsShowsNoRows()

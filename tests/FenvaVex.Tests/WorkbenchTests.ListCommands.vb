@@ -76,7 +76,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal("0", freed)
     End Sub
 
-    ''' <summary>C28: a designer's valid notice is offered 到期, which makes it expire (ValidDates -1).</summary>
+    ''' <summary>A designer's valid notice is offered 到期, which makes it expire (ValidDates -1).</summary>
     <Fact>
     Public Sub ValidNoticeExpiresFromItsList()
         Dim host As Form = Nothing
@@ -108,7 +108,7 @@ Partial Public Class WorkbenchTests
         Assert.True(withdraw)
     End Sub
 
-    ''' <summary>C21: the template node under 待办 lists the records waiting at any of its tasks.</summary>
+    ''' <summary>The template node under 待办 lists the records waiting at any of its tasks.</summary>
     <Fact>
     Public Sub ToDoTemplateNodeListsItsWaitingRecords()
         Dim host As Form = Nothing
@@ -196,7 +196,7 @@ Partial Public Class WorkbenchTests
         Assert.DoesNotContain(items, Function(i) i.EndsWith(":")) ' other tests may leave templates they filled
     End Sub
 
-    ''' <summary>C25: a record printed through the add-in (打印表单's CesControl.PrintRep) is listed in its print history (ES_Log by RcId).</summary>
+    ''' <summary>A record printed through the add-in (打印表单's CesControl.PrintRep) is listed in its print history (ES_Log by RcId).</summary>
     <Fact>
     Public Sub PrintedRecordIsInItsPrintHistory()
         BridgeTests.UseExcel()
@@ -289,7 +289,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal(before & ",0", after)
     End Sub
 
-    ''' <summary>C28: 修改 on a notice shows its title and changes that notice; no new notice is made.</summary>
+    ''' <summary>修改 on a notice shows its title and changes that notice; no new notice is made.</summary>
     <Fact>
     Public Sub NoticeChangedKeepsItsRow()
         Dim host As Form = Nothing, shown As String = Nothing

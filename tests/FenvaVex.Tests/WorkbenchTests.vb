@@ -20,7 +20,7 @@ Partial Public Class WorkbenchTests
         Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("StaffNo").Value)).ToList()
     End Function
 
-    ''' <summary>C21 and C24: the template's node lists the seeded records; the search text S002 leaves 李四 alone.</summary>
+    ''' <summary>The template's node lists the seeded records; the search text S002 leaves 李四 alone.</summary>
     <Fact>
     Public Sub TemplateNodeListsRecordsAndSearchFiltersThem()
         Dim host As Form = Nothing
@@ -39,7 +39,7 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C23: taking back (撤回) the done work item W3 makes it wait again for admin, in the to-do tree.</summary>
+    ''' <summary>Taking back (撤回) the done work item W3 makes it wait again for admin, in the to-do tree.</summary>
     <Fact>
     Public Sub DoneWorkItemTakenBackWaitsAgain()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -54,7 +54,7 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C23: 退回 (tbBack) on a to-do item at 审批 sends it back: it is done, a new item waits at 填写 for its sender, and the message server
+    ''' <summary>退回 (tbBack) on a to-do item at 审批 sends it back: it is done, a new item waits at 填写 for its sender, and the message server
     ''' (here a listener at the port of the client's Server.ini, as IMTests') hears of it (esopUntreadWi, 10) to tell the other clients.</summary>
     <Fact>
     Public Sub ToDoItemSentBackWaitsAtTaskBefore()
@@ -100,7 +100,7 @@ Partial Public Class WorkbenchTests
             l.Stop()
         End Try
     End Sub
-    ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记;
+    ''' <summary>导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记;
     ''' a second import in the same session does the same (its temporary table is made anew).</summary>
     <Fact>
     Public Sub ImportWizardMakesRecordsOfWorkbookRows()
@@ -286,7 +286,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal(4, steps)
         Assert.Equal({#3/1/1990#, #12/31/1985#}, dates)
     End Sub
-    ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
+    ''' <summary>Batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
     <Fact>
     Public Sub CheckedToDoItemsAreDoneTogether()
         Dim host As Form = Nothing
@@ -319,7 +319,7 @@ Partial Public Class WorkbenchTests
         Assert.True(seen)
         Assert.Equal(2, done)
     End Sub
-    ''' <summary>C22: a double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
+    ''' <summary>A double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
     <Fact>
     Public Sub DoubleClickedRecordOpensInExcel()
         BridgeTests.UseExcel()
@@ -348,7 +348,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal("李四", name)
     End Sub
 
-    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows; a field given a data format
+    ''' <summary>The custom query 员工查询's node (its design object 3) lists Staff's rows; a field given a data format
     ''' (frmDgn_FldDataFormat's XML: a number, 2 decimals, thousands) shows its values so.</summary>
     <Fact>
     Public Sub QueryNodeListsItsRows()
@@ -373,7 +373,7 @@ Partial Public Class WorkbenchTests
         Assert.Contains("S002 9,500.00", nos)
     End Sub
 
-    ''' <summary>C25: 导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>
+    ''' <summary>导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>
     <Fact>
     Public Sub ListExportedToExcelReadsBack()
         Dim a As Object(,) = ExportList()
@@ -484,7 +484,7 @@ Partial Public Class WorkbenchTests
         Return CesControl.ReadXlsData(file, sheet, 0, True)
     End Function
 
-    ''' <summary>C26: a scheduled import (frmAdm_InitDataTask) saved for 员工登记 opens again by its name with its template, schedule and settings.</summary>
+    ''' <summary>A scheduled import (frmAdm_InitDataTask) saved for 员工登记 opens again by its name with its template, schedule and settings.</summary>
     <Fact>
     Public Sub InitDataTaskOpensAgainByName()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -514,14 +514,14 @@ Partial Public Class WorkbenchTests
         Assert.Contains("/tmp/a.xlsx", f(3))
     End Sub
 
-    ''' <summary>C30: the BI page (Uo_QZBI) needs Internet Explorer's version in the registry; this machine has none, so it is refused with the message the main window shows.</summary>
+    ''' <summary>The BI page (Uo_QZBI) needs Internet Explorer's version in the registry; this machine has none, so it is refused with the message the main window shows.</summary>
     <Fact>
     Public Sub BIPageNeedsInternetExplorer()
         Dim ex As ApplicationException = Assert.Throws(Of ApplicationException)(Function() New Uo_QZBI)
         Assert.Equal("Microsoft Internet Explorer is required!", ex.Message)
     End Sub
 
-    ''' <summary>A4 paging: the list tells the add-in whether records stand before and after the current row.</summary>
+    ''' <summary>Paging: the list tells the add-in whether records stand before and after the current row.</summary>
     <Fact>
     Public Sub ListTellsTheAddinWhereItCanPage()
         Dim host As Form = Nothing, until As Date = Now.AddSeconds(20), prev, nxt As Boolean

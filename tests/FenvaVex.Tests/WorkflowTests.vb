@@ -3,7 +3,7 @@ Imports FenvaVex
 
 ''' <summary>A template's workflow, its tasks made in frmDgn_wfTask, its in-points and routes, saved and read back.</summary>
 Public Class WorkflowTests
-    ''' <summary>B12: a task named in its dialog, with a message, saved with the workflow of template 2 and read back.</summary>
+    ''' <summary>A task named in its dialog, with a message, saved with the workflow of template 2 and read back.</summary>
     <Fact>
     Public Sub TaskIsMadeSavedAndReadBack()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -35,7 +35,7 @@ Public Class WorkflowTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B12: a data-transfer task of template 2 handing its data to the task 登记 (Supplier placed on 供应商登记), whose first
+    ''' <summary>A data-transfer task of template 2 handing its data to the task 登记 (Supplier placed on 供应商登记), whose first
     ''' mapping's target Staff.StaffNo is not on that template: opened and OK'd, its mapping to Supplier.Phone stays (the grid
     ''' was filled only up to the missing target, so the mappings after it were lost).</summary>
     <Fact>
@@ -80,7 +80,7 @@ Public Class WorkflowTests
         Assert.Equal("Supplier.Phone", String.Join(",", back.Select(Function(d) d.DtName & "." & d.RtfNameTo)))
     End Sub
 
-    ''' <summary>B12: in the workflow designer an in-point (frmDgn_wfIn refuses a name that is no number) and a route to it with its condition (frmDgn_wfLine), saved and read back.</summary>
+    ''' <summary>In the workflow designer an in-point (frmDgn_wfIn refuses a name that is no number) and a route to it with its condition (frmDgn_wfLine), saved and read back.</summary>
     <Fact>
     Public Sub InPointAndRouteAreMadeSavedAndReadBack()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

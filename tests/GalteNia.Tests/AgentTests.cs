@@ -13,7 +13,7 @@ namespace GalteNia.Tests
 
         static bool Is(cMsgInfoNew m, CESEnum_ImQSourceType st) { return m.MsgInfo.SourceType == st; }
 
-        // G2: a frame alone, and two frames in one write, each get their answer.
+        // A frame alone, and two frames in one write, each get their answer.
         [Fact]
         public void Frames_AloneAndBackToBack_AreEachDispatched()
         {
@@ -29,7 +29,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G2: a client that goes away is taken off the online table and the others hear of it.
+        // A client that goes away is taken off the online table and the others hear of it.
         [Fact]
         public void Disconnect_QueuesSessionEnd()
         {
@@ -43,7 +43,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G3 login: the session is stored, the newcomer gets the online list, the others hear of it,
+        // Login: the session is stored, the newcomer gets the online list, the others hear of it,
         // and a second IM login of the same user is refused.
         [Fact]
         public void Login_StoresSession_ListsOnline_RefusesSecondImLogin()
@@ -61,7 +61,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G3 logout: the row goes, the others hear afterImLogout.
+        // Logout: the row goes, the others hear afterImLogout.
         [Fact]
         public void Logout_RemovesSession_NotifiesOthers()
         {
@@ -74,7 +74,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G3 work-item notice: the waiting queue entry goes to the user's client and is marked
+        // Work-item notice: the waiting queue entry goes to the user's client and is marked
         // sent; an entry for a user offline waits until that user logs in.
         [Fact]
         public void SubmitWi_SendsQueuedEntries_OfflineUserGetsThemAtLogin()
@@ -99,7 +99,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G3 session timeout: the listed session gets the message and is disconnected; others stay.
+        // Session timeout: the listed session gets the message and is disconnected; others stay.
         [Fact]
         public void SessionTimeout_EndsListedSessionsOnly()
         {
@@ -114,7 +114,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G3 forwarding: a waiting notice goes to the clients of its database and is marked sent.
+        // Forwarding: a waiting notice goes to the clients of its database and is marked sent.
         [Fact]
         public void Fw_ForwardsWaitingNotices()
         {
@@ -127,7 +127,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G4: an app-target entry is posted as JSON to the open interface; an empty answer is
+        // An app-target entry is posted as JSON to the open interface; an empty answer is
         // success, any text is the error, an app not configured is refused without a post.
         [Fact]
         public void WxPush_PostsJson_ReadsSuccessFromAnswer()
@@ -165,7 +165,7 @@ namespace GalteNia.Tests
             }
         }
 
-        // G4: the open interface's address is the last valid Modes element's; a later one without
+        // The open interface's address is the last valid Modes element's; a later one without
         // Ling is skipped.
         [Fact]
         public void MbOpenInterfaceConfig_SkippedModes_KeepsTheValidUrl()

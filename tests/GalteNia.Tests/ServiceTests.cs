@@ -35,7 +35,7 @@ namespace GalteNia.Tests
             return p;
         }
 
-        // G1: mono-service starts the service (the agent listens and answers), SIGTERM stops it,
+        // mono-service starts the service (the agent listens and answers), SIGTERM stops it,
         // and GalteNia.log beside the program tells both.
         [Fact]
         public void MonoService_StartsAndStops_WritingGalteNiaLog()
@@ -65,7 +65,7 @@ namespace GalteNia.Tests
             Directory.Delete(dir, true);
         }
 
-        // G1: a start that fails (imPort no number) ends mono-service with an error instead of
+        // A start that fails (imPort no number) ends mono-service with an error instead of
         // leaving it running without the agent.
         [Fact]
         public void MonoService_FailedStart_EndsTheService()
@@ -80,7 +80,7 @@ namespace GalteNia.Tests
             Directory.Delete(dir, true);
         }
 
-        // G5: -u reaches the service manager through modService (which Mono lacks); a switch the
+        // -u reaches the service manager through modService (which Mono lacks); a switch the
         // program does not know does nothing.
         [Fact]
         public void Switches_ReachModService_UnknownDoesNothing()

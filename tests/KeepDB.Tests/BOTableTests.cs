@@ -24,7 +24,7 @@ public class BOTableTests
             return rs.get_fieldsInt(0);
     }
 
-    // K2: create the table, insert a parent and a child, update the child, read it back, refuse to
+    // Create the table, insert a parent and a child, update the child, read it back, refuse to
     // delete the parent the child points at, delete the child into the delete journal.
     [Fact]
     public void Table_CreateInsertUpdateGetDelete()

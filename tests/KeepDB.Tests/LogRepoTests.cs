@@ -14,7 +14,7 @@ public class ESLogRepoTests
         return r;
     }
 
-    // K3: add two operation logs, find one with a filter, save the log to a tab-separated file,
+    // Add two operation logs, find one with a filter, save the log to a tab-separated file,
     // append it to another, clear it.
     [Fact]
     public void OperationLog_AddGetAllSaveClear()
@@ -117,7 +117,7 @@ public class ESSysLogRepoTests
         return r;
     }
 
-    // K4: add system logs, list them, save them, clear them (with a backup), read a task's history.
+    // Add system logs, list them, save them, clear them (with a backup), read a task's history.
     [Fact]
     public void SystemLog_AddGetAllClearSaveTaskHis()
     {

@@ -327,7 +327,7 @@ public class RuleRepoTests
     }
 }
 
-// B11: a stored-procedure formula takes its parameters from the database and is saved and read back with them.
+// A stored-procedure formula takes its parameters from the database and is saved and read back with them.
 [Collection("db")]
 public class RuleProcedureTests
 {
@@ -366,7 +366,7 @@ public class RuleProcedureTests
     }
 }
 
-// B11: a WebApi reader formula over the seeded WebApi 员工信息 keeps what it sends and how it fills the form.
+// A WebApi reader formula over the seeded WebApi 员工信息 keeps what it sends and how it fills the form.
 [Collection("db")]
 public class RuleWebApiTests
 {

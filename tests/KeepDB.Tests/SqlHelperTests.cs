@@ -5,7 +5,7 @@ using Xunit;
 [Collection("db")]
 public class SqlHelperTests
 {
-    // K1: rows 1..7, filter Id>1 leaves 2..7; pages of 2 ordered by Id. dbVer 0 takes the
+    // Rows 1..7, filter Id>1 leaves 2..7; pages of 2 ordered by Id. dbVer 0 takes the
     // select-into-#qry path (forward for early pages, reversed for late ones), 611 row_number(),
     // 706 offset/fetch.
     [Theory]

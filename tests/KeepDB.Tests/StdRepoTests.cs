@@ -15,7 +15,7 @@ public class StdRepoTests
         return r;
     }
 
-    // B16: the designer's list of standards (frmDgn_SelectStd): each kind as its own class, with
+    // The designer's list of standards (frmDgn_SelectStd): each kind as its own class, with
     // its class path; a type filter, excluded or as a list.
     [Fact]
     public void FillStds_GetAll_KindsPathsAndTypeFilters()
@@ -60,7 +60,7 @@ public class StdRepoTests
         Assert.Null(r.GetOne("性别2"));
     }
 
-    // B16: an auto-id pattern's {yyyy}, {mm} are date parts (as GetMaxNumFromFldValue reads them); only
+    // An auto-id pattern's {yyyy}, {mm} are date parts (as GetMaxNumFromFldValue reads them); only
     // {field} is a form variable that frmDgn_FldStds asks to bind.
     [Fact]
     public void AutoId_DatePartsAreNoFormVariables()

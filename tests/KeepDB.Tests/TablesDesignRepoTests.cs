@@ -5,7 +5,7 @@ using Xunit;
 [Collection("db")]
 public class TablesDesignRepoTests
 {
-    // B17: a table has one clustered index; a new index takes the first free IX_table_n.
+    // A table has one clustered index; a new index takes the first free IX_table_n.
     [Fact]
     public void Indexes_OneClusteredAndFreeNames()
     {
@@ -19,7 +19,7 @@ public class TablesDesignRepoTests
         Assert.True(l.CheckClustered("IX_Staff_3"));
     }
 
-    // B16: an edited standard keeps its id, and is refused another standard's name.
+    // An edited standard keeps its id, and is refused another standard's name.
     [Fact]
     public void StdUpdate_KeepsIdRefusesTakenName()
     {
