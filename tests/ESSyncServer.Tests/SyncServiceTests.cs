@@ -66,7 +66,7 @@ public class SyncServiceTests
     }
 
     [Fact]
-    public void S1_StartsAndStopsUnderMonoService_WritingServiceLog()
+    public void StartsAndStopsUnderMonoService_WritingServiceLog()
     {
         Reset(1);
         Process host = Start(out string dir);
@@ -81,7 +81,7 @@ public class SyncServiceTests
     }
 
     [Fact]
-    public void S1_SharingOff_TheServiceStopsItselfAtStart()
+    public void SharingOff_TheServiceStopsItselfAtStart()
     {
         Reset(0);
         Process host = Start(out string dir);
@@ -97,7 +97,7 @@ public class SyncServiceTests
     // SyncMsg's XML names are hidden (blank): a request over TCP is framed and queued, but
     // SyncMsg.FromXml cannot read it, so it is logged and dropped there, unanswered.
     [Fact]
-    public void S2_RegistRequestOverTcp_StopsAtSyncMsgFromXml()
+    public void RegistRequestOverTcp_StopsAtSyncMsgFromXml()
     {
         Reset(1);
         Process host = Start(out string dir);
@@ -119,7 +119,7 @@ public class SyncServiceTests
     // distribution server of its database (or renames a sub server); the reply is where the hidden
     // names stop it.
     [Fact]
-    public void S2_Messages_ReachESSyncOnTheDatabase_ThenToXmlFails()
+    public void Messages_ReachESSyncOnTheDatabase_ThenToXmlFails()
     {
         Reset(1);
         Sql($"update es_sync_server set ListenPort = {Port + 1}");
@@ -150,7 +150,7 @@ public class SyncServiceTests
     // The timers tick every 60 s: at the first tick the due schedule of sub server 1 runs and the
     // sync info is refreshed; at the second the schedule of the gone server 99 stops the service.
     [Fact]
-    public void S3_ScheduleRunsOnItsTimers_AndAGoneServerStopsTheService()
+    public void ScheduleRunsOnItsTimers_AndAGoneServerStopsTheService()
     {
         Reset(1);
         Sql("insert into es_sync_log (ScheId, SubServerNo, ExecTime) values (0, 1, '2026-01-01 00:00:00');" +
