@@ -30,7 +30,7 @@ static class modMain
                 if (!(m_oParam.Length == 0))
                 {
                     m_sVersion = m_oParam[m_oParam.Length - 2];
-                    //Next to last command line argument (001 passes server, port, version, state).
+                    //Next to last command line argument (FenvaVex passes server, port, version, state).
                     m_iState = int.Parse(m_oParam[m_oParam.Length - 1]);
                     //Last command line argument.
                 }

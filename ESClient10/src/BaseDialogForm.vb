@@ -1,5 +1,5 @@
 ''' <summary>
-''' The add-in's dialogs' base: the client's (001) BaseDialogForm, compiled into the add-in, under
+''' The add-in's dialogs' base: the client's (FenvaVex's) BaseDialogForm, compiled into the add-in, under
 ''' the name the add-in's forms give it.
 ''' </summary>
 Public Class BaseDialogForm

@@ -50,7 +50,7 @@ End Enum
 ''' <summary>
 ''' How a field's cells are filled: hidden, read-only (-1), typed, or through a picker; the pickers
 ''' from ctlTreeFrom to ctlMultiTreeAll pop up over the cell. The numbers are the client's
-''' (CESxlEnum_ctlType in 001).
+''' (CESxlEnum_ctlType in FenvaVex).
 ''' </summary>
 Public Enum CESxlEnum_ctlType
     ctlHidden = -3

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The add-in's own timer calls and the template password of the session (the client, 001, has
+''' The add-in's own timer calls and the template password of the session (the client, FenvaVex, has
 ''' a module of the same name for its side).
 ''' </summary>
 Public Module ModESClient

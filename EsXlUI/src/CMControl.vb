@@ -419,7 +419,7 @@ Public Enum CESEnum_SaveChoice
 End Enum
 
 ''' <summary>
-''' The messages the add-in sends through the client, with the message server's numbers (002's
+''' The messages the add-in sends through the client, with the message server's numbers (GalteNia's
 ''' CESEnum_IMesop): a new record's and a saved work item's next work esopSubmitWi, a returned work
 ''' item esopUntreadWi.
 ''' </summary>

@@ -1,7 +1,7 @@
 Namespace FenvaVex
 ''' <summary>
 ''' The operations the client sends to the message service (FrmPub_SendMsg.SendESMsg, the "esop"
-''' attribute). A notice that is one of the message server's operations carries its number (002's
+''' attribute). A notice that is one of the message server's operations carries its number (GalteNia's
 ''' CESEnum_IMesop): registration esopLogin, logout esopLogout, a deleted work item esopDelWi, a returned one esopUntreadWi, ended
 ''' sessions esopSesTerminate, a changed schedule (plans, import tasks, the LDAP timing) esopSchChange,
 ''' rules esopRuleMessageApply; the client's own notices follow from 101.

@@ -1,4 +1,4 @@
-' Built into the client (001) and the add-in (009, which links this file).
+' Built into the client (FenvaVex) and the add-in (ESClient10, which links this file).
 Namespace Global.ESClient10
 ''' <summary>What the OCR service read: the invoice head's parts by name, its item lines, or the error.</summary>
 Public Class OCRInfo

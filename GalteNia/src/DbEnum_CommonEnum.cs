@@ -400,7 +400,7 @@ public enum CESEnum_LoginErrResult
     kLoginLdapUserPwdNoEnc = 19,
     kLoginPwdTypeIsNotSm3 = 20,
     kLoginMacNotValid = 21,
-    // The names the client (001) uses.
+    // The names the client (FenvaVex) uses.
     FpMatchFailed = kLoginNeedFp,
     UidEmpty = kLoginUsernameBlank,
     OtpAuthFailed = kloginNeedVerCode,
@@ -747,7 +747,7 @@ public enum CESEnum_MbFirstPage
 {
     Work = 0,
     Todo = 1,
-    // The names the client (001) uses.
+    // The names the client (FenvaVex) uses.
     CESMbFirstPageWork = Work,
     CESMbFirstPageTodo = Todo
 }

@@ -373,6 +373,6 @@ public partial class cSocket
     }
     #endregion
 
-    // What a removed client means to the server that uses the socket: 002 ends the IM session there.
+    // What a removed client means to the server that uses the socket: GalteNia ends the IM session there.
     partial void OnClientRemoved(string key, bool notify);
 }

@@ -1,4 +1,4 @@
--- 002 GalteNia: the tables its DBAgent uses, in the ES system database (Server.ini [Database] db).
+-- GalteNia: the tables its DBAgent uses, in the ES system database (Server.ini [Database] db).
 USE ESSystem;
 -- ES_ImUser: the online sessions, one row per client address (ClientIp:ClientPort).
 CREATE TABLE IF NOT EXISTS ES_ImUser (

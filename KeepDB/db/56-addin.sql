@@ -1,4 +1,4 @@
--- The add-in's (009) model: the actions of a template (cTmpActionRepo, 009 TmpAction.vb).
+-- The add-in's (ESClient10's) model: the actions of a template (cTmpActionRepo, ESClient10's TmpAction.vb).
 -- ObjType 1 a field's cells (ObjId the field id), 2 a shape (ObjId its id on SheetName), 3 a field's
 -- link; Type 1 jump (JumpType 1 to Target's cell, 2 to field Target), 2 close, 3 new book, 4
 -- operation group, 5 print, 6 rule, 7 save; Trigger 1 click, 2 right click.

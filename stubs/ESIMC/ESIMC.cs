@@ -1,6 +1,6 @@
 // Stand-in for ESIMC, the messaging client program: the desktop client hands it its notices as
 // XML (<x type="reg|unreg|resend" uid=.. sid=.. esop=.. .../>); it passes each on to the message
-// server (002 GalteNia) as a #PACK$<MsgInfoNew>...$PACK# frame and shows what the server sends
+// server (GalteNia) as a #PACK$<MsgInfoNew>...$PACK# frame and shows what the server sends
 // back in its window (caption "ESIMC", text box "txtX", as the client's ModIm names them) while
 // it is open.
 // The server is [IM] IMSERVER (default: the server the client signed in to) and IMPORT (default

@@ -1,5 +1,5 @@
 /* Stands in for kernel32.dll's private-profile (INI) functions, which Mono has no counterpart
- * for: GetPrivateProfileString and GetPrivateProfileInt, as 002's modIni calls them
+ * for: GetPrivateProfileString and GetPrivateProfileInt, as GalteNia's modIni calls them
  * ([DllImport("kernel32")], ANSI strings, which Mono passes as UTF-8).
  * Built as libkernel32.so beside GalteNia.exe; GalteNia.exe.config maps "kernel32" to it. */
 #include <stdio.h>

@@ -1,7 +1,7 @@
-/* Stands in for user32's SetTimer/KillTimer, which the add-in (009's ModESClient) declares for its timed formulas and
+/* Stands in for user32's SetTimer/KillTimer, which the add-in (ESClient10's ModESClient) declares for its timed formulas and
    saves; Mono's own user32 (libMonoSupportW) has neither. A timer is a thread that calls its procedure every uElapse
    milliseconds (at least 10, as Windows' USER_TIMER_MINIMUM) until KillTimer ends it; with no window (hWnd 0)
-   SetTimer gives the timer a new id. It stands in too for user32's SetForegroundWindow, which the client (001's
+   SetTimer gives the timer a new id. It stands in too for user32's SetForegroundWindow, which the client (FenvaVex's
    NativeMethods) calls to give its own window the focus back after a dialog's job (frmRun_DataPrint, BaseDialogForm:
    the process's main window) or to bring a window forward: there is no window manager here to raise a window, and
    the caller is the foreground process, for which Windows grants the call, so it reports success. */

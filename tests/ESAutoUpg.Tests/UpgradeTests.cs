@@ -6,7 +6,7 @@ using System.Linq;
 using System.Threading;
 using Xunit;
 
-// Runs ESAutoUpg.exe as 001 starts it, from a temporary program folder holding a copy of the build
+// Runs ESAutoUpg.exe as FenvaVex starts it, from a temporary program folder holding a copy of the build
 // output, in a process of its own; a small host there starts it and presses OK on each message box.
 public class UpgradeTests : IDisposable
 {

@@ -8,7 +8,7 @@ using System.Threading;
 using CLDBCommon;
 using Xunit;
 
-// 003's tests on the ES database (KeepDB/db/start-db.sh must have run; ES_DB_* as there).
+// ESSyncServer's tests on the ES database (KeepDB/db/start-db.sh must have run; ES_DB_* as there).
 // The service runs as a user starts it: its exe under mono-service, in a folder of its own.
 public class SyncServiceTests
 {

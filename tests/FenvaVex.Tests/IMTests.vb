@@ -3,7 +3,7 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>
-''' A client's notices go through its messaging client to the message server (002 GalteNia, in
+''' A client's notices go through its messaging client to the message server (GalteNia, in
 ''' this process on a database of its own) and what the server sends on shows at the other client:
 ''' a sign-in, and the end of its session.
 ''' </summary>

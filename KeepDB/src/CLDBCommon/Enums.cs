@@ -1,7 +1,7 @@
 namespace CLDBCommon
 {
     /// <summary>
-    /// Database kinds. MSSQL and MSSQLSERVER are one value (0, the default of 002's ServerIni);
+    /// Database kinds. MSSQL and MSSQLSERVER are one value (0, the default of GalteNia's ServerIni);
     /// Access and dmAccess likewise.
     /// </summary>
     public enum DBMSTypes
@@ -100,7 +100,7 @@ namespace CLDBCommon
     }
 
     /// <summary>
-    /// The user-data system columns, numbered from 0 in order as in 001.
+    /// The user-data system columns, numbered from 0 in order as in FenvaVex.
     /// </summary>
     public enum CESEnum_SysFld
     {

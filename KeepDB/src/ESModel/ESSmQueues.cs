@@ -130,7 +130,7 @@ public class ESMailQ : ESQueueRepo
 
 namespace ESCore
 {
-// The client's names for ES_ImQ's states and targets; the message server (002) reads the same columns with its own.
+// The client's names for ES_ImQ's states and targets; the message server (GalteNia) reads the same columns with its own.
 /// <summary>Messages to the users' clients (ESSystem.ES_ImQ, State 0 waiting, 1 sent, 2 failed).</summary>
 public enum CESEnum_ImQSendState
 {
