@@ -22,15 +22,15 @@ Namespace FenvaVex
                 Return "table"
             ElseIf tp = 17 Then
                 Return "view"
-            ElseIf tp = CInt(18) OrElse tp = CInt(19) Then
+            ElseIf tp = 18 OrElse tp = 19 Then
                 Return "ds"
-            ElseIf tp = CInt(20) Then
+            ElseIf tp = 20 Then
                 Return "nav"
-            ElseIf tp = CInt(22) Then
+            ElseIf tp = 22 Then
                 Return "caxwriter"
-            ElseIf tp = CInt(21) Then
+            ElseIf tp = 21 Then
                 Return "banner"
-            ElseIf tp = CInt(3) Then
+            ElseIf tp = 3 Then
                 Return "std"
             End If
             Return "folder"

@@ -215,7 +215,7 @@ Public Class FenvaVexOperator
 
     ''' <summary>The add-in brings the main window forward (late bound, as ESXlMain calls it).</summary>
     Public Sub ActivateCaxMain()
-        CType(g_fCaxMain, Form).Activate()
+        g_fCaxMain.Activate()
     End Sub
 
     Public Sub ShowDesignTmp() Implements IFenvaVexOperator.ShowDesignTmp
@@ -224,7 +224,7 @@ Public Class FenvaVexOperator
 
     Public Sub TmpProp(ByVal rtId As String, ByRef rtName As String, ByVal tabIndex As Integer) Implements IFenvaVexOperator.TmpProp
         ' Brings the main form forward before the template property dialog is shown.
-        CType(g_fCaxMain, Form).Activate()
+        g_fCaxMain.Activate()
         CMControl.TmpProp(rtId, rtName, tabIndex)
     End Sub
 

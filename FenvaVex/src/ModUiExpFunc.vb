@@ -64,7 +64,7 @@ Module ModUiExpFunc
             ' No resolver, so no external DTD or entity is fetched.
             xDoc.XmlResolver = Nothing
             xDoc.LoadXml(ruleDesc)
-            Dim headElm As System.Xml.XmlElement = CType(xDoc.DocumentElement, System.Xml.XmlElement)
+            Dim headElm As System.Xml.XmlElement = xDoc.DocumentElement
             ' With no children, txt is loaded as RTF. If it is not valid RTF, it falls back to
             ' plain text.
             If headElm.ChildNodes.Count = 0 Then

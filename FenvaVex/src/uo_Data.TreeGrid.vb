@@ -403,7 +403,7 @@ err_:
         Dim oItem As ToolStripMenuItem
 
         oItem = tbNavi.DropDownItems.Add(text)
-        With CType(oItem, ToolStripMenuItem)
+        With oItem
             .AutoToolTip = True
             .BackColor = System.Drawing.SystemColors.Control
             ' Name carries the map id that NaviClick passes to ShowMap.
