@@ -26,8 +26,7 @@ Public Class ArrayInstance
     Private Shared Function ArrDeclareWithLow(ByVal arrLow As Array, ByVal arrLength As Array) As Array
         ' CreateInstance takes the lengths first and the lower bounds second. Both casts need
         ' Integer arrays, which both public overloads pass. Elements start as Nothing.
-        Dim arr As Array = Array.CreateInstance(GetType(System.Object), DirectCast(arrLength, Integer()), DirectCast(arrLow, Integer()))
-        Return arr
+        Return Array.CreateInstance(GetType(System.Object), DirectCast(arrLength, Integer()), DirectCast(arrLow, Integer()))
     End Function
 End Class
 End Namespace

@@ -14,8 +14,7 @@ Module modWebRequest
             req.Method = "Get"
             req.Proxy = Nothing
             stmR = New StreamReader(req.GetResponse().GetResponseStream())
-            Dim respHTML As String = stmR.ReadToEnd()
-            Return respHTML
+            Return stmR.ReadToEnd()
         Catch ex As Exception
             ' Only the message is kept; the original exception type and stack trace are lost.
             Throw New Exception(ex.Message)
