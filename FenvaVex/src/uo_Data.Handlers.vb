@@ -7,7 +7,7 @@ Partial Public Class uo_Data
     Inherits Uo_BaseControl
 
     ''' <summary>Builds the tree once the control shows (queued by Init).</summary>
-    Private Sub bz()
+    Private Sub InitTreeQueued()
         InitTree()
     End Sub
 

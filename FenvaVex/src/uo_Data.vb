@@ -110,8 +110,8 @@ Partial Public Class uo_Data
     Public Overrides Sub Init()
         MyBase.Init()
         m_oState = New dataStateSet
-        ' Queued on the UI thread, so bz runs after Init returns.
-        BeginInvoke(New MyDelegate(AddressOf bz))
+        ' Queued on the UI thread, so InitTreeQueued runs after Init returns.
+        BeginInvoke(New MyDelegate(AddressOf InitTreeQueued))
     End Sub
 
     Private m_arrTransPar(10) As Object
