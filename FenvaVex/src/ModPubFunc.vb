@@ -55,7 +55,6 @@ Module ModPubFunc
     ''' <remarks></remarks>
     Public Function F_NumToDate(ByVal x As Object, _
                                 Optional ByVal fmt As Integer = 0, Optional ByVal timeFmt As CESEnum_TimeFmt = CESEnum_TimeFmt.DateOrTime) As String
-        Dim s As String
         If Not IsNumeric(x) Then
             Return ""
         End If
@@ -108,8 +107,7 @@ Module ModPubFunc
             ' 1899-12-30 is the date that serial 0 maps to above.
             sDate = "1899-12-30"
         End If
-        s = sDate & " " & sTime
-        Return s
+        Return sDate & " " & sTime
     End Function
 
 

@@ -1050,12 +1050,7 @@ ErrHand:
     End Sub
 
     Public Function GetTempPath() As String
-        Dim sTempPath As String
-        Dim tempPath1 As String = ""
-        tempPath1 = Application.StartupPath & "\Temp"
-
-        sTempPath = tempPath1
-        Return sTempPath
+        Return Application.StartupPath & "\Temp"
     End Function
     ''' <summary>
     ''' Returns True when no change is required or a new password was entered. Returns False when
