@@ -1,6 +1,6 @@
 Namespace FenvaVex
 Partial Public Class frmAdm_SysOption
-    ' The option switches that enable the fields they govern, and the checks before saving (handlers.md).
+    ' The option switches that enable the fields they govern, and the checks before saving.
 
     Public Sub New()
         InitializeComponent()

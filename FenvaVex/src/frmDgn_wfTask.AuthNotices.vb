@@ -1,6 +1,6 @@
 Namespace FenvaVex
 ' The members of frmDgn_wfTask its other pieces call and no given piece holds: who does the task,
-' the deadline, the fields, the data it hands on, and its messages (the handlers of handlers.md).
+' the deadline, the fields, the data it hands on, and its messages.
 Partial Friend Class frmDgn_wfTask
     Inherits BaseDialogForm
 

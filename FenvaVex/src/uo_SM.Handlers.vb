@@ -2,7 +2,7 @@ Namespace FenvaVex
 Partial Public Class uo_SM
     Inherits Uo_BaseControl
 
-    ' The members of uo_SM its other pieces call and its handlers (handlers.md).
+    ' The members of uo_SM its other pieces call and its handlers.
 
     Private Sub uo_SM_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         m_uoSearch.Grid = grd
