@@ -255,7 +255,7 @@ LocalErr:
             .DsId = m_iDsId
             .LinkName = m_sLinkName
             .CanMap = m_bCanMap
-			.IsView = CBool(m_sType = "V")
+			.IsView = (m_sType = "V")
 			.Schem = m_sSchem
 			.Catalog = m_sDb
 			.FdsDbmsType = m_iDbmsType

@@ -66,7 +66,7 @@ Partial Public Class frmAdm_User
                     grdRole.Text(k, 4) = LoadResString("R37808")
                     grdRole.Text(k, 5) = 2
                 End If
-            ElseIf CStr(grdRole.Text(k, 6)) Then
+            ElseIf grdRole.Text(k, 6) Then
                 If grdRole.Text(k, 5) <> 2 Then
                     grdRole.Text(k, 3) = m_iDeptID
                     grdRole.Text(k, 4) = ""
@@ -137,7 +137,7 @@ Partial Public Class frmAdm_User
         ' Collects every StdId into one comma-separated filter, so a single GetAll call loads all
         ' the standards the rows refer to.
         For i = 0 To m_oSettings.Count - 1
-            oSet = DirectCast(m_oSettings.Item(i), ESUserAddPropSetting)
+            oSet = m_oSettings.Item(i)
             If Not String.IsNullOrEmpty(oSet.StdId) Then PubFunc.AppItemToList(oSet.StdId, f.Id, ",", False)
         Next
         oStds = oRepo.GetAll(f)
@@ -145,7 +145,7 @@ Partial Public Class frmAdm_User
 
         sVal = ""
         For i = 0 To m_oSettings.Count - 1
-            oSet = DirectCast(m_oSettings.Item(i), ESUserAddPropSetting)
+            oSet = m_oSettings.Item(i)
             With oSet
                 ' Only settings whose real name starts with "[APF" become grid rows.
                 If .RealName.StartsWith("[APF") Then
@@ -449,7 +449,7 @@ ErrorHandler:
         Dim sTitle As String
 
         eTp = grdAddProp.Text(e.RowIndex, 5)
-        sId = CStr(grdAddProp.Text(e.RowIndex, 6))
+        sId = grdAddProp.Text(e.RowIndex, 6)
         sBaseType = CType(CInt(grdAddProp.Text(e.RowIndex, 7)), CESEnum_BaseType)
         arrTree = Nothing
 

@@ -140,7 +140,7 @@ Partial Public Class frmAdm_User
             Dim args As String = ""
             ' On a clash, args receives the text shown in the error message, and nothing is saved.
             If Not m_oRepo.CheckUnique(m_oUser, args) Then
-                ErrorControl.EchoError(m_oUser.ErrNumber, ErrorControl.GetErrMsg(ResourceControl.LoadResString("R51745"), CType(args, String)), "")
+                ErrorControl.EchoError(m_oUser.ErrNumber, ErrorControl.GetErrMsg(ResourceControl.LoadResString("R51745"), args), "")
                 Exit Sub
             End If
 
@@ -257,14 +257,14 @@ Partial Public Class frmAdm_User
                 ' department.
                 iDeptID = m_iDeptID
                 ' An empty id becomes 0.
-                m_iDeptID = CType(If(aryStr(0).Equals(""), 0, CInt(aryStr(0))), Integer)
+                m_iDeptID = If(aryStr(0).Equals(""), 0, CInt(aryStr(0)))
                 If Not GetRestrictRoles() Then
                     m_iDeptID = iDeptID
                     Exit Sub
                 End If
-                txtDept.Text = CStr(aryStr(1))
-                m_sDeptNo = CStr(aryStr(3))
-                m_sDeptFullName = CStr(aryStr(2))
+                txtDept.Text = aryStr(1)
+                m_sDeptNo = aryStr(3)
+                m_sDeptFullName = aryStr(2)
                 m_bIsOuter = bIsOuter
                 Me.SetOuter()
             End If
@@ -282,10 +282,10 @@ Partial Public Class frmAdm_User
             If PubSelectFunc.SelectDept(superDeptId, sDept) Then
                 If sDept = "" Then Exit Sub
                 aryStr = sDept.Split("|")
-                txtSuperDept.Text = CStr(aryStr(1))
+                txtSuperDept.Text = aryStr(1)
                 ' Here 0 means no department. The OK handler then stores DeptId 0 for a role-type
                 ' manager.
-                m_iSuperDeptID = CType(If(aryStr(0).Equals(""), 0, CInt(aryStr(0))), Integer)
+                m_iSuperDeptID = If(aryStr(0).Equals(""), 0, CInt(aryStr(0)))
             End If
         Catch ex As Exception
             ErrorControl.EchoError(, ex.Message, Me.Text)

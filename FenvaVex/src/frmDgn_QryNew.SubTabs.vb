@@ -79,7 +79,7 @@ Partial Public Class frmDgn_QryNew
     ''' <summary>Puts the sub-tables of grdSubTab and every table's fields into m_oQry.</summary>
     Private Sub SaveSubTabsAndFlds()
         SaveFlds()
-        m_oQry.Flds = If(CType(m_hFlds(CInt(m_oQry.Ds.DtId)), cESQryFlds), New cESQryFlds)
+        m_oQry.Flds = If(CType(m_hFlds(m_oQry.Ds.DtId), cESQryFlds), New cESQryFlds)
         m_oQry.SubTabs.Clear()
         For i As Integer = 0 To grdSubTab.RowCount - 1
             Dim t As New cESQrySubTab
@@ -87,7 +87,7 @@ Partial Public Class frmDgn_QryNew
             t.DtId = grdSubTab.Text(i, CESEnum_GrdSubTab.DtId)
             t.JoinCond = grdSubTab.Text(i, CESEnum_GrdSubTab.JoinCond)
             t.IsDistinct = grdSubTab.Text(i, CESEnum_GrdSubTab.IsDistinct) = "True"
-            t.Flds = If(CType(m_hFlds(CInt(t.DtId)), cESQryFlds), New cESQryFlds)
+            t.Flds = If(CType(m_hFlds(t.DtId), cESQryFlds), New cESQryFlds)
             m_oQry.SubTabs.Add(t)
         Next
     End Sub
@@ -163,8 +163,8 @@ Partial Public Class frmDgn_QryNew
             Dim ok As Boolean
             cond = InputText(cbotbName.Text & " = " & grdSubTab.Text(e.RowIndex, CESEnum_GrdSubTab.DtName) & ": " & ResourceControl.LoadResString("R53966", "关联条件"), Me.Text, cond, , , , ok)
             If Not ok Then Exit Sub
-            Dim main As ESDBTable = m_oTabRepo.GetOne(CStr(cbotbName.Text), True)
-            Dim subTab As ESDBTable = m_oTabRepo.GetOne(CStr(grdSubTab.Text(e.RowIndex, CESEnum_GrdSubTab.DtName)), True)
+            Dim main As ESDBTable = m_oTabRepo.GetOne(cbotbName.Text, True)
+            Dim subTab As ESDBTable = m_oTabRepo.GetOne(grdSubTab.Text(e.RowIndex, CESEnum_GrdSubTab.DtName), True)
             If main Is Nothing OrElse subTab Is Nothing Then Err.Raise(m_oTabRepo.ErrNumber, , m_oTabRepo.ErrDescription)
             For Each pair As String In cond.Split(","c)
                 Dim p() As String = pair.Split("="c)

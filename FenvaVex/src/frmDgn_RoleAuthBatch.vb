@@ -294,7 +294,7 @@ Public Class frmDgn_RoleAuthBatch
 
         sSoundBarcode = g_oEMnew.GetURecent(g_newConnState.loginInfo.userId, Enum_URecType.CMSoundBarCode)
 
-        For i As Integer = 0 To CInt(grdObj.RowCount - 1)
+        For i As Integer = 0 To grdObj.RowCount - 1
             AppItemToList(grdObj.Text(i, 1), rtIds, ",", False)
         Next
 

@@ -188,7 +188,7 @@ err_Renamed:
         For Each o In f
             nodeRoot = Me.tv.GetNode(sRootPrefix & CStr(o.Key))
             If nodeRoot IsNot Nothing Then
-                nodeRoot.Text = o.Value & "(" & CShort(GetRuleNum(o.Key)) & ")"
+                nodeRoot.Text = o.Value & "(" & GetRuleNum(o.Key) & ")"
             End If
         Next
     End Sub
@@ -418,48 +418,48 @@ err_Renamed:
             ' Tree layout: an "All" root with the fetch node K0 and the write-back group K-3 under
             ' it. The write-back types hang under K-3.
             nodeRoot = sRootPrefix & CStr(CESEnum_TN.NodAll)
-            .AddNode(nodeRoot, ResourceControl.LoadResString("R36342") & "(" & CShort(GetRuleNum()) & ")", "", "", "", False, False, False, Nothing)
+            .AddNode(nodeRoot, ResourceControl.LoadResString("R36342") & "(" & GetRuleNum() & ")", "", "", "", False, False, False, Nothing)
 
             nodeId = sRootPrefix & CStr(0)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36343") & "(" & CShort(GetRuleNum(CStr(0))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36343") & "(" & GetRuleNum(CStr(0)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             nodeId = sRootPrefix & CStr(CESEnum_TN.NodBack)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36344") & "(" & CShort(GetRuleNum(CStr(CESEnum_TN.NodBack))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36344") & "(" & GetRuleNum(CStr(CESEnum_TN.NodBack)) & ")", nodeRoot, "", "", False, False, False, Nothing)
 
             nodeRoot = sRootPrefix & CStr(CESEnum_TN.NodBack)
             nodeId = sRootPrefix & CStr(1)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36345") & "(" & CShort(GetRuleNum(CStr(1))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36345") & "(" & GetRuleNum(CStr(1)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             nodeId = sRootPrefix & CStr(3)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36346") & "(" & CShort(GetRuleNum(CStr(3))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36346") & "(" & GetRuleNum(CStr(3)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             nodeId = sRootPrefix & CStr(4)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36347") & "(" & CShort(GetRuleNum(CStr(4))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36347") & "(" & GetRuleNum(CStr(4)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             nodeId = sRootPrefix & CStr(2)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36348") & "(" & CShort(GetRuleNum(CStr(2))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36348") & "(" & GetRuleNum(CStr(2)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             nodeId = sRootPrefix & CStr(7)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36349") & "(" & CShort(GetRuleNum(CStr(7))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36349") & "(" & GetRuleNum(CStr(7)) & ")", nodeRoot, "", "", False, False, False, Nothing)
 
 
             ' SMS and email nodes appear when the service is enabled or when rules of that type
             ' already exist, so existing rules stay reachable.
             If Me.m_bSMSOpen Or Me.GetRuleNum(CStr(5)) > 0 Then
                 nodeId = sRootPrefix & CStr(5)
-                .AddNode(nodeId, ResourceControl.LoadResString("R36350") & "(" & CShort(GetRuleNum(CStr(5))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+                .AddNode(nodeId, ResourceControl.LoadResString("R36350") & "(" & GetRuleNum(CStr(5)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             End If
             If Me.m_bEmailOpen Or Me.GetRuleNum(CStr(6)) > 0 Then
                 nodeId = sRootPrefix & CStr(6)
-                .AddNode(nodeId, ResourceControl.LoadResString("R36351") & "(" & CShort(GetRuleNum(CStr(6))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+                .AddNode(nodeId, ResourceControl.LoadResString("R36351") & "(" & GetRuleNum(CStr(6)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             End If
 
             nodeId = sRootPrefix & CStr(11)
-            .AddNode(nodeId, ResourceControl.LoadResString("R36354", "新建消息") & "(" & CShort(GetRuleNum(CStr(11))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+            .AddNode(nodeId, ResourceControl.LoadResString("R36354", "新建消息") & "(" & GetRuleNum(CStr(11)) & ")", nodeRoot, "", "", False, False, False, Nothing)
 
             ' The "new word" node appears only when the login's feature level is above 3.
             If g_newConnState.loginInfo.feature > 3 Then
                 nodeId = sRootPrefix & CStr(12)
-                .AddNode(nodeId, ResourceControl.LoadResString("R36362", "新建word") & "(" & CShort(GetRuleNum(CStr(12))) & ")", nodeRoot, "", "", False, False, False, Nothing)
+                .AddNode(nodeId, ResourceControl.LoadResString("R36362", "新建word") & "(" & GetRuleNum(CStr(12)) & ")", nodeRoot, "", "", False, False, False, Nothing)
             End If
             ' WebApi formulas (read into the form, send the form) and stored-procedure ones (a query fills the form, a call only runs it)
             For Each t As Integer In New Integer() {Enum_RuleType.eRuleWebApiReader, Enum_RuleType.eRuleWebApiWriter, Enum_RuleType.eRuleProcedureQry, Enum_RuleType.eRuleProcedureExec}
-                .AddNode(sRootPrefix & CStr(t), GetRuleTypeName(t) & "(" & CShort(GetRuleNum(CStr(t))) & ")", sRootPrefix & CStr(CESEnum_TN.NodAll), "", "", False, False, False, Nothing)
+                .AddNode(sRootPrefix & CStr(t), GetRuleTypeName(t) & "(" & GetRuleNum(CStr(t)) & ")", sRootPrefix & CStr(CESEnum_TN.NodAll), "", "", False, False, False, Nothing)
             Next
             .Nodes.Item(0).Expand()
             .GetNode(nodeRoot).Expand()
@@ -728,7 +728,7 @@ err_Renamed:
             ElseIf sFlag = CType(CESEnum_TN.NodBack, String) Then
                 GetRuleTypeList = Me.m_oRulesRoot.SelectNodes("r[@f != 0 and @f != 9]")
             Else
-                GetRuleTypeList = Me.m_oRulesRoot.SelectNodes("r[@f=" & CStr(sFlag) & "]")
+                GetRuleTypeList = Me.m_oRulesRoot.SelectNodes("r[@f=" & sFlag & "]")
             End If
         End If
     End Function
@@ -759,7 +759,7 @@ err_Renamed:
             With Me.grd
                 ' The upper bound is evaluated once, before i is reset to 0, so reusing i as both
                 ' row count and loop counter is valid.
-                For i = 0 To CInt(i) - 1
+                For i = 0 To i - 1
                     oNode = CType(rows.Item(i), System.Xml.XmlElement)
                     SetGrid1Row(i, oNode)
 

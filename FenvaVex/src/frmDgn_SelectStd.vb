@@ -148,7 +148,7 @@ GetStdEx:
         ' directly to refill the grid from the reloaded data. The tree is not rebuilt here.
         tv_AfterSelect(Me.tv, New System.Windows.Forms.TreeViewEventArgs(Me.tv.CurrentNode()))
         If newStdName <> "" Then
-            Me.grd.SelectedRow(grd.FindRow((CESEnum_StdGH.StdName), CType(newStdName, String), 0))
+            Me.grd.SelectedRow(grd.FindRow((CESEnum_StdGH.StdName), newStdName, 0))
         End If
     End Sub
 
@@ -183,7 +183,7 @@ GetStdEx:
         If Me.m_sStdId <> "" Then
             ' With incoming ids, the node of the incoming type is opened so SetGrd can preselect
             ' them; otherwise Nodes(0) is the "k0" root.
-            tv.SelectedNode = tv.GetNode("k" & CInt(m_iStdType))
+            tv.SelectedNode = tv.GetNode("k" & m_iStdType)
         Else
             tv.SelectedNode = tv.Nodes(0)
         End If
@@ -407,7 +407,7 @@ GetStdEx:
             arrType = New ESFillStds
             For i = 0 To m_oStds.Count - 1
                 ' The "all" view lists every specification except Dynamic ones.
-                If CType(Me.m_oStds.Item(i), StdBase).StdType <> CESEnum_StdType.Dynamic Then
+                If Me.m_oStds.Item(i).StdType <> CESEnum_StdType.Dynamic Then
                     arrType.Add(Me.m_oStds.Item(i))
                 End If
             Next
@@ -416,7 +416,7 @@ GetStdEx:
             arrType = New ESFillStds
             If classId = "" Then
                 For i = 0 To m_oStds.Count - 1
-                    If InStr(1, strType, "," & CInt(CType(Me.m_oStds.Item(i), StdBase).StdType) & ",") > 0 Then
+                    If InStr(1, strType, "," & CInt(Me.m_oStds.Item(i).StdType) & ",") > 0 Then
                         arrType.Add(Me.m_oStds.Item(i))
                     End If
                 Next
@@ -426,7 +426,7 @@ GetStdEx:
                 ' ".112.". This branch filters by path alone and does not check stdType.
                 classId = "." & classId & "."
                 For i = 0 To m_oStds.Count - 1
-                    If InStr(1, CType(Me.m_oStds.Item(i), StdBase).Path, classId) > 0 Then
+                    If InStr(1, Me.m_oStds.Item(i).Path, classId) > 0 Then
                         arrType.Add(Me.m_oStds.Item(i))
                     End If
                 Next
@@ -599,7 +599,7 @@ GetStdEx:
             Exit Sub
         End If
 
-        strTemp = CType(grd.get_Text(rowIndex, columnIndex), String)
+        strTemp = grd.get_Text(rowIndex, columnIndex)
         Select Case strTemp
             Case CStr(CESEnum_StdType.AutoId)
                 Me.btnProperty.Enabled = True

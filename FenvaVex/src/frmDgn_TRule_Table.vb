@@ -871,10 +871,10 @@ ErrHandler:
             For i = 0 To .Count - 1
                 If Mid(tv.CurrentNode.Name, 2) = .Item(i).Path Or
                     InStr(1, .Item(i).Path, "." & Mid(tv.CurrentNode.Name, 2) & ".") > 0 Then
-                    sRuleIds = IIf(sRuleIds = "", CStr(.Item(i).Id), sRuleIds & "," & CStr(.Item(i).Id))
+                    sRuleIds = IIf(sRuleIds = "", .Item(i).Id, sRuleIds & "," & .Item(i).Id)
                 ElseIf tv.CurrentNode.Name = "N" & CESEnum_TreeNode.NodOtherUnderTmp Then
                     If .Item(i).Path = "" Then
-                        sRuleIds = IIf(sRuleIds = "", CStr(.Item(i).Id), sRuleIds & "," & CStr(.Item(i).Id))
+                        sRuleIds = IIf(sRuleIds = "", .Item(i).Id, sRuleIds & "," & .Item(i).Id)
                     End If
                 End If
             Next

@@ -65,9 +65,9 @@ Partial Friend Class frmDgn_Tables
         ' For example, "2:2:filldate" sets m_arrOrdNo(1) = -1 and m_arrOrdType(1) = 1. An entry
         ' with fewer than three parts throws, and an unknown name still sets the type.
         If Not String.IsNullOrEmpty(t.SysFldOrd) Then
-            arr = t.SysFldOrd.Split(CChar(CStr(",")))
+            arr = t.SysFldOrd.Split(CChar(","))
             For Each strFldTypes In arr
-                arrFldTypes = strFldTypes.Split(CChar(CStr(":")))
+                arrFldTypes = strFldTypes.Split(CChar(":"))
                 If arrFldTypes(2).ToLower = "filldate" Then
                     m_arrOrdNo(arrFldTypes(0) - 1) = -1
                 ElseIf arrFldTypes(2).ToLower = "lstfilldate" Then

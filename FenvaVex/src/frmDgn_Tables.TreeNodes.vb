@@ -495,7 +495,7 @@ Partial Friend Class frmDgn_Tables
             typeCD = tvKey
             realKey = ""
         End If
-        tp = CStr(Mid(typeCD, 2))
+        tp = Mid(typeCD, 2)
     End Sub
 
     '初始化表层树的弹出菜单（工具条不初始化）

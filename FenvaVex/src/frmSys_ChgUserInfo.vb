@@ -186,9 +186,9 @@ Public Class frmSys_ChgUserInfo
                         ' other DBMSs use double quotes, e.g. "[Dept]" or "Dept" in quotes both
                         ' become Dept.
                         If g_newConnState.dbmsType <> CLDBCommon.DBMSTypes.dmAccess Then
-                            strRealFld = CStr(.Text(i, CESEnum_GH.FldRealName)).Replace("""", "").Replace("""", "")
+                            strRealFld = .Text(i, CESEnum_GH.FldRealName).Replace("""", "").Replace("""", "")
                         Else
-                            strRealFld = CStr(.Text(i, CESEnum_GH.FldRealName)).Replace("[", "").Replace("]", "")
+                            strRealFld = .Text(i, CESEnum_GH.FldRealName).Replace("[", "").Replace("]", "")
                         End If
 
                         ' An empty cell is stored as Nothing rather than "".
