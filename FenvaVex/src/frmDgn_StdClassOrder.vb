@@ -12,8 +12,7 @@ Public Class frmDgn_StdClassOrder
         m_iSuperId = superId
         m_iStdType = stdType
 
-        Dim oRes As DialogResult = Me.ShowDialog()
-        Return oRes
+        Return Me.ShowDialog()
     End Function
 
     ''' <summary>

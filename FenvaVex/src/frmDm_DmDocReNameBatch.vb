@@ -54,8 +54,7 @@ Public Class frmDm_DmDocReNameBatch
         m_sDocIds = docIds
         m_sDocNames = docNames
         m_sFileNames = fileNames
-        Dim ret As DialogResult = Me.ShowDialog()
-        Return ret
+        Return Me.ShowDialog()
     End Function
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click

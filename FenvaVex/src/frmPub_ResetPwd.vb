@@ -26,8 +26,7 @@ Public Class frmPub_ResetPwd
         m_oUser = oUser
         m_sUserLogin = userLogin
         MyClass.ShowDialog()
-        Dim rtn1 As DialogResult = MyClass.DialogResult
-        Return rtn1
+        Return MyClass.DialogResult
     End Function
 
     Private Function sendVerCode() As Boolean
