@@ -260,7 +260,7 @@ Public Class frmDgn_TmpWordSaveAs
     End Sub
     Private Sub InitTable()
         Dim lRow As Integer
-        Dim lCol As Integer
+        Dim lRowCnt As Integer
         Dim oTab As ESRtTable
 
         Try
@@ -273,10 +273,10 @@ Public Class frmDgn_TmpWordSaveAs
             If m_oOldTabs Is Nothing Then _
                 ErrorControl.EchoError(m_oRttRepo.ErrNumber, m_oRttRepo.ErrDescription, "", True, 0) : Exit Sub
 
-            lCol = m_oOldTabs.Count
-            gridTab.RowCount = lCol
+            lRowCnt = m_oOldTabs.Count
+            gridTab.RowCount = lRowCnt
 
-            For lRow = 0 To lCol - 1
+            For lRow = 0 To lRowCnt - 1
                 oTab = m_oOldTabs.Item(lRow)
                 gridTab.SetRow(lRow, oTab.Name, "", IIf(oTab.Created, 1, 0))
             Next
@@ -297,7 +297,7 @@ Public Class frmDgn_TmpWordSaveAs
 
     Private Sub InitRule()
         Dim lRow As Integer
-        Dim lCol As Integer
+        Dim lRowCnt As Integer
         Dim filterR As CESType_FilterRule
         With grdRules
             .ClearCols()
@@ -326,11 +326,11 @@ Public Class frmDgn_TmpWordSaveAs
             chkRule.Enabled = False
         Else
             chkRule.Checked = True
-            lCol = m_oRules.Count
+            lRowCnt = m_oRules.Count
             With grdRules
-                .RowCount = lCol
+                .RowCount = lRowCnt
 
-                For lRow = 0 To lCol - 1
+                For lRow = 0 To lRowCnt - 1
                     ' The rule type display text comes from resource "R" plus 36315 + RuleType.
                     ' For example, RuleType 2 reads "R36317".
                     .SetRow(lRow, m_oRules.Item(lRow).RuleName, ResourceControl.LoadResString("R" & (36315 + m_oRules.Item(lRow).RuleType)), GetOpDisp(m_oRules.Item(lRow).Op), m_oRules.Item(lRow).RuleId)
