@@ -302,7 +302,7 @@ Public Class frmDgn_AttchFldJoin
     End Sub
     Private Function Valid()
         Dim bValid As Boolean = True
-        Dim iRow, iCol As Integer
+        Dim iRow, iFldRow As Integer
         bValid = Not cboDatatables.ItemData Is Nothing
         If Not bValid Then
             EchoMsg(LoadResString("R87210", "请选择数据表"))
@@ -328,17 +328,17 @@ Public Class frmDgn_AttchFldJoin
             EchoMsg(LoadResString("R87212", "请选择字段"))
             Return False
         End If
-        For iCol = 0 To grdFld.RowCount - 1
-            If grdFld.Checked(iCol) Then
-                Dim sName As String = grdFld.Text(iCol, Grd_Fld.Name).Trim
+        For iFldRow = 0 To grdFld.RowCount - 1
+            If grdFld.Checked(iFldRow) Then
+                Dim sName As String = grdFld.Text(iFldRow, Grd_Fld.Name).Trim
                 If Not String.IsNullOrEmpty(sName) Then
                     ' The cleaned name is written back so cmdOk_Click saves the same text. Blank
                     ' names are not checked here; they fall back to the field name.
                     sName = PureString(sName, "")
-                    grdFld.Text(iCol, Grd_Fld.Name) = sName
+                    grdFld.Text(iFldRow, Grd_Fld.Name) = sName
                     Dim sTag As String = ""
                     If Not Valid_ObjName(sName, sTag) Then
-                        grdFld.CurrentCell = grdFld.Rows(iCol).Cells(Grd_Fld.Name)
+                        grdFld.CurrentCell = grdFld.Rows(iFldRow).Cells(Grd_Fld.Name)
                         grdFld.Focus()
                         Return False
                     End If
