@@ -5,7 +5,7 @@ Namespace FenvaVex
 Public Class frmPub_LoginLogFilter
     Private m_oFilter As New CESType_FilterLoginLog
     Private m_bCanSelUser As Boolean
-    Private m_bSelUserIds As String
+    Private m_sSelUserIds As String
     Public Function ShowAndReturn(ByRef filter As CESType_FilterLoginLog, _
                                  ByVal canSelUser As Boolean) As DialogResult
         m_oFilter = filter
@@ -43,7 +43,7 @@ Public Class frmPub_LoginLogFilter
             ' Stored ids are used only while names are shown in the box; otherwise the filter's
             ' user ids are cleared.
             If txtUserLogins.Text <> "" Then
-                m_oFilter.userIds = m_bSelUserIds
+                m_oFilter.userIds = m_sSelUserIds
             Else
                 m_oFilter.userIds = ""
             End If
@@ -75,7 +75,7 @@ Public Class frmPub_LoginLogFilter
         Dim strSelUserIds As String = ""
         aryUserInfo = Nothing
         If PubSelectFunc.SelectUsers(strSelUserIds, aryUserInfo, strDeptId, 0, "", True) Then
-            m_bSelUserIds = strSelUserIds
+            m_sSelUserIds = strSelUserIds
             Me.txtUserLogins.Text = aryUserInfo.UserNames
         End If
 
