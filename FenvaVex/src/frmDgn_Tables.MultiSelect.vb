@@ -160,16 +160,13 @@ Partial Friend Class frmDgn_Tables
             Return ""
         End If
         Dim fxdFormat As CESEnum_FontClass
-        Dim v As String = ""
         Dim ele As XmlElement
         xmlDoc = New XmlDocument
         xmlDoc.LoadXml(xml)
         ele = xmlDoc.SelectSingleNode("root/numeral")
         ' The class attribute text is converted to a CESEnum_FontClass value.
         fxdFormat = ele.GetAttribute("class")
-        v = GetFontClassName(fxdFormat)
-
-        Return v
+        Return GetFontClassName(fxdFormat)
 
     End Function
 #End Region
