@@ -314,7 +314,7 @@ Partial Public Class frmAdm_InitData
                             If f.BaseType = CESEnum_BaseType.eString AndAlso f.L > 0 Then
                                 Dim sValue As String = rs.fieldsText(i)
                                 If sValue.Length > f.L Then
-                                    PubFunc.AppItemToList(ResourceControl.GetErrMsg(ResourceExternal.LoadResString("54965", "字段 @ 的限定长度是 @, 赋值内容 @ 超长。"), sFullName, f.L.ToString(), sValue.ToString()), msg, ",")
+                                    PubFunc.AppItemToList(ResourceControl.GetErrMsg(ResourceExternal.LoadResString("54965", "字段 @ 的限定长度是 @, 赋值内容 @ 超长。"), sFullName, f.L.ToString(), sValue), msg, ",")
                                 End If
                             End If
                         Next
