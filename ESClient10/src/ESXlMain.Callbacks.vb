@@ -3,11 +3,11 @@ Imports System.Threading
 ''' <summary>ESXlMain's own members its pieces call and none of them holds.</summary>
 Partial Public Class ESXlMain
     ''' <summary>The timer callbacks: the timed queries and the timed saves are due.</summary>
-    Private Sub br(ByVal hwnd As Integer, ByVal uMsg As Integer, ByVal idEvent As Integer, ByVal dwTime As Integer)
+    Private Sub OnTimeQryTimer(ByVal hwnd As Integer, ByVal uMsg As Integer, ByVal idEvent As Integer, ByVal dwTime As Integer)
         Invoke(New SendOrPostCallback(Sub(s) ExecTimeQry()), Nothing, True)
     End Sub
 
-    Private Sub bs(ByVal hwnd As Integer, ByVal uMsg As Integer, ByVal idEvent As Integer, ByVal dwTime As Integer)
+    Private Sub OnTimingSaveTimer(ByVal hwnd As Integer, ByVal uMsg As Integer, ByVal idEvent As Integer, ByVal dwTime As Integer)
         Invoke(New SendOrPostCallback(Sub(s) ExecTimingSave()), Nothing, True)
     End Sub
 

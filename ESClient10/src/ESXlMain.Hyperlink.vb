@@ -499,7 +499,7 @@ L0:
     Private Sub SetTime(ByVal execTime As DateTime)
         Try
             If m_oTimeDelegate Is Nothing Then
-                m_oTimeDelegate = AddressOf br
+                m_oTimeDelegate = AddressOf OnTimeQryTimer
             End If
             Dim ms As Int32 = CType(DateDiff(DateInterval.Second, Now, execTime) * 1000, Int32)
             If ms < 0 Then ms = 0

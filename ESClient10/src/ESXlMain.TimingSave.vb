@@ -164,7 +164,7 @@ Partial Public Class ESXlMain
         Try
             ' The delegate is held in a field so it stays alive for as long as the timer may call
             ' it.
-            If m_oTimingSaveDelegate Is Nothing Then m_oTimingSaveDelegate = AddressOf bs
+            If m_oTimingSaveDelegate Is Nothing Then m_oTimingSaveDelegate = AddressOf OnTimingSaveTimer
 
             ' The delay is whole seconds times 1000: a time 90 s ahead gives 90000 ms.
             m_iTimingSaveID = SetTimer(0, 0, DateDiff(DateInterval.Second, Now, execTime) * 1000, m_oTimingSaveDelegate)
