@@ -18,8 +18,8 @@ Public Class DesignKey
     ''' 3=standard
     ''' 31=api
     ''' </summary>
-    Friend Shared Function ftj(b As Integer) As String
-        Select Case b
+    Friend Shared Function FilePrefix(objType As Integer) As String
+        Select Case objType
             Case 1
                 Return "tmp"
             Case 14
