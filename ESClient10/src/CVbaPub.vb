@@ -188,9 +188,7 @@ Public Class CVbaPub
 
                 Return Nothing
             End If
-            Dim oFld As XlField = xlTabs.Item(desSheet).Fields.Item("F" & esf.Id)
-
-            Return oFld
+            Return xlTabs.Item(desSheet).Fields.Item("F" & esf.Id)
         End If
      
     End Function

@@ -165,8 +165,7 @@ Public Class ESClient10Operator
     ''' is handed to ReadXlsData by reference.
     ''' </summary>
     Public Function readXlsData(fileName As String, Optional cursor As Integer = 1, Optional fetchSize As Integer = 0, Optional ByRef toTheEnd As Boolean = False) As Object Implements IESClient10Operator.readXlsData
-        Dim result = g_oXlMain.ReadXlsData(fileName, cursor, fetchSize, toTheEnd)
-        Return result
+        Return g_oXlMain.ReadXlsData(fileName, cursor, fetchSize, toTheEnd)
     End Function
     Public Sub SaveAsRep(rcId As String, nameType As String, num As Integer, ByRef caseName As String, Optional fileType As CESEnum_ExportFileType = CESEnum_ExportFileType.LocalFile, Optional waterMarkXml As String = "") Implements IESClient10Operator.SaveAsRep
         g_oXlMain.SaveAsRep(rcId, nameType, num, caseName, fileType, False, waterMarkXml)

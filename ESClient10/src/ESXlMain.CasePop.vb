@@ -809,8 +809,7 @@ L2:
         th.SetApartmentState(ApartmentState.STA)
         th.Start(filter)
         th.Join()
-        Dim tmp As String = m_sFileName
-        Return tmp
+        Return m_sFileName
     End Function
 
 End Class

@@ -102,8 +102,7 @@ L1:
     End Sub
 
     Private Function EchoQuestionInExcel(ByVal msg As String, ByVal buttons As MessageBoxButtons, Optional defaultButton As MessageBoxDefaultButton = MessageBoxDefaultButton.Button2) As System.Windows.Forms.DialogResult
-        Dim result As System.Windows.Forms.DialogResult = ErrorControl.EchoMsg(msg, buttons, ResourceControl.LoadResString("R14"), MessageBoxIcon.None, defaultButton)
-        Return result
+        Return ErrorControl.EchoMsg(msg, buttons, ResourceControl.LoadResString("R14"), MessageBoxIcon.None, defaultButton)
     End Function
 
 

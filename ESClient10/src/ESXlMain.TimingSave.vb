@@ -406,8 +406,7 @@ L0:
     End Sub
     '判断工作簿是否open
     Public Function FileInBooks(fileName As String) As Boolean
-        Dim result = m_oBooks.Exists(fileName)
-        Return result
+        Return m_oBooks.Exists(fileName)
     End Function
 
     '关闭后处理

@@ -432,8 +432,7 @@ Partial Public Class xlOperator
         ' The table is refilled on each call. GetShapeObject only finds ids from the latest call
         ' and returns Nothing otherwise.
         m_oShapeHashtable.Clear()
-        Dim str As String = ExcelAddin.GetShapeAttribute(IsAll, m_oShapeHashtable)
-        Return str
+        Return ExcelAddin.GetShapeAttribute(IsAll, m_oShapeHashtable)
     End Function
     Public Function GetShapeObject(ByVal id As String) As Object Implements ESClient10.IOperator.GetShapeObject
         If m_oShapeHashtable.Count = 0 Then Return Nothing

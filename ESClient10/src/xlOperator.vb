@@ -120,8 +120,7 @@ Partial Public Class xlOperator
     ''' Always returns Application.Hwnd, whatever the Excel version, unlike MyHwnd.
     ''' </summary>
     Public Function Hwnd() As Integer Implements IOperator.Hwnd
-        Dim iHwnd As Integer = m_oXl.Hwnd
-        Return iHwnd
+        Return m_oXl.Hwnd
     End Function
 
     Public ReadOnly Property ActiveWorkbook As Object Implements IOperator.ActiveWorkbook

@@ -23,8 +23,7 @@ Public Class ShowData
     Friend Shared Function getGridPageSize() As Integer
         ' IIf evaluates both branches, so PageSize is read even when MultiPage is false; the
         ' result is then zero.
-        Dim m_PageSize As Integer = IIf(shq.MultiPage, shq.PageSize, 0)
-        Return m_PageSize
+        Return IIf(shq.MultiPage, shq.PageSize, 0)
     End Function
 
 End Class
