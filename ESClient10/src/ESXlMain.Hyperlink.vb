@@ -78,7 +78,7 @@ l1:
             If oFld.isHidden Then
                 GoTo L0
             End If
-            If oFld.CtlType = -3 Then
+            If oFld.CtlType = CESxlEnum_ctlType.ctlHidden Then
                 GoTo L0
             End If
             If oFld.BaseType = CESEnum_BaseType.Cbt_File Then

@@ -334,7 +334,7 @@ Partial Public Class ESXlMain
                 ctlType = fld.CtlType
                 '创建时间,编表时间,登记时间
                 If (fld.StdType = CESEnum_StdType.CreateTime OrElse fld.StdType = CESEnum_StdType.ModTime OrElse fld.StdType = CESEnum_StdType.SavTime OrElse fld.StdType = CESEnum_StdType.RegTime) AndAlso Not fld.StdMia _
-                    OrElse ctlType = CESxlEnum_ctlType.ctlMultiTreeAll OrElse ctlType = -1 OrElse ctlType = CESxlEnum_ctlType.ctlPicture _
+                    OrElse ctlType = CESxlEnum_ctlType.ctlMultiTreeAll OrElse ctlType = CESxlEnum_ctlType.ctlReadOnly OrElse ctlType = CESxlEnum_ctlType.ctlPicture _
                     OrElse ctlType = CESxlEnum_ctlType.ctlHidden OrElse g_oHome.UseFingerPrint AndAlso fld.InputFingerPrint Then
                     wBook.ActV = g_oOperator.value2
                 End If

@@ -19,7 +19,7 @@ Partial Public Class xlOperator
     Implements IOperator
 
     Public Function AddLink(ByVal shIdx As Integer, ByVal r As Integer, ByVal c As Integer, Optional ByVal path As String = "", Optional ByVal display As String = "", Optional ByVal linkFile As Boolean = False, Optional ByVal notSetStyle As Boolean = False,
-    Optional ByVal r2 As Integer = 0, Optional ByVal c2 As Integer = 0, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = 0) As Boolean
+    Optional ByVal r2 As Integer = 0, Optional ByVal c2 As Integer = 0, Optional ByVal setPromptStyleType As CESEnum_SetPromptStyleType = CESEnum_SetPromptStyleType.None) As Boolean
         Dim cell As Excel.Range
         Dim isSingleCell As Boolean
         Dim sh As Excel.Worksheet
