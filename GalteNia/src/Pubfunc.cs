@@ -253,7 +253,7 @@ public static partial class Pubfunc
             tick = (long)toNow.TotalSeconds;
             break;
         }
-        timeStamp = (long)Convert.ToInt64(tick);
+        timeStamp = Convert.ToInt64(tick);
         return timeStamp.ToString();
     }
     #region Param 系列函数

@@ -627,7 +627,7 @@ public class BOTable : BaseDBOperator
     {
         string name = fldName.ToLower();
         _CheckFldDefined(name);
-        ((BOFld)m_hFlds[name]).SetFilter(v, op, v1);
+        m_hFlds[name].SetFilter(v, op, v1);
     }
 
     /// <summary>
@@ -637,7 +637,7 @@ public class BOTable : BaseDBOperator
     {
         string name = fldName.ToLower();
         _CheckFldDefined(name);
-        ((BOFld)m_hFlds[name]).SetFilter("", "empty", null);
+        m_hFlds[name].SetFilter("", "empty", null);
     }
 
     /// <summary>
@@ -732,7 +732,7 @@ public class BOTable : BaseDBOperator
     {
         string name = fldName.ToLower();
         _CheckFldDefined(name);
-        ((BOFld)m_hFlds[name]).AddValue2Filter(v);
+        m_hFlds[name].AddValue2Filter(v);
     }
 
     /// <summary>
@@ -2106,7 +2106,7 @@ public class BOTable : BaseDBOperator
         {
             for (int i = 0; i < names.Length; i++)
             {
-                BOFld fld = (BOFld)m_hFlds[names[i]];
+                BOFld fld = m_hFlds[names[i]];
                 object cv = fld.Value(index);    // 当前值
                 object ov = fld.Value(index, true);   // 原值
                 // Null and empty string are treated as equal here, so changing a value from null
