@@ -326,9 +326,7 @@ public class modFileSystem
                     return null;
                 }
 
-                System.Object ret = d.DynamicInvoke(par);
-
-                return ret;
+                return d.DynamicInvoke(par);
             }
         }
         catch (Exception ex)

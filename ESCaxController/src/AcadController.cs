@@ -373,9 +373,7 @@ namespace ESCaxController
                 string s = property.GetValue(m_acApp).ToString();
 
 
-                bool ret = (bool)m_oAddInObject.GetType().InvokeMember("ConnIsValid", BindingFlags.GetProperty, null, m_oAddInObject, null);
-
-                return ret;
+                return (bool)m_oAddInObject.GetType().InvokeMember("ConnIsValid", BindingFlags.GetProperty, null, m_oAddInObject, null);
             }
             catch (System.Exception)
             {

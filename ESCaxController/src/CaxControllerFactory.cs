@@ -132,8 +132,7 @@ namespace ESCaxController
         //获取最新的版本
         public static string GetCurVer(int docType)
         {
-            string ver = CaxVersion.GetCurVer(docType, "");
-            return ver;
+            return CaxVersion.GetCurVer(docType, "");
         }
 
         /// <summary>

@@ -311,9 +311,7 @@ namespace ESCaxController
                 throw new Exception("获取 AddIn ProgId 失败，不支持 " + caxVersion);
             }
 
-            string ret = m_hCaxVersion2AddInProgId[caxVersion];
-
-            return ret;
+            return m_hCaxVersion2AddInProgId[caxVersion];
         }
 
         /// <summary>

@@ -541,8 +541,7 @@ public static partial class Pubfunc
         {
             return null;
         }
-        XmlElement element1 = (XmlElement) root.SelectSingleNode(cond);
-        return element1;
+        return (XmlElement) root.SelectSingleNode(cond);
     }
 
     public static void debug_log(string msg, string logfile = "")

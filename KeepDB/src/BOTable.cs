@@ -593,8 +593,7 @@ public class BOTable : BaseDBOperator
     {
         string name = fldName.ToLower();
         BOFld f = _TryGetValue(name);
-        object v = f.Value(index, oldValue);
-        return v;
+        return f.Value(index, oldValue);
     }
 
     /// <summary>

@@ -760,8 +760,7 @@ public static class SqlHelper
     internal static string _insteadQuotes(string s)
     {
         //替换成两个单引号
-        string S = s.Replace("'", "''");
-        return S;
+        return s.Replace("'", "''");
     }
     #endregion
 
