@@ -321,13 +321,13 @@ namespace ESCaxController
         /// </summary>
         public static string GetDD(int docType)
         {
-            string dullCultureName = Thread.CurrentThread.CurrentUICulture.ToString().ToLower();
-            if (!Pubfunc.f_itemExists(dullCultureName, "zh-hans|zh-hant|en", "|"))
+            string cultureName = Thread.CurrentThread.CurrentUICulture.ToString().ToLower();
+            if (!Pubfunc.f_itemExists(cultureName, "zh-hans|zh-hant|en", "|"))
             {
-                dullCultureName = dullCultureName.StartsWith("en") ? "en" : "zh-hans"; 
+                cultureName = cultureName.StartsWith("en") ? "en" : "zh-hans"; 
             }
             string SITEIF_HOME = Pubfunc.AssemblyDirectory;
-            string fileName = string.Format("{0}\\{1}\\dd_{2}.xml", SITEIF_HOME, dullCultureName, docType.ToString());
+            string fileName = string.Format("{0}\\{1}\\dd_{2}.xml", SITEIF_HOME, cultureName, docType.ToString());
             if (!File.Exists(fileName))
             {
                 throw new Exception(fileName + " not exists.");
