@@ -25,26 +25,26 @@ public static partial class Pubfunc
         oReg = new Regex(@"[~!@#$%^&,;'<>*\\/:：\?？\[\]\(\)（）\+\" +
 "%&\\|\"\"'{}\t\n\r]");
 
-        string text1 = "abcdefghijklmnopqrstuvwxyz";
-        int num2 = 0;
-        for (int num3 = 0; num3 < text1.Length; num3++)
+        string letters = "abcdefghijklmnopqrstuvwxyz";
+        int n = 0;
+        for (int i = 0; i < letters.Length; i++)
         {
-            a[num2] = text1[num3];
-            num2++;
+            a[n] = letters[i];
+            n++;
         }
 
-        text1 = text1.ToUpper();
-        for (int num3 = 0; num3 < text1.Length; num3++)
+        letters = letters.ToUpper();
+        for (int i = 0; i < letters.Length; i++)
         {
-            a[num2] = text1[num3];
-            num2++;
+            a[n] = letters[i];
+            n++;
         }
 
-        string text4 = "0123456789";
-        for (int num3 = 0; num3 < text4.Length; num3++)
+        string digits = "0123456789";
+        for (int i = 0; i < digits.Length; i++)
         {
-            a[num2] = text4[num3];
-            num2++;
+            a[n] = digits[i];
+            n++;
         }
     }
 
@@ -57,17 +57,17 @@ public static partial class Pubfunc
     {
         // A new Random is seeded from the clock, so calls made close together can return the same
         // string.
-        Random random1 = new Random();
-        string text2 = "";
-        int num1 = 0;
-        while (num1 < len)
+        Random rd = new Random();
+        string str = "";
+        int i = 0;
+        while (i < len)
         {
-            int num2 = a.Length;
-            int index = random1.Next(num2);
-            text2 += a[index];
-            num1++;
+            int charCount = a.Length;
+            int index = rd.Next(charCount);
+            str += a[index];
+            i++;
         }
-        return text2;
+        return str;
     }
 
     /// <summary>
@@ -84,9 +84,9 @@ public static partial class Pubfunc
     private static string _GetTimestamp() {
         // Seconds since this fixed local date, cast to int, fit in an int for about 68 years from
         // it.
-        DateTime time1 = new DateTime(2001, 3, 27);
-        TimeSpan span1 = DateTime.Now - time1;
-        return ((int) span1.TotalSeconds).ToString();
+        DateTime start = new DateTime(2001, 3, 27);
+        TimeSpan elapsed = DateTime.Now - start;
+        return ((int) elapsed.TotalSeconds).ToString();
     }
     
     /// <summary>
@@ -98,8 +98,8 @@ public static partial class Pubfunc
     {
         if (flag == 0)
         {
-            DateTime time1 = DateTime.Now;
-            return time1.ToString("yyyyMMddHHmmss");
+            DateTime now = DateTime.Now;
+            return now.ToString("yyyyMMddHHmmss");
         }
         return _GetTimestamp();
     }
@@ -112,7 +112,7 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string GetPathNotRepeat(string oldPath, ref string fileName)
     {
-        string text2 = "";
+        string newPath = "";
         if (!File.Exists(oldPath))
         {
             return oldPath;
@@ -121,29 +121,29 @@ public static partial class Pubfunc
         if (Path.HasExtension(oldPath))
         {
             string extension = Path.GetExtension(oldPath);
-            int num2 = 0;
+            int count = 0;
             do
             {
-                num2++;
+                count++;
                 // The counter is put before the extension with only an opening bracket, so "a.txt"
                 // becomes "a(1.txt", then "a(2.txt" and so on until a free name is found.
-                text2 = oldPath.Substring(0, oldPath.LastIndexOf(".")) + "(" + num2.ToString() + extension;
+                newPath = oldPath.Substring(0, oldPath.LastIndexOf(".")) + "(" + count.ToString() + extension;
             }
-            while (File.Exists(text2));
-            fileName = Path.GetFileName(text2);
-            return text2;
+            while (File.Exists(newPath));
+            fileName = Path.GetFileName(newPath);
+            return newPath;
         }
 
         // Without an extension the counter is appended straight to the path starting at 0, so
         // "data" becomes "data0"; fileName gets the same suffix.
-        int num1 = 0;
-        while (File.Exists(oldPath + num1.ToString()))
+        int suffix = 0;
+        while (File.Exists(oldPath + suffix.ToString()))
         {
-            num1++;
+            suffix++;
         }
-        text2 = oldPath + num1.ToString();
-        fileName = fileName + num1.ToString();
-        return text2;
+        newPath = oldPath + suffix.ToString();
+        fileName = fileName + suffix.ToString();
+        return newPath;
     }
 
     /// <summary>
@@ -152,23 +152,23 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string GetRndName()
     {
-        string text1 = System.DateTime.Now.ToOADate().ToString();
-        text1 = text1.Replace( @".", "" );    
+        string name = System.DateTime.Now.ToOADate().ToString();
+        name = name.Replace( @".", "" );    
     	// The OA date digits are cut or padded to 11 characters so the name part has a fixed
     	// length before the underscore.
-    	if ( text1.Length > 11 )
+    	if ( name.Length > 11 )
     	{
-    	    text1 = text1.Substring( 0, 11 );        
+    	    name = name.Substring( 0, 11 );        
     	}
     	else
     	{
-    	    text1 = text1.PadRight( 11, '0' );
+    	    name = name.PadRight( 11, '0' );
     	}
         
         // Next(0, 9999) gives 0 to 9998, padded to four digits, so for example 7 becomes "0007".
-        int num2 = new Random().Next(0, 9999);
-        text1 = text1 + "_" + num2.ToString().PadLeft(4, '0');
-        return text1;
+        int rnd = new Random().Next(0, 9999);
+        name = name + "_" + rnd.ToString().PadLeft(4, '0');
+        return name;
     }
 
     /// <summary>
@@ -178,24 +178,24 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string MD5_Str(string s)
     {
-        byte[] buffer2;
-        MD5CryptoServiceProvider provider1 = new MD5CryptoServiceProvider();
+        byte[] hash;
+        MD5CryptoServiceProvider md5 = new MD5CryptoServiceProvider();
         // Hashing Windows-1252 bytes gives results different from MD5_Str1 for any text outside
         // ASCII, and characters this code page lacks are replaced before hashing.
-        byte[] buffer5 = Encoding.GetEncoding("windows-1252").GetBytes(s);
-        buffer2 = provider1.ComputeHash(buffer5);
-        string text4 = "";
-        int num1 = 0;
+        byte[] bytes = Encoding.GetEncoding("windows-1252").GetBytes(s);
+        hash = md5.ComputeHash(bytes);
+        string hex = "";
+        int i = 0;
         do
         {
-            byte num2 = buffer2[num1];
-            text4 += num2.ToString("x2");
-            num1++;
+            byte b = hash[i];
+            hex += b.ToString("x2");
+            i++;
         }
-        while (num1 < buffer2.Length);
+        while (i < hash.Length);
         // The hex digits are written lower-case and then raised, so the result is 32 upper-case
         // characters.
-        return text4.ToUpper();
+        return hex.ToUpper();
     }
 
     /// <summary>
@@ -206,19 +206,19 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string MD5_File(string path, bool toUpper = true)
     {
-        MD5CryptoServiceProvider provider1 = new MD5CryptoServiceProvider();
-        string text1 = "";
+        MD5CryptoServiceProvider md5 = new MD5CryptoServiceProvider();
+        string hex = "";
         // FileShare.ReadWrite lets the hash be taken while another process has the file open for
         // writing.
         FileStream stream = new FileStream(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
         try
         {
-            byte[] input = provider1.ComputeHash(stream);
+            byte[] input = md5.ComputeHash(stream);
             int x = 0;
 
             while (x < input.Length)
             {
-                text1 = text1 + input[x].ToString("x2");
+                hex = hex + input[x].ToString("x2");
                 x++;
             }
 
@@ -233,9 +233,9 @@ public static partial class Pubfunc
         }
         if (!toUpper)
         {
-            return text1;
+            return hex;
         }
-        return text1.ToUpper();
+        return hex.ToUpper();
     }
 
     /// <summary>
@@ -245,18 +245,18 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string MD5_Str1(string s)
     {
-        byte[] buffer2 = new MD5CryptoServiceProvider().ComputeHash(Encoding.UTF8.GetBytes(s));
-        string text4 = "";
-        int num1 = 0;
+        byte[] hash = new MD5CryptoServiceProvider().ComputeHash(Encoding.UTF8.GetBytes(s));
+        string hex = "";
+        int i = 0;
         do
         {
-            byte num2 = buffer2[num1];
-            text4 += num2.ToString("x2");
-            num1++;
+            byte b = hash[i];
+            hex += b.ToString("x2");
+            i++;
         }
-        while (num1 < buffer2.Length);
+        while (i < hash.Length);
         // Unlike MD5_Str this result stays lower-case.
-        return text4;
+        return hex;
     }
 
     /// <summary>
@@ -265,19 +265,19 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string GetHint()
     {
-        TimeSpan span1 = DateTime.UtcNow - new DateTime(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc);
-        long num1 = (long) span1.TotalSeconds;
+        TimeSpan sinceEpoch = DateTime.UtcNow - new DateTime(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc);
+        long seconds = (long) sinceEpoch.TotalSeconds;
         // Unix seconds in UTC followed by six random digits from RandomNumber.
-        return num1.ToString() + RandomNumber(6);
+        return seconds.ToString() + RandomNumber(6);
     }
 
     public static string Hmac256(string key, string s)
     {
-        byte[] buffer2;
+        byte[] hash;
         HMACSHA256 hmacsha = new HMACSHA256(new UTF8Encoding().GetBytes(key));
         try
         {
-            buffer2 = hmacsha.ComputeHash(new UTF8Encoding().GetBytes(s));
+            hash = hmacsha.ComputeHash(new UTF8Encoding().GetBytes(s));
         }
         finally
         {
@@ -288,18 +288,18 @@ public static partial class Pubfunc
         }
         // BitConverter writes upper-case pairs split by dashes, so lowering and removing dashes
         // gives a plain 64-character lower-case hex string.
-        return BitConverter.ToString(buffer2).ToLower().Replace("-", "");
+        return BitConverter.ToString(hash).ToLower().Replace("-", "");
     }
 
     public static string GetTimeStamp()
     {
         // Epoch midnight is treated as UTC and moved to local time, so subtracting it from local
         // now gives Unix seconds.
-        DateTime time1 = TimeZone.CurrentTimeZone.ToLocalTime(new DateTime(1970, 1, 1));
-        TimeSpan span1 = DateTime.Now - time1;
-        long num2 = (long) span1.TotalSeconds;
-        long x1 = Convert.ToInt64(num2);
-        return x1.ToString();
+        DateTime epoch = TimeZone.CurrentTimeZone.ToLocalTime(new DateTime(1970, 1, 1));
+        TimeSpan elapsed = DateTime.Now - epoch;
+        long seconds = (long) elapsed.TotalSeconds;
+        long timeStamp = Convert.ToInt64(seconds);
+        return timeStamp.ToString();
     }
 
     public static void f_appItemToList(string item, ref string itemList, string splitChar = ",", bool ignoreCheckRepeat = false)
@@ -313,16 +313,16 @@ public static partial class Pubfunc
             itemList = item;
             return;
         }
-        int num2 = -1;
+        int pos = -1;
         if (!ignoreCheckRepeat)
         {
             // Wrapping both the list and the item in separators makes only whole items match, so
             // "ab" is not found inside "a,abc"; an index of -1 means the item is absent.
-            num2 = (splitChar + itemList + splitChar).IndexOf(splitChar + item + splitChar);
+            pos = (splitChar + itemList + splitChar).IndexOf(splitChar + item + splitChar);
         }
-        // When ignoreCheckRepeat is true, num2 stays -1 and the item is always appended, even if
+        // When ignoreCheckRepeat is true, pos stays -1 and the item is always appended, even if
         // it already exists.
-        if (num2 < 0)
+        if (pos < 0)
         {
             itemList = itemList + splitChar + item;
         }
@@ -334,23 +334,23 @@ public static partial class Pubfunc
         {
             return;
         }
-        string text1 = splitChar + itemList + splitChar;
-        string text2 = splitChar + item + splitChar;
-        if (text1.IndexOf(text2) < 0)
+        string wrappedList = splitChar + itemList + splitChar;
+        string wrappedItem = splitChar + item + splitChar;
+        if (wrappedList.IndexOf(wrappedItem) < 0)
         {
             return;
         }
         // Replacing ",b," with "," keeps one separator between the neighbours, so for ",a,b,c,"
         // removing "b" gives ",a,c," and then "a,c" after trimming one separator from each end.
-        text1 = text1.Replace(text2, splitChar);
-        if (text1 == splitChar)
+        wrappedList = wrappedList.Replace(wrappedItem, splitChar);
+        if (wrappedList == splitChar)
         {
             itemList = "";
             return;
         }
         // This trim assumes the wrapped string still starts and ends with the separator, which
         // holds because every replacement leaves a separator in place of the removed item.
-        itemList = text1.Substring(splitChar.Length, text1.Length - splitChar.Length * 2);
+        itemList = wrappedList.Substring(splitChar.Length, wrappedList.Length - splitChar.Length * 2);
     }
 
     /// <summary>
@@ -362,36 +362,36 @@ public static partial class Pubfunc
     /// <param name="splitChar"></param>
     public static void f_replaceItemInList(string item, string newItem, ref string itemList, string splitChar = ",")
     {
-        string text1;
-        string text3;
+        string wrappedList;
+        string replacement;
         if (string.IsNullOrEmpty(item) || string.IsNullOrEmpty(itemList))
         {
             return;
         }
-        text1 = splitChar + itemList + splitChar;
-        string text2 = splitChar + item + splitChar;
+        wrappedList = splitChar + itemList + splitChar;
+        string wrappedItem = splitChar + item + splitChar;
         if (string.IsNullOrEmpty(newItem))
         {
-            text3 = splitChar;
+            replacement = splitChar;
         }
         else
         {
-            text3 = splitChar + newItem + splitChar;
+            replacement = splitChar + newItem + splitChar;
         }
-        if (text1.IndexOf(text2) < 0)
+        if (wrappedList.IndexOf(wrappedItem) < 0)
         {
             return;
         }
         // An empty newItem turns the match into a single separator, which removes the item in the
         // same way as f_removeItemFromList.
-        text1 = text1.Replace(text2, text3);
-        if (text1 == splitChar)
+        wrappedList = wrappedList.Replace(wrappedItem, replacement);
+        if (wrappedList == splitChar)
         {
             itemList = "";
             return;
         }
         // Strips the wrapping separators from both ends.
-        itemList = text1.Substring(splitChar.Length, text1.Length - splitChar.Length * 2);
+        itemList = wrappedList.Substring(splitChar.Length, wrappedList.Length - splitChar.Length * 2);
     }
 
     public static bool f_itemExists(string item, string itemList, string splitChar = @",")
@@ -400,20 +400,20 @@ public static partial class Pubfunc
         {
             return false;
         }
-        string text1 = splitChar + itemList + splitChar;
-        return (text1.IndexOf(splitChar + item + splitChar) >= 0);
+        string wrappedList = splitChar + itemList + splitChar;
+        return (wrappedList.IndexOf(splitChar + item + splitChar) >= 0);
     }
 
     public static string getNodeAttr(System.Xml.XmlElement node, string attrName, string dftValue)
     {
-        string text1 = dftValue;
+        string value = dftValue;
         // The attribute's presence is checked first so that an attribute present with an empty
         // value returns "" rather than the default.
         if (node.Attributes.GetNamedItem(attrName) != null)
         {
-            text1 = node.GetAttribute(attrName);
+            value = node.GetAttribute(attrName);
         }
-        return text1;
+        return value;
     }
 
     public static void f_mergeSet(string addSet, ref string resultSet, char splitChar = ',')
@@ -429,14 +429,14 @@ public static partial class Pubfunc
         {
             return;
         }
-        char[] chArray1 = new char[1];
-        chArray1[0] = splitChar;
+        char[] separators = new char[1];
+        separators[0] = splitChar;
         // Each item of addSet is appended only if it is not already in resultSet, so the merge
         // behaves as a set union that keeps the order of resultSet first.
-        string[] textArray1 = addSet.Split(chArray1);
-        for (int num1 = 0; num1 < textArray1.Length; num1++)
+        string[] items = addSet.Split(separators);
+        for (int i = 0; i < items.Length; i++)
         {
-            f_appItemToList(textArray1[num1], ref resultSet, splitChar.ToString(), false);
+            f_appItemToList(items[i], ref resultSet, splitChar.ToString(), false);
         }
     }
 
@@ -457,23 +457,23 @@ public static partial class Pubfunc
         {
             return "";
         }
-        char[] chArray1 = new char[1];
-        chArray1[0] = spliChar;
-        string[] textArray1 = set1.Split(chArray1);
-        string text2 = spliChar + set2 + spliChar;
-        string text1 = "";
-        for (int num1 = 0; num1 < textArray1.Length; num1++)
+        char[] separators = new char[1];
+        separators[0] = spliChar;
+        string[] items = set1.Split(separators);
+        string wrappedSet2 = spliChar + set2 + spliChar;
+        string result = "";
+        for (int i = 0; i < items.Length; i++)
         {
             // Each item of set1 is kept when it appears as a whole item in set2; order follows
             // set1, and duplicates in set1 are kept only once because f_appItemToList checks for
             // repeats.
-            if (text2.IndexOf(spliChar + textArray1[num1] + spliChar) != -1)
+            if (wrappedSet2.IndexOf(spliChar + items[i] + spliChar) != -1)
             {
                 // The result is always joined with a comma, whatever spliChar the inputs use.
-                f_appItemToList(textArray1[num1], ref text1, @",", false);
+                f_appItemToList(items[i], ref result, @",", false);
             }
         }
-        return text1;
+        return result;
     }
 
     /// <summary>
@@ -488,12 +488,12 @@ public static partial class Pubfunc
         {
             return;
         }
-        char[] chArray1 = new char[1];
-        chArray1[0] = splitChar;
-        string[] textArray1 = minusSet.Split(chArray1);
-        for (int num1 = 0; num1 < textArray1.Length; num1++)
+        char[] separators = new char[1];
+        separators[0] = splitChar;
+        string[] items = minusSet.Split(separators);
+        for (int i = 0; i < items.Length; i++)
         {
-            f_removeItemFromList(textArray1[num1], ref fromSet, splitChar.ToString());
+            f_removeItemFromList(items[i], ref fromSet, splitChar.ToString());
         }
     }
 
@@ -503,13 +503,13 @@ public static partial class Pubfunc
         {
             return "";
         }
-        XmlDocument document1 = new XmlDocument();
+        XmlDocument doc = new XmlDocument();
         // No resolver is set, so external entities and DTDs referred to by the XML are not
         // fetched.
-        document1.XmlResolver = null;
-        document1.LoadXml(xml);
-        XmlElement element1 = document1.DocumentElement;
-        return getNodeAttr(element1, attrName, dftValue);
+        doc.XmlResolver = null;
+        doc.LoadXml(xml);
+        XmlElement root = doc.DocumentElement;
+        return getNodeAttr(root, attrName, dftValue);
     }
 
     public static string getNodeAttr(System.Xml.XmlNode node, string attrName, string dftValue)
@@ -520,14 +520,14 @@ public static partial class Pubfunc
 
     public static int getNodeAttr(System.Xml.XmlElement node, string attrName, int dftValue)
     {
-        string text1 = getNodeAttr(node, attrName, dftValue.ToString());
-        if (string.IsNullOrEmpty(text1))
+        string value = getNodeAttr(node, attrName, dftValue.ToString());
+        if (string.IsNullOrEmpty(value))
         {
             return dftValue;
         }
         // An attribute that is present but not a valid integer makes int.Parse throw; only an
         // empty value falls back to the default.
-        return int.Parse(text1);
+        return int.Parse(value);
     }
 
     public static int getNodeAttr(System.Xml.XmlNode node, string attrName, int dftValue)
@@ -640,21 +640,21 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string GetPureFileName(string fileSpec, ref string path)
     {
-        string text1 = "";
+        string fileName = "";
         int index = fileSpec.LastIndexOf('\\');
 
         if (index < 0)
         {
             path = "";
-            text1 = fileSpec;
+            fileName = fileSpec;
         }
         else
         {
             path = fileSpec.Substring(0, index);
-            text1 = fileSpec.Substring(index + 1);
+            fileName = fileSpec.Substring(index + 1);
         }
 
-        return text1;
+        return fileName;
     }
 
     /// <summary>
@@ -662,28 +662,28 @@ public static partial class Pubfunc
     /// </summary>
     public static string GetFileExtend(string fileSpec, bool contantPoint = false, string defaultV = "")
     {
-        string text2 = defaultV;
-        int num1 = fileSpec.LastIndexOf('.');
+        string ext = defaultV;
+        int pos = fileSpec.LastIndexOf('.');
 
         // A dot at position 0 counts as no extension, so ".gitignore" returns the default.
-        if (num1 <= 0)
+        if (pos <= 0)
         {
-            return text2;
+            return ext;
         }
 
         if (!contantPoint)
         {
-            num1++;
+            pos++;
         }
 
         // A trailing dot without contantPoint leaves nothing after it, so the default is returned.
-        if (num1 > (fileSpec.Length - 1))
+        if (pos > (fileSpec.Length - 1))
         {
-            return text2;
+            return ext;
         }
 
-        text2 = fileSpec.Substring(num1);
-        return text2;
+        ext = fileSpec.Substring(pos);
+        return ext;
     }
 
     /// <summary>
@@ -699,14 +699,14 @@ public static partial class Pubfunc
         {
             return "";
         }
-        string text1 = sysVarCstName;
+        string name = sysVarCstName;
         // The wrapper is removed only when both ends match and only one level; leftChar and
         // rightChar are compared as single characters.
-        if (text1.Length > 1 && text1.Substring(0, 1) == leftChar && text1.Substring(text1.Length - 1) == rightChar)
+        if (name.Length > 1 && name.Substring(0, 1) == leftChar && name.Substring(name.Length - 1) == rightChar)
         {
-            text1 = text1.Substring(1, text1.Length - 2);
+            name = name.Substring(1, name.Length - 2);
         }
-        return text1;
+        return name;
     }
 
     public static string FileSpec(string path, string fileName)
@@ -735,31 +735,31 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static bool SplitStr(string str, string splitChar, ref string leftPart, ref string rightPart)
     {
-        int num1;
+        int pos;
         leftPart = "";
-        num1 = str.IndexOf(splitChar);
-        if (num1 < 0)
+        pos = str.IndexOf(splitChar);
+        if (pos < 0)
         {
             rightPart = "";
             return false;
         }
-        leftPart = str.Substring(0, num1);
-        rightPart = str.Substring((num1 + splitChar.Length));
+        leftPart = str.Substring(0, pos);
+        rightPart = str.Substring((pos + splitChar.Length));
         return true;
     }
 
     public static bool SplitStr(string str, char splitChar, ref string leftPart, ref string rightPart)
     {
-        int num1;
+        int pos;
         leftPart = "";
         rightPart = "";
-        num1 = str.IndexOf(splitChar);
-        if (num1 < 0)
+        pos = str.IndexOf(splitChar);
+        if (pos < 0)
         {
             return false;
         }
-        leftPart = str.Substring(0, num1);
-        rightPart = str.Substring(num1 + 1);
+        leftPart = str.Substring(0, pos);
+        rightPart = str.Substring(pos + 1);
         return true;
     }
 
@@ -772,116 +772,116 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string Set2String_(Dictionary<string, string> set, string split = ",", bool includeKeyInItem = true, string linkKeyAndValueWith = "", bool putKeyFirst = false)
     {      
-        string text2 = "";
-        string text1 = "";
-        string text3 = "";
+        string result = "";
+        string itemText = "";
+        string value = "";
         
         foreach (string key in set.Keys)
         {
-            if (!string.IsNullOrEmpty(text2))
+            if (!string.IsNullOrEmpty(result))
             {
-                text2 = text2 + split;
+                result = result + split;
             }
 
-            text3 = set[key];
+            value = set[key];
 
             // A key whose value equals the key itself is written once, not as key, link and value.
-            if (includeKeyInItem && linkKeyAndValueWith != "" && text3 != key)
+            if (includeKeyInItem && linkKeyAndValueWith != "" && value != key)
             {
                 if (putKeyFirst)
                 {
-                    text1 = key + linkKeyAndValueWith + set[key];
+                    itemText = key + linkKeyAndValueWith + set[key];
                 }
                 else
                 {
-                    text1 = set[key] + linkKeyAndValueWith + key;
+                    itemText = set[key] + linkKeyAndValueWith + key;
                 }
             }
             else
             {
-                text1 = set[key];
+                itemText = set[key];
             }
 
-            text2 = text2 + text1;
+            result = result + itemText;
         }
         
-        return text2;
+        return result;
     }
 
     public static string HashKey2String(Dictionary<string, string> set, string split = @",")
     {
-        string text2 = "";
-        string text1 = "";
-        using (Dictionary<string, string>.KeyCollection.Enumerator enumerator1 = set.Keys.GetEnumerator())
+        string key = "";
+        string result = "";
+        using (Dictionary<string, string>.KeyCollection.Enumerator enumerator = set.Keys.GetEnumerator())
         {
-            while (enumerator1.MoveNext())
+            while (enumerator.MoveNext())
             {
-                text2 = enumerator1.Current;
-                if (!string.IsNullOrEmpty(text1))
+                key = enumerator.Current;
+                if (!string.IsNullOrEmpty(result))
                 {
-                    text1 = text1 + split;
+                    result = result + split;
                 }
-                text1 = text1 + text2;
+                result = result + key;
             }
         }
-        return text1;
+        return result;
     }
 
     public static string Set2String_(List<string> set, string split = @",")
     {
-        string text2;
-        string text1 = "";
-        using (List<string>.Enumerator enumerator1 = set.GetEnumerator())
+        string item;
+        string result = "";
+        using (List<string>.Enumerator enumerator = set.GetEnumerator())
         {
-            while (enumerator1.MoveNext())
+            while (enumerator.MoveNext())
             {
-                text2 = enumerator1.Current;
-                if (!string.IsNullOrEmpty(text1))
+                item = enumerator.Current;
+                if (!string.IsNullOrEmpty(result))
                 {
-                    text1 = text1 + split;
+                    result = result + split;
                 }
-                text1 = text1 + text2;
+                result = result + item;
             }
         }
-        return text1;
+        return result;
     }
 
     public static int[] ToIntArray(string s, char seperator = ',')
     {
-        char[] chArray1 = new char[1];
-        chArray1[0] = seperator;
-        string[] textArray2 = s.Split(chArray1);
-        int[] numArray1 = new int[textArray2.Length];
-        int num1 = 0;
-        while (num1 < textArray2.Length)
+        char[] separators = new char[1];
+        separators[0] = seperator;
+        string[] parts = s.Split(separators);
+        int[] result = new int[parts.Length];
+        int i = 0;
+        while (i < parts.Length)
         {
-            numArray1[num1] = ToInt(textArray2[num1]);
-            num1++;
+            result[i] = ToInt(parts[i]);
+            i++;
         }
-        return numArray1;
+        return result;
     }
 
     public static string Instead(string str, int k)
     {
-        string text1;
+        string result;
         if (string.IsNullOrEmpty(str))
         {
             return "";
         }
-        text1 = str;
-        text1 = text1.Replace("/*∴Instead*/", "");
+        result = str;
+        result = result.Replace("/*∴Instead*/", "");
         // An empty character array makes TrimEnd remove trailing white space.
-        text1 = text1.TrimEnd(new char[0]);
-        text1 = text1.Replace("\x001centerToken\x001d", "\x001center¤\x001d");
+        result = result.TrimEnd(new char[0]);
+        result = result.Replace("\x001centerToken\x001d", "\x001center¤\x001d");
         if (k == 1)
         {
-            text1 = text1.Replace("\x001csolMain\x001d", "\x001csol\x001d");
+            result = result.Replace("\x001csolMain\x001d", "\x001csol\x001d");
         }
         if (k == 2)
         {
-            text1 = text1.Replace("\x001center\x001d", "\x001csol\x001d");
+            result = result.Replace("\x001center\x001d", "\x001csol\x001d");
         }
-        return text1;
+        return result;
     }
 
     public static bool ItemExists(string itemName, string itemList, string splitChar = ",")
@@ -895,26 +895,26 @@ public static partial class Pubfunc
 
     public static bool verlt(string v1, string v2)
     {
-        int num1 = checkVersion(v1, v2);
-        return (num1 == 1);
+        int cmp = checkVersion(v1, v2);
+        return (cmp == 1);
     }
 
     public static bool verle(string v1, string v2)
     {
-        int num1 = checkVersion(v1, v2);
-        return ((num1 == 0) | (num1 == 1));
+        int cmp = checkVersion(v1, v2);
+        return ((cmp == 0) | (cmp == 1));
     }
 
     public static bool vergt(string v1, string v2)
     {
-        int num1 = checkVersion(v1, v2);
-        return (num1 == 2);
+        int cmp = checkVersion(v1, v2);
+        return (cmp == 2);
     }
 
     public static bool verge(string v1, string v2)
     {
-        int num1 = checkVersion(v1, v2);
-        return ((num1 == 0) | (num1 == 2));
+        int cmp = checkVersion(v1, v2);
+        return ((cmp == 0) | (cmp == 2));
     }
 
     /// <summary>
@@ -924,58 +924,58 @@ public static partial class Pubfunc
     /// </summary>
     private static int checkVersion(string v1, string v2)
     {
-        int num1;
-        string[] textArray1;
-        string[] textArray2;
-        int num2;
+        int count;
+        string[] parts1;
+        string[] parts2;
+        int i;
         // -1 matches none of the values tested by the callers, so every verlt, verle, vergt and
         // verge call returns false for an empty or single-part version.
         if (v1 == "" | v2 == "")
         {
             return -1;
         }
-        char[] chArray1 = new char[1];
-        chArray1[0] = '.';
-        textArray1 = v1.Split(chArray1);
-        char[] chArray2 = new char[1];
-        chArray2[0] = '.';
-        textArray2 = v2.Split(chArray2);
+        char[] separators1 = new char[1];
+        separators1[0] = '.';
+        parts1 = v1.Split(separators1);
+        char[] separators2 = new char[1];
+        separators2[0] = '.';
+        parts2 = v2.Split(separators2);
         // Equal strings are settled before the part count check, so "5" against "5" returns 0 even
         // though it has only one part.
         if (v1 == v2)
         {
             return 0;
         }
-        if (textArray1.Length < 2 || textArray2.Length < 2)
+        if (parts1.Length < 2 || parts2.Length < 2)
         {
             return -1;
         }
-        if (textArray1.Length <= textArray2.Length)
+        if (parts1.Length <= parts2.Length)
         {
-            num1 = textArray1.Length;
+            count = parts1.Length;
         }
         else
         {
-            num1 = textArray2.Length;
+            count = parts2.Length;
         }
-        for (num2 = 0; num2 < num1; num2++)
+        for (i = 0; i < count; i++)
         {
             // Parts are compared as numbers through ToInt, so a part that does not parse counts as
             // 0 and "1.x" equals "1.0" part by part.
-            if (ToInt(textArray1[num2]) > ToInt(textArray2[num2]))
+            if (ToInt(parts1[i]) > ToInt(parts2[i]))
             {
                 return 2;
             }
-            if (ToInt(textArray1[num2]) < ToInt(textArray2[num2]))
+            if (ToInt(parts1[i]) < ToInt(parts2[i]))
             {
                 return 1;
             }
         }
         // After equal common parts, the one with more parts counts as higher, so "1.2.0" against
         // "1.2" returns 2 even though the values are numerically the same.
-        if (textArray1.Length < num2 + 1)
+        if (parts1.Length < i + 1)
         {
-            if (textArray2.Length < num2 + 1)
+            if (parts2.Length < i + 1)
             {
                 return 0;
             }
@@ -989,9 +989,9 @@ public static partial class Pubfunc
         get
         {
             string codeBase = Assembly.GetExecutingAssembly().CodeBase;
-            UriBuilder builder1 = new UriBuilder(codeBase);
-            string text1 = Uri.UnescapeDataString(builder1.Path);
-            return Path.GetDirectoryName(text1);
+            UriBuilder uri = new UriBuilder(codeBase);
+            string path = Uri.UnescapeDataString(uri.Path);
+            return Path.GetDirectoryName(path);
         }
     }
 
@@ -1032,8 +1032,8 @@ public static partial class Pubfunc
 
     public static string File2Base64(string path)
     {
-        byte[] buffer2;
-        string text1;
+        byte[] bytes;
+        string result;
         if (string.IsNullOrEmpty(path))
         {
             return "";
@@ -1048,34 +1048,34 @@ public static partial class Pubfunc
             {
                 if (stream.Length == 0)
                 {
-                    text1 = "";
+                    result = "";
                 }
                 else
                 {
-                    buffer2 = new byte[stream.Length];
+                    bytes = new byte[stream.Length];
                     // The file is read with one Read call into a buffer the size of the file.
-                    stream.Read(buffer2, 0, buffer2.Length);
-                    text1 = Convert.ToBase64String(buffer2);
+                    stream.Read(bytes, 0, bytes.Length);
+                    result = Convert.ToBase64String(bytes);
                 }
             }
         }
         catch (Exception)
         {
-            text1 = "";
+            result = "";
         }
-        return text1;
+        return result;
     }
 
     public static bool Base642File(string base64, string savePath)
     {
-        byte[] buffer2;
+        byte[] bytes;
         if (string.IsNullOrEmpty(base64))
         {
             return false;
         }
         // Decoding happens before the directory and file are touched, so bad Base64 throws without
         // deleting an existing file.
-        buffer2 = Convert.FromBase64String(base64);
+        bytes = Convert.FromBase64String(base64);
         if (!string.IsNullOrEmpty(Path.GetDirectoryName(savePath)) && !Directory.Exists(Path.GetDirectoryName(savePath)))
         {
             Directory.CreateDirectory(Path.GetDirectoryName(savePath));
@@ -1086,11 +1086,11 @@ public static partial class Pubfunc
         {
             File.Delete(savePath);
         }
-        using (FileStream stream4 = new FileStream(savePath, FileMode.OpenOrCreate))
+        using (FileStream stream = new FileStream(savePath, FileMode.OpenOrCreate))
         {
-            stream4.Write(buffer2, 0, buffer2.Length);
-            stream4.Flush();
-            stream4.Close();
+            stream.Write(bytes, 0, bytes.Length);
+            stream.Flush();
+            stream.Close();
         }
         return true;
     }
@@ -1112,9 +1112,9 @@ public static partial class Pubfunc
         stack = new Stack();
         leftSet = "{,[,(";
         rightSet = "},],)";
-        for (int num1 = 0; num1 < input.Length; num1++)
+        for (int i = 0; i < input.Length; i++)
         {
-            checking = input.Substring(num1, 1);
+            checking = input.Substring(i, 1);
             if (ItemExists(checking, leftSet, @","))
             {
                 stack.Push(checking);
