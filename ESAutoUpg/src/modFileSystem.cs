@@ -288,13 +288,13 @@ public class modFileSystem
 
     private static System.Delegate GetFuncAddress(Int32 dllModule, string funcName, System.Type t)
     {
-        int num_i = GetProcAddress(dllModule, funcName);
+        int funcAddr = GetProcAddress(dllModule, funcName);
 
-        if (num_i == 0)
+        if (funcAddr == 0)
         {
             return null;
         }
-        return Marshal.GetDelegateForFunctionPointer(new IntPtr(num_i), t);
+        return Marshal.GetDelegateForFunctionPointer(new IntPtr(funcAddr), t);
     }
 
 

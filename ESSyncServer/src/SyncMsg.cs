@@ -34,14 +34,14 @@ public class SyncMsg
 		xmlElement.SetAttribute("", this.SubServerName);
 		xmlElement.SetAttribute("", this.SubServerNo);
 		xmlElement.SetAttribute("", this.Err);
-		XmlElement xmlElement2 = this.m_oXml.CreateElement("");
-		xmlElement2.SetAttribute("", this.DistServer.DistServerName);
-		xmlElement2.SetAttribute("", this.DistServer.DistServerIp);
-		xmlElement2.SetAttribute("", this.DistServer.DistServerPort.ToString());
-		xmlElement2.SetAttribute("", this.DistServer.WinLogin);
-		xmlElement2.SetAttribute("", this.DistServer.WinPwd);
-		xmlElement2.SetAttribute("", this.DistServer.RootPath);
-		xmlElement.AppendChild(xmlElement2);
+		XmlElement distServerElement = this.m_oXml.CreateElement("");
+		distServerElement.SetAttribute("", this.DistServer.DistServerName);
+		distServerElement.SetAttribute("", this.DistServer.DistServerIp);
+		distServerElement.SetAttribute("", this.DistServer.DistServerPort.ToString());
+		distServerElement.SetAttribute("", this.DistServer.WinLogin);
+		distServerElement.SetAttribute("", this.DistServer.WinPwd);
+		distServerElement.SetAttribute("", this.DistServer.RootPath);
+		xmlElement.AppendChild(distServerElement);
 		return xmlElement.OuterXml;
 	}
 
@@ -61,18 +61,18 @@ public class SyncMsg
 		}
 		XmlElement documentElement = this.m_oXml.DocumentElement;
 		this.DistServer = new DistServer();
-		XmlElement xmlElement2 = (XmlElement)documentElement.SelectSingleNode("");
+		XmlElement distServerElement = (XmlElement)documentElement.SelectSingleNode("");
 		this.Op = (CESEnum_Syncop)Pubfunc.getNodeAttr(documentElement, "", 0);
 		this.Db = Pubfunc.getNodeAttr(documentElement, "", "");
 		this.SubServerName = Pubfunc.getNodeAttr(documentElement, "", "");
 		this.SubServerNo = Pubfunc.getNodeAttr(documentElement, "", "");
 		this.Err = Pubfunc.getNodeAttr(documentElement, "", "");
-		this.DistServer.DistServerName = Pubfunc.getNodeAttr(xmlElement2, "", "");
-		this.DistServer.DistServerIp = Pubfunc.getNodeAttr(xmlElement2, "", "");
-		this.DistServer.DistServerPort = Pubfunc.getNodeAttr(xmlElement2, "", 0);
-		this.DistServer.WinLogin = Pubfunc.getNodeAttr(xmlElement2, "", "");
-		this.DistServer.WinPwd = Pubfunc.getNodeAttr(xmlElement2, "", "");
-		this.DistServer.RootPath = Pubfunc.getNodeAttr(xmlElement2, "", "");
+		this.DistServer.DistServerName = Pubfunc.getNodeAttr(distServerElement, "", "");
+		this.DistServer.DistServerIp = Pubfunc.getNodeAttr(distServerElement, "", "");
+		this.DistServer.DistServerPort = Pubfunc.getNodeAttr(distServerElement, "", 0);
+		this.DistServer.WinLogin = Pubfunc.getNodeAttr(distServerElement, "", "");
+		this.DistServer.WinPwd = Pubfunc.getNodeAttr(distServerElement, "", "");
+		this.DistServer.RootPath = Pubfunc.getNodeAttr(distServerElement, "", "");
 		return true;
 	}
 }

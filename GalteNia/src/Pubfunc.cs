@@ -303,13 +303,13 @@ public static partial class Pubfunc
             return;
         // Same whole-entry match as the add method; when the item is absent the list is left
         // untouched.
-        var tmp = (splitChar + itemList + splitChar).IndexOf(splitChar + item + splitChar, StringComparison.OrdinalIgnoreCase);
-        if (tmp < 0) return;
+        var pos = (splitChar + itemList + splitChar).IndexOf(splitChar + item + splitChar, StringComparison.OrdinalIgnoreCase);
+        if (pos < 0) return;
         itemList = splitChar + itemList + splitChar;
-        var tmp2 = (splitChar + item + splitChar);
+        var wrappedItem = (splitChar + item + splitChar);
         // Every occurrence is replaced by a single separator, so the neighbouring entries keep one
         // separator between them. Example: ",a,b,c," with item "b" becomes ",a,c,".
-        itemList = Regex.Replace(itemList, Regex.Escape(tmp2), splitChar, RegexOptions.IgnoreCase);
+        itemList = Regex.Replace(itemList, Regex.Escape(wrappedItem), splitChar, RegexOptions.IgnoreCase);
         // A list whose only entry was removed collapses to a lone separator, which becomes the
         // empty string.
         if (itemList == splitChar)
@@ -1019,29 +1019,29 @@ public static partial class Pubfunc
     {
         int i;
         int len;
-        String[] ss1;
-        String[] ss2;
+        String[] parts1;
+        String[] parts2;
         // Either version being empty counts as equal. A version with no dot is treated as badly
         // formatted.
         if (v1 == "" || v2 == "") return 0;
-        ss1 = v1.Split(new char[] { '.' });
-        ss2 = v2.Split(new char[] { '.' });
-        if (ss1.Length < 2) return -1;
-        if (ss2.Length < 2) return -1;
+        parts1 = v1.Split(new char[] { '.' });
+        parts2 = v2.Split(new char[] { '.' });
+        if (parts1.Length < 2) return -1;
+        if (parts2.Length < 2) return -1;
         if (v1 == v2) return 0;
         //主版本比较
-        len = ss1.Length > ss2.Length ? ss1.Length : ss2.Length;
+        len = parts1.Length > parts2.Length ? parts1.Length : parts2.Length;
         // Segments are compared numerically from left to right, so "1.10" is newer than "1.9".
         // Segments that do not parse count as 0.
         for (i = 0; i <= len - 1; i++)
         {
             // When all shared segments are equal, the version with fewer segments counts as older.
             // Example: "1.2" against "1.2.0" returns 1.
-            if (ss1.Length < i + 1) return 1;
-            if (ss2.Length < i + 1) return 2;
-            if (ToInt(ss1[i]) < ToInt(ss2[i]))
+            if (parts1.Length < i + 1) return 1;
+            if (parts2.Length < i + 1) return 2;
+            if (ToInt(parts1[i]) < ToInt(parts2[i]))
                 return 1;
-            else if (ToInt(ss1[i]) > ToInt(ss2[i]))
+            else if (ToInt(parts1[i]) > ToInt(parts2[i]))
                 return 2;
         }
         return 0;

@@ -231,7 +231,7 @@ public partial class cSocket
     private string UnPack(string orgStr, string sClientKey)
     {
 
-        string postData1 = "";
+        string packet = "";
 
         int start = orgStr.IndexOf("#PACK$");//包头的位置
         int end = orgStr.IndexOf("$PACK#");//包尾的位置
@@ -239,8 +239,8 @@ public partial class cSocket
         while (end != -1 && start != -1)//有包头和包尾
         {
             //取出包数据，送去解包
-            postData1 = orgStr.Substring(start, end - start + 6);
-            modMQ.Enqueue(sClientKey, postData1);
+            packet = orgStr.Substring(start, end - start + 6);
+            modMQ.Enqueue(sClientKey, packet);
 
             //从缓冲中移除数据
             orgStr = orgStr.Substring(end + 6);
