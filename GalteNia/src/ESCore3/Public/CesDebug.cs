@@ -243,9 +243,8 @@ namespace ESCore3.Public
                 if (!Directory.Exists(Path.GetDirectoryName(path)))
                     return;
                 writer = new StreamWriter(path, true);
-                StreamWriter writer2 = writer;
-                string str2 = !hasNow ? "" : DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss");
-                writer2.WriteLine(str2 + pre + " : " + s);
+                string stamp = !hasNow ? "" : DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss");
+                writer.WriteLine(stamp + pre + " : " + s);
             }
             catch (System.Exception)
             {
