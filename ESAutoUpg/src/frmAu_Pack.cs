@@ -103,14 +103,14 @@ public class frmAu_Pack : baseForm
             string[] arrCmd;
             int i;
 
-            string vers;
+            string logMsg;
             string updFile_;
             string updFileList;
             string curFileList;
             string targetTypeList;
             string misFileList;
             TextReader ts;
-            int Cntl;
+            int lineNo;
             string line;
             string line2;
             string[] tmpArr;
@@ -122,11 +122,11 @@ public class frmAu_Pack : baseForm
                 }
             }
 
-            vers = "";
+            logMsg = "";
             updFile_ = Application.StartupPath + @"\upg.ini";
             if ((File.Exists(updFile_) == false)) {
-                vers = ErrorControl.GetErrMsg(ResourceControl.LoadResString(28509, "配置文件 @ 不存在。"), updFile_);
-                modFileSystem.WriteLog_(vers);
+                logMsg = ErrorControl.GetErrMsg(ResourceControl.LoadResString(28509, "配置文件 @ 不存在。"), updFile_);
+                modFileSystem.WriteLog_(logMsg);
                 return;
             }
 
@@ -136,14 +136,14 @@ public class frmAu_Pack : baseForm
             misFileList = "";
 
             ts = null;
-            Cntl = 0;
+            lineNo = 0;
             ts = File.OpenText(updFile_);
             try {
             while (!(ts.Peek() == -1)) {
                 line = ts.ReadLine().Trim();
-                Cntl = Cntl + 1;
+                lineNo = lineNo + 1;
 
-                if (Cntl == 1) {
+                if (lineNo == 1) {
                     if (line.IndexOf("\\") == -1) {
                         if (string.IsNullOrEmpty(m_sVersion))
                             m_sVersion = line;
@@ -151,10 +151,10 @@ public class frmAu_Pack : baseForm
                     else {
                         sourcepath = line;
                     }
-                    vers = "---- upgrade to " + m_sVersion + " at " + DateTime.Now + "------";
-                    modFileSystem.WriteLog_(vers);
+                    logMsg = "---- upgrade to " + m_sVersion + " at " + DateTime.Now + "------";
+                    modFileSystem.WriteLog_(logMsg);
                 }
-                else if (Cntl == 2) {
+                else if (lineNo == 2) {
                     if (string.IsNullOrEmpty(sourcepath))
                     {
                         sourcepath = line;
