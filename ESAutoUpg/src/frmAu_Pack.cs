@@ -112,7 +112,6 @@ public class frmAu_Pack : baseForm
             TextReader ts;
             int lineNo;
             string line;
-            string line2;
             string[] tmpArr;
             arrCmd = _fileCmd.Split(',');
             for (i = 0; i <= arrCmd.Length - 1; i++)
@@ -162,8 +161,7 @@ public class frmAu_Pack : baseForm
                    
                 }
                 else {
-                    line2 = line;
-                    tmpArr = line2.Split(',');
+                    tmpArr = line.Split(',');
                     source = tmpArr[0];
                     if (Pubfunc.IsNumeric(tmpArr[1]))
                     {
