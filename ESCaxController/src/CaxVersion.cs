@@ -30,7 +30,7 @@ namespace ESCaxController
         #region private variables
         //cad 软件版本与版号对应关系
         private static Dictionary<string, string> m_hAcadRegToName;
-        private static Dictionary<string, string> m_hSoldWorksToName;
+        private static Dictionary<string, string> m_hSolidWorksToName;
         #endregion
         static CaxVersion()
         {
@@ -135,7 +135,7 @@ namespace ESCaxController
                 {"R24.0", "AutoCAD 2021"},
                 {"R24.1", "AutoCAD 2022"},
             };
-            m_hSoldWorksToName = new Dictionary<string, string>()
+            m_hSolidWorksToName = new Dictionary<string, string>()
             {
                 {"18", "SOLIDWORKS 2010"},
                 {"19", "SOLIDWORKS 2011"},
@@ -219,15 +219,15 @@ namespace ESCaxController
             {
                 List<string> subKeys = new List<string>();
                 Dictionary<string, int> dictSubKeys = new Dictionary<string, int>();
-                foreach (String Wer in ret)
+                foreach (String solidWorksVer in ret)
                 {
                     // SolidWorks keeps only subkeys whose uppercased name equals one of the
                     // product names, for example "SOLIDWORKS 2015", each added once even when both
                     // registry views list it.
-                    if (m_hSoldWorksToName.ContainsValue(Wer.ToUpper()) && !dictSubKeys.ContainsKey(Wer.ToUpper()) )
+                    if (m_hSolidWorksToName.ContainsValue(solidWorksVer.ToUpper()) && !dictSubKeys.ContainsKey(solidWorksVer.ToUpper()) )
                     {
-                        subKeys.Add(Wer.ToUpper());
-                        dictSubKeys.Add(Wer.ToUpper(), 1);
+                        subKeys.Add(solidWorksVer.ToUpper());
+                        dictSubKeys.Add(solidWorksVer.ToUpper(), 1);
                     }
                     
                 }
@@ -292,7 +292,7 @@ namespace ESCaxController
                 // This looks up a product name, yet CreateController passes "ES_SLDWORKS" as the
                 // version, so for SolidWorks the key is null and the ProgID ends in an empty
                 // string.
-                string solidWorksKey = KeyByValue(m_hSoldWorksToName, caxVersion);
+                string solidWorksKey = KeyByValue(m_hSolidWorksToName, caxVersion);
                 ret = @"SldWorks.Application." + solidWorksKey;
 
             }
