@@ -298,8 +298,7 @@ public static partial class Pubfunc
         DateTime epoch = TimeZone.CurrentTimeZone.ToLocalTime(new DateTime(1970, 1, 1));
         TimeSpan elapsed = DateTime.Now - epoch;
         long seconds = (long) elapsed.TotalSeconds;
-        long timeStamp = Convert.ToInt64(seconds);
-        return timeStamp.ToString();
+        return seconds.ToString();
     }
 
     public static void f_appItemToList(string item, ref string itemList, string splitChar = ",", bool ignoreCheckRepeat = false)

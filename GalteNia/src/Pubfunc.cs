@@ -242,7 +242,6 @@ public static partial class Pubfunc
     /// <returns></returns>
     public static string GetTimeStamp()
     {
-        long timeStamp;
         long tick = 0;
         // 1970-01-01 is converted to local time, so the difference from DateTime.Now gives Unix
         // seconds.
@@ -253,8 +252,7 @@ public static partial class Pubfunc
             tick = (long)toNow.TotalSeconds;
             break;
         }
-        timeStamp = Convert.ToInt64(tick);
-        return timeStamp.ToString();
+        return tick.ToString();
     }
     #region Param 系列函数
     /// <summary>
