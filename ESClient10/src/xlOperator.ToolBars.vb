@@ -140,8 +140,8 @@ Partial Public Class xlOperator : Inherits StandardOleMarshalObject : Implements
         Dim winTop As Double
         Dim winLeft As Double
 
-        Dim toolH As Double
-        Dim toolW As Double
+        Dim toolLeft As Double
+        Dim toolTop As Double
         GetWindowRect(hWnd, rcWnd)
         GetWindowRect(h1, RECw)
         If rcWnd.Left > 0 Then winLeft += rcWnd.Left
@@ -152,12 +152,11 @@ Partial Public Class xlOperator : Inherits StandardOleMarshalObject : Implements
         winTop += 40 * dFactor
         Dim rowTop, colLeft As Double
         GetCellPos(rngCell, rowTop, colLeft)
-        ' Despite the names, toolH is the horizontal offset and toolW the vertical one. Both are
-        ' in points from the first visible cell, scaled by zoom.
-        toolH = (rngCell.Left - colLeft) * (m_oXl.ActiveWindow.Zoom / 100)
-        toolW = (rngCell.Top - rowTop) * (m_oXl.ActiveWindow.Zoom / 100)
-        winLeft += Pt2Px(toolH, dpiX)
-        winTop += Pt2Px(toolW, dpiY)
+        ' toolLeft and toolTop are the offsets in points from the first visible cell, scaled by zoom.
+        toolLeft = (rngCell.Left - colLeft) * (m_oXl.ActiveWindow.Zoom / 100)
+        toolTop = (rngCell.Top - rowTop) * (m_oXl.ActiveWindow.Zoom / 100)
+        winLeft += Pt2Px(toolLeft, dpiX)
+        winTop += Pt2Px(toolTop, dpiY)
 
         Left = winLeft
         Top = winTop

@@ -1,7 +1,7 @@
 Namespace FenvaVex
 Module SimpleQry
-    Sub debug_msgbox(ByVal s As String)
-        ' Despite the name, no dialog is shown. Each call appends s and a CRLF to uilog.txt in the
+    Sub debug_log(ByVal s As String)
+        ' No dialog is shown: each call appends s and a CRLF to uilog.txt in the
         ' application base directory, and AppendAllText creates the file if it is missing.
         Dim tmpFile = AppDomain.CurrentDomain.BaseDirectory & "uilog.txt"
         IO.File.AppendAllText(tmpFile, s & vbCrLf)
