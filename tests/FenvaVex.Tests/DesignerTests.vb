@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area T: the designer's dialogs, signed in as the seeded administrator.</summary>
+''' <summary>The designer's dialogs, signed in as the seeded administrator.</summary>
 Public Class DesignerTests
     ''' <summary>Opens a dialog with open and, from a timer on the UI thread, fills it with fill and clicks ok
     ''' (closing it when it stays open).</summary>
@@ -38,7 +38,7 @@ Public Class DesignerTests
         Return f.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
     End Function
 
-    ''' <summary>B6: a template class made under 人事 from its dialog; a second of its name is refused.</summary>
+    ''' <summary>A template class made under 人事 from its dialog; a second of its name is refused.</summary>
     <Fact>
     Public Sub TemplateClassIsMadeAndItsNameKeptUnique()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -51,7 +51,7 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B8: template 2's options and rights changed in its properties and read back; an empty name or another
+    ''' <summary>Template 2's options and rights changed in its properties and read back; an empty name or another
     ''' template's number stops the save.</summary>
     <Fact>
     Public Sub TemplatePropertiesAreSavedAndReadBack()
@@ -79,7 +79,7 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>80.3: 模板属性's 确定 keeps the rights its 权限 page does not show (本地保存 and 删除明细, as 角色授权's 填报 gives them).</summary>
+    ''' <summary>模板属性's 确定 keeps the rights its 权限 page does not show (本地保存 and 删除明细, as 角色授权's 填报 gives them).</summary>
     <Fact>
     Public Sub TemplatePropertiesKeepTheRightsTheyDoNotShow()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -98,7 +98,7 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>66.4: a new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
+    ''' <summary>A new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
     ''' is closed with 确定: the page shows the maker's right that the template was made with.</summary>
     <Fact>
     Public Sub NewTemplateKeepsItsMakersRightAtItsFirstSave()
@@ -116,7 +116,7 @@ Public Class DesignerTests
         End Try
     End Sub
 
-    ''' <summary>B19: the application backed up from its dialog into a folder, and the file restored into another database
+    ''' <summary>The application backed up from its dialog into a folder, and the file restored into another database
     ''' with its tables as they were.</summary>
     <Fact>
     Public Sub ApplicationIsBackedUpAndRestored()

@@ -2,7 +2,7 @@ Imports CLDBCommon
 Imports FenvaVex
 
 ''' <summary>
-''' Area P: personal settings saved and read back, the forgot-password code, the documents tab's
+''' Personal settings saved and read back, the forgot-password code, the documents tab's
 ''' batch rename; signed in as the seeded administrator (the reset as the seeded user pstest).
 ''' </summary>
 Public Class PersonalDocTests
@@ -243,7 +243,7 @@ Public Class PersonalDocTests
     End Sub
 
     ''' <summary>
-    ''' E43: 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
+    ''' 切换应用 → 应用列表 signs in to the store and lists what was bought (the stand-in: nothing); the
     ''' token kept enciphered in Store.xml opens the list again without the sign-in.
     ''' </summary>
     <Fact>

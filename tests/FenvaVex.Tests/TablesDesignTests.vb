@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area F: the designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
+''' <summary>The designer's tables, standards and external data sources, signed in as the seeded administrator.</summary>
 Public Class TablesDesignTests
     ''' <summary>Opens a dialog with open; from a timer on the UI thread fill fills it, then each further tick gives act the open forms until it answers True; after 20 s (or an exception) every open form is closed, on each tick till open returns, and the test fails.</summary>
     Private Shared Function Dialog(Of T)(ByVal open As Func(Of T), ByVal fill As Action(Of Form), ByVal act As Func(Of Form, Boolean)) As T
@@ -66,7 +66,7 @@ Public Class TablesDesignTests
         f.Controls.Find("txtPwd", True)(0).Text = DBSettings.Password
     End Sub
 
-    ''' <summary>B18: an external source on this machine's database server is tested on saving and saved.</summary>
+    ''' <summary>An external source on this machine's database server is tested on saving and saved.</summary>
     <Fact>
     Public Sub DataSourceOnThisServerIsTestedAndSaved()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -85,7 +85,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B18: a source at a port nothing listens on fails its test with the server's answer, and nothing is saved.</summary>
+    ''' <summary>A source at a port nothing listens on fails its test with the server's answer, and nothing is saved.</summary>
     <Fact>
     Public Sub DataSourceAtAWrongPortFailsItsTest()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -111,7 +111,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B16: a drop-down standard made from its dialog; saved with no items first, it is refused and the dialog stays.</summary>
+    ''' <summary>A drop-down standard made from its dialog; saved with no items first, it is refused and the dialog stays.</summary>
     <Fact>
     Public Sub DropdownStandardIsMadeWithItsItems()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -139,7 +139,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: an index added to the seeded table Staff from its dialog is made on the real table and read back; OK with
+    ''' <summary>An index added to the seeded table Staff from its dialog is made on the real table and read back; OK with
     ''' its name emptied shows the database's refusal, the next OK the same again (it raised (91)), OK with a name saves it.</summary>
     <Fact>
     Public Sub IndexIsMadeOnTheTable()
@@ -182,7 +182,7 @@ Public Class TablesDesignTests
         Assert.True(repo.Save(idxs))
         ModUIPubDef.LogOut(0, True)
     End Sub
-    ''' <summary>B9: the tables of template 1 open in the designer; a field's alias set on its grid is kept, an empty field name is refused.</summary>
+    ''' <summary>The tables of template 1 open in the designer; a field's alias set on its grid is kept, an empty field name is refused.</summary>
     <Fact>
     Public Sub TableFieldsAreEditedAndKept()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -232,7 +232,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>92: Delete (popClear) on the link cell of StaffNo, which has no link, leaves the field grid watched: an alias typed next
+    ''' <summary>Delete (popClear) on the link cell of StaffNo, which has no link, leaves the field grid watched: an alias typed next
     ''' turns 保存 on and is kept (change monitoring stayed off, 保存 stayed off and the alias was lost).</summary>
     <Fact>
     Public Sub EmptyLinkClearedLeavesLaterEditsToSave()
@@ -265,7 +265,7 @@ Public Class TablesDesignTests
         Assert.Equal("工号92", kept)
     End Sub
 
-    ''' <summary>B16: a drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
+    ''' <summary>A drop-down standard picked for field StaffName (the table designer's standard cell) is kept, then cleared.</summary>
     <Fact>
     Public Sub FieldStandardIsSetAndCleared()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -305,7 +305,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: a view over Staff made from the view dialog with its fields (frmDgn_ViewFld) stands in the database; a view without a name is refused.</summary>
+    ''' <summary>A view over Staff made from the view dialog with its fields (frmDgn_ViewFld) stands in the database; a view without a name is refused.</summary>
     <Fact>
     Public Sub ViewIsMadeFromPickedFields()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -346,7 +346,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B18: table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
+    ''' <summary>Table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
     <Fact>
     Public Sub SourceTableIsRegistered()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -376,7 +376,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: a data type made from its dialog (an empty name refused first) is kept with its column type.</summary>
+    ''' <summary>A data type made from its dialog (an empty name refused first) is kept with its column type.</summary>
     <Fact>
     Public Sub DataTypeIsMade()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -406,7 +406,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>43.5: a date type's time format is chosen in its dialog (时间) and kept as its CESEnum_TimeFmt number.</summary>
+    ''' <summary>A date type's time format is chosen in its dialog (时间) and kept as its CESEnum_TimeFmt number.</summary>
     <Fact>
     Public Sub DataTypeKeepsItsTimeFormat()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -427,7 +427,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>43.4, 49.2: 查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
+    ''' <summary>查看引用 of a data type (frmDgn_UdtRef, as the data types' grid opens it) lists the templates, tables
     ''' and fields of that type (a table no template places shows no template); a new date type lists none of 日期's, and 删除 removes it.</summary>
     <Fact>
     Public Sub DataTypeUsesAreListed()
@@ -458,8 +458,8 @@ Public Class TablesDesignTests
         Assert.True(deleted, repo.ErrDescription)
     End Sub
 
-    ''' <summary>54.5: a field set in the tables designer to a type of the inner type of 字符 (T54名称) keeps it: the reopened grid shows it
-    ''' beside 字符, its uses list the field, and its 删除 is refused. 58.3: it takes the type's length (100; it kept its own, 50).</summary>
+    ''' <summary>A field set in the tables designer to a type of the inner type of 字符 (T54名称) keeps it: the reopened grid shows it
+    ''' beside 字符, its uses list the field, and its 删除 is refused. It takes the type's length (100; it kept its own, 50).</summary>
     <Fact>
     Public Sub FieldKeepsItsDataType()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -513,7 +513,7 @@ Public Class TablesDesignTests
         Assert.False(deleted)
     End Sub
 
-    ''' <summary>62.2: a 日期 field (of DdId 4, as the grid's save leaves it) set to 整数 in its 属性 (frmDgn_FldProp) shows 整数 in the
+    ''' <summary>A 日期 field (of DdId 4, as the grid's save leaves it) set to 整数 in its 属性 (frmDgn_FldProp) shows 整数 in the
     ''' grid and keeps it, with its inner type, when the tables designer saves (it kept DdId 4: the grid showed 日期 and its save gave back datetime).</summary>
     <Fact>
     Public Sub FieldPropertiesKeepTheTypeChosen()
@@ -578,7 +578,7 @@ Public Class TablesDesignTests
         Assert.True(aRepo.GetAll(t) AndAlso aRepo.UpdateFlds(t.AttchFields, New List(Of ESAttchField)))
     End Sub
 
-    ''' <summary>B9: a computed field of Staff; a name one of the table's fields holds is refused first.</summary>
+    ''' <summary>A computed field of Staff; a name one of the table's fields holds is refused first.</summary>
     <Fact>
     Public Sub ComputedFieldIsAddedToTheTable()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -606,7 +606,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B9: a joined field of Staff (Salary through StaffNo = StaffNo) made from the tables designer's field menu 引用字段; the menu then lists it.</summary>
+    ''' <summary>A joined field of Staff (Salary through StaffNo = StaffNo) made from the tables designer's field menu 引用字段; the menu then lists it.</summary>
     <Fact>
     Public Sub JoinedFieldIsAddedFromTheFieldMenu()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -657,7 +657,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B16: a form-control standard made with three options is kept with them and read back.</summary>
+    ''' <summary>A form-control standard made with three options is kept with them and read back.</summary>
     <Fact>
     Public Sub FormControlStandardIsMade()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -682,7 +682,7 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>B17: Staff's backup rows kept before yesterday go by date, the last one ticked and deleted; no error shows.</summary>
+    ''' <summary>Staff's backup rows kept before yesterday go by date, the last one ticked and deleted; no error shows.</summary>
     <Fact>
     Public Sub TableBackupRowsAreDeleted()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))

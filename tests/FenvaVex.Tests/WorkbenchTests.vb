@@ -1,7 +1,7 @@
 Imports CLDBCommon
 Imports FenvaVex
 
-''' <summary>Area W: the workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
+''' <summary>The workbench (uo_Data) as the main window makes it, signed in as the seeded administrator.</summary>
 Partial Public Class WorkbenchTests
     Private Shared Function Open(ByRef host As Form, Optional ByVal user As String = "admin", Optional ByVal pwd As String = "admin123") As uo_Data
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", user, pwd))
@@ -20,7 +20,7 @@ Partial Public Class WorkbenchTests
         Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("StaffNo").Value)).ToList()
     End Function
 
-    ''' <summary>C21 and C24: the template's node lists the seeded records; the search text S002 leaves 李四 alone.</summary>
+    ''' <summary>The template's node lists the seeded records; the search text S002 leaves 李四 alone.</summary>
     <Fact>
     Public Sub TemplateNodeListsRecordsAndSearchFiltersThem()
         Dim host As Form = Nothing
@@ -39,7 +39,7 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C23: taking back (撤回) the done work item W3 makes it wait again for admin, in the to-do tree.</summary>
+    ''' <summary>Taking back (撤回) the done work item W3 makes it wait again for admin, in the to-do tree.</summary>
     <Fact>
     Public Sub DoneWorkItemTakenBackWaitsAgain()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -54,7 +54,7 @@ Partial Public Class WorkbenchTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
-    ''' <summary>C23: 退回 (tbBack) on a to-do item at 审批 sends it back: it is done, a new item waits at 填写 for its sender, and the message server
+    ''' <summary>退回 (tbBack) on a to-do item at 审批 sends it back: it is done, a new item waits at 填写 for its sender, and the message server
     ''' (here a listener at the port of the client's Server.ini, as IMTests') hears of it (esopUntreadWi, 10) to tell the other clients.</summary>
     <Fact>
     Public Sub ToDoItemSentBackWaitsAtTaskBefore()
@@ -100,7 +100,7 @@ Partial Public Class WorkbenchTests
             l.Stop()
         End Try
     End Sub
-    ''' <summary>C26: 导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记;
+    ''' <summary>导入数据 (CesControl.InitData) stages a workbook's rows; next, next, 完成 put them into Staff as records of 员工登记;
     ''' a second import in the same session does the same (its temporary table is made anew).</summary>
     <Fact>
     Public Sub ImportWizardMakesRecordsOfWorkbookRows()
@@ -169,7 +169,7 @@ Partial Public Class WorkbenchTests
         Return r
     End Function
 
-    ''' <summary>66.1: a table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
+    ''' <summary>A table made by 创建 (ESRtTableRepo.Create, as frmDgn_Tables' 创建 makes it; Supplier placed on 供应商登记)
     ''' takes 导入数据 of two rows (it said Unknown column 'ExcelServerRn', the import's row number, and imported none).</summary>
     <Fact>
     Public Sub ImportWizardFillsATableMadeByCreate()
@@ -190,7 +190,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"甲供", "乙供"}, rows)
     End Sub
 
-    ''' <summary>69.5: 导入数据 of a template with a detail table (Supplier placed on 员工登记 and made by 创建, its Phone holding its record's
+    ''' <summary>导入数据 of a template with a detail table (Supplier placed on 员工登记 and made by 创建, its Phone holding its record's
     ''' StaffNo) puts each row of the detail file under the record of the main row its Phone names (the join was blanked as the detail
     ''' table was recorded, then the detail rows got no record id and none went in); a detail file without the join's field, and a detail
     ''' table of a main table without key, are refused with the code's messages (they said the SQL's errors: unknown column, `where )`).</summary>
@@ -222,7 +222,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"导入文件没有关联字段 [Phone]", "该模板上没有定义主表或主表上没有定义主键！"}, said)
     End Sub
 
-    ''' <summary>69.6: the record clicked in 员工登记's list shows its rows of the detail table (Supplier placed on it, made by 创建) in
+    ''' <summary>The record clicked in 员工登记's list shows its rows of the detail table (Supplier placed on it, made by 创建) in
     ''' the tab under the list, and another record clicked its own (the tab stayed empty, (0)); the list shown first in the workbench
     ''' says no (91): its tab, built, read its rows before their picture and file columns were known.</summary>
     <Fact>
@@ -244,7 +244,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"甲供,乙供", "丙供"}, seen)
     End Sub
 
-    ''' <summary>导入数据 whose copy into the table fails (a table made before 66.1, without ExcelServerRn) rolls its transaction back:
+    ''' <summary>导入数据 whose copy into the table fails (a table made without ExcelServerRn) rolls its transaction back:
     ''' it stayed open on the connection the client's later statements share, so what the user did next was never committed.</summary>
     <Fact>
     Public Sub FailedImportLeavesNoTransactionOpen()
@@ -260,7 +260,7 @@ Partial Public Class WorkbenchTests
         Assert.False(inTrans)
     End Sub
 
-    ''' <summary>66.2: 导入数据 stages a cell as a value of its field's type: a BirthDate as 导出数据清单 writes it (the date's text)
+    ''' <summary>导入数据 stages a cell as a value of its field's type: a BirthDate as 导出数据清单 writes it (the date's text)
     ''' and a real date cell come back as the dates they were (they came back 0001-01-01, MariaDB's zero date of the text).</summary>
     <Fact>
     Public Sub ImportedDatesKeepTheirDates()
@@ -286,7 +286,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal(4, steps)
         Assert.Equal({#3/1/1990#, #12/31/1985#}, dates)
     End Sub
-    ''' <summary>C23 batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
+    ''' <summary>Batch: 办理 with W1 and W2 checked at 审批 (which allows it) opens frmRun_BatchDealWi; 确定 does both.</summary>
     <Fact>
     Public Sub CheckedToDoItemsAreDoneTogether()
         Dim host As Form = Nothing
@@ -319,7 +319,7 @@ Partial Public Class WorkbenchTests
         Assert.True(seen)
         Assert.Equal(2, done)
     End Sub
-    ''' <summary>C22: a double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
+    ''' <summary>A double click on a record of 员工登记's list opens it in the Excel stand-in with its saved values.</summary>
     <Fact>
     Public Sub DoubleClickedRecordOpensInExcel()
         BridgeTests.UseExcel()
@@ -348,7 +348,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal("李四", name)
     End Sub
 
-    ''' <summary>C24: the custom query 员工查询's node (its design object 3) lists Staff's rows; a field given a data format
+    ''' <summary>The custom query 员工查询's node (its design object 3) lists Staff's rows; a field given a data format
     ''' (frmDgn_FldDataFormat's XML: a number, 2 decimals, thousands) shows its values so.</summary>
     <Fact>
     Public Sub QueryNodeListsItsRows()
@@ -373,7 +373,7 @@ Partial Public Class WorkbenchTests
         Assert.Contains("S002 9,500.00", nos)
     End Sub
 
-    ''' <summary>C25: 导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>
+    ''' <summary>导出数据清单 → Excel → 导出当前页 writes the list into the file chosen in the save dialog; it reads back with its header and rows.</summary>
     <Fact>
     Public Sub ListExportedToExcelReadsBack()
         Dim a As Object(,) = ExportList()
@@ -382,7 +382,7 @@ Partial Public Class WorkbenchTests
         Assert.Contains("李四", Enumerable.Range(1, a.GetLength(0) - 1).Select(Function(r) CStr(a(r, 1))))
     End Sub
 
-    ''' <summary>92: 导出数据清单 → 文本 → 导出当前页 twice into one file (replacing it answered OK) leaves one export: the list's
+    ''' <summary>导出数据清单 → 文本 → 导出当前页 twice into one file (replacing it answered OK) leaves one export: the list's
     ''' name heads the file once (the second export was appended after the first).</summary>
     <Fact>
     Public Sub ListExportedTwiceToTextHoldsOneExport()
@@ -431,7 +431,7 @@ Partial Public Class WorkbenchTests
         Assert.Single(lines, lines(0))
     End Sub
 
-    ''' <summary>73.4: the detail sheet of 员工登记's export (Supplier placed on it, made by 创建) holds the table's fields, a record's rows
+    ''' <summary>The detail sheet of 员工登记's export (Supplier placed on it, made by 创建) holds the table's fields, a record's rows
     ''' by their row number (ExcelServerRn; it held _lstFiller, _lockState ... _unlock, and the rows in no set order).</summary>
     <Fact>
     Public Sub ExportedDetailSheetHoldsFieldsByRow()
@@ -443,7 +443,7 @@ Partial Public Class WorkbenchTests
         Assert.Equal({"SupplierName,Phone", "甲供,1", "乙供,2"}, Enumerable.Range(0, a.GetLength(0)).Select(Function(i) String.Join(",", Enumerable.Range(0, a.GetLength(1)).Select(Function(c) a(i, c)))))
     End Sub
 
-    ''' <summary>73.4: the detail sheet exported from 员工登记's to-do node (its items W1 and W2, records 1 and 2) holds each record's rows
+    ''' <summary>The detail sheet exported from 员工登记's to-do node (its items W1 and W2, records 1 and 2) holds each record's rows
     ''' once (each work item's read gave the rows of all the records listed, so each row came twice).</summary>
     <Fact>
     Public Sub DetailSheetExportedFromToDoHoldsEachRecordsRowsOnce()
@@ -484,7 +484,7 @@ Partial Public Class WorkbenchTests
         Return CesControl.ReadXlsData(file, sheet, 0, True)
     End Function
 
-    ''' <summary>C26: a scheduled import (frmAdm_InitDataTask) saved for 员工登记 opens again by its name with its template, schedule and settings.</summary>
+    ''' <summary>A scheduled import (frmAdm_InitDataTask) saved for 员工登记 opens again by its name with its template, schedule and settings.</summary>
     <Fact>
     Public Sub InitDataTaskOpensAgainByName()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -514,14 +514,14 @@ Partial Public Class WorkbenchTests
         Assert.Contains("/tmp/a.xlsx", f(3))
     End Sub
 
-    ''' <summary>C30: the BI page (Uo_QZBI) needs Internet Explorer's version in the registry; this machine has none, so it is refused with the message the main window shows.</summary>
+    ''' <summary>The BI page (Uo_QZBI) needs Internet Explorer's version in the registry; this machine has none, so it is refused with the message the main window shows.</summary>
     <Fact>
     Public Sub BIPageNeedsInternetExplorer()
         Dim ex As ApplicationException = Assert.Throws(Of ApplicationException)(Function() New Uo_QZBI)
         Assert.Equal("Microsoft Internet Explorer is required!", ex.Message)
     End Sub
 
-    ''' <summary>A4 paging: the list tells the add-in whether records stand before and after the current row.</summary>
+    ''' <summary>Paging: the list tells the add-in whether records stand before and after the current row.</summary>
     <Fact>
     Public Sub ListTellsTheAddinWhereItCanPage()
         Dim host As Form = Nothing, until As Date = Now.AddSeconds(20), prev, nxt As Boolean

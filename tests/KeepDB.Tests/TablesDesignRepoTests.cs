@@ -1,11 +1,11 @@
 using CLDBCommon;
 using Xunit;
 
-/// <summary>Area F: the rules of the index and standard repositories the designer's dialogs rest on.</summary>
+/// <summary>The rules of the index and standard repositories the designer's dialogs rest on.</summary>
 [Collection("db")]
 public class TablesDesignRepoTests
 {
-    // B17: a table has one clustered index; a new index takes the first free IX_table_n.
+    // A table has one clustered index; a new index takes the first free IX_table_n.
     [Fact]
     public void Indexes_OneClusteredAndFreeNames()
     {
@@ -19,7 +19,7 @@ public class TablesDesignRepoTests
         Assert.True(l.CheckClustered("IX_Staff_3"));
     }
 
-    // B16: an edited standard keeps its id, and is refused another standard's name.
+    // An edited standard keeps its id, and is refused another standard's name.
     [Fact]
     public void StdUpdate_KeepsIdRefusesTakenName()
     {
@@ -37,7 +37,7 @@ public class TablesDesignRepoTests
         Assert.True(r.Delete(d.Id));
     }
 
-    // 43.6: a view over a table of an external source (ES_Dt.DsId) names the table under the source's database.
+    // A view over a table of an external source (ES_Dt.DsId) names the table under the source's database.
     [Fact]
     public void View_OverAnExternalTableNamesItsDatabase()
     {

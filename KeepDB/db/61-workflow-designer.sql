@@ -1,0 +1,99 @@
+-- The workflow designer (cWorkflowRepo.GetFull/Save): a task's settings beside those of
+-- 52-templates-workflows-queries.sql (return, save prompt, deadline and reminder of CESEnum_wfdlType/CESEnum_wftimeUnit,
+-- AuthType of CESEnum_wfAuthType), who may do it (scopes of CESEnum_wfScopeType and the roles of
+-- its role scope), the formulas (ES_Rule) it runs, its messages (NoticeType CESEnum_wftNoticeType),
+-- the fields it hands data on to, a joint's conditions, and who sees the workflow's records of
+-- others (ES_Workflow.ShowSelf, ES_wfSelfAci: AuthBy 0 a role, 1 a user).
+ALTER TABLE ESApp.ES_Workflow ADD COLUMN IF NOT EXISTS ShowSelf TINYINT NOT NULL DEFAULT 0;
+ALTER TABLE ESApp.ES_wfTask
+    ADD COLUMN IF NOT EXISTS ReturnType INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS SavePrompt VARCHAR(500) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS CommitByData TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS LogoutAfterCommit TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS SaveRetData TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS BackData TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS CanBatchDealWi TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS SubmitByMail TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS OtherVisible TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS QuickOpen TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS PIdNew INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS TIdNew INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS RtIdNew VARCHAR(50) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS DlType INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS DlNum INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS DlUnit INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS DlDay INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS DlWk INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS DlTime DATETIME NULL,
+    ADD COLUMN IF NOT EXISTS DlFld VARCHAR(50) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS IfRemind TINYINT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS RemindNum INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS RemindUnit INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS Remind1Num INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS Remind1Unit INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS AuthType INT NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS ExceptCom INT NOT NULL DEFAULT 0;
+-- The seed's task 2 (52-templates-workflows-queries.sql: CanReturn) sends back to the sender (ReturnType 1), as CanReturn says, where no ReturnType
+-- is set yet (the designer's 保存 writes both, 0 and 0 for 可退给 off).
+UPDATE ESApp.ES_wfTask SET ReturnType=1 WHERE TId=2 AND RtId='1' AND CanReturn=1 AND ReturnType=0;
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskScope (
+    TId INT NOT NULL,
+    ScopeType INT NOT NULL,
+    RoleDisp VARCHAR(500) NOT NULL DEFAULT '',
+    ActorType INT NOT NULL DEFAULT 0,
+    Relation VARCHAR(50) NOT NULL DEFAULT '',
+    RtfIds VARCHAR(500) NOT NULL DEFAULT '',
+    RtfMeaning INT NOT NULL DEFAULT 0,
+    UserIds VARCHAR(1000) NOT NULL DEFAULT '',
+    PRIMARY KEY (TId, ScopeType)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskRole (
+    TId INT NOT NULL,
+    RoleId INT NOT NULL,
+    DeptScope INT NOT NULL DEFAULT 0,
+    DeptNames VARCHAR(1000) NOT NULL DEFAULT '',
+    DeptIds VARCHAR(500) NOT NULL DEFAULT '',
+    PRIMARY KEY (TId, RoleId)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskRule (
+    TId INT NOT NULL,
+    RuleId VARCHAR(50) NOT NULL,
+    PRIMARY KEY (TId, RuleId)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskNotice (
+    TId INT NOT NULL,
+    NoticeType INT NOT NULL,
+    NoticeSpec VARCHAR(2000) NOT NULL DEFAULT '',
+    NoticeTitle VARCHAR(500) NOT NULL DEFAULT '',
+    PRIMARY KEY (TId, NoticeType)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfTaskDataTran (
+    TId INT NOT NULL,
+    DtName VARCHAR(100) NOT NULL DEFAULT '',
+    RtfIdFrom INT NOT NULL DEFAULT 0,
+    RtfIdTo INT NOT NULL,
+    RtfNameTo VARCHAR(100) NOT NULL DEFAULT '',
+    DtNameFrom VARCHAR(100) NOT NULL DEFAULT '',
+    RtfNameFrom VARCHAR(100) NOT NULL DEFAULT '',
+    IfIndex INT NOT NULL DEFAULT 0,
+    BaseType INT NOT NULL DEFAULT 0,
+    PRIMARY KEY (TId, RtfIdTo)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfJointCond (
+    TId INT NOT NULL,
+    RtfId INT NOT NULL,
+    RtfName VARCHAR(100) NOT NULL DEFAULT '',
+    DtName VARCHAR(100) NOT NULL DEFAULT '',
+    PRIMARY KEY (TId, RtfId)
+);
+CREATE TABLE IF NOT EXISTS ESApp.ES_wfSelfAci (
+    PId INT NOT NULL,
+    AuthBy INT NOT NULL DEFAULT 0,
+    RoleId INT NOT NULL DEFAULT 0,
+    RoleName VARCHAR(100) NOT NULL DEFAULT '',
+    UserId INT NOT NULL DEFAULT 0,
+    UserName VARCHAR(100) NOT NULL DEFAULT '',
+    DeptScope INT NOT NULL DEFAULT 0,
+    DeptIds VARCHAR(500) NOT NULL DEFAULT '',
+    DeptNames VARCHAR(1000) NOT NULL DEFAULT ''
+);
