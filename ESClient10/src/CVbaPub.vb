@@ -174,7 +174,7 @@ Public Class CVbaPub
     ''' <summary>
     ''' Sheet name is "T" plus the table id, with "_" plus HeadMark for sheet-style tables; the
     ''' field name is "F" plus the field id. For example, table 12 and field 7 give "T12" and "F7",
-    ''' or "T12_3" with HeadMark 3. Returns Nothing when the sheet is absent.
+    ''' or "T12_3" with HeadMark 3. Returns Nothing when the sheet, or the field on it, is absent.
     ''' </summary>
     Friend Function ESF2XLF(ByRef esf As ESRtField, ByVal t As ESRtTable, ByRef xlTabs As XlTables) As XlField
         If esf Is Nothing Then
@@ -184,7 +184,7 @@ Public Class CVbaPub
             If t.Style = CESEnum_TabStyle.CESTab_Sheets Then
                 desSheet += "_" & esf.HeadMark
             End If
-            If xlTabs.Exists(desSheet) = False Then
+            If xlTabs.Exists(desSheet) = False OrElse xlTabs.Item(desSheet).Fields.Exists("F" & esf.Id) = False Then
 
                 Return Nothing
             End If

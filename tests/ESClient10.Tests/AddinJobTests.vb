@@ -649,6 +649,28 @@ Public Class AddinJobTests
         End Try
     End Sub
 
+    ''' <summary>Initial data (AddInitData) for fields the next new form lacks, one of no table and one of Staff
+    ''' without a cell, is passed over: the new form opens, with no error.</summary>
+    <Fact>
+    Public Sub InitDataForFieldsTheNewFormLacksLeavesItOpening()
+        Exec("insert into ES_DtFld (FldId,DtId,No,FldName,RealName,BaseType,DataType,InnerType,L) values (9931,1,9,'T98Note','T98Note',2,1,'nvarchar(100)',50)")
+        Exec("insert into ES_Rtf (RtfId,RttId,RtId,FldId) values (9931,1,'1',9931)")
+        Dim host As AddinHost = OwnHost()
+        Try
+            Dim sh As Microsoft.Office.Interop.Excel.Worksheet = FormOnItsOwn(host, cLogin, "pw1")
+            host.Call("AddInitData", "Nope.T98Note", "x", True)
+            host.Call("AddInitData", "Staff.T98Note", "x", True)
+            host.Click(host.Item("Menu_35"))
+            Assert.NotSame(sh.Parent, host.App.ActiveWorkbook)
+            Assert.Empty(m_lMessages)
+        Finally
+            host.Stop()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            Exec("delete from ES_Rtf where RtfId=9931")
+            Exec("delete from ES_DtFld where FldId=9931")
+        End Try
+    End Sub
+
     ''' <summary>本地保存 (SaveLocal) shows with the user's right SaveLocal on the template (ES_BOAci) and writes the form into the file chosen.</summary>
     <Fact>
     Public Sub SaveLocalFromTheFillBarWritesTheFormIntoTheFileChosen()
