@@ -505,9 +505,8 @@ ErrHandle:
                 CesControl.PrintRep(rtfName, sheet, optPrintType_1.Checked, CStr(cboPrinters.SelectedItem))
             End If
             ' Percent of records with permission. Example: m_iNum 10, m_iNoNum 2, i=3 gives 4/8 =
-            ' 50. When m_iNum equals m_iNoNum the divisor is zero and CInt overflows into
-            ' ErrHandle.
-            progressBar.Value = CInt(((i + 1) / (m_iNum - m_iNoNum)) * 100)
+            ' 50. When m_iNum equals m_iNoNum there is no such record and the bar is left as it is.
+            If m_iNum > m_iNoNum Then progressBar.Value = CInt(((i + 1) / (m_iNum - m_iNoNum)) * 100)
             lblOk.Text = ErrorControl.GetErrMsg(ResourceControl.LoadResString("R5513"), i + 1)
             '5502
             System.Windows.Forms.Application.DoEvents()

@@ -221,6 +221,59 @@ Partial Public Class WorkbenchTests
         Assert.Equal(before + 1, after)
     End Sub
 
+    ''' <summary>The records' print or export dialog (frmRun_DataPrint) of template 1 on data: set (its first page), 下一步 (the run), then
+    ''' afterRun while it is still up; True when it closed within 30 seconds. The errors shown go to errors.</summary>
+    Private Shared Function RunDataPrint(ByVal data As String, ByVal opType As Integer, ByVal errors As List(Of String), ByVal setUp As Action(Of Form), Optional ByVal afterRun As Action(Of Form) = Nothing) As Boolean
+        Dim until As Date = Now.AddSeconds(30), started, timedOut As Boolean
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Not o.Visible Then Continue For
+                                     If TypeOf o Is frmRun_DataPrint Then
+                                         If Now > until Then
+                                             timedOut = True : o.Close()
+                                         ElseIf Not started Then
+                                             started = True
+                                             o.BeginInvoke(Sub()
+                                                               setUp(o)
+                                                               CType(o.Controls.Find("cmdNext", True)(0), Button).PerformClick()
+                                                               If o.Visible AndAlso afterRun IsNot Nothing Then afterRun(o)
+                                                           End Sub)
+                                         End If
+                                     ElseIf o.Modal Then
+                                         If TypeOf o Is frmPub_EchoError Then errors.Add(o.Controls.Find("txtDesc", True)(0).Text)
+                                         o.Close()
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+            Call New frmRun_DataPrint().ShowAndReturn(data, opType, "1")
+        Finally
+            tmr.Dispose()
+            Environment.SetEnvironmentVariable("ES_REGISTRY", Nothing)
+            ModUIPubDef.LogOut(0, True)
+            For Each f In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+        End Try
+        Return started AndAlso Not timedOut
+    End Function
+
+    ''' <summary>打印表单 of a record the user may not print (the one record counted as without permission): the run ends and the dialog closes
+    ''' (its progress was divided by no records, and the run stopped in an error).</summary>
+    <Fact>
+    Public Sub PrintOfRecordsWithoutPermissionEnds()
+        BridgeTests.UseExcel()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb98print"), errors As New List(Of String)
+        IO.Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", dir)
+        ' what opening says of a machine without printers is not the run's
+        Dim closed As Boolean = RunDataPrint("<data><rcIds num='1' noNum='1'>1</rcIds><Sheet>Sheet1</Sheet></data>", 1, errors, Sub(f) errors.Clear())
+        Environment.SetEnvironmentVariable("ES_PRINT_DIR", Nothing)
+        Assert.Empty(errors)
+        Assert.True(closed)
+    End Sub
+
     ''' <summary>批量导入Excel文件 on 员工登记's node: the workbook chosen becomes a new record of the template (the add-in's CaseSaveAs).</summary>
     <Fact>
     Public Sub BatchImportedWorkbookBecomesARecord()
