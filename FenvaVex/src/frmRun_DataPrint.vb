@@ -535,6 +535,9 @@ ExitHandle:
         Exit Sub
 ErrHandle:
         ErrorControl.EchoError(Err.Number, Err.Description, Me.Text, True, 0)
+        ' Back to the idle state, as after a finished run: Cancel closes the form again.
+        m_bBreakSave = True
+        progressBar.Value = 0
         Resume ExitHandle
     End Sub
 

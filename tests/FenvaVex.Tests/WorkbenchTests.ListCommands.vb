@@ -274,6 +274,30 @@ Partial Public Class WorkbenchTests
         Assert.True(closed)
     End Sub
 
+    ''' <summary>导出表单 of two records into a child folder named by the first form, under a folder so long that the second form's path
+    ''' is too long: the run stops on that error, and 取消 closes the dialog again (it stayed up, the progress bar half-filled).</summary>
+    <Fact>
+    Public Sub FailedExportIsClosedByCancel()
+        BridgeTests.UseExcel()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "wb98export" & New String("d"c, 184 - IO.Path.GetTempPath().Length - 10)), errors As New List(Of String)
+        Dim closed As Boolean = RunDataPrint("<data><rcIds num='2' noNum='0'>1,2</rcIds></data>", 0, errors,
+                                             Sub(f)
+                                                 f.Controls.Find("txtDir", True)(0).Text = dir
+                                                 CType(f.Controls.Find("chkExportUseChildFile", True)(0), CheckBox).Checked = True
+                                                 CType(f.Controls.Find("rdoUseExcelName", True)(0), RadioButton).Checked = True
+                                                 CType(f.Controls.Find("chkNewFolderForEachForm", True)(0), CheckBox).Checked = False
+                                                 Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grid", True)(0), Ocx11.MyGrid)
+                                                 For r As Integer = 0 To g.RowCount - 1 : g.Checked(r) = True : Next
+                                             End Sub,
+                                             Sub(f)
+                                                 CType(f.Controls.Find("cmdCancel", True)(0), Button).PerformClick()
+                                                 CType(f.Controls.Find("cmdCancel", True)(0), Button).PerformClick()
+                                             End Sub)
+        IO.Directory.Delete(dir, True)
+        Assert.Single(errors)
+        Assert.True(closed)
+    End Sub
+
     ''' <summary>批量导入Excel文件 on 员工登记's node: the workbook chosen becomes a new record of the template (the add-in's CaseSaveAs).</summary>
     <Fact>
     Public Sub BatchImportedWorkbookBecomesARecord()
