@@ -327,13 +327,12 @@ LocalErr:
                 .PicType = grdFld.Text(j, Enum_Fld.GrdColIconType)
                 .DataType = grdFld.Text(j, Enum_Fld.GrdcolDataType)
                 ' Plain-text lengths up to 32767 are stored as L. A longer length leaves L unset
-                ' and switches to LongText only when Compare returns 1 for the map type against
-                ' "ntext". A length that is not numeric makes CLng raise, and the save stops in
-                ' LocalErr.
+                ' and switches to LongText only when the map type is "ntext" (in any case). A
+                ' length that is not numeric makes CLng raise, and the save stops in LocalErr.
                 If .BaseType = CESEnum_BaseType.PlainText Then
                     If CLng(grdFld.Text(j, Enum_Fld.GrdColL)) <= 32767 Then
                         .L = CInt(grdFld.Text(j, Enum_Fld.GrdColL))
-                    ElseIf String.Compare(.InnerType, "ntext", True) = 1 Then
+                    ElseIf String.Compare(.InnerType, "ntext", True) = 0 Then
                         .BaseType = CESEnum_BaseType.LongText
                     End If
                 End If

@@ -376,6 +376,42 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>A plain-text column of type ntext longer than 32767 (as a server with ntext lists it) is registered as long text;
+    ''' a longer plain-text column of a type that sorts after ntext stays plain text.</summary>
+    <Fact>
+    Public Sub LongNtextColumnIsRegisteredAsLongText()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim fds As New ESDataSourceRepo
+        fds.Connect(g_newConnState)
+        Dim ds As New cESDataSource With {.Name = "T18n", .DbmsType = CESEnum_DBMSType.DBMSType_MSSQLServer, .Server = DBSettings.Server, .Port = DBSettings.Port, .Db = "ESApp", .Uid = DBSettings.User, .Pwd = DBSettings.Password}
+        Assert.True(fds.RegisterFDS(ds))
+        Dim dispName As String = "", id As Integer
+        Dim reg As Boolean = Dialog(Function() CMControl.RegTable("ESApp", CESEnum_DBMSType.DBMSType_MSSQLServer, "T18n", "Staff", "", "T", dispName, id), Sub(f)
+                                                                                                                                                        End Sub,
+                                    Function(f)
+                                        If f.Name <> "frmAdm_RegFdsTable" Then
+                                            Dismiss(f)
+                                        ElseIf CType(f.Controls.Find("tsp", True)(0), TabControl).SelectedIndex = 0 Then
+                                            Dim g As Ocx11.MyGrid = CType(f.Controls.Find("grdFld", True)(0), Ocx11.MyGrid), r As Integer = g.FindRow(1, "StaffName")
+                                            g.Text(r, 2) = "ntext" : g.Text(r, 9) = "1073741823"
+                                            r = g.FindRow(1, "StaffNo")
+                                            g.Text(r, 2) = "nvarchar(40000)" : g.Text(r, 9) = "40000"
+                                            CType(f.Controls.Find("tsp", True)(0), TabControl).SelectedIndex = 1
+                                        Else
+                                            CType(f.Controls.Find("grdAuth", True)(0), Ocx11.MyGrid).Text(0, 3) = "True"
+                                            CType(f.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                        End If
+                                        Return False
+                                    End Function)
+        Dim t As ESDBTable = New ESDBTableRepo With {.dba = fds.dba}.GetOne("T18n_Staff", True)
+        Assert.True(reg)
+        Dim nameType As CESEnum_BaseType = t.Fields.Item("StaffName").BaseType, noType As CESEnum_BaseType = t.Fields.Item("StaffNo").BaseType
+        Assert.True(New ESDBTableRepo With {.dba = fds.dba}.Delete(t.Id) And fds.Delete(ds.Id))
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal(CESEnum_BaseType.esBaseTypeNText, nameType)
+        Assert.Equal(CESEnum_BaseType.esBaseTypeString, noType)
+    End Sub
+
     ''' <summary>A data type made from its dialog (an empty name refused first) is kept with its column type.</summary>
     <Fact>
     Public Sub DataTypeIsMade()
