@@ -180,6 +180,8 @@ public partial class cSocket
         byte[] buffer = null;
         string recStr = "";
         int receiveNumber = -1;
+        // One decoder for the connection: it keeps the bytes of a character that a read splits for the next read.
+        Decoder decoder = Encoding.UTF8.GetDecoder();
         while (true)
         {
             //receiveNumber:接受了多少个字符
@@ -191,7 +193,8 @@ public partial class cSocket
                 receiveNumber = socketSend.Receive(buffer);
                 if (receiveNumber > 0)
                 {
-                    recStr = Encoding.UTF8.GetString(buffer, 0, receiveNumber);
+                    char[] chars = new char[decoder.GetCharCount(buffer, 0, receiveNumber)];
+                    recStr = new string(chars, 0, decoder.GetChars(buffer, 0, receiveNumber, chars, 0));
                     dataBuffer += recStr;
                 }
                 else

@@ -168,6 +168,11 @@ namespace GalteNia.Tests
             m_oTcp.GetStream().Write(b, 0, b.Length);
         }
 
+        public void Send(byte[] b, int offset, int count)
+        {
+            m_oTcp.GetStream().Write(b, offset, count);
+        }
+
         /// <summary>Logs in and waits for imLoginSucc.</summary>
         public ImClient Login(string uid, string db, bool isIm = true)
         {

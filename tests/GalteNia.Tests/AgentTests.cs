@@ -1,5 +1,7 @@
 using System;
 using System.IO;
+using System.Text;
+using System.Threading;
 using ES2_Im_Server;
 using Xunit;
 
@@ -26,6 +28,23 @@ namespace GalteNia.Tests
                 Assert.Equal("hi", got.MsgInfo.Body);
                 Assert.Equal("2", got.MsgInfo.SourceId);
                 Assert.Equal("User 2", got.MsgInfo.FromDisp);
+            }
+        }
+
+        // A character whose bytes come in two reads arrives whole.
+        [Fact]
+        public void Frame_SplitInsideACharacter_KeepsTheCharacter()
+        {
+            using (ImClient a = new ImClient(f.ImPort).Login("1", "g2s"))
+            using (ImClient b = new ImClient(f.ImPort).Login("2", "g2s"))
+            {
+                string frame = ImClient.Frame(CESEnum_IMesop.esopImMsg, "2", "g2s", "审批", "1");
+                byte[] raw = Encoding.UTF8.GetBytes(frame);
+                int cut = Encoding.UTF8.GetByteCount(frame.Substring(0, frame.IndexOf('审'))) + 1;
+                b.Send(raw, 0, cut);
+                Thread.Sleep(300);
+                b.Send(raw, cut, raw.Length - cut);
+                Assert.Equal("审批", a.Expect(m => Is(m, CESEnum_ImQSourceType.imMsg)).MsgInfo.Body);
             }
         }
 
