@@ -11,6 +11,7 @@ public partial class cSocket
 {
     private Dictionary<string, Socket> dict = new Dictionary<string, Socket>();
     private Dictionary<string, Thread> dictThread = new Dictionary<string, Thread>();
+    // dict is also the lock for both dictionaries, held where they are changed or enumerated (never across a thread's Abort).
 
     /// 监听客户端连接
     Socket socketWatch;
@@ -61,11 +62,14 @@ public partial class cSocket
     {
         try
         {
-            foreach (var sock in dict.Values)
+            lock (dict)
             {
-                if (sock != null && sock.Connected)
+                foreach (var sock in dict.Values)
                 {
-                    sock.Shutdown(SocketShutdown.Both);
+                    if (sock != null && sock.Connected)
+                    {
+                        sock.Shutdown(SocketShutdown.Both);
+                    }
                 }
             }
         }
@@ -95,11 +99,11 @@ public partial class cSocket
                 //保存客户端套接字
                 if (dict.ContainsKey(key))
                 {
-                    dict[key] = socketSend;
+                    lock (dict) dict[key] = socketSend;
                 }
                 else
                 {
-                    dict.Add(key, socketSend);
+                    lock (dict) dict.Add(key, socketSend);
                 }
 
                 //创建专门和客户端通信的线程
@@ -118,40 +122,43 @@ public partial class cSocket
                     }
                     catch (Exception)
                     { }
-                    dictThread[key] = threadSend;
+                    lock (dict) dictThread[key] = threadSend;
                 }
                 //原本不存在槽，添加线程
                 else
                 {
-                    dictThread.Add(key, threadSend);
+                    lock (dict) dictThread.Add(key, threadSend);
                 }
 
-                var staleKeys = new List<string>();
-                foreach (string s in dict.Keys)
+                lock (dict)
                 {
-                    if (dict[s] == null)
+                    var staleKeys = new List<string>();
+                    foreach (string s in dict.Keys)
                     {
-                        staleKeys.Add(s);
+                        if (dict[s] == null)
+                        {
+                            staleKeys.Add(s);
+                        }
                     }
-                }
-                foreach (string s in staleKeys)
-                {
-                    dict.Remove(s);
-                }
-
-
-                staleKeys = new List<string>();
-                foreach (string k in dictThread.Keys)
-                {
-                    if (dictThread[k] == null)
+                    foreach (string s in staleKeys)
                     {
-                        staleKeys.Add(k);
+                        dict.Remove(s);
                     }
-                }
 
-                foreach (string k in staleKeys)
-                {
-                    dictThread.Remove(k);
+
+                    staleKeys = new List<string>();
+                    foreach (string k in dictThread.Keys)
+                    {
+                        if (dictThread[k] == null)
+                        {
+                            staleKeys.Add(k);
+                        }
+                    }
+
+                    foreach (string k in staleKeys)
+                    {
+                        dictThread.Remove(k);
+                    }
                 }
 
 
@@ -355,16 +362,19 @@ public partial class cSocket
             finally
             {
 
-                //移除链接客户端套接字  
-                if (dict.ContainsKey(key))
+                lock (dict)
                 {
-                    dict[key] = null;
-                }
+                    //移除链接客户端套接字  
+                    if (dict.ContainsKey(key))
+                    {
+                        dict[key] = null;
+                    }
 
-                //移除关闭客户端线程
-                if (dictThread.ContainsKey(key))
-                {
-                    dictThread[key] = null;
+                    //移除关闭客户端线程
+                    if (dictThread.ContainsKey(key))
+                    {
+                        dictThread[key] = null;
+                    }
                 }
             }
 
