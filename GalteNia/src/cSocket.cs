@@ -367,6 +367,7 @@ public partial class cSocket
                     //移除链接客户端套接字  
                     if (dict.ContainsKey(key))
                     {
+                        if (dict[key] != null) dict[key].Close();
                         dict[key] = null;
                     }
 

@@ -28,7 +28,7 @@ namespace GalteNia.Tests
         public string Answer = "";
         public IDBAccessor Dba;
         HttpListener m_oHttp;
-        cMsgAgent m_oAgent;
+        public cMsgAgent m_oAgent;
 
         public AgentFixture()
         {

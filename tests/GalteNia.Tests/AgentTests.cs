@@ -1,5 +1,9 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
+using System.Linq;
+using System.Net.Sockets;
+using System.Reflection;
 using System.Text;
 using System.Threading;
 using ES2_Im_Server;
@@ -60,6 +64,26 @@ namespace GalteNia.Tests
                 Assert.Equal("2", got.MsgInfo.SourceId);
                 Assert.Null(f.Scalar("select Uid from ES_ImUser where Db = ? and Uid = ?", "g2d", "2"));
             }
+        }
+
+        // Clients that go away leave no open sockets behind in the server. The test holds the server's
+        // sockets, so that no collection closes those only dropped.
+        [Fact]
+        public void Disconnect_ClosesTheServerSocket()
+        {
+            object sockets = typeof(cMsgAgent).GetField("m_oSocket", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f.m_oAgent);
+            var dict = (Dictionary<string, Socket>)typeof(cSocket).GetField("dict", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(sockets);
+            Func<int> fds = () => Directory.GetFileSystemEntries("/proc/self/fd").Length;
+            int before = fds();
+            List<ImClient> clients = new List<ImClient>();
+            for (int i = 0; i < 5; i++)
+                clients.Add(new ImClient(f.ImPort));
+            List<Socket> held = null;
+            Assert.NotNull(AgentFixture.Wait(() => { lock (dict) held = dict.Values.Where(s => s != null).ToList(); return held.Count >= 5 ? "" : null; }));
+            clients.ForEach(c => c.Dispose());
+            Thread.Sleep(1000);
+            Assert.True(fds() < before + 3, "open descriptors: " + before + " before, " + fds() + " after");
+            GC.KeepAlive(held);
         }
 
         // Login: the session is stored, the newcomer gets the online list, the others hear of it,
