@@ -57,8 +57,8 @@ Public Class frmDgn_TmpPropBatch
             Dim cRepo As New cTmpRepo
             cRepo.Connect(g_newConnState, "", "")
             Dim cTmps As cTmps
-            ' Templates are fetched by the name text shown in txtTmps, not by m_sSelTmpIds.
-            cTmps = cRepo.GetAll(Me.txtTmps.Text, 0, "", False)
+            ' Templates are fetched by the ids picked (m_sSelTmpIds), not by the names shown.
+            cTmps = cRepo.GetAll("", 0, m_sSelTmpIds, False)
             Dim bUpdateMbEnable As Boolean
             For Each cTmp As cTmp In cTmps
                 ' This stays False when no setting box is ticked, so nothing is saved, yet the
