@@ -61,6 +61,9 @@ Public Class frmDgn_TmpPropBatch
             cTmps = cRepo.GetAll("", 0, m_sSelTmpIds, False)
             Dim bUpdateMbEnable As Boolean
             For Each cTmp As cTmp In cTmps
+                ' The list holds no options (Prop), so each template is read whole: saving its
+                ' options writes them all.
+                cTmp = cRepo.GetOne(cTmp.RtId, CESEnum_KeyName.esByRt, False)
                 ' This stays False when no setting box is ticked, so nothing is saved, yet the
                 ' dialog still closes with OK.
                 bOK = False
@@ -87,7 +90,7 @@ Public Class frmDgn_TmpPropBatch
                 If bOK Then
                     ' A failed save stops the loop at that template. Templates saved before it
                     ' keep their changes, and the dialog stays open.
-                    If Not cRepo.UpdateProp(cTmp, False, False, False, bUpdateMbEnable) Then
+                    If Not cRepo.UpdateProp(cTmp, False, False, True, bUpdateMbEnable) Then
                         ErrorControl.EchoError(cRepo.ErrNumber, cRepo.ErrDescription, "", True, 0)
                         Exit Sub
                     End If

@@ -98,6 +98,36 @@ Public Class DesignerTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>批量修改模板属性 sets the options ticked (手机填报, 网页填报) on the template picked (T98甲,乙, its name holding a
+    ''' comma), not on T98甲, and keeps the picked one's other options.</summary>
+    <Fact>
+    Public Sub BatchPropertiesAreSetOnThePickedTemplate()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim repo As New cTmpRepo, a As String = "", b As String = ""
+        repo.Connect(g_newConnState)
+        Assert.True(repo.Create("T98甲", 1, a, "T98A") AndAlso repo.Create("T98甲,乙", 1, b, "T98B"), repo.ErrDescription)
+        Try
+            Dim t As cTmp = repo.GetOne(b, CESEnum_KeyName.esByRt, False)
+            t.Prop.CloseAfterSave = True
+            Assert.True(repo.UpdateProp(t, False, False))
+            Assert.Equal(DialogResult.OK, Dialog(Function() New frmDgn_TmpPropBatch().ShowAndReturn(), "批量修改模板属性", "btnOK",
+                                                 Sub(f)
+                                                     ' as the picker leaves them
+                                                     f.GetType().GetField("m_sSelTmpIds", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, b)
+                                                     CType(Ctl(f, "txtTmps"), Control).Text = "T98甲,乙"
+                                                     CType(Ctl(f, "chkWebFillable"), CheckBox).Checked = True
+                                                     CType(Ctl(f, "rdoWebFillableYes"), RadioButton).Checked = True
+                                                     CType(Ctl(f, "chkMbEnable"), CheckBox).Checked = True
+                                                     CType(Ctl(f, "rdoMbEnableYes"), RadioButton).Checked = True
+                                                 End Sub))
+            t = repo.GetOne(b, CESEnum_KeyName.esByRt, False)
+            Assert.Equal({True, False, True, True}, {t.MbEnable, repo.GetOne(a, CESEnum_KeyName.esByRt, False).MbEnable, t.Prop.WebFillable, t.Prop.CloseAfterSave})
+        Finally
+            repo.Delete(a) : repo.Delete(b)
+            ModUIPubDef.LogOut(0, True)
+        End Try
+    End Sub
+
     ''' <summary>A new template (the add-in's TmpNew) stays offered to its maker after its first save's 权限 page
     ''' is closed with 确定: the page shows the maker's right that the template was made with.</summary>
     <Fact>
