@@ -14,8 +14,8 @@ Public Class frmDgn_TmpWordSaveAs
     Private Const cstColCreate As Integer = 3
 
     ''' <summary>
-    ''' True while the finishing page is shown and after a successful save. ShowAndReturn maps it to
-    ''' OK, otherwise to Cancel.
+    ''' True while the finishing page is shown and after a successful save. ShowAndReturn answers
+    ''' OK only after a save (DialogResult OK), otherwise Cancel.
     ''' </summary>
     Private m_bOK As Boolean
 
@@ -171,6 +171,7 @@ Public Class frmDgn_TmpWordSaveAs
 
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 If SaveRpt() Then
+                    Me.DialogResult = DialogResult.OK
                     Me.Close()
                 End If
             End If
@@ -812,7 +813,7 @@ Public Class frmDgn_TmpWordSaveAs
 
             Me.ShowDialog()
 
-            If m_bOK Then
+            If Me.DialogResult = DialogResult.OK Then
                 ShowAndReturn = DialogResult.OK
             Else
                 ShowAndReturn = DialogResult.Cancel

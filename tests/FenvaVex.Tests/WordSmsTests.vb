@@ -108,7 +108,8 @@ Public Class WordSmsTests
     End Sub
 
     ''' <summary>A Word template saved as a new number and name: the copy has its file, its table
-    ''' W13Src_Dt as W13Copy_Dt (created as the source's was) and its rule writing into the renamed table.</summary>
+    ''' W13Src_Dt as W13Copy_Dt (created as the source's was) and its rule writing into the renamed table.
+    ''' Closed on its finishing page instead, it saves nothing and answers Cancel.</summary>
     <Fact>
     Public Sub WordTemplateIsSavedAs()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
@@ -129,6 +130,14 @@ Public Class WordSmsTests
         Assert.True(repo.Save(t) AndAlso repo.SaveFile(t.RtId, doc, 0) AndAlso tr.PlaceFields(t.RtId, {"W13Src_Dt.Title"}))
         Assert.True(tr.Create(tr.GetAll(New CESType_FilterTable With {.rtId = t.RtId}).Item("W13Src_Dt"), True))
         Assert.True(rr.Add(New cRuleUpd With {.RtId = t.RtId, .RuleName = "W13Upd", .Op = "0", .DestTab = "W13Src_Dt", .UpdSpec = "Title='x'", .FilterCond = "本报表.W13Src_Dt.Title<>''"}))
+        ' closed on its finishing page without saving: Cancel, and no copy
+        Assert.Equal(DialogResult.Cancel, Dialog(Function() New frmDgn_TmpWordSaveAs().ShowAndReturn(t.RtId), ResourceControl.GetErrMsg(ResourceControl.LoadResString("R27225"), 1),
+               Sub(f)
+                   CType(Ctl(f, "txtRepNo"), Control).Text = "W13C"
+                   CType(Ctl(f, "txtRepName"), Control).Text = "W13Copy"
+                   Click(f, "cmdNext") : Click(f, "cmdNext") : f.Close()
+               End Sub))
+        Assert.Null(repo.GetAll().Find(Function(x) x.RtName = "W13Copy"))
         Dim r As DialogResult = Dialog(Function() New frmDgn_TmpWordSaveAs().ShowAndReturn(t.RtId), ResourceControl.GetErrMsg(ResourceControl.LoadResString("R27225"), 1),
                Sub(f)
                    CType(Ctl(f, "txtRepNo"), Control).Text = "W13C"
