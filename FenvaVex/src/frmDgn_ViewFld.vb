@@ -107,7 +107,8 @@ Partial Friend Class frmDgn_ViewFld
         Dim oFld As ESDBField
 
         ' On any error DialogResult is never set, so the dialog stays open. m_oView.Fields is only
-        ' replaced after every row has been built.
+        ' replaced after every row has been built, from copies of its fields, so until then the
+        ' view is left as it was.
         On Error GoTo vbEHnd
 
         For i = 0 To grd.RowCount - 1
@@ -125,6 +126,7 @@ Partial Friend Class frmDgn_ViewFld
             Else
                 oFld = m_oView.Fields.Item(grd.Text(i, CESEnum_GrdCol.OldName))
             End If
+            oFld = oFld.Clone()
 
             With oFld
 

@@ -346,6 +346,37 @@ Public Class TablesDesignTests
         ModUIPubDef.LogOut(0, True)
     End Sub
 
+    ''' <summary>The view's fields dialog whose OK stops at a later row (one without a type), then cancelled, leaves the
+    ''' view's fields as they were: the first, renamed in the grid, keeps its name.</summary>
+    <Fact>
+    Public Sub ViewFieldsStayWhenOkStopsAndIsCancelled()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim v As New ESDBView With {.BaseTables = "Staff"}, tries As Integer
+        v.Fields.Add(New ESDBField With {.Name = "No", .RealName = "[No]", .Expr = "Staff.StaffNo", .BaseType = 2})
+        Dim r As DialogResult = Dialog(Function() New frmDgn_ViewFld().ShowAndReturn(v), Sub(f)
+                                                                                       End Sub,
+                                       Function(f)
+                                           Dim click = Sub(c As String) CType(f.Controls.Find(c, True)(0), Button).PerformClick()
+                                           If f.GetType().Name <> "frmDgn_ViewFld" Then
+                                               f.Close() ' the error the OK shows
+                                           ElseIf tries = 0 Then
+                                               tries = 1
+                                               Dim grd As Ocx11.MyGrid = CType(f.Controls.Find("grd", True)(0), Ocx11.MyGrid)
+                                               grd.Text(0, 2) = "No1"
+                                               click("cmdAdd")
+                                               grd.SetRow(1, False, "Staff.StaffName", "Name", "", "")
+                                               click("cmdOk")
+                                           Else
+                                               click("cmdCancel")
+                                               Return True
+                                           End If
+                                           Return False
+                                       End Function)
+        Assert.Equal(DialogResult.Cancel, r)
+        Assert.Equal("No|[No]|1", v.Fields.Item(0).Name & "|" & v.Fields.Item(0).RealName & "|" & v.Fields.Count)
+        ModUIPubDef.LogOut(0, True)
+    End Sub
+
     ''' <summary>Table Staff of a source on this machine's server registered from its dialog (CMControl.RegTable) is kept with its columns.</summary>
     <Fact>
     Public Sub SourceTableIsRegistered()

@@ -66,6 +66,8 @@ public class ESDBField
     public string Expr = "";
     /// <summary>A picture field's file type (jpg, png ...).</summary>
     public string PicType = "";
+    /// <summary>A copy of the field, to change without touching this one.</summary>
+    public ESDBField Clone() { return (ESDBField)MemberwiseClone(); }
 }
 
 /// <summary>A table's fields, by index or by field name.</summary>
