@@ -46,6 +46,7 @@ Partial Friend Class frmDgn_wfTask
 
         If rus Is Nothing Then
             EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription)
+            Exit Sub
         End If
 
         For i = 0 To rus.Count - 1

@@ -129,4 +129,31 @@ Public Class WorkflowTests
         Dim l As cWfLink = back.Links.Single()
         Assert.Equal("登记→1:Supplier.Phone <> ''", l.From.TName & "→" & l.To.TName & ":" & l.Cond)
     End Sub
+
+    ''' <summary>frmDgn_wfTask opened while the formulas of its template cannot be read (ES_Rule renamed away): the error is shown
+    ''' once and the dialog still loads the task's name; it went on into the list it did not get, and the load stopped there.</summary>
+    <Fact>
+    Public Sub TaskDialogLoadsWhenItsFormulasCannotBeRead()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, "")
+        Dim t As New cWfTask With {.RtId = "1", .TName = "登记"}, name As String = Nothing, msgs As New List(Of String)
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                 If top Is Nothing Then Exit Sub
+                                 If TypeOf top Is frmDgn_wfTask Then name = top.Controls.Find("txtTaskName", True)(0).Text Else msgs.Add(top.GetType().Name)
+                                 top.Close()
+                             End Sub
+        dba.ExecSql("rename table ES_Rule to ES_Rule_x")
+        Try
+            tmr.Start()
+            ModMain_new.EditTask(t, True)
+        Finally
+            tmr.Dispose()
+            dba.ExecSql("rename table ES_Rule_x to ES_Rule")
+            ModUIPubDef.LogOut(0, True)
+        End Try
+        Assert.Equal("登记", name)
+        Assert.Equal(1, msgs.Count)
+    End Sub
 End Class
