@@ -203,7 +203,7 @@ Partial Friend Class frmDgn_wfTask
         iRow = grdFlds.CurrentRowIndex
         iCol = grdFlds.CurrentCell.ColumnIndex
 
-        If iRow = 0 Then
+        If iRow < 0 Then
             Exit Sub
         End If
 
@@ -215,10 +215,12 @@ Partial Friend Class frmDgn_wfTask
         iTop = grdFlds.Top
         iLeft = grdFlds.Left
 
-        If grdFlds.ColumnCount = 8 Then
+        If grdFlds.RealColumnIndex(iCol) = 8 Then
             txtData.Text = grdFlds.Text(iRow, 8)
-            txtData.Top = grdFlds.Top
-            txtData.Left = grdFlds.Left
+            txtData.Top = iTop + grdFlds.GetCellDisplayRectangle(iCol, iRow, False).Top
+            txtData.Left = iLeft + grdFlds.GetCellDisplayRectangle(iCol, iRow, False).Left
+            txtData.Visible = True
+            txtData.BringToFront()
             Exit Sub
         End If
 
@@ -295,29 +297,29 @@ errH:
     Private Sub txtData_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtData.KeyDown
         Select Case e.KeyCode
             Case Keys.Left
-                Dim vCancel As Boolean
-                txtData_Validating(txtData, New CancelEventArgs(vCancel))
-                If vCancel Then Exit Sub
+                Dim vCancel As New CancelEventArgs
+                txtData_Validating(txtData, vCancel)
+                If vCancel.Cancel Then Exit Sub
                 grdFlds.Focus()
-                grdFlds.ColumnCount = grdFlds.ColumnCount - 1
-                grdFlds_CellEnter(grdFlds, New System.EventArgs)
+                grdFlds.CurrentCell = grdFlds.Rows(grdFlds.CurrentRowIndex).Cells(grdFlds.CurrentCell.ColumnIndex - 1)
+                grdFlds_CellEnter(grdFlds, New DataGridViewCellEventArgs(grdFlds.CurrentCell.ColumnIndex, grdFlds.CurrentRowIndex))
             Case Keys.Up
-                Dim vCancel As Boolean
-                txtData_Validating(txtData, New CancelEventArgs(vCancel))
-                If vCancel Then Exit Sub
+                Dim vCancel As New CancelEventArgs
+                txtData_Validating(txtData, vCancel)
+                If vCancel.Cancel Then Exit Sub
                 grdFlds.Focus()
-                If grdFlds.RowCount > 1 Then
-                    grdFlds.RowCount = grdFlds.RowCount - 1
-                    grdFlds_CellEnter(grdFlds, New System.EventArgs)
+                If grdFlds.CurrentRowIndex > 0 Then
+                    grdFlds.CurrentCell = grdFlds.Rows(grdFlds.CurrentRowIndex - 1).Cells(grdFlds.CurrentCell.ColumnIndex)
+                    grdFlds_CellEnter(grdFlds, New DataGridViewCellEventArgs(grdFlds.CurrentCell.ColumnIndex, grdFlds.CurrentRowIndex))
                 End If
             Case Keys.Down
-                Dim vCancel As Boolean
-                txtData_Validating(txtData, New CancelEventArgs(vCancel))
-                If vCancel Then Exit Sub
+                Dim vCancel As New CancelEventArgs
+                txtData_Validating(txtData, vCancel)
+                If vCancel.Cancel Then Exit Sub
                 grdFlds.Focus()
-                If grdFlds.RowCount < grdFlds.RowCount - 1 Then
-                    grdFlds.RowCount = grdFlds.RowCount + 1
-                    grdFlds_CellEnter(grdFlds, New System.EventArgs)
+                If grdFlds.CurrentRowIndex < grdFlds.RowCount - 1 Then
+                    grdFlds.CurrentCell = grdFlds.Rows(grdFlds.CurrentRowIndex + 1).Cells(grdFlds.CurrentCell.ColumnIndex)
+                    grdFlds_CellEnter(grdFlds, New DataGridViewCellEventArgs(grdFlds.CurrentCell.ColumnIndex, grdFlds.CurrentRowIndex))
                 End If
         End Select
     End Sub
@@ -334,8 +336,8 @@ errH:
         Dim fldName As String
         Dim fldType As Integer
 
-        fldName = grdFlds.Text(grdFlds.RowCount, 3)
-        fldType = grdFlds.Text(grdFlds.RowCount, 9)
+        fldName = grdFlds.Text(grdFlds.CurrentRowIndex, 3)
+        fldType = grdFlds.Text(grdFlds.CurrentRowIndex, 9)
         Select Case fldType
             Case Enum_DataType.Number
                 If IsNumeric(txtData.Text) Then Exit Select

@@ -156,4 +156,62 @@ Public Class WorkflowTests
         Assert.Equal("登记", name)
         Assert.Equal(1, msgs.Count)
     End Sub
+
+    ''' <summary>In frmDgn_wfTask's 有效区域 grid (template 1: StaffNo, StaffName, BirthDate, Salary, all made editable, auto-commit
+    ''' on), entering a field's auto-commit cell shows the editor on that cell; in the editor the left, up and down arrows move
+    ''' the current cell (they took a column or a row away, or did nothing, or failed), and a text that is no number on Salary
+    ''' is refused with one message and keeps the cell (the check read a row past the last and let the move go on).</summary>
+    <Fact>
+    Public Sub FieldEditorMovesWithTheArrowsAndRefusesANonNumber()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim t As New cWfTask With {.RtId = "1", .TName = "登记"}, seen As New List(Of String), msgs As New List(Of String)
+        Dim keyDown = GetType(frmDgn_wfTask).GetMethod("txtData_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim driven As Boolean = False, started = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                 If top Is Nothing Then Exit Sub
+                                 If (Now - started).TotalSeconds > 30 Then top.Close() : Exit Sub
+                                 If Not TypeOf top Is frmDgn_wfTask Then msgs.Add(top.GetType().Name) : top.Close() : Exit Sub
+                                 If driven Then Exit Sub
+                                 driven = True
+                                 top.BeginInvoke(New Action(Sub()
+                                                                Dim c = Function(n As String) top.Controls.Find(n, True)(0)
+                                                                Dim grd As Ocx11.MyGrid = c("grdFlds"), txt As Control = c("txtData")
+                                                                Dim at = Sub() seen.Add(grd.CurrentRowIndex & "," & grd.CurrentCell.ColumnIndex & "," & grd.RowCount & "," & grd.ColumnCount & "," & txt.Visible)
+                                                                Dim key = Sub(k As Keys)
+                                                                              Try
+                                                                                  keyDown.Invoke(top, {txt, New KeyEventArgs(k)})
+                                                                              Catch ex As Exception
+                                                                                  seen.Add(ex.GetBaseException().GetType().Name)
+                                                                              End Try
+                                                                              at()
+                                                                          End Sub
+                                                                Try
+                                                                    CType(c("SSTab1"), TabControl).SelectedTab = c("P3")
+                                                                    CType(c("_optDlType_1"), RadioButton).Checked = True
+                                                                    CType(c("chkAutoSubmit"), CheckBox).CheckState = CheckState.Checked
+                                                                    For r As Integer = 0 To grd.RowCount - 1 : grd.Text(r, 4) = "True" : Next
+                                                                    grd.CurrentCell = grd.Rows(1).Cells(7) : at()
+                                                                    seen.Add(CStr(txt.Location = grd.Location + New Drawing.Size(grd.GetCellDisplayRectangle(7, 1, False).Location)))
+                                                                    key(Keys.Left)
+                                                                    grd.CurrentCell = grd.Rows(1).Cells(7)
+                                                                    key(Keys.Up)
+                                                                    key(Keys.Down)
+                                                                    grd.CurrentCell = grd.Rows(3).Cells(7) : txt.Text = "abc"
+                                                                    key(Keys.Up)
+                                                                Catch ex As Exception
+                                                                    seen.Add(ex.Message)
+                                                                End Try
+                                                                txt.Text = "" : top.Close()
+                                                            End Sub))
+                             End Sub
+        tmr.Start()
+        ModMain_new.EditTask(t, True)
+        tmr.Dispose()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"1,7,4,9,True", "True", "1,6,4,9,False", "0,7,4,9,True", "1,7,4,9,True", "3,7,4,9,True"}, seen)
+        Assert.Equal(1, msgs.Count)
+        Assert.DoesNotContain("frmPub_EchoError", msgs)
+    End Sub
 End Class
