@@ -115,6 +115,7 @@ Partial Friend Class frmDgn_wfTask
         Dim dts As New cWftDataTrans
 
         dts = m_oRepo.GetDtFlds(rtId)
+        If dts Is Nothing Then EchoError(m_oRepo.ErrNumber, m_oRepo.ErrDescription) : Exit Sub
 
         grdTrans.RowCount = dts.Count
 

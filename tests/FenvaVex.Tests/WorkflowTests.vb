@@ -130,31 +130,40 @@ Public Class WorkflowTests
         Assert.Equal("登记→1:Supplier.Phone <> ''", l.From.TName & "→" & l.To.TName & ":" & l.Cond)
     End Sub
 
-    ''' <summary>frmDgn_wfTask opened while the formulas of its template cannot be read (ES_Rule renamed away): the error is shown
-    ''' once and the dialog still loads the task's name; it went on into the list it did not get, and the load stopped there.</summary>
+    ''' <summary>frmDgn_wfTask opened while a list it fills from cannot be read loads the rest of the task after the one error:
+    ''' a task of template 1 without its template's formulas (ES_Rule renamed away) shows its name, a data-transfer task to the
+    ''' seed task 填写 without that template's fields (es_v_rtfs renamed away) its message; each went on into the list it did
+    ''' not get, and the load stopped there.</summary>
     <Fact>
-    Public Sub TaskDialogLoadsWhenItsFormulasCannotBeRead()
+    Public Sub TaskDialogLoadsWhenAListCannotBeRead()
         Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
-        Dim dba = DBHelper.CreateDba(g_newConnState, "")
-        Dim t As New cWfTask With {.RtId = "1", .TName = "登记"}, name As String = Nothing, msgs As New List(Of String)
-        Dim tmr As New Timer With {.Interval = 300}
-        AddHandler tmr.Tick, Sub()
-                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
-                                 If top Is Nothing Then Exit Sub
-                                 If TypeOf top Is frmDgn_wfTask Then name = top.Controls.Find("txtTaskName", True)(0).Text Else msgs.Add(top.GetType().Name)
-                                 top.Close()
-                             End Sub
-        dba.ExecSql("rename table ES_Rule to ES_Rule_x")
-        Try
-            tmr.Start()
-            ModMain_new.EditTask(t, True)
-        Finally
-            tmr.Dispose()
-            dba.ExecSql("rename table ES_Rule_x to ES_Rule")
-            ModUIPubDef.LogOut(0, True)
-        End Try
-        Assert.Equal("登记", name)
-        Assert.Equal(1, msgs.Count)
+        Dim dba = DBHelper.CreateDba(g_newConnState, ""), repo As New cWorkflowRepo
+        repo.Connect(g_newConnState)
+        Dim wf As cWorkflow = repo.GetFull("1")
+        Dim open = Function(t As cWfTask, tab As String, ctl As String) As String
+                       Dim seen As String = Nothing, msgs As Integer = 0
+                       Dim tmr As New Timer With {.Interval = 300}
+                       AddHandler tmr.Tick, Sub()
+                                                Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                                If top Is Nothing Then Exit Sub
+                                                If TypeOf top Is frmDgn_wfTask Then seen = top.Controls.Find(ctl, True)(0).Text Else msgs += 1
+                                                top.Close()
+                                            End Sub
+                       dba.ExecSql("rename table " & tab & " to " & tab & "_x")
+                       Try
+                           tmr.Start()
+                           ModMain_new.EditTask(t, False)
+                       Finally
+                           tmr.Dispose()
+                           dba.ExecSql("rename table " & tab & "_x to " & tab)
+                       End Try
+                       Return msgs & ":" & seen
+                   End Function
+        Dim tran As New cWfTask With {.RtId = "1", .TName = "转填", .TType = CESEnum_wfTaskType.cesDataTranTask, .PIdNew = wf.PId, .TIdNew = wf.Tasks(0).TId}
+        tran.Notices.Add(New CESType_wftNotice With {.NoticeType = 1, .NoticeSpec = "请转填"})
+        Dim got As String() = {open(New cWfTask With {.RtId = "1", .TName = "登记"}, "ES_Rule", "txtTaskName"), open(tran, "es_v_rtfs", "txtMessage1")}
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"1:登记", "1:请转填"}, got)
     End Sub
 
     ''' <summary>In frmDgn_wfTask's 有效区域 grid (template 1: StaffNo, StaffName, BirthDate, Salary, all made editable, auto-commit
