@@ -129,4 +129,98 @@ Public Class WorkflowTests
         Dim l As cWfLink = back.Links.Single()
         Assert.Equal("登记→1:Supplier.Phone <> ''", l.From.TName & "→" & l.To.TName & ":" & l.Cond)
     End Sub
+
+    ''' <summary>frmDgn_wfTask opened while a list it fills from cannot be read loads the rest of the task after the one error:
+    ''' a task of template 1 without its template's formulas (ES_Rule renamed away) shows its name, a data-transfer task to the
+    ''' seed task 填写 without that template's fields (es_v_rtfs renamed away) its message; each went on into the list it did
+    ''' not get, and the load stopped there.</summary>
+    <Fact>
+    Public Sub TaskDialogLoadsWhenAListCannotBeRead()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim dba = DBHelper.CreateDba(g_newConnState, ""), repo As New cWorkflowRepo
+        repo.Connect(g_newConnState)
+        Dim wf As cWorkflow = repo.GetFull("1")
+        Dim open = Function(t As cWfTask, tab As String, ctl As String) As String
+                       Dim seen As String = Nothing, msgs As Integer = 0
+                       Dim tmr As New Timer With {.Interval = 300}
+                       AddHandler tmr.Tick, Sub()
+                                                Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                                If top Is Nothing Then Exit Sub
+                                                If TypeOf top Is frmDgn_wfTask Then seen = top.Controls.Find(ctl, True)(0).Text Else msgs += 1
+                                                top.Close()
+                                            End Sub
+                       dba.ExecSql("rename table " & tab & " to " & tab & "_x")
+                       Try
+                           tmr.Start()
+                           ModMain_new.EditTask(t, False)
+                       Finally
+                           tmr.Dispose()
+                           dba.ExecSql("rename table " & tab & "_x to " & tab)
+                       End Try
+                       Return msgs & ":" & seen
+                   End Function
+        Dim tran As New cWfTask With {.RtId = "1", .TName = "转填", .TType = CESEnum_wfTaskType.cesDataTranTask, .PIdNew = wf.PId, .TIdNew = wf.Tasks(0).TId}
+        tran.Notices.Add(New CESType_wftNotice With {.NoticeType = 1, .NoticeSpec = "请转填"})
+        Dim got As String() = {open(New cWfTask With {.RtId = "1", .TName = "登记"}, "ES_Rule", "txtTaskName"), open(tran, "es_v_rtfs", "txtMessage1")}
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"1:登记", "1:请转填"}, got)
+    End Sub
+
+    ''' <summary>In frmDgn_wfTask's 有效区域 grid (template 1: StaffNo, StaffName, BirthDate, Salary, all made editable, auto-commit
+    ''' on), entering a field's auto-commit cell shows the editor on that cell; in the editor the left, up and down arrows move
+    ''' the current cell (they took a column or a row away, or did nothing, or failed), and a text that is no number on Salary
+    ''' is refused with one message and keeps the cell (the check read a row past the last and let the move go on).</summary>
+    <Fact>
+    Public Sub FieldEditorMovesWithTheArrowsAndRefusesANonNumber()
+        Assert.True(ModUIPubDef.LoginBase(True, DBSettings.Server, DBSettings.Port, "ESApp", "admin", "admin123"))
+        Dim t As New cWfTask With {.RtId = "1", .TName = "登记"}, seen As New List(Of String), msgs As New List(Of String)
+        Dim keyDown = GetType(frmDgn_wfTask).GetMethod("txtData_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim driven As Boolean = False, started = Now
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                 If top Is Nothing Then Exit Sub
+                                 If (Now - started).TotalSeconds > 30 Then top.Close() : Exit Sub
+                                 If Not TypeOf top Is frmDgn_wfTask Then msgs.Add(top.GetType().Name) : top.Close() : Exit Sub
+                                 If driven Then Exit Sub
+                                 driven = True
+                                 top.BeginInvoke(New Action(Sub()
+                                                                Dim c = Function(n As String) top.Controls.Find(n, True)(0)
+                                                                Dim grd As Ocx11.MyGrid = c("grdFlds"), txt As Control = c("txtData")
+                                                                Dim at = Sub() seen.Add(grd.CurrentRowIndex & "," & grd.CurrentCell.ColumnIndex & "," & grd.RowCount & "," & grd.ColumnCount & "," & txt.Visible)
+                                                                Dim key = Sub(k As Keys)
+                                                                              Try
+                                                                                  keyDown.Invoke(top, {txt, New KeyEventArgs(k)})
+                                                                              Catch ex As Exception
+                                                                                  seen.Add(ex.GetBaseException().GetType().Name)
+                                                                              End Try
+                                                                              at()
+                                                                          End Sub
+                                                                Try
+                                                                    CType(c("SSTab1"), TabControl).SelectedTab = c("P3")
+                                                                    CType(c("_optDlType_1"), RadioButton).Checked = True
+                                                                    CType(c("chkAutoSubmit"), CheckBox).CheckState = CheckState.Checked
+                                                                    For r As Integer = 0 To grd.RowCount - 1 : grd.Text(r, 4) = "True" : Next
+                                                                    grd.CurrentCell = grd.Rows(1).Cells(7) : at()
+                                                                    seen.Add(CStr(txt.Location = grd.Location + New Drawing.Size(grd.GetCellDisplayRectangle(7, 1, False).Location)))
+                                                                    key(Keys.Left)
+                                                                    grd.CurrentCell = grd.Rows(1).Cells(7)
+                                                                    key(Keys.Up)
+                                                                    key(Keys.Down)
+                                                                    grd.CurrentCell = grd.Rows(3).Cells(7) : txt.Text = "abc"
+                                                                    key(Keys.Up)
+                                                                Catch ex As Exception
+                                                                    seen.Add(ex.Message)
+                                                                End Try
+                                                                txt.Text = "" : top.Close()
+                                                            End Sub))
+                             End Sub
+        tmr.Start()
+        ModMain_new.EditTask(t, True)
+        tmr.Dispose()
+        ModUIPubDef.LogOut(0, True)
+        Assert.Equal({"1,7,4,9,True", "True", "1,6,4,9,False", "0,7,4,9,True", "1,7,4,9,True", "3,7,4,9,True"}, seen)
+        Assert.Equal(1, msgs.Count)
+        Assert.DoesNotContain("frmPub_EchoError", msgs)
+    End Sub
 End Class

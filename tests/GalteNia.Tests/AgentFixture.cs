@@ -28,7 +28,7 @@ namespace GalteNia.Tests
         public string Answer = "";
         public IDBAccessor Dba;
         HttpListener m_oHttp;
-        cMsgAgent m_oAgent;
+        public cMsgAgent m_oAgent;
 
         public AgentFixture()
         {
@@ -166,6 +166,11 @@ namespace GalteNia.Tests
         {
             byte[] b = Encoding.UTF8.GetBytes(raw);
             m_oTcp.GetStream().Write(b, 0, b.Length);
+        }
+
+        public void Send(byte[] b, int offset, int count)
+        {
+            m_oTcp.GetStream().Write(b, offset, count);
         }
 
         /// <summary>Logs in and waits for imLoginSucc.</summary>

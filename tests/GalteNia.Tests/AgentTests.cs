@@ -1,5 +1,11 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
+using System.Linq;
+using System.Net.Sockets;
+using System.Reflection;
+using System.Text;
+using System.Threading;
 using ES2_Im_Server;
 using Xunit;
 
@@ -29,6 +35,23 @@ namespace GalteNia.Tests
             }
         }
 
+        // A character whose bytes come in two reads arrives whole.
+        [Fact]
+        public void Frame_SplitInsideACharacter_KeepsTheCharacter()
+        {
+            using (ImClient a = new ImClient(f.ImPort).Login("1", "g2s"))
+            using (ImClient b = new ImClient(f.ImPort).Login("2", "g2s"))
+            {
+                string frame = ImClient.Frame(CESEnum_IMesop.esopImMsg, "2", "g2s", "审批", "1");
+                byte[] raw = Encoding.UTF8.GetBytes(frame);
+                int cut = Encoding.UTF8.GetByteCount(frame.Substring(0, frame.IndexOf('审'))) + 1;
+                b.Send(raw, 0, cut);
+                Thread.Sleep(300);
+                b.Send(raw, cut, raw.Length - cut);
+                Assert.Equal("审批", a.Expect(m => Is(m, CESEnum_ImQSourceType.imMsg)).MsgInfo.Body);
+            }
+        }
+
         // A client that goes away is taken off the online table and the others hear of it.
         [Fact]
         public void Disconnect_QueuesSessionEnd()
@@ -41,6 +64,26 @@ namespace GalteNia.Tests
                 Assert.Equal("2", got.MsgInfo.SourceId);
                 Assert.Null(f.Scalar("select Uid from ES_ImUser where Db = ? and Uid = ?", "g2d", "2"));
             }
+        }
+
+        // Clients that go away leave no open sockets behind in the server. The test holds the server's
+        // sockets, so that no collection closes those only dropped.
+        [Fact]
+        public void Disconnect_ClosesTheServerSocket()
+        {
+            object sockets = typeof(cMsgAgent).GetField("m_oSocket", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f.m_oAgent);
+            var dict = (Dictionary<string, Socket>)typeof(cSocket).GetField("dict", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(sockets);
+            Func<int> fds = () => Directory.GetFileSystemEntries("/proc/self/fd").Length;
+            int before = fds();
+            List<ImClient> clients = new List<ImClient>();
+            for (int i = 0; i < 5; i++)
+                clients.Add(new ImClient(f.ImPort));
+            List<Socket> held = null;
+            Assert.NotNull(AgentFixture.Wait(() => { lock (dict) held = dict.Values.Where(s => s != null).ToList(); return held.Count >= 5 ? "" : null; }));
+            clients.ForEach(c => c.Dispose());
+            Thread.Sleep(1000);
+            Assert.True(fds() < before + 3, "open descriptors: " + before + " before, " + fds() + " after");
+            GC.KeepAlive(held);
         }
 
         // Login: the session is stored, the newcomer gets the online list, the others hear of it,
